@@ -1,0 +1,120 @@
+// Stand-in for the data API server that GarviLin.Machine.UDB calls over HTTP. It listens on
+// 127.0.0.1, runs each call on PostgreSQL and answers with the DataTable (schema included), the
+// count of rows changed, or the error text with status 500. SQL Server's dialect, which the
+// project's given SQL is written in, is turned into PostgreSQL's by SqlDialect.
+// Usage: DataServer <port> <npgsql connection string>
+using System.Data;
+using System.Net;
+using System.Text;
+using System.Xml.Linq;
+using Npgsql;
+using NpgsqlTypes;
+
+var port = args.Length > 0 ? int.Parse(args[0]) : 5080;
+var connString = args.Length > 1 ? args[1] : "Host=127.0.0.1;Username=postgres;Database=evrenia";
+var listener = new HttpListener();
+listener.Prefixes.Add($"http://127.0.0.1:{port}/");
+listener.Start();
+Console.WriteLine($"data server on http://127.0.0.1:{port}/ -> {connString}");
+SqlDialect.Prepare(connString);
+while (true)
+{
+    var ctx = await listener.GetContextAsync();
+    _ = Task.Run(() => Handle(ctx, connString));
+}
+
+static void Handle(HttpListenerContext ctx, string connString)
+{
+    string answer; int status = 200;
+    try
+    {
+        using var reader = new StreamReader(ctx.Request.InputStream, Encoding.UTF8);
+        var call = XElement.Parse(reader.ReadToEnd());
+        answer = Run(call, connString);
+    }
+    catch (Exception ex)
+    {
+        status = 500;
+        answer = ex is PostgresException pe ? pe.MessageText : ex.Message;
+        Console.Error.WriteLine("error: " + answer);
+    }
+    var bytes = Encoding.UTF8.GetBytes(answer);
+    ctx.Response.StatusCode = status;
+    ctx.Response.ContentType = "application/xml; charset=utf-8";
+    ctx.Response.ContentLength64 = bytes.Length;
+    ctx.Response.OutputStream.Write(bytes);
+    ctx.Response.Close();
+}
+
+static string Run(XElement call, string connString)
+{
+    var op = (string)call.Attribute("op");
+    var text = (string)call.Element("text") ?? "";
+    using var cn = new NpgsqlConnection(connString);
+    cn.Open();
+    using var cmd = cn.CreateCommand();
+    var names = new List<string>();
+    foreach (var p in call.Elements("param"))
+    {
+        var name = ((string)p.Attribute("name") ?? "").TrimStart('@');
+        names.Add(name);
+        var np = new NpgsqlParameter { ParameterName = name };
+        if ((string)p.Attribute("null") == "1") { np.Value = DBNull.Value; np.NpgsqlDbType = NpgsqlDbType.Unknown; }
+        else if ((string)p.Attribute("type") == "bytes") { np.Value = Convert.FromBase64String(p.Value); np.NpgsqlDbType = NpgsqlDbType.Bytea; }
+        else { np.Value = p.Value; np.NpgsqlDbType = NpgsqlDbType.Unknown; }
+        cmd.Parameters.Add(np);
+    }
+    switch (op)
+    {
+        case "ping":
+            cmd.CommandText = "SELECT 1";
+            cmd.ExecuteScalar();
+            return "1";
+        case "select":
+            cmd.CommandText = SqlDialect.Translate(text);
+            return TableXml(cmd);
+        case "selectsp":
+            cmd.CommandText = SqlDialect.CallFunction(text, names);
+            return TableXml(cmd);
+        case "execsp":
+        {
+            cmd.CommandText = SqlDialect.CallFunction(text, names);
+            var v = cmd.ExecuteScalar();
+            return v is int or long or short ? Convert.ToString(v) : "1";
+        }
+        case "exec":
+            cmd.CommandText = SqlDialect.Translate(text);
+            return cmd.ExecuteNonQuery().ToString();
+        default:
+            throw new InvalidOperationException("unknown call " + op);
+    }
+}
+
+static string TableXml(NpgsqlCommand cmd)
+{
+    var dt = new DataTable("Table");
+    using (var rd = cmd.ExecuteReader())
+    {
+        // Several statements: the last result set that has columns is the answer.
+        do
+        {
+            if (rd.FieldCount == 0) continue;
+            dt = new DataTable("Table");
+            dt.Load(rd, LoadOption.OverwriteChanges);
+            if (rd.IsClosed) break;
+        } while (!rd.IsClosed && rd.NextResult());
+    }
+    dt.TableName = "Table";
+    foreach (DataColumn c in dt.Columns)
+    {
+        c.ReadOnly = false; c.AllowDBNull = true; c.AutoIncrement = false; c.MaxLength = -1;
+        if (c.DataType == typeof(DateTime)) c.DateTimeMode = DataSetDateTime.Unspecified;
+    }
+    dt.PrimaryKey = null;
+    foreach (var k in dt.Constraints.Cast<Constraint>().ToList()) dt.Constraints.Remove(k);
+    var ds = new DataSet("Data");
+    ds.Tables.Add(dt);
+    using var sw = new StringWriter();
+    ds.WriteXml(sw, XmlWriteMode.WriteSchema);
+    return sw.ToString();
+}
