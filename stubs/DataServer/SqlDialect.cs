@@ -16,9 +16,6 @@ static class SqlDialect
             IF NOT EXISTS (SELECT 1 FROM pg_operator WHERE oprname = '+' AND oprleft = 'text'::regtype AND oprright = 'text'::regtype) THEN
                 CREATE OPERATOR + (LEFTARG = text, RIGHTARG = text, FUNCTION = textcat);
             END IF;
-            IF NOT EXISTS (SELECT 1 FROM pg_operator WHERE oprname = '+' AND oprleft = 'varchar'::regtype AND oprright = 'varchar'::regtype) THEN
-                CREATE OPERATOR + (LEFTARG = varchar, RIGHTARG = varchar, FUNCTION = textcat);
-            END IF;
         END $$;";
         cmd.ExecuteNonQuery();
     }

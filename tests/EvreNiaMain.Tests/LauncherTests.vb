@@ -1,0 +1,149 @@
+Imports System.IO
+Imports System.Reflection
+Imports EvreNiaMain
+
+''' <summary>The launcher's jobs: login, language, server settings, tiles, F2.</summary>
+Public Class LauncherTests
+    Private Shared ReadOnly IniPath As String = Path.Combine(Path.GetDirectoryName(Application.ExecutablePath).ToLower(), "EvreniaSetup.ini")
+
+    Private Shared Function Login(ByVal user As String, ByVal pwd As String, ByRef tag As Object) As List(Of String)
+        Dim t As Object = Nothing
+        Dim msgs = Ui.Run(Function()
+                          Using d As New DialogCloser()
+                              Dim frm As New frmLogin
+                              frm.Show()
+                              frm.txtUserName.Text = user
+                              frm.txtPassWord.Text = pwd
+                              frm.cmdDangNhap.PerformClick()
+                              t = frm.Tag
+                              frm.Dispose()
+                              Return d.Messages
+                          End Using
+                      End Function)
+        tag = t
+        Return msgs
+    End Function
+
+    <Fact>
+    Public Sub SeededAdminLogsIn()
+        Dim tag As Object = Nothing
+        Dim msgs = Login("admin", "Admin@2026", tag)
+        Assert.Empty(msgs)
+        Assert.Equal("1", CStr(tag))
+        Assert.Equal("admin", mdlCommon.gobjUser.UserName)
+    End Sub
+
+    <Fact>
+    Public Sub LoginRefusesEmptyUnknownAndWrongPassword()
+        Dim tag As Object = Nothing
+        Assert.Contains("tên đăng nhập", Login("", "x", tag)(0))
+        Assert.Contains("mật khẩu", Login("admin", "  ", tag)(0))
+        Assert.Contains("Không tồn tại tên đăng nhập", Login("nobody", "x", tag)(0))
+        Assert.Contains("Mật khẩu không đúng", Login("admin", "wrong", tag)(0))
+        Assert.NotEqual("1", CStr(tag))
+    End Sub
+
+    <Fact>
+    Public Sub LicencePathIsRefused()
+        Try
+            TestEnv.WriteIni(IniPath, 0)
+            Dim tag As Object = Nothing
+            Assert.Contains("EvreNia Server", Login("admin", "Admin@2026", tag)(0))
+            Assert.NotEqual("1", CStr(tag))
+        Finally
+            TestEnv.WriteIni(IniPath)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub LanguageChoiceShownWhenLangIsOne()
+        Try
+            File.AppendAllText(IniPath, "")
+            Dim ini As New IniFile(IniPath)
+            ini.WriteValue("EVRENIA_LANG", "Lang", "1")
+            ini.WriteValue("EVRENIA_LANG", "LangDefault", "1")
+            Dim visible As Boolean = Ui.Run(Function()
+                                                Dim frm As New frmLogin
+                                                frm.Show()
+                                                Dim v As Boolean = frm.cmbLang.Visible
+                                                frm.Dispose()
+                                                Return v
+                                            End Function)
+            Assert.True(visible)
+            Assert.True(mdlCommon.gLang_tran)
+            Assert.Equal("ja-JP", mdlCommon.gLanguage)
+        Finally
+            TestEnv.WriteIni(IniPath)
+            Ui.Run(Sub() mdlCommon.gLang_tran = False)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ServerSettingsSaveAndCheck()
+        Try
+            Dim msgs = Ui.Run(Function()
+                                  Using d As New DialogCloser()
+                                      Dim frm As New frmServerChange
+                                      frm.Show()
+                                      Assert.Equal(TestEnv.DataUrl, frm.txtServerName.Text)
+                                      frm.txtDatabaseName.Text = "evrenia2"
+                                      frm.cmdCheck.PerformClick()
+                                      Dim frm2 As New frmServerChange
+                                      frm2.Show()
+                                      frm2.cmdCheckEvreNiaServer.PerformClick()
+                                      frm2.txtServerName.Text = "http://127.0.0.1:1"
+                                      frm2.cmdCheck.PerformClick()
+                                      frm2.Dispose()
+                                      Return d.Messages
+                                  End Using
+                              End Function)
+            Assert.Contains("Kết nối thành công đến máy chủ API", msgs(0))
+            Assert.Contains("Kết nối đến Evrenia Sever thành công", msgs(1))
+            Assert.Contains("Không kết nối thành công đến máy chủ API", msgs(2))
+            Assert.Equal("evrenia2", New IniFile(IniPath).ReadValue("EVRENIA_SERVER", "DatabaseName"))
+        Finally
+            TestEnv.WriteIni(IniPath)
+        End Try
+    End Sub
+
+    ''' <summary>Opens the main window, logging in through the dialog its Load shows.</summary>
+    Private Shared Function OpenMain(ByVal d As DialogCloser) As frmMainEvreNiaFENRARO
+        d.OnForm = Function(f)
+                       Dim login = TryCast(f, frmLogin)
+                       If login Is Nothing Then Return False
+                       login.txtUserName.Text = "admin"
+                       login.txtPassWord.Text = "Admin@2026"
+                       login.cmdDangNhap.PerformClick()
+                       Return True
+                   End Function
+        Dim frm As New frmMainEvreNiaFENRARO
+        frm.Show()
+        Return frm
+    End Function
+
+    <Fact>
+    Public Sub TileOfMissingProgramGivesMessageAndF2OpensPhanHe()
+        Dim rows As Integer = -1
+        Dim msgs = Ui.Run(Function()
+                              Using d As New DialogCloser()
+                                  Dim frm = OpenMain(d)
+                                  Assert.False(frm.IsDisposed)
+                                  Assert.Equal(12, frm.ListView1.Items.Count)
+                                  Assert.Equal("UniFees", frm.ListView1.Items(4).Text)
+                                  d.OnForm = Function(f)
+                                                 If TypeOf f IsNot frmPhanHe Then Return False
+                                                 rows = CType(f, frmPhanHe).grdViewPhanHe.Rows.Count
+                                                 f.Close()
+                                                 Return True
+                                             End Function
+                                  frm.ListView1.Items(4).Selected = True
+                                  GetType(frmMainEvreNiaFENRARO).GetMethod("trvChuc_nang_DoubleClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(frm, {frm.ListView1, EventArgs.Empty})
+                                  GetType(frmMainEvreNiaFENRARO).GetMethod("frmMainEvreNiaDALSAZO_KeyDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(frm, {frm, New KeyEventArgs(Keys.F2)})
+                                  frm.Dispose()
+                                  Return d.Messages
+                              End Using
+                          End Function)
+        Assert.Single(msgs)
+        Assert.True(rows >= 4)
+    End Sub
+End Class

@@ -1,0 +1,47 @@
+# Sourced by tests/run and run.sh: starts what the programs need on this machine.
+#   start_db DIR PORT       a fresh PostgreSQL cluster in DIR on 127.0.0.1:PORT, database evrenia
+#                           loaded from database/*.sql in name order
+#   start_data_server PORT  the data API server stand-in (stubs/DataServer) on 127.0.0.1:PORT
+#   start_xvfb NUM          an X display :NUM
+#   stop_services           stops all of them
+ROOT=${ROOT:-$(cd "$(dirname "${BASH_SOURCE[0]}")/.." && pwd)}
+PGBIN=/usr/lib/postgresql/15/bin
+PIDS=()
+
+start_db() {
+    local dir=$1 port=$2
+    rm -rf "$dir"; mkdir -p "$dir"; chown postgres "$dir"
+    runuser -u postgres -- "$PGBIN/initdb" -D "$dir/data" -U postgres --auth=trust -E UTF8 >"$dir/initdb.log" 2>&1 || { cat "$dir/initdb.log"; return 1; }
+    runuser -u postgres -- "$PGBIN/pg_ctl" -D "$dir/data" -l "$dir/pg.log" -w \
+        -o "-p $port -k $dir -c listen_addresses=127.0.0.1 -c fsync=off" start >/dev/null || { cat "$dir/pg.log"; return 1; }
+    PG_DIR=$dir
+    psql -h 127.0.0.1 -p "$port" -U postgres -q -c "CREATE DATABASE evrenia" || return 1
+    for f in "$ROOT"/database/*.sql; do
+        psql -h 127.0.0.1 -p "$port" -U postgres -d evrenia -q -v ON_ERROR_STOP=1 -f "$f" >/dev/null || { echo "failed loading $f"; return 1; }
+    done
+}
+
+start_data_server() {
+    local port=$1
+    dotnet "$ROOT/stubs/DataServer/bin/Debug/DataServer.dll" "$port" \
+        "Host=127.0.0.1;Port=$PGPORT;Username=postgres;Database=evrenia;Pooling=true" >"${LOGDIR:-/tmp}/dataserver.log" 2>&1 &
+    PIDS+=($!)
+    for _ in $(seq 1 100); do
+        curl -s -o /dev/null -X POST --data '<call op="ping"><text/></call>' "http://127.0.0.1:$port/udb" && return 0
+        sleep 0.2
+    done
+    echo "data server did not start"; cat "${LOGDIR:-/tmp}/dataserver.log"; return 1
+}
+
+start_xvfb() {
+    Xvfb ":$1" -screen 0 1600x1000x24 -nolisten tcp >/dev/null 2>&1 &
+    PIDS+=($!)
+    export DISPLAY=":$1"
+    sleep 1
+}
+
+stop_services() {
+    for p in "${PIDS[@]}"; do kill "$p" 2>/dev/null; done
+    [ -n "$PG_DIR" ] && runuser -u postgres -- "$PGBIN/pg_ctl" -D "$PG_DIR/data" -m immediate stop >/dev/null 2>&1
+    PG_DIR=
+}
