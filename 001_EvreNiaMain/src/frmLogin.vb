@@ -67,6 +67,8 @@ Public Class frmLogin
                     daUser = New Users_BLL(2, username, gLang_tran)
                     If daUser.Count > 0 Then
                         gobjUser = daUser.Users(0)
+                    Else
+                        gobjUser = New GarviLin.Entity.Entity.Users
                     End If
                     If gobjUser.UserID > 0 And gobjUser.Active <> 0 Then
                         If daUser.CheckUser(bForce, gobjUser, pwd) Then

@@ -22,11 +22,15 @@ Public NotInheritable Class TestEnv
                 WriteIni(Path.Combine(dir, name))
             Next
         Next
+        ' Under Mono the base directory has no closing separator, and the code adds the name to it as is.
+        WriteIni(AppDomain.CurrentDomain.BaseDirectory + "EvreniaSetup.ini")
+        WriteIni(AppDomain.CurrentDomain.BaseDirectory + "EvreNiaSetup.ini")
         GarviLin.Machine.UDB.SetDBType(1)
         GarviLin.Machine.UDB.SetConnectionString(DataUrl)
     End Sub
 
     Public Shared Sub WriteIni(ByVal file As String, Optional ByVal dbType As Integer = 1)
+        Prepare()
         System.IO.File.WriteAllText(file, "[EVRENIA_SERVER]" & vbLf & "DBType=" & dbType & vbLf & "ServerName=" & DataUrl & vbLf &
             "ServerIP=" & vbLf & "Port=0" & vbLf & "HostName=" & vbLf & "DatabaseName=evrenia" & vbLf & "DatabaseFile=" & vbLf &
             "[EVRENIA_UPDATE]" & vbLf & "URL=" & Environment.GetEnvironmentVariable("EVRENIA_UPDATE_URL") & vbLf & "VersionID=1" & vbLf &
