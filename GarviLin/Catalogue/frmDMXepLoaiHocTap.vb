@@ -1,0 +1,14 @@
+Namespace GarviLin.Catalogue
+    ''' <summary>Xếp loại học tập và tốt nghiệp: the rows of svXepLoaiHocTap.</summary>
+    Partial Public Class frmDMXepLoaiHocTap
+        Inherits frmDanhMuc
+
+        Public Sub New()
+            MyBase.New("svXepLoaiHocTap", "ID_xep_loai", "Xếp loại học tập và tốt nghiệp")
+            AddField("Ma_xep_loai", "Mã xếp loại", "code")
+            AddField("Xep_loai", "Xếp loại", "name")
+            AddField("Tu_diem", "Từ điểm", "number")
+            AddField("Den_diem", "Đến điểm", "number")
+        End Sub
+    End Class
+End Namespace
