@@ -1,0 +1,209 @@
+-- 004 UniMark, part A: curriculum (programmes, subjects, departments, lecturers), exam organisation,
+-- class and student lists it reads, and the rights of subsystem 3.
+
+-- Programmes of study, faculties, majors
+CREATE TABLE IF NOT EXISTS svHe (ID_he serial PRIMARY KEY, Ma_he varchar(20) NOT NULL DEFAULT '', Ten_he varchar(200) NOT NULL DEFAULT '');
+CREATE TABLE IF NOT EXISTS svKhoa (ID_khoa serial PRIMARY KEY, Ma_khoa varchar(20) NOT NULL DEFAULT '', Ten_khoa varchar(200) NOT NULL DEFAULT '');
+CREATE TABLE IF NOT EXISTS svNganh (ID_nganh serial PRIMARY KEY, Ma_nganh varchar(20) NOT NULL DEFAULT '', Ten_nganh varchar(200) NOT NULL DEFAULT '', ID_khoa integer NOT NULL DEFAULT 0);
+CREATE TABLE IF NOT EXISTS svChuyenNganh (ID_chuyen_nganh serial PRIMARY KEY, Ma_chuyen_nganh varchar(20) NOT NULL DEFAULT '', Chuyen_nganh varchar(200) NOT NULL DEFAULT '', ID_nganh integer NOT NULL DEFAULT 0);
+
+-- Curricula: one per programme, faculty, cohort and major; its subjects by term
+CREATE TABLE IF NOT EXISTS svChuongTrinhDaoTao (
+    ID_dt serial PRIMARY KEY, ID_he integer NOT NULL, ID_khoa integer NOT NULL, Khoa_hoc integer NOT NULL,
+    ID_chuyen_nganh integer NOT NULL, So_ky_hoc integer NOT NULL DEFAULT 8, So_tin_chi integer NOT NULL DEFAULT 0,
+    So_tin_chi_dinh_muc integer NOT NULL DEFAULT 0, So varchar(50) NOT NULL DEFAULT '', Ghi_chu varchar(500) NOT NULL DEFAULT '');
+CREATE TABLE IF NOT EXISTS svMonHoc (
+    ID_mon serial PRIMARY KEY, Ky_hieu varchar(20) NOT NULL DEFAULT '', Ten_mon varchar(200) NOT NULL DEFAULT '',
+    Ten_tieng_anh varchar(200) NOT NULL DEFAULT '', ID_bm integer NOT NULL DEFAULT 0, ID_he integer NOT NULL DEFAULT 0,
+    Chat_luong_cao integer NOT NULL DEFAULT 0, HP_thuc_hanh integer NOT NULL DEFAULT 0, Mon_chung_chi integer NOT NULL DEFAULT 0);
+CREATE TABLE IF NOT EXISTS svChuongTrinhDaoTaoChiTiet (
+    ID_dt_mon serial PRIMARY KEY, ID_dt integer NOT NULL, ID_mon integer NOT NULL, Ky_thu integer NOT NULL DEFAULT 1,
+    STT_mon integer NOT NULL DEFAULT 0, So_hoc_trinh numeric NOT NULL DEFAULT 0, Ly_thuyet integer NOT NULL DEFAULT 0,
+    Thuc_hanh integer NOT NULL DEFAULT 0, Bai_tap integer NOT NULL DEFAULT 0, Bai_tap_lon integer NOT NULL DEFAULT 0,
+    Tu_hoc integer NOT NULL DEFAULT 0, Thuc_tap integer NOT NULL DEFAULT 0, So_hoc_trinh_thuc_hanh numeric NOT NULL DEFAULT 0,
+    Kien_thuc integer NOT NULL DEFAULT 0, Tu_chon integer NOT NULL DEFAULT 0, Nhom_tu_chon integer NOT NULL DEFAULT 0,
+    He_so numeric NOT NULL DEFAULT 1, Khong_tinh_TBCHT integer NOT NULL DEFAULT 0, Mon_thuc_hanh integer NOT NULL DEFAULT 0,
+    Mon_ly_thuyet_thuc_hanh integer NOT NULL DEFAULT 0, Mon_tot_nghiep integer NOT NULL DEFAULT 0, Mon_dk_tn integer NOT NULL DEFAULT 0,
+    Mon_khoa_luan integer NOT NULL DEFAULT 0, Ma_khoa_phu_trach varchar(20) NOT NULL DEFAULT '', So_tin_chi_tien_quyet integer NOT NULL DEFAULT 0,
+    Mien_hoc_phi integer NOT NULL DEFAULT 0, Thang_nhap_diem integer NOT NULL DEFAULT 0, Mon_chung_chi integer NOT NULL DEFAULT 0,
+    UserName varchar(50) NOT NULL DEFAULT '', UNIQUE (ID_dt, ID_mon));
+CREATE TABLE IF NOT EXISTS svChuongTrinhDaoTaoRangBuoc (ID_dt integer NOT NULL, ID_mon integer NOT NULL, ID_mon_rb integer NOT NULL, ID_rb integer NOT NULL DEFAULT 1, PRIMARY KEY (ID_dt, ID_mon, ID_mon_rb));
+CREATE TABLE IF NOT EXISTS svChuongTrinhDaoTaoMonAnhXa (ID_dt integer NOT NULL, ID_mon integer NOT NULL, ID_mon_anh_xa integer NOT NULL, PRIMARY KEY (ID_dt, ID_mon, ID_mon_anh_xa));
+
+-- Departments and lecturers
+CREATE TABLE IF NOT EXISTS tkbBoMon (ID_bm serial PRIMARY KEY, Ma_bo_mon varchar(20) NOT NULL DEFAULT '', Bo_mon varchar(200) NOT NULL DEFAULT '', ID_khoa integer NOT NULL DEFAULT 0);
+CREATE TABLE IF NOT EXISTS tkbGiaoVien (
+    ID_cb serial PRIMARY KEY, Ma_cb varchar(20) NOT NULL DEFAULT '', Ho_ten varchar(200) NOT NULL DEFAULT '', Ten varchar(50) NOT NULL DEFAULT '',
+    Ngay_sinh timestamp NULL, ID_gioi_tinh integer NOT NULL DEFAULT 0, ID_khoa integer NOT NULL DEFAULT 0, ID_hoc_ham integer NOT NULL DEFAULT 0,
+    ID_hoc_vi integer NOT NULL DEFAULT 0, ID_chuc_danh integer NOT NULL DEFAULT 0, ID_chuc_vu integer NOT NULL DEFAULT 0,
+    Co_huu integer NOT NULL DEFAULT 0, Thinh_giang integer NOT NULL DEFAULT 0, Kiem_giang integer NOT NULL DEFAULT 0, Not_active integer NOT NULL DEFAULT 0,
+    Dia_chi_lien_he varchar(500) NOT NULL DEFAULT '', So_dien_thoai varchar(50) NOT NULL DEFAULT '', Email varchar(200) NOT NULL DEFAULT '');
+CREATE TABLE IF NOT EXISTS tkbBoMonGiangVien (ID_bm integer NOT NULL, ID_cb integer NOT NULL, PRIMARY KEY (ID_bm, ID_cb));
+CREATE TABLE IF NOT EXISTS svHocHam (ID_hoc_ham serial PRIMARY KEY, Hoc_ham varchar(100) NOT NULL DEFAULT '');
+CREATE TABLE IF NOT EXISTS svHocVi (ID_hoc_vi serial PRIMARY KEY, Hoc_vi varchar(100) NOT NULL DEFAULT '');
+CREATE TABLE IF NOT EXISTS svChucVu (ID_chuc_vu serial PRIMARY KEY, Chuc_vu varchar(100) NOT NULL DEFAULT '');
+CREATE TABLE IF NOT EXISTS svChucDanh (ID_chuc_danh serial PRIMARY KEY, Chuc_danh varchar(100) NOT NULL DEFAULT '');
+
+-- Classes and students
+CREATE TABLE IF NOT EXISTS svLop (
+    ID_lop serial PRIMARY KEY, Ten_lop varchar(100) NOT NULL DEFAULT '', ID_he integer NOT NULL DEFAULT 0, ID_khoa integer NOT NULL DEFAULT 0,
+    Khoa_hoc integer NOT NULL DEFAULT 0, ID_chuyen_nganh integer NOT NULL DEFAULT 0, ID_dt integer NOT NULL DEFAULT 0,
+    Nien_khoa varchar(20) NOT NULL DEFAULT '', Ra_truong integer NOT NULL DEFAULT 0);
+CREATE TABLE IF NOT EXISTS svSinhVien (
+    ID_sv serial PRIMARY KEY, Ma_sv varchar(20) NOT NULL DEFAULT '', Ho_ten varchar(200) NOT NULL DEFAULT '', Ngay_sinh timestamp NULL,
+    ID_gioi_tinh integer NOT NULL DEFAULT 0, ID_lop integer NOT NULL DEFAULT 0, Mat_khau varchar(100) NOT NULL DEFAULT '', Active integer NOT NULL DEFAULT 1);
+
+-- Students barred from an exam
+CREATE TABLE IF NOT EXISTS svDanhSachKhongThi (ID_sv integer NOT NULL, ID_mon integer NOT NULL, Hoc_ky integer NOT NULL, Nam_hoc varchar(20) NOT NULL, Ly_do varchar(500) NOT NULL DEFAULT '', PRIMARY KEY (ID_sv, ID_mon, Hoc_ky, Nam_hoc));
+
+-- Exam organisation: an exam (subject, round, term), its rooms and its candidates
+CREATE TABLE IF NOT EXISTS svPhongHoc (ID_phong serial PRIMARY KEY, Ten_phong varchar(100) NOT NULL DEFAULT '', So_cho_thi integer NOT NULL DEFAULT 0, ID_toa_nha integer NOT NULL DEFAULT 0);
+CREATE TABLE IF NOT EXISTS svToChucThi (
+    ID_thi serial PRIMARY KEY, ID_he integer NOT NULL DEFAULT 0, ID_khoa integer NOT NULL DEFAULT 0, Khoa_hoc integer NOT NULL DEFAULT 0,
+    ID_chuyen_nganh integer NOT NULL DEFAULT 0, ID_mon integer NOT NULL, Hoc_ky integer NOT NULL, Nam_hoc varchar(20) NOT NULL,
+    Lan_thi integer NOT NULL DEFAULT 1, Dot_thi integer NOT NULL DEFAULT 1, Ngay_thi timestamp NULL, Ca_thi integer NOT NULL DEFAULT 1,
+    Gio_thi varchar(20) NOT NULL DEFAULT '', Tu_tiet integer NOT NULL DEFAULT 0, Den_tiet integer NOT NULL DEFAULT 0);
+CREATE TABLE IF NOT EXISTS svToChucThiPhong (
+    ID_phong_thi serial PRIMARY KEY, ID_thi integer NOT NULL, ID_phong integer NOT NULL DEFAULT 0, Ten_phong varchar(100) NOT NULL DEFAULT '',
+    So_sv integer NOT NULL DEFAULT 0, ID_giam_thi1 integer NOT NULL DEFAULT 0, ID_giam_thi2 integer NOT NULL DEFAULT 0,
+    ID_giam_thi3 integer NOT NULL DEFAULT 0, ID_giam_thi4 integer NOT NULL DEFAULT 0);
+CREATE TABLE IF NOT EXISTS svToChucThiChiTiet (
+    ID_ds_thi serial PRIMARY KEY, ID_thi integer NOT NULL, ID_phong_thi integer NOT NULL DEFAULT 0, ID_sv integer NOT NULL,
+    STT_ds_thi integer NOT NULL DEFAULT 0, So_bao_danh varchar(20) NOT NULL DEFAULT '', So_phach varchar(20) NOT NULL DEFAULT '',
+    Tui_so integer NULL, Ky_hieu_thi varchar(20) NOT NULL DEFAULT '', Ghi_chu_thi varchar(500) NOT NULL DEFAULT '',
+    Ghi_chu_danh_phach varchar(500) NOT NULL DEFAULT '', Hoc_ky_thi integer NOT NULL DEFAULT 0, Nam_hoc_thi varchar(20) NOT NULL DEFAULT '',
+    UNIQUE (ID_thi, ID_sv));
+
+-- Credit classes of a term
+CREATE TABLE IF NOT EXISTS svMonTinChi (ID_mon_tc serial PRIMARY KEY, ID_mon integer NOT NULL, ID_he integer NOT NULL DEFAULT 0, ID_khoa integer NOT NULL DEFAULT 0, Hoc_ky integer NOT NULL, Nam_hoc varchar(20) NOT NULL, So_tin_chi numeric NOT NULL DEFAULT 0);
+CREATE TABLE IF NOT EXISTS svLopTinChi (ID_lop_tc serial PRIMARY KEY, ID_mon_tc integer NOT NULL, Ten_lop_tc varchar(100) NOT NULL DEFAULT '', Phong_hoc varchar(100) NOT NULL DEFAULT '', ID_cb integer NOT NULL DEFAULT 0);
+CREATE TABLE IF NOT EXISTS svDanhSachLopTinChi (ID_lop_tc integer NOT NULL, ID_sv integer NOT NULL, PRIMARY KEY (ID_lop_tc, ID_sv));
+
+-- Retake and improvement lists
+CREATE TABLE IF NOT EXISTS svDanhSachHocLai (ID_sv integer NOT NULL, ID_mon integer NOT NULL, Hoc_ky integer NOT NULL, Nam_hoc varchar(20) NOT NULL, ID_lop integer NOT NULL DEFAULT 0, So_hoc_trinh numeric NOT NULL DEFAULT 0, Ten_lop_hoc_lai varchar(100) NOT NULL DEFAULT '', PRIMARY KEY (ID_sv, ID_mon, Hoc_ky, Nam_hoc));
+CREATE TABLE IF NOT EXISTS svDanhSachThiCaiThien (ID_sv integer NOT NULL, ID_mon integer NOT NULL, Hoc_ky integer NOT NULL, Nam_hoc varchar(20) NOT NULL, So_hoc_trinh numeric NOT NULL DEFAULT 0, PRIMARY KEY (ID_sv, ID_mon, Hoc_ky, Nam_hoc));
+
+-- Report headings of a unit
+CREATE TABLE IF NOT EXISTS svBaoCaoTieuDe (
+    ID_dv varchar(20) NOT NULL DEFAULT '', Tieu_de_ten_bo varchar(200) NOT NULL DEFAULT '', Tieu_de_Ten_truong varchar(200) NOT NULL DEFAULT '',
+    Tieu_de_chuc_danh1 varchar(200) NOT NULL DEFAULT '', Tieu_de_chuc_danh2 varchar(200) NOT NULL DEFAULT '', Tieu_de_chuc_danh3 varchar(200) NOT NULL DEFAULT '', Tieu_de_chuc_danh4 varchar(200) NOT NULL DEFAULT '',
+    Tieu_de_nguoi_ky1 varchar(200) NOT NULL DEFAULT '', Tieu_de_nguoi_ky2 varchar(200) NOT NULL DEFAULT '', Tieu_de_nguoi_ky3 varchar(200) NOT NULL DEFAULT '', Tieu_de_nguoi_ky4 varchar(200) NOT NULL DEFAULT '',
+    Tieu_de_noi_ky varchar(200) NOT NULL DEFAULT '', PRIMARY KEY (ID_dv));
+
+-- Merging two subjects that stand twice: marks, curricula and exams of @ID_mon_trung move to @ID_mon, then it goes.
+CREATE OR REPLACE FUNCTION sp_svUpdateMonHocTrung(id_mon integer, id_mon_trung integer) RETURNS integer LANGUAGE plpgsql AS $$
+DECLARE n integer := 0; k integer;
+BEGIN
+    UPDATE svChuongTrinhDaoTaoChiTiet c SET ID_mon = sp_svUpdateMonHocTrung.id_mon WHERE c.ID_mon = id_mon_trung
+        AND NOT EXISTS (SELECT 1 FROM svChuongTrinhDaoTaoChiTiet x WHERE x.ID_dt = c.ID_dt AND x.ID_mon = sp_svUpdateMonHocTrung.id_mon);
+    GET DIAGNOSTICS k = ROW_COUNT; n := n + k;
+    DELETE FROM svChuongTrinhDaoTaoChiTiet c WHERE c.ID_mon = id_mon_trung;
+    UPDATE svToChucThi t SET ID_mon = sp_svUpdateMonHocTrung.id_mon WHERE t.ID_mon = id_mon_trung;
+    GET DIAGNOSTICS k = ROW_COUNT; n := n + k;
+    UPDATE svMonTinChi t SET ID_mon = sp_svUpdateMonHocTrung.id_mon WHERE t.ID_mon = id_mon_trung;
+    IF to_regclass('svdiem') IS NOT NULL THEN
+        EXECUTE 'UPDATE svDiem SET ID_mon = $1 WHERE ID_mon = $2' USING sp_svUpdateMonHocTrung.id_mon, id_mon_trung;
+    END IF;
+    DELETE FROM svMonHoc m WHERE m.ID_mon = id_mon_trung;
+    GET DIAGNOSTICS k = ROW_COUNT; n := n + k;
+    RETURN n;
+END $$;
+
+INSERT INTO htThamSoHeThong (ID_tham_so, Gia_tri, Mo_ta, ID_ph) VALUES ('Quan_ly_diem_nganh_thu2', '1', 'Quản lý điểm theo nhóm ngành 2', 3) ON CONFLICT DO NOTHING;
+-- 004 UniMark (subsystem 3): its rights, one per function id of frmMain.Show_form; ID_nhom_quyen is the
+-- menu/panel the right appears in (1 programmes, 2 exams, 3 marks, 4 summaries, 5 reviews, 6 system,
+-- 7 catalogues, 8 second major).
+INSERT INTO htQuyen (ID_quyen, Ten_quyen, Ten_quyen_en, ID_nhom_quyen, ID_ph, STT) VALUES
+    (311, 'Danh mục môn học, thành phần môn học', '', 1, 3, 1),
+    (312, 'Chương trình và kế hoạch đào tạo', '', 1, 3, 2),
+    (321, 'Danh sách SV không đủ điều kiện dự thi', '', 2, 3, 3),
+    (322, 'Tổ chức thi', '', 2, 3, 4),
+    (323, 'Bốc thăm', '', 2, 3, 5),
+    (324, 'Tổ chức thi - Fill túi thi tự động', '', 2, 3, 6),
+    (325, 'Tổ chức thi - Fill túi thi theo quy tắc', '', 2, 3, 7),
+    (326, 'Lập danh sách thi - cải thiện', '', 2, 3, 8),
+    (331, 'Nhập điểm Quản lý lớp', '', 3, 3, 9),
+    (332, 'Nhập điểm - Danh sách SV theo lớp tín chỉ', '', 3, 3, 10),
+    (333, 'Nhập điểm thành phần theo lớp', '', 3, 3, 11),
+    (334, 'Nhập điểm thành phần lớp theo nhóm ngành 2', '', 3, 3, 12),
+    (335, 'Nhập điểm thi lớp', '', 3, 3, 13),
+    (336, 'Nhập điểm thi lớp theo nhóm ngành 2', '', 3, 3, 14),
+    (337, 'Nhập điểm thi phòng', '', 3, 3, 15),
+    (338, 'Nhập theo túi thi', '', 3, 3, 16),
+    (339, 'Nhập điểm bằng excel', '', 3, 3, 17),
+    (3310, 'Tra cứu log điểm', '', 3, 3, 18),
+    (3312, 'Điểm thưởng', '', 3, 3, 19),
+    (3313, 'Điểm thưởng Toàn khoá', '', 3, 3, 20),
+    (3314, 'Huỷ kết quả điểm', '', 3, 3, 21),
+    (3315, 'Nhập điểm bằng cách chọn từng sinh viên', '', 3, 3, 22),
+    (341, 'Tìm kiếm đơn giản', '', 4, 3, 23),
+    (342, 'Tìm kiếm nâng cao', '', 4, 3, 24),
+    (343, 'Tổng hợp sv thi lại', '', 4, 3, 25),
+    (344, 'Tổng hợp học kỳ', '', 4, 3, 26),
+    (345, 'Tổng hợp năm học', '', 4, 3, 27),
+    (346, 'Tổng hợp toàn khóa', '', 4, 3, 28),
+    (347, 'Tổng hợp tích lũy', '', 4, 3, 29),
+    (348, 'Tổng hợp điểm chi tiết SV', '', 4, 3, 30),
+    (349, 'Thông tin điểm chi tiết SV', '', 4, 3, 31),
+    (3410, 'Thống kê SV thiếu điểm thành phần và điểm thi', '', 4, 3, 32),
+    (3411, 'Thống kê SV đã học vượt nhóm tự chọn', '', 4, 3, 33),
+    (3412, 'Thống kê kết quả nhập điểm', '', 4, 3, 34),
+    (3413, 'Thống kê xếp loại học tập theo lớp tín chỉ', '', 4, 3, 35),
+    (3414, 'Thống kê kết quả thi theo môn', '', 4, 3, 36),
+    (351, 'Xét tiếp tục học', '', 5, 3, 37),
+    (352, 'Xét cảnh báo tín chỉ', '', 5, 3, 38),
+    (353, 'In quyết định thôi học', '', 5, 3, 39),
+    (354, 'In giấy chứng nhận điều kiện làm lv', '', 5, 3, 40),
+    (355, 'In giấy phân công ngày tốt thực tập', '', 5, 3, 41),
+    (356, 'Xét điều kiện thi chứng chỉ', '', 5, 3, 42),
+    (357, 'Xét tốt nghiệp', '', 5, 3, 43),
+    (358, 'Xét điều kiện thực tập', '', 5, 3, 44),
+    (359, 'Xét điều kiện làm luận văn đề tài cao học', '', 5, 3, 45),
+    (360, 'Danh sách nợ để xét tốt nghiệp', '', 5, 3, 46),
+    (381, 'Nhập điểm - Danh sách theo nhóm ngành 2', '', 8, 3, 47),
+    (382, 'Nhập điểm thành phần', '', 8, 3, 48),
+    (383, 'Nhập điểm thi thuần', '', 8, 3, 49),
+    (384, 'Tổng hợp toàn khoá theo nhóm ngành 2', '', 8, 3, 50),
+    (385, 'Tổng hợp tích lũy theo nhóm ngành 2', '', 8, 3, 51),
+    (386, 'Xét tốt nghiệp', '', 8, 3, 52),
+    (387, 'Khoá thành phần theo nhóm ngành 2', '', 8, 3, 53),
+    (388, 'Khoá thi đợt thuần theo nhóm ngành 2', '', 8, 3, 54),
+    (389, 'Xét chứng chỉ theo nhóm ngành 2', '', 8, 3, 55),
+    (3810, 'Xét ngừng học thôi học', '', 8, 3, 56),
+    (361, 'Tham số quy chế', '', 6, 3, 57),
+    (362, 'Tham số quy chế', '', 6, 3, 58),
+    (364, 'Khoá dữ liệu điểm thi lớp', '', 6, 3, 59),
+    (365, 'Khoá dữ liệu điểm thi theo phòng', '', 6, 3, 60),
+    (366, 'Khoá điểm học phần', '', 6, 3, 61),
+    (367, 'Đổi mật khẩu', '', 6, 3, 62),
+    (368, 'Thiết lập tiêu đề báo cáo', '', 6, 3, 63),
+    (369, 'Khoá DL điểm thành phần lớp', '', 6, 3, 64),
+    (370, 'Khoá dữ liệu điểm thi lớp', '', 6, 3, 65),
+    (3701, 'Tham số hệ thống', '', 6, 3, 66),
+    (3702, 'Thiết lập hiển thị báo cáo', '', 6, 3, 67),
+    (371, 'Danh mục hệ đào tạo', '', 7, 3, 68),
+    (372, 'Danh mục khoa', '', 7, 3, 69),
+    (373, 'Danh mục nghành đào tạo', '', 7, 3, 70),
+    (374, 'Danh mục chuyên ngành', '', 7, 3, 71),
+    (376, 'Thành phần môn thi .', '', 7, 3, 72),
+    (377, 'Danh mục xếp loại học tập thang điểm 10', '', 7, 3, 73),
+    (378, 'Danh mục xếp hạng học lực', '', 7, 3, 74),
+    (379, 'Danh mục xếp hạng cao đẳng, trung cấp', '', 7, 3, 75),
+    (380, 'Khoá điểm dữ liệu thành phần lớp tín chỉ', '', 6, 3, 76),
+    (3710, 'Xếp loại học tập và tốt nghiệp', '', 7, 3, 77),
+    (3711, 'Xếp hạng tốt nghiệp đại học', '', 7, 3, 78),
+    (3712, 'Loại Chứng chỉ', '', 7, 3, 79),
+    (3791, 'Xếp loại Chứng chỉ', '', 7, 3, 80),
+    (3792, 'Chương trình DT kiến thức', '', 7, 3, 81),
+    (3793, 'Giáo viên', '', 7, 3, 82),
+    (3794, 'Danh mục bộ môn', '', 7, 3, 83),
+    (3795, 'Cơ sở đào tạo', '', 7, 3, 84),
+    (3796, 'Toà nhà', '', 7, 3, 85),
+    (3797, 'Tầng', '', 7, 3, 86),
+    (3798, 'Phòng học', '', 7, 3, 87),
+    (3799, 'Thang điểm quy đổi', '', 7, 3, 88),
+    (37991, 'Thành phần môn - Hệ', '', 7, 3, 89),
+    (37992, 'Xếp hạng tốt nghiệp đại học theo thang điểm 10', '', 7, 3, 90),
+    (37993, 'Danh mục nơi thực tập', '', 7, 3, 91),
+    (37994, 'Loại phòng', '', 7, 3, 92)
+ON CONFLICT DO NOTHING;
