@@ -1,0 +1,45 @@
+#!/bin/bash
+# Starts the programs as a user would: builds, lays out run/ (all lower-case, with a link under each
+# mixed-case name that the launcher starts), starts PostgreSQL with the schema, the data server and
+# the update server stand-ins, writes EvreniaSetup.ini beside each program, then runs the launcher.
+# Log in as admin / Admin@2026. Without a DISPLAY it starts Xvfb :90.
+set -u
+ROOT=$(cd "$(dirname "$0")" && pwd)
+cd "$ROOT"
+dotnet build EvreNia.sln -nologo -v q -clp:ErrorsOnly || exit 1
+gcc -shared -fPIC -O2 -o stubs/kernel32/libkernel32.so stubs/kernel32/kernel32.c || exit 1
+export PGPORT=${PGPORT:-55432} DATA_PORT=${DATA_PORT:-55480} UPDATE_PORT=${UPDATE_PORT:-55470}
+RUN=$ROOT/run
+export LOGDIR=$RUN/logs
+. tests/services.sh
+trap stop_services EXIT
+mkdir -p "$LOGDIR" "$RUN/update"
+start_db "$RUN/pg" "$PGPORT" || exit 1
+start_data_server "$DATA_PORT" || exit 1
+printf '[EVRENIA_UPDATE]\r\nVersionID=1\r\n' > "$RUN/update/EvreniaServerUpdate.txt"
+cp "$RUN/update/EvreniaServerUpdate.txt" "$RUN/update/EvreNiaServerUpdate.txt"
+python3 -m http.server "$UPDATE_PORT" --bind 127.0.0.1 --directory "$RUN/update" >"$LOGDIR/update.log" 2>&1 &
+PIDS+=($!)
+
+ini() {
+    printf '[EVRENIA_SERVER]\r\nDBType=1\r\nServerName=http://127.0.0.1:%s\r\nServerIP=\r\nPort=0\r\nHostName=\r\nDatabaseName=evrenia\r\nDatabaseFile=\r\n[EVRENIA_UPDATE]\r\nURL=http://127.0.0.1:%s\r\nVersionID=1\r\nRunFile=%s\r\n[EVRENIA_LANG]\r\nLang=0\r\nLangDefault=0\r\n' \
+        "$DATA_PORT" "$UPDATE_PORT" "$2" > "$1/EvreniaSetup.ini"
+    ln -sf EvreniaSetup.ini "$1/EvreNiaSetup.ini"
+}
+# program folder (lower case), the name the launcher starts it under, its build output, its exe
+place() {
+    local dir=$RUN/$1 out
+    out=$(dirname "$(find "$ROOT/$3" -name "$4" -path "*bin/*" 2>/dev/null | head -1)")
+    [ -f "$out/$4" ] || return 0
+    mkdir -p "$dir"; cp -r "$out"/. "$dir"/
+    [ -n "$2" ] && ln -sfn "$1" "$RUN/$2"
+    [ -f "$ROOT/003_UnionUpdate/src/bin/Debug/UUpdater.exe" ] && cp "$ROOT"/003_UnionUpdate/src/bin/Debug/UUpdater.exe "$dir"/
+    ini "$dir" "$4"
+}
+place . "" 001_EvreNiaMain/src EvreNiaMain.exe
+place unisystem UniSystem 002_UniSystem/src UniSystem.exe
+place unimark UniMark 004_UniMark/src UniMark.exe
+place cyritor CyriTor 006_CYRITOR/src CYRITOR.exe
+[ -z "${DISPLAY:-}" ] && start_xvfb 90
+export MONO_IOMAP=all LD_LIBRARY_PATH=$ROOT/stubs/kernel32:${LD_LIBRARY_PATH:-}
+cd "$RUN" && mono EvreNiaMain.exe
