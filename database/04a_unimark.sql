@@ -27,7 +27,9 @@ CREATE TABLE IF NOT EXISTS svChuongTrinhDaoTaoChiTiet (
     Mon_khoa_luan integer NOT NULL DEFAULT 0, Ma_khoa_phu_trach varchar(20) NOT NULL DEFAULT '', So_tin_chi_tien_quyet integer NOT NULL DEFAULT 0,
     Mien_hoc_phi integer NOT NULL DEFAULT 0, Thang_nhap_diem integer NOT NULL DEFAULT 0, Mon_chung_chi integer NOT NULL DEFAULT 0,
     UserName varchar(50) NOT NULL DEFAULT '', UNIQUE (ID_dt, ID_mon));
-CREATE TABLE IF NOT EXISTS svChuongTrinhDaoTaoRangBuoc (ID_dt integer NOT NULL, ID_mon integer NOT NULL, ID_mon_rb integer NOT NULL, ID_rb integer NOT NULL DEFAULT 1, PRIMARY KEY (ID_dt, ID_mon, ID_mon_rb));
+CREATE TABLE IF NOT EXISTS svLoaiRangBuoc (Loai_rang_buoc integer PRIMARY KEY, Ten_rang_buoc varchar(100) NOT NULL DEFAULT '');
+INSERT INTO svLoaiRangBuoc VALUES (1, 'TIÊN QUYẾT'), (2, 'HỌC TRƯỚC'), (3, 'SONG HÀNH') ON CONFLICT DO NOTHING;
+CREATE TABLE IF NOT EXISTS svChuongTrinhDaoTaoRangBuoc (ID_dt integer NOT NULL, ID_mon integer NOT NULL, ID_mon_rb integer NOT NULL, Loai_rang_buoc integer NOT NULL DEFAULT 1, PRIMARY KEY (ID_dt, ID_mon, ID_mon_rb));
 CREATE TABLE IF NOT EXISTS svChuongTrinhDaoTaoMonAnhXa (ID_dt integer NOT NULL, ID_mon integer NOT NULL, ID_mon_anh_xa integer NOT NULL, PRIMARY KEY (ID_dt, ID_mon, ID_mon_anh_xa));
 
 -- Departments and lecturers
@@ -52,6 +54,9 @@ CREATE TABLE IF NOT EXISTS svLop (
 CREATE TABLE IF NOT EXISTS svSinhVien (
     ID_sv serial PRIMARY KEY, Ma_sv varchar(20) NOT NULL DEFAULT '', Ho_ten varchar(200) NOT NULL DEFAULT '', Ngay_sinh timestamp NULL,
     ID_gioi_tinh integer NOT NULL DEFAULT 0, ID_lop integer NOT NULL DEFAULT 0, Mat_khau varchar(100) NOT NULL DEFAULT '', Active integer NOT NULL DEFAULT 1);
+
+-- Disciplinary records
+CREATE TABLE IF NOT EXISTS svKyLuat (ID_ky_luat serial PRIMARY KEY, ID_sv integer NOT NULL, Muc_xu_ly integer NOT NULL DEFAULT 1, Noi_dung varchar(500) NOT NULL DEFAULT '', So_quyet_dinh varchar(50) NOT NULL DEFAULT '', Ngay_quyet_dinh timestamp NULL, Xoa_ky_luat integer NOT NULL DEFAULT 0);
 
 -- Students barred from an exam
 CREATE TABLE IF NOT EXISTS svDanhSachKhongThi (ID_sv integer NOT NULL, ID_mon integer NOT NULL, Hoc_ky integer NOT NULL, Nam_hoc varchar(20) NOT NULL, Ly_do varchar(500) NOT NULL DEFAULT '', PRIMARY KEY (ID_sv, ID_mon, Hoc_ky, Nam_hoc));
