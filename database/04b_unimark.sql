@@ -1,0 +1,172 @@
+-- 004 UniMark, marks: the student and programme columns the marks read (created here only when
+-- no earlier file made them), the marks tables, the regulation parameters and scales the marks
+-- rules read, and the functions of the two stored procedures of the marks part.
+
+-- ===== Columns the marks read from tables other parts may own =====
+CREATE TABLE IF NOT EXISTS svHe (ID_he serial PRIMARY KEY);
+ALTER TABLE svHe ADD COLUMN IF NOT EXISTS Ma_he varchar(20) NOT NULL DEFAULT '';
+ALTER TABLE svHe ADD COLUMN IF NOT EXISTS Ten_he varchar(200) NOT NULL DEFAULT '';
+ALTER TABLE svHe ADD COLUMN IF NOT EXISTS Quy_che integer NOT NULL DEFAULT 0;
+
+CREATE TABLE IF NOT EXISTS svKhoa (ID_khoa serial PRIMARY KEY);
+ALTER TABLE svKhoa ADD COLUMN IF NOT EXISTS Ma_khoa varchar(20) NOT NULL DEFAULT '';
+ALTER TABLE svKhoa ADD COLUMN IF NOT EXISTS Ten_khoa varchar(200) NOT NULL DEFAULT '';
+
+CREATE TABLE IF NOT EXISTS svLop (ID_lop serial PRIMARY KEY);
+ALTER TABLE svLop ADD COLUMN IF NOT EXISTS Ten_lop varchar(100) NOT NULL DEFAULT '';
+ALTER TABLE svLop ADD COLUMN IF NOT EXISTS ID_he integer NOT NULL DEFAULT 0;
+ALTER TABLE svLop ADD COLUMN IF NOT EXISTS ID_khoa integer NOT NULL DEFAULT 0;
+ALTER TABLE svLop ADD COLUMN IF NOT EXISTS Khoa_hoc integer NOT NULL DEFAULT 0;
+ALTER TABLE svLop ADD COLUMN IF NOT EXISTS Nien_khoa varchar(20) NOT NULL DEFAULT '';
+ALTER TABLE svLop ADD COLUMN IF NOT EXISTS ID_chuyen_nganh integer NOT NULL DEFAULT 0;
+ALTER TABLE svLop ADD COLUMN IF NOT EXISTS ID_dt integer NOT NULL DEFAULT 0;
+ALTER TABLE svLop ADD COLUMN IF NOT EXISTS Ra_truong integer NOT NULL DEFAULT 0;
+
+CREATE TABLE IF NOT EXISTS svSinhVien (ID_sv serial PRIMARY KEY);
+ALTER TABLE svSinhVien ADD COLUMN IF NOT EXISTS Ma_sv varchar(30) NOT NULL DEFAULT '';
+ALTER TABLE svSinhVien ADD COLUMN IF NOT EXISTS Ho_ten varchar(200) NOT NULL DEFAULT '';
+ALTER TABLE svSinhVien ADD COLUMN IF NOT EXISTS Ngay_sinh timestamp;
+ALTER TABLE svSinhVien ADD COLUMN IF NOT EXISTS ID_gioi_tinh integer NOT NULL DEFAULT 0;
+ALTER TABLE svSinhVien ADD COLUMN IF NOT EXISTS ID_lop integer NOT NULL DEFAULT 0;
+
+CREATE TABLE IF NOT EXISTS svMonHoc (ID_mon serial PRIMARY KEY);
+ALTER TABLE svMonHoc ADD COLUMN IF NOT EXISTS Ky_hieu varchar(30) NOT NULL DEFAULT '';
+ALTER TABLE svMonHoc ADD COLUMN IF NOT EXISTS Ten_mon varchar(300) NOT NULL DEFAULT '';
+ALTER TABLE svMonHoc ADD COLUMN IF NOT EXISTS Ten_tieng_anh varchar(300) NOT NULL DEFAULT '';
+ALTER TABLE svMonHoc ADD COLUMN IF NOT EXISTS ID_bm integer NOT NULL DEFAULT 0;
+ALTER TABLE svMonHoc ADD COLUMN IF NOT EXISTS ID_he integer NOT NULL DEFAULT 0;
+ALTER TABLE svMonHoc ADD COLUMN IF NOT EXISTS So_hoc_trinh numeric NOT NULL DEFAULT 0;
+ALTER TABLE svMonHoc ADD COLUMN IF NOT EXISTS Chat_luong_cao integer NOT NULL DEFAULT 0;
+ALTER TABLE svMonHoc ADD COLUMN IF NOT EXISTS HP_thuc_hanh integer NOT NULL DEFAULT 0;
+ALTER TABLE svMonHoc ADD COLUMN IF NOT EXISTS Mon_chung_chi integer NOT NULL DEFAULT 0;
+
+CREATE TABLE IF NOT EXISTS svChuongTrinhDaoTao (ID_dt serial PRIMARY KEY);
+ALTER TABLE svChuongTrinhDaoTao ADD COLUMN IF NOT EXISTS ID_he integer NOT NULL DEFAULT 0;
+ALTER TABLE svChuongTrinhDaoTao ADD COLUMN IF NOT EXISTS ID_khoa integer NOT NULL DEFAULT 0;
+ALTER TABLE svChuongTrinhDaoTao ADD COLUMN IF NOT EXISTS Khoa_hoc integer NOT NULL DEFAULT 0;
+ALTER TABLE svChuongTrinhDaoTao ADD COLUMN IF NOT EXISTS ID_chuyen_nganh integer NOT NULL DEFAULT 0;
+ALTER TABLE svChuongTrinhDaoTao ADD COLUMN IF NOT EXISTS So_ky_hoc integer NOT NULL DEFAULT 8;
+ALTER TABLE svChuongTrinhDaoTao ADD COLUMN IF NOT EXISTS So_tin_chi numeric NOT NULL DEFAULT 0;
+
+CREATE TABLE IF NOT EXISTS svChuongTrinhDaoTaoChiTiet (ID_dt integer NOT NULL, ID_mon integer NOT NULL);
+ALTER TABLE svChuongTrinhDaoTaoChiTiet ADD COLUMN IF NOT EXISTS So_hoc_trinh numeric NOT NULL DEFAULT 0;
+ALTER TABLE svChuongTrinhDaoTaoChiTiet ADD COLUMN IF NOT EXISTS Ky_thu integer NOT NULL DEFAULT 1;
+ALTER TABLE svChuongTrinhDaoTaoChiTiet ADD COLUMN IF NOT EXISTS STT_mon integer NOT NULL DEFAULT 0;
+ALTER TABLE svChuongTrinhDaoTaoChiTiet ADD COLUMN IF NOT EXISTS Mon_thuc_hanh integer NOT NULL DEFAULT 0;
+ALTER TABLE svChuongTrinhDaoTaoChiTiet ADD COLUMN IF NOT EXISTS Mon_ly_thuyet_thuc_hanh integer NOT NULL DEFAULT 0;
+ALTER TABLE svChuongTrinhDaoTaoChiTiet ADD COLUMN IF NOT EXISTS Mon_tot_nghiep integer NOT NULL DEFAULT 0;
+ALTER TABLE svChuongTrinhDaoTaoChiTiet ADD COLUMN IF NOT EXISTS Mon_khoa_luan integer NOT NULL DEFAULT 0;
+ALTER TABLE svChuongTrinhDaoTaoChiTiet ADD COLUMN IF NOT EXISTS Khong_tinh_TBCHT integer NOT NULL DEFAULT 0;
+ALTER TABLE svChuongTrinhDaoTaoChiTiet ADD COLUMN IF NOT EXISTS Tu_chon integer NOT NULL DEFAULT 0;
+ALTER TABLE svChuongTrinhDaoTaoChiTiet ADD COLUMN IF NOT EXISTS Nhom_tu_chon integer NOT NULL DEFAULT 0;
+ALTER TABLE svChuongTrinhDaoTaoChiTiet ADD COLUMN IF NOT EXISTS Thang_nhap_diem integer NOT NULL DEFAULT 0;
+ALTER TABLE svChuongTrinhDaoTaoChiTiet ADD COLUMN IF NOT EXISTS ID_cong_thuc integer NOT NULL DEFAULT 0;
+
+-- ===== Regulation parameters (svThamSoQuyChe; Quy_che 0 = every regulation) =====
+CREATE TABLE IF NOT EXISTS svThamSoQuyChe (ID_tham_so_qc serial PRIMARY KEY);
+ALTER TABLE svThamSoQuyChe ADD COLUMN IF NOT EXISTS Quy_che integer NOT NULL DEFAULT 0;
+ALTER TABLE svThamSoQuyChe ADD COLUMN IF NOT EXISTS Nhom_quy_che varchar(100) NOT NULL DEFAULT '';
+ALTER TABLE svThamSoQuyChe ADD COLUMN IF NOT EXISTS Ma_tham_so varchar(100) NOT NULL DEFAULT '';
+ALTER TABLE svThamSoQuyChe ADD COLUMN IF NOT EXISTS Ten_tham_so varchar(300) NOT NULL DEFAULT '';
+ALTER TABLE svThamSoQuyChe ADD COLUMN IF NOT EXISTS Gia_tri varchar(100) NOT NULL DEFAULT '';
+ALTER TABLE svThamSoQuyChe ADD COLUMN IF NOT EXISTS Active integer NOT NULL DEFAULT 1;
+ALTER TABLE svThamSoQuyChe ADD COLUMN IF NOT EXISTS DateModify timestamp;
+ALTER TABLE svThamSoQuyChe ADD COLUMN IF NOT EXISTS UserName varchar(50) NOT NULL DEFAULT '';
+
+INSERT INTO svThamSoQuyChe (Quy_che, Nhom_quy_che, Ma_tham_so, Ten_tham_so, Gia_tri)
+SELECT 0, v.nhom, v.ma, v.ten, v.gt FROM (VALUES
+    ('Điểm học phần', 'Tinh_theo_ty_le_thanh_phan', 'Tính điểm quá trình theo tỷ lệ từng thành phần (1) hay theo tỷ lệ nhóm trên điểm học phần (0)', '1'),
+    ('Điểm học phần', 'Thi_he_so', 'Tỷ lệ điểm thi trong điểm học phần (%)', '60'),
+    ('Điểm học phần', 'Tinh_TBC_diem_thi_LT_TH', 'Môn lý thuyết và thực hành: điểm thi là trung bình thi lý thuyết và thực hành (1)', '1'),
+    ('Điểm học phần', 'ThanhPhan_lam_tron', 'Số chữ số thập phân điểm thành phần', '1'),
+    ('Điểm học phần', 'TBCBP_lam_tron', 'Số chữ số thập phân điểm quá trình', '1'),
+    ('Điểm học phần', 'Thi_lam_tron', 'Số chữ số thập phân điểm thi', '1'),
+    ('Điểm học phần', 'TBCHP_lam_tron', 'Số chữ số thập phân điểm học phần', '1'),
+    ('Điểm học phần', 'TBCHP_tot_nghiep_lam_tron', 'Số chữ số thập phân điểm môn tốt nghiệp', '1'),
+    ('Điểm học phần', 'Diem_hoc_phan_dat', 'Điểm học phần đạt (thang 10)', '4'),
+    ('Điểm học phần', 'So_lan_thi_lai', 'Số lần thi lại sau lần thi thứ nhất', '1'),
+    ('Điều kiện dự thi', 'Phan_tram_nghi_toi_da', 'Số tiết nghỉ tối đa được dự thi (% số tiết)', '20'),
+    ('Điều kiện dự thi', 'So_tiet_tin_chi', 'Số tiết một tín chỉ', '15'),
+    ('Điều kiện dự thi', 'Diem_TBCBP_du_thi', 'Điểm quá trình tối thiểu được dự thi (0 = không xét)', '0'),
+    ('Tổng hợp', 'TBCHT_tot_nghiep_lam_tron', 'Số chữ số thập phân điểm trung bình chung', '2'),
+    ('Tổng hợp', 'TBCHT_mon_tot_nghiep_lam_tron', 'Số chữ số thập phân trung bình các môn tốt nghiệp', '2'),
+    ('Tổng hợp', 'Quy_che_theo_tin_chi', 'Quy chế tín chỉ (1): tính trung bình trên thang 4', '1'),
+    ('Tổng hợp', 'Xep_loai_tot_nghiep_theo_thang_diem', 'Thang điểm xếp loại (4 hoặc 10)', '4'),
+    ('Tổng hợp', 'Tach_mon_tot_nghiep_rieng', 'Tách môn tốt nghiệp khỏi trung bình chung (1)', '0'),
+    ('Tổng hợp', 'Khong_in_mon_chung_chi_bang_diem_tot_nghiep', 'Không in môn chứng chỉ trong bảng điểm tốt nghiệp (1)', '1'),
+    ('Cảnh báo, thôi học', 'TBC_ky_canh_bao', 'Cảnh báo khi trung bình học kỳ (thang 4) dưới', '1.0'),
+    ('Cảnh báo, thôi học', 'TBC_tich_luy_canh_bao', 'Cảnh báo khi trung bình tích lũy (thang 4) dưới', '1.2'),
+    ('Cảnh báo, thôi học', 'So_tin_chi_no_canh_bao', 'Cảnh báo khi tổng số tín chỉ nợ từ', '24'),
+    ('Cảnh báo, thôi học', 'So_lan_canh_bao_buoc_thoi_hoc', 'Buộc thôi học sau số lần cảnh báo liên tiếp', '2'),
+    ('Cảnh báo, thôi học', 'TBC_nam_hoc_tiep', 'Niên chế: trung bình năm học (thang 10) được học tiếp từ', '5'),
+    ('Cảnh báo, thôi học', 'TBC_nam_thoi_hoc', 'Niên chế: thôi học khi trung bình năm học (thang 10) dưới', '3.5'),
+    ('Tốt nghiệp', 'TBC_tot_nghiep', 'Trung bình tích lũy tốt nghiệp tối thiểu (thang xếp loại)', '2'),
+    ('Tốt nghiệp', 'TBC_lam_do_an', 'Trung bình tích lũy tối thiểu làm đồ án, khóa luận (thang xếp loại)', '2.5'),
+    ('Tốt nghiệp', 'Diem_chung_chi_dat', 'Điểm học phần đạt của môn chứng chỉ (thang 10)', '5')
+) AS v(nhom, ma, ten, gt)
+WHERE NOT EXISTS (SELECT 1 FROM svThamSoQuyChe q WHERE q.Quy_che = 0 AND q.Ma_tham_so = v.ma);
+
+-- ===== Students barred from an exam (svDanhSachKhongThi): the marks' columns =====
+CREATE TABLE IF NOT EXISTS svDanhSachKhongThi (ID_sv integer NOT NULL, ID_mon integer NOT NULL, Hoc_ky integer NOT NULL, Nam_hoc varchar(20) NOT NULL, Ly_do varchar(500) NOT NULL DEFAULT '');
+ALTER TABLE svDanhSachKhongThi ADD COLUMN IF NOT EXISTS ID_diem integer NOT NULL DEFAULT 0;
+ALTER TABLE svDanhSachKhongThi ADD COLUMN IF NOT EXISTS Lan_hoc integer NOT NULL DEFAULT 1;
+ALTER TABLE svDanhSachKhongThi ADD COLUMN IF NOT EXISTS Ky_hieu_khong_thi varchar(20) NOT NULL DEFAULT '';
+ALTER TABLE svDanhSachKhongThi ADD COLUMN IF NOT EXISTS Duyet integer NOT NULL DEFAULT 1;
+ALTER TABLE svDanhSachKhongThi ADD COLUMN IF NOT EXISTS UserName varchar(50) NOT NULL DEFAULT '';
+
+-- ===== Marks =====
+CREATE TABLE IF NOT EXISTS svDiem (
+    ID_diem serial PRIMARY KEY,
+    ID_sv integer NOT NULL,
+    ID_mon integer NOT NULL,
+    ID_dt integer NOT NULL DEFAULT 0,
+    Hoc_ky integer NOT NULL DEFAULT 0,
+    Nam_hoc varchar(20) NOT NULL DEFAULT '',
+    Hoc_lai integer NOT NULL DEFAULT 0,
+    ID_dv varchar(20) NOT NULL DEFAULT '',
+    TBCHP numeric,
+    Diem_so numeric,
+    Diem_chu varchar(5),
+    Dat integer NOT NULL DEFAULT 0,
+    Khong_tinh_TBCHT integer NOT NULL DEFAULT 0,
+    Ghi_chu_hp varchar(500) NOT NULL DEFAULT '',
+    Huy_ket_qua integer NOT NULL DEFAULT 0,
+    Locked integer NOT NULL DEFAULT 0,
+    UserName varchar(50) NOT NULL DEFAULT ''
+);
+CREATE INDEX IF NOT EXISTS ix_svdiem_sv ON svDiem (ID_sv, ID_mon);
+
+CREATE TABLE IF NOT EXISTS svDiemThanhPhan (
+    ID_diem integer NOT NULL, ID_thanh_phan integer NOT NULL, Lan_kiem_tra integer NOT NULL DEFAULT 1,
+    Lan_hoc integer NOT NULL DEFAULT 1, Hoc_ky integer NOT NULL DEFAULT 0, Nam_hoc varchar(20) NOT NULL DEFAULT '',
+    Diem numeric NOT NULL, Ty_le numeric NOT NULL DEFAULT 0, Nhom_thanh_phan integer NOT NULL DEFAULT 1, Ty_le_nhom numeric NOT NULL DEFAULT 0,
+    Hash_code integer NOT NULL DEFAULT 0, Locked integer NOT NULL DEFAULT 0, UserName varchar(50) NOT NULL DEFAULT '', DateModify timestamp
+);
+CREATE TABLE IF NOT EXISTS svDiemDanh (
+    ID_diem integer NOT NULL, Lan_hoc integer NOT NULL DEFAULT 1, Hoc_ky integer NOT NULL DEFAULT 0, Nam_hoc varchar(20) NOT NULL DEFAULT '',
+    So_tiet_nghi numeric, So_tiet_nghi_TH numeric, Thieu_bai_thuc_hanh integer NOT NULL DEFAULT 0, Khong_thi_lan integer NOT NULL DEFAULT 0,
+    Ghi_chu varchar(500) NOT NULL DEFAULT '', Locked integer NOT NULL DEFAULT 0, UserName varchar(50) NOT NULL DEFAULT ''
+);
+CREATE TABLE IF NOT EXISTS svDiemThi (
+    ID_diem integer NOT NULL, Lan_thi integer NOT NULL DEFAULT 1, Lan_hoc integer NOT NULL DEFAULT 1, Hoc_ky integer NOT NULL DEFAULT 0,
+    Nam_hoc varchar(20) NOT NULL DEFAULT '', Diem_thi numeric, Ghi_chu varchar(50) NOT NULL DEFAULT '', Ghi_chu_khac varchar(500) NOT NULL DEFAULT '',
+    Hash_code integer NOT NULL DEFAULT 0, Locked integer NOT NULL DEFAULT 0, UserName varchar(50) NOT NULL DEFAULT '', DateModify timestamp
+);
+CREATE TABLE IF NOT EXISTS svDiemThucHanh (
+    ID_diem integer NOT NULL, Lan_thi integer NOT NULL DEFAULT 1, Lan_hoc integer NOT NULL DEFAULT 1, Hoc_ky integer NOT NULL DEFAULT 0,
+    Nam_hoc varchar(20) NOT NULL DEFAULT '', Diem_thuc_hanh numeric, Locked integer NOT NULL DEFAULT 0, UserName varchar(50) NOT NULL DEFAULT ''
+);
+CREATE TABLE IF NOT EXISTS svDiemHocPhan (
+    ID_diem integer NOT NULL, Lan_hoc integer NOT NULL DEFAULT 1, Lan_thi integer NOT NULL DEFAULT 1, Hoc_ky integer NOT NULL DEFAULT 0,
+    Nam_hoc varchar(20) NOT NULL DEFAULT '', TBCBP numeric, Diem_thi numeric, TBCHP numeric, Diem_so numeric, Diem_chu varchar(5),
+    Dat integer NOT NULL DEFAULT 0, Du_lieu_tinh_diem varchar(500) NOT NULL DEFAULT '', Locked integer NOT NULL DEFAULT 0
+);
+CREATE TABLE IF NOT EXISTS svDiemLog (
+    ID_log serial PRIMARY KEY, Loai varchar(20) NOT NULL, Hanh_dong varchar(10) NOT NULL, ID_diem integer NOT NULL,
+    ID_thanh_phan integer NOT NULL DEFAULT 0, Lan integer NOT NULL DEFAULT 1, Lan_hoc integer NOT NULL DEFAULT 1, Hoc_ky integer NOT NULL DEFAULT 0,
+    Nam_hoc varchar(20) NOT NULL DEFAULT '', Diem_cu varchar(20), Diem_moi varchar(20), UserName varchar(50) NOT NULL DEFAULT '', Thoi_gian timestamp NOT NULL DEFAULT now()
+);
+CREATE TABLE IF NOT EXISTS svDiemCongThuc (
+    ID_cong_thuc serial PRIMARY KEY, Ten_cong_thuc varchar(200) NOT NULL DEFAULT '', Cong_thuc_TBCHP varchar(500) NOT NULL DEFAULT '',
+    Cong_thuc_TBCBP varchar(500) NOT NULL DEFAULT ''
+);
