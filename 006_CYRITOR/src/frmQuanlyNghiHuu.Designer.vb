@@ -17,8 +17,8 @@ Partial Class frmQuanlyNghiHuu
     Friend WithEvents Label7 As System.Windows.Forms.Label
     Friend WithEvents txtHo_ten As System.Windows.Forms.TextBox
     Friend WithEvents Label6 As System.Windows.Forms.Label
-    Friend WithEvents DonViToChuc As GarviLin.Catalogue.DonViPhongBan
-    Friend WithEvents TruongHienThi As GarviLin.Catalogue.TruongHienThi
+    Friend WithEvents DonViToChuc As DonViPhongBan
+    Friend WithEvents TruongHienThi As TruongHienThi
     Friend WithEvents cmbLoai_hop_dong As System.Windows.Forms.ComboBox
     Friend WithEvents Label3 As System.Windows.Forms.Label
     Friend WithEvents cmdExcel As System.Windows.Forms.ToolStripButton
@@ -26,7 +26,7 @@ Partial Class frmQuanlyNghiHuu
     Friend WithEvents Label1 As System.Windows.Forms.Label
     Public WithEvents cmdSearch As System.Windows.Forms.ToolStripButton
     Friend WithEvents cmdPrint_Quyetdinh_Nghihuu As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents ThongKeNamNu2 As GarviLin.Catalogue.ThongKeNamNu
+    Friend WithEvents ThongKeNamNu2 As ThongKeNamNu
     Friend WithEvents TabControl1 As System.Windows.Forms.TabControl
     Friend WithEvents TabXetVeHuu As System.Windows.Forms.TabPage
     Friend WithEvents TabDaVeHuu As System.Windows.Forms.TabPage

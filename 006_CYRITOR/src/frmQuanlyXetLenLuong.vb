@@ -15,12 +15,4 @@ Partial Public Class frmQuanlyXetLenLuong
     Friend WithEvents Ghi_chu_luong_hien_tai1 As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents Ghi_chu_gian_doan As System.Windows.Forms.DataGridViewTextBoxColumn
 
-    Dim mID_can_bo1 As Integer
-    ''' <summary>
-    ''' The String fields start as Nothing, not an empty string, until code assigns them.
-    ''' </summary>
-    Dim mID_phong_ban_list As String
-    Dim mID_phong_ban As Integer
-    Dim Don_vi_su_dung As String
-
 End Class
