@@ -6,7 +6,8 @@ Namespace GarviLin.BLL.Business
     Partial Public Class NghiHuu_BLL
         ''' <summary>The retired people of the departments in the comma-separated list, with their decision.</summary>
         Public Function Load_NghiHuu_List(ByVal ID_phong_ban_list As String) As DataTable
-            Return UDB.SelectTable("SELECT false AS Chon, n.*, " & hrCanBoCot & ", cv.Ten_chuc_vu, pbn.Ten_phong_ban AS Ten_phong_ban_nghi_huu, q.So_quyet_dinh, q.Ngay_quyet_dinh " & _
+            Return UDB.SelectTable("SELECT false AS Chon, n.*, " & hrCanBoCot & ", cv.Ten_chuc_vu, cv.Ten_chuc_vu AS Chuc_vu_truoc_nghi_huu, pbn.Ten_phong_ban AS Ten_phong_ban_nghi_huu, " & _
+                "q.So_quyet_dinh, q.Ngay_quyet_dinh, q.Noi_dung_quyet_dinh " & _
                 "FROM hrNghiHuu n JOIN hrHoSoChinh hs ON hs.ID_can_bo = n.ID_can_bo" & hrCanBoJoin & "LEFT JOIN hrChucVu cv ON cv.ID_chuc_vu = n.ID_chuc_vu_truoc_khi_huu " & _
                 "LEFT JOIN hrPhongBan pbn ON pbn.ID_phong_ban = n.ID_phong_ban_nghi_huu LEFT JOIN hrQuyetDinh q ON q.ID_quyet_dinh = n.ID_quyet_dinh_nghi_huu " & _
                 "WHERE hs.ID_phong_ban = ANY(hr_id_list(@ID_phong_ban_list)) OR n.ID_phong_ban_nghi_huu = ANY(hr_id_list(@ID_phong_ban_list)) " & _

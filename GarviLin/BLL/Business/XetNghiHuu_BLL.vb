@@ -25,7 +25,7 @@ Namespace GarviLin.BLL.Business
         ''' <summary>The people already put on a retirement list, of the departments in the list.</summary>
         Public Function Load_XetNghiHuu_DanhSachDaXet_List(ByVal ID_phong_ban_list As String) As DataTable
             Return UDB.SelectTable("SELECT false AS Chon, x.*, x.Nam_xet_nghi_huu AS Nam_xet, x.Thang_xet_nghi_huu AS Thang_xet, x.Dot_xet_nghi_huu AS Dot_xet, " & _
-                hrCanBoCot & ", cv.Ten_chuc_vu FROM hrXetNghiHuu x JOIN hrHoSoChinh hs ON hs.ID_can_bo = x.ID_can_bo" & hrCanBoJoin & _
+                hrCanBoCot & ", cv.Ten_chuc_vu, cv.Ten_chuc_vu AS Chuc_vu_truoc_khi_xet_nghi_huu FROM hrXetNghiHuu x JOIN hrHoSoChinh hs ON hs.ID_can_bo = x.ID_can_bo" & hrCanBoJoin & _
                 "LEFT JOIN hrChucVu cv ON cv.ID_chuc_vu = x.ID_chuc_vu_truoc_khi_xet_nghi_huu WHERE hs.ID_phong_ban = ANY(hr_id_list(@ID_phong_ban_list)) " & _
                 "ORDER BY x.Nam_xet_nghi_huu, x.Thang_xet_nghi_huu, x.Dot_xet_nghi_huu, hs.Ho_ten", hrPar("@ID_phong_ban_list", ID_phong_ban_list))
         End Function

@@ -8,5 +8,9 @@ Namespace GarviLin.Entity.Entity
         Public Phan_tram_huong_phu_cap As Double
         Public So_tien_phu_cap As Double
         Public ID_phu_cap As Integer
+        Public CreateUserName As String = ""
+        Public ModifyUserName As String = ""
+        Public CreateDate As Date
+        Public ModifyDate As Date
     End Class
 End Namespace
