@@ -4,6 +4,7 @@
 -- report templates). Tables another file creates first only gain the columns these forms use.
 
 SET client_min_messages = warning;
+
 -- Danh mục hệ đào tạo (frmDMHeDaoTao)
 CREATE TABLE IF NOT EXISTS svhe (
     id_he serial PRIMARY KEY,
@@ -11,6 +12,7 @@ CREATE TABLE IF NOT EXISTS svhe (
     ten_he varchar(200),
     quy_che numeric
 );
+ALTER TABLE svhe ADD COLUMN IF NOT EXISTS id_he serial;
 ALTER TABLE svhe ADD COLUMN IF NOT EXISTS ma_he varchar(50);
 ALTER TABLE svhe ADD COLUMN IF NOT EXISTS ten_he varchar(200);
 ALTER TABLE svhe ADD COLUMN IF NOT EXISTS quy_che numeric;
@@ -26,6 +28,7 @@ CREATE TABLE IF NOT EXISTS svkhoa (
     ma_khoa varchar(50),
     ten_khoa varchar(200)
 );
+ALTER TABLE svkhoa ADD COLUMN IF NOT EXISTS id_khoa serial;
 ALTER TABLE svkhoa ADD COLUMN IF NOT EXISTS ma_khoa varchar(50);
 ALTER TABLE svkhoa ADD COLUMN IF NOT EXISTS ten_khoa varchar(200);
 INSERT INTO svkhoa (id_khoa, ma_khoa, ten_khoa) VALUES
@@ -40,6 +43,7 @@ CREATE TABLE IF NOT EXISTS svnganh (
     ma_nganh varchar(50),
     ten_nganh varchar(200)
 );
+ALTER TABLE svnganh ADD COLUMN IF NOT EXISTS id_nganh serial;
 ALTER TABLE svnganh ADD COLUMN IF NOT EXISTS ma_nganh varchar(50);
 ALTER TABLE svnganh ADD COLUMN IF NOT EXISTS ten_nganh varchar(200);
 INSERT INTO svnganh (id_nganh, ma_nganh, ten_nganh) VALUES
@@ -55,6 +59,7 @@ CREATE TABLE IF NOT EXISTS svchuyennganh (
     chuyen_nganh varchar(200),
     id_nganh integer
 );
+ALTER TABLE svchuyennganh ADD COLUMN IF NOT EXISTS id_chuyen_nganh serial;
 ALTER TABLE svchuyennganh ADD COLUMN IF NOT EXISTS ma_chuyen_nganh varchar(50);
 ALTER TABLE svchuyennganh ADD COLUMN IF NOT EXISTS chuyen_nganh varchar(200);
 ALTER TABLE svchuyennganh ADD COLUMN IF NOT EXISTS id_nganh integer;
@@ -64,41 +69,53 @@ INSERT INTO svchuyennganh (id_chuyen_nganh, ma_chuyen_nganh, chuyen_nganh, id_ng
 ON CONFLICT DO NOTHING;
 SELECT setval(pg_get_serial_sequence('svchuyennganh', 'id_chuyen_nganh'), (SELECT max(id_chuyen_nganh) FROM svchuyennganh));
 
--- Danh mục thành phần môn (frmDMThanhPhanMon)
+-- Danh mục thành phần môn (frmDMThanhPhanMon); Thành phần môn theo hệ (frmDMThanhPhanMonTheoHe)
 CREATE TABLE IF NOT EXISTS svthanhphanmon (
     id_thanh_phan serial PRIMARY KEY,
     ky_hieu varchar(50),
     ten_thanh_phan varchar(200),
     stt numeric,
-    ty_le numeric
+    ty_le numeric,
+    id_he integer
 );
+ALTER TABLE svthanhphanmon ADD COLUMN IF NOT EXISTS id_thanh_phan serial;
 ALTER TABLE svthanhphanmon ADD COLUMN IF NOT EXISTS ky_hieu varchar(50);
 ALTER TABLE svthanhphanmon ADD COLUMN IF NOT EXISTS ten_thanh_phan varchar(200);
 ALTER TABLE svthanhphanmon ADD COLUMN IF NOT EXISTS stt numeric;
 ALTER TABLE svthanhphanmon ADD COLUMN IF NOT EXISTS ty_le numeric;
-INSERT INTO svthanhphanmon (id_thanh_phan, ky_hieu, ten_thanh_phan, stt, ty_le) VALUES
-    (1, 'CC', 'Chuyên cần', 1, 10),
-    (2, 'GK', 'Giữa kỳ', 2, 30)
+ALTER TABLE svthanhphanmon ADD COLUMN IF NOT EXISTS id_he integer;
+INSERT INTO svthanhphanmon (id_thanh_phan, ky_hieu, ten_thanh_phan, stt, ty_le, id_he) VALUES
+    (1, 'CC', 'Chuyên cần', 1, 10, 0),
+    (2, 'GK', 'Giữa kỳ', 2, 30, 0),
+    (3, 'CK', 'Cuối kỳ', 3, 60, 0)
 ON CONFLICT DO NOTHING;
 SELECT setval(pg_get_serial_sequence('svthanhphanmon', 'id_thanh_phan'), (SELECT max(id_thanh_phan) FROM svthanhphanmon));
 
--- Danh mục xếp loại học tập thang điểm 10 (frmDMXepLoaiHocTapThang10)
-CREATE TABLE IF NOT EXISTS svxeploaihoctapthang10 (
+-- Danh mục xếp loại học tập thang điểm 10 (frmDMXepLoaiHocTapThang10); Xếp loại học tập và tốt nghiệp (frmDMXepLoaiHocTap)
+CREATE TABLE IF NOT EXISTS svxeploaihoctap (
     id_xep_loai serial PRIMARY KEY,
-    ma_xep_loai varchar(50),
     xep_loai varchar(200),
     tu_diem numeric,
-    den_diem numeric
+    quy_che numeric,
+    thang_diem integer
 );
-ALTER TABLE svxeploaihoctapthang10 ADD COLUMN IF NOT EXISTS ma_xep_loai varchar(50);
-ALTER TABLE svxeploaihoctapthang10 ADD COLUMN IF NOT EXISTS xep_loai varchar(200);
-ALTER TABLE svxeploaihoctapthang10 ADD COLUMN IF NOT EXISTS tu_diem numeric;
-ALTER TABLE svxeploaihoctapthang10 ADD COLUMN IF NOT EXISTS den_diem numeric;
-INSERT INTO svxeploaihoctapthang10 (id_xep_loai, ma_xep_loai, xep_loai, tu_diem, den_diem) VALUES
-    (1, 'XS', 'Xuất sắc', 9, 10),
-    (2, 'G', 'Giỏi', 8, 9)
+ALTER TABLE svxeploaihoctap ADD COLUMN IF NOT EXISTS id_xep_loai serial;
+ALTER TABLE svxeploaihoctap ADD COLUMN IF NOT EXISTS xep_loai varchar(200);
+ALTER TABLE svxeploaihoctap ADD COLUMN IF NOT EXISTS tu_diem numeric;
+ALTER TABLE svxeploaihoctap ADD COLUMN IF NOT EXISTS quy_che numeric;
+ALTER TABLE svxeploaihoctap ADD COLUMN IF NOT EXISTS thang_diem integer;
+INSERT INTO svxeploaihoctap (id_xep_loai, xep_loai, tu_diem, quy_che, thang_diem) VALUES
+    (11, 'Xuất sắc', 9, 0, 10),
+    (12, 'Giỏi', 8, 0, 10),
+    (13, 'Khá', 7, 0, 10)
 ON CONFLICT DO NOTHING;
-SELECT setval(pg_get_serial_sequence('svxeploaihoctapthang10', 'id_xep_loai'), (SELECT max(id_xep_loai) FROM svxeploaihoctapthang10));
+SELECT setval(pg_get_serial_sequence('svxeploaihoctap', 'id_xep_loai'), (SELECT max(id_xep_loai) FROM svxeploaihoctap));
+INSERT INTO svxeploaihoctap (id_xep_loai, xep_loai, tu_diem, quy_che, thang_diem) VALUES
+    (1, 'Xuất sắc', 3.6, 0, 4),
+    (2, 'Giỏi', 3.2, 0, 4),
+    (3, 'Khá', 2.5, 0, 4)
+ON CONFLICT DO NOTHING;
+SELECT setval(pg_get_serial_sequence('svxeploaihoctap', 'id_xep_loai'), (SELECT max(id_xep_loai) FROM svxeploaihoctap));
 
 -- Danh mục xếp hạng học lực (frmDMXepHangHocLuc)
 CREATE TABLE IF NOT EXISTS svxephanghocluc (
@@ -108,6 +125,7 @@ CREATE TABLE IF NOT EXISTS svxephanghocluc (
     tu_diem numeric,
     den_diem numeric
 );
+ALTER TABLE svxephanghocluc ADD COLUMN IF NOT EXISTS id_xep_hang serial;
 ALTER TABLE svxephanghocluc ADD COLUMN IF NOT EXISTS ma_xep_hang varchar(50);
 ALTER TABLE svxephanghocluc ADD COLUMN IF NOT EXISTS xep_hang varchar(200);
 ALTER TABLE svxephanghocluc ADD COLUMN IF NOT EXISTS tu_diem numeric;
@@ -126,6 +144,7 @@ CREATE TABLE IF NOT EXISTS svxephangnamdaotao (
     tu_tin_chi numeric,
     den_tin_chi numeric
 );
+ALTER TABLE svxephangnamdaotao ADD COLUMN IF NOT EXISTS id_xep_hang serial;
 ALTER TABLE svxephangnamdaotao ADD COLUMN IF NOT EXISTS nam_thu varchar(50);
 ALTER TABLE svxephangnamdaotao ADD COLUMN IF NOT EXISTS xep_hang varchar(200);
 ALTER TABLE svxephangnamdaotao ADD COLUMN IF NOT EXISTS tu_tin_chi numeric;
@@ -136,24 +155,6 @@ INSERT INTO svxephangnamdaotao (id_xep_hang, nam_thu, xep_hang, tu_tin_chi, den_
 ON CONFLICT DO NOTHING;
 SELECT setval(pg_get_serial_sequence('svxephangnamdaotao', 'id_xep_hang'), (SELECT max(id_xep_hang) FROM svxephangnamdaotao));
 
--- Xếp loại học tập và tốt nghiệp (frmDMXepLoaiHocTap)
-CREATE TABLE IF NOT EXISTS svxeploaihoctap (
-    id_xep_loai serial PRIMARY KEY,
-    ma_xep_loai varchar(50),
-    xep_loai varchar(200),
-    tu_diem numeric,
-    den_diem numeric
-);
-ALTER TABLE svxeploaihoctap ADD COLUMN IF NOT EXISTS ma_xep_loai varchar(50);
-ALTER TABLE svxeploaihoctap ADD COLUMN IF NOT EXISTS xep_loai varchar(200);
-ALTER TABLE svxeploaihoctap ADD COLUMN IF NOT EXISTS tu_diem numeric;
-ALTER TABLE svxeploaihoctap ADD COLUMN IF NOT EXISTS den_diem numeric;
-INSERT INTO svxeploaihoctap (id_xep_loai, ma_xep_loai, xep_loai, tu_diem, den_diem) VALUES
-    (1, 'XS', 'Xuất sắc', 3.6, 4),
-    (2, 'G', 'Giỏi', 3.2, 3.6)
-ON CONFLICT DO NOTHING;
-SELECT setval(pg_get_serial_sequence('svxeploaihoctap', 'id_xep_loai'), (SELECT max(id_xep_loai) FROM svxeploaihoctap));
-
 -- Xếp hạng tốt nghiệp đại học (frmDMXepHangTotNghiep)
 CREATE TABLE IF NOT EXISTS svxephangtotnghiep (
     id_xep_hang serial PRIMARY KEY,
@@ -162,6 +163,7 @@ CREATE TABLE IF NOT EXISTS svxephangtotnghiep (
     tu_diem numeric,
     den_diem numeric
 );
+ALTER TABLE svxephangtotnghiep ADD COLUMN IF NOT EXISTS id_xep_hang serial;
 ALTER TABLE svxephangtotnghiep ADD COLUMN IF NOT EXISTS ma_xep_hang varchar(50);
 ALTER TABLE svxephangtotnghiep ADD COLUMN IF NOT EXISTS xep_hang varchar(200);
 ALTER TABLE svxephangtotnghiep ADD COLUMN IF NOT EXISTS tu_diem numeric;
@@ -178,6 +180,7 @@ CREATE TABLE IF NOT EXISTS svloaichungchi (
     ky_hieu varchar(50),
     loai_chung_chi varchar(200)
 );
+ALTER TABLE svloaichungchi ADD COLUMN IF NOT EXISTS id_chung_chi serial;
 ALTER TABLE svloaichungchi ADD COLUMN IF NOT EXISTS ky_hieu varchar(50);
 ALTER TABLE svloaichungchi ADD COLUMN IF NOT EXISTS loai_chung_chi varchar(200);
 INSERT INTO svloaichungchi (id_chung_chi, ky_hieu, loai_chung_chi) VALUES
@@ -194,6 +197,7 @@ CREATE TABLE IF NOT EXISTS svxeploaichungchi (
     tu_diem numeric,
     den_diem numeric
 );
+ALTER TABLE svxeploaichungchi ADD COLUMN IF NOT EXISTS id_xep_loai_chung_chi serial;
 ALTER TABLE svxeploaichungchi ADD COLUMN IF NOT EXISTS ma_xep_loai varchar(50);
 ALTER TABLE svxeploaichungchi ADD COLUMN IF NOT EXISTS xep_loai varchar(200);
 ALTER TABLE svxeploaichungchi ADD COLUMN IF NOT EXISTS tu_diem numeric;
@@ -210,6 +214,7 @@ CREATE TABLE IF NOT EXISTS svchuongtrinhdaotaokienthuc (
     ma_kien_thuc varchar(50),
     ten_kien_thuc varchar(200)
 );
+ALTER TABLE svchuongtrinhdaotaokienthuc ADD COLUMN IF NOT EXISTS id_kien_thuc serial;
 ALTER TABLE svchuongtrinhdaotaokienthuc ADD COLUMN IF NOT EXISTS ma_kien_thuc varchar(50);
 ALTER TABLE svchuongtrinhdaotaokienthuc ADD COLUMN IF NOT EXISTS ten_kien_thuc varchar(200);
 INSERT INTO svchuongtrinhdaotaokienthuc (id_kien_thuc, ma_kien_thuc, ten_kien_thuc) VALUES
@@ -225,6 +230,7 @@ CREATE TABLE IF NOT EXISTS svcosodaotao (
     ten_co_so varchar(200),
     dia_chi varchar(500)
 );
+ALTER TABLE svcosodaotao ADD COLUMN IF NOT EXISTS id_co_so serial;
 ALTER TABLE svcosodaotao ADD COLUMN IF NOT EXISTS ma_co_so varchar(50);
 ALTER TABLE svcosodaotao ADD COLUMN IF NOT EXISTS ten_co_so varchar(200);
 ALTER TABLE svcosodaotao ADD COLUMN IF NOT EXISTS dia_chi varchar(500);
@@ -240,6 +246,7 @@ CREATE TABLE IF NOT EXISTS svtoanha (
     ten_nha varchar(200),
     id_co_so integer
 );
+ALTER TABLE svtoanha ADD COLUMN IF NOT EXISTS id_nha serial;
 ALTER TABLE svtoanha ADD COLUMN IF NOT EXISTS ma_nha varchar(50);
 ALTER TABLE svtoanha ADD COLUMN IF NOT EXISTS ten_nha varchar(200);
 ALTER TABLE svtoanha ADD COLUMN IF NOT EXISTS id_co_so integer;
@@ -256,6 +263,7 @@ CREATE TABLE IF NOT EXISTS svtang (
     ten_tang varchar(200),
     id_nha integer
 );
+ALTER TABLE svtang ADD COLUMN IF NOT EXISTS id_tang serial;
 ALTER TABLE svtang ADD COLUMN IF NOT EXISTS ma_tang varchar(50);
 ALTER TABLE svtang ADD COLUMN IF NOT EXISTS ten_tang varchar(200);
 ALTER TABLE svtang ADD COLUMN IF NOT EXISTS id_nha integer;
@@ -266,38 +274,25 @@ SELECT setval(pg_get_serial_sequence('svtang', 'id_tang'), (SELECT max(id_tang) 
 
 -- Thang điểm quy đổi (frmDMDiemQuyDoi)
 CREATE TABLE IF NOT EXISTS svdiemquydoi (
-    id_diem_quy_doi serial PRIMARY KEY,
-    diem_chu varchar(50),
-    xep_loai varchar(200),
+    id_quy_doi serial PRIMARY KEY,
+    diem_chu varchar(200),
     tu_diem numeric,
     den_diem numeric,
-    diem_so numeric
+    diem_so numeric,
+    quy_che numeric
 );
-ALTER TABLE svdiemquydoi ADD COLUMN IF NOT EXISTS diem_chu varchar(50);
-ALTER TABLE svdiemquydoi ADD COLUMN IF NOT EXISTS xep_loai varchar(200);
+ALTER TABLE svdiemquydoi ADD COLUMN IF NOT EXISTS id_quy_doi serial;
+ALTER TABLE svdiemquydoi ADD COLUMN IF NOT EXISTS diem_chu varchar(200);
 ALTER TABLE svdiemquydoi ADD COLUMN IF NOT EXISTS tu_diem numeric;
 ALTER TABLE svdiemquydoi ADD COLUMN IF NOT EXISTS den_diem numeric;
 ALTER TABLE svdiemquydoi ADD COLUMN IF NOT EXISTS diem_so numeric;
-INSERT INTO svdiemquydoi (id_diem_quy_doi, diem_chu, xep_loai, tu_diem, den_diem, diem_so) VALUES
-    (1, 'A', 'Giỏi', 8.5, 10, 4),
-    (2, 'B', 'Khá', 7, 8.5, 3)
+ALTER TABLE svdiemquydoi ADD COLUMN IF NOT EXISTS quy_che numeric;
+INSERT INTO svdiemquydoi (id_quy_doi, diem_chu, tu_diem, den_diem, diem_so, quy_che) VALUES
+    (1, 'A', 8.5, 10, 4, 0),
+    (2, 'B', 7, 8.4, 3, 0),
+    (3, 'C', 5.5, 6.9, 2, 0)
 ON CONFLICT DO NOTHING;
-SELECT setval(pg_get_serial_sequence('svdiemquydoi', 'id_diem_quy_doi'), (SELECT max(id_diem_quy_doi) FROM svdiemquydoi));
-
--- Thành phần môn theo hệ (frmDMThanhPhanMonTheoHe)
-CREATE TABLE IF NOT EXISTS svthanhphanmontheohe (
-    id_thanh_phan_he serial PRIMARY KEY,
-    id_he integer,
-    id_thanh_phan integer,
-    ty_le numeric
-);
-ALTER TABLE svthanhphanmontheohe ADD COLUMN IF NOT EXISTS id_he integer;
-ALTER TABLE svthanhphanmontheohe ADD COLUMN IF NOT EXISTS id_thanh_phan integer;
-ALTER TABLE svthanhphanmontheohe ADD COLUMN IF NOT EXISTS ty_le numeric;
-INSERT INTO svthanhphanmontheohe (id_thanh_phan_he, id_he, id_thanh_phan, ty_le) VALUES
-    (1, 1, 1, 10)
-ON CONFLICT DO NOTHING;
-SELECT setval(pg_get_serial_sequence('svthanhphanmontheohe', 'id_thanh_phan_he'), (SELECT max(id_thanh_phan_he) FROM svthanhphanmontheohe));
+SELECT setval(pg_get_serial_sequence('svdiemquydoi', 'id_quy_doi'), (SELECT max(id_quy_doi) FROM svdiemquydoi));
 
 -- Xếp hạng tốt nghiệp đại học theo thang điểm 10 (frmDMXepHangTotNghiepThangDiem10)
 CREATE TABLE IF NOT EXISTS svxephangtotnghiepthang10 (
@@ -307,6 +302,7 @@ CREATE TABLE IF NOT EXISTS svxephangtotnghiepthang10 (
     tu_diem numeric,
     den_diem numeric
 );
+ALTER TABLE svxephangtotnghiepthang10 ADD COLUMN IF NOT EXISTS id_xep_hang serial;
 ALTER TABLE svxephangtotnghiepthang10 ADD COLUMN IF NOT EXISTS ma_xep_hang varchar(50);
 ALTER TABLE svxephangtotnghiepthang10 ADD COLUMN IF NOT EXISTS xep_hang varchar(200);
 ALTER TABLE svxephangtotnghiepthang10 ADD COLUMN IF NOT EXISTS tu_diem numeric;
@@ -323,6 +319,7 @@ CREATE TABLE IF NOT EXISTS svnoithuctap (
     noi_thuc_tap varchar(200),
     dia_chi varchar(500)
 );
+ALTER TABLE svnoithuctap ADD COLUMN IF NOT EXISTS id_noi_thuc_tap serial;
 ALTER TABLE svnoithuctap ADD COLUMN IF NOT EXISTS noi_thuc_tap varchar(200);
 ALTER TABLE svnoithuctap ADD COLUMN IF NOT EXISTS dia_chi varchar(500);
 INSERT INTO svnoithuctap (id_noi_thuc_tap, noi_thuc_tap, dia_chi) VALUES
@@ -336,6 +333,7 @@ CREATE TABLE IF NOT EXISTS svloaiphong (
     ma_loai_phong varchar(50),
     loai_phong varchar(200)
 );
+ALTER TABLE svloaiphong ADD COLUMN IF NOT EXISTS id_loai_phong serial;
 ALTER TABLE svloaiphong ADD COLUMN IF NOT EXISTS ma_loai_phong varchar(50);
 ALTER TABLE svloaiphong ADD COLUMN IF NOT EXISTS loai_phong varchar(200);
 INSERT INTO svloaiphong (id_loai_phong, ma_loai_phong, loai_phong) VALUES
@@ -348,13 +346,16 @@ SELECT setval(pg_get_serial_sequence('svloaiphong', 'id_loai_phong'), (SELECT ma
 CREATE TABLE IF NOT EXISTS svdiemkyhieu (
     id_ky_hieu serial PRIMARY KEY,
     ky_hieu varchar(50),
-    ten_ky_hieu varchar(200)
+    ten_ky_hieu varchar(200),
+    diem numeric
 );
+ALTER TABLE svdiemkyhieu ADD COLUMN IF NOT EXISTS id_ky_hieu serial;
 ALTER TABLE svdiemkyhieu ADD COLUMN IF NOT EXISTS ky_hieu varchar(50);
 ALTER TABLE svdiemkyhieu ADD COLUMN IF NOT EXISTS ten_ky_hieu varchar(200);
-INSERT INTO svdiemkyhieu (id_ky_hieu, ky_hieu, ten_ky_hieu) VALUES
-    (1, 'V', 'Vắng thi'),
-    (2, 'HT', 'Hoãn thi')
+ALTER TABLE svdiemkyhieu ADD COLUMN IF NOT EXISTS diem numeric;
+INSERT INTO svdiemkyhieu (id_ky_hieu, ky_hieu, ten_ky_hieu, diem) VALUES
+    (1, 'V', 'Vắng thi', 0),
+    (2, 'HT', 'Hoãn thi', 0)
 ON CONFLICT DO NOTHING;
 SELECT setval(pg_get_serial_sequence('svdiemkyhieu', 'id_ky_hieu'), (SELECT max(id_ky_hieu) FROM svdiemkyhieu));
 
@@ -364,6 +365,7 @@ CREATE TABLE IF NOT EXISTS svxuly (
     muc_xu_ly varchar(50),
     ten_xu_ly varchar(200)
 );
+ALTER TABLE svxuly ADD COLUMN IF NOT EXISTS id_xu_ly serial;
 ALTER TABLE svxuly ADD COLUMN IF NOT EXISTS muc_xu_ly varchar(50);
 ALTER TABLE svxuly ADD COLUMN IF NOT EXISTS ten_xu_ly varchar(200);
 INSERT INTO svxuly (id_xu_ly, muc_xu_ly, ten_xu_ly) VALUES
@@ -378,6 +380,7 @@ CREATE TABLE IF NOT EXISTS hrdantoc (
     ma_dan_toc varchar(50),
     ten_dan_toc varchar(200)
 );
+ALTER TABLE hrdantoc ADD COLUMN IF NOT EXISTS id_dan_toc serial;
 ALTER TABLE hrdantoc ADD COLUMN IF NOT EXISTS ma_dan_toc varchar(50);
 ALTER TABLE hrdantoc ADD COLUMN IF NOT EXISTS ten_dan_toc varchar(200);
 INSERT INTO hrdantoc (id_dan_toc, ma_dan_toc, ten_dan_toc) VALUES
@@ -392,6 +395,7 @@ CREATE TABLE IF NOT EXISTS hrtongiao (
     ma_ton_giao varchar(50),
     ton_giao varchar(200)
 );
+ALTER TABLE hrtongiao ADD COLUMN IF NOT EXISTS id_ton_giao serial;
 ALTER TABLE hrtongiao ADD COLUMN IF NOT EXISTS ma_ton_giao varchar(50);
 ALTER TABLE hrtongiao ADD COLUMN IF NOT EXISTS ton_giao varchar(200);
 INSERT INTO hrtongiao (id_ton_giao, ma_ton_giao, ton_giao) VALUES
@@ -406,6 +410,7 @@ CREATE TABLE IF NOT EXISTS hrquocgia (
     ma_quoc_gia varchar(50),
     ten_quoc_gia varchar(200)
 );
+ALTER TABLE hrquocgia ADD COLUMN IF NOT EXISTS id_quoc_gia serial;
 ALTER TABLE hrquocgia ADD COLUMN IF NOT EXISTS ma_quoc_gia varchar(50);
 ALTER TABLE hrquocgia ADD COLUMN IF NOT EXISTS ten_quoc_gia varchar(200);
 INSERT INTO hrquocgia (id_quoc_gia, ma_quoc_gia, ten_quoc_gia) VALUES
@@ -420,6 +425,7 @@ CREATE TABLE IF NOT EXISTS hrtinh (
     ma_tinh varchar(50),
     ten_tinh varchar(200)
 );
+ALTER TABLE hrtinh ADD COLUMN IF NOT EXISTS id_tinh serial;
 ALTER TABLE hrtinh ADD COLUMN IF NOT EXISTS ma_tinh varchar(50);
 ALTER TABLE hrtinh ADD COLUMN IF NOT EXISTS ten_tinh varchar(200);
 INSERT INTO hrtinh (id_tinh, ma_tinh, ten_tinh) VALUES
@@ -435,6 +441,7 @@ CREATE TABLE IF NOT EXISTS hrhuyen (
     ten_huyen varchar(200),
     id_tinh integer
 );
+ALTER TABLE hrhuyen ADD COLUMN IF NOT EXISTS id_huyen serial;
 ALTER TABLE hrhuyen ADD COLUMN IF NOT EXISTS ma_huyen varchar(50);
 ALTER TABLE hrhuyen ADD COLUMN IF NOT EXISTS ten_huyen varchar(200);
 ALTER TABLE hrhuyen ADD COLUMN IF NOT EXISTS id_tinh integer;
@@ -450,6 +457,7 @@ CREATE TABLE IF NOT EXISTS hrhocham (
     ma_hoc_ham varchar(50),
     ten_hoc_ham varchar(200)
 );
+ALTER TABLE hrhocham ADD COLUMN IF NOT EXISTS id_hoc_ham serial;
 ALTER TABLE hrhocham ADD COLUMN IF NOT EXISTS ma_hoc_ham varchar(50);
 ALTER TABLE hrhocham ADD COLUMN IF NOT EXISTS ten_hoc_ham varchar(200);
 INSERT INTO hrhocham (id_hoc_ham, ma_hoc_ham, ten_hoc_ham) VALUES
@@ -464,6 +472,7 @@ CREATE TABLE IF NOT EXISTS hrhocvi (
     ma_hoc_vi varchar(50),
     ten_hoc_vi varchar(200)
 );
+ALTER TABLE hrhocvi ADD COLUMN IF NOT EXISTS id_hoc_vi serial;
 ALTER TABLE hrhocvi ADD COLUMN IF NOT EXISTS ma_hoc_vi varchar(50);
 ALTER TABLE hrhocvi ADD COLUMN IF NOT EXISTS ten_hoc_vi varchar(200);
 INSERT INTO hrhocvi (id_hoc_vi, ma_hoc_vi, ten_hoc_vi) VALUES
@@ -478,6 +487,7 @@ CREATE TABLE IF NOT EXISTS hrtrinhdodaotao (
     trinh_do_dao_tao varchar(200),
     thu_tu_trinh_do_dao_tao numeric
 );
+ALTER TABLE hrtrinhdodaotao ADD COLUMN IF NOT EXISTS id_trinh_do_dao_tao serial;
 ALTER TABLE hrtrinhdodaotao ADD COLUMN IF NOT EXISTS trinh_do_dao_tao varchar(200);
 ALTER TABLE hrtrinhdodaotao ADD COLUMN IF NOT EXISTS thu_tu_trinh_do_dao_tao numeric;
 INSERT INTO hrtrinhdodaotao (id_trinh_do_dao_tao, trinh_do_dao_tao, thu_tu_trinh_do_dao_tao) VALUES
@@ -492,6 +502,7 @@ CREATE TABLE IF NOT EXISTS hrchucdanh (
     ma_chuc_danh varchar(50),
     ten_chuc_danh varchar(200)
 );
+ALTER TABLE hrchucdanh ADD COLUMN IF NOT EXISTS id_chuc_danh serial;
 ALTER TABLE hrchucdanh ADD COLUMN IF NOT EXISTS ma_chuc_danh varchar(50);
 ALTER TABLE hrchucdanh ADD COLUMN IF NOT EXISTS ten_chuc_danh varchar(200);
 INSERT INTO hrchucdanh (id_chuc_danh, ma_chuc_danh, ten_chuc_danh) VALUES
@@ -507,6 +518,7 @@ CREATE TABLE IF NOT EXISTS hrchucvu (
     ten_chuc_vu varchar(200),
     he_so_phu_cap_chuc_vu numeric
 );
+ALTER TABLE hrchucvu ADD COLUMN IF NOT EXISTS id_chuc_vu serial;
 ALTER TABLE hrchucvu ADD COLUMN IF NOT EXISTS ma_chuc_vu varchar(50);
 ALTER TABLE hrchucvu ADD COLUMN IF NOT EXISTS ten_chuc_vu varchar(200);
 ALTER TABLE hrchucvu ADD COLUMN IF NOT EXISTS he_so_phu_cap_chuc_vu numeric;
@@ -521,6 +533,7 @@ CREATE TABLE IF NOT EXISTS hrchucvudang (
     id_chuc_vu_dang serial PRIMARY KEY,
     ten_chuc_vu_dang varchar(200)
 );
+ALTER TABLE hrchucvudang ADD COLUMN IF NOT EXISTS id_chuc_vu_dang serial;
 ALTER TABLE hrchucvudang ADD COLUMN IF NOT EXISTS ten_chuc_vu_dang varchar(200);
 INSERT INTO hrchucvudang (id_chuc_vu_dang, ten_chuc_vu_dang) VALUES
     (1, 'Bí thư'),
@@ -533,6 +546,7 @@ CREATE TABLE IF NOT EXISTS hrthanhphanbanthan (
     id_thanh_phan_ban_than serial PRIMARY KEY,
     thanh_phan_ban_than varchar(200)
 );
+ALTER TABLE hrthanhphanbanthan ADD COLUMN IF NOT EXISTS id_thanh_phan_ban_than serial;
 ALTER TABLE hrthanhphanbanthan ADD COLUMN IF NOT EXISTS thanh_phan_ban_than varchar(200);
 INSERT INTO hrthanhphanbanthan (id_thanh_phan_ban_than, thanh_phan_ban_than) VALUES
     (1, 'Công chức'),
@@ -545,6 +559,7 @@ CREATE TABLE IF NOT EXISTS hrthanhphangiadinh (
     id_thanh_phan_gia_dinh serial PRIMARY KEY,
     thanh_phan_gia_dinh varchar(200)
 );
+ALTER TABLE hrthanhphangiadinh ADD COLUMN IF NOT EXISTS id_thanh_phan_gia_dinh serial;
 ALTER TABLE hrthanhphangiadinh ADD COLUMN IF NOT EXISTS thanh_phan_gia_dinh varchar(200);
 INSERT INTO hrthanhphangiadinh (id_thanh_phan_gia_dinh, thanh_phan_gia_dinh) VALUES
     (1, 'Công chức'),
@@ -557,6 +572,7 @@ CREATE TABLE IF NOT EXISTS hrtinhtranghonnhan (
     id_tinh_trang_hon_nhan serial PRIMARY KEY,
     tinh_trang_hon_nhan varchar(200)
 );
+ALTER TABLE hrtinhtranghonnhan ADD COLUMN IF NOT EXISTS id_tinh_trang_hon_nhan serial;
 ALTER TABLE hrtinhtranghonnhan ADD COLUMN IF NOT EXISTS tinh_trang_hon_nhan varchar(200);
 INSERT INTO hrtinhtranghonnhan (id_tinh_trang_hon_nhan, tinh_trang_hon_nhan) VALUES
     (1, 'Độc thân'),
@@ -569,6 +585,7 @@ CREATE TABLE IF NOT EXISTS hrcapkhenthuongkyluat (
     id_cap_khen_thuong_ky_luat serial PRIMARY KEY,
     ten_cap_khen_thuong_ky_luat varchar(200)
 );
+ALTER TABLE hrcapkhenthuongkyluat ADD COLUMN IF NOT EXISTS id_cap_khen_thuong_ky_luat serial;
 ALTER TABLE hrcapkhenthuongkyluat ADD COLUMN IF NOT EXISTS ten_cap_khen_thuong_ky_luat varchar(200);
 INSERT INTO hrcapkhenthuongkyluat (id_cap_khen_thuong_ky_luat, ten_cap_khen_thuong_ky_luat) VALUES
     (1, 'Cấp trường'),
@@ -581,6 +598,7 @@ CREATE TABLE IF NOT EXISTS hrhinhthuckhenthuong (
     id_hinh_thuc_khen_thuong serial PRIMARY KEY,
     hinh_thuc_khen_thuong varchar(200)
 );
+ALTER TABLE hrhinhthuckhenthuong ADD COLUMN IF NOT EXISTS id_hinh_thuc_khen_thuong serial;
 ALTER TABLE hrhinhthuckhenthuong ADD COLUMN IF NOT EXISTS hinh_thuc_khen_thuong varchar(200);
 INSERT INTO hrhinhthuckhenthuong (id_hinh_thuc_khen_thuong, hinh_thuc_khen_thuong) VALUES
     (1, 'Giấy khen'),
@@ -593,6 +611,7 @@ CREATE TABLE IF NOT EXISTS hrhinhthuckyluat (
     id_hinh_thuc_ky_luat serial PRIMARY KEY,
     hinh_thuc_ky_luat varchar(200)
 );
+ALTER TABLE hrhinhthuckyluat ADD COLUMN IF NOT EXISTS id_hinh_thuc_ky_luat serial;
 ALTER TABLE hrhinhthuckyluat ADD COLUMN IF NOT EXISTS hinh_thuc_ky_luat varchar(200);
 INSERT INTO hrhinhthuckyluat (id_hinh_thuc_ky_luat, hinh_thuc_ky_luat) VALUES
     (1, 'Khiển trách'),
@@ -605,6 +624,7 @@ CREATE TABLE IF NOT EXISTS hrhinhthucbonhiem (
     id_hinh_thuc_bo_nhiem serial PRIMARY KEY,
     hinh_thuc_bo_nhiem varchar(200)
 );
+ALTER TABLE hrhinhthucbonhiem ADD COLUMN IF NOT EXISTS id_hinh_thuc_bo_nhiem serial;
 ALTER TABLE hrhinhthucbonhiem ADD COLUMN IF NOT EXISTS hinh_thuc_bo_nhiem varchar(200);
 INSERT INTO hrhinhthucbonhiem (id_hinh_thuc_bo_nhiem, hinh_thuc_bo_nhiem) VALUES
     (1, 'Bổ nhiệm mới'),
@@ -617,6 +637,7 @@ CREATE TABLE IF NOT EXISTS hrhinhthuctuyendung (
     id_hinh_thuc_tuyen_dung serial PRIMARY KEY,
     hinh_thuc_tuyen_dung varchar(200)
 );
+ALTER TABLE hrhinhthuctuyendung ADD COLUMN IF NOT EXISTS id_hinh_thuc_tuyen_dung serial;
 ALTER TABLE hrhinhthuctuyendung ADD COLUMN IF NOT EXISTS hinh_thuc_tuyen_dung varchar(200);
 INSERT INTO hrhinhthuctuyendung (id_hinh_thuc_tuyen_dung, hinh_thuc_tuyen_dung) VALUES
     (1, 'Thi tuyển'),
@@ -629,6 +650,7 @@ CREATE TABLE IF NOT EXISTS hrloaiboiduong (
     id_loai_boi_duong serial PRIMARY KEY,
     loai_boi_duong varchar(200)
 );
+ALTER TABLE hrloaiboiduong ADD COLUMN IF NOT EXISTS id_loai_boi_duong serial;
 ALTER TABLE hrloaiboiduong ADD COLUMN IF NOT EXISTS loai_boi_duong varchar(200);
 INSERT INTO hrloaiboiduong (id_loai_boi_duong, loai_boi_duong) VALUES
     (1, 'Ngoại ngữ'),
@@ -643,6 +665,7 @@ CREATE TABLE IF NOT EXISTS hrloaivanbang (
     id_loai_boi_duong integer,
     thu_tu_loai_van_bang numeric
 );
+ALTER TABLE hrloaivanbang ADD COLUMN IF NOT EXISTS id_loai_van_bang serial;
 ALTER TABLE hrloaivanbang ADD COLUMN IF NOT EXISTS ten_loai_van_bang varchar(200);
 ALTER TABLE hrloaivanbang ADD COLUMN IF NOT EXISTS id_loai_boi_duong integer;
 ALTER TABLE hrloaivanbang ADD COLUMN IF NOT EXISTS thu_tu_loai_van_bang numeric;
@@ -658,6 +681,7 @@ CREATE TABLE IF NOT EXISTS hrloaiphucap (
     ma_phu_cap varchar(50),
     ten_phu_cap varchar(200)
 );
+ALTER TABLE hrloaiphucap ADD COLUMN IF NOT EXISTS id_loai_phu_cap serial;
 ALTER TABLE hrloaiphucap ADD COLUMN IF NOT EXISTS ma_phu_cap varchar(50);
 ALTER TABLE hrloaiphucap ADD COLUMN IF NOT EXISTS ten_phu_cap varchar(200);
 INSERT INTO hrloaiphucap (id_loai_phu_cap, ma_phu_cap, ten_phu_cap) VALUES
@@ -671,6 +695,7 @@ CREATE TABLE IF NOT EXISTS hrquanhe (
     id_quan_he serial PRIMARY KEY,
     quan_he varchar(200)
 );
+ALTER TABLE hrquanhe ADD COLUMN IF NOT EXISTS id_quan_he serial;
 ALTER TABLE hrquanhe ADD COLUMN IF NOT EXISTS quan_he varchar(200);
 INSERT INTO hrquanhe (id_quan_he, quan_he) VALUES
     (1, 'Bố'),
@@ -683,6 +708,7 @@ CREATE TABLE IF NOT EXISTS hrtrangthailamviec (
     id_trang_thai_lam_viec serial PRIMARY KEY,
     trang_thai_lam_viec varchar(200)
 );
+ALTER TABLE hrtrangthailamviec ADD COLUMN IF NOT EXISTS id_trang_thai_lam_viec serial;
 ALTER TABLE hrtrangthailamviec ADD COLUMN IF NOT EXISTS trang_thai_lam_viec varchar(200);
 INSERT INTO hrtrangthailamviec (id_trang_thai_lam_viec, trang_thai_lam_viec) VALUES
     (1, 'Đang làm việc'),
@@ -695,6 +721,7 @@ CREATE TABLE IF NOT EXISTS hrloaihopdong (
     id_loai_hop_dong serial PRIMARY KEY,
     loai_hop_dong varchar(200)
 );
+ALTER TABLE hrloaihopdong ADD COLUMN IF NOT EXISTS id_loai_hop_dong serial;
 ALTER TABLE hrloaihopdong ADD COLUMN IF NOT EXISTS loai_hop_dong varchar(200);
 INSERT INTO hrloaihopdong (id_loai_hop_dong, loai_hop_dong) VALUES
     (1, 'Biên chế'),
@@ -707,6 +734,7 @@ CREATE TABLE IF NOT EXISTS hrloaingachluong (
     id_loai_ngach_luong serial PRIMARY KEY,
     loai_ngach_luong varchar(200)
 );
+ALTER TABLE hrloaingachluong ADD COLUMN IF NOT EXISTS id_loai_ngach_luong serial;
 ALTER TABLE hrloaingachluong ADD COLUMN IF NOT EXISTS loai_ngach_luong varchar(200);
 INSERT INTO hrloaingachluong (id_loai_ngach_luong, loai_ngach_luong) VALUES
     (1, 'Công chức loại A1'),
@@ -719,6 +747,7 @@ CREATE TABLE IF NOT EXISTS hrbaohiemloaiphatsinh (
     id_bao_hiem_loai_phat_sinh serial PRIMARY KEY,
     ten_bao_hiem_loai_phat_sinh varchar(200)
 );
+ALTER TABLE hrbaohiemloaiphatsinh ADD COLUMN IF NOT EXISTS id_bao_hiem_loai_phat_sinh serial;
 ALTER TABLE hrbaohiemloaiphatsinh ADD COLUMN IF NOT EXISTS ten_bao_hiem_loai_phat_sinh varchar(200);
 INSERT INTO hrbaohiemloaiphatsinh (id_bao_hiem_loai_phat_sinh, ten_bao_hiem_loai_phat_sinh) VALUES
     (1, 'Tăng mới'),
@@ -733,6 +762,7 @@ CREATE TABLE IF NOT EXISTS hrketquadanhgia (
     tu_diem_danh_gia numeric,
     den_diem_danh_gia numeric
 );
+ALTER TABLE hrketquadanhgia ADD COLUMN IF NOT EXISTS id_ket_qua_danh_gia serial;
 ALTER TABLE hrketquadanhgia ADD COLUMN IF NOT EXISTS ket_qua_danh_gia varchar(200);
 ALTER TABLE hrketquadanhgia ADD COLUMN IF NOT EXISTS tu_diem_danh_gia numeric;
 ALTER TABLE hrketquadanhgia ADD COLUMN IF NOT EXISTS den_diem_danh_gia numeric;

@@ -7,6 +7,7 @@ Namespace GarviLin.Catalogue
             MyBase.New("svDiemKyHieu", "ID_ky_hieu", "Ký hiệu điểm")
             AddField("Ky_hieu", "Ký hiệu", "code")
             AddField("Ten_ky_hieu", "Ý nghĩa", "name")
+            AddField("Diem", "Điểm", "number")
         End Sub
     End Class
 End Namespace

@@ -4,12 +4,12 @@ Namespace GarviLin.Catalogue
         Inherits frmDanhMuc
 
         Public Sub New()
-            MyBase.New("svDiemQuyDoi", "ID_diem_quy_doi", "Thang điểm quy đổi")
-            AddField("Diem_chu", "Điểm chữ", "code")
-            AddField("Xep_loai", "Xếp loại", "name")
+            MyBase.New("svDiemQuyDoi", "ID_quy_doi", "Thang điểm quy đổi")
+            AddField("Diem_chu", "Điểm chữ", "name")
             AddField("Tu_diem", "Từ điểm", "number")
             AddField("Den_diem", "Đến điểm", "number")
             AddField("Diem_so", "Điểm thang 4", "number")
+            AddField("Quy_che", "Quy chế", "number")
         End Sub
     End Class
 End Namespace

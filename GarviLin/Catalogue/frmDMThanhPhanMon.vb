@@ -5,6 +5,7 @@ Namespace GarviLin.Catalogue
 
         Public Sub New()
             MyBase.New("svThanhPhanMon", "ID_thanh_phan", "Danh mục thành phần môn")
+            SetFilter("ID_he", 0)
             AddField("Ky_hieu", "Ký hiệu", "code")
             AddField("Ten_thanh_phan", "Tên thành phần", "name")
             AddField("STT", "Thứ tự", "number")

@@ -5,10 +5,10 @@ Namespace GarviLin.Catalogue
 
         Public Sub New()
             MyBase.New("svXepLoaiHocTap", "ID_xep_loai", "Xếp loại học tập và tốt nghiệp")
-            AddField("Ma_xep_loai", "Mã xếp loại", "code")
+            SetFilter("Thang_diem", 4)
             AddField("Xep_loai", "Xếp loại", "name")
             AddField("Tu_diem", "Từ điểm", "number")
-            AddField("Den_diem", "Đến điểm", "number")
+            AddField("Quy_che", "Quy chế", "number")
         End Sub
     End Class
 End Namespace

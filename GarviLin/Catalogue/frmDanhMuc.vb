@@ -7,6 +7,7 @@ Namespace GarviLin.Catalogue
     ''' column and fields (AddField) in its constructor. A "code" field must be filled and unique,
     ''' a "name" or "lookup" field must be filled, a "number" field must be a number. After any
     ''' change Tag is 1, so a caller that opened the window as a dialog knows to reload its list.
+    ''' SetFilter keeps a window to the rows of one kind (e.g. one grading scale) of a shared table.
     ''' </summary>
     Partial Public Class frmDanhMuc
         Inherits Form
@@ -15,6 +16,8 @@ Namespace GarviLin.Catalogue
         Private mKey As String
         Private mID As Integer = 0
         Private mLoading As Boolean = False
+        Private mFilterField As String = ""
+        Private mFilterValue As Object = Nothing
         Private ReadOnly mFields As New List(Of String)
         Private ReadOnly mCaptions As New List(Of String)
         Private ReadOnly mKinds As New List(Of String)
@@ -84,6 +87,16 @@ Namespace GarviLin.Catalogue
             pnlEdit.Height = yButtons + 40
         End Sub
 
+        ''' <summary>The window holds only the table's rows with Value in Field; new rows get it.</summary>
+        Protected Sub SetFilter(ByVal Field As String, ByVal Value As Object)
+            mFilterField = Field
+            mFilterValue = Value
+        End Sub
+
+        Private Function NewBLL() As BangDanhMuc_BLL
+            Return New BangDanhMuc_BLL(mTable, mKey) With {.FilterField = mFilterField, .FilterValue = mFilterValue}
+        End Function
+
         Private Sub frmDanhMuc_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
             Try
                 For i As Integer = 0 To mFields.Count - 1
@@ -111,7 +124,7 @@ Namespace GarviLin.Catalogue
                 End If
             Next
             mLoading = True
-            Dim dt As DataTable = (New BangDanhMuc_BLL(mTable, mKey)).Load_List(extra)
+            Dim dt As DataTable = NewBLL().Load_List(extra)
             grdViewDanhMuc.DataSource = dt.DefaultView
             For Each col As DataGridViewColumn In grdViewDanhMuc.Columns
                 col.Visible = False
@@ -184,7 +197,7 @@ Namespace GarviLin.Catalogue
         ''' <summary>Checks the boxes, then adds a row (after Thêm mới) or saves the current one.</summary>
         Private Sub cmdSave_Click(ByVal sender As Object, ByVal e As EventArgs) Handles cmdSave.Click
             Try
-                Dim clsDM As New BangDanhMuc_BLL(mTable, mKey)
+                Dim clsDM As BangDanhMuc_BLL = NewBLL()
                 Dim values As New List(Of Object)
                 For i As Integer = 0 To mFields.Count - 1
                     Dim v As Object
@@ -232,7 +245,7 @@ Namespace GarviLin.Catalogue
             Try
                 If mID = 0 Then Exit Sub
                 If Thongbao("Bạn có chắc chắn muốn xoá dòng đang chọn không ?", MsgBoxStyle.YesNo, "Thông báo", ContentAlignment.MiddleCenter) <> MsgBoxResult.Yes Then Exit Sub
-                Call (New BangDanhMuc_BLL(mTable, mKey)).Delete(mID)
+                NewBLL().Delete(mID)
                 Me.Tag = 1
                 Load_DanhMuc(0)
             Catch ex As Exception

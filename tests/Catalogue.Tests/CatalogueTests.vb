@@ -125,4 +125,24 @@ Public Class CatalogueTests
         Assert.Contains("phải là số", msgs.Single())
         Assert.Equal(0.4D, CDec(Db.Scalar("SELECT He_so_phu_cap_chuc_vu FROM hrChucVu WHERE Ma_chuc_vu = 'PK'")))
     End Sub
+
+    <Fact>
+    Public Sub ScaleCatalogueKeepsToItsScale()
+        Dim shown = Ui.Run(Function()
+                               Using d As New DialogCloser()
+                                   Dim frm As New frmDMXepLoaiHocTapThang10
+                                   frm.Show()
+                                   Click(frm, "cmdAdd")
+                                   Ctl(Of TextBox)(frm, "txtXep_loai").Text = "Trung bình"
+                                   Ctl(Of TextBox)(frm, "txtTu_diem").Text = "5"
+                                   Click(frm, "cmdSave")
+                                   Dim n As Integer = Ctl(Of DataGridView)(frm, "grdViewDanhMuc").Rows.Count
+                                   frm.Dispose()
+                                   Return n
+                               End Using
+                           End Function)
+        Assert.Equal(CInt(Db.Scalar("SELECT COUNT(*) FROM svXepLoaiHocTap WHERE Thang_diem = 10")), shown)
+        Assert.Equal(10, CInt(Db.Scalar("SELECT Thang_diem FROM svXepLoaiHocTap WHERE Xep_loai = 'Trung bình'")))
+        Assert.True(CInt(Db.Scalar("SELECT COUNT(*) FROM svXepLoaiHocTap WHERE Thang_diem = 4")) > 0)
+    End Sub
 End Class
