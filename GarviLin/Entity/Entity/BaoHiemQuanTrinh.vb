@@ -1,5 +1,5 @@
 Namespace GarviLin.Entity.Entity
-    ''' <summary>An insurance period of a staff member (contributions, months, rates) (hrBaoHiemQuaTrinh).</summary>
+    ''' <summary>An insurance period of a staff member (contributions, months, rates) (hrBaoHiemQuanTrinh).</summary>
     Partial Public Class BaoHiemQuanTrinh
         Public CreateDate As Date
         Public CreateUserName As String = ""

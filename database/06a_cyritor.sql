@@ -1,0 +1,158 @@
+-- 006_CYRITOR (personnel), helper A: the tables of the staff dossier's records, contracts, posts,
+-- training, rewards, discipline and salary; the field chooser; the rights that build CYRITOR's menus.
+-- Tables another file may also create are made with CREATE TABLE IF NOT EXISTS + ADD COLUMN IF NOT EXISTS.
+
+CREATE TABLE IF NOT EXISTS hrBaoHiemQuanTrinh (id_bao_hiem serial PRIMARY KEY);
+ALTER TABLE hrBaoHiemQuanTrinh ADD COLUMN IF NOT EXISTS createdate timestamp, ADD COLUMN IF NOT EXISTS createusername varchar(500), ADD COLUMN IF NOT EXISTS den_ngay_bao_hiem timestamp, ADD COLUMN IF NOT EXISTS dien_giai_bao_hiem varchar(500), ADD COLUMN IF NOT EXISTS dong_tai_don_vi integer, ADD COLUMN IF NOT EXISTS he_so_luong_dong_bhxh numeric, ADD COLUMN IF NOT EXISTS id_can_bo integer, ADD COLUMN IF NOT EXISTS id_loai_phat_sinh integer, ADD COLUMN IF NOT EXISTS modifydate timestamp, ADD COLUMN IF NOT EXISTS modifyusername varchar(500), ADD COLUMN IF NOT EXISTS so_thang_dong_bao_hiem integer, ADD COLUMN IF NOT EXISTS so_tien_dong_bao_hiem numeric, ADD COLUMN IF NOT EXISTS tu_ngay_bao_hiem timestamp, ADD COLUMN IF NOT EXISTS ty_le_dong_bhxh numeric, ADD COLUMN IF NOT EXISTS ty_le_dong_bhyt numeric;
+
+CREATE TABLE IF NOT EXISTS hrBienCheHopDong (id_bien_che_hop_dong serial PRIMARY KEY);
+ALTER TABLE hrBienCheHopDong ADD COLUMN IF NOT EXISTS co_quan_quyet_dinh_hop_dong varchar(500), ADD COLUMN IF NOT EXISTS ghi_chu_hop_dong varchar(500), ADD COLUMN IF NOT EXISTS hieu_luc_hop_dong integer, ADD COLUMN IF NOT EXISTS id_can_bo integer, ADD COLUMN IF NOT EXISTS id_loai_hop_dong integer, ADD COLUMN IF NOT EXISTS ngay_bat_dau_hop_dong timestamp, ADD COLUMN IF NOT EXISTS ngay_ket_thuc_hop_dong timestamp, ADD COLUMN IF NOT EXISTS ngay_quyet_dinh_hop_dong timestamp, ADD COLUMN IF NOT EXISTS so_quyet_dinh_hop_dong varchar(500), ADD COLUMN IF NOT EXISTS thoi_han_hop_dong integer, ADD COLUMN IF NOT EXISTS createusername varchar(500), ADD COLUMN IF NOT EXISTS modifyusername varchar(500), ADD COLUMN IF NOT EXISTS modifydate timestamp, ADD COLUMN IF NOT EXISTS createdate timestamp;
+
+CREATE TABLE IF NOT EXISTS hrBoNhiemChucVu (id_bo_nhiem_chuc_vu serial PRIMARY KEY);
+ALTER TABLE hrBoNhiemChucVu ADD COLUMN IF NOT EXISTS co_quan_quyet_dinh_bo_nhiem varchar(500), ADD COLUMN IF NOT EXISTS createdate timestamp, ADD COLUMN IF NOT EXISTS createusername varchar(500), ADD COLUMN IF NOT EXISTS den_ngay_bo_nhiem timestamp, ADD COLUMN IF NOT EXISTS ghi_chu_chuc_vu varchar(500), ADD COLUMN IF NOT EXISTS he_so_phu_cap_chuc_vu numeric, ADD COLUMN IF NOT EXISTS id_can_bo integer, ADD COLUMN IF NOT EXISTS id_chuc_vu integer, ADD COLUMN IF NOT EXISTS id_hinh_thuc_bo_nhiem integer, ADD COLUMN IF NOT EXISTS id_phong_ban_chuc_vu integer, ADD COLUMN IF NOT EXISTS kiem_nhiem integer, ADD COLUMN IF NOT EXISTS modifydate timestamp, ADD COLUMN IF NOT EXISTS modifyusername varchar(500), ADD COLUMN IF NOT EXISTS ngay_quyet_dinh_bo_nhiem timestamp, ADD COLUMN IF NOT EXISTS nguoi_quyet_dinh_bo_nhiem varchar(500), ADD COLUMN IF NOT EXISTS so_quyet_dinh_bo_nhiem varchar(500), ADD COLUMN IF NOT EXISTS trang_thai_hieu_luc integer, ADD COLUMN IF NOT EXISTS tu_ngay_bo_nhiem timestamp;
+
+CREATE TABLE IF NOT EXISTS hrChucVuDangDoan (id_chuc_vu_dang_doan serial PRIMARY KEY);
+ALTER TABLE hrChucVuDangDoan ADD COLUMN IF NOT EXISTS co_quan_don_vi_dang_doan varchar(500), ADD COLUMN IF NOT EXISTS createusername varchar(500), ADD COLUMN IF NOT EXISTS den_ngay_dang_doan timestamp, ADD COLUMN IF NOT EXISTS ghi_chu_dang_doan varchar(500), ADD COLUMN IF NOT EXISTS id_can_bo integer, ADD COLUMN IF NOT EXISTS id_chuc_vu_dang integer, ADD COLUMN IF NOT EXISTS loai_dam_nhiem_dang_doan integer, ADD COLUMN IF NOT EXISTS modifyusername varchar(500), ADD COLUMN IF NOT EXISTS tu_ngay_dang_doan timestamp, ADD COLUMN IF NOT EXISTS modifydate timestamp, ADD COLUMN IF NOT EXISTS createdate timestamp;
+
+CREATE TABLE IF NOT EXISTS hrCongTacNuocNgoai (id_cong_tac_nn serial PRIMARY KEY);
+ALTER TABLE hrCongTacNuocNgoai ADD COLUMN IF NOT EXISTS co_quan_quyet_dinh_cong_tac_nn varchar(500), ADD COLUMN IF NOT EXISTS createdate timestamp, ADD COLUMN IF NOT EXISTS createusername varchar(500), ADD COLUMN IF NOT EXISTS den_ngay_cong_tac_nn timestamp, ADD COLUMN IF NOT EXISTS ghi_chu_cong_tac_nn varchar(500), ADD COLUMN IF NOT EXISTS id_can_bo integer, ADD COLUMN IF NOT EXISTS id_quoc_gia_cong_tac_nn integer, ADD COLUMN IF NOT EXISTS ly_do_cong_tac_nn varchar(500), ADD COLUMN IF NOT EXISTS modifydate timestamp, ADD COLUMN IF NOT EXISTS modifyusername varchar(500), ADD COLUMN IF NOT EXISTS nguon_kinh_phi_cong_tac_nn varchar(500), ADD COLUMN IF NOT EXISTS tu_ngay_cong_tac_nn timestamp;
+
+CREATE TABLE IF NOT EXISTS hrCongTacSauDaiHoc (id_cong_tac_sdh serial PRIMARY KEY);
+ALTER TABLE hrCongTacSauDaiHoc ADD COLUMN IF NOT EXISTS bac_dao_tao_hoc_vien varchar(500), ADD COLUMN IF NOT EXISTS chuc_danh_huong_dan varchar(500), ADD COLUMN IF NOT EXISTS chuyen_nganh_hoc_vien varchar(500), ADD COLUMN IF NOT EXISTS co_so_dao_tao_sdh varchar(500), ADD COLUMN IF NOT EXISTS createusername varchar(500), ADD COLUMN IF NOT EXISTS den_ngay_cong_tac_sdh timestamp, ADD COLUMN IF NOT EXISTS ghi_chu_cong_tac_sdh varchar(500), ADD COLUMN IF NOT EXISTS id_can_bo integer, ADD COLUMN IF NOT EXISTS modifyusername varchar(500), ADD COLUMN IF NOT EXISTS ngay_bao_ve_hoc_vien timestamp, ADD COLUMN IF NOT EXISTS ten_de_tai_hoc_vien varchar(500), ADD COLUMN IF NOT EXISTS ten_hoc_vien varchar(500), ADD COLUMN IF NOT EXISTS tu_ngay_cong_tac_sdh timestamp, ADD COLUMN IF NOT EXISTS modifydate timestamp, ADD COLUMN IF NOT EXISTS createdate timestamp;
+
+CREATE TABLE IF NOT EXISTS hrCongTacTrongNuoc (id_cong_tac serial PRIMARY KEY);
+ALTER TABLE hrCongTacTrongNuoc ADD COLUMN IF NOT EXISTS chuc_danh_cong_tac varchar(500), ADD COLUMN IF NOT EXISTS chuc_vu_cong_tac varchar(500), ADD COLUMN IF NOT EXISTS createdate timestamp, ADD COLUMN IF NOT EXISTS createusername varchar(500), ADD COLUMN IF NOT EXISTS den_ngay_cong_tac timestamp, ADD COLUMN IF NOT EXISTS don_vi_cong_tac varchar(500), ADD COLUMN IF NOT EXISTS ghi_chu_cong_tac varchar(500), ADD COLUMN IF NOT EXISTS id_can_bo integer, ADD COLUMN IF NOT EXISTS modifydate timestamp, ADD COLUMN IF NOT EXISTS modifyusername varchar(500), ADD COLUMN IF NOT EXISTS noi_dung_cong_tac varchar(500), ADD COLUMN IF NOT EXISTS tu_ngay_cong_tac timestamp;
+
+CREATE TABLE IF NOT EXISTS hrCongTrinhKhoaHoc (id_cong_trinh_khoa_hoc serial PRIMARY KEY);
+ALTER TABLE hrCongTrinhKhoaHoc ADD COLUMN IF NOT EXISTS can_bo_tham_gia varchar(500), ADD COLUMN IF NOT EXISTS ghi_chu_ct_khoa_hoc varchar(500), ADD COLUMN IF NOT EXISTS id_can_bo integer, ADD COLUMN IF NOT EXISTS nam_thuc_hien integer, ADD COLUMN IF NOT EXISTS ngay_cong_bo timestamp, ADD COLUMN IF NOT EXISTS noi_cong_bo varchar(500), ADD COLUMN IF NOT EXISTS ten_cong_trinh_khoa_hoc varchar(500), ADD COLUMN IF NOT EXISTS modifyusername varchar(500), ADD COLUMN IF NOT EXISTS modifydate timestamp, ADD COLUMN IF NOT EXISTS createusername varchar(50), ADD COLUMN IF NOT EXISTS createdate timestamp;
+
+CREATE TABLE IF NOT EXISTS hrDaiBieuQHHDND (id_dai_bieu_qh serial PRIMARY KEY);
+ALTER TABLE hrDaiBieuQHHDND ADD COLUMN IF NOT EXISTS createdate timestamp, ADD COLUMN IF NOT EXISTS createusername varchar(500), ADD COLUMN IF NOT EXISTS den_ngay_dai_bieu_qh timestamp, ADD COLUMN IF NOT EXISTS ghi_chu_dai_bieu_qh varchar(500), ADD COLUMN IF NOT EXISTS id_can_bo integer, ADD COLUMN IF NOT EXISTS loai_hinh_dai_bieu integer, ADD COLUMN IF NOT EXISTS modifydate timestamp, ADD COLUMN IF NOT EXISTS modifyusername varchar(500), ADD COLUMN IF NOT EXISTS nhiem_ky varchar(500), ADD COLUMN IF NOT EXISTS thong_tin_chi_tiet_dai_bieu_qh varchar(500), ADD COLUMN IF NOT EXISTS tu_ngay_dai_bieu_qh timestamp;
+
+CREATE TABLE IF NOT EXISTS hrDanhGiaCanBo (id_danh_gia_can_bo serial PRIMARY KEY);
+ALTER TABLE hrDanhGiaCanBo ADD COLUMN IF NOT EXISTS createdate timestamp, ADD COLUMN IF NOT EXISTS createusername varchar(500), ADD COLUMN IF NOT EXISTS ghi_chu_danh_gia varchar(500), ADD COLUMN IF NOT EXISTS id_can_bo integer, ADD COLUMN IF NOT EXISTS id_ket_qua_danh_gia integer, ADD COLUMN IF NOT EXISTS modifydate timestamp, ADD COLUMN IF NOT EXISTS modifyusername varchar(500), ADD COLUMN IF NOT EXISTS nam_danh_gia integer, ADD COLUMN IF NOT EXISTS tong_diem_danh_gia numeric;
+
+CREATE TABLE IF NOT EXISTS hrDaoTaoBoiDuong (id_dao_tao_boi_duong serial PRIMARY KEY);
+ALTER TABLE hrDaoTaoBoiDuong ADD COLUMN IF NOT EXISTS den_thang_nam_boi_duong varchar(500), ADD COLUMN IF NOT EXISTS ghi_chu_boi_duong varchar(500), ADD COLUMN IF NOT EXISTS id_can_bo integer, ADD COLUMN IF NOT EXISTS id_loai_boi_duong integer, ADD COLUMN IF NOT EXISTS id_loai_van_bang_boi_duong integer, ADD COLUMN IF NOT EXISTS nguon_kinh_phi_boi_duong varchar(500), ADD COLUMN IF NOT EXISTS ten_don_vi_boi_duong varchar(500), ADD COLUMN IF NOT EXISTS tu_thang_nam_boi_duong varchar(500), ADD COLUMN IF NOT EXISTS modifyusername varchar(500), ADD COLUMN IF NOT EXISTS modifydate timestamp, ADD COLUMN IF NOT EXISTS createusername varchar(50), ADD COLUMN IF NOT EXISTS createdate timestamp;
+
+CREATE TABLE IF NOT EXISTS hrDaoTaoChuyenMon (id_dao_tao_chuyen_mon serial PRIMARY KEY);
+ALTER TABLE hrDaoTaoChuyenMon ADD COLUMN IF NOT EXISTS chuyen_nganh_dao_tao varchar(500), ADD COLUMN IF NOT EXISTS createdate timestamp, ADD COLUMN IF NOT EXISTS createusername varchar(500), ADD COLUMN IF NOT EXISTS den_thang_nam_dao_tao varchar(500), ADD COLUMN IF NOT EXISTS ghi_chu_dao_tao varchar(500), ADD COLUMN IF NOT EXISTS hinh_thuc_dao_tao varchar(500), ADD COLUMN IF NOT EXISTS id_can_bo integer, ADD COLUMN IF NOT EXISTS id_quoc_gia_dao_tao integer, ADD COLUMN IF NOT EXISTS id_trinh_do_dao_tao integer, ADD COLUMN IF NOT EXISTS modifydate timestamp, ADD COLUMN IF NOT EXISTS modifyusername varchar(500), ADD COLUMN IF NOT EXISTS ten_truong_dao_tao varchar(500), ADD COLUMN IF NOT EXISTS tu_thang_nam_dao_tao varchar(500), ADD COLUMN IF NOT EXISTS xep_loai_dao_tao varchar(500);
+
+CREATE TABLE IF NOT EXISTS hrDeTaiNghienCuuKhoaHoc (id_de_tai serial PRIMARY KEY);
+ALTER TABLE hrDeTaiNghienCuuKhoaHoc ADD COLUMN IF NOT EXISTS can_bo_tham_gia varchar(500), ADD COLUMN IF NOT EXISTS cap_thuc_hien_de_tai varchar(500), ADD COLUMN IF NOT EXISTS chu_nhiem_de_tai varchar(500), ADD COLUMN IF NOT EXISTS den_ngay_thuc_hien timestamp, ADD COLUMN IF NOT EXISTS ghi_chu_de_tai varchar(500), ADD COLUMN IF NOT EXISTS id_can_bo integer, ADD COLUMN IF NOT EXISTS ten_de_tai varchar(500), ADD COLUMN IF NOT EXISTS tu_ngay_thuc_hien timestamp, ADD COLUMN IF NOT EXISTS ung_dung_de_tai varchar(500), ADD COLUMN IF NOT EXISTS modifyusername varchar(500), ADD COLUMN IF NOT EXISTS modifydate timestamp, ADD COLUMN IF NOT EXISTS createusername varchar(50), ADD COLUMN IF NOT EXISTS createdate timestamp;
+
+CREATE TABLE IF NOT EXISTS hrHoSoChinh (id_can_bo serial PRIMARY KEY);
+ALTER TABLE hrHoSoChinh ADD COLUMN IF NOT EXISTS bi_danh varchar(500), ADD COLUMN IF NOT EXISTS chi_nhanh_ngan_hang varchar(500), ADD COLUMN IF NOT EXISTS co_so_bhxh_khong integer, ADD COLUMN IF NOT EXISTS createdate timestamp, ADD COLUMN IF NOT EXISTS createusername varchar(500), ADD COLUMN IF NOT EXISTS dia_chi_noi_o varchar(500), ADD COLUMN IF NOT EXISTS dia_chi_noi_sinh varchar(500), ADD COLUMN IF NOT EXISTS dia_chi_que_quan varchar(500), ADD COLUMN IF NOT EXISTS dia_chi_thuong_tru varchar(500), ADD COLUMN IF NOT EXISTS dien_thoai_co_quan varchar(500), ADD COLUMN IF NOT EXISTS dien_thoai_di_dong varchar(500), ADD COLUMN IF NOT EXISTS dien_thoai_nha_rieng varchar(500), ADD COLUMN IF NOT EXISTS don_vi_quan_ly_tcn varchar(500), ADD COLUMN IF NOT EXISTS email varchar(500), ADD COLUMN IF NOT EXISTS ghi_chu_bhxh varchar(500), ADD COLUMN IF NOT EXISTS ho_ten varchar(500), ADD COLUMN IF NOT EXISTS id_dan_toc integer, ADD COLUMN IF NOT EXISTS id_gioi_tinh integer, ADD COLUMN IF NOT EXISTS id_huyen_noi_o integer, ADD COLUMN IF NOT EXISTS id_huyen_noi_sinh integer, ADD COLUMN IF NOT EXISTS id_huyen_que_quan integer, ADD COLUMN IF NOT EXISTS id_huyen_thuong_tru integer, ADD COLUMN IF NOT EXISTS id_phong_ban integer, ADD COLUMN IF NOT EXISTS id_quoc_tich integer, ADD COLUMN IF NOT EXISTS id_thanh_phan_ban_than integer, ADD COLUMN IF NOT EXISTS id_thanh_phan_gia_dinh integer, ADD COLUMN IF NOT EXISTS id_tinh_noi_o integer, ADD COLUMN IF NOT EXISTS id_tinh_noi_sinh integer, ADD COLUMN IF NOT EXISTS id_tinh_que_quan integer, ADD COLUMN IF NOT EXISTS id_tinh_thuong_tru integer, ADD COLUMN IF NOT EXISTS id_tinh_trang_hon_nhan integer, ADD COLUMN IF NOT EXISTS id_ton_giao integer, ADD COLUMN IF NOT EXISTS id_trang_thai_lam_viec integer, ADD COLUMN IF NOT EXISTS ma_can_bo varchar(500), ADD COLUMN IF NOT EXISTS ma_so_tcn varchar(500), ADD COLUMN IF NOT EXISTS modifydate timestamp, ADD COLUMN IF NOT EXISTS modifyusername varchar(500), ADD COLUMN IF NOT EXISTS ngay_cap_cmnd timestamp, ADD COLUMN IF NOT EXISTS ngay_cap_so_bhxh timestamp, ADD COLUMN IF NOT EXISTS ngay_cap_tcn timestamp, ADD COLUMN IF NOT EXISTS ngay_sinh timestamp, ADD COLUMN IF NOT EXISTS ngay_tham_gia_bhxh timestamp, ADD COLUMN IF NOT EXISTS noi_cap_cmnd varchar(500), ADD COLUMN IF NOT EXISTS noi_cap_so_bhxh varchar(500), ADD COLUMN IF NOT EXISTS so_cmnd varchar(500), ADD COLUMN IF NOT EXISTS so_so_bhxh varchar(500), ADD COLUMN IF NOT EXISTS so_tai_khoan_ngan_hang varchar(500), ADD COLUMN IF NOT EXISTS ten_goi_khac varchar(500), ADD COLUMN IF NOT EXISTS ten_ngan_hang varchar(500), ADD COLUMN IF NOT EXISTS tham_gia_bhxh integer, ADD COLUMN IF NOT EXISTS trang_thai_lam_viec varchar(500), ADD COLUMN IF NOT EXISTS url_anh varchar(500), ADD COLUMN IF NOT EXISTS ke_khai_tai_san varchar(500), ADD COLUMN IF NOT EXISTS ghi_chu_ke_khai_tai_san varchar(500), ADD COLUMN IF NOT EXISTS username varchar(500), ADD COLUMN IF NOT EXISTS password varchar(500);
+
+CREATE TABLE IF NOT EXISTS hrHoSoChinhTri (id_can_bo integer PRIMARY KEY);
+ALTER TABLE hrHoSoChinhTri ADD COLUMN IF NOT EXISTS can_nang varchar(500), ADD COLUMN IF NOT EXISTS cap_bac varchar(500), ADD COLUMN IF NOT EXISTS chieu_cao varchar(500), ADD COLUMN IF NOT EXISTS chuc_vu_quan_doi varchar(500), ADD COLUMN IF NOT EXISTS createdate timestamp, ADD COLUMN IF NOT EXISTS createusername varchar(500), ADD COLUMN IF NOT EXISTS dang_vien integer, ADD COLUMN IF NOT EXISTS danh_hieu_phong_tang varchar(500), ADD COLUMN IF NOT EXISTS doan_vien integer, ADD COLUMN IF NOT EXISTS gia_dinh_liet_si integer, ADD COLUMN IF NOT EXISTS hang_vien_chuc varchar(500), ADD COLUMN IF NOT EXISTS huan_huy_chuong varchar(500), ADD COLUMN IF NOT EXISTS id_chuc_danh integer, ADD COLUMN IF NOT EXISTS id_hoc_ham integer, ADD COLUMN IF NOT EXISTS id_hoc_vi integer, ADD COLUMN IF NOT EXISTS kien_thuc_an_ninh_quoc_phong varchar(500), ADD COLUMN IF NOT EXISTS lich_su_ban_than1 varchar(500), ADD COLUMN IF NOT EXISTS lich_su_ban_than2 varchar(500), ADD COLUMN IF NOT EXISTS lich_su_ban_than3 varchar(500), ADD COLUMN IF NOT EXISTS linh_vuc_cong_tac varchar(500), ADD COLUMN IF NOT EXISTS ly_do_xuat_ngu varchar(500), ADD COLUMN IF NOT EXISTS modifydate timestamp, ADD COLUMN IF NOT EXISTS modifyusername varchar(500), ADD COLUMN IF NOT EXISTS muc_do_thuong_tat varchar(500), ADD COLUMN IF NOT EXISTS nam_phong_tang_hoc_ham integer, ADD COLUMN IF NOT EXISTS ngay_bo_nhiem_chuc_danh timestamp, ADD COLUMN IF NOT EXISTS ngay_nhap_ngu timestamp, ADD COLUMN IF NOT EXISTS ngay_tham_gia_cm timestamp, ADD COLUMN IF NOT EXISTS ngay_vao_dang timestamp, ADD COLUMN IF NOT EXISTS ngay_vao_dang_chinh_thuc timestamp, ADD COLUMN IF NOT EXISTS ngay_vao_doan timestamp, ADD COLUMN IF NOT EXISTS ngay_xuat_ngu timestamp, ADD COLUMN IF NOT EXISTS nhom_mau varchar(500), ADD COLUMN IF NOT EXISTS noi_ket_nap_dang varchar(500), ADD COLUMN IF NOT EXISTS noi_vao_doan varchar(500), ADD COLUMN IF NOT EXISTS phan_tram_thuong_tat numeric, ADD COLUMN IF NOT EXISTS so_the_dang_vien varchar(500), ADD COLUMN IF NOT EXISTS so_truong_cong_tac varchar(500), ADD COLUMN IF NOT EXISTS tham_gia_quan_doi integer, ADD COLUMN IF NOT EXISTS tham_gia_to_chuc_chinh_tri_xa_hoi varchar(500), ADD COLUMN IF NOT EXISTS thuong_tat integer, ADD COLUMN IF NOT EXISTS tieng_dan_toc varchar(500), ADD COLUMN IF NOT EXISTS tinh_trang_suc_khoe varchar(500), ADD COLUMN IF NOT EXISTS trinh_do_giao_duc_pho_thong varchar(500), ADD COLUMN IF NOT EXISTS trinh_do_ly_luan_chinh_tri varchar(500), ADD COLUMN IF NOT EXISTS trinh_do_ngoai_ngu varchar(500), ADD COLUMN IF NOT EXISTS trinh_do_quan_ly_nha_nuoc varchar(500), ADD COLUMN IF NOT EXISTS trinh_do_tin_hoc varchar(500);
+
+CREATE TABLE IF NOT EXISTS hrKhenThuong (id_khen_thuong serial PRIMARY KEY);
+ALTER TABLE hrKhenThuong ADD COLUMN IF NOT EXISTS co_quan_qd_khen_thuong varchar(500), ADD COLUMN IF NOT EXISTS createdate timestamp, ADD COLUMN IF NOT EXISTS createusername varchar(500), ADD COLUMN IF NOT EXISTS ghi_chu_khen_thuong varchar(500), ADD COLUMN IF NOT EXISTS id_can_bo integer, ADD COLUMN IF NOT EXISTS id_cap_khen_thuong integer, ADD COLUMN IF NOT EXISTS id_hinh_thuc_khen_thuong integer, ADD COLUMN IF NOT EXISTS ly_do_khen_thuong varchar(500), ADD COLUMN IF NOT EXISTS modifydate timestamp, ADD COLUMN IF NOT EXISTS modifyusername varchar(500), ADD COLUMN IF NOT EXISTS ngay_qd_khen_thuong timestamp, ADD COLUMN IF NOT EXISTS nguoi_ky_qd_khen_thuong varchar(500), ADD COLUMN IF NOT EXISTS so_qd_khen_thuong varchar(500);
+
+CREATE TABLE IF NOT EXISTS hrKyLuat (id_ky_luat serial PRIMARY KEY);
+ALTER TABLE hrKyLuat ADD COLUMN IF NOT EXISTS co_quan_qd_ky_luat varchar(500), ADD COLUMN IF NOT EXISTS createdate timestamp, ADD COLUMN IF NOT EXISTS createusername varchar(500), ADD COLUMN IF NOT EXISTS ghi_chu_ky_luat varchar(500), ADD COLUMN IF NOT EXISTS id_can_bo integer, ADD COLUMN IF NOT EXISTS id_cap_ky_luat integer, ADD COLUMN IF NOT EXISTS id_hinh_thuc_ky_luat integer, ADD COLUMN IF NOT EXISTS ly_do_ky_luat varchar(500), ADD COLUMN IF NOT EXISTS modifydate timestamp, ADD COLUMN IF NOT EXISTS modifyusername varchar(500), ADD COLUMN IF NOT EXISTS ngay_qd_ky_luat timestamp, ADD COLUMN IF NOT EXISTS nguoi_ky_qd_ky_luat varchar(500), ADD COLUMN IF NOT EXISTS so_qd_ky_luat varchar(500), ADD COLUMN IF NOT EXISTS so_thang_khong_nang_luong integer;
+
+CREATE TABLE IF NOT EXISTS hrLichSuBanThan (id_lich_su_ban_than serial PRIMARY KEY);
+ALTER TABLE hrLichSuBanThan ADD COLUMN IF NOT EXISTS id_can_bo integer, ADD COLUMN IF NOT EXISTS lich_su_ban_than1 varchar(500), ADD COLUMN IF NOT EXISTS lich_su_ban_than2 varchar(500), ADD COLUMN IF NOT EXISTS lich_su_ban_than3 varchar(500), ADD COLUMN IF NOT EXISTS thoi_gian1 varchar(500), ADD COLUMN IF NOT EXISTS thoi_gian2 varchar(500), ADD COLUMN IF NOT EXISTS thoi_gian3 varchar(500), ADD COLUMN IF NOT EXISTS modifyusername varchar(500), ADD COLUMN IF NOT EXISTS modifydate timestamp, ADD COLUMN IF NOT EXISTS createusername varchar(50), ADD COLUMN IF NOT EXISTS createdate timestamp;
+
+CREATE TABLE IF NOT EXISTS hrLuong (id_can_bo integer PRIMARY KEY);
+ALTER TABLE hrLuong ADD COLUMN IF NOT EXISTS bac_luong integer, ADD COLUMN IF NOT EXISTS createusername varchar(500), ADD COLUMN IF NOT EXISTS ghi_chu_luong_hien_tai varchar(500), ADD COLUMN IF NOT EXISTS he_so_chenh_lech_luong numeric, ADD COLUMN IF NOT EXISTS he_so_luong numeric, ADD COLUMN IF NOT EXISTS id_ngach_luong integer, ADD COLUMN IF NOT EXISTS modifyusername varchar(500), ADD COLUMN IF NOT EXISTS ngay_huong_luong timestamp, ADD COLUMN IF NOT EXISTS ngay_xet_luong_lan_sau timestamp, ADD COLUMN IF NOT EXISTS phan_tram_huong_luong numeric, ADD COLUMN IF NOT EXISTS phan_tram_vuot_khung numeric, ADD COLUMN IF NOT EXISTS phu_cap_uu_dai integer, ADD COLUMN IF NOT EXISTS so_tien_luong numeric, ADD COLUMN IF NOT EXISTS modifydate timestamp, ADD COLUMN IF NOT EXISTS createdate timestamp;
+
+CREATE TABLE IF NOT EXISTS hrLuongDaXet (id_luong_da_xet serial PRIMARY KEY);
+ALTER TABLE hrLuongDaXet ADD COLUMN IF NOT EXISTS bac_luong_cu integer, ADD COLUMN IF NOT EXISTS bac_luong_moi integer, ADD COLUMN IF NOT EXISTS createdate timestamp, ADD COLUMN IF NOT EXISTS createusername varchar(500), ADD COLUMN IF NOT EXISTS dot_xet integer, ADD COLUMN IF NOT EXISTS ghi_chu_len_luong varchar(500), ADD COLUMN IF NOT EXISTS he_so_luong_cu numeric, ADD COLUMN IF NOT EXISTS he_so_luong_moi numeric, ADD COLUMN IF NOT EXISTS id_can_bo integer, ADD COLUMN IF NOT EXISTS id_ngach_luong integer, ADD COLUMN IF NOT EXISTS id_quyet_dinh integer, ADD COLUMN IF NOT EXISTS ly_do_len_luong varchar(500), ADD COLUMN IF NOT EXISTS modifydate timestamp, ADD COLUMN IF NOT EXISTS modifyusername varchar(500), ADD COLUMN IF NOT EXISTS nam_xet integer, ADD COLUMN IF NOT EXISTS ngay_huong_luong_cu timestamp, ADD COLUMN IF NOT EXISTS ngay_huong_luong_moi timestamp, ADD COLUMN IF NOT EXISTS ngay_quyet_dinh timestamp, ADD COLUMN IF NOT EXISTS ngay_xet_len_luong_moi timestamp, ADD COLUMN IF NOT EXISTS nguoi_ky_quyet_dinh varchar(500), ADD COLUMN IF NOT EXISTS phan_tram_huong_luong_cu numeric, ADD COLUMN IF NOT EXISTS phan_tram_huong_luong_moi numeric, ADD COLUMN IF NOT EXISTS phan_tram_vuot_khung_moi numeric, ADD COLUMN IF NOT EXISTS so_quyet_dinh varchar(500), ADD COLUMN IF NOT EXISTS so_tien_luong_cu numeric, ADD COLUMN IF NOT EXISTS so_tien_luong_moi numeric, ADD COLUMN IF NOT EXISTS thang_xet integer;
+
+CREATE TABLE IF NOT EXISTS hrLuongQuaTrinh (id_luong_qua_trinh serial PRIMARY KEY);
+ALTER TABLE hrLuongQuaTrinh ADD COLUMN IF NOT EXISTS bac_luong_qua_trinh integer, ADD COLUMN IF NOT EXISTS createusername varchar(500), ADD COLUMN IF NOT EXISTS den_ngay_luong_qua_trinh timestamp, ADD COLUMN IF NOT EXISTS ghi_chu_luong_qua_trinh varchar(500), ADD COLUMN IF NOT EXISTS he_so_luong_qua_trinh numeric, ADD COLUMN IF NOT EXISTS id_can_bo integer, ADD COLUMN IF NOT EXISTS id_ngach_luong_qua_trinh integer, ADD COLUMN IF NOT EXISTS modifyusername varchar(500), ADD COLUMN IF NOT EXISTS phan_tram_huong_luong_qua_trinh numeric, ADD COLUMN IF NOT EXISTS phan_tram_vuot_khung_qua_trinh numeric, ADD COLUMN IF NOT EXISTS so_tien_luong_qua_trinh numeric, ADD COLUMN IF NOT EXISTS tu_ngay_luong_qua_trinh timestamp, ADD COLUMN IF NOT EXISTS modifydate timestamp, ADD COLUMN IF NOT EXISTS createdate timestamp;
+
+CREATE TABLE IF NOT EXISTS hrLuongThang (id_luong_thang serial PRIMARY KEY);
+ALTER TABLE hrLuongThang ADD COLUMN IF NOT EXISTS bac_luong_thang integer, ADD COLUMN IF NOT EXISTS bhtn_thang numeric, ADD COLUMN IF NOT EXISTS bhxh_thang numeric, ADD COLUMN IF NOT EXISTS bhyt_thang numeric, ADD COLUMN IF NOT EXISTS ghi_chu_luong_thang varchar(500), ADD COLUMN IF NOT EXISTS hang_vien_chuc_thang varchar(500), ADD COLUMN IF NOT EXISTS he_so_chenh_lech_luong_thang numeric, ADD COLUMN IF NOT EXISTS he_so_luong_thang numeric, ADD COLUMN IF NOT EXISTS he_so_phu_cap_uu_dai_thang numeric, ADD COLUMN IF NOT EXISTS he_so_tham_nien_nha_giao_thang numeric, ADD COLUMN IF NOT EXISTS he_so_vuot_khung_thang numeric, ADD COLUMN IF NOT EXISTS id_can_bo integer, ADD COLUMN IF NOT EXISTS id_ngach_luong_thang integer, ADD COLUMN IF NOT EXISTS id_ngay_cong_thang integer, ADD COLUMN IF NOT EXISTS id_phong_ban_luong_thang integer, ADD COLUMN IF NOT EXISTS luong_co_so_thang numeric, ADD COLUMN IF NOT EXISTS ma_ngach_luong_thang varchar(500), ADD COLUMN IF NOT EXISTS nam_tinh_luong integer, ADD COLUMN IF NOT EXISTS pham_tram_phu_cap_uu_dai_thang numeric, ADD COLUMN IF NOT EXISTS phan_tram_huong_luong_thang numeric, ADD COLUMN IF NOT EXISTS phan_tram_phu_cap_tham_nien_thang numeric, ADD COLUMN IF NOT EXISTS phan_tram_vuot_khung_thang numeric, ADD COLUMN IF NOT EXISTS phi_cong_doan_thang numeric, ADD COLUMN IF NOT EXISTS phu_cap_chuc_vu_thang numeric, ADD COLUMN IF NOT EXISTS phu_cap_trach_nhiem_thang numeric, ADD COLUMN IF NOT EXISTS ten_phu_cap_khac_thang varchar(500), ADD COLUMN IF NOT EXISTS thang_tinh_luong integer, ADD COLUMN IF NOT EXISTS thanh_tien_phu_cap_chuc_vu_thang numeric, ADD COLUMN IF NOT EXISTS thanh_tien_phu_cap_tham_nien_thang numeric, ADD COLUMN IF NOT EXISTS thanh_tien_phu_cap_trach_nhiem_thang numeric, ADD COLUMN IF NOT EXISTS thanh_tien_phu_cap_uu_dai_thang numeric, ADD COLUMN IF NOT EXISTS thoi_gian_huong_luong_thang integer, ADD COLUMN IF NOT EXISTS thoi_gian_huong_tham_nien_thang integer, ADD COLUMN IF NOT EXISTS tong_he_so_phu_cap_khac_thang numeric, ADD COLUMN IF NOT EXISTS tong_he_so_thang numeric, ADD COLUMN IF NOT EXISTS tong_khoan_khau_tru_thang numeric, ADD COLUMN IF NOT EXISTS tong_luong_thang numeric, ADD COLUMN IF NOT EXISTS tong_luong_thuc_linh_thang numeric, ADD COLUMN IF NOT EXISTS createusername varchar(500), ADD COLUMN IF NOT EXISTS modifyusername varchar(500), ADD COLUMN IF NOT EXISTS modifydate timestamp, ADD COLUMN IF NOT EXISTS createdate timestamp;
+
+
+-- Field chooser: the fields of a group (htHienThiTruong), chosen by default or by a user.
+CREATE TABLE IF NOT EXISTS htHienThiTruong (FieldID varchar(100) PRIMARY KEY);
+ALTER TABLE htHienThiTruong ADD COLUMN IF NOT EXISTS FieldGroup integer, ADD COLUMN IF NOT EXISTS FieldName varchar(200),
+    ADD COLUMN IF NOT EXISTS FieldSize integer, ADD COLUMN IF NOT EXISTS FieldType integer, ADD COLUMN IF NOT EXISTS STT integer,
+    ADD COLUMN IF NOT EXISTS Align integer, ADD COLUMN IF NOT EXISTS DTable varchar(100);
+ALTER TABLE htNhomTruong ADD COLUMN IF NOT EXISTS ID_ph integer;
+CREATE TABLE IF NOT EXISTS htHienThiTruongMacDinh (FieldGroup integer, FieldID varchar(100), STT integer);
+CREATE TABLE IF NOT EXISTS htHienThiTruongNguoiDung (UserID integer, FieldGroup integer, FieldID varchar(100), STT integer);
+INSERT INTO htNhomTruong (FieldGroup, GroupName, ID_ph) VALUES (101, 'Thông tin chung', 4), (102, 'Kê khai tài sản', 4), (103, 'Lương', 4)
+ON CONFLICT DO NOTHING;
+INSERT INTO htHienThiTruong (FieldID, FieldGroup, FieldName, FieldSize, FieldType, STT, Align) VALUES
+    ('Ma_can_bo', 101, 'Mã cán bộ', 3, 1, 1, 16), ('Ho_ten', 101, 'Họ và tên', 5, 1, 2, 16), ('Ngay_sinh', 101, 'Ngày sinh', 3, 2, 3, 32),
+    ('Ten_phong_ban', 101, 'Phòng ban', 5, 1, 4, 16), ('Ke_khai_tai_san', 102, 'Đã kê khai', 2, 5, 1, 32),
+    ('Ghi_chu_ke_khai_tai_san', 102, 'Ghi chú kê khai', 6, 1, 2, 16), ('He_so_luong', 103, 'Hệ số lương', 2, 3, 1, 64)
+ON CONFLICT DO NOTHING;
+INSERT INTO htHienThiTruongMacDinh (FieldGroup, FieldID, STT)
+SELECT 102, f, n FROM (VALUES ('Ma_can_bo', 1), ('Ho_ten', 2), ('Ten_phong_ban', 3), ('Ke_khai_tai_san', 4), ('Ghi_chu_ke_khai_tai_san', 5)) v(f, n)
+WHERE NOT EXISTS (SELECT 1 FROM htHienThiTruongMacDinh WHERE FieldGroup = 102);
+
+-- CYRITOR's menus (ID_ph 4): 42xx staff records, 43xx salary, 46xx search and reports, 47xx system, 48xx catalogues.
+INSERT INTO htQuyen (ID_quyen, Ten_quyen, ID_nhom_quyen, ID_ph, STT) VALUES
+    (4201, 'Danh sách phòng ban', 2, 4, 1),
+    (4202, 'Nhập khẩu dữ liệu từ Excel', 2, 4, 2),
+    (4203, 'Danh sách nhân sự', 2, 4, 3),
+    (4204, 'Hồ sơ nhân sự', 2, 4, 4),
+    (4205, 'Tuyển dụng - hợp đồng', 2, 4, 5),
+    (4206, 'Quá trình bảo hiểm', 2, 4, 6),
+    (4207, 'Bổ nhiệm chức vụ', 2, 4, 7),
+    (4208, 'Đào tạo chuyên môn', 2, 4, 8),
+    (4209, 'Bồi dưỡng', 2, 4, 9),
+    (4210, 'Công tác nước ngoài', 2, 4, 10),
+    (4211, 'Khen thưởng', 2, 4, 11),
+    (4212, 'Kỷ luật', 2, 4, 12),
+    (4213, 'Nghỉ hưu', 2, 4, 13),
+    (4214, 'Đảng viên', 2, 4, 14),
+    (4215, 'Quyết định', 2, 4, 15),
+    (4216, 'Kết quả đánh giá', 2, 4, 16),
+    (4217, 'Kê khai tài sản', 2, 4, 17),
+    (4218, 'Thời gian gián đoạn', 2, 4, 18),
+    (4301, 'Lương và phụ cấp', 3, 4, 19),
+    (4302, 'Xét lên lương', 3, 4, 20),
+    (4303, 'Xét phụ cấp thâm niên nghề', 3, 4, 21),
+    (4304, 'Ngày công tháng', 3, 4, 22),
+    (4305, 'Lương tháng', 3, 4, 23),
+    (4601, 'Tìm kiếm đơn giản', 6, 4, 24),
+    (4602, 'Tìm kiếm nâng cao', 6, 4, 25),
+    (4603, 'Thống kê số liệu', 6, 4, 26),
+    (4604, 'Báo cáo thống kê', 6, 4, 27),
+    (4701, 'Mẫu báo cáo Word', 7, 4, 28),
+    (4702, 'Quản lý trường dữ liệu', 7, 4, 29),
+    (4703, 'Vai trò', 7, 4, 30),
+    (4704, 'Người dùng', 7, 4, 31),
+    (4705, 'Tra cứu nhật ký', 7, 4, 32),
+    (4706, 'Tham số hệ thống', 7, 4, 33),
+    (4707, 'Đổi mật khẩu', 7, 4, 34),
+    (4708, 'Tiêu đề báo cáo', 7, 4, 35),
+    (4709, 'Sao lưu dữ liệu', 7, 4, 36),
+    (4801, 'Dân tộc', 8, 4, 37),
+    (4802, 'Tôn giáo', 8, 4, 38),
+    (4803, 'Quốc gia', 8, 4, 39),
+    (4804, 'Tỉnh', 8, 4, 40),
+    (4805, 'Huyện', 8, 4, 41),
+    (4806, 'Học hàm', 8, 4, 42),
+    (4807, 'Học vị', 8, 4, 43),
+    (4808, 'Trình độ đào tạo', 8, 4, 44),
+    (4809, 'Chức danh', 8, 4, 45),
+    (4810, 'Chức vụ', 8, 4, 46),
+    (4811, 'Chức vụ Đảng', 8, 4, 47),
+    (4812, 'Thành phần bản thân', 8, 4, 48),
+    (4813, 'Thành phần gia đình', 8, 4, 49),
+    (4814, 'Tình trạng hôn nhân', 8, 4, 50),
+    (4815, 'Cấp khen thưởng kỷ luật', 8, 4, 51),
+    (4816, 'Hình thức khen thưởng', 8, 4, 52),
+    (4817, 'Hình thức kỷ luật', 8, 4, 53),
+    (4818, 'Hình thức bổ nhiệm', 8, 4, 54),
+    (4819, 'Hình thức tuyển dụng', 8, 4, 55),
+    (4820, 'Loại bồi dưỡng', 8, 4, 56),
+    (4821, 'Loại văn bằng', 8, 4, 57),
+    (4822, 'Loại phụ cấp', 8, 4, 58),
+    (4823, 'Quan hệ gia đình', 8, 4, 59),
+    (4824, 'Trạng thái làm việc', 8, 4, 60),
+    (4825, 'Loại hợp đồng', 8, 4, 61),
+    (4826, 'Loại ngạch lương', 8, 4, 62),
+    (4827, 'Ngạch lương', 8, 4, 63),
+    (4828, 'Loại phát sinh bảo hiểm', 8, 4, 64),
+    (4829, 'Kết quả đánh giá', 8, 4, 65)
+ON CONFLICT DO NOTHING;
