@@ -12,7 +12,7 @@ export PGPORT=${PGPORT:-55432} DATA_PORT=${DATA_PORT:-55480} UPDATE_PORT=${UPDAT
 RUN=$ROOT/run
 export LOGDIR=$RUN/logs
 . tests/services.sh
-trap stop_services EXIT
+trap stop_services EXIT; trap 'exit 1' INT TERM
 mkdir -p "$LOGDIR" "$RUN/update"
 start_db "$RUN/pg" "$PGPORT" || exit 1
 start_data_server "$DATA_PORT" || exit 1

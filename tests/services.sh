@@ -42,6 +42,6 @@ start_xvfb() {
 
 stop_services() {
     for p in "${PIDS[@]}"; do kill "$p" 2>/dev/null; done
-    [ -n "$PG_DIR" ] && runuser -u postgres -- "$PGBIN/pg_ctl" -D "$PG_DIR/data" -m immediate stop >/dev/null 2>&1
+    [ -n "${PG_DIR:-}" ] && runuser -u postgres -- "$PGBIN/pg_ctl" -D "$PG_DIR/data" -m immediate stop >/dev/null 2>&1
     PG_DIR=
 }
