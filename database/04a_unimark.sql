@@ -11,7 +11,7 @@ CREATE TABLE IF NOT EXISTS svChuyenNganh (ID_chuyen_nganh serial PRIMARY KEY, Ma
 CREATE TABLE IF NOT EXISTS svChuongTrinhDaoTao (
     ID_dt serial PRIMARY KEY, ID_he integer NOT NULL, ID_khoa integer NOT NULL, Khoa_hoc integer NOT NULL,
     ID_chuyen_nganh integer NOT NULL, So_ky_hoc integer NOT NULL DEFAULT 8, So_tin_chi integer NOT NULL DEFAULT 0,
-    So_tin_chi_dinh_muc integer NOT NULL DEFAULT 0, So varchar(50) NOT NULL DEFAULT '', Ghi_chu varchar(500) NOT NULL DEFAULT '');
+    So_tin_chi_dinh_muc integer NOT NULL DEFAULT 0, So integer NOT NULL DEFAULT 1, Ghi_chu varchar(500) NOT NULL DEFAULT '');
 CREATE TABLE IF NOT EXISTS svMonHoc (
     ID_mon serial PRIMARY KEY, Ky_hieu varchar(20) NOT NULL DEFAULT '', Ten_mon varchar(200) NOT NULL DEFAULT '',
     Ten_tieng_anh varchar(200) NOT NULL DEFAULT '', ID_bm integer NOT NULL DEFAULT 0, ID_he integer NOT NULL DEFAULT 0,
@@ -26,11 +26,11 @@ CREATE TABLE IF NOT EXISTS svChuongTrinhDaoTaoChiTiet (
     Mon_ly_thuyet_thuc_hanh integer NOT NULL DEFAULT 0, Mon_tot_nghiep integer NOT NULL DEFAULT 0, Mon_dk_tn integer NOT NULL DEFAULT 0,
     Mon_khoa_luan integer NOT NULL DEFAULT 0, Ma_khoa_phu_trach varchar(20) NOT NULL DEFAULT '', So_tin_chi_tien_quyet integer NOT NULL DEFAULT 0,
     Mien_hoc_phi integer NOT NULL DEFAULT 0, Thang_nhap_diem integer NOT NULL DEFAULT 0, Mon_chung_chi integer NOT NULL DEFAULT 0,
-    UserName varchar(50) NOT NULL DEFAULT '', UNIQUE (ID_dt, ID_mon));
+    ID_chung_chi integer NOT NULL DEFAULT 0, ModifyUserName varchar(50) NOT NULL DEFAULT '', ModifyDate timestamp NULL, UNIQUE (ID_dt, ID_mon));
 CREATE TABLE IF NOT EXISTS svLoaiRangBuoc (Loai_rang_buoc integer PRIMARY KEY, Ten_rang_buoc varchar(100) NOT NULL DEFAULT '');
 INSERT INTO svLoaiRangBuoc VALUES (1, 'TIÊN QUYẾT'), (2, 'HỌC TRƯỚC'), (3, 'SONG HÀNH') ON CONFLICT DO NOTHING;
 CREATE TABLE IF NOT EXISTS svChuongTrinhDaoTaoRangBuoc (ID_dt integer NOT NULL, ID_mon integer NOT NULL, ID_mon_rb integer NOT NULL, Loai_rang_buoc integer NOT NULL DEFAULT 1, PRIMARY KEY (ID_dt, ID_mon, ID_mon_rb));
-CREATE TABLE IF NOT EXISTS svChuongTrinhDaoTaoMonAnhXa (ID_dt integer NOT NULL, ID_mon integer NOT NULL, ID_mon_anh_xa integer NOT NULL, PRIMARY KEY (ID_dt, ID_mon, ID_mon_anh_xa));
+CREATE TABLE IF NOT EXISTS svChuongTrinhDaoTaoMonAnhXa (ID_dt1 integer NOT NULL, ID_mon1 integer NOT NULL, ID_dt2 integer NOT NULL, ID_mon2 integer NOT NULL, PRIMARY KEY (ID_dt1, ID_mon1, ID_dt2, ID_mon2));
 
 -- Departments and lecturers
 CREATE TABLE IF NOT EXISTS tkbBoMon (ID_bm serial PRIMARY KEY, Ma_bo_mon varchar(20) NOT NULL DEFAULT '', Bo_mon varchar(200) NOT NULL DEFAULT '', ID_khoa integer NOT NULL DEFAULT 0);

@@ -1,0 +1,26 @@
+Namespace GarviLin.Entity.Entity
+    ''' <summary>The subject constraints of a loaded curriculum.</summary>
+    Partial Public Class ChuongTrinhDaoTaoRangBuocList
+        Private mList As New List(Of ChuongTrinhDaoTaoMonHocRangBuoc)
+
+        Public Sub Add(ByVal obj As ChuongTrinhDaoTaoMonHocRangBuoc)
+            mList.Add(obj)
+        End Sub
+
+        Public Sub Clear()
+            mList.Clear()
+        End Sub
+
+        Public ReadOnly Property Count() As Integer
+            Get
+                Return mList.Count
+            End Get
+        End Property
+
+        Public ReadOnly Property ChuongTrinhDaoTaoRangBuoc(ByVal idx As Integer) As ChuongTrinhDaoTaoMonHocRangBuoc
+            Get
+                Return mList(idx)
+            End Get
+        End Property
+    End Class
+End Namespace
