@@ -159,7 +159,8 @@ CREATE TABLE IF NOT EXISTS svDiemThucHanh (
 CREATE TABLE IF NOT EXISTS svDiemHocPhan (
     ID_diem integer NOT NULL, Lan_hoc integer NOT NULL DEFAULT 1, Lan_thi integer NOT NULL DEFAULT 1, Hoc_ky integer NOT NULL DEFAULT 0,
     Nam_hoc varchar(20) NOT NULL DEFAULT '', TBCBP numeric, Diem_thi numeric, TBCHP numeric, Diem_so numeric, Diem_chu varchar(5),
-    Dat integer NOT NULL DEFAULT 0, Du_lieu_tinh_diem varchar(500) NOT NULL DEFAULT '', Locked integer NOT NULL DEFAULT 0
+    Dat integer NOT NULL DEFAULT 0, Du_lieu_tinh_diem varchar(500) NOT NULL DEFAULT '', Locked integer NOT NULL DEFAULT 0,
+    Huy integer NOT NULL DEFAULT 0
 );
 CREATE TABLE IF NOT EXISTS svDiemLog (
     ID_log serial PRIMARY KEY, Loai varchar(20) NOT NULL, Hanh_dong varchar(10) NOT NULL, ID_diem integer NOT NULL,
@@ -170,3 +171,14 @@ CREATE TABLE IF NOT EXISTS svDiemCongThuc (
     ID_cong_thuc serial PRIMARY KEY, Ten_cong_thuc varchar(200) NOT NULL DEFAULT '', Cong_thuc_TBCHP varchar(500) NOT NULL DEFAULT '',
     Cong_thuc_TBCBP varchar(500) NOT NULL DEFAULT ''
 );
+-- Summaries of a term (HK), year (NH), whole course (TK), second major (TK2); _HB: for scholarships
+CREATE TABLE IF NOT EXISTS svTongHopDiem (
+    ID_sv integer NOT NULL, Loai varchar(10) NOT NULL, Hoc_ky integer NOT NULL DEFAULT 0, Nam_hoc varchar(20) NOT NULL DEFAULT '',
+    TBCHT10 numeric, TBCHT4 numeric, Xep_loai10 varchar(50) NOT NULL DEFAULT '', Xep_loai4 varchar(50) NOT NULL DEFAULT '',
+    So_mon_no integer NOT NULL DEFAULT 0, So_tin_chi_no numeric NOT NULL DEFAULT 0, Tong_so_tin_chi_dang_ky numeric NOT NULL DEFAULT 0,
+    Tong_so_tin_chi_tich_luy numeric NOT NULL DEFAULT 0, Ngay_tong_hop timestamp, Nguoi_tong_hop varchar(50) NOT NULL DEFAULT '',
+    PRIMARY KEY (ID_sv, Loai, Hoc_ky, Nam_hoc)
+);
+-- Second-major students: the programme of their second major
+CREATE TABLE IF NOT EXISTS svDanhSachNganh2 (ID_sv integer NOT NULL);
+ALTER TABLE svDanhSachNganh2 ADD COLUMN IF NOT EXISTS ID_dt2 integer NOT NULL DEFAULT 0;

@@ -153,8 +153,8 @@ Namespace GarviLin.MarkCore.Business
         ''' <summary>svDiem takes the best subject mark over all attempts.</summary>
         Public Shared Sub Cap_nhat_diem_tong_ket(ByVal ID_diem As Integer)
             UDB.Execute("UPDATE svDiem d SET TBCHP=b.TBCHP, Diem_so=b.Diem_so, Diem_chu=b.Diem_chu, Dat=b.Dat FROM " & _
-                "(SELECT TBCHP, Diem_so, Diem_chu, Dat FROM svDiemHocPhan WHERE ID_diem=@ID_diem ORDER BY TBCHP DESC LIMIT 1) b WHERE d.ID_diem=@ID_diem", New SqlParameter("@ID_diem", ID_diem))
-            UDB.Execute("UPDATE svDiem SET TBCHP=NULL, Diem_so=NULL, Diem_chu=NULL, Dat=0 WHERE ID_diem=@ID_diem AND NOT EXISTS (SELECT 1 FROM svDiemHocPhan WHERE ID_diem=@ID_diem)", New SqlParameter("@ID_diem", ID_diem))
+                "(SELECT TBCHP, Diem_so, Diem_chu, Dat FROM svDiemHocPhan WHERE ID_diem=@ID_diem AND Huy=0 ORDER BY TBCHP DESC LIMIT 1) b WHERE d.ID_diem=@ID_diem", New SqlParameter("@ID_diem", ID_diem))
+            UDB.Execute("UPDATE svDiem SET TBCHP=NULL, Diem_so=NULL, Diem_chu=NULL, Dat=0 WHERE ID_diem=@ID_diem AND NOT EXISTS (SELECT 1 FROM svDiemHocPhan WHERE ID_diem=@ID_diem AND Huy=0)", New SqlParameter("@ID_diem", ID_diem))
         End Sub
 
         ''' <summary>
