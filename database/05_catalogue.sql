@@ -812,13 +812,12 @@ INSERT INTO htnhomtruong (fieldgroup, groupname) VALUES (1, 'Hồ sơ cán bộ'
 SELECT setval(pg_get_serial_sequence('htnhomtruong', 'fieldgroup'), (SELECT max(fieldgroup) FROM htnhomtruong));
 
 CREATE TABLE IF NOT EXISTS htbaocaofileword (
-    id_bao_cao serial PRIMARY KEY,
+    id serial PRIMARY KEY,
     reportname varchar(200),
     reportgroup integer,
     filename varchar(260),
     filedata bytea
 );
-ALTER TABLE htbaocaofileword ADD COLUMN IF NOT EXISTS id_bao_cao serial;
 ALTER TABLE htbaocaofileword ADD COLUMN IF NOT EXISTS reportname varchar(200);
 ALTER TABLE htbaocaofileword ADD COLUMN IF NOT EXISTS reportgroup integer;
 ALTER TABLE htbaocaofileword ADD COLUMN IF NOT EXISTS filename varchar(260);

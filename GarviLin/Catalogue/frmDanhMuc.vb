@@ -6,7 +6,8 @@ Namespace GarviLin.Catalogue
     ''' it one box per field with Thêm mới / Ghi / Xoá / Đóng. Each frmDM* names its table, key
     ''' column and fields (AddField) in its constructor. A "code" field must be filled and unique,
     ''' a "name" or "lookup" field must be filled, a "number" field must be a number. After any
-    ''' change Tag is 1, so a caller that opened the window as a dialog knows to reload its list.
+    ''' change made in a dialog Tag is 1, so the caller knows to reload its list (an MDI window's Tag
+    ''' keeps the function ID that the main window puts there).
     ''' SetFilter keeps a window to the rows of one kind (e.g. one grading scale) of a shared table.
     ''' </summary>
     Partial Public Class frmDanhMuc
@@ -234,7 +235,7 @@ Namespace GarviLin.Catalogue
                 Else
                     clsDM.Update(id, mFields, values)
                 End If
-                Me.Tag = 1
+                If Me.Modal Then Me.Tag = 1
                 Load_DanhMuc(id)
             Catch ex As Exception
                 Thongbao(ex.Message, MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
@@ -246,7 +247,7 @@ Namespace GarviLin.Catalogue
                 If mID = 0 Then Exit Sub
                 If Thongbao("Bạn có chắc chắn muốn xoá dòng đang chọn không ?", MsgBoxStyle.YesNo, "Thông báo", ContentAlignment.MiddleCenter) <> MsgBoxResult.Yes Then Exit Sub
                 NewBLL().Delete(mID)
-                Me.Tag = 1
+                If Me.Modal Then Me.Tag = 1
                 Load_DanhMuc(0)
             Catch ex As Exception
                 Thongbao(ex.Message, MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)

@@ -65,7 +65,7 @@ Namespace GarviLin.hrUniLibrary
 #Region "Word reports"
         ''' <summary>The Word report templates with their group names (without their bytes).</summary>
         Public Function Load_Report_List() As DataTable
-            Return UDB.SelectTable("SELECT a.ID_bao_cao, a.ReportName, a.ReportGroup, b.GroupName, a.FileName FROM htBaoCaoFileWord a " & _
+            Return UDB.SelectTable("SELECT a.ID, a.ReportName, a.ReportGroup, b.GroupName, a.FileName FROM htBaoCaoFileWord a " & _
                                    "LEFT JOIN htNhomTruong b ON a.ReportGroup = b.FieldGroup ORDER BY a.ReportGroup, a.ReportName")
         End Function
 
@@ -74,13 +74,13 @@ Namespace GarviLin.hrUniLibrary
         End Function
 
         Public Function StoreFile_Report(ByVal ReportName As String, ByVal ReportGroup As Integer, ByVal FilePath As String) As Integer
-            Return CInt(UDB.ExecuteScalar("INSERT INTO htBaoCaoFileWord (ReportName, ReportGroup, FileName, FileData) VALUES (@ReportName, @ReportGroup, @FileName, @FileData) RETURNING ID_bao_cao", _
+            Return CInt(UDB.ExecuteScalar("INSERT INTO htBaoCaoFileWord (ReportName, ReportGroup, FileName, FileData) VALUES (@ReportName, @ReportGroup, @FileName, @FileData) RETURNING ID", _
                                           New SqlParameter("@ReportName", ReportName), New SqlParameter("@ReportGroup", ReportGroup), _
                                           New SqlParameter("@FileName", Path.GetFileName(FilePath)), New SqlParameter("@FileData", File.ReadAllBytes(FilePath))))
         End Function
 
-        Public Sub DownloadFile_Report(ByVal ID_bao_cao As Integer, ByRef FileName As String, ByRef FileData As Byte())
-            Dim dt As DataTable = UDB.SelectTable("SELECT FileName, FileData FROM htBaoCaoFileWord WHERE ID_bao_cao = @ID_bao_cao", New SqlParameter("@ID_bao_cao", ID_bao_cao))
+        Public Sub DownloadFile_Report(ByVal ID As Integer, ByRef FileName As String, ByRef FileData As Byte())
+            Dim dt As DataTable = UDB.SelectTable("SELECT FileName, FileData FROM htBaoCaoFileWord WHERE ID = @ID", New SqlParameter("@ID", ID))
             FileData = Nothing
             If dt.Rows.Count > 0 AndAlso Not IsDBNull(dt.Rows(0)("FileData")) Then
                 FileName = dt.Rows(0)("FileName").ToString()
@@ -88,8 +88,8 @@ Namespace GarviLin.hrUniLibrary
             End If
         End Sub
 
-        Public Sub Delete_Report(ByVal ID_bao_cao As Integer)
-            UDB.Execute("DELETE FROM htBaoCaoFileWord WHERE ID_bao_cao = @ID_bao_cao", New SqlParameter("@ID_bao_cao", ID_bao_cao))
+        Public Sub Delete_Report(ByVal ID As Integer)
+            UDB.Execute("DELETE FROM htBaoCaoFileWord WHERE ID = @ID", New SqlParameter("@ID", ID))
         End Sub
 #End Region
     End Class

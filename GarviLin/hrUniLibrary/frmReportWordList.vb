@@ -68,7 +68,7 @@ Namespace GarviLin.hrUniLibrary
             If grdViewReport.CurrentRow Is Nothing Then Return 0
             Dim drv As DataRowView = TryCast(grdViewReport.CurrentRow.DataBoundItem, DataRowView)
             If drv Is Nothing Then Return 0
-            Return CInt(drv("ID_bao_cao"))
+            Return CInt(drv("ID"))
         End Function
 
         Private Sub cmdAdd_Click(ByVal sender As Object, ByVal e As EventArgs) Handles cmdAdd.Click

@@ -51,7 +51,6 @@ Public Class CatalogueTests
                                   Assert.Equal("Khoa Ngoại ngữ", CStr(Db.Scalar("SELECT Ten_khoa FROM svKhoa WHERE Ma_khoa = 'NN'")))
                                   Click(frm, "cmdDelete")
                                   Assert.Equal(0, CInt(Db.Scalar("SELECT COUNT(*) FROM svKhoa WHERE Ma_khoa = 'NN'")))
-                                  Assert.Equal(1, CInt(frm.Tag))
                                   frm.Dispose()
                                   Return d.Messages
                               End Using
@@ -144,5 +143,24 @@ Public Class CatalogueTests
         Assert.Equal(CInt(Db.Scalar("SELECT COUNT(*) FROM svXepLoaiHocTap WHERE Thang_diem = 10")), shown)
         Assert.Equal(10, CInt(Db.Scalar("SELECT Thang_diem FROM svXepLoaiHocTap WHERE Xep_loai = 'Trung bình'")))
         Assert.True(CInt(Db.Scalar("SELECT COUNT(*) FROM svXepLoaiHocTap WHERE Thang_diem = 4")) > 0)
+    End Sub
+
+    <Fact>
+    Public Sub PlaceAddedInTheDialogTellsTheCallerToReload()
+        Dim tag = Ui.Run(Function()
+                             Using d As New DialogCloser()
+                                 d.OnForm = Function(f As Form)
+                                                Ctl(Of TextBox)(f, "txtNoi_thuc_tap").Text = "Bệnh viện B"
+                                                Click(f, "cmdSave")
+                                                f.Close()
+                                                Return True
+                                            End Function
+                                 Dim frm As New frmDMNoiThucTap
+                                 frm.ShowDialog()
+                                 Return frm.Tag
+                             End Using
+                         End Function)
+        Assert.Equal(1, CInt(tag))
+        Assert.Equal(1, CInt(Db.Scalar("SELECT COUNT(*) FROM svNoiThucTap WHERE Noi_thuc_tap = 'Bệnh viện B'")))
     End Sub
 End Class

@@ -107,7 +107,7 @@ Public Class DocumentTests
                                  Return Tuple.Create(group, after, d.Messages)
                              End Using
                          End Function)
-        Assert.Equal("Hồ sơ cán bộ", res.Item1)
+        Assert.Equal(CStr(Db.Scalar("SELECT GroupName FROM htNhomTruong ORDER BY FieldGroup LIMIT 1")), res.Item1)
         Assert.Equal(File.ReadAllBytes(src), File.ReadAllBytes(back))
         Assert.Equal(0, res.Item2)
         Assert.Contains("tên báo cáo", res.Item3(0))
