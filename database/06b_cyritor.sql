@@ -162,8 +162,8 @@ CREATE TABLE IF NOT EXISTS hrQuanHeGiaDinh (
     Ghi_chu_gia_dinh varchar(1000),
     CreateUserName varchar(50), CreateDate timestamp, ModifyUserName varchar(50), ModifyDate timestamp
 );
--- Loai_quyet_dinh: the index in the form's list of kinds (0 retirement, 4 transfer, 5 pay raise,
--- 7 seniority allowance ...).
+-- Loai_quyet_dinh: the index in the forms' list of kinds (0 retirement, 1 leaving, 2 maternity leave,
+-- 3 leave for a time, 4 transfer, 5 pay raise, 6 return to work, 7 seniority allowance).
 CREATE TABLE IF NOT EXISTS hrQuyetDinh (
     ID_quyet_dinh serial PRIMARY KEY,
     ID_can_bo integer NOT NULL,

@@ -5,7 +5,7 @@ Namespace GarviLin.BLL.Business
     ''' <summary>Decisions about people (hrQuyetDinh). A decision for many people is one row a person under one number.</summary>
     Partial Public Class QuyetDinh_BLL
         Private Const TenLoai As String = "CASE q.Loai_quyet_dinh WHEN 0 THEN 'Nghỉ hưu' WHEN 1 THEN 'Nghỉ việc' WHEN 2 THEN 'Nghỉ thai sản' WHEN 3 THEN 'Nghỉ việc tạm thời' " & _
-            "WHEN 4 THEN 'Thuyên chuyển' WHEN 5 THEN 'Lên lương' WHEN 7 THEN 'Hưởng phụ cấp thâm niên nghề' ELSE '' END AS Ten_Loai_quyet_dinh"
+            "WHEN 4 THEN 'Thuyên chuyển' WHEN 5 THEN 'Xét lên lương' WHEN 6 THEN 'Trở lại làm việc' WHEN 7 THEN 'Hưởng phụ cấp thâm niên nghề' ELSE '' END AS Ten_Loai_quyet_dinh"
         Private Const Fields As String = "Loai_quyet_dinh, So_quyet_dinh, Ngay_quyet_dinh, Nguoi_ky_quyet_dinh, Don_vi_quyet_dinh, Noi_dung_quyet_dinh, Tu_ngay, Den_ngay, " & _
             "ID_phong_ban_cu, ID_phong_ban_moi, ID_trang_thai_lam_viec_cu, ID_trang_thai_lam_viec_moi, Ghi_chu"
 

@@ -4,9 +4,13 @@ Namespace GarviLin.Entity.Entity
         ''' <summary>The kind of a decision, as the index of the form's list of kinds.</summary>
         Public Enum LoaiQuyetDinh
             QuyetDinhNghiHuu = 0
+            QuyetDinhNghiViec = 1
+            QuyetDinhNghiThaiSan = 2
+            QuyetDinhNghiViecTamThoi = 3
             QuyetDinhThuyenChuyen = 4
-            QuyetDinhLenLuong = 5
-            QuyetDinhPhuCapThamNien = 7
+            QuyetDinhXetLenLuong = 5
+            QuyetDinhTroLaiLamViec = 6
+            QuyetDinhHuongPhuCapThamNienNghe = 7
         End Enum
 
         Public CreateDate As Date
