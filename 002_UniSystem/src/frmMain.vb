@@ -18,6 +18,7 @@ Public Class frmMain
     Public Sub New()
         Text = "UniSystem - Quản trị hệ thống"
         IsMdiContainer = True
+        Size = New Size(1280, 800)
         WindowState = FormWindowState.Maximized
         MainMenuStrip = mnuMain
         staMain.Items.AddRange(New ToolStripItem() {lblUser, lblPhienban})
