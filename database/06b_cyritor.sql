@@ -259,6 +259,13 @@ CREATE TABLE IF NOT EXISTS hrXetLenLuong (
     Phan_tram_vuot_khung_moi integer
 );
 
+-- The base pay (lương cơ sở) that coefficients multiply; the one in force has Active 1.
+CREATE TABLE IF NOT EXISTS hrLuongCoBan (ID_luong_co_ban serial PRIMARY KEY);
+ALTER TABLE hrLuongCoBan ADD COLUMN IF NOT EXISTS Luong_co_ban numeric, ADD COLUMN IF NOT EXISTS Ngay_ap_dung timestamp,
+    ADD COLUMN IF NOT EXISTS Active integer DEFAULT 0;
+INSERT INTO hrLuongCoBan (Luong_co_ban, Ngay_ap_dung, Active)
+SELECT 2340000, '2024-07-01', 1 WHERE NOT EXISTS (SELECT 1 FROM hrLuongCoBan);
+
 -- The seniority allowance rule: it starts at He_so_bat_dau_huong_tham_nien percent after
 -- Sau_x_nam_huong_tham_nien years in the title.
 INSERT INTO htThamSoHeThong (ID_tham_so, Gia_tri, Mo_ta, ID_ph) VALUES
