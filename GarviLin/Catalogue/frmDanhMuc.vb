@@ -141,9 +141,10 @@ Namespace GarviLin.Catalogue
             Next
             mLoading = False
             mID = 0
+            Dim first As DataGridViewColumn = FindColumn(If(mKinds(0) = "lookup", mFields(0) & "_ten", mFields(0)))
             For Each r As DataGridViewRow In grdViewDanhMuc.Rows
-                If SelectID = 0 OrElse CInt(CType(r.DataBoundItem, DataRowView)(mKey)) = SelectID Then
-                    grdViewDanhMuc.CurrentCell = r.Cells(FindColumn(mFields(0)).Index)
+                If first IsNot Nothing AndAlso (SelectID = 0 OrElse CInt(CType(r.DataBoundItem, DataRowView)(mKey)) = SelectID) Then
+                    grdViewDanhMuc.CurrentCell = r.Cells(first.Index)
                     Exit For
                 End If
             Next
