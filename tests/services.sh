@@ -17,7 +17,7 @@ start_db() {
     PG_DIR=$dir
     psql -h 127.0.0.1 -p "$port" -U postgres -q -c "CREATE DATABASE evrenia" || return 1
     for f in "$ROOT"/database/*.sql; do
-        psql -h 127.0.0.1 -p "$port" -U postgres -d evrenia -q -v ON_ERROR_STOP=1 -f "$f" >/dev/null || { echo "failed loading $f"; return 1; }
+        PGOPTIONS="--client-min-messages=warning" psql -h 127.0.0.1 -p "$port" -U postgres -d evrenia -q -v ON_ERROR_STOP=1 -f "$f" >/dev/null || { echo "failed loading $f"; return 1; }
     done
 }
 

@@ -17,14 +17,13 @@ Public NotInheritable Class TestEnv
     Public Shared Sub Prepare()
         If mDone Then Return
         mDone = True
-        For Each dir As String In {Path.GetDirectoryName(Application.ExecutablePath).ToLower(), AppDomain.CurrentDomain.BaseDirectory}
-            For Each name As String In {"EvreniaSetup.ini", "EvreNiaSetup.ini"}
-                WriteIni(Path.Combine(dir, name))
+        ' Under Mono the base directory has no closing separator, and the code adds the name to it as is.
+        Dim base As String = AppDomain.CurrentDomain.BaseDirectory
+        For Each name As String In {"EvreniaSetup.ini", "EvreNiaSetup.ini"}
+            For Each file As String In {Path.Combine(Path.GetDirectoryName(Application.ExecutablePath).ToLower(), name), Path.Combine(base, name), base + name}
+                If Not System.IO.File.Exists(file) Then WriteIni(file)
             Next
         Next
-        ' Under Mono the base directory has no closing separator, and the code adds the name to it as is.
-        WriteIni(AppDomain.CurrentDomain.BaseDirectory + "EvreniaSetup.ini")
-        WriteIni(AppDomain.CurrentDomain.BaseDirectory + "EvreNiaSetup.ini")
         GarviLin.Machine.UDB.SetDBType(1)
         GarviLin.Machine.UDB.SetConnectionString(DataUrl)
     End Sub
