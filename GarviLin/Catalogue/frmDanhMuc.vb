@@ -32,10 +32,6 @@ Namespace GarviLin.Catalogue
         Friend WithEvents cmdDelete As Button
         Friend WithEvents cmdClose As Button
 
-        Public Sub New()
-            MyClass.New("", "", "")
-        End Sub
-
         Public Sub New(ByVal TableName As String, ByVal KeyField As String, ByVal Caption As String)
             mTable = TableName
             mKey = KeyField
