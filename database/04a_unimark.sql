@@ -2,98 +2,255 @@
 -- class and student lists it reads, and the rights of subsystem 3.
 
 -- Programmes of study, faculties, majors
-CREATE TABLE IF NOT EXISTS svHe (ID_he serial PRIMARY KEY, Ma_he varchar(20) NOT NULL DEFAULT '', Ten_he varchar(200) NOT NULL DEFAULT '');
-CREATE TABLE IF NOT EXISTS svKhoa (ID_khoa serial PRIMARY KEY, Ma_khoa varchar(20) NOT NULL DEFAULT '', Ten_khoa varchar(200) NOT NULL DEFAULT '');
-CREATE TABLE IF NOT EXISTS svNganh (ID_nganh serial PRIMARY KEY, Ma_nganh varchar(20) NOT NULL DEFAULT '', Ten_nganh varchar(200) NOT NULL DEFAULT '', ID_khoa integer NOT NULL DEFAULT 0);
-CREATE TABLE IF NOT EXISTS svChuyenNganh (ID_chuyen_nganh serial PRIMARY KEY, Ma_chuyen_nganh varchar(20) NOT NULL DEFAULT '', Chuyen_nganh varchar(200) NOT NULL DEFAULT '', ID_nganh integer NOT NULL DEFAULT 0);
+CREATE TABLE IF NOT EXISTS svHe (ID_he serial PRIMARY KEY);
+ALTER TABLE svHe ADD COLUMN IF NOT EXISTS Ma_he varchar(20) NOT NULL DEFAULT '';
+ALTER TABLE svHe ADD COLUMN IF NOT EXISTS Ten_he varchar(200) NOT NULL DEFAULT '';
+CREATE TABLE IF NOT EXISTS svKhoa (ID_khoa serial PRIMARY KEY);
+ALTER TABLE svKhoa ADD COLUMN IF NOT EXISTS Ma_khoa varchar(20) NOT NULL DEFAULT '';
+ALTER TABLE svKhoa ADD COLUMN IF NOT EXISTS Ten_khoa varchar(200) NOT NULL DEFAULT '';
+CREATE TABLE IF NOT EXISTS svNganh (ID_nganh serial PRIMARY KEY);
+ALTER TABLE svNganh ADD COLUMN IF NOT EXISTS Ma_nganh varchar(20) NOT NULL DEFAULT '';
+ALTER TABLE svNganh ADD COLUMN IF NOT EXISTS Ten_nganh varchar(200) NOT NULL DEFAULT '';
+ALTER TABLE svNganh ADD COLUMN IF NOT EXISTS ID_khoa integer NOT NULL DEFAULT 0;
+CREATE TABLE IF NOT EXISTS svChuyenNganh (ID_chuyen_nganh serial PRIMARY KEY);
+ALTER TABLE svChuyenNganh ADD COLUMN IF NOT EXISTS Ma_chuyen_nganh varchar(20) NOT NULL DEFAULT '';
+ALTER TABLE svChuyenNganh ADD COLUMN IF NOT EXISTS Chuyen_nganh varchar(200) NOT NULL DEFAULT '';
+ALTER TABLE svChuyenNganh ADD COLUMN IF NOT EXISTS ID_nganh integer NOT NULL DEFAULT 0;
 
 -- Curricula: one per programme, faculty, cohort and major; its subjects by term
-CREATE TABLE IF NOT EXISTS svChuongTrinhDaoTao (
-    ID_dt serial PRIMARY KEY, ID_he integer NOT NULL, ID_khoa integer NOT NULL, Khoa_hoc integer NOT NULL,
-    ID_chuyen_nganh integer NOT NULL, So_ky_hoc integer NOT NULL DEFAULT 8, So_tin_chi integer NOT NULL DEFAULT 0,
-    So_tin_chi_dinh_muc integer NOT NULL DEFAULT 0, So integer NOT NULL DEFAULT 1, Ghi_chu varchar(500) NOT NULL DEFAULT '');
-CREATE TABLE IF NOT EXISTS svMonHoc (
-    ID_mon serial PRIMARY KEY, Ky_hieu varchar(20) NOT NULL DEFAULT '', Ten_mon varchar(200) NOT NULL DEFAULT '',
-    Ten_tieng_anh varchar(200) NOT NULL DEFAULT '', ID_bm integer NOT NULL DEFAULT 0, ID_he integer NOT NULL DEFAULT 0,
-    Chat_luong_cao integer NOT NULL DEFAULT 0, HP_thuc_hanh integer NOT NULL DEFAULT 0, Mon_chung_chi integer NOT NULL DEFAULT 0);
-CREATE TABLE IF NOT EXISTS svChuongTrinhDaoTaoChiTiet (
-    ID_dt_mon serial PRIMARY KEY, ID_dt integer NOT NULL, ID_mon integer NOT NULL, Ky_thu integer NOT NULL DEFAULT 1,
-    STT_mon integer NOT NULL DEFAULT 0, So_hoc_trinh numeric NOT NULL DEFAULT 0, Ly_thuyet integer NOT NULL DEFAULT 0,
-    Thuc_hanh integer NOT NULL DEFAULT 0, Bai_tap integer NOT NULL DEFAULT 0, Bai_tap_lon integer NOT NULL DEFAULT 0,
-    Tu_hoc integer NOT NULL DEFAULT 0, Thuc_tap integer NOT NULL DEFAULT 0, So_hoc_trinh_thuc_hanh numeric NOT NULL DEFAULT 0,
-    Kien_thuc integer NOT NULL DEFAULT 0, Tu_chon integer NOT NULL DEFAULT 0, Nhom_tu_chon integer NOT NULL DEFAULT 0,
-    He_so numeric NOT NULL DEFAULT 1, Khong_tinh_TBCHT integer NOT NULL DEFAULT 0, Mon_thuc_hanh integer NOT NULL DEFAULT 0,
-    Mon_ly_thuyet_thuc_hanh integer NOT NULL DEFAULT 0, Mon_tot_nghiep integer NOT NULL DEFAULT 0, Mon_dk_tn integer NOT NULL DEFAULT 0,
-    Mon_khoa_luan integer NOT NULL DEFAULT 0, Ma_khoa_phu_trach varchar(20) NOT NULL DEFAULT '', So_tin_chi_tien_quyet integer NOT NULL DEFAULT 0,
-    Mien_hoc_phi integer NOT NULL DEFAULT 0, Thang_nhap_diem integer NOT NULL DEFAULT 0, Mon_chung_chi integer NOT NULL DEFAULT 0,
-    ID_chung_chi integer NOT NULL DEFAULT 0, ModifyUserName varchar(50) NOT NULL DEFAULT '', ModifyDate timestamp NULL, UNIQUE (ID_dt, ID_mon));
-CREATE TABLE IF NOT EXISTS svLoaiRangBuoc (Loai_rang_buoc integer PRIMARY KEY, Ten_rang_buoc varchar(100) NOT NULL DEFAULT '');
+CREATE TABLE IF NOT EXISTS svChuongTrinhDaoTao (ID_dt serial PRIMARY KEY);
+ALTER TABLE svChuongTrinhDaoTao ADD COLUMN IF NOT EXISTS ID_he integer NOT NULL;
+ALTER TABLE svChuongTrinhDaoTao ADD COLUMN IF NOT EXISTS ID_khoa integer NOT NULL;
+ALTER TABLE svChuongTrinhDaoTao ADD COLUMN IF NOT EXISTS Khoa_hoc integer NOT NULL;
+ALTER TABLE svChuongTrinhDaoTao ADD COLUMN IF NOT EXISTS ID_chuyen_nganh integer NOT NULL;
+ALTER TABLE svChuongTrinhDaoTao ADD COLUMN IF NOT EXISTS So_ky_hoc integer NOT NULL DEFAULT 8;
+ALTER TABLE svChuongTrinhDaoTao ADD COLUMN IF NOT EXISTS So_tin_chi integer NOT NULL DEFAULT 0;
+ALTER TABLE svChuongTrinhDaoTao ADD COLUMN IF NOT EXISTS So_tin_chi_dinh_muc integer NOT NULL DEFAULT 0;
+ALTER TABLE svChuongTrinhDaoTao ADD COLUMN IF NOT EXISTS So integer NOT NULL DEFAULT 1;
+ALTER TABLE svChuongTrinhDaoTao ADD COLUMN IF NOT EXISTS Ghi_chu varchar(500) NOT NULL DEFAULT '';
+CREATE TABLE IF NOT EXISTS svMonHoc (ID_mon serial PRIMARY KEY);
+ALTER TABLE svMonHoc ADD COLUMN IF NOT EXISTS Ky_hieu varchar(20) NOT NULL DEFAULT '';
+ALTER TABLE svMonHoc ADD COLUMN IF NOT EXISTS Ten_mon varchar(200) NOT NULL DEFAULT '';
+ALTER TABLE svMonHoc ADD COLUMN IF NOT EXISTS Ten_tieng_anh varchar(200) NOT NULL DEFAULT '';
+ALTER TABLE svMonHoc ADD COLUMN IF NOT EXISTS ID_bm integer NOT NULL DEFAULT 0;
+ALTER TABLE svMonHoc ADD COLUMN IF NOT EXISTS ID_he integer NOT NULL DEFAULT 0;
+ALTER TABLE svMonHoc ADD COLUMN IF NOT EXISTS Chat_luong_cao integer NOT NULL DEFAULT 0;
+ALTER TABLE svMonHoc ADD COLUMN IF NOT EXISTS HP_thuc_hanh integer NOT NULL DEFAULT 0;
+ALTER TABLE svMonHoc ADD COLUMN IF NOT EXISTS Mon_chung_chi integer NOT NULL DEFAULT 0;
+CREATE TABLE IF NOT EXISTS svChuongTrinhDaoTaoChiTiet (ID_dt_mon serial PRIMARY KEY, ID_dt integer NOT NULL, ID_mon integer NOT NULL, UNIQUE (ID_dt, ID_mon));
+ALTER TABLE svChuongTrinhDaoTaoChiTiet ADD COLUMN IF NOT EXISTS Ky_thu integer NOT NULL DEFAULT 1;
+ALTER TABLE svChuongTrinhDaoTaoChiTiet ADD COLUMN IF NOT EXISTS STT_mon integer NOT NULL DEFAULT 0;
+ALTER TABLE svChuongTrinhDaoTaoChiTiet ADD COLUMN IF NOT EXISTS So_hoc_trinh numeric NOT NULL DEFAULT 0;
+ALTER TABLE svChuongTrinhDaoTaoChiTiet ADD COLUMN IF NOT EXISTS Ly_thuyet integer NOT NULL DEFAULT 0;
+ALTER TABLE svChuongTrinhDaoTaoChiTiet ADD COLUMN IF NOT EXISTS Thuc_hanh integer NOT NULL DEFAULT 0;
+ALTER TABLE svChuongTrinhDaoTaoChiTiet ADD COLUMN IF NOT EXISTS Bai_tap integer NOT NULL DEFAULT 0;
+ALTER TABLE svChuongTrinhDaoTaoChiTiet ADD COLUMN IF NOT EXISTS Bai_tap_lon integer NOT NULL DEFAULT 0;
+ALTER TABLE svChuongTrinhDaoTaoChiTiet ADD COLUMN IF NOT EXISTS Tu_hoc integer NOT NULL DEFAULT 0;
+ALTER TABLE svChuongTrinhDaoTaoChiTiet ADD COLUMN IF NOT EXISTS Thuc_tap integer NOT NULL DEFAULT 0;
+ALTER TABLE svChuongTrinhDaoTaoChiTiet ADD COLUMN IF NOT EXISTS So_hoc_trinh_thuc_hanh numeric NOT NULL DEFAULT 0;
+ALTER TABLE svChuongTrinhDaoTaoChiTiet ADD COLUMN IF NOT EXISTS Kien_thuc integer NOT NULL DEFAULT 0;
+ALTER TABLE svChuongTrinhDaoTaoChiTiet ADD COLUMN IF NOT EXISTS Tu_chon integer NOT NULL DEFAULT 0;
+ALTER TABLE svChuongTrinhDaoTaoChiTiet ADD COLUMN IF NOT EXISTS Nhom_tu_chon integer NOT NULL DEFAULT 0;
+ALTER TABLE svChuongTrinhDaoTaoChiTiet ADD COLUMN IF NOT EXISTS He_so numeric NOT NULL DEFAULT 1;
+ALTER TABLE svChuongTrinhDaoTaoChiTiet ADD COLUMN IF NOT EXISTS Khong_tinh_TBCHT integer NOT NULL DEFAULT 0;
+ALTER TABLE svChuongTrinhDaoTaoChiTiet ADD COLUMN IF NOT EXISTS Mon_thuc_hanh integer NOT NULL DEFAULT 0;
+ALTER TABLE svChuongTrinhDaoTaoChiTiet ADD COLUMN IF NOT EXISTS Mon_ly_thuyet_thuc_hanh integer NOT NULL DEFAULT 0;
+ALTER TABLE svChuongTrinhDaoTaoChiTiet ADD COLUMN IF NOT EXISTS Mon_tot_nghiep integer NOT NULL DEFAULT 0;
+ALTER TABLE svChuongTrinhDaoTaoChiTiet ADD COLUMN IF NOT EXISTS Mon_dk_tn integer NOT NULL DEFAULT 0;
+ALTER TABLE svChuongTrinhDaoTaoChiTiet ADD COLUMN IF NOT EXISTS Mon_khoa_luan integer NOT NULL DEFAULT 0;
+ALTER TABLE svChuongTrinhDaoTaoChiTiet ADD COLUMN IF NOT EXISTS Ma_khoa_phu_trach varchar(20) NOT NULL DEFAULT '';
+ALTER TABLE svChuongTrinhDaoTaoChiTiet ADD COLUMN IF NOT EXISTS So_tin_chi_tien_quyet integer NOT NULL DEFAULT 0;
+ALTER TABLE svChuongTrinhDaoTaoChiTiet ADD COLUMN IF NOT EXISTS Mien_hoc_phi integer NOT NULL DEFAULT 0;
+ALTER TABLE svChuongTrinhDaoTaoChiTiet ADD COLUMN IF NOT EXISTS Thang_nhap_diem integer NOT NULL DEFAULT 0;
+ALTER TABLE svChuongTrinhDaoTaoChiTiet ADD COLUMN IF NOT EXISTS Mon_chung_chi integer NOT NULL DEFAULT 0;
+ALTER TABLE svChuongTrinhDaoTaoChiTiet ADD COLUMN IF NOT EXISTS ID_chung_chi integer NOT NULL DEFAULT 0;
+ALTER TABLE svChuongTrinhDaoTaoChiTiet ADD COLUMN IF NOT EXISTS ModifyUserName varchar(50) NOT NULL DEFAULT '';
+ALTER TABLE svChuongTrinhDaoTaoChiTiet ADD COLUMN IF NOT EXISTS ModifyDate timestamp NULL;
+CREATE TABLE IF NOT EXISTS svLoaiRangBuoc (Loai_rang_buoc integer PRIMARY KEY);
+ALTER TABLE svLoaiRangBuoc ADD COLUMN IF NOT EXISTS Ten_rang_buoc varchar(100) NOT NULL DEFAULT '';
 INSERT INTO svLoaiRangBuoc VALUES (1, 'TIÊN QUYẾT'), (2, 'HỌC TRƯỚC'), (3, 'SONG HÀNH') ON CONFLICT DO NOTHING;
-CREATE TABLE IF NOT EXISTS svChuongTrinhDaoTaoRangBuoc (ID_dt integer NOT NULL, ID_mon integer NOT NULL, ID_mon_rb integer NOT NULL, Loai_rang_buoc integer NOT NULL DEFAULT 1, PRIMARY KEY (ID_dt, ID_mon, ID_mon_rb));
+CREATE TABLE IF NOT EXISTS svChuongTrinhDaoTaoRangBuoc (ID_dt integer NOT NULL, ID_mon integer NOT NULL, ID_mon_rb integer NOT NULL, PRIMARY KEY (ID_dt, ID_mon, ID_mon_rb));
+ALTER TABLE svChuongTrinhDaoTaoRangBuoc ADD COLUMN IF NOT EXISTS Loai_rang_buoc integer NOT NULL DEFAULT 1;
 CREATE TABLE IF NOT EXISTS svChuongTrinhDaoTaoMonAnhXa (ID_dt1 integer NOT NULL, ID_mon1 integer NOT NULL, ID_dt2 integer NOT NULL, ID_mon2 integer NOT NULL, PRIMARY KEY (ID_dt1, ID_mon1, ID_dt2, ID_mon2));
 
 -- Departments and lecturers
-CREATE TABLE IF NOT EXISTS tkbBoMon (ID_bm serial PRIMARY KEY, Ma_bo_mon varchar(20) NOT NULL DEFAULT '', Bo_mon varchar(200) NOT NULL DEFAULT '', ID_khoa integer NOT NULL DEFAULT 0);
-CREATE TABLE IF NOT EXISTS tkbGiaoVien (
-    ID_cb serial PRIMARY KEY, Ma_cb varchar(20) NOT NULL DEFAULT '', Ho_ten varchar(200) NOT NULL DEFAULT '', Ten varchar(50) NOT NULL DEFAULT '',
-    Ngay_sinh timestamp NULL, ID_gioi_tinh integer NOT NULL DEFAULT 0, ID_khoa integer NOT NULL DEFAULT 0, ID_hoc_ham integer NOT NULL DEFAULT 0,
-    ID_hoc_vi integer NOT NULL DEFAULT 0, ID_chuc_danh integer NOT NULL DEFAULT 0, ID_chuc_vu integer NOT NULL DEFAULT 0,
-    Co_huu integer NOT NULL DEFAULT 0, Thinh_giang integer NOT NULL DEFAULT 0, Kiem_giang integer NOT NULL DEFAULT 0, Not_active integer NOT NULL DEFAULT 0,
-    Dia_chi_lien_he varchar(500) NOT NULL DEFAULT '', So_dien_thoai varchar(50) NOT NULL DEFAULT '', Email varchar(200) NOT NULL DEFAULT '');
+CREATE TABLE IF NOT EXISTS tkbBoMon (ID_bm serial PRIMARY KEY);
+ALTER TABLE tkbBoMon ADD COLUMN IF NOT EXISTS Ma_bo_mon varchar(20) NOT NULL DEFAULT '';
+ALTER TABLE tkbBoMon ADD COLUMN IF NOT EXISTS Bo_mon varchar(200) NOT NULL DEFAULT '';
+ALTER TABLE tkbBoMon ADD COLUMN IF NOT EXISTS ID_khoa integer NOT NULL DEFAULT 0;
+CREATE TABLE IF NOT EXISTS tkbGiaoVien (ID_cb serial PRIMARY KEY);
+ALTER TABLE tkbGiaoVien ADD COLUMN IF NOT EXISTS Ma_cb varchar(20) NOT NULL DEFAULT '';
+ALTER TABLE tkbGiaoVien ADD COLUMN IF NOT EXISTS Ho_ten varchar(200) NOT NULL DEFAULT '';
+ALTER TABLE tkbGiaoVien ADD COLUMN IF NOT EXISTS Ten varchar(50) NOT NULL DEFAULT '';
+ALTER TABLE tkbGiaoVien ADD COLUMN IF NOT EXISTS Ngay_sinh timestamp NULL;
+ALTER TABLE tkbGiaoVien ADD COLUMN IF NOT EXISTS ID_gioi_tinh integer NOT NULL DEFAULT 0;
+ALTER TABLE tkbGiaoVien ADD COLUMN IF NOT EXISTS ID_khoa integer NOT NULL DEFAULT 0;
+ALTER TABLE tkbGiaoVien ADD COLUMN IF NOT EXISTS ID_hoc_ham integer NOT NULL DEFAULT 0;
+ALTER TABLE tkbGiaoVien ADD COLUMN IF NOT EXISTS ID_hoc_vi integer NOT NULL DEFAULT 0;
+ALTER TABLE tkbGiaoVien ADD COLUMN IF NOT EXISTS ID_chuc_danh integer NOT NULL DEFAULT 0;
+ALTER TABLE tkbGiaoVien ADD COLUMN IF NOT EXISTS ID_chuc_vu integer NOT NULL DEFAULT 0;
+ALTER TABLE tkbGiaoVien ADD COLUMN IF NOT EXISTS Co_huu integer NOT NULL DEFAULT 0;
+ALTER TABLE tkbGiaoVien ADD COLUMN IF NOT EXISTS Thinh_giang integer NOT NULL DEFAULT 0;
+ALTER TABLE tkbGiaoVien ADD COLUMN IF NOT EXISTS Kiem_giang integer NOT NULL DEFAULT 0;
+ALTER TABLE tkbGiaoVien ADD COLUMN IF NOT EXISTS Not_active integer NOT NULL DEFAULT 0;
+ALTER TABLE tkbGiaoVien ADD COLUMN IF NOT EXISTS Dia_chi_lien_he varchar(500) NOT NULL DEFAULT '';
+ALTER TABLE tkbGiaoVien ADD COLUMN IF NOT EXISTS So_dien_thoai varchar(50) NOT NULL DEFAULT '';
+ALTER TABLE tkbGiaoVien ADD COLUMN IF NOT EXISTS Email varchar(200) NOT NULL DEFAULT '';
 CREATE TABLE IF NOT EXISTS tkbBoMonGiangVien (ID_bm integer NOT NULL, ID_cb integer NOT NULL, PRIMARY KEY (ID_bm, ID_cb));
-CREATE TABLE IF NOT EXISTS svHocHam (ID_hoc_ham serial PRIMARY KEY, Hoc_ham varchar(100) NOT NULL DEFAULT '');
-CREATE TABLE IF NOT EXISTS svHocVi (ID_hoc_vi serial PRIMARY KEY, Hoc_vi varchar(100) NOT NULL DEFAULT '');
-CREATE TABLE IF NOT EXISTS svChucVu (ID_chuc_vu serial PRIMARY KEY, Chuc_vu varchar(100) NOT NULL DEFAULT '');
-CREATE TABLE IF NOT EXISTS svChucDanh (ID_chuc_danh serial PRIMARY KEY, Chuc_danh varchar(100) NOT NULL DEFAULT '');
+CREATE TABLE IF NOT EXISTS svHocHam (ID_hoc_ham serial PRIMARY KEY);
+ALTER TABLE svHocHam ADD COLUMN IF NOT EXISTS Hoc_ham varchar(100) NOT NULL DEFAULT '';
+CREATE TABLE IF NOT EXISTS svHocVi (ID_hoc_vi serial PRIMARY KEY);
+ALTER TABLE svHocVi ADD COLUMN IF NOT EXISTS Hoc_vi varchar(100) NOT NULL DEFAULT '';
+CREATE TABLE IF NOT EXISTS svChucVu (ID_chuc_vu serial PRIMARY KEY);
+ALTER TABLE svChucVu ADD COLUMN IF NOT EXISTS Chuc_vu varchar(100) NOT NULL DEFAULT '';
+CREATE TABLE IF NOT EXISTS svChucDanh (ID_chuc_danh serial PRIMARY KEY);
+ALTER TABLE svChucDanh ADD COLUMN IF NOT EXISTS Chuc_danh varchar(100) NOT NULL DEFAULT '';
 
 -- Classes and students
-CREATE TABLE IF NOT EXISTS svLop (
-    ID_lop serial PRIMARY KEY, Ten_lop varchar(100) NOT NULL DEFAULT '', ID_he integer NOT NULL DEFAULT 0, ID_khoa integer NOT NULL DEFAULT 0,
-    Khoa_hoc integer NOT NULL DEFAULT 0, ID_chuyen_nganh integer NOT NULL DEFAULT 0, ID_dt integer NOT NULL DEFAULT 0,
-    Nien_khoa varchar(20) NOT NULL DEFAULT '', Ra_truong integer NOT NULL DEFAULT 0);
-CREATE TABLE IF NOT EXISTS svSinhVien (
-    ID_sv serial PRIMARY KEY, Ma_sv varchar(20) NOT NULL DEFAULT '', Ho_ten varchar(200) NOT NULL DEFAULT '', Ngay_sinh timestamp NULL,
-    ID_gioi_tinh integer NOT NULL DEFAULT 0, ID_lop integer NOT NULL DEFAULT 0, Mat_khau varchar(100) NOT NULL DEFAULT '', Active integer NOT NULL DEFAULT 1);
+CREATE TABLE IF NOT EXISTS svLop (ID_lop serial PRIMARY KEY);
+ALTER TABLE svLop ADD COLUMN IF NOT EXISTS Ten_lop varchar(100) NOT NULL DEFAULT '';
+ALTER TABLE svLop ADD COLUMN IF NOT EXISTS ID_he integer NOT NULL DEFAULT 0;
+ALTER TABLE svLop ADD COLUMN IF NOT EXISTS ID_khoa integer NOT NULL DEFAULT 0;
+ALTER TABLE svLop ADD COLUMN IF NOT EXISTS Khoa_hoc integer NOT NULL DEFAULT 0;
+ALTER TABLE svLop ADD COLUMN IF NOT EXISTS ID_chuyen_nganh integer NOT NULL DEFAULT 0;
+ALTER TABLE svLop ADD COLUMN IF NOT EXISTS ID_dt integer NOT NULL DEFAULT 0;
+ALTER TABLE svLop ADD COLUMN IF NOT EXISTS Nien_khoa varchar(20) NOT NULL DEFAULT '';
+ALTER TABLE svLop ADD COLUMN IF NOT EXISTS Ra_truong integer NOT NULL DEFAULT 0;
+CREATE TABLE IF NOT EXISTS svSinhVien (ID_sv serial PRIMARY KEY);
+ALTER TABLE svSinhVien ADD COLUMN IF NOT EXISTS Ma_sv varchar(20) NOT NULL DEFAULT '';
+ALTER TABLE svSinhVien ADD COLUMN IF NOT EXISTS Ho_ten varchar(200) NOT NULL DEFAULT '';
+ALTER TABLE svSinhVien ADD COLUMN IF NOT EXISTS Ngay_sinh timestamp NULL;
+ALTER TABLE svSinhVien ADD COLUMN IF NOT EXISTS ID_gioi_tinh integer NOT NULL DEFAULT 0;
+ALTER TABLE svSinhVien ADD COLUMN IF NOT EXISTS ID_lop integer NOT NULL DEFAULT 0;
+ALTER TABLE svSinhVien ADD COLUMN IF NOT EXISTS Mat_khau varchar(100) NOT NULL DEFAULT '';
+ALTER TABLE svSinhVien ADD COLUMN IF NOT EXISTS Active integer NOT NULL DEFAULT 1;
+ALTER TABLE svSinhVien ADD COLUMN IF NOT EXISTS ID_tinh_ns varchar(20) NOT NULL DEFAULT '';
+ALTER TABLE svSinhVien ADD COLUMN IF NOT EXISTS ID_doi_tuong_TC integer NOT NULL DEFAULT 0;
+ALTER TABLE svSinhVien ADD COLUMN IF NOT EXISTS Anh text NULL;
 
 -- Disciplinary records
-CREATE TABLE IF NOT EXISTS svKyLuat (ID_ky_luat serial PRIMARY KEY, ID_sv integer NOT NULL, Muc_xu_ly integer NOT NULL DEFAULT 1, Noi_dung varchar(500) NOT NULL DEFAULT '', So_quyet_dinh varchar(50) NOT NULL DEFAULT '', Ngay_quyet_dinh timestamp NULL, Xoa_ky_luat integer NOT NULL DEFAULT 0);
+CREATE TABLE IF NOT EXISTS svKyLuat (ID_ky_luat serial PRIMARY KEY);
+ALTER TABLE svKyLuat ADD COLUMN IF NOT EXISTS ID_sv integer NOT NULL;
+ALTER TABLE svKyLuat ADD COLUMN IF NOT EXISTS Muc_xu_ly integer NOT NULL DEFAULT 1;
+ALTER TABLE svKyLuat ADD COLUMN IF NOT EXISTS Noi_dung varchar(500) NOT NULL DEFAULT '';
+ALTER TABLE svKyLuat ADD COLUMN IF NOT EXISTS So_quyet_dinh varchar(50) NOT NULL DEFAULT '';
+ALTER TABLE svKyLuat ADD COLUMN IF NOT EXISTS Ngay_quyet_dinh timestamp NULL;
+ALTER TABLE svKyLuat ADD COLUMN IF NOT EXISTS Xoa_ky_luat integer NOT NULL DEFAULT 0;
 
 -- Students barred from an exam
-CREATE TABLE IF NOT EXISTS svDanhSachKhongThi (ID_sv integer NOT NULL, ID_mon integer NOT NULL, Hoc_ky integer NOT NULL, Nam_hoc varchar(20) NOT NULL, Ly_do varchar(500) NOT NULL DEFAULT '', PRIMARY KEY (ID_sv, ID_mon, Hoc_ky, Nam_hoc));
+CREATE TABLE IF NOT EXISTS svDanhSachKhongThi (ID_sv integer NOT NULL, ID_mon integer NOT NULL, Hoc_ky integer NOT NULL, Nam_hoc varchar(20) NOT NULL);
+ALTER TABLE svDanhSachKhongThi ADD COLUMN IF NOT EXISTS Ly_do varchar(500) NOT NULL DEFAULT '';
 
 -- Exam organisation: an exam (subject, round, term), its rooms and its candidates
-CREATE TABLE IF NOT EXISTS svPhongHoc (ID_phong serial PRIMARY KEY, Ten_phong varchar(100) NOT NULL DEFAULT '', So_cho_thi integer NOT NULL DEFAULT 0, ID_toa_nha integer NOT NULL DEFAULT 0);
-CREATE TABLE IF NOT EXISTS svToChucThi (
-    ID_thi serial PRIMARY KEY, ID_he integer NOT NULL DEFAULT 0, ID_khoa integer NOT NULL DEFAULT 0, Khoa_hoc integer NOT NULL DEFAULT 0,
-    ID_chuyen_nganh integer NOT NULL DEFAULT 0, ID_mon integer NOT NULL, Hoc_ky integer NOT NULL, Nam_hoc varchar(20) NOT NULL,
-    Lan_thi integer NOT NULL DEFAULT 1, Dot_thi integer NOT NULL DEFAULT 1, Ngay_thi timestamp NULL, Ca_thi integer NOT NULL DEFAULT 1,
-    Gio_thi varchar(20) NOT NULL DEFAULT '', Tu_tiet integer NOT NULL DEFAULT 0, Den_tiet integer NOT NULL DEFAULT 0);
-CREATE TABLE IF NOT EXISTS svToChucThiPhong (
-    ID_phong_thi serial PRIMARY KEY, ID_thi integer NOT NULL, ID_phong integer NOT NULL DEFAULT 0, Ten_phong varchar(100) NOT NULL DEFAULT '',
-    So_sv integer NOT NULL DEFAULT 0, ID_giam_thi1 integer NOT NULL DEFAULT 0, ID_giam_thi2 integer NOT NULL DEFAULT 0,
-    ID_giam_thi3 integer NOT NULL DEFAULT 0, ID_giam_thi4 integer NOT NULL DEFAULT 0);
-CREATE TABLE IF NOT EXISTS svToChucThiChiTiet (
-    ID_ds_thi serial PRIMARY KEY, ID_thi integer NOT NULL, ID_phong_thi integer NOT NULL DEFAULT 0, ID_sv integer NOT NULL,
-    STT_ds_thi integer NOT NULL DEFAULT 0, So_bao_danh varchar(20) NOT NULL DEFAULT '', So_phach varchar(20) NOT NULL DEFAULT '',
-    Tui_so integer NULL, Ky_hieu_thi varchar(20) NOT NULL DEFAULT '', Ghi_chu_thi varchar(500) NOT NULL DEFAULT '',
-    Ghi_chu_danh_phach varchar(500) NOT NULL DEFAULT '', Hoc_ky_thi integer NOT NULL DEFAULT 0, Nam_hoc_thi varchar(20) NOT NULL DEFAULT '',
-    UNIQUE (ID_thi, ID_sv));
+CREATE TABLE IF NOT EXISTS svPhongHoc (ID_phong serial PRIMARY KEY);
+ALTER TABLE svPhongHoc ADD COLUMN IF NOT EXISTS Ten_phong varchar(100) NOT NULL DEFAULT '';
+ALTER TABLE svPhongHoc ADD COLUMN IF NOT EXISTS So_cho_thi integer NOT NULL DEFAULT 0;
+ALTER TABLE svPhongHoc ADD COLUMN IF NOT EXISTS ID_toa_nha integer NOT NULL DEFAULT 0;
+CREATE TABLE IF NOT EXISTS svToChucThi (ID_thi serial PRIMARY KEY);
+ALTER TABLE svToChucThi ADD COLUMN IF NOT EXISTS ID_he integer NOT NULL DEFAULT 0;
+ALTER TABLE svToChucThi ADD COLUMN IF NOT EXISTS ID_khoa integer NOT NULL DEFAULT 0;
+ALTER TABLE svToChucThi ADD COLUMN IF NOT EXISTS Khoa_hoc integer NOT NULL DEFAULT 0;
+ALTER TABLE svToChucThi ADD COLUMN IF NOT EXISTS ID_chuyen_nganh integer NOT NULL DEFAULT 0;
+ALTER TABLE svToChucThi ADD COLUMN IF NOT EXISTS ID_mon integer NOT NULL;
+ALTER TABLE svToChucThi ADD COLUMN IF NOT EXISTS Hoc_ky integer NOT NULL;
+ALTER TABLE svToChucThi ADD COLUMN IF NOT EXISTS Nam_hoc varchar(20) NOT NULL;
+ALTER TABLE svToChucThi ADD COLUMN IF NOT EXISTS Lan_thi integer NOT NULL DEFAULT 1;
+ALTER TABLE svToChucThi ADD COLUMN IF NOT EXISTS Dot_thi integer NOT NULL DEFAULT 1;
+ALTER TABLE svToChucThi ADD COLUMN IF NOT EXISTS Ngay_thi timestamp NULL;
+ALTER TABLE svToChucThi ADD COLUMN IF NOT EXISTS Ca_thi integer NOT NULL DEFAULT 1;
+ALTER TABLE svToChucThi ADD COLUMN IF NOT EXISTS Gio_thi varchar(20) NOT NULL DEFAULT '';
+ALTER TABLE svToChucThi ADD COLUMN IF NOT EXISTS Tu_tiet integer NOT NULL DEFAULT 0;
+ALTER TABLE svToChucThi ADD COLUMN IF NOT EXISTS Den_tiet integer NOT NULL DEFAULT 0;
+CREATE TABLE IF NOT EXISTS svToChucThiPhong (ID_phong_thi serial PRIMARY KEY);
+ALTER TABLE svToChucThiPhong ADD COLUMN IF NOT EXISTS ID_thi integer NOT NULL;
+ALTER TABLE svToChucThiPhong ADD COLUMN IF NOT EXISTS ID_phong integer NOT NULL DEFAULT 0;
+ALTER TABLE svToChucThiPhong ADD COLUMN IF NOT EXISTS Ten_phong varchar(100) NOT NULL DEFAULT '';
+ALTER TABLE svToChucThiPhong ADD COLUMN IF NOT EXISTS So_sv integer NOT NULL DEFAULT 0;
+ALTER TABLE svToChucThiPhong ADD COLUMN IF NOT EXISTS ID_giam_thi1 integer NOT NULL DEFAULT 0;
+ALTER TABLE svToChucThiPhong ADD COLUMN IF NOT EXISTS ID_giam_thi2 integer NOT NULL DEFAULT 0;
+ALTER TABLE svToChucThiPhong ADD COLUMN IF NOT EXISTS ID_giam_thi3 integer NOT NULL DEFAULT 0;
+ALTER TABLE svToChucThiPhong ADD COLUMN IF NOT EXISTS ID_giam_thi4 integer NOT NULL DEFAULT 0;
+CREATE TABLE IF NOT EXISTS svToChucThiChiTiet (ID_ds_thi serial PRIMARY KEY, ID_thi integer NOT NULL, ID_sv integer NOT NULL, UNIQUE (ID_thi, ID_sv));
+ALTER TABLE svToChucThiChiTiet ADD COLUMN IF NOT EXISTS ID_phong_thi integer NOT NULL DEFAULT 0;
+ALTER TABLE svToChucThiChiTiet ADD COLUMN IF NOT EXISTS STT_ds_thi integer NOT NULL DEFAULT 0;
+ALTER TABLE svToChucThiChiTiet ADD COLUMN IF NOT EXISTS So_bao_danh varchar(20) NOT NULL DEFAULT '';
+ALTER TABLE svToChucThiChiTiet ADD COLUMN IF NOT EXISTS So_phach varchar(20) NOT NULL DEFAULT '';
+ALTER TABLE svToChucThiChiTiet ADD COLUMN IF NOT EXISTS Tui_so integer NULL;
+ALTER TABLE svToChucThiChiTiet ADD COLUMN IF NOT EXISTS Ky_hieu_thi varchar(20) NOT NULL DEFAULT '';
+ALTER TABLE svToChucThiChiTiet ADD COLUMN IF NOT EXISTS Ghi_chu_thi varchar(500) NOT NULL DEFAULT '';
+ALTER TABLE svToChucThiChiTiet ADD COLUMN IF NOT EXISTS Ghi_chu_danh_phach varchar(500) NOT NULL DEFAULT '';
+ALTER TABLE svToChucThiChiTiet ADD COLUMN IF NOT EXISTS Hoc_ky_thi integer NOT NULL DEFAULT 0;
+ALTER TABLE svToChucThiChiTiet ADD COLUMN IF NOT EXISTS Nam_hoc_thi varchar(20) NOT NULL DEFAULT '';
 
 -- Credit classes of a term
-CREATE TABLE IF NOT EXISTS svMonTinChi (ID_mon_tc serial PRIMARY KEY, ID_mon integer NOT NULL, ID_he integer NOT NULL DEFAULT 0, ID_khoa integer NOT NULL DEFAULT 0, Hoc_ky integer NOT NULL, Nam_hoc varchar(20) NOT NULL, So_tin_chi numeric NOT NULL DEFAULT 0);
-CREATE TABLE IF NOT EXISTS svLopTinChi (ID_lop_tc serial PRIMARY KEY, ID_mon_tc integer NOT NULL, Ten_lop_tc varchar(100) NOT NULL DEFAULT '', Phong_hoc varchar(100) NOT NULL DEFAULT '', ID_cb integer NOT NULL DEFAULT 0);
+CREATE TABLE IF NOT EXISTS svMonTinChi (ID_mon_tc serial PRIMARY KEY);
+ALTER TABLE svMonTinChi ADD COLUMN IF NOT EXISTS ID_mon integer NOT NULL;
+ALTER TABLE svMonTinChi ADD COLUMN IF NOT EXISTS ID_he integer NOT NULL DEFAULT 0;
+ALTER TABLE svMonTinChi ADD COLUMN IF NOT EXISTS ID_khoa integer NOT NULL DEFAULT 0;
+ALTER TABLE svMonTinChi ADD COLUMN IF NOT EXISTS Hoc_ky integer NOT NULL;
+ALTER TABLE svMonTinChi ADD COLUMN IF NOT EXISTS Nam_hoc varchar(20) NOT NULL;
+ALTER TABLE svMonTinChi ADD COLUMN IF NOT EXISTS So_tin_chi numeric NOT NULL DEFAULT 0;
+CREATE TABLE IF NOT EXISTS svLopTinChi (ID_lop_tc serial PRIMARY KEY);
+ALTER TABLE svLopTinChi ADD COLUMN IF NOT EXISTS ID_mon_tc integer NOT NULL;
+ALTER TABLE svLopTinChi ADD COLUMN IF NOT EXISTS Ten_lop_tc varchar(100) NOT NULL DEFAULT '';
+ALTER TABLE svLopTinChi ADD COLUMN IF NOT EXISTS Phong_hoc varchar(100) NOT NULL DEFAULT '';
+ALTER TABLE svLopTinChi ADD COLUMN IF NOT EXISTS ID_cb integer NOT NULL DEFAULT 0;
 CREATE TABLE IF NOT EXISTS svDanhSachLopTinChi (ID_lop_tc integer NOT NULL, ID_sv integer NOT NULL, PRIMARY KEY (ID_lop_tc, ID_sv));
 
 -- Retake and improvement lists
-CREATE TABLE IF NOT EXISTS svDanhSachHocLai (ID_sv integer NOT NULL, ID_mon integer NOT NULL, Hoc_ky integer NOT NULL, Nam_hoc varchar(20) NOT NULL, ID_lop integer NOT NULL DEFAULT 0, So_hoc_trinh numeric NOT NULL DEFAULT 0, Ten_lop_hoc_lai varchar(100) NOT NULL DEFAULT '', PRIMARY KEY (ID_sv, ID_mon, Hoc_ky, Nam_hoc));
-CREATE TABLE IF NOT EXISTS svDanhSachThiCaiThien (ID_sv integer NOT NULL, ID_mon integer NOT NULL, Hoc_ky integer NOT NULL, Nam_hoc varchar(20) NOT NULL, So_hoc_trinh numeric NOT NULL DEFAULT 0, PRIMARY KEY (ID_sv, ID_mon, Hoc_ky, Nam_hoc));
+CREATE TABLE IF NOT EXISTS svDanhSachHocLai (ID_sv integer NOT NULL, ID_mon integer NOT NULL, Hoc_ky integer NOT NULL, Nam_hoc varchar(20) NOT NULL, PRIMARY KEY (ID_sv, ID_mon, Hoc_ky, Nam_hoc));
+ALTER TABLE svDanhSachHocLai ADD COLUMN IF NOT EXISTS ID_lop integer NOT NULL DEFAULT 0;
+ALTER TABLE svDanhSachHocLai ADD COLUMN IF NOT EXISTS So_hoc_trinh numeric NOT NULL DEFAULT 0;
+ALTER TABLE svDanhSachHocLai ADD COLUMN IF NOT EXISTS Ten_lop_hoc_lai varchar(100) NOT NULL DEFAULT '';
+ALTER TABLE svDanhSachHocLai ADD COLUMN IF NOT EXISTS Ngay_cap_nhat timestamp NULL;
+CREATE TABLE IF NOT EXISTS svDanhSachThiCaiThien (ID_sv integer NOT NULL, ID_mon integer NOT NULL, Hoc_ky integer NOT NULL, Nam_hoc varchar(20) NOT NULL, PRIMARY KEY (ID_sv, ID_mon, Hoc_ky, Nam_hoc));
+ALTER TABLE svDanhSachThiCaiThien ADD COLUMN IF NOT EXISTS So_hoc_trinh numeric NOT NULL DEFAULT 0;
+ALTER TABLE svDanhSachThiCaiThien ADD COLUMN IF NOT EXISTS Ngay_cap_nhat timestamp NULL;
+
+-- Other debts before graduation, internships
+CREATE TABLE IF NOT EXISTS svDanhSachNoTotNghiepKhac (ID_sv integer NOT NULL, ID_loai_no_khac integer NOT NULL DEFAULT 1, PRIMARY KEY (ID_sv, ID_loai_no_khac));
+ALTER TABLE svDanhSachNoTotNghiepKhac ADD COLUMN IF NOT EXISTS Noi_dung varchar(1000) NOT NULL DEFAULT '';
+ALTER TABLE svDanhSachNoTotNghiepKhac ADD COLUMN IF NOT EXISTS Ly_do varchar(1000) NOT NULL DEFAULT '';
+ALTER TABLE svDanhSachNoTotNghiepKhac ADD COLUMN IF NOT EXISTS CreateUserName varchar(50) NOT NULL DEFAULT '';
+ALTER TABLE svDanhSachNoTotNghiepKhac ADD COLUMN IF NOT EXISTS CreateDate timestamp NULL;
+CREATE TABLE IF NOT EXISTS svDanhSachThucTap (ID_sv integer NOT NULL, Dot_thuc_tap integer NOT NULL, Nam_hoc varchar(20) NOT NULL, PRIMARY KEY (ID_sv, Dot_thuc_tap, Nam_hoc));
+ALTER TABLE svDanhSachThucTap ADD COLUMN IF NOT EXISTS ID_noi_thuc_tap integer NOT NULL DEFAULT 0;
+ALTER TABLE svDanhSachThucTap ADD COLUMN IF NOT EXISTS To_thuc_tap varchar(50) NOT NULL DEFAULT '';
+ALTER TABLE svDanhSachThucTap ADD COLUMN IF NOT EXISTS ID_giao_vien integer NOT NULL DEFAULT 0;
+ALTER TABLE svDanhSachThucTap ADD COLUMN IF NOT EXISTS Tu_ngay_thuc_tap timestamp NULL;
+ALTER TABLE svDanhSachThucTap ADD COLUMN IF NOT EXISTS Den_ngay_thuc_tap timestamp NULL;
+ALTER TABLE svDanhSachThucTap ADD COLUMN IF NOT EXISTS Ghi_chu varchar(500) NOT NULL DEFAULT '';
+CREATE TABLE IF NOT EXISTS svDanhSachXetThucTap (ID_thuc_tap serial PRIMARY KEY);
+ALTER TABLE svDanhSachXetThucTap ADD COLUMN IF NOT EXISTS ID_sv integer NOT NULL;
+ALTER TABLE svDanhSachXetThucTap ADD COLUMN IF NOT EXISTS ID_mon integer NOT NULL DEFAULT 0;
+ALTER TABLE svDanhSachXetThucTap ADD COLUMN IF NOT EXISTS Hoc_ky integer NOT NULL DEFAULT 0;
+ALTER TABLE svDanhSachXetThucTap ADD COLUMN IF NOT EXISTS Nam_hoc varchar(20) NOT NULL DEFAULT '';
+ALTER TABLE svDanhSachXetThucTap ADD COLUMN IF NOT EXISTS Du_dieu_kien_thuc_tap integer NOT NULL DEFAULT 0;
+ALTER TABLE svDanhSachXetThucTap ADD COLUMN IF NOT EXISTS So_tin_chi_tich_luy numeric NOT NULL DEFAULT 0;
+ALTER TABLE svDanhSachXetThucTap ADD COLUMN IF NOT EXISTS Ly_do varchar(1000) NOT NULL DEFAULT '';
+ALTER TABLE svDanhSachXetThucTap ADD COLUMN IF NOT EXISTS Ghi_chu varchar(500) NOT NULL DEFAULT '';
+CREATE TABLE IF NOT EXISTS svNoiThucTap (ID_noi_thuc_tap serial PRIMARY KEY);
+ALTER TABLE svNoiThucTap ADD COLUMN IF NOT EXISTS Noi_thuc_tap varchar(200) NOT NULL DEFAULT '';
+
+-- Report menu settings of a function
+CREATE TABLE IF NOT EXISTS htBaoCaoThietLap (ID_chuc_nang integer NOT NULL, Nhom integer NOT NULL DEFAULT 1, STT integer NOT NULL, PRIMARY KEY (ID_chuc_nang, Nhom, STT));
+ALTER TABLE htBaoCaoThietLap ADD COLUMN IF NOT EXISTS Nhan_cu varchar(200) NOT NULL DEFAULT '';
+ALTER TABLE htBaoCaoThietLap ADD COLUMN IF NOT EXISTS Nhan_moi varchar(200) NOT NULL DEFAULT '';
+ALTER TABLE htBaoCaoThietLap ADD COLUMN IF NOT EXISTS Hide integer NOT NULL DEFAULT 0;
 
 -- Report headings of a unit
-CREATE TABLE IF NOT EXISTS svBaoCaoTieuDe (
-    ID_dv varchar(20) NOT NULL DEFAULT '', Tieu_de_ten_bo varchar(200) NOT NULL DEFAULT '', Tieu_de_Ten_truong varchar(200) NOT NULL DEFAULT '',
-    Tieu_de_chuc_danh1 varchar(200) NOT NULL DEFAULT '', Tieu_de_chuc_danh2 varchar(200) NOT NULL DEFAULT '', Tieu_de_chuc_danh3 varchar(200) NOT NULL DEFAULT '', Tieu_de_chuc_danh4 varchar(200) NOT NULL DEFAULT '',
-    Tieu_de_nguoi_ky1 varchar(200) NOT NULL DEFAULT '', Tieu_de_nguoi_ky2 varchar(200) NOT NULL DEFAULT '', Tieu_de_nguoi_ky3 varchar(200) NOT NULL DEFAULT '', Tieu_de_nguoi_ky4 varchar(200) NOT NULL DEFAULT '',
-    Tieu_de_noi_ky varchar(200) NOT NULL DEFAULT '', PRIMARY KEY (ID_dv));
+CREATE TABLE IF NOT EXISTS svBaoCaoTieuDe (ID_dv varchar(20) NOT NULL DEFAULT '', PRIMARY KEY (ID_dv));
+ALTER TABLE svBaoCaoTieuDe ADD COLUMN IF NOT EXISTS Tieu_de_ten_bo varchar(200) NOT NULL DEFAULT '';
+ALTER TABLE svBaoCaoTieuDe ADD COLUMN IF NOT EXISTS Tieu_de_Ten_truong varchar(200) NOT NULL DEFAULT '';
+ALTER TABLE svBaoCaoTieuDe ADD COLUMN IF NOT EXISTS Tieu_de_chuc_danh1 varchar(200) NOT NULL DEFAULT '';
+ALTER TABLE svBaoCaoTieuDe ADD COLUMN IF NOT EXISTS Tieu_de_chuc_danh2 varchar(200) NOT NULL DEFAULT '';
+ALTER TABLE svBaoCaoTieuDe ADD COLUMN IF NOT EXISTS Tieu_de_chuc_danh3 varchar(200) NOT NULL DEFAULT '';
+ALTER TABLE svBaoCaoTieuDe ADD COLUMN IF NOT EXISTS Tieu_de_chuc_danh4 varchar(200) NOT NULL DEFAULT '';
+ALTER TABLE svBaoCaoTieuDe ADD COLUMN IF NOT EXISTS Tieu_de_nguoi_ky1 varchar(200) NOT NULL DEFAULT '';
+ALTER TABLE svBaoCaoTieuDe ADD COLUMN IF NOT EXISTS Tieu_de_nguoi_ky2 varchar(200) NOT NULL DEFAULT '';
+ALTER TABLE svBaoCaoTieuDe ADD COLUMN IF NOT EXISTS Tieu_de_nguoi_ky3 varchar(200) NOT NULL DEFAULT '';
+ALTER TABLE svBaoCaoTieuDe ADD COLUMN IF NOT EXISTS Tieu_de_nguoi_ky4 varchar(200) NOT NULL DEFAULT '';
+ALTER TABLE svBaoCaoTieuDe ADD COLUMN IF NOT EXISTS Tieu_de_noi_ky varchar(200) NOT NULL DEFAULT '';
 
 -- Merging two subjects that stand twice: marks, curricula and exams of @ID_mon_trung move to @ID_mon, then it goes.
 CREATE OR REPLACE FUNCTION sp_svUpdateMonHocTrung(id_mon integer, id_mon_trung integer) RETURNS integer LANGUAGE plpgsql AS $$
