@@ -168,8 +168,8 @@ CREATE TABLE IF NOT EXISTS svDiemLog (
     Nam_hoc varchar(20) NOT NULL DEFAULT '', Diem_cu varchar(20), Diem_moi varchar(20), UserName varchar(50) NOT NULL DEFAULT '', Thoi_gian timestamp NOT NULL DEFAULT now()
 );
 CREATE TABLE IF NOT EXISTS svDiemCongThuc (
-    ID_cong_thuc serial PRIMARY KEY, Ten_cong_thuc varchar(200) NOT NULL DEFAULT '', Cong_thuc_TBCHP varchar(500) NOT NULL DEFAULT '',
-    Cong_thuc_TBCBP varchar(500) NOT NULL DEFAULT ''
+    ID_cong_thuc serial PRIMARY KEY, Ten_cong_thuc varchar(200) NOT NULL DEFAULT '', Cong_thuc_tinh_diem_TBCHP varchar(500) NOT NULL DEFAULT '',
+    Cong_thuc_tinh_diem_TBCBP varchar(500) NOT NULL DEFAULT ''
 );
 -- Summaries of a term (HK), year (NH), whole course (TK), second major (TK2); _HB: for scholarships
 CREATE TABLE IF NOT EXISTS svTongHopDiem (
@@ -182,3 +182,64 @@ CREATE TABLE IF NOT EXISTS svTongHopDiem (
 -- Second-major students: the programme of their second major
 CREATE TABLE IF NOT EXISTS svDanhSachNganh2 (ID_sv integer NOT NULL);
 ALTER TABLE svDanhSachNganh2 ADD COLUMN IF NOT EXISTS ID_dt2 integer NOT NULL DEFAULT 0;
+-- Academic standing: credit warnings and dismissals, year-system review
+CREATE TABLE IF NOT EXISTS svTongHopXetThoiHocCanhBao (
+    ID_sv integer NOT NULL, ID_lop integer NOT NULL DEFAULT 0, Hoc_ky integer NOT NULL, Nam_hoc varchar(20) NOT NULL, Nam_dao_tao integer NOT NULL DEFAULT 1,
+    TBC_ky_xet numeric, TBCTK numeric, TBCTL numeric, Tong_so_tin_chi_no numeric NOT NULL DEFAULT 0, Ly_do varchar(500) NOT NULL DEFAULT '',
+    Du_lieu_xet varchar(1000) NOT NULL DEFAULT '', CreateUserName varchar(50) NOT NULL DEFAULT '', CreateDate timestamp
+);
+CREATE TABLE IF NOT EXISTS svTongHopXetThoiHoc (
+    ID_sv integer NOT NULL, ID_lop integer NOT NULL DEFAULT 0, Hoc_ky integer NOT NULL, Nam_hoc varchar(20) NOT NULL, Ly_do varchar(500) NOT NULL DEFAULT '',
+    Du_lieu_xet varchar(1000) NOT NULL DEFAULT '', CreateUserName varchar(50) NOT NULL DEFAULT '', CreateDate timestamp
+);
+CREATE TABLE IF NOT EXISTS svXetNienChe (
+    ID_sv integer NOT NULL, Nam_hoc varchar(20) NOT NULL, TBC_nam numeric, So_tin_chi_no numeric NOT NULL DEFAULT 0, Ket_qua varchar(2) NOT NULL,
+    UserName varchar(50) NOT NULL DEFAULT '', Ngay_xet timestamp, PRIMARY KEY (ID_sv, Nam_hoc)
+);
+-- Thesis and graduation exam lists
+CREATE TABLE IF NOT EXISTS svDanhSachLuanVan (ID_sv integer NOT NULL);
+CREATE TABLE IF NOT EXISTS svDanhSachThiTotNghiep (ID_sv integer NOT NULL);
+DO $$ DECLARE t text; BEGIN
+  FOREACH t IN ARRAY ARRAY['svdanhsachluanvan', 'svdanhsachthitotnghiep'] LOOP
+    EXECUTE format('ALTER TABLE %I ADD COLUMN IF NOT EXISTS Nam_hoc varchar(20) NOT NULL DEFAULT ''''', t);
+    EXECUTE format('ALTER TABLE %I ADD COLUMN IF NOT EXISTS Lan_xet integer NOT NULL DEFAULT 1', t);
+    EXECUTE format('ALTER TABLE %I ADD COLUMN IF NOT EXISTS TBCHT10 numeric', t);
+    EXECUTE format('ALTER TABLE %I ADD COLUMN IF NOT EXISTS TBCHT4 numeric', t);
+    EXECUTE format('ALTER TABLE %I ADD COLUMN IF NOT EXISTS Xep_loai4 varchar(50) NOT NULL DEFAULT ''''', t);
+    EXECUTE format('ALTER TABLE %I ADD COLUMN IF NOT EXISTS Xep_hang varchar(50) NOT NULL DEFAULT ''''', t);
+    EXECUTE format('ALTER TABLE %I ADD COLUMN IF NOT EXISTS So_tin_chi_no numeric NOT NULL DEFAULT 0', t);
+    EXECUTE format('ALTER TABLE %I ADD COLUMN IF NOT EXISTS So_lan_thi integer NOT NULL DEFAULT 0', t);
+    EXECUTE format('ALTER TABLE %I ADD COLUMN IF NOT EXISTS Du_dieu_kien integer NOT NULL DEFAULT 1', t);
+    EXECUTE format('ALTER TABLE %I ADD COLUMN IF NOT EXISTS Ly_do varchar(500) NOT NULL DEFAULT ''''', t);
+    EXECUTE format('ALTER TABLE %I ADD COLUMN IF NOT EXISTS Ghi_chu varchar(500) NOT NULL DEFAULT ''''', t);
+    EXECUTE format('ALTER TABLE %I ADD COLUMN IF NOT EXISTS Locked integer NOT NULL DEFAULT 0', t);
+    EXECUTE format('ALTER TABLE %I ADD COLUMN IF NOT EXISTS CreateUserName varchar(50) NOT NULL DEFAULT ''''', t);
+    EXECUTE format('ALTER TABLE %I ADD COLUMN IF NOT EXISTS CreateDate timestamp', t);
+  END LOOP;
+END $$;
+-- Certificates: the subjects of a certificate
+CREATE TABLE IF NOT EXISTS svLoaiChungChiDanhSachMon (ID_chung_chi integer NOT NULL, ID_mon integer NOT NULL);
+-- Graduation: graduates and the others, other debts
+CREATE TABLE IF NOT EXISTS svDanhSachTotNghiep (ID_sv integer NOT NULL);
+ALTER TABLE svDanhSachTotNghiep ADD COLUMN IF NOT EXISTS ID_dt integer NOT NULL DEFAULT 0;
+ALTER TABLE svDanhSachTotNghiep ADD COLUMN IF NOT EXISTS Nganh integer NOT NULL DEFAULT 1;
+ALTER TABLE svDanhSachTotNghiep ADD COLUMN IF NOT EXISTS Lan_xet integer NOT NULL DEFAULT 1;
+ALTER TABLE svDanhSachTotNghiep ADD COLUMN IF NOT EXISTS Nam_hoc varchar(20) NOT NULL DEFAULT '';
+ALTER TABLE svDanhSachTotNghiep ADD COLUMN IF NOT EXISTS TBCHT10 numeric;
+ALTER TABLE svDanhSachTotNghiep ADD COLUMN IF NOT EXISTS TBCHT4 numeric;
+ALTER TABLE svDanhSachTotNghiep ADD COLUMN IF NOT EXISTS Xep_loai varchar(50) NOT NULL DEFAULT '';
+ALTER TABLE svDanhSachTotNghiep ADD COLUMN IF NOT EXISTS Tong_so_tin_chi numeric NOT NULL DEFAULT 0;
+ALTER TABLE svDanhSachTotNghiep ADD COLUMN IF NOT EXISTS Locked integer NOT NULL DEFAULT 0;
+ALTER TABLE svDanhSachTotNghiep ADD COLUMN IF NOT EXISTS UserName varchar(50) NOT NULL DEFAULT '';
+ALTER TABLE svDanhSachTotNghiep ADD COLUMN IF NOT EXISTS Ngay_xet timestamp;
+CREATE TABLE IF NOT EXISTS svDanhSachChuaTotNghiep (ID_sv integer NOT NULL);
+ALTER TABLE svDanhSachChuaTotNghiep ADD COLUMN IF NOT EXISTS ID_dt integer NOT NULL DEFAULT 0;
+ALTER TABLE svDanhSachChuaTotNghiep ADD COLUMN IF NOT EXISTS Nganh integer NOT NULL DEFAULT 1;
+ALTER TABLE svDanhSachChuaTotNghiep ADD COLUMN IF NOT EXISTS Lan_xet integer NOT NULL DEFAULT 1;
+ALTER TABLE svDanhSachChuaTotNghiep ADD COLUMN IF NOT EXISTS Nam_hoc varchar(20) NOT NULL DEFAULT '';
+ALTER TABLE svDanhSachChuaTotNghiep ADD COLUMN IF NOT EXISTS TBCHT10 numeric;
+ALTER TABLE svDanhSachChuaTotNghiep ADD COLUMN IF NOT EXISTS TBCHT4 numeric;
+ALTER TABLE svDanhSachChuaTotNghiep ADD COLUMN IF NOT EXISTS So_tin_chi_no numeric NOT NULL DEFAULT 0;
+ALTER TABLE svDanhSachChuaTotNghiep ADD COLUMN IF NOT EXISTS Ly_do varchar(500) NOT NULL DEFAULT '';
+ALTER TABLE svDanhSachChuaTotNghiep ADD COLUMN IF NOT EXISTS UserName varchar(50) NOT NULL DEFAULT '';
+CREATE TABLE IF NOT EXISTS svDanhSachNoTotNghiepKhac (ID_sv integer NOT NULL);

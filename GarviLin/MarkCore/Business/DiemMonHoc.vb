@@ -229,7 +229,7 @@ Namespace GarviLin.MarkCore.Business
         ''' <summary>The subject as its programme sets it: credits, practical kind, scale, formula.</summary>
         Protected Sub Load_MonHoc()
             Dim dt As DataTable = Query("SELECT c.So_hoc_trinh, COALESCE(c.Mon_thuc_hanh,0) AS Mon_thuc_hanh, COALESCE(c.Mon_ly_thuyet_thuc_hanh,0) AS Mon_ly_thuyet_thuc_hanh, " & _
-                "COALESCE(c.Mon_tot_nghiep,0) AS Mon_tot_nghiep, COALESCE(c.Thang_nhap_diem,0) AS Thang_nhap_diem, f.Cong_thuc_TBCHP, f.Cong_thuc_TBCBP " & _
+                "COALESCE(c.Mon_tot_nghiep,0) AS Mon_tot_nghiep, COALESCE(c.Thang_nhap_diem,0) AS Thang_nhap_diem, f.Cong_thuc_tinh_diem_TBCHP AS Cong_thuc_TBCHP, f.Cong_thuc_tinh_diem_TBCBP AS Cong_thuc_TBCBP " & _
                 "FROM svChuongTrinhDaoTaoChiTiet c LEFT JOIN svDiemCongThuc f ON f.ID_cong_thuc=c.ID_cong_thuc " & _
                 "WHERE c.ID_mon=@ID_mon AND (c.ID_dt=@ID_dt OR @ID_dt=0) ORDER BY c.ID_dt LIMIT 1", P("@ID_mon", mID_mon), P("@ID_dt", mID_dt))
             If dt.Rows.Count = 0 Then
