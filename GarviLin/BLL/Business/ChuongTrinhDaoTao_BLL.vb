@@ -232,6 +232,47 @@ Namespace GarviLin.BLL.Business
         End Function
 #End Region
 
+        ''' <summary>Subjects of the programme (or of none) not yet in the curriculum, to be chosen with a term and credits.</summary>
+        Public Function DanhSachMonHocChuaChon(ByVal ID_dt As Integer, ByVal ID_he As Integer) As DataTable
+            Return UDB.SelectTable("SELECT 0 AS Chon, m.ID_mon, m.Ky_hieu, m.Ten_mon, 1 AS Ky_thu, m.So_hoc_trinh FROM svMonHoc m" &
+                " WHERE (m.ID_he = @ID_he OR m.ID_he = 0) AND NOT EXISTS (SELECT 1 FROM svChuongTrinhDaoTaoChiTiet c WHERE c.ID_dt = @ID_dt AND c.ID_mon = m.ID_mon)" &
+                " ORDER BY m.Ten_mon", P("@ID_dt", ID_dt), P("@ID_he", ID_he))
+        End Function
+
+        ''' <summary>Whether the subject is elective, and its group of electives.</summary>
+        Public Function Update_ChuongTrinhDaoTaoChiTiet_TuChon(ByVal ID_dt_mon As Integer, ByVal Tu_chon As Integer, ByVal Nhom_tu_chon As Integer) As Integer
+            Return UDB.Execute("UPDATE svChuongTrinhDaoTaoChiTiet SET Tu_chon = @Tu_chon, Nhom_tu_chon = @Nhom_tu_chon WHERE ID_dt_mon = @ID_dt_mon",
+                P("@Tu_chon", Tu_chon), P("@Nhom_tu_chon", Nhom_tu_chon), P("@ID_dt_mon", ID_dt_mon))
+        End Function
+
+        ''' <summary>Copies the subjects and constraints of curriculum ID_dt into curriculum ID_dt_moi; returns the subjects copied.</summary>
+        Public Function SaoChep_ChuongTrinhDaoTao(ByVal ID_dt As Integer, ByVal ID_dt_moi As Integer) As Integer
+            Dim n As Integer = UDB.Execute("INSERT INTO svChuongTrinhDaoTaoChiTiet (ID_dt, ID_mon, Ky_thu, STT_mon, So_hoc_trinh, So_hoc_trinh_thuc_hanh, He_so, Ly_thuyet, Thuc_hanh," &
+                " Bai_tap, Bai_tap_lon, Tu_hoc, Thuc_tap, Kien_thuc, Tu_chon, Nhom_tu_chon, Khong_tinh_TBCHT, Mon_thuc_hanh, Mon_ly_thuyet_thuc_hanh, Mon_tot_nghiep," &
+                " Mon_dk_tn, Mon_khoa_luan, Ma_khoa_phu_trach, So_tin_chi_tien_quyet, Mien_hoc_phi, Thang_nhap_diem)" &
+                " SELECT @ID_dt_moi, ID_mon, Ky_thu, STT_mon, So_hoc_trinh, So_hoc_trinh_thuc_hanh, He_so, Ly_thuyet, Thuc_hanh, Bai_tap, Bai_tap_lon, Tu_hoc, Thuc_tap," &
+                " Kien_thuc, Tu_chon, Nhom_tu_chon, Khong_tinh_TBCHT, Mon_thuc_hanh, Mon_ly_thuyet_thuc_hanh, Mon_tot_nghiep, Mon_dk_tn, Mon_khoa_luan, Ma_khoa_phu_trach," &
+                " So_tin_chi_tien_quyet, Mien_hoc_phi, Thang_nhap_diem FROM svChuongTrinhDaoTaoChiTiet WHERE ID_dt = @ID_dt ON CONFLICT DO NOTHING",
+                P("@ID_dt", ID_dt), P("@ID_dt_moi", ID_dt_moi))
+            UDB.Execute("INSERT INTO svChuongTrinhDaoTaoRangBuoc (ID_dt, ID_mon, ID_mon_rb, Loai_rang_buoc) SELECT @ID_dt_moi, ID_mon, ID_mon_rb, Loai_rang_buoc" &
+                " FROM svChuongTrinhDaoTaoRangBuoc WHERE ID_dt = @ID_dt ON CONFLICT DO NOTHING", P("@ID_dt", ID_dt), P("@ID_dt_moi", ID_dt_moi))
+            Return n
+        End Function
+
+        ''' <summary>The constraints of the curriculum with both subjects' names and the kind's name.</summary>
+        Public Function DanhSachMonRangBuoc(ByVal ID_dt As Integer) As DataTable
+            Return UDB.SelectTable("SELECT r.ID_dt, r.ID_mon, m.Ky_hieu, m.Ten_mon, r.ID_mon_rb, b.Ky_hieu AS Ky_hieu_rb, b.Ten_mon AS Ten_mon_rb, r.Loai_rang_buoc, l.Ten_rang_buoc" &
+                " FROM svChuongTrinhDaoTaoRangBuoc r INNER JOIN svMonHoc m ON m.ID_mon = r.ID_mon INNER JOIN svMonHoc b ON b.ID_mon = r.ID_mon_rb" &
+                " LEFT JOIN svLoaiRangBuoc l ON l.Loai_rang_buoc = r.Loai_rang_buoc WHERE r.ID_dt = @ID_dt ORDER BY m.Ten_mon, b.Ten_mon", P("@ID_dt", ID_dt))
+        End Function
+
+        ''' <summary>Adds the subject of code Ky_hieu to the curriculum; 0 when no subject has the code or it is already there.</summary>
+        Public Function Import_ChuongTrinhDaoTaoChiTiet(ByVal ID_dt As Integer, ByVal Ky_hieu As String, ByVal Ky_thu As Integer, ByVal So_hoc_trinh As Double, ByVal UserName As String) As Integer
+            Return UDB.Execute("INSERT INTO svChuongTrinhDaoTaoChiTiet (ID_dt, ID_mon, Ky_thu, So_hoc_trinh, ModifyUserName, ModifyDate)" &
+                " SELECT @ID_dt, ID_mon, @Ky_thu, @So_hoc_trinh, @UserName, LOCALTIMESTAMP FROM svMonHoc WHERE Ky_hieu = @Ky_hieu ORDER BY ID_mon LIMIT 1 ON CONFLICT DO NOTHING",
+                P("@ID_dt", ID_dt), P("@Ky_thu", Ky_thu), P("@So_hoc_trinh", So_hoc_trinh), P("@UserName", UserName), P("@Ky_hieu", Ky_hieu.Trim))
+        End Function
+
 #Region "Constraints and mapped subjects"
         Public Function Insert_MonRangBuoc(ByVal obj As ChuongTrinhDaoTaoMonHocRangBuoc) As Integer
             Return UDB.Execute("INSERT INTO svChuongTrinhDaoTaoRangBuoc (ID_dt, ID_mon, ID_mon_rb, Loai_rang_buoc) VALUES (@ID_dt, @ID_mon, @ID_mon_rb, @Loai_rang_buoc) ON CONFLICT DO NOTHING",
