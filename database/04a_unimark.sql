@@ -252,6 +252,21 @@ ALTER TABLE svBaoCaoTieuDe ADD COLUMN IF NOT EXISTS Tieu_de_nguoi_ky3 varchar(20
 ALTER TABLE svBaoCaoTieuDe ADD COLUMN IF NOT EXISTS Tieu_de_nguoi_ky4 varchar(200) NOT NULL DEFAULT '';
 ALTER TABLE svBaoCaoTieuDe ADD COLUMN IF NOT EXISTS Tieu_de_noi_ky varchar(200) NOT NULL DEFAULT '';
 
+-- Exam shifts
+CREATE TABLE IF NOT EXISTS svCaHoc (Ca integer PRIMARY KEY);
+ALTER TABLE svCaHoc ADD COLUMN IF NOT EXISTS Ten_ca varchar(50) NOT NULL DEFAULT '';
+INSERT INTO svCaHoc (Ca, Ten_ca) VALUES (1, 'Sáng'), (2, 'Chiều'), (3, 'Tối') ON CONFLICT DO NOTHING;
+
+-- The term and school year in which each subject of a curriculum falls: term Ky_thu of the cohort
+-- that entered in Khoa_hoc is term ((Ky_thu - 1) % 2) + 1 of school year Khoa_hoc + (Ky_thu - 1) / 2.
+CREATE OR REPLACE FUNCTION sp_svChuongTrinhDaoTao_HocKy_NamHoc(id_dt integer)
+RETURNS TABLE (id_mon integer, ky_thu integer, hoc_ky_ct_dt integer, nam_hoc_ct_dt text) LANGUAGE sql AS $$
+    SELECT c.ID_mon, c.Ky_thu, ((c.Ky_thu - 1) % 2) + 1,
+           (d.Khoa_hoc + (c.Ky_thu - 1) / 2)::text || '-' || (d.Khoa_hoc + (c.Ky_thu - 1) / 2 + 1)::text
+    FROM svChuongTrinhDaoTaoChiTiet c JOIN svChuongTrinhDaoTao d ON d.ID_dt = c.ID_dt
+    WHERE c.ID_dt = sp_svChuongTrinhDaoTao_HocKy_NamHoc.id_dt
+$$;
+
 -- Merging two subjects that stand twice: marks, curricula and exams of @ID_mon_trung move to @ID_mon, then it goes.
 CREATE OR REPLACE FUNCTION sp_svUpdateMonHocTrung(id_mon integer, id_mon_trung integer) RETURNS integer LANGUAGE plpgsql AS $$
 DECLARE n integer := 0; k integer;
