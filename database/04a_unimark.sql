@@ -267,21 +267,22 @@ RETURNS TABLE (id_mon integer, ky_thu integer, hoc_ky_ct_dt integer, nam_hoc_ct_
     WHERE c.ID_dt = sp_svChuongTrinhDaoTao_HocKy_NamHoc.id_dt
 $$;
 
--- Merging two subjects that stand twice: marks, curricula and exams of @ID_mon_trung move to @ID_mon, then it goes.
-CREATE OR REPLACE FUNCTION sp_svUpdateMonHocTrung(id_mon integer, id_mon_trung integer) RETURNS integer LANGUAGE plpgsql AS $$
+-- Merging a subject that stands twice: the curricula, exams, credit classes and marks of @ID_mon_cu
+-- move to @ID_mon_moi (a curriculum holding both keeps the one of @ID_mon_moi), then @ID_mon_cu goes.
+CREATE OR REPLACE FUNCTION sp_svUpdateMonHocTrung(id_mon_cu integer, id_mon_moi integer) RETURNS integer LANGUAGE plpgsql AS $$
 DECLARE n integer := 0; k integer;
 BEGIN
-    UPDATE svChuongTrinhDaoTaoChiTiet c SET ID_mon = sp_svUpdateMonHocTrung.id_mon WHERE c.ID_mon = id_mon_trung
-        AND NOT EXISTS (SELECT 1 FROM svChuongTrinhDaoTaoChiTiet x WHERE x.ID_dt = c.ID_dt AND x.ID_mon = sp_svUpdateMonHocTrung.id_mon);
+    UPDATE svChuongTrinhDaoTaoChiTiet c SET ID_mon = id_mon_moi WHERE c.ID_mon = id_mon_cu
+        AND NOT EXISTS (SELECT 1 FROM svChuongTrinhDaoTaoChiTiet x WHERE x.ID_dt = c.ID_dt AND x.ID_mon = id_mon_moi);
     GET DIAGNOSTICS k = ROW_COUNT; n := n + k;
-    DELETE FROM svChuongTrinhDaoTaoChiTiet c WHERE c.ID_mon = id_mon_trung;
-    UPDATE svToChucThi t SET ID_mon = sp_svUpdateMonHocTrung.id_mon WHERE t.ID_mon = id_mon_trung;
+    DELETE FROM svChuongTrinhDaoTaoChiTiet c WHERE c.ID_mon = id_mon_cu;
+    UPDATE svToChucThi t SET ID_mon = id_mon_moi WHERE t.ID_mon = id_mon_cu;
     GET DIAGNOSTICS k = ROW_COUNT; n := n + k;
-    UPDATE svMonTinChi t SET ID_mon = sp_svUpdateMonHocTrung.id_mon WHERE t.ID_mon = id_mon_trung;
+    UPDATE svMonTinChi t SET ID_mon = id_mon_moi WHERE t.ID_mon = id_mon_cu;
     IF to_regclass('svdiem') IS NOT NULL THEN
-        EXECUTE 'UPDATE svDiem SET ID_mon = $1 WHERE ID_mon = $2' USING sp_svUpdateMonHocTrung.id_mon, id_mon_trung;
+        EXECUTE 'UPDATE svDiem SET ID_mon = $1 WHERE ID_mon = $2' USING id_mon_moi, id_mon_cu;
     END IF;
-    DELETE FROM svMonHoc m WHERE m.ID_mon = id_mon_trung;
+    DELETE FROM svMonHoc m WHERE m.ID_mon = id_mon_cu;
     GET DIAGNOSTICS k = ROW_COUNT; n := n + k;
     RETURN n;
 END $$;
