@@ -243,3 +243,45 @@ ALTER TABLE svDanhSachChuaTotNghiep ADD COLUMN IF NOT EXISTS So_tin_chi_no numer
 ALTER TABLE svDanhSachChuaTotNghiep ADD COLUMN IF NOT EXISTS Ly_do varchar(500) NOT NULL DEFAULT '';
 ALTER TABLE svDanhSachChuaTotNghiep ADD COLUMN IF NOT EXISTS UserName varchar(50) NOT NULL DEFAULT '';
 CREATE TABLE IF NOT EXISTS svDanhSachNoTotNghiepKhac (ID_sv integer NOT NULL);
+-- Exam organisation: papers handed in per room, retake fees, re-marking requests, fee debts, lecturers' timetable
+ALTER TABLE svToChucThiPhong ADD COLUMN IF NOT EXISTS So_bai_thi integer NOT NULL DEFAULT 0;
+CREATE TABLE IF NOT EXISTS svLePhiThiLai (ID_sv integer NOT NULL, ID_mon integer NOT NULL, So_tien numeric NOT NULL DEFAULT 0, Ngay_nop timestamp, PRIMARY KEY (ID_sv, ID_mon));
+CREATE TABLE IF NOT EXISTS svToChucThiPhucKhao (ID_thi integer NOT NULL, ID_sv integer NOT NULL, Diem_cu numeric, Diem_moi numeric, Ly_do varchar(500) NOT NULL DEFAULT '', PRIMARY KEY (ID_thi, ID_sv));
+CREATE TABLE IF NOT EXISTS svNoHocPhi (ID_sv integer NOT NULL, Hoc_ky integer NOT NULL, Nam_hoc varchar(20) NOT NULL, ID_mon integer NOT NULL DEFAULT 0, So_tien numeric NOT NULL DEFAULT 0);
+CREATE TABLE IF NOT EXISTS svLopTinChiLich (ID_lop_tc integer NOT NULL, Thu integer NOT NULL, Ca_hoc integer NOT NULL DEFAULT 0, Tu_tiet integer NOT NULL, Den_tiet integer NOT NULL, Tu_ngay timestamp NOT NULL, Den_ngay timestamp NOT NULL);
+-- Registrations to sit an exam again to improve a mark
+CREATE TABLE IF NOT EXISTS svToChucThiDangKyCaiThienDiem (
+    ID_sv integer NOT NULL, ID_mon integer NOT NULL, Hoc_ky integer NOT NULL, Nam_hoc varchar(20) NOT NULL, Hoc_ky_thi integer NOT NULL DEFAULT 0,
+    Nam_hoc_thi varchar(20) NOT NULL DEFAULT '', Duyet integer NOT NULL DEFAULT 0, Nguoi_duyet varchar(50) NOT NULL DEFAULT '', Ngay_duyet timestamp, Ghi_chu varchar(500) NOT NULL DEFAULT '',
+    PRIMARY KEY (ID_sv, ID_mon, Hoc_ky, Nam_hoc)
+);
+-- Equivalent subjects, bonus points, stored report layouts, elective groups, conduct marks
+CREATE TABLE IF NOT EXISTS svMonHocTuongDuong (ID_mon integer NOT NULL, ID_mon1 integer NOT NULL, So_tin_chi numeric NOT NULL DEFAULT 0, So_tin_chi1 numeric NOT NULL DEFAULT 0, PRIMARY KEY (ID_mon, ID_mon1));
+CREATE TABLE IF NOT EXISTS svDiemThuongToanKhoa (ID_sv integer PRIMARY KEY, Diem numeric NOT NULL DEFAULT 0, Ly_do varchar(500) NOT NULL DEFAULT '', Locked integer NOT NULL DEFAULT 0);
+CREATE TABLE IF NOT EXISTS svBaoCaoNoiDung (Ten_bao_cao varchar(200) PRIMARY KEY, Noi_dung text NOT NULL DEFAULT '');
+CREATE TABLE IF NOT EXISTS svChuongTrinhDaoTaoNhomTuChon (ID_dt integer NOT NULL, Nhom_tu_chon integer NOT NULL, So_mon_chon integer NOT NULL DEFAULT 1, PRIMARY KEY (ID_dt, Nhom_tu_chon));
+CREATE TABLE IF NOT EXISTS svDiemRenLuyen (ID_sv integer NOT NULL, Hoc_ky integer NOT NULL, Nam_hoc varchar(20) NOT NULL, Diem numeric NOT NULL DEFAULT 0, PRIMARY KEY (ID_sv, Hoc_ky, Nam_hoc));
+CREATE TABLE IF NOT EXISTS svXepLoaiRenLuyen (Ma_xep_loai varchar(10) PRIMARY KEY, Xep_loai varchar(50) NOT NULL, Tu_diem numeric NOT NULL);
+INSERT INTO svXepLoaiRenLuyen (Ma_xep_loai, Xep_loai, Tu_diem) VALUES ('XS', 'Xuất sắc', 90), ('T', 'Tốt', 80), ('K', 'Khá', 65), ('TB', 'Trung bình', 50), ('Y', 'Yếu', 35), ('KE', 'Kém', 0)
+ON CONFLICT DO NOTHING;
+-- Thesis topics and defence committees
+ALTER TABLE svDanhSachLuanVan ADD COLUMN IF NOT EXISTS Ten_de_tai varchar(500) NOT NULL DEFAULT '';
+ALTER TABLE svDanhSachLuanVan ADD COLUMN IF NOT EXISTS Don_vi_cong_tac varchar(200) NOT NULL DEFAULT '';
+ALTER TABLE svDanhSachLuanVan ADD COLUMN IF NOT EXISTS Ho_ten_huong_dan1 varchar(200) NOT NULL DEFAULT '';
+ALTER TABLE svDanhSachLuanVan ADD COLUMN IF NOT EXISTS Hoc_ham_huong_dan1 varchar(100) NOT NULL DEFAULT '';
+ALTER TABLE svDanhSachLuanVan ADD COLUMN IF NOT EXISTS ID_cb_huong_dan1 integer NOT NULL DEFAULT 0;
+ALTER TABLE svDanhSachLuanVan ADD COLUMN IF NOT EXISTS Duyet_huong_dan integer NOT NULL DEFAULT 0;
+ALTER TABLE svDanhSachLuanVan ADD COLUMN IF NOT EXISTS Duyet_phan_bien integer NOT NULL DEFAULT 0;
+ALTER TABLE svDanhSachLuanVan ADD COLUMN IF NOT EXISTS Ngay_bao_ve timestamp;
+ALTER TABLE svDanhSachLuanVan ADD COLUMN IF NOT EXISTS Ngay_giao_de_tai timestamp;
+ALTER TABLE svDanhSachLuanVan ADD COLUMN IF NOT EXISTS ID_hoi_dong integer NOT NULL DEFAULT 0;
+ALTER TABLE svDanhSachLuanVan ADD COLUMN IF NOT EXISTS Hoan_thanh_sua_chua integer NOT NULL DEFAULT 0;
+CREATE TABLE IF NOT EXISTS svHoiDongBaoVeLuanVanTotNghiep (
+    ID_hoi_dong serial PRIMARY KEY, Ten_hoi_dong varchar(200) NOT NULL DEFAULT '', Nam_hoc varchar(20) NOT NULL DEFAULT '', SoQD_hoi_dong varchar(50) NOT NULL DEFAULT '',
+    NgayQD_hoi_dong timestamp, Ngay_bao_ve timestamp, Dia_diem_bao_ve varchar(200) NOT NULL DEFAULT '',
+    Ho_ten_thanh_vien1 varchar(200) NOT NULL DEFAULT '', Vai_tro_thanh_vien1 varchar(100) NOT NULL DEFAULT '', Don_vi_cong_tac1 varchar(200) NOT NULL DEFAULT '',
+    Ho_ten_thanh_vien2 varchar(200) NOT NULL DEFAULT '', Vai_tro_thanh_vien2 varchar(100) NOT NULL DEFAULT '', Don_vi_cong_tac2 varchar(200) NOT NULL DEFAULT '',
+    Ho_ten_thanh_vien3 varchar(200) NOT NULL DEFAULT '', Vai_tro_thanh_vien3 varchar(100) NOT NULL DEFAULT '', Don_vi_cong_tac3 varchar(200) NOT NULL DEFAULT '',
+    Ho_ten_thanh_vien4 varchar(200) NOT NULL DEFAULT '', Vai_tro_thanh_vien4 varchar(100) NOT NULL DEFAULT '', Don_vi_cong_tac4 varchar(200) NOT NULL DEFAULT '',
+    Ho_ten_thanh_vien5 varchar(200) NOT NULL DEFAULT '', Vai_tro_thanh_vien5 varchar(100) NOT NULL DEFAULT '', Don_vi_cong_tac5 varchar(200) NOT NULL DEFAULT ''
+);

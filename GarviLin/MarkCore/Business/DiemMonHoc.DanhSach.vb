@@ -10,6 +10,15 @@ Namespace GarviLin.MarkCore.Business
             "SELECT s.ID_sv, s.Ma_sv, s.Ho_ten, s.Ngay_sinh, l.ID_lop, l.Ten_lop, l.ID_dt FROM svSinhVien s INNER JOIN svLop l ON l.ID_lop=s.ID_lop " & _
             "WHERE (l.ID_lop = ANY(string_to_array(@dsID_lop, ',')::int[]) OR (@dsID_lop IN ('', '0') AND l.ID_he=@ID_he AND (l.ID_khoa=@ID_khoa OR @ID_khoa=0) AND (l.Khoa_hoc=@Khoa_hoc OR @Khoa_hoc=0)))"
 
+        ''' <summary>The selection of another class object (the Entity one) as the marks' Lop.</summary>
+        Public Shared Function Lop_chon(ByVal objLop As Object) As Lop
+            If TypeOf objLop Is Lop Then Return CType(objLop, Lop)
+            Dim o As New Lop
+            o.ID_he = CInt(objLop.ID_he) : o.ID_khoa = CInt(objLop.ID_khoa) : o.Khoa_hoc = CInt(objLop.Khoa_hoc)
+            o.dsID_lop = CStr(objLop.dsID_lop) : o.Nien_khoa = CStr(objLop.Nien_khoa)
+            Return o
+        End Function
+
         Public Shared Function P_Lop(ByVal objLop As Lop) As SqlParameter()
             Return New SqlParameter() {P("@dsID_lop", If(objLop.dsID_lop, "")), P("@ID_he", objLop.ID_he), P("@ID_khoa", objLop.ID_khoa), P("@Khoa_hoc", objLop.Khoa_hoc)}
         End Function
