@@ -156,3 +156,6 @@ INSERT INTO htQuyen (ID_quyen, Ten_quyen, ID_nhom_quyen, ID_ph, STT) VALUES
     (4828, 'Loại phát sinh bảo hiểm', 8, 4, 64),
     (4829, 'Kết quả đánh giá', 8, 4, 65)
 ON CONFLICT DO NOTHING;
+
+-- The departments a login may see (frmUsersGanPhongBan); empty for all.
+ALTER TABLE htUsers ADD COLUMN IF NOT EXISTS ID_phong_ban_access_list varchar(1000) NOT NULL DEFAULT '';

@@ -24,7 +24,7 @@ Public Class frmHienThiTruong
 
             LsvFields(lsvDanh_sach)
             Dim dt As New DataTable
-            Dim obj As New HienThiTruong_BLL
+            Dim obj As New GarviLin.BLL.Business.HienThiTruong_BLL
             dt = obj.Load_NhomTruongHienThi(4, mFieldGroup_List)
             dt.AcceptChanges()
             Fields_list(trvFields, dt)
@@ -139,7 +139,7 @@ Public Class frmHienThiTruong
                 cmdDown.Enabled = True
             End If
 
-            Dim obj As New HienThiTruong_BLL
+            Dim obj As New GarviLin.BLL.Business.HienThiTruong_BLL
             If gTruong_he_thong Then
                 mdtDaChon = obj.Load_TruongHienThiMacDinh(mFieldGroup)
             Else
@@ -163,7 +163,7 @@ Public Class frmHienThiTruong
             ' The table is checked after the list, so a list showing items but backed by an empty
             ' table saves nothing.
             If mdtDaChon.Rows.Count = 0 Then : Exit Sub : End If
-            Dim obj As New HienThiTruong_BLL
+            Dim obj As New GarviLin.BLL.Business.HienThiTruong_BLL
             ' Old rows are deleted before the new set is inserted, so the saved layout is exactly
             ' mdtDaChon in row order.
             If gTruong_he_thong Then

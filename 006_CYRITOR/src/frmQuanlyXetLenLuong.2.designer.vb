@@ -63,4 +63,307 @@ Partial Class frmQuanlyXetLenLuong
     Friend WithEvents DataGridViewTextBoxColumn34 As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents DataGridViewTextBoxColumn35 As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents Phan_tram_vuot_khung As System.Windows.Forms.DataGridViewTextBoxColumn
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Me.components = New System.ComponentModel.Container()
+        Dim pnlDieuKien As New System.Windows.Forms.FlowLayoutPanel With {.Dock = System.Windows.Forms.DockStyle.Top, .Height = 64, .Name = "pnlDieuKien"}
+        Me.ToolStripDropDownButton1 = New System.Windows.Forms.ToolStripDropDownButton()
+        Me.ToolStripMenuItem1 = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ToolStripMenuItem2 = New System.Windows.Forms.ToolStripMenuItem()
+        Me.grdQuanlyLuongHienTai = New System.Windows.Forms.DataGridView()
+        Me.DataGridViewTextBoxColumn6 = New System.Windows.Forms.DataGridViewCheckBoxColumn()
+        Me.DataGridViewTextBoxColumn7 = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.DataGridViewTextBoxColumn8 = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.DataGridViewTextBoxColumn9 = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.DataGridViewTextBoxColumn10 = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.DataGridViewTextBoxColumn17 = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.Nam_xet1 = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.Thang_xet1 = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.Dot_xet1 = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.DataGridViewTextBoxColumn18 = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.DataGridViewTextBoxColumn19 = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.DataGridViewTextBoxColumn20 = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.DataGridViewTextBoxColumn21 = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.Phan_tram_vuot_khung_moi2 = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.DataGridViewTextBoxColumn22 = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.Ngay_huong_luong2 = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.DataGridViewTextBoxColumn23 = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.DataGridViewTextBoxColumn24 = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.DataGridViewTextBoxColumn25 = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.DataGridViewTextBoxColumn26 = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.Ngay_xet_luong_lan_sau2 = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.So_quyet_dinh = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.Ngay_quyet_dinh = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.Ly_do_len_luong = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.Ngay_xet_len_luong_moi1 = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.DataGridViewTextBoxColumn1 = New System.Windows.Forms.DataGridViewCheckBoxColumn()
+        Me.DataGridViewTextBoxColumn2 = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.DataGridViewTextBoxColumn3 = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.DataGridViewTextBoxColumn4 = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.DataGridViewTextBoxColumn5 = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.DataGridViewTextBoxColumn11 = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.Nam_xet = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.Thang_xet = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.Dot_xet = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.DataGridViewTextBoxColumn12 = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.DataGridViewTextBoxColumn13 = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.DataGridViewTextBoxColumn14 = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.DataGridViewTextBoxColumn15 = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.DataGridViewTextBoxColumn16 = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.Ngay_huong_luong1 = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.Bac_luong_moi = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.He_so_luong_moi = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.Phan_tram_huong_luong_moi = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.Phan_tram_vuot_khung_moi1 = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.So_tien_luong_moi = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.Ngay_huong_luong_moi = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.Ngay_xet_len_luong_moi = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.DataGridViewCheckBoxColumn1 = New System.Windows.Forms.DataGridViewCheckBoxColumn()
+        Me.DataGridViewTextBoxColumn27 = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.DataGridViewTextBoxColumn28 = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.DataGridViewTextBoxColumn29 = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.DataGridViewTextBoxColumn30 = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.DataGridViewTextBoxColumn31 = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.DataGridViewTextBoxColumn32 = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.DataGridViewTextBoxColumn33 = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.DataGridViewTextBoxColumn34 = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.DataGridViewTextBoxColumn35 = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.Phan_tram_vuot_khung = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.UiPanelManager1 = New Janus.Windows.UI.Dock.UIPanelManager()
+        Me.uiPanelDonViPhongBan = New Janus.Windows.UI.Dock.UIPanel()
+        Me.uiPanel0Container = New Janus.Windows.UI.Dock.UIPanelInnerContainer()
+        Me.ToolStrip1 = New System.Windows.Forms.ToolStrip()
+        Me.cmdAddQDXetLenLuong = New System.Windows.Forms.ToolStripButton()
+        Me.cmdViewHoSo = New System.Windows.Forms.ToolStripButton()
+        Me.cmdPrint_ = New System.Windows.Forms.ToolStripDropDownButton()
+        Me.cmdPrint_DSCB_ChuanbiLenLuong = New System.Windows.Forms.ToolStripMenuItem()
+        Me.cmdClose = New System.Windows.Forms.ToolStripButton()
+        Me.uiPanelTruongHienThi = New Janus.Windows.UI.Dock.UIPanel()
+        Me.uiPanel1Container = New Janus.Windows.UI.Dock.UIPanelInnerContainer()
+        Me.cmbTrang_thai_lam_viec = New System.Windows.Forms.ComboBox()
+        Me.Label7 = New System.Windows.Forms.Label()
+        Me.txtHo_ten = New System.Windows.Forms.TextBox()
+        Me.Label6 = New System.Windows.Forms.Label()
+        Me.DonViToChuc = New CYRITOR.DonViPhongBan()
+        Me.TruongHienThi = New CYRITOR.TruongHienThi()
+        Me.cmbLoai_hop_dong = New System.Windows.Forms.ComboBox()
+        Me.Label3 = New System.Windows.Forms.Label()
+        Me.dtpNgay_canh_bao = New System.Windows.Forms.DateTimePicker()
+        Me.Label1 = New System.Windows.Forms.Label()
+        Me.cmdSearch = New System.Windows.Forms.ToolStripButton()
+        Me.cmdPrint_Quyetdinh_LenLuong = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ThongKeNamNu = New CYRITOR.ThongKeNamNu()
+        Me.TabControl1 = New System.Windows.Forms.TabControl()
+        Me.TabXetLenLuong = New System.Windows.Forms.TabPage()
+        Me.TabDaXetLenLuong = New System.Windows.Forms.TabPage()
+        Me.cmbDotXet = New System.Windows.Forms.ComboBox()
+        Me.Label5 = New System.Windows.Forms.Label()
+        Me.chkAll = New System.Windows.Forms.CheckBox()
+        Me.chkAll1 = New System.Windows.Forms.CheckBox()
+        Me.txtLy_do = New System.Windows.Forms.TextBox()
+        Me.Label8 = New System.Windows.Forms.Label()
+        Me.btnDelete = New System.Windows.Forms.Button()
+        Me.btnAdd = New System.Windows.Forms.Button()
+        Me.Label11 = New System.Windows.Forms.Label()
+        Me.txtThoi_gian_canh_bao_truoc = New System.Windows.Forms.TextBox()
+        Me.Label10 = New System.Windows.Forms.Label()
+        Me.cmbDot = New System.Windows.Forms.ComboBox()
+        Me.Label13 = New System.Windows.Forms.Label()
+        Me.cmbNam = New System.Windows.Forms.ComboBox()
+        Me.Label12 = New System.Windows.Forms.Label()
+        Me.cmdPrint_DSCB_DaLenLuong = New System.Windows.Forms.ToolStripMenuItem()
+        Me.grdQuanlyLuongSapLen = New System.Windows.Forms.DataGridView()
+        Me.grdLuongDaXet = New System.Windows.Forms.DataGridView()
+        Me.cmbThang = New System.Windows.Forms.ComboBox()
+        Me.Label2 = New System.Windows.Forms.Label()
+        Me.cmbThangXet = New System.Windows.Forms.ComboBox()
+        Me.Label4 = New System.Windows.Forms.Label()
+        Me.cmbNamXet = New System.Windows.Forms.ComboBox()
+        Me.Label9 = New System.Windows.Forms.Label()
+        Me.ErrorProvider1 = New System.Windows.Forms.ErrorProvider()
+        Me.ThongKeNamNuDaXet = New CYRITOR.ThongKeNamNu()
+        Me.cmdUpdate_ngay_xet = New System.Windows.Forms.ToolStripButton()
+        Me.dtpDen_ngay_canh_bao = New System.Windows.Forms.DateTimePicker()
+        Me.cboVuot_khung = New System.Windows.Forms.ComboBox()
+        Me.Label14 = New System.Windows.Forms.Label()
+        Me.Phan_tram_vuot_khung_moi = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.So_tien_luong = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.Ngay_huong_luong = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.Ngay_xet_luong_lan_sau = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.Ngay_huong_luong_moi1 = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.Ngay_xet_luong_moi = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.Ghi_chu_luong_hien_tai1 = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.Ghi_chu_gian_doan = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.ToolStripDropDownButton1.Name = "ToolStripDropDownButton1"
+        Me.ToolStripDropDownButton1.Text = "ToolStripDropDownButton1"
+        Me.ToolStripMenuItem1.Name = "ToolStripMenuItem1"
+        Me.ToolStripMenuItem1.Text = "ToolStripMenuItem1"
+        Me.ToolStripMenuItem2.Name = "ToolStripMenuItem2"
+        Me.ToolStripMenuItem2.Text = "ToolStripMenuItem2"
+        Me.grdQuanlyLuongHienTai.Name = "grdQuanlyLuongHienTai"
+        Me.grdQuanlyLuongHienTai.Dock = System.Windows.Forms.DockStyle.Top
+        Me.grdQuanlyLuongHienTai.Height = 260
+        Me.uiPanelDonViPhongBan.Name = "uiPanelDonViPhongBan"
+        Me.uiPanelDonViPhongBan.Text = "Đơn vị - phòng ban"
+        Me.uiPanel0Container.Name = "uiPanel0Container"
+        Me.ToolStrip1.Name = "ToolStrip1"
+        Me.ToolStrip1.Dock = System.Windows.Forms.DockStyle.Top
+        Me.cmdAddQDXetLenLuong.Name = "cmdAddQDXetLenLuong"
+        Me.cmdAddQDXetLenLuong.Text = "cmdAddQDXetLenLuong"
+        Me.cmdViewHoSo.Name = "cmdViewHoSo"
+        Me.cmdViewHoSo.Text = "cmdViewHoSo"
+        Me.cmdPrint_.Name = "cmdPrint_"
+        Me.cmdPrint_.Text = "cmdPrint_"
+        Me.cmdPrint_DSCB_ChuanbiLenLuong.Name = "cmdPrint_DSCB_ChuanbiLenLuong"
+        Me.cmdPrint_DSCB_ChuanbiLenLuong.Text = "cmdPrint_DSCB_ChuanbiLenLuong"
+        Me.cmdClose.Name = "cmdClose"
+        Me.cmdClose.Text = "cmdClose"
+        Me.uiPanelTruongHienThi.Name = "uiPanelTruongHienThi"
+        Me.uiPanelTruongHienThi.Text = "Trường hiển thị"
+        Me.uiPanel1Container.Name = "uiPanel1Container"
+        Me.cmbTrang_thai_lam_viec.Name = "cmbTrang_thai_lam_viec"
+        Me.Label7.Name = "Label7"
+        Me.Label7.AutoSize = True
+        Me.txtHo_ten.Name = "txtHo_ten"
+        Me.Label6.Name = "Label6"
+        Me.Label6.AutoSize = True
+        Me.DonViToChuc.Name = "DonViToChuc"
+        Me.DonViToChuc.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.TruongHienThi.Name = "TruongHienThi"
+        Me.TruongHienThi.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.cmbLoai_hop_dong.Name = "cmbLoai_hop_dong"
+        Me.Label3.Name = "Label3"
+        Me.Label3.AutoSize = True
+        Me.dtpNgay_canh_bao.Name = "dtpNgay_canh_bao"
+        Me.Label1.Name = "Label1"
+        Me.Label1.AutoSize = True
+        Me.cmdSearch.Name = "cmdSearch"
+        Me.cmdSearch.Text = "cmdSearch"
+        Me.cmdPrint_Quyetdinh_LenLuong.Name = "cmdPrint_Quyetdinh_LenLuong"
+        Me.cmdPrint_Quyetdinh_LenLuong.Text = "cmdPrint_Quyetdinh_LenLuong"
+        Me.ThongKeNamNu.Name = "ThongKeNamNu"
+        Me.ThongKeNamNu.Dock = System.Windows.Forms.DockStyle.Bottom
+        Me.ThongKeNamNu.Height = 40
+        Me.TabControl1.Name = "TabControl1"
+        Me.TabControl1.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.TabXetLenLuong.Name = "TabXetLenLuong"
+        Me.TabXetLenLuong.Text = "Xét lên lương"
+        Me.TabDaXetLenLuong.Name = "TabDaXetLenLuong"
+        Me.TabDaXetLenLuong.Text = "Đã xét lên lương"
+        Me.cmbDotXet.Name = "cmbDotXet"
+        Me.Label5.Name = "Label5"
+        Me.Label5.AutoSize = True
+        Me.chkAll.Name = "chkAll"
+        Me.chkAll1.Name = "chkAll1"
+        Me.txtLy_do.Name = "txtLy_do"
+        Me.Label8.Name = "Label8"
+        Me.Label8.AutoSize = True
+        Me.btnDelete.Name = "btnDelete"
+        Me.btnAdd.Name = "btnAdd"
+        Me.Label11.Name = "Label11"
+        Me.Label11.AutoSize = True
+        Me.txtThoi_gian_canh_bao_truoc.Name = "txtThoi_gian_canh_bao_truoc"
+        Me.Label10.Name = "Label10"
+        Me.Label10.AutoSize = True
+        Me.cmbDot.Name = "cmbDot"
+        Me.Label13.Name = "Label13"
+        Me.Label13.AutoSize = True
+        Me.cmbNam.Name = "cmbNam"
+        Me.Label12.Name = "Label12"
+        Me.Label12.AutoSize = True
+        Me.cmdPrint_DSCB_DaLenLuong.Name = "cmdPrint_DSCB_DaLenLuong"
+        Me.cmdPrint_DSCB_DaLenLuong.Text = "cmdPrint_DSCB_DaLenLuong"
+        Me.grdQuanlyLuongSapLen.Name = "grdQuanlyLuongSapLen"
+        Me.grdQuanlyLuongSapLen.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.grdLuongDaXet.Name = "grdLuongDaXet"
+        Me.grdLuongDaXet.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.cmbThang.Name = "cmbThang"
+        Me.Label2.Name = "Label2"
+        Me.Label2.AutoSize = True
+        Me.cmbThangXet.Name = "cmbThangXet"
+        Me.Label4.Name = "Label4"
+        Me.Label4.AutoSize = True
+        Me.cmbNamXet.Name = "cmbNamXet"
+        Me.Label9.Name = "Label9"
+        Me.Label9.AutoSize = True
+        Me.ThongKeNamNuDaXet.Name = "ThongKeNamNuDaXet"
+        Me.ThongKeNamNuDaXet.Dock = System.Windows.Forms.DockStyle.Bottom
+        Me.ThongKeNamNuDaXet.Height = 40
+        Me.cmdUpdate_ngay_xet.Name = "cmdUpdate_ngay_xet"
+        Me.cmdUpdate_ngay_xet.Text = "cmdUpdate_ngay_xet"
+        Me.dtpDen_ngay_canh_bao.Name = "dtpDen_ngay_canh_bao"
+        Me.cboVuot_khung.Name = "cboVuot_khung"
+        Me.Label14.Name = "Label14"
+        Me.Label14.AutoSize = True
+        Me.ToolStrip1.Items.Add(Me.ToolStripDropDownButton1)
+        Me.ToolStripDropDownButton1.DropDownItems.Add(Me.ToolStripMenuItem1)
+        Me.ToolStripDropDownButton1.DropDownItems.Add(Me.ToolStripMenuItem2)
+        Me.ToolStrip1.Items.Add(Me.cmdAddQDXetLenLuong)
+        Me.ToolStrip1.Items.Add(Me.cmdViewHoSo)
+        Me.ToolStrip1.Items.Add(Me.cmdPrint_)
+        Me.cmdPrint_.DropDownItems.Add(Me.cmdPrint_DSCB_ChuanbiLenLuong)
+        Me.ToolStrip1.Items.Add(Me.cmdClose)
+        Me.ToolStrip1.Items.Add(Me.cmdSearch)
+        Me.cmdPrint_.DropDownItems.Add(Me.cmdPrint_Quyetdinh_LenLuong)
+        Me.TabControl1.TabPages.Add(Me.TabXetLenLuong)
+        Me.TabControl1.TabPages.Add(Me.TabDaXetLenLuong)
+        Me.cmdPrint_.DropDownItems.Add(Me.cmdPrint_DSCB_DaLenLuong)
+        Me.ToolStrip1.Items.Add(Me.cmdUpdate_ngay_xet)
+        Me.uiPanel0Container.Controls.Add(Me.DonViToChuc)
+        Me.uiPanel1Container.Controls.Add(Me.TruongHienThi)
+        Me.Controls.Add(Me.TabControl1)
+        Me.TabXetLenLuong.Controls.Add(Me.grdQuanlyLuongSapLen)
+        Me.TabDaXetLenLuong.Controls.Add(Me.grdLuongDaXet)
+        Me.TabXetLenLuong.Controls.Add(Me.grdQuanlyLuongHienTai)
+        Me.Controls.Add(Me.ToolStrip1)
+        pnlDieuKien.Controls.Add(Me.cmbTrang_thai_lam_viec)
+        pnlDieuKien.Controls.Add(Me.Label7)
+        pnlDieuKien.Controls.Add(Me.txtHo_ten)
+        pnlDieuKien.Controls.Add(Me.Label6)
+        pnlDieuKien.Controls.Add(Me.cmbLoai_hop_dong)
+        pnlDieuKien.Controls.Add(Me.Label3)
+        pnlDieuKien.Controls.Add(Me.dtpNgay_canh_bao)
+        pnlDieuKien.Controls.Add(Me.Label1)
+        Me.TabXetLenLuong.Controls.Add(Me.ThongKeNamNu)
+        pnlDieuKien.Controls.Add(Me.cmbDotXet)
+        pnlDieuKien.Controls.Add(Me.Label5)
+        pnlDieuKien.Controls.Add(Me.chkAll)
+        pnlDieuKien.Controls.Add(Me.chkAll1)
+        pnlDieuKien.Controls.Add(Me.txtLy_do)
+        pnlDieuKien.Controls.Add(Me.Label8)
+        pnlDieuKien.Controls.Add(Me.btnDelete)
+        pnlDieuKien.Controls.Add(Me.btnAdd)
+        pnlDieuKien.Controls.Add(Me.Label11)
+        pnlDieuKien.Controls.Add(Me.txtThoi_gian_canh_bao_truoc)
+        pnlDieuKien.Controls.Add(Me.Label10)
+        pnlDieuKien.Controls.Add(Me.cmbDot)
+        pnlDieuKien.Controls.Add(Me.Label13)
+        pnlDieuKien.Controls.Add(Me.cmbNam)
+        pnlDieuKien.Controls.Add(Me.Label12)
+        pnlDieuKien.Controls.Add(Me.cmbThang)
+        pnlDieuKien.Controls.Add(Me.Label2)
+        pnlDieuKien.Controls.Add(Me.cmbThangXet)
+        pnlDieuKien.Controls.Add(Me.Label4)
+        pnlDieuKien.Controls.Add(Me.cmbNamXet)
+        pnlDieuKien.Controls.Add(Me.Label9)
+        Me.TabDaXetLenLuong.Controls.Add(Me.ThongKeNamNuDaXet)
+        pnlDieuKien.Controls.Add(Me.dtpDen_ngay_canh_bao)
+        pnlDieuKien.Controls.Add(Me.cboVuot_khung)
+        pnlDieuKien.Controls.Add(Me.Label14)
+        Me.Controls.Add(pnlDieuKien)
+        Me.UiPanelManager1.ContainerControl = Me
+        Me.uiPanelDonViPhongBan.Id = System.Guid.NewGuid()
+        Me.UiPanelManager1.Panels.Add(Me.uiPanelDonViPhongBan)
+        Me.uiPanelDonViPhongBan.InnerContainer = Me.uiPanel0Container
+        Me.uiPanelTruongHienThi.Id = System.Guid.NewGuid()
+        Me.UiPanelManager1.Panels.Add(Me.uiPanelTruongHienThi)
+        Me.uiPanelTruongHienThi.InnerContainer = Me.uiPanel1Container
+        Me.UiPanelManager1.BeginPanelInfo()
+        Me.UiPanelManager1.AddDockPanelInfo(Me.uiPanelDonViPhongBan.Id, Janus.Windows.UI.Dock.PanelDockStyle.Left, New System.Drawing.Size(250, 300), True)
+        Me.UiPanelManager1.AddDockPanelInfo(Me.uiPanelTruongHienThi.Id, Janus.Windows.UI.Dock.PanelDockStyle.Right, New System.Drawing.Size(250, 300), True)
+        Me.UiPanelManager1.EndPanelInfo()
+        Me.ClientSize = New System.Drawing.Size(1200, 700)
+        Me.Name = "frmQuanlyXetLenLuong"
+        Me.Text = "Xét lên lương"
+    End Sub
 End Class

@@ -259,6 +259,7 @@ Module mdlCommon
             Dim objUser_BLL As New Users_BLL(gID_ph, UserName, gLang_tran)
             If objUser_BLL.Count > 0 Then
                 gobjUser = objUser_BLL.Users(0)
+                gobjUser.ID_phong_ban_access_list = objUser_BLL.Load_ID_phong_ban_access_list(UserName)
                 Return True
             End If
         End If

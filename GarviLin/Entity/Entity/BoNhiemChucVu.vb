@@ -1,6 +1,7 @@
 Namespace GarviLin.Entity.Entity
     ''' <summary>An appointment to a post (hrBoNhiemChucVu).</summary>
     Partial Public Class BoNhiemChucVu
+        Inherits HoSoChinh
         Public Co_quan_quyet_dinh_bo_nhiem As String = ""
         Public CreateDate As Date
         Public CreateUserName As String = ""
@@ -8,7 +9,6 @@ Namespace GarviLin.Entity.Entity
         Public Ghi_chu_chuc_vu As String = ""
         Public He_so_phu_cap_chuc_vu As Double
         Public ID_bo_nhiem_chuc_vu As Integer
-        Public ID_can_bo As Integer
         Public ID_chuc_vu As Integer
         Public ID_hinh_thuc_bo_nhiem As Integer
         Public ID_phong_ban_chuc_vu As Integer

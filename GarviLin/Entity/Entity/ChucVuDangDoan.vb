@@ -2,6 +2,7 @@ Namespace GarviLin.Entity.Entity
     ''' <summary>A post held in the Party or a union (hrChucVuDangDoan).</summary>
     Partial Public Class ChucVuDangDoan
         Public Co_quan_don_vi_dang_doan As String = ""
+        Public CreateDate As Date
         Public CreateUserName As String = ""
         Public Den_ngay_dang_doan As Date
         Public Ghi_chu_dang_doan As String = ""

@@ -5,6 +5,7 @@ Namespace GarviLin.Entity.Entity
         Public Chuc_danh_huong_dan As String = ""
         Public Chuyen_nganh_hoc_vien As String = ""
         Public Co_so_dao_tao_SDH As String = ""
+        Public CreateDate As Date
         Public CreateUserName As String = ""
         Public Den_ngay_cong_tac_SDH As Date
         Public Ghi_chu_cong_tac_SDH As String = ""

@@ -1,6 +1,8 @@
 Namespace GarviLin.Entity.Entity
     ''' <summary>A further training course (hrDaoTaoBoiDuong).</summary>
     Partial Public Class DaoTaoBoiDuong
+        Public CreateDate As Date
+        Public CreateUserName As String = ""
         Public Den_thang_nam_boi_duong As String = ""
         Public Ghi_chu_boi_duong As String = ""
         Public ID_can_bo As Integer

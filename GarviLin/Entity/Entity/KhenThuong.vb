@@ -1,11 +1,11 @@
 Namespace GarviLin.Entity.Entity
     ''' <summary>A reward (hrKhenThuong).</summary>
     Partial Public Class KhenThuong
+        Inherits HoSoChinh
         Public Co_quan_QD_khen_thuong As String = ""
         Public CreateDate As Date
         Public CreateUserName As String = ""
         Public Ghi_chu_khen_thuong As String = ""
-        Public ID_can_bo As Integer
         Public ID_cap_khen_thuong As Integer
         Public ID_hinh_thuc_khen_thuong As Integer
         Public ID_khen_thuong As Integer

@@ -2,6 +2,7 @@ Namespace GarviLin.Entity.Entity
     ''' <summary>The current salary of a staff member (hrLuong).</summary>
     Partial Public Class Luong
         Public Bac_luong As Integer
+        Public CreateDate As Date
         Public CreateUserName As String = ""
         Public Ghi_chu_luong_hien_tai As String = ""
         Public He_so_chenh_lech_luong As Double

@@ -2,6 +2,7 @@ Namespace GarviLin.Entity.Entity
     ''' <summary>A past salary period (hrLuongQuaTrinh).</summary>
     Partial Public Class LuongQuaTrinh
         Public Bac_luong_qua_trinh As Integer
+        Public CreateDate As Date
         Public CreateUserName As String = ""
         Public Den_ngay_luong_qua_trinh As Date
         Public Ghi_chu_luong_qua_trinh As String = ""

@@ -36,8 +36,8 @@ Namespace GarviLin.Entity.Entity
         Public Thanh_tien_phu_cap_tham_nien_thang As Double
         Public Thanh_tien_phu_cap_trach_nhiem_thang As Double
         Public Thanh_tien_phu_cap_uu_dai_thang As Double
-        Public Thoi_gian_huong_luong_thang As Integer
-        Public Thoi_gian_huong_tham_nien_thang As Integer
+        Public Thoi_gian_huong_luong_thang As Date
+        Public Thoi_gian_huong_tham_nien_thang As Date
         Public Tong_he_so_phu_cap_khac_thang As Double
         Public Tong_he_so_thang As Double
         Public Tong_khoan_khau_tru_thang As Double
