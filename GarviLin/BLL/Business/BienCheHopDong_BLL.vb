@@ -24,8 +24,8 @@ Namespace GarviLin.BLL.Business
             Return UDB.Execute("DELETE FROM hrBienCheHopDong WHERE ID_bien_che_hop_dong = @ID_bien_che_hop_dong", hrPar("@ID_bien_che_hop_dong", ID_bien_che_hop_dong))
         End Function
 
-        Public Function CheckExist_hrBienCheHopDong(ByVal ID_loai_hop_dong As Integer, ByVal ID_can_bo As Integer, ByVal Ngay_bat_dau_hop_dong As Date) As Boolean
-            Return UDB.SelectTable("SELECT 1 FROM hrBienCheHopDong WHERE ID_loai_hop_dong = @ID_loai_hop_dong AND ID_can_bo = @ID_can_bo AND Ngay_bat_dau_hop_dong = @Ngay_bat_dau_hop_dong", hrPar("@ID_loai_hop_dong", ID_loai_hop_dong), hrPar("@ID_can_bo", ID_can_bo), hrPar("@Ngay_bat_dau_hop_dong", Ngay_bat_dau_hop_dong)).Rows.Count > 0
+        Public Function CheckExist_hrBienCheHopDong(ByVal ID_loai_hop_dong As Integer, ByVal ID_can_bo As Integer, ByVal Ngay_bat_dau_hop_dong As Date, ByVal So_quyet_dinh_hop_dong As String) As Boolean
+            Return UDB.SelectTable("SELECT 1 FROM hrBienCheHopDong WHERE ID_loai_hop_dong = @ID_loai_hop_dong AND ID_can_bo = @ID_can_bo AND (Ngay_bat_dau_hop_dong = @Ngay_bat_dau_hop_dong OR So_quyet_dinh_hop_dong = @So_quyet_dinh_hop_dong)", hrPar("@ID_loai_hop_dong", ID_loai_hop_dong), hrPar("@ID_can_bo", ID_can_bo), hrPar("@Ngay_bat_dau_hop_dong", Ngay_bat_dau_hop_dong), hrPar("@So_quyet_dinh_hop_dong", So_quyet_dinh_hop_dong)).Rows.Count > 0
         End Function
 
         Public Function CheckExist_hrBienCheHopDong_SoQD(ByVal ID_can_bo As Integer, ByVal So_quyet_dinh_hop_dong As String) As Boolean

@@ -10,8 +10,8 @@ Namespace GarviLin.BLL.Business
         End Function
 
         Public Function Insert_ChucVuDangDoan(ByVal obj As ChucVuDangDoan) As Integer
-            Return UDB.Execute("INSERT INTO hrChucVuDangDoan (Co_quan_don_vi_dang_doan, CreateUserName, Den_ngay_dang_doan, Ghi_chu_dang_doan, ID_can_bo, ID_chuc_vu_dang, Loai_dam_nhiem_dang_doan, Tu_ngay_dang_doan) " & _
-                "VALUES (@Co_quan_don_vi_dang_doan, @CreateUserName, @Den_ngay_dang_doan, @Ghi_chu_dang_doan, @ID_can_bo, @ID_chuc_vu_dang, @Loai_dam_nhiem_dang_doan, @Tu_ngay_dang_doan)", Params(obj))
+            Return UDB.Execute("INSERT INTO hrChucVuDangDoan (Co_quan_don_vi_dang_doan, CreateUserName, Den_ngay_dang_doan, Ghi_chu_dang_doan, ID_can_bo, ID_chuc_vu_dang, Loai_dam_nhiem_dang_doan, Tu_ngay_dang_doan, CreateDate) " & _
+                "VALUES (@Co_quan_don_vi_dang_doan, @CreateUserName, @Den_ngay_dang_doan, @Ghi_chu_dang_doan, @ID_can_bo, @ID_chuc_vu_dang, @Loai_dam_nhiem_dang_doan, @Tu_ngay_dang_doan, LOCALTIMESTAMP)", Params(obj))
         End Function
 
         Public Function Update_ChucVuDangDoan(ByVal obj As ChucVuDangDoan, ByVal ID_chuc_vu_dang_doan As Integer) As Integer

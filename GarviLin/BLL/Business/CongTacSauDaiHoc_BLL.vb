@@ -10,8 +10,8 @@ Namespace GarviLin.BLL.Business
         End Function
 
         Public Function Insert_CongTacSauDaiHoc(ByVal obj As CongTacSauDaiHoc) As Integer
-            Return UDB.Execute("INSERT INTO hrCongTacSauDaiHoc (Bac_dao_tao_hoc_vien, Chuc_danh_huong_dan, Chuyen_nganh_hoc_vien, Co_so_dao_tao_SDH, CreateUserName, Den_ngay_cong_tac_SDH, Ghi_chu_cong_tac_SDH, ID_can_bo, Ngay_bao_ve_hoc_vien, Ten_de_tai_hoc_vien, Ten_hoc_vien, Tu_ngay_cong_tac_SDH) " & _
-                "VALUES (@Bac_dao_tao_hoc_vien, @Chuc_danh_huong_dan, @Chuyen_nganh_hoc_vien, @Co_so_dao_tao_SDH, @CreateUserName, @Den_ngay_cong_tac_SDH, @Ghi_chu_cong_tac_SDH, @ID_can_bo, @Ngay_bao_ve_hoc_vien, @Ten_de_tai_hoc_vien, @Ten_hoc_vien, @Tu_ngay_cong_tac_SDH)", Params(obj))
+            Return UDB.Execute("INSERT INTO hrCongTacSauDaiHoc (Bac_dao_tao_hoc_vien, Chuc_danh_huong_dan, Chuyen_nganh_hoc_vien, Co_so_dao_tao_SDH, CreateUserName, Den_ngay_cong_tac_SDH, Ghi_chu_cong_tac_SDH, ID_can_bo, Ngay_bao_ve_hoc_vien, Ten_de_tai_hoc_vien, Ten_hoc_vien, Tu_ngay_cong_tac_SDH, CreateDate) " & _
+                "VALUES (@Bac_dao_tao_hoc_vien, @Chuc_danh_huong_dan, @Chuyen_nganh_hoc_vien, @Co_so_dao_tao_SDH, @CreateUserName, @Den_ngay_cong_tac_SDH, @Ghi_chu_cong_tac_SDH, @ID_can_bo, @Ngay_bao_ve_hoc_vien, @Ten_de_tai_hoc_vien, @Ten_hoc_vien, @Tu_ngay_cong_tac_SDH, LOCALTIMESTAMP)", Params(obj))
         End Function
 
         Public Function Update_CongTacSauDaiHoc(ByVal obj As CongTacSauDaiHoc, ByVal ID_cong_tac_SDH As Integer) As Integer

@@ -6,12 +6,12 @@ Namespace GarviLin.BLL.Business
     ''' <summary>A further training courses (hrDaoTaoBoiDuong): list, add, change, remove.</summary>
     Partial Public Class DaoTaoBoiDuong_BLL
         Public Function Load_DaoTaoBoiDuong_List(ByVal ID_can_bo As Integer) As DataTable
-            Return UDB.SelectTable("SELECT 0 AS Chon, t.*, l.Loai_boi_duong FROM hrDaoTaoBoiDuong t LEFT JOIN hrLoaiBoiDuong l ON l.ID_loai_boi_duong = t.ID_loai_boi_duong WHERE t.ID_can_bo = @ID_can_bo ORDER BY t.Tu_thang_nam_boi_duong", hrPar("@ID_can_bo", ID_can_bo))
+            Return UDB.SelectTable("SELECT 0 AS Chon, t.*, l.Loai_boi_duong AS Ten_loai_boi_duong FROM hrDaoTaoBoiDuong t LEFT JOIN hrLoaiBoiDuong l ON l.ID_loai_boi_duong = t.ID_loai_boi_duong WHERE t.ID_can_bo = @ID_can_bo ORDER BY t.Tu_thang_nam_boi_duong", hrPar("@ID_can_bo", ID_can_bo))
         End Function
 
         Public Function Insert_DaoTaoBoiDuong(ByVal obj As DaoTaoBoiDuong) As Integer
-            Return UDB.Execute("INSERT INTO hrDaoTaoBoiDuong (Den_thang_nam_boi_duong, Ghi_chu_boi_duong, ID_can_bo, ID_loai_boi_duong, ID_loai_van_bang_boi_duong, Nguon_kinh_phi_boi_duong, Ten_don_vi_boi_duong, Tu_thang_nam_boi_duong) " & _
-                "VALUES (@Den_thang_nam_boi_duong, @Ghi_chu_boi_duong, @ID_can_bo, @ID_loai_boi_duong, @ID_loai_van_bang_boi_duong, @Nguon_kinh_phi_boi_duong, @Ten_don_vi_boi_duong, @Tu_thang_nam_boi_duong)", Params(obj))
+            Return UDB.Execute("INSERT INTO hrDaoTaoBoiDuong (Den_thang_nam_boi_duong, Ghi_chu_boi_duong, ID_can_bo, ID_loai_boi_duong, ID_loai_van_bang_boi_duong, Nguon_kinh_phi_boi_duong, Ten_don_vi_boi_duong, Tu_thang_nam_boi_duong, CreateUserName, CreateDate) " & _
+                "VALUES (@Den_thang_nam_boi_duong, @Ghi_chu_boi_duong, @ID_can_bo, @ID_loai_boi_duong, @ID_loai_van_bang_boi_duong, @Nguon_kinh_phi_boi_duong, @Ten_don_vi_boi_duong, @Tu_thang_nam_boi_duong, @CreateUserName, LOCALTIMESTAMP)", Params(obj))
         End Function
 
         Public Function Update_DaoTaoBoiDuong(ByVal obj As DaoTaoBoiDuong) As Integer
@@ -29,6 +29,7 @@ Namespace GarviLin.BLL.Business
                 hrPar("@Ten_don_vi_boi_duong", obj.Ten_don_vi_boi_duong), _
                 hrPar("@Tu_thang_nam_boi_duong", obj.Tu_thang_nam_boi_duong), _
                 hrPar("@ID_dao_tao_boi_duong", obj.ID_dao_tao_boi_duong), _
+                hrPar("@CreateUserName", obj.CreateUserName), _
                 hrPar("@ModifyUserName", obj.ModifyUserName)}
         End Function
     End Class

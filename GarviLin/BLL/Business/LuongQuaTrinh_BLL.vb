@@ -10,8 +10,8 @@ Namespace GarviLin.BLL.Business
         End Function
 
         Public Function Insert_LuongQuaTrinh(ByVal obj As LuongQuaTrinh) As Integer
-            Return UDB.Execute("INSERT INTO hrLuongQuaTrinh (Bac_luong_qua_trinh, CreateUserName, Den_ngay_luong_qua_trinh, Ghi_chu_luong_qua_trinh, He_so_luong_qua_trinh, ID_can_bo, ID_ngach_luong_qua_trinh, Phan_tram_huong_luong_qua_trinh, Phan_tram_vuot_khung_qua_trinh, So_tien_luong_qua_trinh, Tu_ngay_luong_qua_trinh) " & _
-                "VALUES (@Bac_luong_qua_trinh, @CreateUserName, @Den_ngay_luong_qua_trinh, @Ghi_chu_luong_qua_trinh, @He_so_luong_qua_trinh, @ID_can_bo, @ID_ngach_luong_qua_trinh, @Phan_tram_huong_luong_qua_trinh, @Phan_tram_vuot_khung_qua_trinh, @So_tien_luong_qua_trinh, @Tu_ngay_luong_qua_trinh)", Params(obj))
+            Return UDB.Execute("INSERT INTO hrLuongQuaTrinh (Bac_luong_qua_trinh, CreateUserName, Den_ngay_luong_qua_trinh, Ghi_chu_luong_qua_trinh, He_so_luong_qua_trinh, ID_can_bo, ID_ngach_luong_qua_trinh, Phan_tram_huong_luong_qua_trinh, Phan_tram_vuot_khung_qua_trinh, So_tien_luong_qua_trinh, Tu_ngay_luong_qua_trinh, CreateDate) " & _
+                "VALUES (@Bac_luong_qua_trinh, @CreateUserName, @Den_ngay_luong_qua_trinh, @Ghi_chu_luong_qua_trinh, @He_so_luong_qua_trinh, @ID_can_bo, @ID_ngach_luong_qua_trinh, @Phan_tram_huong_luong_qua_trinh, @Phan_tram_vuot_khung_qua_trinh, @So_tien_luong_qua_trinh, @Tu_ngay_luong_qua_trinh, LOCALTIMESTAMP)", Params(obj))
         End Function
 
         Public Function Update_LuongQuaTrinh(ByVal obj As LuongQuaTrinh, ByVal ID_luong_qua_trinh As Integer) As Integer

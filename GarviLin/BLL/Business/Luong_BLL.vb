@@ -14,8 +14,8 @@ Namespace GarviLin.BLL.Business
         End Function
 
         Public Function Insert_Luong(ByVal obj As Luong) As Integer
-            Return UDB.Execute("INSERT INTO hrLuong (Bac_luong, CreateUserName, Ghi_chu_luong_hien_tai, He_so_chenh_lech_luong, He_so_luong, ID_can_bo, ID_ngach_luong, Ngay_huong_luong, Ngay_xet_luong_lan_sau, Phan_tram_huong_luong, Phan_tram_vuot_khung, Phu_cap_uu_dai, So_tien_luong) " & _
-                "VALUES (@Bac_luong, @CreateUserName, @Ghi_chu_luong_hien_tai, @He_so_chenh_lech_luong, @He_so_luong, @ID_can_bo, @ID_ngach_luong, @Ngay_huong_luong, @Ngay_xet_luong_lan_sau, @Phan_tram_huong_luong, @Phan_tram_vuot_khung, @Phu_cap_uu_dai, @So_tien_luong)", Params(obj))
+            Return UDB.Execute("INSERT INTO hrLuong (Bac_luong, CreateUserName, Ghi_chu_luong_hien_tai, He_so_chenh_lech_luong, He_so_luong, ID_can_bo, ID_ngach_luong, Ngay_huong_luong, Ngay_xet_luong_lan_sau, Phan_tram_huong_luong, Phan_tram_vuot_khung, Phu_cap_uu_dai, So_tien_luong, CreateDate) " & _
+                "VALUES (@Bac_luong, @CreateUserName, @Ghi_chu_luong_hien_tai, @He_so_chenh_lech_luong, @He_so_luong, @ID_can_bo, @ID_ngach_luong, @Ngay_huong_luong, @Ngay_xet_luong_lan_sau, @Phan_tram_huong_luong, @Phan_tram_vuot_khung, @Phu_cap_uu_dai, @So_tien_luong, LOCALTIMESTAMP)", Params(obj))
         End Function
 
         Public Function Update_Luong(ByVal obj As Luong, ByVal ID_can_bo As Integer) As Integer
