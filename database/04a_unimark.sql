@@ -232,6 +232,28 @@ ALTER TABLE svDanhSachXetThucTap ADD COLUMN IF NOT EXISTS Ghi_chu varchar(500) N
 CREATE TABLE IF NOT EXISTS svNoiThucTap (ID_noi_thuc_tap serial PRIMARY KEY);
 ALTER TABLE svNoiThucTap ADD COLUMN IF NOT EXISTS Noi_thuc_tap varchar(200) NOT NULL DEFAULT '';
 
+-- Graduation: registrations for the review, diploma numbers and papers of the graduates
+CREATE TABLE IF NOT EXISTS svDanhSachTotNghiepDangKy (ID_sv integer NOT NULL, Dot_xet integer NOT NULL, Nam_hoc varchar(20) NOT NULL, PRIMARY KEY (ID_sv, Dot_xet, Nam_hoc));
+ALTER TABLE svDanhSachTotNghiepDangKy ADD COLUMN IF NOT EXISTS Ngay_dang_ky timestamp NULL;
+ALTER TABLE svDanhSachTotNghiepDangKy ADD COLUMN IF NOT EXISTS Ly_do varchar(500) NOT NULL DEFAULT '';
+CREATE TABLE IF NOT EXISTS svDanhSachTotNghiep (ID_sv integer NOT NULL);
+ALTER TABLE svDanhSachTotNghiep ADD COLUMN IF NOT EXISTS So_hieu_bang varchar(50) NOT NULL DEFAULT '';
+ALTER TABLE svDanhSachTotNghiep ADD COLUMN IF NOT EXISTS So_quyet_dinh varchar(50) NOT NULL DEFAULT '';
+ALTER TABLE svDanhSachTotNghiep ADD COLUMN IF NOT EXISTS Ngay_quyet_dinh timestamp NULL;
+ALTER TABLE svDanhSachTotNghiep ADD COLUMN IF NOT EXISTS So_vao_so varchar(50) NOT NULL DEFAULT '';
+ALTER TABLE svDanhSachTotNghiep ADD COLUMN IF NOT EXISTS Ngay_vao_so timestamp NULL;
+ALTER TABLE svDanhSachTotNghiep ADD COLUMN IF NOT EXISTS So_hieu_bang_ban_sao varchar(50) NOT NULL DEFAULT '';
+ALTER TABLE svDanhSachTotNghiep ADD COLUMN IF NOT EXISTS So_vao_so_ban_sao varchar(50) NOT NULL DEFAULT '';
+ALTER TABLE svDanhSachTotNghiep ADD COLUMN IF NOT EXISTS Ngay_nhap_hoc timestamp NULL;
+ALTER TABLE svDanhSachTotNghiep ADD COLUMN IF NOT EXISTS ID_quoc_tich integer NOT NULL DEFAULT 0;
+ALTER TABLE svDanhSachTotNghiep ADD COLUMN IF NOT EXISTS Bang_diem_TN_da_tra integer NOT NULL DEFAULT 0;
+ALTER TABLE svDanhSachTotNghiep ADD COLUMN IF NOT EXISTS Bang_TN_da_tra integer NOT NULL DEFAULT 0;
+ALTER TABLE svDanhSachTotNghiep ADD COLUMN IF NOT EXISTS Ban_sao_BTN_da_tra integer NOT NULL DEFAULT 0;
+ALTER TABLE svDanhSachTotNghiep ADD COLUMN IF NOT EXISTS Bang_diem_TN_ngay_tra timestamp NULL;
+ALTER TABLE svDanhSachTotNghiep ADD COLUMN IF NOT EXISTS Bang_TN_ngay_tra timestamp NULL;
+ALTER TABLE svDanhSachTotNghiep ADD COLUMN IF NOT EXISTS Ban_sao_BTN_ngay_tra timestamp NULL;
+ALTER TABLE svDanhSachTotNghiep ADD COLUMN IF NOT EXISTS Ra_truong integer NOT NULL DEFAULT 0;
+
 -- Report menu settings of a function
 CREATE TABLE IF NOT EXISTS htBaoCaoThietLap (ID_chuc_nang integer NOT NULL, Nhom integer NOT NULL DEFAULT 1, STT integer NOT NULL, PRIMARY KEY (ID_chuc_nang, Nhom, STT));
 ALTER TABLE htBaoCaoThietLap ADD COLUMN IF NOT EXISTS Nhan_cu varchar(200) NOT NULL DEFAULT '';
