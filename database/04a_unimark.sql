@@ -254,6 +254,20 @@ ALTER TABLE svDanhSachTotNghiep ADD COLUMN IF NOT EXISTS Bang_TN_ngay_tra timest
 ALTER TABLE svDanhSachTotNghiep ADD COLUMN IF NOT EXISTS Ban_sao_BTN_ngay_tra timestamp NULL;
 ALTER TABLE svDanhSachTotNghiep ADD COLUMN IF NOT EXISTS Ra_truong integer NOT NULL DEFAULT 0;
 
+-- Certificates: the subjects of a certificate in each curriculum, and the certificates granted
+CREATE TABLE IF NOT EXISTS svLoaiChungChiDanhSachMon (ID_chung_chi integer NOT NULL, ID_mon integer NOT NULL);
+ALTER TABLE svLoaiChungChiDanhSachMon ADD COLUMN IF NOT EXISTS ID_dt integer NOT NULL DEFAULT 0;
+CREATE TABLE IF NOT EXISTS svChungChiSinhVien (ID_sv integer NOT NULL, ID_dt integer NOT NULL DEFAULT 0, ID_chung_chi integer NOT NULL, Lan_xet integer NOT NULL DEFAULT 1);
+ALTER TABLE svChungChiSinhVien ADD COLUMN IF NOT EXISTS Nam_hoc varchar(20) NOT NULL DEFAULT '';
+ALTER TABLE svChungChiSinhVien ADD COLUMN IF NOT EXISTS Tu_ngay timestamp NULL;
+ALTER TABLE svChungChiSinhVien ADD COLUMN IF NOT EXISTS Den_ngay timestamp NULL;
+ALTER TABLE svChungChiSinhVien ADD COLUMN IF NOT EXISTS ID_xep_loai integer NOT NULL DEFAULT 0;
+ALTER TABLE svChungChiSinhVien ADD COLUMN IF NOT EXISTS TBCHT numeric NULL;
+ALTER TABLE svChungChiSinhVien ADD COLUMN IF NOT EXISTS TBCHT4 numeric NULL;
+ALTER TABLE svChungChiSinhVien ADD COLUMN IF NOT EXISTS Ghi_chu varchar(500) NOT NULL DEFAULT '';
+ALTER TABLE svChungChiSinhVien ADD COLUMN IF NOT EXISTS Noi_dung_hoc_phan varchar(2000) NOT NULL DEFAULT '';
+ALTER TABLE svChungChiSinhVien ADD COLUMN IF NOT EXISTS Nganh integer NOT NULL DEFAULT 1;
+
 -- Report menu settings of a function
 CREATE TABLE IF NOT EXISTS htBaoCaoThietLap (ID_chuc_nang integer NOT NULL, Nhom integer NOT NULL DEFAULT 1, STT integer NOT NULL, PRIMARY KEY (ID_chuc_nang, Nhom, STT));
 ALTER TABLE htBaoCaoThietLap ADD COLUMN IF NOT EXISTS Nhan_cu varchar(200) NOT NULL DEFAULT '';

@@ -205,6 +205,9 @@ Namespace GarviLin.BLL.Business
 
         ''' <summary>The subject counts for the certificate ID_chung_chi and no longer in the average.</summary>
         Public Function Update_ChuongTrinhDaoTao_MonChungChi(ByVal ID_dt As Integer, ByVal ID_mon As Integer, ByVal ID_chung_chi As Integer) As Integer
+            UDB.Execute("INSERT INTO svLoaiChungChiDanhSachMon (ID_chung_chi, ID_mon, ID_dt) SELECT @ID_chung_chi, @ID_mon, @ID_dt" &
+                " WHERE NOT EXISTS (SELECT 1 FROM svLoaiChungChiDanhSachMon WHERE ID_chung_chi = @ID_chung_chi AND ID_mon = @ID_mon AND ID_dt = @ID_dt)",
+                P("@ID_chung_chi", ID_chung_chi), P("@ID_dt", ID_dt), P("@ID_mon", ID_mon))
             Return UDB.Execute("UPDATE svChuongTrinhDaoTaoChiTiet SET ID_chung_chi = @ID_chung_chi, Khong_tinh_TBCHT = 1 WHERE ID_dt = @ID_dt AND ID_mon = @ID_mon",
                 P("@ID_chung_chi", ID_chung_chi), P("@ID_dt", ID_dt), P("@ID_mon", ID_mon))
         End Function
