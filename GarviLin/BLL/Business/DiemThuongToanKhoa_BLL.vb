@@ -7,6 +7,9 @@ Namespace GarviLin.BLL.Business
     Partial Public Class DiemThuongToanKhoa_BLL
         Protected mdsID_lop As String = "0"
 
+        Public Sub New()
+        End Sub
+
         Public Sub New(ByVal dsID_lop As String)
             mdsID_lop = dsID_lop
         End Sub

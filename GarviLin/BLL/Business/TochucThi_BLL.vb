@@ -109,27 +109,35 @@ Namespace GarviLin.BLL.Business
             Return dt
         End Function
 
-        ''' <summary>Sets the time of an exam in hand.</summary>
-        Public Sub Update(ByVal o As TochucThi, ByVal Ca_thi As Integer, ByVal Ngay_thi As Date, ByVal Tu_tiet As Integer, ByVal Den_tiet As Integer, ByVal Gio_thi As String, ByVal ID_he As Integer, ByVal ID_khoa As Integer, ByVal Khoa_hoc As Integer, ByVal ID_chuyen_nganh As Integer)
+        ''' <summary>Sets the time of the exam in hand; ID_thi &gt; 0 names the stored exam it is.</summary>
+        Public Sub Update(ByVal ID_thi As Integer, ByVal Ca_thi As Integer, ByVal Ngay_thi As Date, ByVal Tu_tiet As Integer, ByVal Den_tiet As Integer, ByVal Gio_thi As String, ByVal ID_he As Integer, ByVal ID_khoa As Integer, ByVal Khoa_hoc As Integer, ByVal ID_chuyen_nganh As Integer)
+            If mList.Count = 0 Then Exit Sub
+            Dim o As TochucThi = mList(0)
+            If ID_thi > 0 Then o.ID_thi = ID_thi
             o.Ca_thi = Ca_thi : o.Ngay_thi = Ngay_thi : o.Tu_tiet = Tu_tiet : o.Den_tiet = Den_tiet : o.Gio_thi = Gio_thi
             o.ID_he = ID_he : o.ID_khoa = ID_khoa : o.Khoa_hoc = Khoa_hoc : o.ID_chuyen_nganh = ID_chuyen_nganh
         End Sub
 
-        ''' <summary>Marks each row of a candidate view with its exam note from the exam in hand.</summary>
-        Public Sub Fill_GhiChu(ByVal dv As DataView, ByVal o As TochucThi)
-            If Not dv.Table.Columns.Contains("Ghi_chu_thi") Then dv.Table.Columns.Add("Ghi_chu_thi", GetType(String))
+        ''' <summary>Copies the exam notes of the grid rows (Ghi_chu_thi, Ky_hieu_thi) into the candidates of the exam in hand.</summary>
+        Public Sub Fill_GhiChu(ByVal dv As DataView, ByVal ID_thi As Integer)
+            If mList.Count = 0 OrElse dv Is Nothing Then Exit Sub
+            Dim o As TochucThi = mList(0)
             For i As Integer = 0 To dv.Count - 1
                 Dim k As Integer = o.dsChiTietSinhVien.Tim_sinh_vien(CInt(dv(i)("ID_sv")))
-                If k >= 0 Then dv(i)("Ghi_chu_thi") = o.dsChiTietSinhVien(k).Ghi_chu_thi
+                If k < 0 Then Continue For
+                If dv.Table.Columns.Contains("Ghi_chu_thi") Then o.dsChiTietSinhVien(k).Ghi_chu_thi = dv(i)("Ghi_chu_thi").ToString()
+                If dv.Table.Columns.Contains("Ky_hieu_thi") Then o.dsChiTietSinhVien(k).Ky_hieu_thi = dv(i)("Ky_hieu_thi").ToString()
             Next
         End Sub
 
         ''' <summary>
-        ''' Stores an exam in hand: the exam row (new when ID_thi is 0, else updated), its
+        ''' Stores the exam in hand at Index: the exam row (new when it has no ID_thi, else updated), its
         ''' candidates in the order asked (0 code, 1 name) without those barred when asked, spread
         ''' over the rooms ticked in dtPhong (Chon) up to their seats, or So_sv a room when given.
         ''' </summary>
-        Public Sub TocChucThi(ByVal o As TochucThi, ByVal Ngay_thi As Date, ByVal Ca_thi As Integer, ByVal Tu_tiet As Integer, ByVal Gio_thi As String, ByVal So_phong As Integer, ByVal So_sv As String, ByVal Order As Integer, ByVal o2 As TochucThi, ByVal As_update As Boolean, ByVal dtPhong As DataTable, ByVal Xep_phong As Integer, ByVal Loai_sv_khong_du_dk As Boolean)
+        Public Sub TocChucThi(ByVal Index As Integer, ByVal Ngay_thi As Date, ByVal Ca_thi As Integer, ByVal Tu_tiet As Integer, ByVal Gio_thi As String, ByVal So_phong As Integer, ByVal So_sv As String, ByVal Order As Integer, ByVal ID_thi As Integer, ByVal As_update As Boolean, ByVal dtPhong As DataTable, ByVal Xep_phong As Integer, ByVal Loai_sv_khong_du_dk As Boolean)
+            Dim o As TochucThi = mList(Index)
+            If ID_thi > 0 Then o.ID_thi = ID_thi
             o.Ngay_thi = Ngay_thi : o.Ca_thi = Ca_thi : o.Tu_tiet = Tu_tiet : o.Gio_thi = Gio_thi
             If o.ID_thi = 0 Then
                 o.ID_thi = CInt(UDB.ExecuteScalar("INSERT INTO svToChucThi (ID_he, ID_khoa, Khoa_hoc, ID_chuyen_nganh, ID_mon, Hoc_ky, Nam_hoc, Lan_thi, Dot_thi, Ngay_thi, Ca_thi, Gio_thi, Tu_tiet, Den_tiet) " & _

@@ -1,9 +1,8 @@
 Namespace GarviLin.Entity.Entity
     Partial Public Class TochucThiChiTiet
+        Inherits DanhSachSinhVien
         Public Property ID_ds_thi As Integer
         Public Property ID_thi As Integer
-        Public Property ID_sv As Integer
-        Public Property ID_lop As Integer
         Public Property ID_phong_thi As Integer
         Public Property STT_ds_thi As Integer
         Public Property So_bao_danh As String = ""

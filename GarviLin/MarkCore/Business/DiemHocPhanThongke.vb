@@ -26,6 +26,10 @@ Namespace GarviLin.MarkCore.Business
         Protected mStart As DateTime = DateTime.Now
         Protected mSeconds_Database As Double
 
+        Public Sub New()
+            mQuyChe = New QuyCheDiem()
+        End Sub
+
         Public Sub New(ByVal ID_he As Integer, ByVal Thang_diem As ThangDiem)
             mID_he = ID_he
             mQuyChe = New QuyCheDiem(ID_he)

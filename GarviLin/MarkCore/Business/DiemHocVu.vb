@@ -52,6 +52,11 @@ Namespace GarviLin.MarkCore.Business
             Public Property Tong_so_tin_chi_duoc_no_thi_tot_nghiep As Double
         End Class
 
+        Public Sub New()
+            mQuyChe = New QuyCheDiem()
+            mTongHop = New DiemTongHop()
+        End Sub
+
         Public Sub New(ByVal ID_he As Integer, ByVal UserName As String)
             mID_he = ID_he
             mUserName = UserName

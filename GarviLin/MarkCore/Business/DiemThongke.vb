@@ -17,6 +17,10 @@ Namespace GarviLin.MarkCore.Business
         Protected mStart As DateTime = DateTime.Now
         Protected mSeconds_Database As Double
 
+        Public Sub New()
+            mQuyChe = New QuyCheDiem()
+        End Sub
+
         Public Sub New(ByVal ID_he As Integer)
             mID_he = ID_he
             mQuyChe = New QuyCheDiem(ID_he)
