@@ -268,6 +268,22 @@ ALTER TABLE svChungChiSinhVien ADD COLUMN IF NOT EXISTS Ghi_chu varchar(500) NOT
 ALTER TABLE svChungChiSinhVien ADD COLUMN IF NOT EXISTS Noi_dung_hoc_phan varchar(2000) NOT NULL DEFAULT '';
 ALTER TABLE svChungChiSinhVien ADD COLUMN IF NOT EXISTS Nganh integer NOT NULL DEFAULT 1;
 
+-- Second majors: admitted students and applications
+CREATE TABLE IF NOT EXISTS svDanhSachNganh2 (ID_sv integer NOT NULL);
+ALTER TABLE svDanhSachNganh2 ADD COLUMN IF NOT EXISTS ID_dt2 integer NOT NULL DEFAULT 0;
+ALTER TABLE svDanhSachNganh2 ADD COLUMN IF NOT EXISTS Khoa_hoc2 integer NOT NULL DEFAULT 0;
+ALTER TABLE svDanhSachNganh2 ADD COLUMN IF NOT EXISTS Hoc_ky integer NOT NULL DEFAULT 0;
+ALTER TABLE svDanhSachNganh2 ADD COLUMN IF NOT EXISTS Nam_hoc varchar(20) NOT NULL DEFAULT '';
+ALTER TABLE svDanhSachNganh2 ADD COLUMN IF NOT EXISTS So_qd varchar(50) NOT NULL DEFAULT '';
+ALTER TABLE svDanhSachNganh2 ADD COLUMN IF NOT EXISTS Ngay_qd timestamp NULL;
+ALTER TABLE svDanhSachNganh2 ADD COLUMN IF NOT EXISTS Noi_dung varchar(500) NOT NULL DEFAULT '';
+ALTER TABLE svDanhSachNganh2 ADD COLUMN IF NOT EXISTS Ngung_hoc integer NOT NULL DEFAULT 0;
+ALTER TABLE svDanhSachNganh2 ADD COLUMN IF NOT EXISTS Thoi_hoc integer NOT NULL DEFAULT 0;
+CREATE TABLE IF NOT EXISTS svDanhSachNganh2DangKy (ID_sv integer PRIMARY KEY);
+ALTER TABLE svDanhSachNganh2DangKy ADD COLUMN IF NOT EXISTS ID_chuyen_nganh2 integer NOT NULL DEFAULT 0;
+ALTER TABLE svDanhSachNganh2DangKy ADD COLUMN IF NOT EXISTS Ngay_dang_ky timestamp NULL;
+ALTER TABLE svDanhSachNganh2DangKy ADD COLUMN IF NOT EXISTS Ghi_chu varchar(500) NOT NULL DEFAULT '';
+
 -- Report menu settings of a function
 CREATE TABLE IF NOT EXISTS htBaoCaoThietLap (ID_chuc_nang integer NOT NULL, Nhom integer NOT NULL DEFAULT 1, STT integer NOT NULL, PRIMARY KEY (ID_chuc_nang, Nhom, STT));
 ALTER TABLE htBaoCaoThietLap ADD COLUMN IF NOT EXISTS Nhan_cu varchar(200) NOT NULL DEFAULT '';
