@@ -209,8 +209,10 @@ Partial Class frmQuanLyLuongThang
         Me.TabControl1.Dock = System.Windows.Forms.DockStyle.Fill
         Me.TabPage1.Name = "TabPage1"
         Me.TabPage1.Text = "Chưa tính lương"
+        Me.TabPage1.Tag = 1
         Me.TabDaXet.Name = "TabDaXet"
         Me.TabDaXet.Text = "Đã tính lương"
+        Me.TabDaXet.Tag = 2
         Me.grdDanhSachChuaXet.Name = "grdDanhSachChuaXet"
         Me.grdDanhSachChuaXet.Dock = System.Windows.Forms.DockStyle.Fill
         Me.grdDanhSachLuongDaXet.Name = "grdDanhSachLuongDaXet"
