@@ -174,7 +174,7 @@ Namespace GarviLin.MarkCore.Business
                 UDB.Execute("DELETE FROM svDanhSachTotNghiep WHERE ID_sv=@ID_sv AND ID_dt=@ID_dt AND Locked=0", P("@ID_sv", sv("ID_sv")), P("@ID_dt", ID_dt))
                 If ly_do.Count = 0 Then
                     UDB.Execute("INSERT INTO svDanhSachTotNghiep (ID_sv, ID_dt, Nganh, Lan_xet, Nam_hoc, TBCHT10, TBCHT4, Xep_loai, Tong_so_tin_chi, UserName, Ngay_xet) " & _
-                        "SELECT @ID_sv, @ID_dt, @Nganh, @Lan_xet, @Nam_hoc, @TBCHT10, @TBCHT4, @Xep_loai, @Tc, @UserName, now() WHERE NOT EXISTS (SELECT 1 FROM svDanhSachTotNghiep WHERE ID_sv=@ID_sv AND ID_dt=@ID_dt)", _
+                        "SELECT CAST(@ID_sv AS integer), CAST(@ID_dt AS integer), @Nganh, @Lan_xet, @Nam_hoc, @TBCHT10, @TBCHT4, @Xep_loai, @Tc, @UserName, now() WHERE NOT EXISTS (SELECT 1 FROM svDanhSachTotNghiep WHERE ID_sv=CAST(@ID_sv AS integer) AND ID_dt=CAST(@ID_dt AS integer))", _
                         P("@ID_sv", sv("ID_sv")), P("@ID_dt", ID_dt), P("@Nganh", Nganh), P("@Lan_xet", Lan_xet), P("@Nam_hoc", Nam_hoc), P("@TBCHT10", kq("TBCHT10")), P("@TBCHT4", kq("TBCHT4")), _
                         P("@Xep_loai", mQuyChe.Xep_loai(tb, thang)), P("@Tc", kq("Tong_so_tin_chi_tich_luy")), P("@UserName", UserName))
                 Else

@@ -28,46 +28,43 @@ Namespace GarviLin.MarkCore.Business
         End Function
 
         ''' <summary>
-        ''' The process average of the components in use: each weighted by Ty_le (per-component
-        ''' mode, Tinh_theo_ty_le_thanh_phan = 1) or Ty_le_nhom (group mode); a component with no
-        ''' mark counts 0; Nothing when no component has a mark.
+        ''' The process average of the component marks: each weighted by the Ty_le (per-component
+        ''' mode, Tinh_theo_ty_le_thanh_phan = 1) or Ty_le_nhom (group mode) it was stored with;
+        ''' Nothing when no component has a mark. Each entry holds {Diem, Ty_le, Ty_le_nhom}.
         ''' </summary>
-        Public Function Tinh_TBCBP(ByVal Diem As Dictionary(Of Integer, Double)) As Object
+        Public Function Tinh_TBCBP(ByVal Diem As Dictionary(Of Integer, Double())) As Object
             If Diem.Count = 0 Then Return Nothing
             If mCong_thuc_TBCBP <> "" Then
                 Dim v As Object = Tinh_cong_thuc(mCong_thuc_TBCBP, Bien_thanh_phan(Diem))
                 If v IsNot Nothing Then Return QuyCheDiem.Lam_tron(CDbl(v), mQuyChe.TBCBP_lam_tron)
             End If
             Dim tong As Double = 0, ts As Double = 0
-            For i As Integer = 0 To mThanhPhan.Count - 1
-                With mThanhPhan(i)
-                    If Not .Checked Then Continue For
-                    Dim w As Double = If(mQuyChe.Tinh_theo_ty_le_thanh_phan = 0, .Ty_le_nhom, .Ty_le)
-                    ts += w
-                    If Diem.ContainsKey(.ID_thanh_phan) Then tong += Diem(.ID_thanh_phan) * w
-                End With
+            For Each d As Double() In Diem.Values
+                Dim w As Double = If(mQuyChe.Tinh_theo_ty_le_thanh_phan = 0, d(2), d(1))
+                ts += w
+                tong += d(0) * w
             Next
             If ts = 0 Then Return Nothing
             Return QuyCheDiem.Lam_tron(tong / ts, mQuyChe.TBCBP_lam_tron)
         End Function
 
-        ''' <summary>Weight of the process average in the subject mark, in percent.</summary>
-        Public Function Ty_le_qua_trinh() As Double
+        ''' <summary>Weight of the process average in the subject mark, in percent: the sum of the group weights in group mode, else what the exam (Thi_he_so) leaves.</summary>
+        Public Function Ty_le_qua_trinh(ByVal Diem As Dictionary(Of Integer, Double())) As Double
             If mQuyChe.Tinh_theo_ty_le_thanh_phan = 0 Then
-                Dim s As Double = 0
-                For i As Integer = 0 To mThanhPhan.Count - 1
-                    If mThanhPhan(i).Checked Then s += mThanhPhan(i).Ty_le_nhom
+                Dim t As Double = 0
+                For Each d As Double() In Diem.Values
+                    t += d(2)
                 Next
-                Return s
+                Return t
             End If
             Return 100 - mQuyChe.Thi_he_so
         End Function
 
-        Protected Function Bien_thanh_phan(ByVal Diem As Dictionary(Of Integer, Double)) As Dictionary(Of String, Double)
+        Protected Function Bien_thanh_phan(ByVal Diem As Dictionary(Of Integer, Double())) As Dictionary(Of String, Double)
             Dim b As New Dictionary(Of String, Double)(StringComparer.OrdinalIgnoreCase)
             For i As Integer = 0 To mThanhPhan.Count - 1
                 With mThanhPhan(i)
-                    If (.Ky_hieu & "") <> "" Then b(.Ky_hieu) = If(Diem.ContainsKey(.ID_thanh_phan), Diem(.ID_thanh_phan), 0)
+                    If (.Ky_hieu & "") <> "" Then b(.Ky_hieu) = If(Diem.ContainsKey(.ID_thanh_phan), Diem(.ID_thanh_phan)(0), 0)
                 End With
             Next
             Return b
@@ -81,7 +78,7 @@ Namespace GarviLin.MarkCore.Business
         ''' replaces all of it. Rounded by TBCHP_lam_tron (TBCHP_tot_nghiep_lam_tron for a
         ''' graduation subject).
         ''' </summary>
-        Public Function Tinh_TBCHP(ByVal Diem As Dictionary(Of Integer, Double), ByVal Diem_thi As Object, ByVal Diem_thuc_hanh As Object, ByRef TBCBP As Object, ByRef TB_diem_thi As Object) As Object
+        Public Function Tinh_TBCHP(ByVal Diem As Dictionary(Of Integer, Double()), ByVal Diem_thi As Object, ByVal Diem_thuc_hanh As Object, ByRef TBCBP As Object, ByRef TB_diem_thi As Object) As Object
             TBCBP = Tinh_TBCBP(Diem)
             Dim lt As Double = If(Diem_thi Is Nothing, 0, CDbl(Diem_thi))
             Dim th As Double = If(Diem_thuc_hanh Is Nothing, 0, CDbl(Diem_thuc_hanh))
@@ -104,7 +101,7 @@ Namespace GarviLin.MarkCore.Business
                 Dim v As Object = Tinh_cong_thuc(mCong_thuc_TBCHP, b)
                 If v IsNot Nothing Then Return QuyCheDiem.Lam_tron(CDbl(v), lam_tron)
             End If
-            Dim wP As Double = Ty_le_qua_trinh()
+            Dim wP As Double = Ty_le_qua_trinh(Diem)
             Dim kq As Double = If(TBCBP Is Nothing, 0, CDbl(TBCBP)) * wP / 100 + CDbl(TB_diem_thi) * (100 - wP) / 100
             If mMon_ly_thuyet_thuc_hanh AndAlso mQuyChe.Tinh_TBC_diem_thi_LT_TH = 0 AndAlso Diem_thuc_hanh IsNot Nothing Then
                 kq = (kq + th) / 2
@@ -118,11 +115,11 @@ Namespace GarviLin.MarkCore.Business
         ''' exam mark 0.
         ''' </summary>
         Public Sub Tinh_diem_hoc_phan(ByVal ID_diem As Integer)
-            Dim dtTP As DataTable = Query("SELECT ID_thanh_phan, Diem FROM svDiemThanhPhan WHERE ID_diem=@ID_diem AND Lan_hoc=@Lan_hoc AND Hoc_ky=@Hoc_ky AND Nam_hoc=@Nam_hoc ORDER BY Lan_kiem_tra", _
+            Dim dtTP As DataTable = Query("SELECT ID_thanh_phan, Diem, Ty_le, Ty_le_nhom FROM svDiemThanhPhan WHERE ID_diem=@ID_diem AND Lan_hoc=@Lan_hoc AND Hoc_ky=@Hoc_ky AND Nam_hoc=@Nam_hoc ORDER BY Lan_kiem_tra", _
                 P("@ID_diem", ID_diem), P("@Lan_hoc", mLan_hoc), P("@Hoc_ky", mHoc_ky), P("@Nam_hoc", mNam_hoc))
-            Dim diem As New Dictionary(Of Integer, Double)
+            Dim diem As New Dictionary(Of Integer, Double())
             For Each r As DataRow In dtTP.Rows
-                diem(CInt(r("ID_thanh_phan"))) = CDbl(r("Diem"))
+                diem(CInt(r("ID_thanh_phan"))) = New Double() {CDbl(r("Diem")), CDbl(r("Ty_le")), CDbl(r("Ty_le_nhom"))}
             Next
             Dim dtThi As DataTable = Query("SELECT t.Lan_thi, t.Diem_thi, h.Diem_thuc_hanh FROM svDiemThi t FULL JOIN (SELECT * FROM svDiemThucHanh WHERE ID_diem=@ID_diem AND Lan_hoc=@Lan_hoc AND Hoc_ky=@Hoc_ky AND Nam_hoc=@Nam_hoc) h " & _
                 "ON h.Lan_thi=t.Lan_thi WHERE (t.ID_diem=@ID_diem AND t.Lan_hoc=@Lan_hoc AND t.Hoc_ky=@Hoc_ky AND t.Nam_hoc=@Nam_hoc) OR t.ID_diem IS NULL", _
@@ -140,12 +137,14 @@ Namespace GarviLin.MarkCore.Business
                 Dim TBCHP As Object = Tinh_TBCHP(diem, thi, th, TBCBP, TB_thi)
                 If TBCHP Is Nothing Then Continue For
                 Dim d As Double = CDbl(TBCHP)
+                ' A locked subject mark of the attempt stays as it is.
+                If CInt(UDB.ExecuteScalar("SELECT COUNT(*) FROM svDiemHocPhan WHERE ID_diem=@ID_diem AND Lan_hoc=@Lan_hoc AND Lan_thi=@Lan_thi AND Hoc_ky=@Hoc_ky AND Nam_hoc=@Nam_hoc", _
+                    P("@ID_diem", ID_diem), P("@Lan_hoc", mLan_hoc), P("@Lan_thi", Lan_thi), P("@Hoc_ky", mHoc_ky), P("@Nam_hoc", mNam_hoc))) > 0 Then Continue For
                 Exec("INSERT INTO svDiemHocPhan (ID_diem, Lan_hoc, Lan_thi, Hoc_ky, Nam_hoc, TBCBP, Diem_thi, TBCHP, Diem_so, Diem_chu, Dat, Du_lieu_tinh_diem) " & _
-                    "SELECT @ID_diem, @Lan_hoc, @Lan_thi, @Hoc_ky, @Nam_hoc, @TBCBP, @Diem_thi, @TBCHP, @Diem_so, @Diem_chu, @Dat, @Du_lieu " & _
-                    "WHERE NOT EXISTS (SELECT 1 FROM svDiemHocPhan WHERE ID_diem=@ID_diem AND Lan_hoc=@Lan_hoc AND Lan_thi=@Lan_thi AND Hoc_ky=@Hoc_ky AND Nam_hoc=@Nam_hoc)", _
+                    "VALUES (@ID_diem, @Lan_hoc, @Lan_thi, @Hoc_ky, @Nam_hoc, @TBCBP, @Diem_thi, @TBCHP, @Diem_so, @Diem_chu, @Dat, @Du_lieu)", _
                     P("@ID_diem", ID_diem), P("@Lan_hoc", mLan_hoc), P("@Lan_thi", Lan_thi), P("@Hoc_ky", mHoc_ky), P("@Nam_hoc", mNam_hoc), P("@TBCBP", TBCBP), P("@Diem_thi", TB_thi), _
                     P("@TBCHP", d), P("@Diem_so", mQuyChe.Quy_doi_thang_4(d)), P("@Diem_chu", mQuyChe.Quy_doi_diem_chu(d)), P("@Dat", If(mQuyChe.Dat(d), 1, 0)), _
-                    P("@Du_lieu", "TBCBP=" & If(TBCBP, "").ToString() & ";Thi=" & If(TB_thi, "").ToString() & ";Ty_le_qua_trinh=" & Ty_le_qua_trinh().ToString(CultureInfo.InvariantCulture)))
+                    P("@Du_lieu", "TBCBP=" & If(TBCBP, "").ToString() & ";Thi=" & If(TB_thi, "").ToString() & ";Ty_le_qua_trinh=" & Ty_le_qua_trinh(diem).ToString(CultureInfo.InvariantCulture)))
             Next
             Cap_nhat_diem_tong_ket(ID_diem)
         End Sub
@@ -175,11 +174,11 @@ Namespace GarviLin.MarkCore.Business
                 If CInt(dd.Rows(0)("Khong_thi_lan")) <> 0 Then ly_do.Add("Không được thi")
             End If
             If mQuyChe.ThamSo("Diem_TBCBP_du_thi") > 0 Then
-                Dim dtTP As DataTable = Query("SELECT ID_thanh_phan, Diem FROM svDiemThanhPhan WHERE ID_diem=@ID_diem AND Lan_hoc=@Lan_hoc AND Hoc_ky=@Hoc_ky AND Nam_hoc=@Nam_hoc ORDER BY Lan_kiem_tra", _
+                Dim dtTP As DataTable = Query("SELECT ID_thanh_phan, Diem, Ty_le, Ty_le_nhom FROM svDiemThanhPhan WHERE ID_diem=@ID_diem AND Lan_hoc=@Lan_hoc AND Hoc_ky=@Hoc_ky AND Nam_hoc=@Nam_hoc ORDER BY Lan_kiem_tra", _
                     P("@ID_diem", ID_diem), P("@Lan_hoc", mLan_hoc), P("@Hoc_ky", mHoc_ky), P("@Nam_hoc", mNam_hoc))
-                Dim diem As New Dictionary(Of Integer, Double)
+                Dim diem As New Dictionary(Of Integer, Double())
                 For Each r As DataRow In dtTP.Rows
-                    diem(CInt(r("ID_thanh_phan"))) = CDbl(r("Diem"))
+                    diem(CInt(r("ID_thanh_phan"))) = New Double() {CDbl(r("Diem")), CDbl(r("Ty_le")), CDbl(r("Ty_le_nhom"))}
                 Next
                 Dim tb As Object = Tinh_TBCBP(diem)
                 If tb IsNot Nothing AndAlso CDbl(tb) < mQuyChe.ThamSo("Diem_TBCBP_du_thi") Then ly_do.Add("Điểm quá trình dưới mức dự thi")

@@ -440,10 +440,10 @@ Namespace GarviLin.MarkCore.Business
                 r("Lan_thi") = Lan_kiem_tra
                 Dim ID_diem As Integer = CInt(r("ID_diem"))
                 If ID_diem = 0 Then Continue For
-                Dim diem As New Dictionary(Of Integer, Double)
+                Dim diem As New Dictionary(Of Integer, Double())
                 For Each t As DataRow In dtTP.Select("ID_diem=" & ID_diem)
                     If dt.Columns.Contains("TP" & t("ID_thanh_phan").ToString()) Then r("TP" & t("ID_thanh_phan").ToString()) = t("Diem")
-                    diem(CInt(t("ID_thanh_phan"))) = CDbl(t("Diem"))
+                    diem(CInt(t("ID_thanh_phan"))) = New Double() {CDbl(t("Diem")), CDbl(t("Ty_le")), CDbl(t("Ty_le_nhom"))}
                     If CInt(t("Locked")) <> 0 Then r("Locked") = True
                 Next
                 Dim dd() As DataRow = dtDD.Select("ID_diem=" & ID_diem)

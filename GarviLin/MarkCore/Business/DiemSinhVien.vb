@@ -203,8 +203,8 @@ Namespace GarviLin.MarkCore.Business
         ''' <summary>Copies a mark record with all its parts to another programme / subject.</summary>
         Protected Shared Function Sao_chep(ByVal ID_diem As Integer, ByVal ID_dt2 As Integer, ByVal ID_mon2 As Integer, ByVal UserName As String) As Integer
             Dim o As Object = UDB.ExecuteScalar("INSERT INTO svDiem (ID_sv, ID_mon, ID_dt, Hoc_ky, Nam_hoc, Hoc_lai, ID_dv, TBCHP, Diem_so, Diem_chu, Dat, UserName) " & _
-                "SELECT ID_sv, @ID_mon2, @ID_dt2, Hoc_ky, Nam_hoc, Hoc_lai, ID_dv, TBCHP, Diem_so, Diem_chu, Dat, @UserName FROM svDiem d WHERE ID_diem=@ID_diem " & _
-                "AND NOT EXISTS (SELECT 1 FROM svDiem x WHERE x.ID_sv=d.ID_sv AND x.ID_mon=@ID_mon2 AND x.ID_dt=@ID_dt2) RETURNING ID_diem", _
+                "SELECT ID_sv, CAST(@ID_mon2 AS integer), CAST(@ID_dt2 AS integer), Hoc_ky, Nam_hoc, Hoc_lai, ID_dv, TBCHP, Diem_so, Diem_chu, Dat, @UserName FROM svDiem d WHERE ID_diem=@ID_diem " & _
+                "AND NOT EXISTS (SELECT 1 FROM svDiem x WHERE x.ID_sv=d.ID_sv AND x.ID_mon=CAST(@ID_mon2 AS integer) AND x.ID_dt=CAST(@ID_dt2 AS integer)) RETURNING ID_diem", _
                 P("@ID_diem", ID_diem), P("@ID_dt2", ID_dt2), P("@ID_mon2", ID_mon2), P("@UserName", UserName))
             If o Is Nothing OrElse IsDBNull(o) Then Return 0
             For Each t As String In New String() {"svDiemThanhPhan", "svDiemDanh", "svDiemThi", "svDiemThucHanh", "svDiemHocPhan"}
@@ -213,7 +213,7 @@ Namespace GarviLin.MarkCore.Business
                 For Each c As DataRow In cols.Rows
                     ds.Add(c(0).ToString())
                 Next
-                UDB.Execute("INSERT INTO " & t & " (id_diem, " & String.Join(", ", ds.ToArray()) & ") SELECT @ID_moi, " & String.Join(", ", ds.ToArray()) & " FROM " & t & " WHERE id_diem=@ID_diem", _
+                UDB.Execute("INSERT INTO " & t & " (id_diem, " & String.Join(", ", ds.ToArray()) & ") SELECT CAST(@ID_moi AS integer), " & String.Join(", ", ds.ToArray()) & " FROM " & t & " WHERE id_diem=@ID_diem", _
                     P("@ID_moi", CInt(o)), P("@ID_diem", ID_diem))
             Next
             Return 1

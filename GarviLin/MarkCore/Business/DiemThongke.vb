@@ -24,8 +24,8 @@ Namespace GarviLin.MarkCore.Business
         Public Sub New(ByVal ID_he As Integer)
             mID_he = ID_he
             mQuyChe = New QuyCheDiem(ID_he)
-            For Each x As Object() In New Object() {New Object() {"svXepLoaiHocTap", mXepLoai4}, New Object() {"svXepLoaiHocTapThang10", mXepLoai10}}
-                For Each r As DataRow In UDB.SelectTable("SELECT Xep_loai, Tu_diem FROM " & CStr(x(0)) & " WHERE Tu_diem IS NOT NULL ORDER BY Tu_diem DESC").Rows
+            For Each x As Object() In New Object() {New Object() {4, mXepLoai4}, New Object() {10, mXepLoai10}}
+                For Each r As DataRow In mQuyChe.BangXepLoai(CInt(x(0))).Rows
                     Dim o As New XepLoaiHocTapChiTiet
                     o.Xep_loai = r("Xep_loai").ToString()
                     o.Tu_diem = CDbl(r("Tu_diem"))

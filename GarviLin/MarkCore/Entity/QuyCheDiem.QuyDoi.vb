@@ -4,7 +4,7 @@ Imports GarviLin.Machine
 Namespace GarviLin.MarkCore.Entity
     Partial Public Class QuyCheDiem
         Private mdtQuyDoi As DataTable
-        Private mdtXepLoai As DataTable
+        Private mdtXepLoai4 As DataTable
         Private mdtXepLoai10 As DataTable
 
         ''' <summary>Rounds half away from zero to the given number of decimals.</summary>
@@ -12,11 +12,30 @@ Namespace GarviLin.MarkCore.Entity
             Return Math.Round(Diem, Math.Max(So_chu_so, 0), MidpointRounding.AwayFromZero)
         End Function
 
+        ''' <summary>
+        ''' The rows of a catalogue scale that apply to the regulation, highest Tu_diem first: those
+        ''' of the regulation itself where it has some, else those of every regulation (0); where
+        ''' the catalogue holds several scales (Thang_diem), only the one asked.
+        ''' </summary>
+        Private Function Thang(ByVal dt As DataTable, ByVal Thang_diem As Integer) As DataTable
+            Dim kq As DataTable = dt.Clone()
+            Dim co_qc As Boolean = dt.Columns.Contains("Quy_che")
+            Dim rieng As Boolean = co_qc AndAlso dt.Select("Quy_che=" & Quy_che).Length > 0 AndAlso Quy_che <> 0
+            For Each r As DataRow In dt.Select("Tu_diem IS NOT NULL", "Tu_diem DESC")
+                If Thang_diem > 0 AndAlso dt.Columns.Contains("Thang_diem") AndAlso Val(r("Thang_diem").ToString()) <> Thang_diem Then Continue For
+                If co_qc Then
+                    Dim qc As Integer = CInt(Val(r("Quy_che").ToString()))
+                    If rieng AndAlso qc <> Quy_che Then Continue For
+                    If Not rieng AndAlso qc <> 0 Then Continue For
+                End If
+                kq.ImportRow(r)
+            Next
+            Return kq
+        End Function
+
         ''' <summary>The conversion table (svDiemQuyDoi): 10-scale ranges to letters and the 4 scale.</summary>
         Public Function BangQuyDoi() As DataTable
-            If mdtQuyDoi Is Nothing Then
-                mdtQuyDoi = UDB.SelectTable("SELECT Tu_diem, Den_diem, Diem_chu, Diem_so FROM svDiemQuyDoi WHERE Tu_diem IS NOT NULL ORDER BY Tu_diem DESC")
-            End If
+            If mdtQuyDoi Is Nothing Then mdtQuyDoi = Thang(UDB.SelectTable("SELECT * FROM svDiemQuyDoi"), 0)
             Return mdtQuyDoi
         End Function
 
@@ -46,16 +65,20 @@ Namespace GarviLin.MarkCore.Entity
             Return TBCHP >= Diem_hoc_phan_dat
         End Function
 
-        ''' <summary>
-        ''' The classification of an average: the 4 scale by svXepLoaiHocTap, the 10 scale by
-        ''' svXepLoaiHocTapThang10 (the highest Tu_diem not above the average).
-        ''' </summary>
-        Public Function Xep_loai(ByVal Diem As Double, ByVal Thang_diem As Integer) As String
-            If mdtXepLoai Is Nothing Then
-                mdtXepLoai = UDB.SelectTable("SELECT Xep_loai, Tu_diem FROM svXepLoaiHocTap WHERE Tu_diem IS NOT NULL ORDER BY Tu_diem DESC")
-                mdtXepLoai10 = UDB.SelectTable("SELECT Xep_loai, Tu_diem FROM svXepLoaiHocTapThang10 WHERE Tu_diem IS NOT NULL ORDER BY Tu_diem DESC")
+        ''' <summary>The classification scale of the 4 or the 10 scale (Xep_loai, Tu_diem), best first.</summary>
+        Public Function BangXepLoai(ByVal Thang_diem As Integer) As DataTable
+            If mdtXepLoai4 Is Nothing Then
+                Dim dt As DataTable = UDB.SelectTable("SELECT * FROM svXepLoaiHocTap")
+                mdtXepLoai4 = Thang(dt, 4)
+                mdtXepLoai10 = Thang(dt, 10)
+                If mdtXepLoai10.Rows.Count = 0 OrElse Not dt.Columns.Contains("Thang_diem") Then mdtXepLoai10 = Thang(UDB.SelectTable("SELECT * FROM svXepLoaiHocTapThang10"), 0)
             End If
-            For Each r As DataRow In If(Thang_diem = 10, mdtXepLoai10, mdtXepLoai).Rows
+            Return If(Thang_diem = 10, mdtXepLoai10, mdtXepLoai4)
+        End Function
+
+        ''' <summary>The classification of an average on the 4 or the 10 scale (the highest Tu_diem not above it).</summary>
+        Public Function Xep_loai(ByVal Diem As Double, ByVal Thang_diem As Integer) As String
+            For Each r As DataRow In BangXepLoai(Thang_diem).Rows
                 If Diem >= CDbl(r("Tu_diem")) Then Return r("Xep_loai").ToString()
             Next
             Return ""
