@@ -78,14 +78,14 @@ Public Class frmMain
 
         sCount = 0
         iCount = 0
-        ' Group 6 fills tvTimKiemThongKe and the search and report menu.
+        ' Group 6 fills the search and report tree (tvTimKiemBaoCao) and menu.
         For i As Integer = 0 To mdlCommon.gobjUser.Quyen.Count - 1
             If CType(mdlCommon.gobjUser.Quyen(i), Quyen).ID_ph = 4 Then
                 If CType(mdlCommon.gobjUser.Quyen(i), Quyen).ID_nhom_quyen = 6 Then
-                    tvTimKiemThongKe.Nodes.Add(New TreeNode(CType(mdlCommon.gobjUser.Quyen(i), Quyen).Ten_quyen, 1, 1))
-                    tvTimKiemThongKe.Nodes(sCount).Tag = CType(mdlCommon.gobjUser.Quyen(i), Quyen).ID_quyen
-                    tvTimKiemThongKe.Nodes(sCount).ImageIndex = iCount
-                    tvTimKiemThongKe.Nodes(sCount).SelectedImageIndex = iCount
+                    tvTimKiemBaoCao.Nodes.Add(New TreeNode(CType(mdlCommon.gobjUser.Quyen(i), Quyen).Ten_quyen, 1, 1))
+                    tvTimKiemBaoCao.Nodes(sCount).Tag = CType(mdlCommon.gobjUser.Quyen(i), Quyen).ID_quyen
+                    tvTimKiemBaoCao.Nodes(sCount).ImageIndex = iCount
+                    tvTimKiemBaoCao.Nodes(sCount).SelectedImageIndex = iCount
 
                     mnuTimKiemThongKeBaoCao.DropDownItems.Add(CType(mdlCommon.gobjUser.Quyen(i), Quyen).Ten_quyen, imgTimKiemThongKe.Images(iCount), AddressOf mnuChuc_nang_Click)
                     mnuTimKiemThongKeBaoCao.DropDownItems(sCount).Tag = CType(mdlCommon.gobjUser.Quyen(i), Quyen).ID_quyen
@@ -480,11 +480,11 @@ Public Class frmMain
     End Sub
 
     ''' <summary>
-    ''' One handler serves several trees and reads sender late-bound. tvTuyenDung and
-    ''' tvTimKiemBaoCao are not in this list.
+    ''' One handler serves several trees and reads sender late-bound. tvTuyenDung is not in this
+    ''' list.
     ''' </summary>
     Private Sub trvChuc_nang_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles tvHoSoNhanSu.DoubleClick, _
-        tvHeThong.DoubleClick, tvTimKiemThongKe.DoubleClick, _
+        tvHeThong.DoubleClick, tvTimKiemBaoCao.DoubleClick, _
         tvXetDuyet.DoubleClick, tvDeThi.DoubleClick, _
         tvLuongPhuCap.DoubleClick, trvDanhMuc.DoubleClick
         ' A double-click on empty space leaves SelectedNode as Nothing, so nothing opens.
