@@ -12,7 +12,7 @@ Public Class frmChuongTrinhDaoTaoGanLop
     ''' Every field must be set before the modal call, because the Load handler reads them to fetch
     ''' the class list.
     ''' </summary>
-    Public Sub ShowDialog(ByVal clsCTDT As ChuongTrinhDaoTao_BLL, ByVal ID_he As Integer, ByVal ID_khoa As Integer, ByVal Khoa_hoc As Integer, ByVal ID_chuyen_nganh As Integer, ByVal ID_dt As Integer)
+    Public Overloads Sub ShowDialog(ByVal clsCTDT As ChuongTrinhDaoTao_BLL, ByVal ID_he As Integer, ByVal ID_khoa As Integer, ByVal Khoa_hoc As Integer, ByVal ID_chuyen_nganh As Integer, ByVal ID_dt As Integer)
         mID_he = ID_he
         mID_khoa = ID_khoa
         mKhoa_hoc = Khoa_hoc

@@ -90,13 +90,13 @@ Public Class frmLogin
                 If UCheckEvreNiaServer() Then
                     Dim Username As String = txtUserName.Text
                     Dim Password As String = txtPassWord.Text
-                    Dim sqlpm = New GarviLin.BLL.Connect_data
+                    Dim sqlpm = New Connect_data
                     If sqlpm.ConnectDatabase Then
                         Dim newpass = False
                         Dim objUsers_BLL As New GarviLin.BLL.Business.Users_BLL
                         objUsers_BLL = New GarviLin.BLL.Business.Users_BLL(3, Username, gLang_tran)
                         If objUsers_BLL.Count > 0 Then
-                            gobjUser = objUsers_BLL.get_Users(0)
+                            gobjUser = objUsers_BLL.Users(0)
                         End If
                         If gobjUser.UserID > 0 And gobjUser.Active Then
                             If Not objUsers_BLL.CheckUser(newpass, gobjUser, Password) Then

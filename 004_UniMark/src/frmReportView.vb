@@ -26,7 +26,7 @@ Public Class frmReportView
     ''' <summary>
     ''' Single-recordset preview or print. Errors are shown to the user rather than passed on.
     ''' </summary>
-    Public Sub ShowDialog(ByVal ReportName As String, ByVal DataReport As Object, Optional ByVal Tieu_de1 As String = "", Optional ByVal Tieu_de2 As String = "", Optional ByVal Tieu_de3 As String = "", Optional ByVal Tieu_de4 As String = "", Optional ByVal Print As Boolean = False)
+    Public Overloads Sub ShowDialog(ByVal ReportName As String, ByVal DataReport As Object, Optional ByVal Tieu_de1 As String = "", Optional ByVal Tieu_de2 As String = "", Optional ByVal Tieu_de3 As String = "", Optional ByVal Tieu_de4 As String = "", Optional ByVal Print As Boolean = False)
         Try
             Dim clsReport As New ReportView_BLL
             ' A heading reader is created on every call for the current user's unit, so heading
@@ -211,7 +211,7 @@ Public Class frmReportView
     ''' FieldReportSub1 and FieldReportSub2. A non-empty FileName saves a PDF instead of printing or
     ''' previewing.
     ''' </summary>
-    Public Sub ShowDialog(ByVal rptName_main As String, ByVal dtRpt_main As Object, _
+    Public Overloads Sub ShowDialog(ByVal rptName_main As String, ByVal dtRpt_main As Object, _
                           ByVal rptName_sub1 As String, ByVal dtRpt_sub1 As Object, _
                           ByVal rptName_sub2 As String, ByVal dtRpt_sub2 As Object, _
                           ByVal FieldReportSub1 As String, _
@@ -351,7 +351,7 @@ Public Class frmReportView
     ''' typed as DataTable. Names and fields are not checked here. Whenever a sub layout is found,
     ''' its FieldReportSubN must exist in the main layout.
     ''' </summary>
-    Public Sub ShowDialog(ByVal rptName_main As String, ByVal dtRpt_main As DataTable, _
+    Public Overloads Sub ShowDialog(ByVal rptName_main As String, ByVal dtRpt_main As DataTable, _
                           ByVal rptName_sub1 As String, ByVal dtRpt_sub1 As DataTable, _
                           ByVal rptName_sub2 As String, ByVal dtRpt_sub2 As DataTable, _
                           ByVal rptName_sub3 As String, ByVal dtRpt_sub3 As DataTable, _
@@ -474,7 +474,7 @@ Public Class frmReportView
     ''' subreport slot. Pages appear as successive modal previews, and errors pass to the caller.
     ''' Only three titles are supported.
     ''' </summary>
-    Public Sub ShowDialog(ByVal dtRpt_main As DataTable, ByVal mID_thi As Integer, ByVal clsTCThi As TochucThi_BLL, _
+    Public Overloads Sub ShowDialog(ByVal dtRpt_main As DataTable, ByVal mID_thi As Integer, ByVal clsTCThi As TochucThi_BLL, _
                           ByVal Hoc_ky As Integer, ByVal Nam_hoc As String, ByVal ReportNam_Main As String, ByVal ReportNam_Sub As String, _
                           Optional ByVal Tieu_de1 As String = "", Optional ByVal Tieu_de2 As String = "", Optional ByVal Tieu_de3 As String = "")
         Try
@@ -767,7 +767,7 @@ Public Class frmReportView
     ''' The parameter C1Report1 hides the form's own C1Report1 field for the whole body. The preview
     ''' therefore shows the caller's report, and the form's report is left as it was.
     ''' </summary>
-    Public Sub ShowDialog(ByVal C1Report1 As C1Report, Optional ByVal Print As Boolean = False)
+    Public Overloads Sub ShowDialog(ByVal C1Report1 As C1Report, Optional ByVal Print As Boolean = False)
         Try
             C1Prev.Document = C1Report1.Document
             ' The caller's recordset is kept so the design button has data, because the form's own

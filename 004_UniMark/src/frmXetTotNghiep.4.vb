@@ -1,6 +1,5 @@
 Imports Newtonsoft.Json
 
-Imports Interop
 Imports System.IO.Compression
 Imports HttpDownload
 Imports System.Security.Cryptography

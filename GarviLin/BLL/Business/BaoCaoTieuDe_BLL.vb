@@ -31,11 +31,13 @@ Namespace GarviLin.BLL.Business
             End Get
         End Property
 
-        Public ReadOnly Property BaoCaoTieuDe(ByVal idx As Integer) As BaoCaoTieuDe
-            Get
-                Return mList(idx)
-            End Get
-        End Property
+        Public Function BaoCaoTieuDe(ByVal idx As Integer) As BaoCaoTieuDe
+            Return mList(idx)
+        End Function
+
+        Public Function get_BaoCaoTieuDe(ByVal idx As Integer) As BaoCaoTieuDe
+            Return mList(idx)
+        End Function
 
         ''' <summary>The menu items of the function's report buttons: group, position, old and new label, hidden.</summary>
         Public Function Load_BaoCaoThietLap_ChucNang(ByVal ID_chuc_nang As Integer) As DataTable

@@ -46,11 +46,13 @@ Namespace GarviLin.BLL.Business
             End Get
         End Property
 
-        Public ReadOnly Property ChuongTrinhDaoTao(ByVal idx As Integer) As ChuongTrinhDaoTao
-            Get
-                Return mList(idx)
-            End Get
-        End Property
+        Public Function ChuongTrinhDaoTao(ByVal idx As Integer) As ChuongTrinhDaoTao
+            Return mList(idx)
+        End Function
+
+        Public Function get_ChuongTrinhDaoTao(ByVal idx As Integer) As ChuongTrinhDaoTao
+            Return mList(idx)
+        End Function
 
         ''' <summary>Position of the curriculum ID_dt among the loaded ones, or -1.</summary>
         Public Function Tim_idx(ByVal ID_dt As Integer) As Integer

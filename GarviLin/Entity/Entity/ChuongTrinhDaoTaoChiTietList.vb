@@ -22,11 +22,13 @@ Namespace GarviLin.Entity.Entity
             End Get
         End Property
 
-        Public ReadOnly Property ChuongTrinhDaoTaoChiTiet(ByVal idx As Integer) As ChuongTrinhDaoTaoChiTiet
-            Get
-                Return mList(idx)
-            End Get
-        End Property
+        Public Function ChuongTrinhDaoTaoChiTiet(ByVal idx As Integer) As ChuongTrinhDaoTaoChiTiet
+            Return mList(idx)
+        End Function
+
+        Public Function get_ChuongTrinhDaoTaoChiTiet(ByVal idx As Integer) As ChuongTrinhDaoTaoChiTiet
+            Return mList(idx)
+        End Function
 
         ''' <summary>Position of the subject ID_mon, or -1.</summary>
         Public Function Tim_idx(ByVal ID_mon As Integer) As Integer

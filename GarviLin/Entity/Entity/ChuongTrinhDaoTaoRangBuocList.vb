@@ -17,10 +17,12 @@ Namespace GarviLin.Entity.Entity
             End Get
         End Property
 
-        Public ReadOnly Property ChuongTrinhDaoTaoRangBuoc(ByVal idx As Integer) As ChuongTrinhDaoTaoMonHocRangBuoc
-            Get
-                Return mList(idx)
-            End Get
-        End Property
+        Public Function ChuongTrinhDaoTaoRangBuoc(ByVal idx As Integer) As ChuongTrinhDaoTaoMonHocRangBuoc
+            Return mList(idx)
+        End Function
+
+        Public Function get_ChuongTrinhDaoTaoRangBuoc(ByVal idx As Integer) As ChuongTrinhDaoTaoMonHocRangBuoc
+            Return mList(idx)
+        End Function
     End Class
 End Namespace
