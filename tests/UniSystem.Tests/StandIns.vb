@@ -1,0 +1,112 @@
+Imports System.IO
+Imports System.Reflection
+
+''' <summary>
+''' What the UniSystem tests share: the admin logged in (UniSystem's own AutoLogin), the Moodle
+''' and SMTP stand-ins started once from their build output (built first when missing) on the ports
+''' after DATA_PORT, and the system parameters pointed at them; clicks and grid selection.
+''' </summary>
+Public NotInheritable Class StandIns
+    Private Shared mStarted As Boolean
+    Public Shared ReadOnly MailFolder As String = Path.Combine(If(Environment.GetEnvironmentVariable("LOGDIR"), Path.GetTempPath()), "mail")
+    Public Shared MoodleUrl As String
+
+    ''' <summary>Logs the admin in through AutoLogin and starts the stand-ins (once).</summary>
+    Public Shared Sub Admin()
+        Start()
+        Ui.Run(Sub()
+                   If mdlCommon.gobjUser.UserName <> "admin" Then Assert.True(mdlCommon.AutoLogin("admin"))
+                   mdlCommon.gFunctionID = 0
+               End Sub)
+    End Sub
+
+    Private Shared Sub Start()
+        If mStarted Then Return
+        mStarted = True
+        For Each name As String In {"EvreniaSetup.ini", "EvreNiaSetup.ini"}
+            TestEnv.WriteIni(Path.Combine(Path.GetDirectoryName(Application.ExecutablePath).ToLower(), name))
+        Next
+        Dim basePort As Integer = CInt(If(Environment.GetEnvironmentVariable("DATA_PORT"), "55480"))
+        Directory.CreateDirectory(MailFolder)
+        Launch("MoodleServer", (basePort + 10).ToString & " unisystem-token")
+        Launch("SmtpSink", (basePort + 11).ToString & " """ & MailFolder & """")
+        MoodleUrl = "http://127.0.0.1:" & (basePort + 10)
+        Db.Exec("UPDATE htThamSoHeThong SET Gia_tri = @v WHERE ID_tham_so = 'Moodle_urlHost'", Db.P("@v", MoodleUrl))
+        Db.Exec("UPDATE htThamSoHeThong SET Gia_tri = @v WHERE ID_tham_so = 'SMTP_Port'", Db.P("@v", (basePort + 11).ToString))
+        For i As Integer = 1 To 100
+            Try
+                Using c As New Net.Sockets.TcpClient("127.0.0.1", basePort + 11)
+                End Using
+                Using w As New Net.WebClient
+                    w.DownloadString(MoodleUrl & "/state")
+                End Using
+                Exit For
+            Catch ex As Exception
+                Threading.Thread.Sleep(200)
+            End Try
+        Next
+    End Sub
+
+    Private Shared Sub Launch(ByVal name As String, ByVal args As String)
+        Dim root As String = GetType(StandIns).Assembly.GetCustomAttributes(Of AssemblyMetadataAttribute)().First(Function(a) a.Key = "RepoRoot").Value
+        Dim proj As String = Path.Combine(root, "stubs", name)
+        Dim dll As String = Directory.GetFiles(proj, name & ".dll", SearchOption.AllDirectories).FirstOrDefault(Function(f) f.Contains("bin"))
+        If dll Is Nothing Then
+            Process.Start(New ProcessStartInfo("dotnet", "build """ & proj & """ -nologo -v q") With {.UseShellExecute = False}).WaitForExit()
+            dll = Directory.GetFiles(proj, name & ".dll", SearchOption.AllDirectories).First(Function(f) f.Contains("bin"))
+        End If
+        Dim p As Process = Process.Start(New ProcessStartInfo("dotnet", """" & dll & """ " & args) With {.UseShellExecute = False, .RedirectStandardOutput = True})
+        AddHandler AppDomain.CurrentDomain.ProcessExit, Sub() If Not p.HasExited Then p.Kill()
+    End Sub
+
+    ''' <summary>Clicks a button or a tool strip button through its own OnClick.</summary>
+    Public Shared Sub Click(ByVal item As Object)
+        item.GetType().GetMethod("OnClick", BindingFlags.Instance Or BindingFlags.NonPublic, Nothing, {GetType(EventArgs)}, Nothing).Invoke(item, {EventArgs.Empty})
+    End Sub
+
+    ''' <summary>Makes the row of the grid whose column Field holds Value the current one.</summary>
+    Public Shared Sub SelectRow(ByVal grd As DataGridView, ByVal Field As String, ByVal Value As Object)
+        Dim dv As DataView = CType(grd.DataSource, DataView)
+        For i As Integer = 0 To dv.Count - 1
+            If dv(i)(Field).ToString = Value.ToString Then
+                Dim col As DataGridViewColumn = grd.Columns.Cast(Of DataGridViewColumn).First(Function(c) c.Visible)
+                grd.CurrentCell = grd.Rows(i).Cells(col.Index)
+                Return
+            End If
+        Next
+        Throw New Exception("no row with " & Field & " = " & Value.ToString)
+    End Sub
+
+    ''' <summary>Sets column Field of the row whose KeyField holds Key, with the grid's current
+    ''' cell on another column (the grids edit on enter, so a current cell keeps its own value).</summary>
+    Public Shared Sub SetCell(ByVal grd As DataGridView, ByVal KeyField As String, ByVal Key As Object, ByVal Field As String, ByVal Value As Object)
+        Dim dv As DataView = CType(grd.DataSource, DataView)
+        Dim other As DataGridViewColumn = grd.Columns.Cast(Of DataGridViewColumn).First(Function(c) c.Visible AndAlso TypeOf c Is DataGridViewTextBoxColumn AndAlso Not String.Equals(c.DataPropertyName, Field, StringComparison.OrdinalIgnoreCase))
+        For i As Integer = 0 To dv.Count - 1
+            If dv(i)(KeyField).ToString = Key.ToString Then
+                grd.CurrentCell = grd.Rows(i).Cells(other.Index)
+                grd.EndEdit()
+                dv(i)(Field) = Value
+                Return
+            End If
+        Next
+        Throw New Exception("no row with " & KeyField & " = " & Key.ToString)
+    End Sub
+
+    ''' <summary>The messages the last mail to Email holds (subject and body decoded).</summary>
+    Public Shared Function LastMailTo(ByVal Email As String) As String
+        For Each f As String In Directory.GetFiles(MailFolder, "*.eml").OrderByDescending(Function(x) File.GetLastWriteTime(x))
+            Dim content As String = File.ReadAllText(f)
+            If content.Contains(Email) Then
+                Dim parts() As String = content.Split({vbCrLf & vbCrLf}, 2, StringSplitOptions.None)
+                Dim body As String = parts(1).Trim
+                Try
+                    body = System.Text.Encoding.UTF8.GetString(Convert.FromBase64String(body.Replace(vbCrLf, "")))
+                Catch ex As FormatException
+                End Try
+                Return parts(0) & vbCrLf & body
+            End If
+        Next
+        Return ""
+    End Function
+End Class

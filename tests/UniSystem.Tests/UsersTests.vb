@@ -1,0 +1,156 @@
+Imports GarviLin.BLL.Business
+
+''' <summary>Users: add, edit, roles, delete and its refusals; rights, scopes, advisers; passwords.</summary>
+Public Class UsersTests
+    Private Shared Function NewClass(ByVal Ten_lop As String) As Integer
+        Return CInt(Db.Scalar("INSERT INTO svLop (Ten_lop, ID_he, ID_khoa, Khoa_hoc, ID_chuyen_nganh, Nien_khoa) VALUES (@t, 1, 1, 2024, 1, '2024-2028') RETURNING ID_lop", Db.P("@t", Ten_lop)))
+    End Function
+
+    <Fact>
+    Public Sub UsersAddEditRolesAndDeleteRefusedWhileHoldingARole()
+        StandIns.Admin()
+        Dim msgs As List(Of String) = Ui.Run(Function()
+            Using d As New DialogCloser()
+                d.OnForm = Function(f)
+                               If TypeOf f Is frmUsers Then
+                                   Dim u = CType(f, frmUsers)
+                                   If CInt(u.Tag) = 0 Then
+                                       u.txtUserName.Text = "gv01"
+                                       u.txtPassWord.Text = "Abc123"
+                                       u.txtEmail.Text = "gv01@127.0.0.1"
+                                   End If
+                                   u.txtFullName.Text = If(CInt(u.Tag) = 0, "Nguyễn Văn A", "Nguyễn Văn An")
+                                   u.BeginInvoke(Sub() StandIns.Click(u.cmdSave))
+                                   Return True
+                               ElseIf TypeOf f Is frmUsersGanVaiTro Then
+                                   Dim g = CType(f, frmUsersGanVaiTro)
+                                   StandIns.SetCell(g.grdVaiTro, "ID_vai_tro", 1, "Chon", 1)
+                                   g.BeginInvoke(Sub()
+                                                     StandIns.Click(g.cmdSave)
+                                                     g.Close()
+                                                 End Sub)
+                                   Return True
+                               End If
+                               Return False
+                           End Function
+                Dim frm As New frmUsersList
+                frm.Show()
+                StandIns.Click(frm.cmdAdd)
+                StandIns.SelectRow(frm.grdViewVaiTro, "UserName", "gv01")
+                StandIns.Click(frm.cmdEdit)
+                StandIns.SelectRow(frm.grdViewVaiTro, "UserName", "gv01")
+                StandIns.Click(frm.cmdGan_quyen)
+                StandIns.SelectRow(frm.grdViewVaiTro, "UserName", "gv01")
+                StandIns.Click(frm.cmdDelete)
+                Db.Exec("DELETE FROM htUsersVaiTro WHERE UserID = (SELECT UserID FROM htUsers WHERE UserName = 'gv01')")
+                StandIns.SelectRow(frm.grdViewVaiTro, "UserName", "gv01")
+                StandIns.Click(frm.cmdDelete)
+                frm.Close()
+                Return d.Messages
+            End Using
+        End Function)
+        Assert.Contains("User này đã được gán vai trò rồi không xóa được", msgs)
+        Assert.Equal(0, CInt(Db.Scalar("SELECT COUNT(*) FROM htUsers WHERE UserName = 'gv01'")))
+        Assert.Equal(1, CInt(Db.Scalar("SELECT COUNT(*) FROM htSuKienNguoiDung WHERE Noi_dung = 'Sửa tài khoản người dùng gv01'")))
+        Assert.Equal(1, CInt(Db.Scalar("SELECT COUNT(*) FROM htSuKienNguoiDung WHERE Noi_dung = 'Gán 1 vai trò cho người dùng gv01'")))
+        Assert.Equal(1, CInt(Db.Scalar("SELECT COUNT(*) FROM htSuKienNguoiDung WHERE Noi_dung = 'Xóa tài khoản người dùng gv01'")))
+    End Sub
+
+    <Fact>
+    Public Sub UserRightsScopesAndAdvisedClasses()
+        StandIns.Admin()
+        Dim id As Integer = CInt(Db.Scalar("INSERT INTO htUsers (UserName, FullName) VALUES ('cv01', 'Trần Thị B') RETURNING UserID"))
+        Dim lop As Integer = NewClass("CNTT-K24A")
+        Dim rights As New List(Of String)
+        Dim msgs As List(Of String) = Ui.Run(Function()
+            Using d As New DialogCloser()
+                d.OnForm = Function(f)
+                               If TypeOf f Is frmUsersFunction Then
+                                   Dim dv As DataView = CType(f, frmUsersFunction).grdViewChucNang.DataSource
+                                   For i As Integer = 0 To dv.Count - 1
+                                       rights.Add(dv(i)("Ten_quyen").ToString)
+                                   Next
+                                   Return False
+                               ElseIf TypeOf f Is frmVaiTroGanLop Then
+                                   Dim g = CType(f, frmVaiTroGanLop)
+                                   g.cmbID_he.SelectedValue = 1
+                                   StandIns.SetCell(g.dgLop, "ID_lop", lop, "Chon", 1)
+                                   g.BeginInvoke(Sub()
+                                                     StandIns.Click(g.cmdAdd)
+                                                     StandIns.Click(g.cmdSave)
+                                                     g.Close()
+                                                 End Sub)
+                                   Return True
+                               ElseIf TypeOf f Is frmUsersCoVanHocTap Then
+                                   Dim c = CType(f, frmUsersCoVanHocTap)
+                                   StandIns.SetCell(c.grdLop, "ID_lop", lop, "Chon", True)
+                                   c.BeginInvoke(Sub()
+                                                     StandIns.Click(c.cmdSave)
+                                                     c.Close()
+                                                 End Sub)
+                                   Return True
+                               End If
+                               Return False
+                           End Function
+                Dim frm As New frmUsersList
+                frm.Show()
+                StandIns.SelectRow(frm.grdViewVaiTro, "UserName", "admin")
+                StandIns.Click(frm.cmdXem_chuc_nang)
+                StandIns.SelectRow(frm.grdViewVaiTro, "UserName", "cv01")
+                StandIns.Click(frm.cmdGan_lop)
+                StandIns.SelectRow(frm.grdViewVaiTro, "UserName", "cv01")
+                StandIns.Click(frm.cmdCoVan)
+                StandIns.SelectRow(frm.grdViewVaiTro, "UserName", "cv01")
+                StandIns.Click(frm.cmdDelete)
+                frm.Close()
+                Return d.Messages
+            End Using
+        End Function)
+        Assert.Contains("Người dùng", rights)
+        Assert.Equal("0," & lop, CStr(Db.Scalar("SELECT ID_lops FROM htUsersHeAccess WHERE UserID = @id", Db.P("@id", id))))
+        Assert.Equal(1, CInt(Db.Scalar("SELECT COUNT(*) FROM svCoVanHocTap WHERE UserName = 'cv01' AND ID_lop = @l", Db.P("@l", lop))))
+        Assert.Contains("User này đã được gán lớp rồi không xóa được", msgs)
+    End Sub
+
+    <Fact>
+    Public Sub PasswordRuleGeneratedPasswordMailedAndLdapRefusal()
+        StandIns.Admin()
+        Db.Exec("INSERT INTO htUsers (UserName, FullName, Email) VALUES ('sv_mail', 'Lê Văn C', 'c@127.0.0.1')")
+        Dim newPass As String = ""
+        Dim msgs As List(Of String) = Ui.Run(Function()
+            Using d As New DialogCloser()
+                d.OnForm = Function(f)
+                               Dim c = TryCast(f, frmChangePassword)
+                               If c Is Nothing Then Return False
+                               c.BeginInvoke(Sub()
+                                                 c.txtNewPassword.Text = "abc"
+                                                 c.txtNewPasswordTry.Text = "abc"
+                                                 StandIns.Click(c.cmdSave)
+                                                 StandIns.Click(c.btnCreatePass)
+                                                 newPass = c.txtNewPassword.Text
+                                                 StandIns.Click(c.cmdSave)
+                                             End Sub)
+                               Return True
+                           End Function
+                Dim frm As New frmUsersList
+                frm.Show()
+                StandIns.SelectRow(frm.grdViewVaiTro, "UserName", "sv_mail")
+                StandIns.Click(frm.cmdChangePassWord)
+                frm.Close()
+                Db.Exec("UPDATE htThamSoHeThong SET Gia_tri = '1' WHERE ID_tham_so = 'ldapCheck'")
+                Dim ch As New frmChangePassword
+                ch.Show()
+                StandIns.Click(ch.cmdSave)
+                ch.Close()
+                Db.Exec("UPDATE htThamSoHeThong SET Gia_tri = '0' WHERE ID_tham_so = 'ldapCheck'")
+                Return d.Messages
+            End Using
+        End Function)
+        Assert.Contains("Mật khẩu phải có độ dài tối thiểu 6 ký tự, có chữ hoa, thường và số !", msgs)
+        Assert.Contains("Bạn đã thay đổi mật khẩu thành công !", msgs)
+        Assert.Contains(msgs, Function(m) m.Contains("LDAP"))
+        Assert.Equal(Users_BLL.HashPassword(newPass), CStr(Db.Scalar("SELECT PassWord FROM htUsers WHERE UserName = 'sv_mail'")))
+        Threading.Thread.Sleep(500)
+        Assert.Contains(newPass, StandIns.LastMailTo("c@127.0.0.1"))
+    End Sub
+End Class
