@@ -233,7 +233,7 @@ Namespace GarviLin.MarkCore.Business
         ''' <summary>Also through the subject map of the second programme (svChuongTrinhDaoTaoMonAnhXa).</summary>
         Public Function Transfer_From_Training1_To_Training2_AnhXa(ByVal ID_sv As Integer, ByVal ID_dt As Integer, ByVal ID_dt2 As Integer, ByVal UserName As String) As Integer
             Dim n As Integer = Transfer_From_Training1_To_Training2(ID_sv, ID_dt, ID_dt2, UserName)
-            Dim dt As DataTable = UDB.SelectTable("SELECT d.ID_diem, a.ID_mon FROM svDiem d INNER JOIN svChuongTrinhDaoTaoMonAnhXa a ON a.ID_dt=@ID_dt2 AND a.ID_mon_anh_xa=d.ID_mon WHERE d.ID_sv=@ID_sv AND d.ID_dt=@ID_dt", _
+            Dim dt As DataTable = UDB.SelectTable("SELECT d.ID_diem, a.ID_mon2 AS ID_mon FROM svDiem d INNER JOIN svChuongTrinhDaoTaoMonAnhXa a ON a.ID_dt1=d.ID_dt AND a.ID_mon1=d.ID_mon AND a.ID_dt2=@ID_dt2 WHERE d.ID_sv=@ID_sv AND d.ID_dt=@ID_dt", _
                 P("@ID_sv", ID_sv), P("@ID_dt", ID_dt), P("@ID_dt2", ID_dt2))
             For Each r As DataRow In dt.Rows
                 n += Sao_chep(CInt(r("ID_diem")), ID_dt2, CInt(r("ID_mon")), UserName)
