@@ -284,6 +284,25 @@ ALTER TABLE svDanhSachNganh2DangKy ADD COLUMN IF NOT EXISTS ID_chuyen_nganh2 int
 ALTER TABLE svDanhSachNganh2DangKy ADD COLUMN IF NOT EXISTS Ngay_dang_ky timestamp NULL;
 ALTER TABLE svDanhSachNganh2DangKy ADD COLUMN IF NOT EXISTS Ghi_chu varchar(500) NOT NULL DEFAULT '';
 
+-- Suspension and dismissal decisions
+CREATE TABLE IF NOT EXISTS svQuyetDinhThoiHoc (ID_qd serial PRIMARY KEY);
+ALTER TABLE svQuyetDinhThoiHoc ADD COLUMN IF NOT EXISTS ID_sv integer NOT NULL DEFAULT 0;
+ALTER TABLE svQuyetDinhThoiHoc ADD COLUMN IF NOT EXISTS Loai_qd integer NOT NULL DEFAULT 2;
+ALTER TABLE svQuyetDinhThoiHoc ADD COLUMN IF NOT EXISTS So_qd varchar(50) NOT NULL DEFAULT '';
+ALTER TABLE svQuyetDinhThoiHoc ADD COLUMN IF NOT EXISTS Ngay_qd timestamp NULL;
+ALTER TABLE svQuyetDinhThoiHoc ADD COLUMN IF NOT EXISTS Noi_dung varchar(1000) NOT NULL DEFAULT '';
+ALTER TABLE svQuyetDinhThoiHoc ADD COLUMN IF NOT EXISTS UserName varchar(50) NOT NULL DEFAULT '';
+ALTER TABLE svQuyetDinhThoiHoc ADD COLUMN IF NOT EXISTS Ngay_tao timestamp NULL;
+
+-- Term bonus points
+CREATE TABLE IF NOT EXISTS svDiemThuongHocTap (ID_sv integer NOT NULL, Hoc_ky integer NOT NULL, Nam_hoc varchar(20) NOT NULL, PRIMARY KEY (ID_sv, Hoc_ky, Nam_hoc));
+ALTER TABLE svDiemThuongHocTap ADD COLUMN IF NOT EXISTS Diem numeric NOT NULL DEFAULT 0;
+ALTER TABLE svDiemThuongHocTap ADD COLUMN IF NOT EXISTS Ly_do varchar(500) NOT NULL DEFAULT '';
+
+-- Stored report layouts (imported from files)
+CREATE TABLE IF NOT EXISTS svBaoCaoNoiDung (Ten_bao_cao varchar(200) PRIMARY KEY);
+ALTER TABLE svBaoCaoNoiDung ADD COLUMN IF NOT EXISTS Noi_dung text NOT NULL DEFAULT '';
+
 -- Report menu settings of a function
 CREATE TABLE IF NOT EXISTS htBaoCaoThietLap (ID_chuc_nang integer NOT NULL, Nhom integer NOT NULL DEFAULT 1, STT integer NOT NULL, PRIMARY KEY (ID_chuc_nang, Nhom, STT));
 ALTER TABLE htBaoCaoThietLap ADD COLUMN IF NOT EXISTS Nhan_cu varchar(200) NOT NULL DEFAULT '';

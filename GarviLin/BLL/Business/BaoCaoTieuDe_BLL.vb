@@ -43,5 +43,30 @@ Namespace GarviLin.BLL.Business
         Public Function Load_BaoCaoThietLap_ChucNang(ByVal ID_chuc_nang As Integer) As DataTable
             Return UDB.SelectTable("SELECT * FROM htBaoCaoThietLap WHERE ID_chuc_nang = @ID_chuc_nang ORDER BY Nhom, STT", New SqlParameter("@ID_chuc_nang", ID_chuc_nang))
         End Function
+
+        ''' <summary>Keeps the headings of the unit (adds them the first time).</summary>
+        Public Function Update_BaoCaoTieuDe(ByVal obj As BaoCaoTieuDe) As Integer
+            Return UDB.Execute("INSERT INTO svBaoCaoTieuDe (ID_dv, Tieu_de_ten_bo, Tieu_de_Ten_truong, Tieu_de_chuc_danh1, Tieu_de_chuc_danh2, Tieu_de_chuc_danh3, Tieu_de_chuc_danh4," &
+                " Tieu_de_nguoi_ky1, Tieu_de_nguoi_ky2, Tieu_de_nguoi_ky3, Tieu_de_nguoi_ky4, Tieu_de_noi_ky) VALUES (@ID_dv, @bo, @truong, @cd1, @cd2, @cd3, @cd4, @nk1, @nk2, @nk3, @nk4, @noi)" &
+                " ON CONFLICT (ID_dv) DO UPDATE SET Tieu_de_ten_bo = @bo, Tieu_de_Ten_truong = @truong, Tieu_de_chuc_danh1 = @cd1, Tieu_de_chuc_danh2 = @cd2, Tieu_de_chuc_danh3 = @cd3," &
+                " Tieu_de_chuc_danh4 = @cd4, Tieu_de_nguoi_ky1 = @nk1, Tieu_de_nguoi_ky2 = @nk2, Tieu_de_nguoi_ky3 = @nk3, Tieu_de_nguoi_ky4 = @nk4, Tieu_de_noi_ky = @noi",
+                New SqlParameter("@ID_dv", If(obj.ID_dv, "")), New SqlParameter("@bo", obj.Tieu_de_ten_bo), New SqlParameter("@truong", obj.Tieu_de_Ten_truong),
+                New SqlParameter("@cd1", obj.Tieu_de_chuc_danh1), New SqlParameter("@cd2", obj.Tieu_de_chuc_danh2), New SqlParameter("@cd3", obj.Tieu_de_chuc_danh3), New SqlParameter("@cd4", obj.Tieu_de_chuc_danh4),
+                New SqlParameter("@nk1", obj.Tieu_de_nguoi_ky1), New SqlParameter("@nk2", obj.Tieu_de_nguoi_ky2), New SqlParameter("@nk3", obj.Tieu_de_nguoi_ky3), New SqlParameter("@nk4", obj.Tieu_de_nguoi_ky4),
+                New SqlParameter("@noi", obj.Tieu_de_noi_ky))
+        End Function
+
+        ''' <summary>Replaces the report menu settings of the function with the rows of dt (Nhom, STT, Nhan_cu, Nhan_moi, Hide).</summary>
+        Public Function Update_BaoCaoThietLap_ChucNang(ByVal ID_chuc_nang As Integer, ByVal dt As DataTable) As Integer
+            UDB.Execute("DELETE FROM htBaoCaoThietLap WHERE ID_chuc_nang = @ID_chuc_nang", New SqlParameter("@ID_chuc_nang", ID_chuc_nang))
+            Dim n As Integer = 0
+            For Each r As DataRow In dt.Rows
+                If r.RowState = DataRowState.Deleted OrElse r("STT").ToString = "" Then Continue For
+                n += UDB.Execute("INSERT INTO htBaoCaoThietLap (ID_chuc_nang, Nhom, STT, Nhan_cu, Nhan_moi, Hide) VALUES (@ID_chuc_nang, @Nhom, @STT, @Nhan_cu, @Nhan_moi, @Hide) ON CONFLICT DO NOTHING",
+                    New SqlParameter("@ID_chuc_nang", ID_chuc_nang), New SqlParameter("@Nhom", If(r("Nhom").ToString = "", 1, r("Nhom"))), New SqlParameter("@STT", r("STT")),
+                    New SqlParameter("@Nhan_cu", r("Nhan_cu").ToString), New SqlParameter("@Nhan_moi", r("Nhan_moi").ToString), New SqlParameter("@Hide", If(r("Hide").ToString = "", 0, r("Hide"))))
+            Next
+            Return n
+        End Function
     End Class
 End Namespace

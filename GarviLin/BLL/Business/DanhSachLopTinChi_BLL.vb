@@ -77,6 +77,13 @@ Namespace GarviLin.BLL.Business
                 P("@ID_lop_tc", ID_lop_tc))
         End Function
 
+        ''' <summary>The students of the selected classes who study the subject in the term in a credit class, with its name and round (Dot), for an exam.</summary>
+        Public Function DanhSachSinhVienMonTinChi_ToChucThi(ByVal Hoc_ky As Integer, ByVal Nam_hoc As String, ByVal ID_mon As Integer, ByVal objLop As GarviLin.Entity.Entity.Lop) As DataTable
+            Return UDB.SelectTable(SinhVien.Replace("SELECT ", "SELECT 1 AS Dot, ") & "INNER JOIN svMonTinChi m ON m.ID_mon_tc = x.ID_mon_tc" &
+                " WHERE m.Hoc_ky = @Hoc_ky AND m.Nam_hoc = @Nam_hoc AND m.ID_mon = @ID_mon AND (@dsID_lop = '' OR s.ID_lop = ANY (string_to_array(@dsID_lop, ',')::int[]))" &
+                " ORDER BY l.Ten_lop, s.Ma_sv", P("@Hoc_ky", Hoc_ky), P("@Nam_hoc", Nam_hoc), P("@ID_mon", ID_mon), P("@dsID_lop", If(objLop.dsID_lop, "")))
+        End Function
+
         ''' <summary>Every credit class of the term, with its programme, faculty and subject (faculty 0: all).</summary>
         Public Function DanhSachLopTinChiHocKy(ByVal Hoc_ky As Integer, ByVal Nam_hoc As String, ByVal ID_khoa As Integer) As DataTable
             Return UDB.SelectTable("SELECT m.ID_he, h.Ten_he, m.ID_khoa, k.Ten_khoa, m.ID_mon_tc, m.ID_mon, mh.Ten_mon, m.So_tin_chi, x.ID_lop_tc, x.Ten_lop_tc, x.Phong_hoc" &

@@ -23,5 +23,14 @@ Namespace GarviLin.BLL.Business
                 New SqlParameter("@ID_gioi_tinh", obj.ID_gioi_tinh), New SqlParameter("@ID_tinh_ns", obj.ID_tinh_ns), New SqlParameter("@ID_doi_tuong_TC", obj.ID_doi_tuong_TC),
                 New SqlParameter("@Anh", If(obj.Anh Is Nothing OrElse obj.Anh.Length = 0, DBNull.Value, CObj(Convert.ToBase64String(obj.Anh)))))
         End Function
+
+        ''' <summary>Students whose code or name holds each given text, of the classes listed (empty: any class) and sex (-1: either).</summary>
+        Public Function TimKiem_SinhVien(ByVal Ma_sv As String, ByVal Ho_ten As String, ByVal dsID_lop As String, ByVal ID_gioi_tinh As Integer) As DataTable
+            Return UDB.SelectTable("SELECT s.ID_sv, s.Ma_sv, s.Ho_ten, s.Ngay_sinh, CASE s.ID_gioi_tinh WHEN 1 THEN 'Nữ' ELSE 'Nam' END AS Gioi_tinh, s.ID_lop, l.Ten_lop, k.Ten_khoa, l.Khoa_hoc" &
+                " FROM svSinhVien s LEFT JOIN svLop l ON l.ID_lop = s.ID_lop LEFT JOIN svKhoa k ON k.ID_khoa = l.ID_khoa" &
+                " WHERE s.Ma_sv ILIKE '%' || @Ma_sv || '%' AND s.Ho_ten ILIKE '%' || @Ho_ten || '%' AND (@ID_gioi_tinh < 0 OR s.ID_gioi_tinh = @ID_gioi_tinh)" &
+                " AND (@dsID_lop = '' OR s.ID_lop = ANY (string_to_array(@dsID_lop, ',')::int[])) ORDER BY s.Ma_sv LIMIT 1000",
+                New SqlParameter("@Ma_sv", If(Ma_sv, "").Trim), New SqlParameter("@Ho_ten", If(Ho_ten, "").Trim), New SqlParameter("@dsID_lop", If(dsID_lop, "")), New SqlParameter("@ID_gioi_tinh", ID_gioi_tinh))
+        End Function
     End Class
 End Namespace
