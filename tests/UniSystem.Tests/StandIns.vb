@@ -81,12 +81,17 @@ Public NotInheritable Class StandIns
     ''' cell on another column (the grids edit on enter, so a current cell keeps its own value).</summary>
     Public Shared Sub SetCell(ByVal grd As DataGridView, ByVal KeyField As String, ByVal Key As Object, ByVal Field As String, ByVal Value As Object)
         Dim dv As DataView = CType(grd.DataSource, DataView)
-        Dim other As DataGridViewColumn = grd.Columns.Cast(Of DataGridViewColumn).First(Function(c) c.Visible AndAlso TypeOf c Is DataGridViewTextBoxColumn AndAlso Not String.Equals(c.DataPropertyName, Field, StringComparison.OrdinalIgnoreCase))
+        Dim other As DataGridViewColumn = grd.Columns.Cast(Of DataGridViewColumn).FirstOrDefault(Function(c) c.Visible AndAlso TypeOf c Is DataGridViewTextBoxColumn AndAlso Not String.Equals(c.DataPropertyName, Field, StringComparison.OrdinalIgnoreCase))
         For i As Integer = 0 To dv.Count - 1
             If dv(i)(KeyField).ToString = Key.ToString Then
-                grd.CurrentCell = grd.Rows(i).Cells(other.Index)
+                Try
+                    grd.CurrentCell = If(other Is Nothing, Nothing, grd.Rows(i).Cells(other.Index))
+                Catch ex As ArgumentOutOfRangeException
+                    ' Mono's grid keeps a current cell of the rows it showed before its columns were rebuilt.
+                End Try
                 grd.EndEdit()
                 dv(i)(Field) = Value
+                dv(i).EndEdit()
                 Return
             End If
         Next

@@ -5,12 +5,15 @@ Imports GarviLin.Machine
 Namespace GarviLin.BLL.Business
     ''' <summary>Teachers (tkbGiaoVien), their portal accounts and the classes they teach each subject to.</summary>
     Partial Public Class GiangVien_BLL
+        ''' <summary>The teachers with their accounts, as read (unchanged rows): the caller saves those edited since.</summary>
         Public Function DanhSachGiaoVienList() As DataTable
-            Return UDB.SelectTable("SELECT g.ID_cb, g.Ma_cb, g.Ho_ten, g.Ngay_sinh, hh.Hoc_ham, hv.Hoc_vi, cd.Chuc_danh, cv.Chuc_vu, " & _
+            Dim dt As DataTable = UDB.SelectTable("SELECT g.ID_cb, g.Ma_cb, g.Ho_ten, g.Ngay_sinh, hh.Hoc_ham, hv.Hoc_vi, cd.Chuc_danh, cv.Chuc_vu, " & _
                 "g.Ten_dang_nhap, g.Mat_khau, g.Locked, g.Email, g.ID_khoa, bg.ID_bm FROM tkbGiaoVien g " & _
                 "LEFT JOIN tkbBoMonGiangVien bg ON bg.ID_cb = g.ID_cb LEFT JOIN svHocHam hh ON hh.ID_hoc_ham = g.ID_hoc_ham " & _
                 "LEFT JOIN svHocVi hv ON hv.ID_hoc_vi = g.ID_hoc_vi LEFT JOIN svChucDanh cd ON cd.ID_chuc_danh = g.ID_chuc_danh " & _
                 "LEFT JOIN svChucVu cv ON cv.ID_chuc_vu = g.ID_chuc_vu ORDER BY g.Ho_ten")
+            dt.AcceptChanges()
+            Return dt
         End Function
 
         Public Function Load_GiangVienMonDay(ByVal ID_cb As Integer) As DataTable

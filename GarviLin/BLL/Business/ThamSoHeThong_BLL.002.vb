@@ -12,9 +12,13 @@ Namespace GarviLin.BLL.Business
             Return ""
         End Function
 
+        ''' <summary>The parameters of subsystem ID_ph, as read (unchanged rows), so that the callers
+        ''' find those edited since by their row state.</summary>
         Public Function Load_ThamSoHeThong(ByVal ID_ph As Integer) As DataTable
-            Return UDB.SelectTable("SELECT ID_tham_so, Ten_tham_so, Gia_tri, Ghi_chu, Active, UserName, DateModify, Nhom_tham_so, ID_ph " & _
+            Dim dt As DataTable = UDB.SelectTable("SELECT ID_tham_so, Ten_tham_so, Gia_tri, Ghi_chu, Active, UserName, DateModify, Nhom_tham_so, ID_ph " & _
                 "FROM htThamSoHeThong WHERE ID_ph = @ID_ph ORDER BY Nhom_tham_so, ID_tham_so", New SqlParameter("@ID_ph", ID_ph))
+            dt.AcceptChanges()
+            Return dt
         End Function
 
         Public Function Load_NhomThamSoHeThong(ByVal ID_ph As Integer) As DataTable

@@ -1,0 +1,124 @@
+Imports ClosedXML.Excel
+
+''' <summary>System and regulation parameters, backups, field definitions, units and departments.</summary>
+Public Class SystemTests
+    <Fact>
+    Public Sub SystemParameterIsChangedAndLogged()
+        StandIns.Admin()
+        Dim msgs As List(Of String) = Ui.Run(Function()
+            Using d As New DialogCloser()
+                Dim frm As New frmThamSoHeThong
+                frm.Show()
+                frm.cmbPhan_he.SelectedValue = 9
+                frm.cmbNhomThamso.SelectedValue = "Đơn vị"
+                StandIns.SetCell(frm.grdThamSoHeThong, "ID_tham_so", "Ten_truong", "Gia_tri", "Trường Đại học Mẫu")
+                StandIns.Click(frm.cmdSave)
+                frm.Close()
+                Return d.Messages
+            End Using
+        End Function)
+        Assert.Contains("Đã cập nhật 1 tham số hệ thống thành công !", msgs)
+        Dim dt As DataTable = Db.Table("SELECT Gia_tri, UserName FROM htThamSoHeThong WHERE ID_tham_so = 'Ten_truong'")
+        Assert.Equal("Trường Đại học Mẫu", dt.Rows(0)("Gia_tri").ToString)
+        Assert.Equal("admin", dt.Rows(0)("UserName").ToString)
+    End Sub
+
+    <Fact>
+    Public Sub RegulationParameterIsChanged()
+        StandIns.Admin()
+        Dim id As Integer = CInt(Db.Scalar("INSERT INTO svThamSoQuyChe (Quy_che, Nhom_quy_che, Ma_tham_so, Ten_tham_so, Gia_tri) VALUES (1, 'Tốt nghiệp', 'TBC_tot_nghiep', 'Trung bình tốt nghiệp', '2') RETURNING ID_tham_so_qc"))
+        Dim msgs As List(Of String) = Ui.Run(Function()
+            Using d As New DialogCloser()
+                Dim frm As New frmThamSoQuyChe
+                frm.Show()
+                StandIns.SetCell(frm.grdThamSoQC, "ID_tham_so_qc", id, "Gia_tri", "2.5")
+                StandIns.Click(frm.cmdSave)
+                frm.Close()
+                Return d.Messages
+            End Using
+        End Function)
+        Assert.Contains("Đã thay đổi 1 tham số quy chế thành công ", msgs)
+        Assert.Equal(2.5, CDbl(Db.Scalar("SELECT Gia_tri FROM svThamSoQuyChe WHERE ID_tham_so_qc = @id", Db.P("@id", id))), 3)
+    End Sub
+
+    <Fact>
+    Public Sub BackupIsRecordedAndListed()
+        StandIns.Admin()
+        Dim rows As Integer = Ui.Run(Function()
+            Using d As New DialogCloser()
+                Dim frm As New frmSaoLuuDuLieu
+                frm.Show()
+                StandIns.Click(frm.cmdSave)
+                Dim n As Integer = CType(frm.grdViewBackup.DataSource, DataView).Count
+                Assert.Contains("Đã sao lưu xong CSDL !", d.Messages)
+                frm.Close()
+                Return n
+            End Using
+        End Function)
+        Assert.Equal(1, rows)
+        Assert.Equal("evrenia", CStr(Db.Scalar("SELECT database_name FROM htSaoLuuDuLieu")))
+    End Sub
+
+    <Fact>
+    Public Sub DisplayAndSearchFieldsAreAddedNamedAndTrimmed()
+        StandIns.Admin()
+        Ui.Run(Sub()
+                   Using d As New DialogCloser()
+                       Dim frm As New frmFieldManager
+                       frm.Show()
+                       frm.cmbID_nhom_truong.SelectedIndex = 0
+                       StandIns.Click(frm.cmdAddField)
+                       Assert.Equal(5, CType(frm.grdViewTruongHienThi.DataSource, DataView).Count)
+                       StandIns.SetCell(frm.grdViewTruongHienThi, "FieldID", "fullname", "FieldName", "Họ tên")
+                       StandIns.Click(frm.cmdSaveField)
+                       frm.TabControl1.SelectedIndex = 1
+                       StandIns.Click(frm.cmdAddField)
+                       ' (Under Mono the first choice of a group may also report the grid's stale current cell.)
+                       Assert.Equal({"Đã thêm trường mới thành công !", "Đã cập nhật thành công !", "Đã thêm trường mới thành công !"}, d.Messages.Skip(d.Messages.Count - 3))
+                       frm.Close()
+                   End Using
+               End Sub)
+        Assert.Equal("fullname:Họ tên", CStr(Db.Scalar("SELECT string_agg(FieldID || ':' || FieldName, ',') FROM htHienThiTruong WHERE FieldGroup = 1")))
+        Assert.Equal(5, CInt(Db.Scalar("SELECT COUNT(*) FROM htTimKiemTruong WHERE FieldGroup = 1 AND WTable = 'vwhtUsers'")))
+    End Sub
+
+    <Fact>
+    Public Sub UnitsAndDepartmentsAddedRefusedAndExported()
+        StandIns.Admin()
+        Dim file As String = ""
+        Dim msgs As List(Of String) = Ui.Run(Function()
+            Using d As New DialogCloser(MsgBoxResult.Yes)
+                Dim dv As New frmDanhSachDonVi
+                dv.Show()
+                StandIns.Click(dv.cmdAdd)
+                dv.txtMa_dv.Text = "DHM"
+                dv.txtTen_dv.Text = "Đại học Mẫu"
+                StandIns.Click(dv.cmdSave)
+                Dim idDv As Integer = CInt(Db.Scalar("SELECT ID_don_vi FROM hrDonVi WHERE Ma_don_vi = 'DHM'"))
+                Dim pb As New frmDanhSachPhongBan
+                pb.Show()
+                StandIns.Click(pb.cmdAdd)
+                pb.txtMa_phong_ban.Text = "PDT"
+                pb.txtTen_phong_ban.Text = "Phòng Đào tạo"
+                pb.cmbDon_vi.SelectedValue = idDv
+                StandIns.Click(pb.cmdSave)
+                StandIns.Click(pb.cmdExcel)
+                file = GarviLin.UniLibrary.ExportToExcel.LastFile
+                pb.Close()
+                StandIns.SelectRow(dv.grdViewDonvi, "Ma_don_vi", "DHM")
+                StandIns.Click(dv.cmdDelete)
+                dv.Close()
+                Return d.Messages
+            End Using
+        End Function)
+        Assert.Contains("Bạn đã cập nhật thành công đơn vị !", msgs)
+        Assert.Contains("Bạn đã cập nhật thành công phòng ban !", msgs)
+        Assert.Contains("Bạn không thể xóa đơn vị !", msgs)
+        Assert.Equal("Đại học Mẫu", CStr(Db.Scalar("SELECT d.Ten_don_vi FROM hrPhongBan p JOIN hrDonVi d ON d.ID_don_vi = p.ID_don_vi WHERE p.Ma_phong_ban = 'PDT'")))
+        Using wb As New XLWorkbook(file)
+            Dim cells = wb.Worksheet(1).CellsUsed().Select(Function(c) c.GetString()).ToList()
+            Assert.Contains("Phòng Đào tạo", cells)
+            Assert.Contains("Đại học Mẫu", cells)
+        End Using
+    End Sub
+End Class
