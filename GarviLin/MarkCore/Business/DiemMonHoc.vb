@@ -405,6 +405,25 @@ Namespace GarviLin.MarkCore.Business
             Return dt
         End Function
 
+        ''' <summary>The other columns of the student list (candidate number, sealing code, ...) added to a mark grid by student.</summary>
+        Protected Sub Them_cot_sinh_vien(ByVal dt As DataTable)
+            If mdtSinhVien Is Nothing OrElse Not mdtSinhVien.Columns.Contains("ID_sv") Then Exit Sub
+            Dim cot As New List(Of DataColumn)
+            For Each c As DataColumn In mdtSinhVien.Columns
+                If Not dt.Columns.Contains(c.ColumnName) Then cot.Add(c) : dt.Columns.Add(c.ColumnName, c.DataType)
+            Next
+            If cot.Count = 0 Then Exit Sub
+            For Each r As DataRow In dt.Rows
+                For Each sv As DataRow In mdtSinhVien.Rows
+                    If sv.RowState = DataRowState.Deleted OrElse IsDBNull(sv("ID_sv")) OrElse CInt(sv("ID_sv")) <> CInt(r("ID_sv")) Then Continue For
+                    For Each c As DataColumn In cot
+                        r(c.ColumnName) = sv(c.ColumnName)
+                    Next
+                    Exit For
+                Next
+            Next
+        End Sub
+
         ''' <summary>
         ''' The component marks of attempt Lan_kiem_tra with attendance, the process average
         ''' (TBCBP) and whether the student may sit the exam; one row per student.
@@ -460,6 +479,7 @@ Namespace GarviLin.MarkCore.Business
                 Dim tb As Object = Tinh_TBCBP(diem)
                 If tb IsNot Nothing Then r("TBCBP") = tb
             Next
+            Them_cot_sinh_vien(dt)
             dt.AcceptChanges()
             Return dt.DefaultView
         End Function
@@ -537,6 +557,7 @@ Namespace GarviLin.MarkCore.Business
                 End If
                 r("KhongDuDKThi") = dtKT.Select("ID_diem=" & ID_diem).Length > 0
             Next
+            Them_cot_sinh_vien(dt)
             dt.AcceptChanges()
             Return dt.DefaultView
         End Function
