@@ -61,5 +61,9 @@ Namespace GarviLin.BLL.Business
             Params.Add(New SqlParameter("@Key", KeyValue))
             Return UDB.Execute("UPDATE " & CheckName(TableName) & " SET " & String.Join(", ", sets) & " WHERE " & CheckName(KeyField) & " = @Key", Params.ToArray())
         End Function
+
+        Public Function DanhMuc_Delete(ByVal TableName As String, ByVal KeyField As String, ByVal KeyValue As Object) As Integer
+            Return UDB.Execute("DELETE FROM " & CheckName(TableName) & " WHERE " & CheckName(KeyField) & " = @Key", New SqlParameter("@Key", KeyValue))
+        End Function
     End Class
 End Namespace

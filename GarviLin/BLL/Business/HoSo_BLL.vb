@@ -32,5 +32,12 @@ Namespace GarviLin.BLL.Business
                 " AND (@dsID_lop = '' OR s.ID_lop = ANY (string_to_array(@dsID_lop, ',')::int[])) ORDER BY s.Ma_sv LIMIT 1000",
                 New SqlParameter("@Ma_sv", If(Ma_sv, "").Trim), New SqlParameter("@Ho_ten", If(Ho_ten, "").Trim), New SqlParameter("@dsID_lop", If(dsID_lop, "")), New SqlParameter("@ID_gioi_tinh", ID_gioi_tinh))
         End Function
+
+        ''' <summary>The student's record with his class, faculty and cohort.</summary>
+        Public Function ThongTin_HoSo(ByVal ID_sv As Integer) As DataTable
+            Return UDB.SelectTable("SELECT s.*, CASE s.ID_gioi_tinh WHEN 1 THEN 'Nữ' ELSE 'Nam' END AS Gioi_tinh, l.Ten_lop, l.Khoa_hoc, l.Nien_khoa, k.Ten_khoa, h.Ten_he, cn.Chuyen_nganh" &
+                " FROM svSinhVien s LEFT JOIN svLop l ON l.ID_lop = s.ID_lop LEFT JOIN svKhoa k ON k.ID_khoa = l.ID_khoa LEFT JOIN svHe h ON h.ID_he = l.ID_he" &
+                " LEFT JOIN svChuyenNganh cn ON cn.ID_chuyen_nganh = l.ID_chuyen_nganh WHERE s.ID_sv = @ID_sv", New SqlParameter("@ID_sv", ID_sv))
+        End Function
     End Class
 End Namespace

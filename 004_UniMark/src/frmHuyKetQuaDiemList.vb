@@ -1,0 +1,42 @@
+Imports GarviLin.BLL.Business
+''' <summary>The marks whose results were cancelled; Huỷ kết quả opens the cancelling screen, then the list is read again.</summary>
+Public Class frmHuyKetQuaDiemList
+    Inherits Form
+    Friend WithEvents grdViewDiem As New DataGridView
+    Friend WithEvents ToolStrip1 As New ToolStrip
+    Friend WithEvents cmdHuy As New ToolStripButton("Huỷ kết quả")
+    Friend WithEvents cmdClose As New ToolStripButton("Đóng")
+
+    Public Sub New()
+        Me.Text = "Huỷ kết quả điểm"
+        Me.ClientSize = New Size(800, 480)
+        cmdHuy.Name = "cmdHuy" : cmdClose.Name = "cmdClose"
+        ToolStrip1.Items.AddRange(New ToolStripItem() {cmdHuy, cmdClose})
+        grdViewDiem.Name = "grdViewDiem"
+        grdViewDiem.Dock = DockStyle.Fill
+        grdViewDiem.ReadOnly = True
+        grdViewDiem.AllowUserToAddRows = False
+        Me.Controls.AddRange(New Control() {grdViewDiem, ToolStrip1})
+    End Sub
+
+    Private Sub frmHuyKetQuaDiemList_Load(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Load
+        SetQuyenTruyCap(Nothing, cmdHuy)
+        Reload()
+    End Sub
+
+    Private Sub Reload()
+        grdViewDiem.DataSource = New DanhMuc_BLL().LoadDanhMuc("SELECT s.Ma_sv, s.Ho_ten, l.Ten_lop, m.Ky_hieu, m.Ten_mon, d.Hoc_ky, d.Nam_hoc, d.TBCHP, d.Diem_chu, d.UserName" &
+            " FROM svDiem d INNER JOIN svSinhVien s ON s.ID_sv = d.ID_sv LEFT JOIN svLop l ON l.ID_lop = s.ID_lop INNER JOIN svMonHoc m ON m.ID_mon = d.ID_mon" &
+            " WHERE d.Huy_ket_qua = 1 ORDER BY s.Ma_sv, m.Ten_mon").DefaultView
+    End Sub
+
+    Private Sub cmdHuy_Click(ByVal sender As Object, ByVal e As EventArgs) Handles cmdHuy.Click
+        Dim frm As New frmHuyKetQuaDiem
+        frm.ShowDialog()
+        Reload()
+    End Sub
+
+    Private Sub cmdClose_Click(ByVal sender As Object, ByVal e As EventArgs) Handles cmdClose.Click
+        Me.Close()
+    End Sub
+End Class
