@@ -557,7 +557,7 @@ Public Class frmKhoaDiemThanhPhanNganh2
         End Try
     End Sub
 
-    Private Sub grdViewDiem_DataError(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewDataErrorEventArgs)
+    Private Sub grdViewDiem_DataError(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewDataErrorEventArgs) Handles grdViewDiem.DataError
         Try
 
         Catch ex As Exception
@@ -565,7 +565,7 @@ Public Class frmKhoaDiemThanhPhanNganh2
         End Try
     End Sub
 
-    Private Sub grdViewDiem_DataSourceChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub grdViewDiem_DataSourceChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdViewDiem.DataSourceChanged
         Try
             ' Guarded because the grid is unbound when no subject or student list is available.
             If grdViewDiem.DataSource IsNot Nothing Then

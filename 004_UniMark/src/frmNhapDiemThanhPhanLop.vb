@@ -938,7 +938,7 @@ Public Class frmNhapDiemThanhPhanLop
         DataChange = True
     End Sub
 
-    Private Sub grdViewDiem_DataError(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewDataErrorEventArgs)
+    Private Sub grdViewDiem_DataError(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewDataErrorEventArgs) Handles grdViewDiem.DataError
         Try
 
         Catch ex As Exception
@@ -946,7 +946,7 @@ Public Class frmNhapDiemThanhPhanLop
         End Try
     End Sub
 
-    Private Sub grdViewDiem_DataSourceChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub grdViewDiem_DataSourceChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdViewDiem.DataSourceChanged
         Try
             If Not grdViewDiem.DataSource Is Nothing Then
                 lblTong_so_sv.Text = grdViewDiem.DataSource.Count()

@@ -639,13 +639,13 @@ Public Class frmNhapDiemThanhPhanNganh2
         ' Drives the unsaved-changes prompt and the save guard.
         DataChange = True
     End Sub
-    Private Sub grdViewDiem_DataError(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewDataErrorEventArgs)
+    Private Sub grdViewDiem_DataError(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewDataErrorEventArgs) Handles grdViewDiem.DataError
         Try
         Catch ex As Exception
             Thongbao(ex.Message)
         End Try
     End Sub
-    Private Sub grdViewDiem_DataSourceChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub grdViewDiem_DataSourceChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdViewDiem.DataSourceChanged
         Try
             If grdViewDiem.DataSource IsNot Nothing Then
                 lblTong_so_sv.Text = grdViewDiem.DataSource.Count()
