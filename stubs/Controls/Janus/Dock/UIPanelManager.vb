@@ -65,7 +65,33 @@ Namespace Janus.Windows.UI.Dock
                 End Select
                 panel.Size = info.Item2
                 If Not info.Item3 Then panel.Closed = True
-                If panel.Parent Is Nothing AndAlso ContainerControl IsNot Nothing Then ContainerControl.Controls.Add(panel)
+                If panel.Parent Is Nothing AndAlso ContainerControl IsNot Nothing Then
+                    ContainerControl.Controls.Add(panel)
+                    mAdded.Add(panel)
+                End If
+            Next
+            If ContainerControl IsNot Nothing Then
+                KeepPanelsBehind(Nothing, Nothing)
+                AddHandler ContainerControl.ControlAdded, AddressOf KeepPanelsBehind
+            End If
+        End Sub
+
+        Private ReadOnly mAdded As New List(Of Control)
+
+        ''' <summary>
+        ''' The panels this manager placed take the container's edges before the container's own docked
+        ''' controls, as docked panels do: they stay behind those, the menus and bars docked at the top or bottom
+        ''' and an MDI client behind them.
+        ''' </summary>
+        Private Sub KeepPanelsBehind(ByVal sender As Object, ByVal e As ControlEventArgs)
+            For Each panel As Control In mAdded
+                panel.SendToBack()
+            Next
+            For Each c As Control In ContainerControl.Controls.Cast(Of Control)().ToList()
+                If Not mAdded.Contains(c) AndAlso (c.Dock = DockStyle.Top OrElse c.Dock = DockStyle.Bottom) Then c.SendToBack()
+            Next
+            For Each c As Control In ContainerControl.Controls
+                If TypeOf c Is MdiClient Then c.SendToBack() : Exit For
             Next
         End Sub
 
