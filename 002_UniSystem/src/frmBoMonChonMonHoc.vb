@@ -44,7 +44,7 @@ Public Class frmBoMonChonMonHoc
         MonHoc.Clear()
         For Each dr As DataRow In CType(grdMonHoc.DataSource, DataView).Table.Rows
             If CBool(dr("Chon")) Then
-                MonHoc.Add(New GarviLin.MarkCore.Entity.MonHoc With {.ID_mon = CInt(dr("ID_mon")), .Ky_hieu = dr("Ky_hieu").ToString, .Ten_mon = dr("Ten_mon").ToString})
+                MonHoc.Add(New GarviLin.Entity.Entity.MonHoc With {.ID_mon = CInt(dr("ID_mon")), .Ky_hieu = dr("Ky_hieu").ToString, .Ten_mon = dr("Ten_mon").ToString})
             End If
         Next
         Thoat = False

@@ -98,6 +98,12 @@ Public NotInheritable Class StandIns
         Throw New Exception("no row with " & KeyField & " = " & Key.ToString)
     End Sub
 
+    ''' <summary>Ends the edit of the grid's current row, as moving off it does.</summary>
+    Public Shared Sub Commit(ByVal grd As DataGridView)
+        grd.EndEdit()
+        grd.BindingContext(grd.DataSource).EndCurrentEdit()
+    End Sub
+
     ''' <summary>The messages the last mail to Email holds (subject and body decoded).</summary>
     Public Shared Function LastMailTo(ByVal Email As String) As String
         For Each f As String In Directory.GetFiles(MailFolder, "*.eml").OrderByDescending(Function(x) File.GetLastWriteTime(x))
