@@ -11,7 +11,7 @@ Public Class TreeViewLop
     Friend WithEvents tvLop As New TreeView With {.Dock = DockStyle.Fill, .HideSelection = False}
     Private mdtLop As DataTable
 
-    Public ID_lop_list As String = ""
+    Public ID_lop_list As String
     Public ID_dt_list As String = ""
     Public ID_he As Integer
     Public Khoa_hoc As Integer
