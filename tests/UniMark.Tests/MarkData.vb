@@ -3,7 +3,7 @@
 ''' regulation, a faculty, a programme with subjects, a class of students, and the full scales.
 ''' </summary>
 Public Class MarkData
-    Public ID_he, ID_khoa, ID_dt, ID_lop As Integer
+    Public ID_he, ID_khoa, ID_chuyen_nganh, ID_dt, ID_lop As Integer
     Public Khoa_hoc As Integer = 2024
     Public Nam_hoc As String = "2024-2025"
     Public Ten As String
@@ -17,10 +17,12 @@ Public Class MarkData
         Thang_diem()
         ID_he = CInt(Db.Scalar("INSERT INTO svHe (Ma_he, Ten_he, Quy_che) VALUES (@M, @T, 0) RETURNING ID_he", Db.P("@M", Ten), Db.P("@T", "Hệ " & Ten)))
         ID_khoa = CInt(Db.Scalar("INSERT INTO svKhoa (Ma_khoa, Ten_khoa) VALUES (@M, @T) RETURNING ID_khoa", Db.P("@M", Ten), Db.P("@T", "Khoa " & Ten)))
-        ID_dt = CInt(Db.Scalar("INSERT INTO svChuongTrinhDaoTao (ID_he, ID_khoa, Khoa_hoc, ID_chuyen_nganh, So_tin_chi) VALUES (@H, @K, @KH, 0, 0) RETURNING ID_dt",
-            Db.P("@H", ID_he), Db.P("@K", ID_khoa), Db.P("@KH", Khoa_hoc)))
-        ID_lop = CInt(Db.Scalar("INSERT INTO svLop (Ten_lop, ID_he, ID_khoa, Khoa_hoc, Nien_khoa, ID_dt) VALUES (@T, @H, @K, @KH, '2024-2028', @DT) RETURNING ID_lop",
-            Db.P("@T", "Lớp " & Ten), Db.P("@H", ID_he), Db.P("@K", ID_khoa), Db.P("@KH", Khoa_hoc), Db.P("@DT", ID_dt)))
+        Dim ID_nganh As Integer = CInt(Db.Scalar("INSERT INTO svNganh (Ma_nganh, Ten_nganh, ID_khoa) VALUES (@M, @T, @K) RETURNING ID_nganh", Db.P("@M", Ten), Db.P("@T", "Ngành " & Ten), Db.P("@K", ID_khoa)))
+        ID_chuyen_nganh = CInt(Db.Scalar("INSERT INTO svChuyenNganh (Ma_chuyen_nganh, Chuyen_nganh, ID_nganh) VALUES (@M, @T, @N) RETURNING ID_chuyen_nganh", Db.P("@M", Ten), Db.P("@T", "Chuyên ngành " & Ten), Db.P("@N", ID_nganh)))
+        ID_dt = CInt(Db.Scalar("INSERT INTO svChuongTrinhDaoTao (ID_he, ID_khoa, Khoa_hoc, ID_chuyen_nganh, So_tin_chi) VALUES (@H, @K, @KH, @CN, 0) RETURNING ID_dt",
+            Db.P("@H", ID_he), Db.P("@K", ID_khoa), Db.P("@KH", Khoa_hoc), Db.P("@CN", ID_chuyen_nganh)))
+        ID_lop = CInt(Db.Scalar("INSERT INTO svLop (Ten_lop, ID_he, ID_khoa, Khoa_hoc, Nien_khoa, ID_chuyen_nganh, ID_dt) VALUES (@T, @H, @K, @KH, '2024-2028', @CN, @DT) RETURNING ID_lop",
+            Db.P("@T", "Lớp " & Ten), Db.P("@H", ID_he), Db.P("@K", ID_khoa), Db.P("@KH", Khoa_hoc), Db.P("@CN", ID_chuyen_nganh), Db.P("@DT", ID_dt)))
         For i As Integer = 1 To So_sv
             ID_sv.Add(CInt(Db.Scalar("INSERT INTO svSinhVien (Ma_sv, Ho_ten, Ngay_sinh, ID_lop) VALUES (@M, @T, '2005-01-01', @L) RETURNING ID_sv",
                 Db.P("@M", Ten & i.ToString("00")), Db.P("@T", "Sinh viên " & Ten & " " & i), Db.P("@L", ID_lop))))
