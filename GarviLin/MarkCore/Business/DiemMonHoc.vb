@@ -358,7 +358,8 @@ Namespace GarviLin.MarkCore.Business
             Next
             dt.Columns.Add("Locked", GetType(Boolean))
             dt.Columns.Add("Chon", GetType(Boolean))
-            dt.Columns.Add("status_edit", GetType(String))
+            ' True for a student with a stored mark record (edit), False for one still to enter (add).
+            dt.Columns.Add("status_edit", GetType(Boolean))
             If mdtSinhVien Is Nothing Then Return dt
             Dim dsID As New List(Of Integer)
             For Each r As DataRow In mdtSinhVien.Rows
@@ -383,6 +384,7 @@ Namespace GarviLin.MarkCore.Business
                 nr("Hoc_ky") = mHoc_ky
                 nr("Nam_hoc") = mNam_hoc
                 nr("Thang_nhap_diem") = mThang_nhap_diem
+                nr("status_edit") = False
                 For i As Integer = 0 To mdtDiem.Rows.Count - 1
                     If CInt(mdtDiem.Rows(i)("ID_sv")) = CInt(nr("ID_sv")) Then
                         nr("idx_diem") = i
@@ -390,6 +392,7 @@ Namespace GarviLin.MarkCore.Business
                         nr("ID_dt") = mdtDiem.Rows(i)("ID_dt")
                         nr("Hoc_lai") = If(mLan_hoc > 1, 1, CInt(mdtDiem.Rows(i)("Hoc_lai")))
                         nr("Locked") = CInt(mdtDiem.Rows(i)("Locked")) <> 0
+                        nr("status_edit") = True
                         Exit For
                     End If
                 Next
