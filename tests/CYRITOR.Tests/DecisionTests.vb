@@ -1,0 +1,189 @@
+Imports CYRITOR
+
+''' <summary>Decisions for one person and for many, rewards and discipline for one person and for many.</summary>
+Public Class DecisionTests
+    ''' <summary>Runs a user control of a person's records on a shown form.</summary>
+    Private Shared Function OnForm(Of T As {Control, New})(ByVal load As Action(Of T), ByVal act As Action(Of T)) As List(Of String)
+        Return HrTestData.Run(Function()
+                          Using d As New DialogCloser()
+                              Dim frm As New Form
+                              Dim ctl As New T
+                              frm.Controls.Add(ctl)
+                              frm.Show()
+                              load(ctl)
+                              act(ctl)
+                              frm.Close()
+                              Return d.Messages
+                          End Using
+                      End Function)
+    End Function
+
+    <Fact>
+    Public Sub TransferDecisionForOnePerson()
+        HrTestData.Prepare()
+        Db.Exec("INSERT INTO hrPhongBan (ID_phong_ban, Ma_phong_ban, Ten_phong_ban, ID_don_vi, ID_phong_ban_cha) VALUES (9612, 'ZZ6B2', 'Phòng nhận 6b', @DV, 0) ON CONFLICT DO NOTHING", _
+                Db.P("@DV", HrTestData.ID_don_vi))
+        Dim id As Integer = HrTestData.CanBo("QDA1", "Người chuyển", New Date(1975, 2, 2), 0)
+        Dim msgs = OnForm(Of Quyet_Dinh)(Sub(c) c.Load_data(id, 0),
+                                         Sub(c)
+                                             c.cmdAdd.PerformClick()
+                                             c.cmbLoai_quyet_dinh.SelectedIndex = 4
+                                             c.cmbPhong_ban_cu.SelectedValue = HrTestData.ID_phong_ban
+                                             c.cmbPhong_ban_moi.SelectedValue = 9612
+                                             c.txtSo_quyet_dinh.Text = "QDA/QĐ-TC"
+                                             c.dtpNgay_quyet_dinh.Checked = True
+                                             c.dtpNgay_quyet_dinh.Value = New Date(2025, 10, 1)
+                                             c.txtNoi_dung_quyet_dinh.Text = "Chuyển công tác"
+                                             c.cmdSave.PerformClick()
+                                         End Sub)
+        Assert.Contains("Bạn đã thêm mới thành công!", msgs)
+        Dim q = Db.Table("SELECT Loai_quyet_dinh, ID_phong_ban_cu, ID_phong_ban_moi, Ngay_quyet_dinh FROM hrQuyetDinh WHERE ID_can_bo = @ID", Db.P("@ID", id))
+        Assert.Equal(1, q.Rows.Count)
+        Assert.Equal(4, CInt(q.Rows(0)("Loai_quyet_dinh")))
+        Assert.Equal(9612, CInt(q.Rows(0)("ID_phong_ban_moi")))
+        Assert.Equal(9612, CInt(Db.Scalar("SELECT ID_phong_ban FROM hrHoSoChinh WHERE ID_can_bo = @ID", Db.P("@ID", id))))
+    End Sub
+
+    <Fact>
+    Public Sub DecisionForManyPeopleEditedTogether()
+        HrTestData.Prepare()
+        Dim ids As New List(Of Integer)
+        For i As Integer = 1 To 3
+            ids.Add(HrTestData.CanBo("QDB" & i, "Người nhận quyết định " & i, New Date(1980 + i, 1, 1), i Mod 2))
+            Db.Exec("INSERT INTO hrQuyetDinh (ID_can_bo, Loai_quyet_dinh, So_quyet_dinh, Ngay_quyet_dinh, Noi_dung_quyet_dinh) VALUES (@ID, 6, 'QDB/QĐ', '2025-01-02', 'Trở lại')", _
+                    Db.P("@ID", ids.Last))
+        Next
+        Dim msgs = OnForm(Of SuaQuyetDinhNhieuNguoi)(Sub(c) c.Load_QuyetDinh("QDB/QĐ"),
+                                                     Sub(c)
+                                                         Assert.Equal(3, CType(c.grdViewDanhSachCanBo.DataSource, DataView).Count)
+                                                         Assert.Equal(6, c.cmbLoai_quyet_dinh.SelectedIndex)
+                                                         Assert.Equal(New Date(2025, 1, 2), c.dtpNgay_quyet_dinh.Value.Date)
+                                                         c.txtNoi_dung_quyet_dinh.Text = "Trở lại làm việc sau nghỉ phép"
+                                                         c.txtNguoi_ky_quyet_dinh.Text = "Giám đốc"
+                                                         c.dtpNgay_quyet_dinh.Value = New Date(2025, 2, 3)
+                                                         c.cmdSave.PerformClick()
+                                                     End Sub)
+        Assert.Equal("Bạn đã sửa thành công thông tin quyết định!", msgs.Last)
+        Dim q = Db.Table("SELECT Noi_dung_quyet_dinh, Nguoi_ky_quyet_dinh, Ngay_quyet_dinh FROM hrQuyetDinh WHERE So_quyet_dinh = 'QDB/QĐ'")
+        Assert.Equal(3, q.Rows.Count)
+        For Each r As DataRow In q.Rows
+            Assert.Equal("Trở lại làm việc sau nghỉ phép", r("Noi_dung_quyet_dinh").ToString)
+            Assert.Equal("Giám đốc", r("Nguoi_ky_quyet_dinh").ToString)
+            Assert.Equal(New Date(2025, 2, 3), CDate(r("Ngay_quyet_dinh")).Date)
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub RewardForOnePerson()
+        HrTestData.Prepare()
+        Dim id As Integer = HrTestData.CanBo("KTA1", "Người được khen", New Date(1982, 3, 3), 1)
+        Dim msgs = OnForm(Of QuaTrinhKhenThuong)(Sub(c) c.Load_QuaTrinhKhenThuong(id),
+                                                 Sub(c)
+                                                     c.cmdAdd.PerformClick()
+                                                     c.txtSo_QD_khen_thuong.Text = "KTA/QĐ-KT"
+                                                     c.cmbCap_khen_thuong.SelectedValue = 1
+                                                     c.cmbHinh_thuc_khen_thuong.SelectedValue = 1
+                                                     c.dtpNgay_QD_khen_thuong.Checked = True
+                                                     c.dtpNgay_QD_khen_thuong.Value = New Date(2025, 5, 19)
+                                                     c.txtLy_do_khen_thuong.Text = "Hoàn thành xuất sắc nhiệm vụ"
+                                                     c.cmdSave.PerformClick()
+                                                     Assert.Equal(1, CType(c.grdViewQuaTrinhKhenThuong.DataSource, DataView).Count)
+                                                 End Sub)
+        Assert.Contains("Bạn đã thêm mới thành công!", msgs)
+        Assert.Equal("Hoàn thành xuất sắc nhiệm vụ", Db.Scalar("SELECT Ly_do_khen_thuong FROM hrKhenThuong WHERE ID_can_bo = @ID AND So_QD_khen_thuong = 'KTA/QĐ-KT'", Db.P("@ID", id)).ToString)
+    End Sub
+
+    <Fact>
+    Public Sub DisciplineForOnePerson()
+        HrTestData.Prepare()
+        Dim id As Integer = HrTestData.CanBo("KLA1", "Người bị kỷ luật", New Date(1983, 4, 4), 0)
+        Dim msgs = OnForm(Of QuaTrinhKyLuat)(Sub(c) c.Load_QuaTrinhKyLuat(id),
+                                             Sub(c)
+                                                 c.cmdAdd.PerformClick()
+                                                 c.txtSo_QD_ky_luat.Text = "KLA/QĐ-KL"
+                                                 c.cmbCap_ky_luat.SelectedValue = 1
+                                                 c.cmbHinh_thuc_ky_luat.SelectedValue = 1
+                                                 c.dtpNgay_QD_ky_luat.Checked = True
+                                                 c.dtpNgay_QD_ky_luat.Value = New Date(2025, 6, 2)
+                                                 c.txtLy_do_ky_luat.Text = "Vi phạm nội quy"
+                                                 c.txtSo_thang_khong_nang_luong.Text = "6"
+                                                 c.cmdSave.PerformClick()
+                                             End Sub)
+        Assert.Contains("Bạn đã thêm mới thành công!", msgs)
+        Assert.Equal(6, CInt(Db.Scalar("SELECT So_thang_khong_nang_luong FROM hrKyLuat WHERE ID_can_bo = @ID AND So_QD_ky_luat = 'KLA/QĐ-KL'", Db.P("@ID", id))))
+    End Sub
+    ''' <summary>Answers the staff picker by ticking the people whose code starts with Prefix.</summary>
+    Private Shared Function ChonNhanSu(ByVal d As DialogCloser, ByVal Prefix As String) As Func(Of Form, Boolean)
+        Return Function(f)
+                   Dim frm As frmSearchNhanSu = TryCast(f, frmSearchNhanSu)
+                   If frm Is Nothing Then Return False
+                   For Each r As DataRowView In CType(frm.grdViewNhanSu.DataSource, DataView)
+                       If r("Ma_can_bo").ToString.StartsWith(Prefix) Then r("Chon") = 1
+                   Next
+                   frm.cmdChon.PerformClick()
+                   Return True
+               End Function
+    End Function
+
+    <Fact>
+    Public Sub RewardForManyPeople()
+        HrTestData.Prepare()
+        Dim ids As New List(Of Integer)
+        For i As Integer = 1 To 3
+            ids.Add(HrTestData.CanBo("KTB" & i, "Tập thể khen " & i, New Date(1980, i, 1), 0))
+        Next
+        Dim msgs = HrTestData.Run(Function()
+                                      Using d As New DialogCloser()
+                                          d.OnForm = ChonNhanSu(d, "KTB")
+                                          Dim frm As New Form
+                                          Dim c As New QuaTrinhKhenThuongNhieuNguoi
+                                          frm.Controls.Add(c)
+                                          frm.Show()
+                                          c.Load_QuaTrinhKhenThuong("")
+                                          c.cmdAddNhanSu.PerformClick()
+                                          c.txtSo_QD_khen_thuong.Text = "KTB/QĐ-KT"
+                                          c.cmbCap_khen_thuong.SelectedValue = 1
+                                          c.cmbHinh_thuc_khen_thuong.SelectedValue = 1
+                                          c.dtpNgay_QD_khen_thuong.Checked = True
+                                          c.dtpNgay_QD_khen_thuong.Value = New Date(2025, 9, 2)
+                                          c.txtLy_do_khen_thuong.Text = "Tập thể lao động tiên tiến"
+                                          c.cmdSave.PerformClick()
+                                          frm.Close()
+                                          Return d.Messages
+                                      End Using
+                                  End Function)
+        Assert.Contains("Đã thêm 3 nhân sự thành công !", msgs)
+        Assert.Equal("Đã cập nhật quyết định thành công cho 3 nhân sự !", msgs.Last)
+        Assert.Equal(3L, CLng(Db.Scalar("SELECT COUNT(*) FROM hrKhenThuong WHERE So_QD_khen_thuong = 'KTB/QĐ-KT' AND Ly_do_khen_thuong = 'Tập thể lao động tiên tiến'")))
+    End Sub
+
+    <Fact>
+    Public Sub DisciplineForManyPeople()
+        HrTestData.Prepare()
+        For i As Integer = 1 To 2
+            HrTestData.CanBo("KLB" & i, "Tập thể kỷ luật " & i, New Date(1981, i, 1), 1)
+        Next
+        Dim msgs = HrTestData.Run(Function()
+                                      Using d As New DialogCloser()
+                                          d.OnForm = ChonNhanSu(d, "KLB")
+                                          Dim frm As New Form
+                                          Dim c As New QuaTrinhKyLuatNhieuNguoi
+                                          frm.Controls.Add(c)
+                                          frm.Show()
+                                          c.Load_QuaTrinhKyLuat("")
+                                          c.cmdAddNhanSu.PerformClick()
+                                          c.txtSo_QD_ky_luat.Text = "KLB/QĐ-KL"
+                                          c.cmbCap_ky_luat.SelectedValue = 1
+                                          c.cmbHinh_thuc_ky_luat.SelectedValue = 1
+                                          c.dtpNgay_QD_ky_luat.Checked = True
+                                          c.dtpNgay_QD_ky_luat.Value = New Date(2025, 9, 3)
+                                          c.txtLy_do_ky_luat.Text = "Vi phạm giờ giấc"
+                                          c.cmdSave.PerformClick()
+                                          frm.Close()
+                                          Return d.Messages
+                                      End Using
+                                  End Function)
+        Assert.Contains("Đã thêm 2 nhân sự thành công !", msgs)
+        Assert.Equal(2L, CLng(Db.Scalar("SELECT COUNT(*) FROM hrKyLuat WHERE So_QD_ky_luat = 'KLB/QĐ-KL'")))
+    End Sub
+End Class

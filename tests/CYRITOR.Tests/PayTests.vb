@@ -1,0 +1,288 @@
+Imports System.IO
+Imports System.Reflection
+Imports ClosedXML.Excel
+Imports CYRITOR
+
+''' <summary>
+''' Salary and allowances, the seniority allowance decision and its rule, workdays from Excel,
+''' the pay-raise decision.
+''' </summary>
+Public Class PayTests
+    ''' <summary>A title that earns the seniority allowance; gives its ID.</summary>
+    Private Shared Function ChucDanh() As Integer
+        Db.Exec("INSERT INTO hrChucDanh (ID_chuc_danh, Ten_chuc_danh, Huong_phu_cap_tham_nien) VALUES (9621, 'Giảng viên 6b', 1) ON CONFLICT DO NOTHING")
+        Return 9621
+    End Function
+
+    ''' <summary>A person holding the title since Ngay_bo_nhiem, paid 10,000,000 a month.</summary>
+    Private Shared Function GiangVien(ByVal Ma As String, ByVal Ngay_bo_nhiem As Date) As Integer
+        Dim id As Integer = HrTestData.CanBo(Ma, "Giảng viên " & Ma, New Date(1980, 1, 1), 0)
+        Db.Exec("INSERT INTO hrHoSoChinhTri (ID_can_bo, ID_chuc_danh, Ngay_bo_nhiem_chuc_danh) VALUES (@ID, @CD, @Ngay)", Db.P("@ID", id), Db.P("@CD", ChucDanh()), Db.P("@Ngay", Ngay_bo_nhiem))
+        Db.Exec("INSERT INTO hrLuong (ID_can_bo, So_tien_luong, He_so_luong, Ngay_huong_luong) VALUES (@ID, 10000000, 3.0, '2020-01-01')", Db.P("@ID", id))
+        Return id
+    End Function
+
+    ''' <summary>Fills and saves the seniority allowance decision; gives the messages shown.</summary>
+    Private Shared Function QuyetDinhThamNien(ByVal ID_can_bo As Integer, ByVal So As String) As List(Of String)
+        Return HrTestData.Run(Function()
+                          Using d As New DialogCloser()
+                              Dim frm As New frmQuyetDinhHuongPhuCapThamNienNghe
+                              frm.mID_can_bo = ID_can_bo
+                              frm.Show()
+                              frm.cmbChucDanhHienTai.SelectedValue = ChucDanh()
+                              frm.txtHe_so_phu_cap_tham_nien.Text = "5"
+                              frm.txtSo_tien_phu_cap_tham_nien.Text = "500000"
+                              frm.dtpNgay_huong_phu_cap.Checked = True
+                              frm.dtpNgay_huong_phu_cap.Value = New Date(2026, 1, 1)
+                              frm.txtSo_quyet_dinh_huong_phu_cap_tham_nien_nghe.Text = So
+                              frm.dtpNgay_quyet_dinh_huong_phu_cap_nghe.Checked = True
+                              frm.dtpNgay_quyet_dinh_huong_phu_cap_nghe.Value = New Date(2025, 12, 15)
+                              frm.txtNguoi_ky_quyet_dinh.Text = "Hiệu trưởng"
+                              frm.cmdSave.PerformClick()
+                              frm.Close()
+                              Return d.Messages
+                          End Using
+                      End Function)
+    End Function
+
+    Private Shared Sub ThamSo(ByVal ID As String, ByVal Gia_tri As String)
+        Db.Exec("UPDATE htThamSoHeThong SET Gia_tri = @G WHERE ID_tham_so = @ID", Db.P("@G", Gia_tri), Db.P("@ID", ID))
+    End Sub
+
+    <Fact>
+    Public Sub SeniorityAllowanceDecision()
+        HrTestData.Prepare()
+        ThamSo("Sau_x_nam_huong_tham_nien", "5")
+        Dim id As Integer = GiangVien("PCA1", New Date(2015, 9, 1))
+        Dim msgs = QuyetDinhThamNien(id, "PCA/QĐ-TN")
+        Assert.Equal("Bạn đã nhập quyết định hưởng phụ cấp thâm niên nghề thành công !", msgs.Last)
+        Dim pc = Db.Table("SELECT He_so_phu_cap_tham_nien, So_tien_phu_cap_tham_nien, ID_chuc_danh FROM hrPhuCapThamNien WHERE ID_can_bo = @ID", Db.P("@ID", id))
+        Assert.Equal(1, pc.Rows.Count)
+        Assert.Equal(5D, CDec(pc.Rows(0)("He_so_phu_cap_tham_nien")))
+        Assert.Equal(500000D, CDec(pc.Rows(0)("So_tien_phu_cap_tham_nien")))
+        Assert.Equal(7, CInt(Db.Scalar("SELECT Loai_quyet_dinh FROM hrQuyetDinh WHERE ID_can_bo = @ID AND So_quyet_dinh = 'PCA/QĐ-TN'", Db.P("@ID", id))))
+    End Sub
+
+    <Fact>
+    Public Sub SeniorityNeedsTheYearsSetInTheParameters()
+        HrTestData.Prepare()
+        Dim id As Integer = GiangVien("PCB1", Today.AddYears(-3))
+        Try
+            ThamSo("Sau_x_nam_huong_tham_nien", "5")
+            Dim msgs = QuyetDinhThamNien(id, "PCB/QĐ-1")
+            Assert.Contains("Hãy nhập lại các thông tin trong hộp có dấu đỏ bên cạnh", msgs)
+            Assert.Equal(0L, CLng(Db.Scalar("SELECT COUNT(*) FROM hrQuyetDinh WHERE ID_can_bo = @ID", Db.P("@ID", id))))
+            ' Three years are enough once the parameter asks for three.
+            ThamSo("Sau_x_nam_huong_tham_nien", "3")
+            Assert.Equal("Bạn đã nhập quyết định hưởng phụ cấp thâm niên nghề thành công !", QuyetDinhThamNien(id, "PCB/QĐ-2").Last)
+            Assert.Equal(1L, CLng(Db.Scalar("SELECT COUNT(*) FROM hrQuyetDinh WHERE ID_can_bo = @ID", Db.P("@ID", id))))
+        Finally
+            ThamSo("Sau_x_nam_huong_tham_nien", "5")
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub AllowanceAddedWithItsPeriod()
+        HrTestData.Prepare()
+        Dim id As Integer = GiangVien("PCC1", New Date(2015, 1, 1))
+        Dim ID_loai As Integer = CInt(Db.Scalar("SELECT MIN(ID_loai_phu_cap) FROM hrLoaiPhuCap"))
+        Dim msgs = HrTestData.Run(Function()
+                              Using d As New DialogCloser()
+                                  Dim frm As New Form
+                                  Dim ctl As New LuongVaPhuCap
+                                  frm.Controls.Add(ctl)
+                                  frm.Show()
+                                  ctl.Load_ThongLuongPhuCapHienTai(id)
+                                  ctl.cmbLoai_phu_cap.SelectedValue = ID_loai
+                                  ctl.txtHe_so_phu_cap.Text = "0,4"
+                                  ctl.txtPhan_tram_huong_phu_cap.Text = "100"
+                                  ctl.txtTien_phu_cap.Text = "600000"
+                                  ctl.dtpNgay_huong_phu_cap.Checked = True
+                                  ctl.dtpNgay_huong_phu_cap.Value = New Date(2025, 7, 1)
+                                  ctl.btnThemPhuCap.PerformClick()
+                                  Dim shown As Integer = CType(ctl.grdViewPhuCap.DataSource, DataView).Count
+                                  frm.Close()
+                                  d.Messages.Add("rows=" & shown)
+                                  Return d.Messages
+                              End Using
+                          End Function)
+        Assert.Contains("Bạn đã thêm thông tin phụ cấp quá trình thành công !", msgs)
+        Assert.Equal("rows=1", msgs.Last)
+        Dim pc = Db.Table("SELECT He_so_phu_cap, So_tien_phu_cap, Ngay_huong_phu_cap FROM hrPhuCap WHERE ID_can_bo = @ID AND ID_loai_phu_cap = @L", Db.P("@ID", id), Db.P("@L", ID_loai))
+        Assert.Equal(0.4D, CDec(pc.Rows(0)("He_so_phu_cap")))
+        Assert.Equal(600000D, CDec(pc.Rows(0)("So_tien_phu_cap")))
+        Dim qt = Db.Table("SELECT Tu_ngay_phu_cap_qua_trinh, Den_ngay_phu_cap_qua_trinh, Thanh_tien_phu_cap_qua_trinh FROM hrPhuCapQuaTrinh WHERE ID_can_bo = @ID", Db.P("@ID", id))
+        Assert.Equal(1, qt.Rows.Count)
+        Assert.Equal(New Date(2025, 7, 1), CDate(qt.Rows(0)("Tu_ngay_phu_cap_qua_trinh")).Date)
+        Assert.True(IsDBNull(qt.Rows(0)("Den_ngay_phu_cap_qua_trinh")))
+    End Sub
+
+    <Fact>
+    Public Sub WorkdaysFromExcel()
+        HrTestData.Prepare()
+        Dim id1 As Integer = HrTestData.CanBo("NCA1", "Người chấm công 1", New Date(1985, 1, 1), 0)
+        Dim id2 As Integer = HrTestData.CanBo("NCA2", "Người chấm công 2", New Date(1986, 1, 1), 1)
+        Db.Exec("INSERT INTO hrNgayCongThang (ID_can_bo, Thang, Nam, So_ngay_cong_thang, So_ngay_cong_thuc_te) VALUES (@ID, 3, @Nam, 22, 1)", Db.P("@ID", id2), Db.P("@Nam", Today.Year))
+        Dim file As String = Path.Combine(Path.GetTempPath(), "ngay_cong_6b.xlsx")
+        Using wb As New XLWorkbook()
+            Dim ws = wb.AddWorksheet("Cong")
+            ws.Cell(1, 1).Value = "Ma" : ws.Cell(1, 2).Value = "Ho ten" : ws.Cell(1, 3).Value = "Ngay cong"
+            ws.Cell(2, 1).Value = "NCA1" : ws.Cell(2, 2).Value = "Người chấm công 1" : ws.Cell(2, 3).Value = 21
+            ws.Cell(3, 1).Value = "NCA2" : ws.Cell(3, 2).Value = "Người chấm công 2" : ws.Cell(3, 3).Value = 20
+            wb.SaveAs(file)
+        End Using
+        Dim msgs = HrTestData.Run(Function()
+                              Using d As New DialogCloser()
+                                  Dim frm As New frmNgayCongThangExcel
+                                  frm.Show()
+                                  ' What Open does after the file dialog: the file, then its sheets.
+                                  GetType(frmNgayCongThangExcel).GetField("xlsFileName", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(frm, file)
+                                  frm.cmbChonFile.Items.Add("Cong")
+                                  frm.cmbChonFile.SelectedIndex = 0
+                                  frm.cmbCot_ma.SelectedItem = "Ma"
+                                  frm.cmbCot_diem.SelectedItem = "Ngay cong"
+                                  frm.cmbThang.SelectedItem = "3"
+                                  HrTestData.Chon(frm.cmbNam, Today.Year)
+                                  frm.txtSo_ngay_cong_thang.Text = "22"
+                                  frm.cmdSave.PerformClick()
+                                  frm.Close()
+                                  Return d.Messages
+                              End Using
+                          End Function)
+        Assert.Equal("Nhập dữ liệu ngày công theo tháng thành công!", msgs.Last)
+        Dim dt = Db.Table("SELECT ID_can_bo, So_ngay_cong_thang, So_ngay_cong_thuc_te FROM hrNgayCongThang WHERE ID_can_bo IN (@A, @B) AND Thang = 3 AND Nam = @Nam ORDER BY ID_can_bo", _
+                          Db.P("@A", id1), Db.P("@B", id2), Db.P("@Nam", Today.Year))
+        Assert.Equal(2, dt.Rows.Count)
+        Assert.Equal(21D, CDec(dt.Rows(0)("So_ngay_cong_thuc_te")))
+        ' The person who had an entry for the month has it changed, not a second one.
+        Assert.Equal(20D, CDec(dt.Rows(1)("So_ngay_cong_thuc_te")))
+        Assert.Equal(22, CInt(dt.Rows(1)("So_ngay_cong_thang")))
+    End Sub
+    ''' <summary>A pay scale raised every three years over eight grades, grades 3 and 4 with their coefficients.</summary>
+    Private Shared Sub NgachLuong()
+        Db.Exec("INSERT INTO hrNgachLuong (ID_ngach_luong, Ma_ngach_luong, Ten_ngach_luong, So_nam_nang_bac, So_bac_luong) VALUES (9631, 'V.07.6B', 'Giảng viên 6b', 3, 8) ON CONFLICT DO NOTHING")
+        Db.Exec("INSERT INTO hrBacLuong (ID_ngach_luong, Bac_luong, He_so_luong) VALUES (9631, 3, 3.0), (9631, 4, 3.33) ON CONFLICT DO NOTHING")
+    End Sub
+
+    ''' <summary>A person of the scale on grade 3 since 1 July 2022, due for a raise on 1 July 2025.</summary>
+    Private Shared Function NguoiLenLuong(ByVal Ma As String) As Integer
+        NgachLuong()
+        Dim id As Integer = HrTestData.CanBo(Ma, "Người lên lương " & Ma, New Date(1985, 5, 5), 0)
+        Db.Exec("INSERT INTO hrLuong (ID_can_bo, ID_ngach_luong, Bac_luong, He_so_luong, Phan_tram_huong_luong, So_tien_luong, Ngay_huong_luong, Ngay_xet_luong_lan_sau) " & _
+                "VALUES (@ID, 9631, 3, 3.0, 100, 7020000, '2022-07-01', '2025-07-01')", Db.P("@ID", id))
+        Return id
+    End Function
+
+    <Fact>
+    Public Sub PayRaiseReviewList()
+        HrTestData.Prepare()
+        Dim id As Integer = NguoiLenLuong("LLA1")
+        Dim msgs = HrTestData.Run(Function()
+                              Using d As New DialogCloser()
+                                  Dim frm As New frmQuanlyXetLenLuong
+                                  frm.Show()
+                                  HrTestData.ChonDonVi(frm.DonViToChuc)
+                                  frm.TabControl1.SelectedTab = frm.TabXetLenLuong
+                                  frm.dtpNgay_canh_bao.Checked = True
+                                  frm.dtpNgay_canh_bao.Value = New Date(2025, 1, 1)
+                                  frm.dtpDen_ngay_canh_bao.Value = New Date(2025, 12, 31)
+                                  frm.cmdSearch.PerformClick()
+                                  Dim rows = HrTestData.Rows(frm.grdQuanlyLuongHienTai, "LLA")
+                                  Assert.True(rows.Count = 1, String.Join(";", d.Messages))
+                                  ' The next review comes So_nam_nang_bac (3) years after the new pay starts.
+                                  Assert.Equal(New Date(2025, 7, 1), CDate(rows(0)("Ngay_huong_luong_moi")))
+                                  Assert.Equal(New Date(2028, 7, 1), CDate(rows(0)("Ngay_xet_luong_moi")))
+                                  rows(0)("Chon") = True
+                                  HrTestData.Chon(frm.cmbNamXet, 2025)
+                                  HrTestData.Chon(frm.cmbThangXet, 6)
+                                  HrTestData.Chon(frm.cmbDotXet, 1)
+                                  frm.btnAdd.PerformClick()
+                                  Dim sapLen = HrTestData.Rows(frm.grdQuanlyLuongSapLen, "LLA")
+                                  d.Messages.Add("saplen=" & sapLen.Count)
+                                  frm.Close()
+                                  Return d.Messages
+                              End Using
+                          End Function)
+        Assert.Contains("Bạn đã thêm thành công danh sách sắp lên lương !", msgs)
+        Assert.Equal("saplen=1", msgs.Last)
+        Dim x = Db.Table("SELECT Bac_luong_cu, Bac_luong_moi, He_so_luong_moi, Ngay_huong_luong_moi, Ngay_xet_len_luong_moi FROM hrXetLenLuong WHERE ID_can_bo = @ID", Db.P("@ID", id))
+        Assert.Equal(1, x.Rows.Count)
+        Assert.Equal(4, CInt(x.Rows(0)("Bac_luong_moi")))
+        Assert.Equal(3.33D, CDec(x.Rows(0)("He_so_luong_moi")))
+        Assert.Equal(New Date(2028, 7, 1), CDate(x.Rows(0)("Ngay_xet_len_luong_moi")))
+    End Sub
+
+    <Fact>
+    Public Sub PayRaiseDecision()
+        HrTestData.Prepare()
+        Dim id As Integer = NguoiLenLuong("LLB1")
+        Db.Exec("INSERT INTO hrXetLenLuong (ID_can_bo, ID_ngach_luong, Nam_xet, Thang_xet, Dot_xet, Bac_luong_cu, He_so_luong_cu, Phan_tram_huong_luong_cu, So_tien_luong_cu, " & _
+                "Ngay_huong_luong_cu, Bac_luong_moi, He_so_luong_moi, Phan_tram_huong_luong_moi, So_tien_luong_moi, Ngay_huong_luong_moi, Ngay_xet_len_luong_moi, Phan_tram_vuot_khung_moi) " & _
+                "VALUES (@ID, 9631, 2025, 6, 1, 3, 3.0, 100, 7020000, '2022-07-01', 4, 3.33, 100, 7792200, '2025-07-01', '2028-07-01', 0)", Db.P("@ID", id))
+        Dim msgs = HrTestData.Run(Function()
+                              Using d As New DialogCloser()
+                                  Dim dv As DataView = New GarviLin.BLL.Business.XetLenLuong_BLL().Load_XetLenLuong_List(HrTestData.ID_phong_ban.ToString).DefaultView
+                                  For Each r As DataRowView In dv
+                                      r("Chon") = (r("Ma_can_bo").ToString = "LLB1")
+                                  Next
+                                  Dim frm As New frmQuyetDinhXetLenLuong
+                                  frm.dvLuongDaXet = dv
+                                  frm.Show()
+                                  frm.txtSo_quyet_dinh_len_luong.Text = "LLB/QĐ-LL"
+                                  frm.dtpNgay_quyet_dinh_len_luong.Checked = True
+                                  frm.dtpNgay_quyet_dinh_len_luong.Value = New Date(2025, 6, 20)
+                                  frm.txtNguoi_ky_quyet_dinh_len_luong.Text = "Hiệu trưởng"
+                                  frm.txtLy_do_len_luong.Text = "Đủ thời gian nâng bậc"
+                                  frm.cmdSave.PerformClick()
+                                  frm.Close()
+                                  Return d.Messages
+                              End Using
+                          End Function)
+        Assert.Equal("Bạn đã nhập quyết định xét lên lương thành công !", msgs.Last)
+        Dim l = Db.Table("SELECT Bac_luong, He_so_luong, Ngay_huong_luong, Ngay_xet_luong_lan_sau FROM hrLuong WHERE ID_can_bo = @ID", Db.P("@ID", id))
+        Assert.Equal(4, CInt(l.Rows(0)("Bac_luong")))
+        Assert.Equal(3.33D, CDec(l.Rows(0)("He_so_luong")))
+        Assert.Equal(New Date(2025, 7, 1), CDate(l.Rows(0)("Ngay_huong_luong")).Date)
+        ' No beyond-frame percentage: the next review is So_nam_nang_bac (3) years on.
+        Assert.Equal(New Date(2028, 7, 1), CDate(l.Rows(0)("Ngay_xet_luong_lan_sau")).Date)
+        Assert.Equal(5, CInt(Db.Scalar("SELECT Loai_quyet_dinh FROM hrQuyetDinh WHERE ID_can_bo = @ID AND So_quyet_dinh = 'LLB/QĐ-LL'", Db.P("@ID", id))))
+        Assert.Equal(1L, CLng(Db.Scalar("SELECT COUNT(*) FROM hrLuongDaXet WHERE ID_can_bo = @ID", Db.P("@ID", id))))
+    End Sub
+    <Fact>
+    Public Sub MonthlyPayroll()
+        HrTestData.Prepare()
+        Dim id As Integer = HrTestData.CanBo("BLA1", "Người nhận lương", New Date(1984, 4, 4), 1)
+        Db.Exec("INSERT INTO hrLuong (ID_can_bo, ID_ngach_luong, Bac_luong, He_so_luong, Phan_tram_huong_luong, So_tien_luong, Ngay_huong_luong, Ngay_xet_luong_lan_sau) " & _
+                "VALUES (@ID, NULL, 3, 3.0, 100, 7020000, '2024-01-01', '2027-01-01')", Db.P("@ID", id))
+        Db.Exec("INSERT INTO hrLoaiPhuCap (ID_loai_phu_cap, Ma_phu_cap, Ten_phu_cap, Chuc_vu) VALUES (9641, 'CV6B', 'Phụ cấp chức vụ 6b', 1) ON CONFLICT DO NOTHING")
+        Db.Exec("INSERT INTO hrPhuCap (ID_can_bo, ID_loai_phu_cap, He_so_phu_cap, Phan_tram_huong_phu_cap, So_tien_phu_cap, Ngay_huong_phu_cap) VALUES (@ID, 9641, 0.4, 100, 936000, '2024-01-01')", Db.P("@ID", id))
+        Db.Exec("INSERT INTO hrNgayCongThang (ID_can_bo, Thang, Nam, So_ngay_cong_thang, So_ngay_cong_thuc_te) VALUES (@ID, 4, @Nam, 22, 11)", Db.P("@ID", id), Db.P("@Nam", Today.Year))
+        Dim msgs = HrTestData.Run(Function()
+                              Using d As New DialogCloser()
+                                  Dim frm As New frmQuanLyLuongThang
+                                  frm.Show()
+                                  HrTestData.ChonDonVi(frm.DonViPhongBan)
+                                  HrTestData.Chon(frm.cmbThang, 4)
+                                  HrTestData.Chon(frm.cmbNam, Today.Year)
+                                  frm.cmdSearch.PerformClick()
+                                  Dim r = HrTestData.Rows(frm.grdDanhSachChuaXet, "BLA")
+                                  Assert.True(r.Count = 1, String.Join(";", d.Messages))
+                                  ' Base pay 2,340,000: coefficient 3.0 for half the month's workdays; the post allowance 0.4 in full.
+                                  Assert.Equal(3510000, CInt(r(0)("Tong_luong_thang")))
+                                  Assert.Equal(0.4, CDbl(r(0)("Phu_cap_chuc_vu_thang")), 3)
+                                  Assert.Equal(936000, CInt(r(0)("Thanh_tien_phu_cap_chuc_vu_thang")))
+                                  ' Social insurance: 8 % of (3.0 + 0.4) x base pay.
+                                  Assert.Equal(636480, CInt(r(0)("Bhxh_thang")))
+                                  frm.cmdSave.PerformClick()
+                                  frm.Close()
+                                  Return d.Messages
+                              End Using
+                          End Function)
+        Assert.Equal("Thêm mới thành công danh sách tính lương tháng 4 năm " & Today.Year & "!", msgs.Last)
+        Dim lt = Db.Table("SELECT Tong_luong_thang, Bhxh_thang, Luong_co_so_thang FROM hrLuongThang WHERE ID_can_bo = @ID AND Thang_tinh_luong = 4 AND Nam_tinh_luong = @Nam", _
+                          Db.P("@ID", id), Db.P("@Nam", Today.Year))
+        Assert.Equal(1, lt.Rows.Count)
+        Assert.Equal(3510000D, CDec(lt.Rows(0)("Tong_luong_thang")))
+        Assert.Equal(2340000D, CDec(lt.Rows(0)("Luong_co_so_thang")))
+    End Sub
+End Class
