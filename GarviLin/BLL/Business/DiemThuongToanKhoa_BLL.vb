@@ -21,20 +21,11 @@ Namespace GarviLin.BLL.Business
                 "WHERE s.ID_lop = ANY(string_to_array(@dsID_lop, ',')::int[]) ORDER BY l.Ten_lop, s.Ma_sv", New SqlParameter("@dsID_lop", mdsID_lop))
         End Function
 
-        ''' <summary>Refreshes the bonus of each row of a student list from the stored ones.</summary>
-        Public Function Load_DiemThuongToanKhoa(ByVal dv As DataView) As DataView
+        ''' <summary>The list of the classes for the grid, the view the grid shows (Nothing at first) being replaced.</summary>
+        Public Function Load_DiemThuongToanKhoa(ByVal dvDangHien As DataView) As DataView
             Dim dt As DataTable = Load_DiemThuongToanKhoa()
-            For Each c As String In New String() {"Diem", "Ly_do", "Locked"}
-                If Not dv.Table.Columns.Contains(c) Then dv.Table.Columns.Add(c, dt.Columns(c).DataType)
-            Next
-            For i As Integer = 0 To dv.Count - 1
-                Dim f() As DataRow = dt.Select("ID_sv=" & dv(i)("ID_sv").ToString())
-                If f.Length > 0 Then
-                    dv(i)("Diem") = f(0)("Diem") : dv(i)("Ly_do") = f(0)("Ly_do") : dv(i)("Locked") = f(0)("Locked")
-                End If
-            Next
-            dv.Table.AcceptChanges()
-            Return dv
+            dt.AcceptChanges()
+            Return dt.DefaultView
         End Function
 
         Public Function CheckExist_svDiemThuongToanKhoa(ByVal ID_sv As Integer) As Boolean
