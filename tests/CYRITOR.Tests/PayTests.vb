@@ -285,4 +285,35 @@ Public Class PayTests
         Assert.Equal(3510000D, CDec(lt.Rows(0)("Tong_luong_thang")))
         Assert.Equal(2340000D, CDec(lt.Rows(0)("Luong_co_so_thang")))
     End Sub
+    <Fact>
+    Public Sub SalarySavedWithNextReviewFromTheScale()
+        HrTestData.Prepare()
+        NgachLuong()
+        Dim id As Integer = HrTestData.CanBo("LCA1", "Người xếp lương", New Date(1990, 9, 9), 1)
+        Dim msgs = HrTestData.Run(Function()
+                                      Using d As New DialogCloser()
+                                          Dim frm As New Form
+                                          Dim ctl As New LuongVaPhuCap
+                                          frm.Controls.Add(ctl)
+                                          frm.Show()
+                                          ctl.Load_ThongLuongPhuCapHienTai(id)
+                                          ctl.cmbNgach_luong.SelectedValue = 9631
+                                          ctl.cmbBac_luong.SelectedValue = 4
+                                          ctl.txtPhan_tram_huong_luong.Text = "100"
+                                          ctl.dtpNgay_huong_luong.Checked = True
+                                          ctl.dtpNgay_huong_luong.Value = New Date(2025, 7, 1)
+                                          ' The scale raises every 3 years: the next review follows from the start date.
+                                          Assert.Equal(New Date(2028, 7, 1), ctl.dtpNgay_xet_luong_lan_sau.Value.Date)
+                                          ctl.cmbSaveLuongPhuCapHienTai.PerformClick()
+                                          frm.Close()
+                                          Return d.Messages
+                                      End Using
+                                  End Function)
+        Assert.Equal("Bạn đã cập nhật thành công thông tin lương và phụ cấp hiện tại!", msgs.Last)
+        Dim l = Db.Table("SELECT Bac_luong, He_so_luong, Ngay_xet_luong_lan_sau FROM hrLuong WHERE ID_can_bo = @ID", Db.P("@ID", id))
+        Assert.Equal(4, CInt(l.Rows(0)("Bac_luong")))
+        Assert.Equal(3.33D, CDec(l.Rows(0)("He_so_luong")))
+        Assert.Equal(New Date(2028, 7, 1), CDate(l.Rows(0)("Ngay_xet_luong_lan_sau")).Date)
+        Assert.Equal(New Date(2028, 6, 30), CDate(Db.Scalar("SELECT Den_ngay_luong_qua_trinh FROM hrLuongQuaTrinh WHERE ID_can_bo = @ID", Db.P("@ID", id))).Date)
+    End Sub
 End Class
