@@ -358,6 +358,8 @@ Namespace GarviLin.MarkCore.Business
             Next
             dt.Columns.Add("Locked", GetType(Boolean))
             dt.Columns.Add("Chon", GetType(Boolean))
+            ' The name sort key: given name first ("Nguyễn Văn An" sorts as "An Nguyễn Văn An").
+            dt.Columns.Add("Hoten_order", GetType(String))
             ' True for a student with a stored mark record (edit), False for one still to enter (add).
             dt.Columns.Add("status_edit", GetType(Boolean))
             If mdtSinhVien Is Nothing Then Return dt
@@ -385,6 +387,8 @@ Namespace GarviLin.MarkCore.Business
                 nr("Nam_hoc") = mNam_hoc
                 nr("Thang_nhap_diem") = mThang_nhap_diem
                 nr("status_edit") = False
+                Dim ten() As String = nr("Ho_ten").ToString().Trim().Split(" "c)
+                nr("Hoten_order") = ten(ten.Length - 1) & " " & nr("Ho_ten").ToString()
                 For i As Integer = 0 To mdtDiem.Rows.Count - 1
                     If CInt(mdtDiem.Rows(i)("ID_sv")) = CInt(nr("ID_sv")) Then
                         nr("idx_diem") = i
@@ -508,6 +512,8 @@ Namespace GarviLin.MarkCore.Business
             dt.Columns.Add("Locked_diem_thi", GetType(Boolean))
             dt.Columns.Add("Locked_diem_thuc_hanh", GetType(Boolean))
             dt.Columns.Add("KhongDuDKThi", GetType(Boolean))
+            ' 1 for a student sitting the exam again: an earlier attempt of this study round failed.
+            dt.Columns.Add("Thi_lai", GetType(Integer))
             Dim dsSV As String = dsID_sv()
             Dim dtTP As DataTable = Query("SELECT tp.* FROM svDiemThanhPhan tp INNER JOIN svDiem d ON d.ID_diem=tp.ID_diem WHERE d.ID_mon=@ID_mon AND d.ID_sv = ANY(string_to_array(@dsID_sv, ',')::int[]) " & _
                 "AND tp.Lan_hoc=@Lan_hoc ORDER BY tp.Lan_kiem_tra", P("@ID_mon", mID_mon), P("@dsID_sv", dsSV), P("@Lan_hoc", mLan_hoc))
@@ -522,12 +528,15 @@ Namespace GarviLin.MarkCore.Business
                 P("@ID_mon", mID_mon), P("@dsID_sv", dsSV), P("@Lan_thi", Lan_thi), P("@Lan_hoc", mLan_hoc), P("@Hoc_ky", mHoc_ky), P("@Nam_hoc", mNam_hoc))
             Dim dtKT As DataTable = Query("SELECT d.ID_diem FROM svDanhSachKhongThi k INNER JOIN svDiem d ON d.ID_sv=k.ID_sv AND d.ID_mon=k.ID_mon WHERE d.ID_mon=@ID_mon AND d.ID_sv = ANY(string_to_array(@dsID_sv, ',')::int[]) AND k.Lan_hoc=@Lan_hoc", _
                 P("@ID_mon", mID_mon), P("@dsID_sv", dsSV), P("@Lan_hoc", mLan_hoc))
+            Dim dtTL As DataTable = Query("SELECT DISTINCT h.ID_diem FROM svDiemHocPhan h INNER JOIN svDiem d ON d.ID_diem=h.ID_diem WHERE d.ID_mon=@ID_mon AND d.ID_sv = ANY(string_to_array(@dsID_sv, ',')::int[]) " & _
+                "AND h.Lan_hoc=@Lan_hoc AND h.Lan_thi<@Lan_thi AND h.Dat=0", P("@ID_mon", mID_mon), P("@dsID_sv", dsSV), P("@Lan_hoc", mLan_hoc), P("@Lan_thi", Lan_thi))
             For Each r As DataRow In dt.Rows
                 r("idx_diem_thi") = -1
                 r("idx_diem_thuc_hanh") = -1
                 r("Locked_diem_thi") = False
                 r("Locked_diem_thuc_hanh") = False
                 r("KhongDuDKThi") = False
+                r("Thi_lai") = 0
                 r("Lan_thi") = Lan_thi
                 r("Cong_thuc_tinh_diem") = mCong_thuc_TBCHP
                 Dim ID_diem As Integer = CInt(r("ID_diem"))
@@ -559,6 +568,7 @@ Namespace GarviLin.MarkCore.Business
                     r("Du_lieu_tinh_diem") = hp(0)("Du_lieu_tinh_diem")
                 End If
                 r("KhongDuDKThi") = dtKT.Select("ID_diem=" & ID_diem).Length > 0
+                r("Thi_lai") = If(dtTL.Select("ID_diem=" & ID_diem).Length > 0, 1, 0)
             Next
             Them_cot_sinh_vien(dt)
             dt.AcceptChanges()
