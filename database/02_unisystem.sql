@@ -91,15 +91,26 @@ RETURNS SETOF htSaoLuuDuLieu LANGUAGE sql STABLE AS $$
     WHERE ($1 = '' OR b.database_name = $1) AND ($2 = '' OR b.physical_device_name = $2)
     ORDER BY b.backup_start_date DESC, b.ID DESC
 $$;
--- Records a backup of the database (the current one when database_name is empty) to the device
--- (a file named after the database and the time when empty); returns 1.
+-- Backs the database's tables up to a file on the database server, one JSON object holding each
+-- table's rows (the data folder and the database's name and the time when physical_device_name is
+-- empty; the server's account must be allowed to write files), and records the backup; returns 1.
 CREATE OR REPLACE FUNCTION sp_htSaoLuuDuLieu(database_name varchar, physical_device_name varchar, backup_name varchar)
 RETURNS integer LANGUAGE plpgsql AS $$
-DECLARE db varchar := COALESCE(NULLIF($1, ''), current_database());
+DECLARE
+    db varchar := COALESCE(NULLIF($1, ''), current_database());
+    started timestamp := clock_timestamp();
+    device varchar := COALESCE(NULLIF($2, ''), current_setting('data_directory') || '/' || db || '_' || to_char(started, 'YYYYMMDD_HH24MISS') || '.json');
+    doc jsonb := '{}';
+    rows json;
+    t name;
 BEGIN
+    FOR t IN SELECT tablename FROM pg_tables WHERE schemaname = 'public' ORDER BY tablename LOOP
+        EXECUTE format('SELECT COALESCE(json_agg(x), ''[]'') FROM %I x', t) INTO rows;
+        doc := doc || jsonb_build_object(t, rows);
+    END LOOP;
+    EXECUTE format('COPY (SELECT %L) TO %L', doc::text, device);
     INSERT INTO htSaoLuuDuLieu (database_name, physical_device_name, user_name, backup_start_date, backup_finish_date, backup_name)
-    VALUES (db, COALESCE(NULLIF($2, ''), db || '_' || to_char(LOCALTIMESTAMP, 'YYYYMMDD_HH24MISS') || '.bak'), current_user,
-            LOCALTIMESTAMP, LOCALTIMESTAMP, COALESCE(NULLIF($3, ''), db || ' - Full Database Backup'));
+    VALUES (db, device, current_user, started, clock_timestamp(), COALESCE(NULLIF($3, ''), db || ' - Full Database Backup'));
     RETURN 1;
 END $$;
 

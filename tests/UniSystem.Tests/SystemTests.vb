@@ -56,7 +56,9 @@ Public Class SystemTests
             End Using
         End Function)
         Assert.Equal(1, rows)
-        Assert.Equal("evrenia", CStr(Db.Scalar("SELECT database_name FROM htSaoLuuDuLieu")))
+        Dim b As DataTable = Db.Table("SELECT database_name, physical_device_name FROM htSaoLuuDuLieu")
+        Assert.Equal("evrenia", b.Rows(0)("database_name").ToString)
+        Assert.Contains("""admin""", IO.File.ReadAllText(b.Rows(0)("physical_device_name").ToString))
     End Sub
 
     <Fact>

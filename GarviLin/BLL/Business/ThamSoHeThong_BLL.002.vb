@@ -36,8 +36,8 @@ Namespace GarviLin.BLL.Business
                 New SqlParameter("@Physical_device_name", Physical_device_name))
         End Function
 
-        ''' <summary>Backs the database up to Physical_device_name (the server's default folder when
-        ''' empty) and records it in the history.</summary>
+        ''' <summary>Backs the database's data up to file Physical_device_name on the database server
+        ''' (its data folder when empty) and records it in the history.</summary>
         Public Function SaoLuuDuLieu(ByVal Database_name As String, ByVal Physical_device_name As String, ByVal Backup_name As String) As Integer
             Return UDB.ExecuteSP("sp_htSaoLuuDuLieu", New SqlParameter("@Database_name", Database_name), _
                 New SqlParameter("@Physical_device_name", Physical_device_name), New SqlParameter("@Backup_name", Backup_name))
