@@ -46,6 +46,13 @@ ALTER TABLE hrLoaiPhuCap ADD COLUMN IF NOT EXISTS Ma_phu_cap varchar(50), ADD CO
 CREATE TABLE IF NOT EXISTS hrQuanHe (ID_quan_he serial PRIMARY KEY);
 ALTER TABLE hrQuanHe ADD COLUMN IF NOT EXISTS Quan_he varchar(100), ADD COLUMN IF NOT EXISTS Ben_vo_chong integer DEFAULT 0;
 
+-- The kinds of staff a person is recruited as (the recruitment form's list).
+CREATE TABLE IF NOT EXISTS hrDoiTuongCanBo (ID_doi_tuong_can_bo serial PRIMARY KEY);
+ALTER TABLE hrDoiTuongCanBo ADD COLUMN IF NOT EXISTS Ten_doi_tuong varchar(200);
+INSERT INTO hrDoiTuongCanBo (ID_doi_tuong_can_bo, Ten_doi_tuong) VALUES (1, 'Công chức'), (2, 'Viên chức'), (3, 'Người lao động hợp đồng')
+ON CONFLICT DO NOTHING;
+SELECT setval(pg_get_serial_sequence('hrdoituongcanbo', 'id_doi_tuong_can_bo'), (SELECT max(ID_doi_tuong_can_bo) FROM hrDoiTuongCanBo));
+
 -- This part's tables.
 CREATE TABLE IF NOT EXISTS htMessage (
     ID_message serial PRIMARY KEY,
