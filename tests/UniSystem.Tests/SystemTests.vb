@@ -9,7 +9,6 @@ Public Class SystemTests
             Using d As New DialogCloser()
                 Dim frm As New frmThamSoHeThong
                 frm.Show()
-                frm.cmbPhan_he.SelectedValue = 9
                 frm.cmbNhomThamso.SelectedValue = "Đơn vị"
                 StandIns.SetCell(frm.grdThamSoHeThong, "ID_tham_so", "Ten_truong", "Gia_tri", "Trường Đại học Mẫu")
                 StandIns.Click(frm.cmdSave)

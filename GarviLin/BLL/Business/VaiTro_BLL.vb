@@ -8,10 +8,17 @@ Namespace GarviLin.BLL.Business
         ''' <summary>The subsystems; a user who is not in the administrators' group (UserGroup 1)
         ''' sees those in which his roles give him a right.</summary>
         Public Function Load_PhanHe_List(ByVal UserID As Integer, ByVal UserGroup As Integer) As DataTable
-            Return UDB.SelectTable("SELECT p.ID_ph, p.Ten_phan_he FROM htPhanHe p WHERE @UserGroup = 1 OR EXISTS (SELECT 1 FROM htQuyen q " & _
+            Dim dt As DataTable = UDB.SelectTable("SELECT p.ID_ph, p.Ten_phan_he FROM htPhanHe p WHERE @UserGroup = 1 OR EXISTS (SELECT 1 FROM htQuyen q " & _
                 "JOIN htVaiTroQuyen vq ON vq.ID_quyen = q.ID_quyen JOIN htUsersVaiTro uv ON uv.ID_vai_tro = vq.ID_vai_tro " & _
                 "WHERE q.ID_ph = p.ID_ph AND uv.UserID = @UserID) ORDER BY p.ID_ph", _
                 New SqlParameter("@UserGroup", UserGroup), New SqlParameter("@UserID", UserID))
+            ' ID_ph is a byte (the callers select a subsystem by a Byte value); the database keeps an integer.
+            Dim result As DataTable = dt.Clone()
+            result.Columns("ID_ph").DataType = GetType(Byte)
+            For Each dr As DataRow In dt.Rows
+                result.ImportRow(dr)
+            Next
+            Return result
         End Function
 
         Public Function Load_VaiTroNguoiDung_List(ByVal ID_vai_tro As Integer) As DataTable
