@@ -1,0 +1,86 @@
+Imports System.Globalization
+Imports System.Threading
+
+''' <summary>The staff dossier (frmHoSoNhanSu) and its tabs, on staff of a department of their own.</summary>
+Public Class DossierTests
+    Friend Const ID_don_vi As Integer = 9701
+    Friend Const ID_phong_ban As Integer = 9711
+    Private Shared mReady As Boolean
+
+    ''' <summary>The unit, the department and two staff members (once); the admin logged in. Returns the first one's ID.</summary>
+    Friend Shared Function Prepare() As Integer
+        If Not mReady Then
+            mReady = True
+            Db.Exec("INSERT INTO hrDonVi (ID_don_vi, Ma_don_vi, Ten_don_vi) VALUES (@ID, 'ZZ6A', 'Đơn vị hồ sơ 6a') ON CONFLICT DO NOTHING", Db.P("@ID", ID_don_vi))
+            Db.Exec("INSERT INTO hrPhongBan (ID_phong_ban, Ma_phong_ban, Ten_phong_ban, ID_don_vi, ID_phong_ban_cha) VALUES (@ID, 'ZZ6A1', 'Phòng hồ sơ 6a', @DV, 0) ON CONFLICT DO NOTHING", _
+                    Db.P("@ID", ID_phong_ban), Db.P("@DV", ID_don_vi))
+            For Each ma As String In {"HS6A01", "HS6A02"}
+                Db.Exec("INSERT INTO hrHoSoChinh (Ma_can_bo, Ho_ten, Ngay_sinh, ID_gioi_tinh, ID_phong_ban, ID_trang_thai_lam_viec) " & _
+                        "SELECT CAST(@Ma AS varchar), CAST(@Ten AS varchar), '1980-05-20', 1, @PB, 1 WHERE NOT EXISTS (SELECT 1 FROM hrHoSoChinh WHERE Ma_can_bo = @Ma)", _
+                        Db.P("@Ma", ma), Db.P("@Ten", "Nguyễn Văn " & ma), Db.P("@PB", ID_phong_ban))
+            Next
+        End If
+        Ui.Run(Sub() mdlCommon.AutoLogin("admin"))
+        Return IdOf("HS6A01")
+    End Function
+
+    Friend Shared Function IdOf(ByVal Ma_can_bo As String) As Integer
+        Return CInt(Db.Scalar("SELECT ID_can_bo FROM hrHoSoChinh WHERE Ma_can_bo = @Ma", Db.P("@Ma", Ma_can_bo)))
+    End Function
+
+    ''' <summary>Runs fn on the UI thread under the day-first culture of the program's users, answering the dialogs it opens.</summary>
+    Friend Shared Function Run(ByVal fn As Action(Of DialogCloser)) As List(Of String)
+        Return Ui.Run(Function()
+                          Dim old As CultureInfo = Thread.CurrentThread.CurrentCulture
+                          Thread.CurrentThread.CurrentCulture = New CultureInfo("vi-VN")
+                          Try
+                              Using d As New DialogCloser()
+                                  fn(d)
+                                  Return d.Messages
+                              End Using
+                          Finally
+                              Thread.CurrentThread.CurrentCulture = old
+                          End Try
+                      End Function)
+    End Function
+
+    <Fact>
+    Public Sub DossierOpensOnTheStaffMemberWithHisMainData()
+        Dim id As Integer = Prepare()
+        Dim ten As String = ""
+        Dim msgs = Run(Sub(d)
+                           Dim frm As New frmHoSoNhanSu(Nothing, id)
+                           frm.Show()
+                           ten = frm.HoSoChinh.txtHo_ten.Text
+                           frm.Close()
+                       End Sub)
+        Assert.Equal("", String.Join("|", msgs))
+        Assert.Equal("Nguyễn Văn HS6A01", ten)
+    End Sub
+
+    <Fact>
+    Public Sub EveryTabOfTheDossierLoads()
+        Dim id As Integer = Prepare()
+        Dim shown As New List(Of String)
+        Dim msgs = Run(Sub(d)
+                           Dim frm As New frmHoSoNhanSu(Nothing, id)
+                           frm.Show()
+                           For Each p1 As TabPage In frm.TabNhanSu.TabPages
+                               frm.TabNhanSu.SelectedTab = p1
+                               Application.DoEvents()
+                               For Each tc As TabControl In p1.Controls.OfType(Of TabControl)()
+                                   For Each p2 As TabPage In tc.TabPages
+                                       tc.SelectedTab = p2
+                                       ' Tab1_Click serves the inner tab controls (the evaluation tab is loaded by the outer one).
+                                       If tc IsNot frm.TabControl1 Then frm.GetType().GetMethod("Tab1_Click", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(frm, New Object() {tc, EventArgs.Empty})
+                                       shown.Add(p2.Name)
+                                   Next
+                               Next
+                           Next
+                           frm.Close()
+                       End Sub)
+        Assert.Equal("", String.Join("|", msgs))
+        Assert.Contains("Tab2BoiDuongNghiepVu", shown)
+        Assert.Equal(25, shown.Count)
+    End Sub
+End Class
