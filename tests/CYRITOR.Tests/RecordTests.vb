@@ -1,0 +1,99 @@
+''' <summary>Records of a staff member kept from his dossier's tabs: main data, contract, insurance, training.</summary>
+Public Class RecordTests
+    ''' <summary>Calls a handler of a form or control by name, as its button or list would.</summary>
+    Friend Shared Sub Fire(ByVal target As Object, ByVal handler As String, Optional ByVal e As EventArgs = Nothing)
+        target.GetType().GetMethod(handler, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.Instance) _
+            .Invoke(target, New Object() {Nothing, If(e, EventArgs.Empty)})
+    End Sub
+
+    <Fact>
+    Public Sub MainDataIsSavedFromTheDossier()
+        DossierTests.Prepare()
+        Dim msgs = DossierTests.Run(Sub(d)
+                                        Dim frm As New frmHoSoNhanSu(Nothing, DossierTests.IdOf("HS6A02"))
+                                        frm.Show()
+                                        frm.HoSoChinh.txtDien_thoai_di_dong.Text = "0912345678"
+                                        frm.HoSoChinh.txtEmail.Text = "hs6a02@example.org"
+                                        frm.HoSoChinh.dtpNgay_sinh.Checked = True
+                                        Fire(frm.HoSoChinh, "cmdSave_Click")
+                                        frm.Close()
+                                    End Sub)
+        Assert.Contains("Bạn đã cập nhật thành công thông tin nhân sự !", msgs)
+        Dim dr As DataRow = Db.Table("SELECT Dien_thoai_di_dong, Email, Ho_ten FROM hrHoSoChinh WHERE Ma_can_bo = 'HS6A02'").Rows(0)
+        Assert.Equal("0912345678", dr("Dien_thoai_di_dong").ToString)
+        Assert.Equal("hs6a02@example.org", dr("Email").ToString)
+        Assert.Equal("Nguyễn Văn HS6A02", dr("Ho_ten").ToString)
+        ' A code another staff member holds is refused.
+        msgs = DossierTests.Run(Sub(d)
+                                    Dim frm As New frmHoSoNhanSu(Nothing, DossierTests.IdOf("HS6A02"))
+                                    frm.Show()
+                                    frm.HoSoChinh.txtMa_can_bo.Text = "HS6A01"
+                                    frm.HoSoChinh.dtpNgay_sinh.Checked = True
+                                    Fire(frm.HoSoChinh, "cmdSave_Click")
+                                    frm.Close()
+                                End Sub)
+        Assert.Contains("Mã cán bộ HS6A01 đã tồn tại, bạn hãy nhập mã khác !", msgs)
+    End Sub
+
+    <Fact>
+    Public Sub ContractIsAddedOnceAndTheOldOneEnds()
+        Dim id As Integer = DossierTests.Prepare()
+        Dim add = Function(soQD As String, batDau As Date)
+                      Return DossierTests.Run(Sub(d)
+                                                  Dim ctl As New HopDong
+                                                  Dim f As New Form
+                                                  f.Controls.Add(ctl)
+                                                  f.Show()
+                                                  ctl.Load_ThongTin_HopDong(id)
+                                                  Fire(ctl, "cmdAdd_Click_1")
+                                                  ctl.cmbLoai_hop_dong.SelectedValue = 2
+                                                  ctl.txtSo_quyet_dinh_hop_dong.Text = soQD
+                                                  ctl.dtpNgay_quyet_dinh_hop_dong.Value = batDau
+                                                  ctl.dtpNgay_quyet_dinh_hop_dong.Checked = True
+                                                  ctl.dtpNgay_bat_dau_hop_dong.Value = batDau
+                                                  ctl.dtpNgay_bat_dau_hop_dong.Checked = True
+                                                  ctl.txtThoi_han_hop_dong.Text = "12"
+                                                  ctl.chkHieu_luc_hop_dong.Checked = True
+                                                  Fire(ctl, "cmdSave_Click")
+                                                  f.Close()
+                                              End Sub)
+                  End Function
+        Assert.Contains("Bạn đã thêm mới thành công thông tin hợp đồng!", add("HD-6A-1", New Date(2020, 1, 1)))
+        Assert.Contains("Bạn đã thêm mới thành công thông tin hợp đồng!", add("HD-6A-2", New Date(2021, 1, 1)))
+        ' The same decision again is refused.
+        Assert.DoesNotContain("Bạn đã thêm mới thành công thông tin hợp đồng!", add("HD-6A-2", New Date(2022, 1, 1)))
+        Dim dt As DataTable = Db.Table("SELECT So_quyet_dinh_hop_dong, Hieu_luc_hop_dong, Thoi_han_hop_dong FROM hrBienCheHopDong WHERE ID_can_bo = @ID ORDER BY Ngay_bat_dau_hop_dong", Db.P("@ID", id))
+        Assert.Equal(2, dt.Rows.Count)
+        ' Only the newest contract stays in force.
+        Assert.Equal("0", dt.Rows(0)("Hieu_luc_hop_dong").ToString)
+        Assert.Equal("1", dt.Rows(1)("Hieu_luc_hop_dong").ToString)
+        Assert.Equal("12", dt.Rows(1)("Thoi_han_hop_dong").ToString)
+    End Sub
+
+    <Fact>
+    Public Sub InsurancePeriodIsAddedFromTheMonthChosen()
+        Dim id As Integer = DossierTests.Prepare()
+        Dim msgs = DossierTests.Run(Sub(d)
+                                        Dim ctl As New BaoHiem
+                                        Dim f As New Form
+                                        f.Controls.Add(ctl)
+                                        f.Show()
+                                        ctl.Load_BaoHiemQuaTrinh(id)
+                                        Fire(ctl, "cmdAdd_Click")
+                                        ctl.cmbLoai_phat_sinh_bao_hiem.SelectedIndex = 0
+                                        ctl.dtpTu_thang_nam_bh.Value = New Date(2019, 3, 17)
+                                        ctl.dtpTu_thang_nam_bh.Checked = True
+                                        ctl.dtpDen_thang_nam_bh.Value = New Date(2019, 12, 5)
+                                        ctl.dtpDen_thang_nam_bh.Checked = True
+                                        ctl.txtHe_so_luong_dong_bhxh.Text = "2,34"
+                                        ctl.txtTy_le_dong_BHXH.Text = "8"
+                                        Fire(ctl, "cmdSave_Click")
+                                        f.Close()
+                                    End Sub)
+        Assert.Contains("Bạn đã thêm mới thành công!", msgs)
+        Dim dr As DataRow = Db.Table("SELECT Tu_ngay_bao_hiem, Den_ngay_bao_hiem, He_so_luong_dong_bhxh FROM hrBaoHiemQuanTrinh WHERE ID_can_bo = @ID", Db.P("@ID", id)).Rows(0)
+        Assert.Equal(New Date(2019, 3, 1), CDate(dr("Tu_ngay_bao_hiem")))
+        Assert.Equal(New Date(2019, 12, 31), CDate(dr("Den_ngay_bao_hiem")))
+        Assert.Equal(2.34D, CDec(dr("He_so_luong_dong_bhxh")))
+    End Sub
+End Class
