@@ -17,8 +17,8 @@ Public Class frmLogin
         ClientSize = New Size(340, 150)
         MaximizeBox = False
         MinimizeBox = False
-        Controls.Add(New Label With {.Text = "Tên đăng nhập", .Location = New Point(15, 22), .AutoSize = True})
-        Controls.Add(New Label With {.Text = "Mật khẩu", .Location = New Point(15, 57), .AutoSize = True})
+        Controls.Add(New Label With {.Text = "Tên đăng nhập", .Location = New Point(15, 22), .AutoSize = True, .BackColor = Color.Transparent})
+        Controls.Add(New Label With {.Text = "Mật khẩu", .Location = New Point(15, 57), .AutoSize = True, .BackColor = Color.Transparent})
         txtUserName.SetBounds(120, 18, 200, 24)
         txtPassWord.SetBounds(120, 53, 200, 24)
         cmdDangNhap.SetBounds(120, 98, 95, 30)
