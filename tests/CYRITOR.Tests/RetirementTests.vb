@@ -2,7 +2,8 @@ Imports CYRITOR
 
 ''' <summary>
 ''' Retirement (frmQuanlyNghiHuu): people who reach the retirement age by the end date and have
-''' paid social insurance long enough, their review list, the retirement decision, the lists printed.
+''' paid social insurance long enough, their review list, the retirement decision, the lists printed
+''' and exported.
 ''' </summary>
 Public Class RetirementTests
     Private Shared ReadOnly DenNgay As New Date(2025, 12, 31)
@@ -148,8 +149,16 @@ Public Class RetirementTests
                        Assert.Equal("NHD/QĐ", rows(0)("So_quyet_dinh").ToString)
                        ' The retired person is no longer a candidate.
                        Assert.DoesNotContain("NHD1", Codes(Search(frm, "60", "55", "20"), "NHD"))
+                       ' The list printed opens the report preview (closed and noted by the dialog closer).
                        frm.cmdPrint_DSCB_ChuanbiVehuu.PerformClick()
                        Assert.NotEmpty(d.Messages)
+                       ' The list exported: a workbook with the people shown.
+                       Dim before As String = GarviLin.UniLibrary.ExportToExcel.LastFile
+                       frm.cmdExcel.PerformClick()
+                       Assert.NotEqual(before, GarviLin.UniLibrary.ExportToExcel.LastFile)
+                       Using wb As New ClosedXML.Excel.XLWorkbook(GarviLin.UniLibrary.ExportToExcel.LastFile)
+                           Assert.Contains(wb.Worksheet(1).CellsUsed(), Function(c) c.GetString() = "NHD2")
+                       End Using
                        frm.Close()
                    End Using
                End Sub)
