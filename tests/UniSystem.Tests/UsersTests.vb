@@ -36,6 +36,9 @@ Public Class UsersTests
                 Dim frm As New frmUsersList
                 frm.Show()
                 StandIns.Click(frm.cmdAdd)
+                frm.txtHo_ten.Text = "Nguyễn Văn"
+                Assert.Equal("1", frm.txtSo_nguoi_dung.Text)
+                frm.txtHo_ten.Text = ""
                 StandIns.SelectRow(frm.grdViewVaiTro, "UserName", "gv01")
                 StandIns.Click(frm.cmdEdit)
                 StandIns.SelectRow(frm.grdViewVaiTro, "UserName", "gv01")
