@@ -18,6 +18,12 @@ start_db "$RUN/pg" "$PGPORT" || exit 1
 start_data_server "$DATA_PORT" || exit 1
 printf '[EVRENIA_UPDATE]\r\nVersionID=1\r\n' > "$RUN/update/EvreniaServerUpdate.txt"
 cp "$RUN/update/EvreniaServerUpdate.txt" "$RUN/update/EvreNiaServerUpdate.txt"
+# Moodle web service and SMTP stand-ins, at the addresses the seeded system parameters name.
+dotnet "$(find stubs/MoodleServer/bin -name MoodleServer.dll | head -1)" 8091 unisystem-token >"$LOGDIR/moodle.log" 2>&1 &
+PIDS+=($!)
+mkdir -p "$RUN/mail"
+dotnet "$(find stubs/SmtpSink/bin -name SmtpSink.dll | head -1)" 2525 "$RUN/mail" >"$LOGDIR/smtp.log" 2>&1 &
+PIDS+=($!)
 python3 -m http.server "$UPDATE_PORT" --bind 127.0.0.1 --directory "$RUN/update" >"$LOGDIR/update.log" 2>&1 &
 PIDS+=($!)
 

@@ -157,6 +157,8 @@ Namespace GarviLin.Machine
             ds.ReadXml(New StringReader(Xml), XmlReadMode.ReadSchema)
             Dim dt As DataTable = ds.Tables(0)
             ds.Tables.Remove(dt)
+            ' Rows read are unchanged rows, as a data adapter fills them.
+            dt.AcceptChanges()
             Return dt
         End Function
     End Class
