@@ -33,7 +33,7 @@ Public Class MarkData
             Db.Exec("INSERT INTO svChuongTrinhDaoTaoChiTiet (ID_dt, ID_mon, So_hoc_trinh, Ky_thu) VALUES (@DT, @M, @S, 1)", Db.P("@DT", ID_dt), Db.P("@M", id), Db.P("@S", Mon(i)))
             ID_mon.Add(id)
         Next
-        Db.Exec("UPDATE svChuongTrinhDaoTao SET So_tin_chi=(SELECT SUM(So_hoc_trinh) FROM svChuongTrinhDaoTaoChiTiet WHERE ID_dt=@DT) WHERE ID_dt=@DT", Db.P("@DT", ID_dt))
+        Db.Exec("UPDATE svChuongTrinhDaoTao SET So_tin_chi=(SELECT COALESCE(SUM(So_hoc_trinh), 0) FROM svChuongTrinhDaoTaoChiTiet WHERE ID_dt=@DT) WHERE ID_dt=@DT", Db.P("@DT", ID_dt))
     End Sub
 
     Public ReadOnly Property dsID_lop As String

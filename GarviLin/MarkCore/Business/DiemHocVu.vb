@@ -117,7 +117,8 @@ Namespace GarviLin.MarkCore.Business
             For Each c As String In New String() {"TBC_ky_xet", "TBCTK", "TBCTL", "Tong_so_tin_chi_no", "TBCHT10", "TBCTL10"}
                 dt.Columns.Add(c, GetType(Double))
             Next
-            Dim ky As Integer = Ma_ky(Hoc_ky, Nam_hoc)
+            ' A year (Hoc_ky 0) reaches to the end of the year.
+            Dim ky As Integer = Ma_ky(If(Hoc_ky = 0, 9, Hoc_ky), Nam_hoc)
             For Each sv As DataRow In dtSV.Rows
                 Dim tat_ca As New List(Of DataRow), trong_ky As New List(Of DataRow), dat As New List(Of DataRow)
                 For Each r As DataRow In dtDiem.Select("ID_sv=" & sv("ID_sv").ToString())

@@ -105,13 +105,16 @@ Namespace GarviLin.MarkCore.Business
             Return dt
         End Function
 
+        ''' <summary>The name sort key (given name first) and the given name and the rest apart.</summary>
+        Protected Const Ho_ten_order As String = "regexp_replace(sv.Ho_ten, '^.* ', '') || ' ' || sv.Ho_ten AS Hoten_Order, regexp_replace(sv.Ho_ten, '^.* ', '') AS Ten, regexp_replace(sv.Ho_ten, ' ?[^ ]*$', '') AS Ho_dem"
+
         ''' <summary>The students of the selection; for a second major, those of the programmes dsID_dt.</summary>
         Public Function SinhVien(ByVal objLop As Lop, ByVal Nganh2 As Boolean) As DataTable
             If Nganh2 Then
-                Return Query("SELECT DISTINCT s.ID_sv, s.Ma_sv, s.Ho_ten, s.Ngay_sinh, '' AS Noi_sinh, l.ID_lop, l.Ten_lop, d.ID_dt FROM svDiem d INNER JOIN svSinhVien s ON s.ID_sv=d.ID_sv " & _
+                Return Query("SELECT DISTINCT s.ID_sv, s.Ma_sv, s.Ho_ten, s.Ngay_sinh, '' AS Noi_sinh, l.ID_lop, l.Ten_lop, d.ID_dt, " & Ho_ten_order.Replace("sv.", "s.") & " FROM svDiem d INNER JOIN svSinhVien s ON s.ID_sv=d.ID_sv " & _
                     "LEFT JOIN svLop l ON l.ID_lop=s.ID_lop WHERE d.ID_dt = ANY(string_to_array(@dsID_dt, ',')::int[]) ORDER BY s.Ma_sv", P("@dsID_dt", If(objLop.dsID_dt, "0")))
             End If
-            Return Query("SELECT sv.*, '' AS Noi_sinh FROM (" & DiemMonHoc.SQL_SinhVienLop & ") sv ORDER BY sv.Ma_sv", DiemMonHoc.P_Lop(objLop))
+            Return Query("SELECT sv.*, '' AS Noi_sinh, " & Ho_ten_order & " FROM (" & DiemMonHoc.SQL_SinhVienLop & ") sv ORDER BY sv.Ma_sv", DiemMonHoc.P_Lop(objLop))
         End Function
 
         ''' <summary>

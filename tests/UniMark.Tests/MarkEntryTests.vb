@@ -1,0 +1,126 @@
+Imports UniMark
+
+''' <summary>Mark entry through the marks forms: component marks, exam marks, the change log, bonus points, cancelling.</summary>
+Public Class MarkEntryTests
+    Friend Shared Sub DangNhap()
+        ' As the launcher starts the program for its user.
+        Ui.Run(Sub()
+                   If mdlCommon.gobjUser IsNot Nothing AndAlso mdlCommon.gobjUser.UserName = "admin" Then Return
+                   Using dc As New DialogCloser()
+                       Assert.True(mdlCommon.AutoLogin("admin"), String.Join("; ", dc.Messages))
+                   End Using
+               End Sub)
+    End Sub
+
+    ''' <summary>Picks a test class in a class tree, as a click on its node does.</summary>
+    Friend Shared Sub Chon_lop(ByVal tv As TreeViewLop, ByVal d As MarkData)
+        Dim key As String = d.ID_he & "#" & d.ID_khoa & "#" & d.Khoa_hoc & "#" & d.ID_chuyen_nganh & "#" & d.ID_lop
+        tv.trvLop.SelectedNode = tv.trvLop.Nodes.Find(key, True)(0)
+    End Sub
+
+    Private Shared Function Dem(ByVal Bang As String, ByVal d As MarkData, ByVal ID_mon As Integer) As Integer
+        Return CInt(Db.Scalar("SELECT COUNT(*) FROM " & Bang & " x JOIN svDiem d ON d.ID_diem=x.ID_diem JOIN svSinhVien s ON s.ID_sv=d.ID_sv WHERE s.ID_lop=@L AND d.ID_mon=@M",
+            Db.P("@L", d.ID_lop), Db.P("@M", ID_mon)))
+    End Function
+
+    <Fact>
+    Public Sub ComponentMarksByAdministrativeClass()
+        DangNhap()
+        Dim d As New MarkData("NTP", 4, 3)
+        Dim ok As Boolean = Ui.Run(Function()
+                                       Using dc As New DialogCloser()
+                                           Dim f As New frmNhapDiemThanhPhanLop
+                                           f.Show()
+                                           Dim r As Boolean = f.AutoTest(d.ID_he, d.dsID_lop, "0," & d.ID_dt, d.ID_chuyen_nganh, "2024-2028", 1, d.Nam_hoc, d.ID_mon(0))
+                                           f.Close()
+                                           Assert.True(r, String.Join("; ", dc.Messages))
+                                           Return r
+                                       End Using
+                                   End Function)
+        Assert.True(ok)
+        Assert.True(Dem("svDiemThanhPhan", d, d.ID_mon(0)) > 0)
+        ' Each mark written is in the change log.
+        Assert.Equal(Dem("svDiemThanhPhan", d, d.ID_mon(0)), CInt(Db.Scalar("SELECT COUNT(*) FROM svDiemLog g JOIN svDiem d ON d.ID_diem=g.ID_diem JOIN svSinhVien s ON s.ID_sv=d.ID_sv " &
+            "WHERE s.ID_lop=@L AND g.Loai='ThanhPhan' AND g.Hanh_dong='Them'", Db.P("@L", d.ID_lop))))
+    End Sub
+
+    <Fact>
+    Public Sub ExamMarksByAdministrativeClassGiveTheSubjectMark()
+        DangNhap()
+        Dim d As New MarkData("NTL", 3, 3)
+        For Each sv As Integer In d.ID_sv
+            d.Nhap_diem(d.ID_mon(0), sv, 8, 6, -1)
+        Next
+        Dim ok As Boolean = Ui.Run(Function()
+                                       Using dc As New DialogCloser()
+                                           Dim f As New frmNhapDiemThiLop
+                                           f.Show()
+                                           Dim r As Boolean = f.AutoTest(d.ID_he, d.dsID_lop, "0," & d.ID_dt, d.ID_chuyen_nganh, "2024-2028", 1, d.Nam_hoc, d.ID_mon(0))
+                                           f.Close()
+                                           Assert.True(r, String.Join("; ", dc.Messages))
+                                           Return r
+                                       End Using
+                                   End Function)
+        Assert.True(ok)
+        ' Every exam mark stored gives the subject mark 6.5*0.4 + exam*0.6.
+        Dim dt As DataTable = Db.Table("SELECT t.Diem_thi, h.TBCHP FROM svDiemThi t JOIN svDiemHocPhan h ON h.ID_diem=t.ID_diem AND h.Lan_thi=t.Lan_thi JOIN svDiem d ON d.ID_diem=t.ID_diem " &
+            "JOIN svSinhVien s ON s.ID_sv=d.ID_sv WHERE s.ID_lop=@L", Db.P("@L", d.ID_lop))
+        Assert.True(dt.Rows.Count > 0)
+        For Each r As DataRow In dt.Rows
+            Assert.Equal(Math.Round(6.5 * 0.4 + CDbl(r("Diem_thi")) * 0.6, 1, MidpointRounding.AwayFromZero), CDbl(r("TBCHP")), 2)
+        Next
+    End Sub
+    <Fact>
+    Public Sub ChangeLogListsAddedAndChangedMarks()
+        DangNhap()
+        Dim d As New MarkData("LOG", 1, 3)
+        d.Nhap_diem(d.ID_mon(0), d.ID_sv(0), 8, 6, 7)
+        d.Nhap_diem(d.ID_mon(0), d.ID_sv(0), 8, 6, 9)
+        Dim n() As Integer = Ui.Run(Function()
+                                        Using dc As New DialogCloser()
+                                            Dim f As New frmTraCuuLogDiem
+                                            f.Show()
+                                            StandingTests.Chon(f.HeKhoaKhoaLop1, d)
+                                            f.txtMa_sv.Text = "LOG01"
+                                            f.cmbLoaiSuKien.SelectedIndex = 0
+                                            f.cmdSearch.PerformClick()
+                                            Dim them As Integer = CType(f.grdViewDiemThanhPhan.DataSource, DataView).Count
+                                            f.cmbLoaiSuKien.SelectedIndex = 1
+                                            f.cmdSearch.PerformClick()
+                                            Dim sua As Integer = CType(f.grdViewDiemThi.DataSource, DataView).Count
+                                            Dim cu As String = CType(f.grdViewDiemThi.DataSource, DataView)(0)("Diem_thi_cu").ToString()
+                                            f.Close()
+                                            Return New Integer() {them, sua, CInt(Val(cu))}
+                                        End Using
+                                    End Function)
+        ' Two component marks added; the exam mark changed once, from 7.
+        Assert.Equal(2, n(0))
+        Assert.Equal(1, n(1))
+        Assert.Equal(7, n(2))
+    End Sub
+
+    <Fact>
+    Public Sub BonusPointsOverTheCourseAreSaved()
+        DangNhap()
+        Dim d As New MarkData("THG", 2)
+        Ui.Run(Sub()
+                   Using dc As New DialogCloser()
+                       Dim f As New frmDiemThuongToanKhoa
+                       f.Show()
+                       Chon_lop(f.trvLop, d)
+                       Dim dv As DataView = CType(f.grdDanhSachSinhVien.DataSource, DataView)
+                       dv.Sort = "Ma_sv"
+                       dv(0)("Diem") = 0.5
+                       dv(0)("Ly_do") = "Giải Olympic"
+                       dv(0).EndEdit()
+                       f.cmdSave.PerformClick()
+                       Assert.Contains("Đã cập nhập điểm thưởng", dc.Last)
+                       f.Close()
+                   End Using
+               End Sub)
+        Dim r As DataRow = Db.Table("SELECT * FROM svDiemThuongToanKhoa WHERE ID_sv=@S", Db.P("@S", d.ID_sv(0))).Rows(0)
+        Assert.Equal(0.5, CDbl(r("Diem")), 2)
+        Assert.Equal("Giải Olympic", r("Ly_do").ToString())
+        Assert.Equal(0L, CLng(Db.Scalar("SELECT COUNT(*) FROM svDiemThuongToanKhoa WHERE ID_sv=@S", Db.P("@S", d.ID_sv(1)))))
+    End Sub
+End Class

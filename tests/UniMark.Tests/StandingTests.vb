@@ -1,0 +1,56 @@
+Imports UniMark
+
+''' <summary>Academic standing through its forms: credit warnings, dismissals, the year-system review.</summary>
+Public Class StandingTests
+    ''' <summary>Chooses the class selection of a HeKhoaKhoaLop picker.</summary>
+    Friend Shared Sub Chon(ByVal hk As HeKhoaKhoaLop, ByVal d As MarkData)
+        hk.cmbID_he.SelectedValue = d.ID_he
+        hk.cmbID_khoa.SelectedValue = d.ID_khoa
+        hk.cmbKhoa_hoc.SelectedValue = d.Khoa_hoc
+    End Sub
+
+    <Fact>
+    Public Sub CreditWarningListsAndRecordsTheWeakStudent()
+        MarkEntryTests.DangNhap()
+        Dim d As New MarkData("HVC", 2, 3)
+        d.Nhap_diem(d.ID_mon(0), d.ID_sv(0), 2, 2, 2)
+        d.Nhap_diem(d.ID_mon(0), d.ID_sv(1), 9, 9, 9)
+        Dim n As Integer = Ui.Run(Function()
+                                      Using dc As New DialogCloser()
+                                          Dim f As New frmXetCanhBaoTinChi
+                                          f.Show()
+                                          Chon(f.HeKhoaKhoaLop1, d)
+                                          f.cmbHoc_ky.SelectedIndex = 0
+                                          f.cmbNam_hoc.Text = d.Nam_hoc
+                                          f.cmdTong_hop.PerformClick()
+                                          Dim dv As DataView = CType(f.grdViewXetCanhBao.DataSource, DataView)
+                                          Dim c As Integer = dv.Count
+                                          For i As Integer = 0 To dv.Count - 1
+                                              dv(i)("Chon") = True
+                                          Next
+                                          f.btnAddCanhBao.PerformClick()
+                                          f.Close()
+                                          Return c
+                                      End Using
+                                  End Function)
+        Assert.Equal(1, n)
+        Dim dt As DataTable = Db.Table("SELECT * FROM svTongHopXetThoiHocCanhBao WHERE ID_sv IN (@A, @B)", Db.P("@A", d.ID_sv(0)), Db.P("@B", d.ID_sv(1)))
+        Assert.Equal(1, dt.Rows.Count)
+        Assert.Equal(d.ID_sv(0), CInt(dt.Rows(0)("ID_sv")))
+    End Sub
+
+    <Fact>
+    Public Sub YearReviewSortsContinueStopAndDismiss()
+        MarkEntryTests.DangNhap()
+        Dim d As New MarkData("HVN", 3, 3)
+        d.Nhap_diem(d.ID_mon(0), d.ID_sv(0), 8, 8, 8)
+        d.Nhap_diem(d.ID_mon(0), d.ID_sv(1), 4, 4, 4)
+        d.Nhap_diem(d.ID_mon(0), d.ID_sv(2), 2, 2, 2)
+        Dim hv As New GarviLin.MarkCore.Business.DiemHocVu(d.ID_he, "admin")
+        hv.XetNgungHocThoiHocNienChe(d.Nam_hoc, d.Lop(), "admin")
+        ' Continue from 5, dismissed below 3.5, stopped between.
+        Assert.Equal(d.ID_sv(0), CInt(hv.Load_DanhSachSinhVien_HocTiep_NienChe(d.Nam_hoc, d.Lop())(0)("ID_sv")))
+        Assert.Equal(d.ID_sv(1), CInt(hv.Load_DanhSachSinhVien_NgungHoc_NienChe(d.Nam_hoc, d.Lop())(0)("ID_sv")))
+        Assert.Equal(d.ID_sv(2), CInt(hv.Load_DanhSachSinhVien_ThoiHoc_NienChe(d.Nam_hoc, d.Lop())(0)("ID_sv")))
+    End Sub
+End Class
