@@ -46,6 +46,6 @@ place . "" 001_EvreNiaMain/src EvreNiaMain.exe
 place unisystem UniSystem 002_UniSystem/src UniSystem.exe
 place unimark UniMark 004_UniMark/src UniMark.exe
 place cyritor CyriTor 006_CYRITOR/src CYRITOR.exe
-[ -z "${DISPLAY:-}" ] && start_xvfb 90
+[ -z "${DISPLAY:-}" ] && start_xvfb
 export MONO_IOMAP=all LD_LIBRARY_PATH=$ROOT/stubs/kernel32:${LD_LIBRARY_PATH:-}
 cd "$RUN" && mono EvreNiaMain.exe

@@ -2,7 +2,7 @@
 #   start_db DIR PORT       a fresh PostgreSQL cluster in DIR on 127.0.0.1:PORT, database evrenia
 #                           loaded from database/*.sql in name order
 #   start_data_server PORT  the data API server stand-in (stubs/DataServer) on 127.0.0.1:PORT
-#   start_xvfb NUM          an X display :NUM
+#   start_xvfb              an X display on a free number (DISPLAY is set)
 #   stop_services           stops all of them
 ROOT=${ROOT:-$(cd "$(dirname "${BASH_SOURCE[0]}")/.." && pwd)}
 PGBIN=/usr/lib/postgresql/15/bin
@@ -34,10 +34,13 @@ start_data_server() {
 }
 
 start_xvfb() {
-    Xvfb ":$1" -screen 0 1600x1000x24 -nolisten tcp >/dev/null 2>&1 &
+    # Xvfb picks a free display and writes its number to fd 3.
+    local f; f=$(mktemp)
+    Xvfb -displayfd 3 -screen 0 1600x1000x24 -nolisten tcp 3>"$f" >/dev/null 2>&1 &
     PIDS+=($!)
-    export DISPLAY=":$1"
-    sleep 1
+    for _ in $(seq 1 100); do [ -s "$f" ] && break; sleep 0.1; done
+    export DISPLAY=":$(tr -d '\n' < "$f")"
+    rm -f "$f"
 }
 
 stop_services() {
