@@ -159,3 +159,6 @@ ON CONFLICT DO NOTHING;
 
 -- The departments a login may see (frmUsersGanPhongBan); empty for all.
 ALTER TABLE htUsers ADD COLUMN IF NOT EXISTS ID_phong_ban_access_list varchar(1000) NOT NULL DEFAULT '';
+
+-- The order of the degrees in the staff report (frmBaoCaoThongKe).
+ALTER TABLE hrHocVi ADD COLUMN IF NOT EXISTS So_thu_tu integer;

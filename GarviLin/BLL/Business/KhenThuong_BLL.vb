@@ -14,7 +14,7 @@ Namespace GarviLin.BLL.Business
         End Function
 
         Public Function Load_KhenThuong_SoQD_List(ByVal So_QD_khen_thuong As String) As DataTable
-            Return UDB.SelectTable("SELECT 0 AS Chon, t.*, h.Ma_can_bo, h.Ho_ten FROM hrKhenThuong t JOIN hrHoSoChinh h ON h.ID_can_bo = t.ID_can_bo WHERE t.So_QD_khen_thuong = @So_QD_khen_thuong ORDER BY t.ID_khen_thuong", hrPar("@So_QD_khen_thuong", So_QD_khen_thuong))
+            Return UDB.SelectTable("SELECT 0 AS Chon, t.*, h.Ma_can_bo, h.Ho_ten, h.Ngay_sinh, gt.Gioi_tinh, pb.Ten_phong_ban FROM hrKhenThuong t JOIN hrHoSoChinh h ON h.ID_can_bo = t.ID_can_bo LEFT JOIN hrGioiTinh gt ON gt.ID_gioi_tinh = h.ID_gioi_tinh LEFT JOIN hrPhongBan pb ON pb.ID_phong_ban = h.ID_phong_ban WHERE t.So_QD_khen_thuong = @So_QD_khen_thuong ORDER BY t.ID_khen_thuong", hrPar("@So_QD_khen_thuong", So_QD_khen_thuong))
         End Function
 
         Public Function Load_KhenThuong_CaoNhat(ByVal ID_can_bo As Integer) As DataTable

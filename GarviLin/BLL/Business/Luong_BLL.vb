@@ -10,7 +10,7 @@ Namespace GarviLin.BLL.Business
         End Function
 
         Public Function Load_Luong_List(ByVal ID_phong_ban_list As String) As DataTable
-            Return UDB.SelectTable("SELECT 0 AS Chon, t.*, h.Ma_can_bo, h.Ho_ten, h.Ngay_sinh, h.ID_phong_ban, n.Ma_ngach_luong, n.Ten_ngach_luong FROM hrLuong t JOIN hrHoSoChinh h ON h.ID_can_bo = t.ID_can_bo LEFT JOIN hrNgachLuong n ON n.ID_ngach_luong = t.ID_ngach_luong WHERE (@ID_phong_ban_list = '' OR h.ID_phong_ban = ANY (string_to_array(@ID_phong_ban_list, ',')::int[])) ORDER BY h.Ho_ten", hrPar("@ID_phong_ban_list", ID_phong_ban_list))
+            Return UDB.SelectTable("SELECT 0 AS Chon, t.*, h.Ma_can_bo, h.Ho_ten, h.Ngay_sinh, h.ID_gioi_tinh, h.ID_phong_ban, h.ID_trang_thai_lam_viec, pb.Ten_phong_ban, n.Ma_ngach_luong, n.Ten_ngach_luong, (SELECT hd.ID_loai_hop_dong FROM hrBienCheHopDong hd WHERE hd.ID_can_bo = t.ID_can_bo AND hd.Hieu_luc_hop_dong = 1 ORDER BY hd.Ngay_bat_dau_hop_dong DESC LIMIT 1) AS ID_loai_hop_dong, (SELECT COALESCE(SUM(k.So_thang_khong_nang_luong), 0) FROM hrKyLuat k WHERE k.ID_can_bo = t.ID_can_bo AND (t.Ngay_huong_luong IS NULL OR k.Ngay_QD_ky_luat >= t.Ngay_huong_luong)) AS So_thang_khong_nang_luong FROM hrLuong t JOIN hrHoSoChinh h ON h.ID_can_bo = t.ID_can_bo LEFT JOIN hrPhongBan pb ON pb.ID_phong_ban = h.ID_phong_ban LEFT JOIN hrNgachLuong n ON n.ID_ngach_luong = t.ID_ngach_luong WHERE (@ID_phong_ban_list = '' OR h.ID_phong_ban = ANY (string_to_array(@ID_phong_ban_list, ',')::int[])) ORDER BY h.Ho_ten", hrPar("@ID_phong_ban_list", ID_phong_ban_list))
         End Function
 
         Public Function Insert_Luong(ByVal obj As Luong) As Integer
