@@ -236,6 +236,22 @@ Namespace GarviLin.MarkCore.Business
                 dt.Columns.Add(c, GetType(String))
             Next
             dt.Columns.Add("Ngay_tong_hop", GetType(DateTime))
+            ' What the student has accumulated (passed subjects) and his rank by accumulated credits.
+            For Each c As String In New String() {"TBCHT10_tich_luy", "TBCHT4_tich_luy", "Tong_so_hoc_trinh_tich_luy", "Tong_so_hoc_trinh_thi_lai", "Tong_so_hoc_trinh_hoc_lai"}
+                dt.Columns.Add(c, GetType(Double))
+            Next
+            For Each c As String In New String() {"Xep_loai_tich_luy10", "Xep_loai_tich_luy4", "Xep_hang", "Nam_dao_tao", "Gioi_tinh"}
+                dt.Columns.Add(c, GetType(String))
+            Next
+            ' The rest of what the summary grids show: the whole programme, bonus points, the student's details.
+            For Each c As String In New String() {"Tong_so_hoc_trinh", "TBCHT10_toan_khoa", "TBCHTTK", "So_HT_no", "So_hoc_trinh_diem_duoi5", "Diem_thuong", "Diem_thuong_toan_khoa"}
+                dt.Columns.Add(c, GetType(Double))
+            Next
+            For Each c As String In New String() {"Ly_do_thuong", "Noi_dung_diem_thuong", "Dan_toc", "Quoc_tich", "Noi_sinh_day_du"}
+                dt.Columns.Add(c, GetType(String))
+            Next
+            Dim dtThuong As DataTable = Query("SELECT * FROM svDiemThuongToanKhoa")
+            Dim dtXH As DataTable = Query("SELECT * FROM svXepHangNamDaoTao")
             Dim dtTH As DataTable = Query("SELECT * FROM svTongHopDiem WHERE Loai=@Loai AND Hoc_ky=@Hoc_ky AND Nam_hoc=@Nam_hoc", P("@Loai", Loai), P("@Hoc_ky", Hoc_ky), P("@Nam_hoc", If(Nam_hoc, "")))
             For Each sv As DataRow In dt.Rows
                 For Each r As DataRow In dtDiem.Select("ID_sv=" & sv("ID_sv").ToString())
@@ -248,6 +264,36 @@ Namespace GarviLin.MarkCore.Business
                         Case 3 : sv(ma) = d10 & " | " & Val(r("Diem_so").ToString()).ToString("0.0", CultureInfo.InvariantCulture) & " | " & r("Diem_chu").ToString()
                         Case Else : sv(ma) = d10
                     End Select
+                Next
+                Dim dat As New List(Of DataRow)
+                Dim tc_thi_lai As Double = 0, tc_hoc_lai As Double = 0
+                For Each r As DataRow In dtDiem.Select("ID_sv=" & sv("ID_sv").ToString())
+                    If mQuyChe.Dat(CDbl(r("TBCHP"))) Then dat.Add(r)
+                    If CInt(r("Lan_hoc")) > 1 Then
+                        tc_hoc_lai += CDbl(r("So_hoc_trinh"))
+                    ElseIf CInt(r("Lan_thi")) > 1 Then
+                        tc_thi_lai += CDbl(r("So_hoc_trinh"))
+                    End If
+                Next
+                Dim tl As Dictionary(Of String, Object) = Tinh_trung_binh(dat.ToArray())
+                sv("TBCHT10_tich_luy") = tl("TBCHT10") : sv("TBCHT4_tich_luy") = tl("TBCHT4")
+                sv("Xep_loai_tich_luy10") = tl("Xep_loai10") : sv("Xep_loai_tich_luy4") = tl("Xep_loai4")
+                sv("Tong_so_hoc_trinh_tich_luy") = tl("Tong_so_tin_chi_tich_luy")
+                sv("Tong_so_hoc_trinh_thi_lai") = tc_thi_lai : sv("Tong_so_hoc_trinh_hoc_lai") = tc_hoc_lai
+                Dim ca As Dictionary(Of String, Object) = Tinh_trung_binh(dtDiem.Select("ID_sv=" & sv("ID_sv").ToString()))
+                sv("Tong_so_hoc_trinh") = ca("Tong_so_tin_chi_dang_ky") : sv("TBCHT10_toan_khoa") = ca("TBCHT10") : sv("TBCHTTK") = ca("TBCHT10")
+                sv("So_HT_no") = ca("So_tin_chi_no")
+                Dim duoi5 As Double = 0
+                For Each r As DataRow In dtDiem.Select("ID_sv=" & sv("ID_sv").ToString() & " AND TBCHP < 5")
+                    duoi5 += CDbl(r("So_hoc_trinh"))
+                Next
+                sv("So_hoc_trinh_diem_duoi5") = duoi5
+                Dim bt() As DataRow = dtThuong.Select("ID_sv=" & sv("ID_sv").ToString())
+                If bt.Length > 0 Then sv("Diem_thuong") = bt(0)("Diem") : sv("Diem_thuong_toan_khoa") = bt(0)("Diem") : sv("Ly_do_thuong") = bt(0)("Ly_do") : sv("Noi_dung_diem_thuong") = bt(0)("Ly_do")
+                For Each x As DataRow In dtXH.Rows
+                    If dtXH.Columns.Contains("Tu_tin_chi") AndAlso CDbl(tl("Tong_so_tin_chi_tich_luy")) >= Val(x("Tu_tin_chi").ToString()) AndAlso CDbl(tl("Tong_so_tin_chi_tich_luy")) < Val(x("Den_tin_chi").ToString()) Then
+                        sv("Xep_hang") = x("Xep_hang") : sv("Nam_dao_tao") = x("Nam_thu")
+                    End If
                 Next
                 Dim th() As DataRow = dtTH.Select("ID_sv=" & sv("ID_sv").ToString())
                 If th.Length > 0 Then
