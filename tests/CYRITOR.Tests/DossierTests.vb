@@ -18,6 +18,8 @@ Public Class DossierTests
                 Db.Exec("INSERT INTO hrHoSoChinh (Ma_can_bo, Ho_ten, Ngay_sinh, ID_gioi_tinh, ID_phong_ban, ID_trang_thai_lam_viec) " & _
                         "SELECT CAST(@Ma AS varchar), CAST(@Ten AS varchar), '1980-05-20', 1, @PB, 1 WHERE NOT EXISTS (SELECT 1 FROM hrHoSoChinh WHERE Ma_can_bo = @Ma)", _
                         Db.P("@Ma", ma), Db.P("@Ten", "Nguyễn Văn " & ma), Db.P("@PB", ID_phong_ban))
+                ' The political data the dossier's political tab keeps (its yes/no fields default to no).
+                Db.Exec("INSERT INTO hrHoSoChinhTri (ID_can_bo, Trinh_do_ngoai_ngu) SELECT ID_can_bo, 'Tiếng Anh B' FROM hrHoSoChinh WHERE Ma_can_bo = @Ma ON CONFLICT DO NOTHING", Db.P("@Ma", ma))
             Next
         End If
         Ui.Run(Sub() mdlCommon.AutoLogin("admin"))
@@ -82,5 +84,47 @@ Public Class DossierTests
         Assert.Equal("", String.Join("|", msgs))
         Assert.Contains("Tab2BoiDuongNghiepVu", shown)
         Assert.Equal(25, shown.Count)
+    End Sub
+
+    <Fact>
+    Public Sub NavigationMovesThroughTheList()
+        Dim id As Integer = Prepare()
+        Dim names As New List(Of String)
+        Dim msgs = Run(Sub(d)
+                           Dim dv As DataView = New HoSoChinh_BLL().Load_HoSoChinh_List(ID_phong_ban.ToString).DefaultView
+                           dv.Sort = "Ma_can_bo"
+                           Dim frm As New frmHoSoNhanSu(dv, id)
+                           frm.Show()
+                           names.Add(frm.HoSoChinh.txtHo_ten.Text & " " & frm.PositionItem.Text & "/" & frm.counter.Text)
+                           frm.cmdNext.PerformClick()
+                           names.Add(frm.HoSoChinh.txtHo_ten.Text & " " & frm.PositionItem.Text)
+                           frm.cmdNext.PerformClick()
+                           names.Add(frm.HoSoChinh.txtHo_ten.Text & " " & frm.PositionItem.Text)
+                           frm.cmdFirst.PerformClick()
+                           names.Add(frm.HoSoChinh.txtHo_ten.Text & " " & frm.PositionItem.Text)
+                           frm.Close()
+                       End Sub)
+        Assert.Equal("", String.Join("|", msgs))
+        Assert.Equal({"Nguyễn Văn HS6A01 1/2", "Nguyễn Văn HS6A02 2", "Nguyễn Văn HS6A02 2", "Nguyễn Văn HS6A01 1"}, names.ToArray())
+    End Sub
+
+    ''' <summary>
+    ''' The CV in both templates: the dossier, its lists and the photo are gathered for the report
+    ''' without an error (no layout is stored for the CV here, so no preview opens).
+    ''' </summary>
+    <Fact>
+    Public Sub CvDataIsGatheredInBothTemplates()
+        Dim id As Integer = Prepare()
+        For Each mau As String In {"0", "1"}
+            Db.Exec("UPDATE htThamSoHeThong SET Gia_tri = @V WHERE ID_tham_so = 'In_mau_ho_so_2c_Bo_noi_vu'", Db.P("@V", mau))
+            Dim msgs = Run(Sub(d)
+                               Dim frm As New frmHoSoNhanSu(Nothing, id)
+                               frm.Show()
+                               frm.cmdPrint.PerformClick()
+                               frm.Close()
+                           End Sub)
+            Assert.Equal("", String.Join("|", msgs))
+        Next
+        Db.Exec("UPDATE htThamSoHeThong SET Gia_tri = '0' WHERE ID_tham_so = 'In_mau_ho_so_2c_Bo_noi_vu'")
     End Sub
 End Class
