@@ -3,9 +3,9 @@ Imports UniMark
 ''' <summary>Mark entry through the marks forms: component marks, exam marks, the change log, bonus points, cancelling.</summary>
 Public Class MarkEntryTests
     Friend Shared Sub DangNhap()
-        ' As the launcher starts the program for its user.
+        ' As the launcher starts the program for its user; anew each time, as the forms' automatic
+        ' runs narrow the user's classes.
         Ui.Run(Sub()
-                   If mdlCommon.gobjUser IsNot Nothing AndAlso mdlCommon.gobjUser.UserName = "admin" Then Return
                    Using dc As New DialogCloser()
                        Assert.True(mdlCommon.AutoLogin("admin"), String.Join("; ", dc.Messages))
                    End Using
