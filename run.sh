@@ -32,13 +32,20 @@ ini() {
         "$DATA_PORT" "$UPDATE_PORT" "$2" > "$1/EvreniaSetup.ini"
     ln -sf EvreniaSetup.ini "$1/EvreNiaSetup.ini"
 }
+# The launcher starts the programs as <its folder>\UniMark\UniMark.exe: under Mono such a child
+# finds its folder from ExecutablePath, but takes the launcher's parent folder as its base
+# directory, where it looks for its settings and UUpdater.exe, and finds no assembly by probing.
+# So the launcher runs from run/evrenia, the children's base directory run/ gets the settings and
+# the updater, and MONO_PATH names every program folder.
+APP=$RUN/evrenia
+MONO_PATH=$APP
 # program folder (lower case), the name the launcher starts it under, its build output, its exe
 place() {
-    local dir=$RUN/$1 out
+    local dir=$APP/$1 out
     out=$(dirname "$(find "$ROOT/$3" -name "$4" -path "*bin/*" 2>/dev/null | head -1)")
     [ -f "$out/$4" ] || return 0
     mkdir -p "$dir"; cp -r "$out"/. "$dir"/
-    [ -n "$2" ] && ln -sfn "$1" "$RUN/$2"
+    [ -n "$2" ] && ln -sfn "$1" "$APP/$2" && MONO_PATH=$MONO_PATH:$dir
     [ -f "$ROOT/003_UnionUpdate/src/bin/Debug/UUpdater.exe" ] && cp "$ROOT"/003_UnionUpdate/src/bin/Debug/UUpdater.exe "$dir"/
     ini "$dir" "$4"
 }
@@ -46,6 +53,9 @@ place . "" 001_EvreNiaMain/src EvreNiaMain.exe
 place unisystem UniSystem 002_UniSystem/src UniSystem.exe
 place unimark UniMark 004_UniMark/src UniMark.exe
 place cyritor CyriTor 006_CYRITOR/src CYRITOR.exe
+ini "$RUN" ""
+[ -f "$ROOT/003_UnionUpdate/src/bin/Debug/UUpdater.exe" ] && cp "$ROOT"/003_UnionUpdate/src/bin/Debug/UUpdater.exe "$RUN"/
+export MONO_PATH
 [ -z "${DISPLAY:-}" ] && start_xvfb
 export MONO_IOMAP=all LD_LIBRARY_PATH=$ROOT/stubs/kernel32:${LD_LIBRARY_PATH:-}
-cd "$RUN" && mono EvreNiaMain.exe
+cd "$APP" && mono EvreNiaMain.exe
