@@ -43,3 +43,6 @@ INSERT INTO svBaoCaoNoiDung (Ten_bao_cao, Noi_dung) VALUES
 <Field><Name>Tieu_de_nguoi_ky1</Name><Section>2</Section><Text></Text><Top>600</Top></Field>
 </Fields></Report></Reports>')
 ON CONFLICT DO NOTHING;
+
+-- The import from Excel adds a salary grade it does not find, with its grade type (frmNhapKhauDuLieu).
+ALTER TABLE hrNgachLuong ADD COLUMN IF NOT EXISTS ID_loai_ngach_luong integer;

@@ -40,11 +40,14 @@ Partial Public Class frmNhapKhauDuLieu
             Dim oBo As New GarviLin.BLL.Business.DanhMuc_BLL
             Dim dtb As DataTable
             dtb = oBo.DanhMuc_Load(TableName)
+            ' The database gives the column names in lower case; the checks below look for a name
+            ' that starts with a capitalised word (Ten_..., Gioi_tinh, not ID_gioi_tinh).
+            For Each col As DataColumn In dtb.Columns : col.ColumnName = col.ColumnName.Substring(0, 1).ToUpper & col.ColumnName.Substring(1) : Next
             Dim lngId As Integer = 0
             If Value <> "" Then
                 Dim strName_ID As String = ""
                 For i As Integer = 0 To dtb.Columns.Count - 1
-                    If dtb.Columns(i).ColumnName.ToLower.Contains("ten_") Or dtb.Columns(i).ColumnName.ToLower.Contains("gioi_tinh") Or dtb.Columns(i).ColumnName.ToLower.Contains("quan_he") Or dtb.Columns(i).ColumnName.ToLower.Contains("hinh_thuc_tuyen_dung") Or dtb.Columns(i).ColumnName.ToLower.Contains("ton_giao") Or dtb.Columns(i).ColumnName.ToLower.Contains("thanh_phan_gia_dinh") Or dtb.Columns(i).ColumnName.ToLower.Contains("thanh_phan_ban_than") Or dtb.Columns(i).ColumnName.ToLower.Contains("tinh_trang_hon_nhan") Or dtb.Columns(i).ColumnName.ToLower.Contains("trang_thai_lam_viec") Or dtb.Columns(i).ColumnName.ToLower.Contains("hinh_thuc_bo_nhiem") Or dtb.Columns(i).ColumnName.ToLower.Contains("trinh_do_dao_tao") Or dtb.Columns(i).ColumnName.ToLower.Contains("loai_boi_duong") Or dtb.Columns(i).ColumnName.ToLower.Contains("loai_hop_dong") Or dtb.Columns(i).ColumnName.ToLower.Contains("hinh_thuc_khen_thuong") Or dtb.Columns(i).ColumnName.ToLower.Contains("hinh_thuc_ky_luat") Or dtb.Columns(i).ColumnName.ToLower.Contains("chuc_vu") Or dtb.Columns(i).ColumnName.ToLower.Contains("chuc_danh") Or dtb.Columns(i).ColumnName.ToLower.Contains("ket_qua_danh_gia") Then
+                    If dtb.Columns(i).ColumnName.Contains("Ten_") Or dtb.Columns(i).ColumnName.Contains("Gioi_tinh") Or dtb.Columns(i).ColumnName.Contains("Quan_he") Or dtb.Columns(i).ColumnName.Contains("Hinh_thuc_tuyen_dung") Or dtb.Columns(i).ColumnName.Contains("Ton_giao") Or dtb.Columns(i).ColumnName.Contains("Thanh_phan_gia_dinh") Or dtb.Columns(i).ColumnName.Contains("Thanh_phan_ban_than") Or dtb.Columns(i).ColumnName.Contains("Tinh_trang_hon_nhan") Or dtb.Columns(i).ColumnName.Contains("Trang_thai_lam_viec") Or dtb.Columns(i).ColumnName.Contains("Hinh_thuc_bo_nhiem") Or dtb.Columns(i).ColumnName.Contains("Trinh_do_dao_tao") Or dtb.Columns(i).ColumnName.Contains("Loai_boi_duong") Or dtb.Columns(i).ColumnName.Contains("Loai_hop_dong") Or dtb.Columns(i).ColumnName.Contains("Hinh_thuc_khen_thuong") Or dtb.Columns(i).ColumnName.Contains("Hinh_thuc_ky_luat") Or dtb.Columns(i).ColumnName.Contains("Chuc_vu") Or dtb.Columns(i).ColumnName.Contains("Chuc_danh") Or dtb.Columns(i).ColumnName.Contains("Ket_qua_danh_gia") Then
                         strName_ID = dtb.Columns(i).ColumnName
                         Exit For
                     End If
@@ -65,7 +68,7 @@ Partial Public Class frmNhapKhauDuLieu
             If Value <> "" Then
                 Dim strMaID As String = ""
                 For i As Integer = 0 To dtb.Columns.Count - 1
-                    If dtb.Columns(i).ColumnName.ToLower.Contains("ma_") Or dtb.Columns(i).ColumnName.ToLower.Contains("ky_hieu") Then
+                    If dtb.Columns(i).ColumnName.Contains("Ma_") Or dtb.Columns(i).ColumnName.Contains("Ky_hieu") Then
                         strMaID = dtb.Columns(i).ColumnName
                         Exit For
                     End If
