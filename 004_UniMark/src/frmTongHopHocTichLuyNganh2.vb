@@ -275,7 +275,7 @@ Public Class frmTongHopHocTichLuyNganh2
 
         'Normal
         fg.Styles.Normal.BackColor = System.Drawing.Color.White
-        fg.Styles.Normal.Border.Style = BorderStyleEnum.Flat
+        fg.Styles.Normal.Border.Style = C1.Win.C1FlexGrid.BorderStyleEnum.Flat
         fg.Styles.Normal.Border.Color = System.Drawing.Color.SandyBrown
         fg.Styles.Normal.Font = New System.Drawing.Font("Times New Roman", 11.0!, System.Drawing.FontStyle.Regular)
         fg.Styles.Normal.TextAlign = TextAlignEnum.CenterCenter

@@ -73,7 +73,7 @@ Partial Public Class frmTongHopHocToanKhoa
         fg(0, "Noi_sinh") = My.Resources.Noi_sinh
         fg(1, "Noi_sinh") = My.Resources.Noi_sinh
 
-        fg.Cols("Noi_sinh").TextAlign = TextAlignEnum.CenterLeft
+        fg.Cols("Noi_sinh").TextAlign = TextAlignEnum.LeftCenter
 
         fg.Cols("Noi_sinh").Width = 100
 
@@ -89,7 +89,7 @@ Partial Public Class frmTongHopHocToanKhoa
         fg(0, "Ten_lop") = My.Resources.Ten_lop
         fg(1, "Ten_lop") = My.Resources.Ten_lop
 
-        fg.Cols("Ten_lop").TextAlign = TextAlignEnum.CenterLeft
+        fg.Cols("Ten_lop").TextAlign = TextAlignEnum.LeftCenter
 
         fg.Cols("Ten_lop").Width = 100
 

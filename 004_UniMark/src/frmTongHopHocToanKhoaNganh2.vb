@@ -424,7 +424,7 @@ Public Class frmTongHopHocToanKhoaNganh2
         fg.Styles.Fixed.Font = New Font("Times New Roman", 10, FontStyle.Bold)
         fg.Styles.Fixed.TextAlign = TextAlignEnum.CenterCenter
         fg.Styles.Normal.BackColor = Color.White
-        fg.Styles.Normal.Border.Style = BorderStyleEnum.Flat
+        fg.Styles.Normal.Border.Style = C1.Win.C1FlexGrid.BorderStyleEnum.Flat
         fg.Styles.Normal.Border.Color = Color.SandyBrown
 
         fg.Styles.Normal.Font = New Font("Times New Roman", 11, FontStyle.Regular)
