@@ -143,6 +143,20 @@ Public Class ReportImportTests
     End Sub
 
     <Fact>
+    Public Sub ReportWithoutStoredLayoutIsNotShown()
+        Dim msgs As List(Of String) = Ui.Run(Function()
+                                                 mdlCommon.AutoLogin("admin")
+                                                 Using d As New DialogCloser()
+                                                     Dim rv As New frmReportView
+                                                     rv.ShowDialog("rptKhongCoMau", New DataTable().DefaultView)
+                                                     rv.Dispose()
+                                                     Return d.Messages
+                                                 End Using
+                                             End Function)
+        Assert.Equal({"Chưa có báo cáo rptKhongCoMau"}, msgs.ToArray())
+    End Sub
+
+    <Fact>
     Public Sub FieldChooserSavesTheUsersFields()
         Dim shown As Integer = 0
         Ui.Run(Sub()
@@ -248,6 +262,24 @@ Public Class ReportImportTests
         Assert.Equal(604, CInt(dt.Rows(0)("ID_phong_ban")))
         Assert.Equal(2, CInt(dt.Rows(0)("ID_dan_toc")))
         Assert.Equal("nhap@example.org", dt.Rows(0)("Email").ToString)
+    End Sub
+
+    <Fact>
+    Public Sub ImportAsksForTheKindOfData()
+        Dim msgs As New List(Of String)
+        Ui.Run(Sub()
+                   Dim main As frmMain = StartTests.OpenMain(msgs)
+                   Try
+                       Dim frm As frmNhapKhauDuLieu = CType(OpenFunction(main, 4202), frmNhapKhauDuLieu)
+                       Using d As New DialogCloser()
+                           frm.cmdUpdate.PerformClick()
+                           msgs.AddRange(d.Messages)
+                       End Using
+                   Finally
+                       main.Close()
+                   End Try
+               End Sub)
+        Assert.Equal({"Hãy nhập lại các thông tin trong hộp có dấu đỏ bên cạnh"}, msgs.ToArray())
     End Sub
 
     <Fact>
