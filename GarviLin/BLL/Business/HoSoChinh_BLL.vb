@@ -22,7 +22,7 @@ Namespace GarviLin.BLL.Business
         End Function
 
         Public Function Load_HoSoChinh_BoNhiemChucVu_List(ByVal ID_phong_ban_list As String) As DataTable
-            Return UDB.SelectTable("SELECT 0 AS Chon, h.*, pb.Ten_phong_ban, cv.Ten_chuc_vu FROM hrHoSoChinh h LEFT JOIN hrPhongBan pb ON pb.ID_phong_ban = h.ID_phong_ban LEFT JOIN hrBoNhiemChucVu bn ON bn.ID_can_bo = h.ID_can_bo AND bn.Trang_thai_hieu_luc = 1 LEFT JOIN hrChucVu cv ON cv.ID_chuc_vu = bn.ID_chuc_vu WHERE (@ID_phong_ban_list IN ('', '0') OR h.ID_phong_ban = ANY (string_to_array(@ID_phong_ban_list, ',')::int[])) ORDER BY h.Ho_ten", hrPar("@ID_phong_ban_list", ID_phong_ban_list))
+            Return UDB.SelectTable("SELECT 0 AS Chon, h.*, pb.Ten_phong_ban, gt.Gioi_tinh, bn.ID_chuc_vu, cv.Ten_chuc_vu, (SELECT hd.ID_loai_hop_dong FROM hrBienCheHopDong hd WHERE hd.ID_can_bo = h.ID_can_bo AND hd.Hieu_luc_hop_dong = 1 ORDER BY hd.Ngay_bat_dau_hop_dong DESC LIMIT 1) AS ID_loai_hop_dong FROM hrHoSoChinh h LEFT JOIN hrPhongBan pb ON pb.ID_phong_ban = h.ID_phong_ban LEFT JOIN hrGioiTinh gt ON gt.ID_gioi_tinh = h.ID_gioi_tinh LEFT JOIN LATERAL (SELECT b.ID_chuc_vu FROM hrBoNhiemChucVu b WHERE b.ID_can_bo = h.ID_can_bo AND b.Trang_thai_hieu_luc = 1 ORDER BY b.Tu_ngay_bo_nhiem DESC LIMIT 1) bn ON true LEFT JOIN hrChucVu cv ON cv.ID_chuc_vu = bn.ID_chuc_vu WHERE (@ID_phong_ban_list IN ('', '0') OR h.ID_phong_ban = ANY (string_to_array(@ID_phong_ban_list, ',')::int[])) ORDER BY h.Ho_ten", hrPar("@ID_phong_ban_list", ID_phong_ban_list))
         End Function
 
         Public Function CheckExist_MaCanBo(ByVal Ma_can_bo As String, ByVal ID_can_bo As Integer) As Boolean
