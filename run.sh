@@ -16,7 +16,7 @@ trap stop_services EXIT; trap 'exit 1' INT TERM
 mkdir -p "$LOGDIR" "$RUN/update"
 start_db "$RUN/pg" "$PGPORT" || exit 1
 start_data_server "$DATA_PORT" || exit 1
-printf '[EVRENIA_UPDATE]\r\nVersionID=1\r\n' > "$RUN/update/EvreniaServerUpdate.txt"
+printf '[EVRENIA_UPDATE]\r\nVersionID=20261214\r\n' > "$RUN/update/EvreniaServerUpdate.txt"
 cp "$RUN/update/EvreniaServerUpdate.txt" "$RUN/update/EvreNiaServerUpdate.txt"
 # Moodle web service and SMTP stand-ins, at the addresses the seeded system parameters name.
 dotnet "$(find stubs/MoodleServer/bin -name MoodleServer.dll | head -1)" 8091 unisystem-token >"$LOGDIR/moodle.log" 2>&1 &
@@ -28,7 +28,7 @@ python3 -m http.server "$UPDATE_PORT" --bind 127.0.0.1 --directory "$RUN/update"
 PIDS+=($!)
 
 ini() {
-    printf '[EVRENIA_SERVER]\r\nDBType=1\r\nServerName=http://127.0.0.1:%s\r\nServerIP=\r\nPort=0\r\nHostName=\r\nDatabaseName=evrenia\r\nDatabaseFile=\r\n[EVRENIA_UPDATE]\r\nURL=http://127.0.0.1:%s\r\nVersionID=1\r\nRunFile=%s\r\n[EVRENIA_LANG]\r\nLang=0\r\nLangDefault=0\r\n' \
+    printf '[EVRENIA_SERVER]\r\nDBType=1\r\nServerName=http://127.0.0.1:%s\r\nServerIP=\r\nPort=0\r\nHostName=\r\nDatabaseName=evrenia\r\nDatabaseFile=\r\n[EVRENIA_UPDATE]\r\nURL=http://127.0.0.1:%s\r\nVersionID=20261214\r\nRunFile=%s\r\n[EVRENIA_LANG]\r\nLang=0\r\nLangDefault=0\r\n' \
         "$DATA_PORT" "$UPDATE_PORT" "$2" > "$1/EvreniaSetup.ini"
     ln -sf EvreniaSetup.ini "$1/EvreNiaSetup.ini"
 }
