@@ -15,10 +15,8 @@ Public Class BangDieuKhien1_1
             Dim dt As DataTable = New BaoCaoThongKe_BLL().BaoCao_DanhSach_PhongBan_SoLuong_ChatLuong_CongChuc_Load_list()
             dt.Columns("Ten_phong_ban").Caption = "Phòng ban"
             dt.Columns("Tong_so").Caption = "Số cán bộ"
+            dt.Columns("ID_phong_ban").ColumnMapping = MappingType.Hidden
             grdViewDanhSach.DataSource = dt.DefaultView
-            grdViewDanhSach.Columns("ID_phong_ban").Visible = False
-            grdViewDanhSach.Columns("Ten_phong_ban").HeaderText = "Phòng ban"
-            grdViewDanhSach.Columns("Tong_so").HeaderText = "Số cán bộ"
         Catch ex As Exception
         End Try
     End Sub

@@ -22,12 +22,8 @@ Public Class BangDieuKhien1_2
                 dr("So_luong_nu") = dtNu.Compute("SUM(So_luong_nu)", "ID_phong_ban = " & dr("ID_phong_ban").ToString)
                 dr("So_luong_dang_vien") = dtDang.Compute("SUM(So_luong_dang_vien)", "ID_phong_ban = " & dr("ID_phong_ban").ToString)
             Next
+            dt.Columns("ID_phong_ban").ColumnMapping = MappingType.Hidden
             grdViewDanhSach.DataSource = dt.DefaultView
-            grdViewDanhSach.Columns("ID_phong_ban").Visible = False
-            grdViewDanhSach.Columns("Ten_phong_ban").HeaderText = "Phòng ban"
-            grdViewDanhSach.Columns("Tong_so").HeaderText = "Tổng số"
-            grdViewDanhSach.Columns("So_luong_nu").HeaderText = "Nữ"
-            grdViewDanhSach.Columns("So_luong_dang_vien").HeaderText = "Đảng viên"
         Catch ex As Exception
         End Try
     End Sub

@@ -28,8 +28,8 @@ Public Class frmThongKeSoLieu
                     Next
                 Next
             Next
+            dt.Columns("ID_phong_ban").ColumnMapping = MappingType.Hidden
             grdViewThongKe.DataSource = dt.DefaultView
-            grdViewThongKe.Columns("ID_phong_ban").Visible = False
         Catch ex As Exception
             Thongbao(ex.Message, MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
         End Try

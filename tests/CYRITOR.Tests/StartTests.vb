@@ -75,4 +75,30 @@ Public Class StartTests
         Assert.True(Ui.Run(Function() mdlCommon.AutoLogin("admin")))
         Assert.False(Ui.Run(Function() mdlCommon.AutoLogin("nobody")))
     End Sub
+
+    ''' <summary>Every function of the menus opens its window without an error.</summary>
+    <Fact>
+    Public Sub EveryMenuFunctionOpens()
+        Dim failed As New List(Of String)
+        Ui.Run(Sub()
+                   Dim frm As frmMain = OpenMain(New List(Of String))
+                   Try
+                       Dim show As Reflection.MethodInfo = frm.GetType().GetMethod("Show_form", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+                       For Each r As DataRow In Db.Table("SELECT ID_quyen FROM htQuyen WHERE ID_ph = 4 ORDER BY ID_quyen").Rows
+                           Using d As New DialogCloser()
+                               Dim before As Integer = frm.MdiChildren.Length
+                               show.Invoke(frm, New Object() {r(0).ToString})
+                               Application.DoEvents()
+                               If d.Messages.Count > 0 OrElse frm.MdiChildren.Length <> before + 1 Then failed.Add(r(0).ToString & ": " & String.Join("|", d.Messages))
+                           End Using
+                           For Each c As Form In frm.MdiChildren
+                               c.Close()
+                           Next
+                       Next
+                   Finally
+                       frm.Close()
+                   End Try
+               End Sub)
+        Assert.True(failed.Count = 0, String.Join(vbLf, failed))
+    End Sub
 End Class
