@@ -1,0 +1,107 @@
+''' <summary>Logins of CYRITOR: adding one, its roles, the departments it sees, and logging in with it.</summary>
+Public Class UserTests
+    Private Shared Function AddUser(ByVal name As String) As List(Of String)
+        Return DossierTests.Run(Sub(d)
+                                    Dim frm As New frmUsers("")
+                                    frm.Show()
+                                    frm.txtUserName.Text = name
+                                    frm.txtFullName.Text = "Người dùng " & name
+                                    frm.txtPassWord.Text = "Mk@6a"
+                                    RecordTests.Fire(frm, "cmdSave_Click")
+                                    frm.Close()
+                                End Sub)
+    End Function
+
+    <Fact>
+    Public Sub NewLoginGetsRolesAndLogsIn()
+        DossierTests.Prepare()
+        Dim name As String = "u6a" & (Now.Ticks Mod 100000).ToString
+        Assert.Contains("Bạn đã cập nhật thành công !", AddUser(name))
+        Assert.Contains("Tên đăng nhập này đã tồn tại !", AddUser(name))
+        Dim userID As Integer = CInt(Db.Scalar("SELECT UserID FROM htUsers WHERE UserName = @U", Db.P("@U", name)))
+        ' The admin role, ticked in the roles dialog.
+        Dim msgs = DossierTests.Run(Sub(d)
+                                        Dim frm As New frmUsersGanVaiTro(New Users_BLL, userID)
+                                        frm.Show()
+                                        Dim dv As DataView = frm.grdViewVaiTro.DataSource
+                                        dv.Cast(Of DataRowView)().First(Function(r) CInt(r("ID_vai_tro")) = 1)("Chon") = 1
+                                        RecordTests.Fire(frm, "cmdSave_Click")
+                                        frm.Close()
+                                    End Sub)
+        Assert.Contains("Bạn đã cập nhật thành công !", msgs)
+        Assert.Equal(1L, CLng(Db.Scalar("SELECT COUNT(*) FROM htUsersVaiTro WHERE UserID = @ID AND ID_vai_tro = 1", Db.P("@ID", userID))))
+        ' The new login opens CYRITOR with the role's rights.
+        Dim tag As Object = Nothing
+        Dim rights As Integer = 0
+        msgs = DossierTests.Run(Sub(d)
+                                    Dim frm As New frmLogin
+                                    frm.Show()
+                                    frm.txtUserName.Text = name
+                                    frm.txtPassWord.Text = "Mk@6a"
+                                    frm.cmdDangNhap.PerformClick()
+                                    tag = frm.Tag
+                                    rights = mdlCommon.gobjUser.Quyen.Count
+                                End Sub)
+        Assert.Equal("", String.Join("|", msgs))
+        Assert.Equal("1", CStr(tag))
+        Assert.True(rights >= 65)
+        Ui.Run(Sub() mdlCommon.AutoLogin("admin"))
+    End Sub
+
+    <Fact>
+    Public Sub WrongPasswordIsRefused()
+        DossierTests.Prepare()
+        Dim tag As Object = Nothing
+        Dim msgs = DossierTests.Run(Sub(d)
+                                        Dim frm As New frmLogin
+                                        frm.Show()
+                                        frm.txtUserName.Text = "admin"
+                                        frm.txtPassWord.Text = "sai"
+                                        frm.cmdDangNhap.PerformClick()
+                                        tag = frm.Tag
+                                        frm.Close()
+                                    End Sub)
+        Assert.Equal({"Mật khẩu không đúng, nhập mật khẩu khác !"}, msgs.ToArray())
+        Assert.NotEqual("1", CStr(tag))
+    End Sub
+
+    <Fact>
+    Public Sub DepartmentsOfALoginAreStoredAndLimitWhatItSees()
+        DossierTests.Prepare()
+        Dim name As String = "p6a" & (Now.Ticks Mod 100000).ToString
+        AddUser(name)
+        Dim msgs = DossierTests.Run(Sub(d)
+                                        Dim frm As New frmUsersGanPhongBan(name)
+                                        frm.Show()
+                                        Dim trv As TreeView = CType(frm.DonViPhongBanPhanQuyen1.Controls.Find("trvDonViPhongBan", True)(0), TreeView)
+                                        Dim unit As TreeNode = trv.Nodes.Cast(Of TreeNode)().First(Function(n) n.Text = "Đơn vị hồ sơ 6a")
+                                        unit.Nodes(0).Checked = True
+                                        RecordTests.Fire(frm, "cmdSave_Click")
+                                        frm.Close()
+                                    End Sub)
+        Assert.Contains("Bạn đã cập nhật thành công !", msgs)
+        Assert.Equal(DossierTests.ID_phong_ban.ToString, Db.Scalar("SELECT ID_phong_ban_access_list FROM htUsers WHERE UserName = @U", Db.P("@U", name)).ToString)
+        ' Logged in, the user sees only that department's staff.
+        Dim codes As New List(Of String)
+        DossierTests.Run(Sub(d)
+                             mdlCommon.AutoLogin(name)
+                             codes.AddRange(New HoSoChinh_BLL().Load_HoSoChinh_List(mdlCommon.gobjUser.ID_phong_ban_access_list).Rows.Cast(Of DataRow)().Select(Function(r) r("ID_phong_ban").ToString).Distinct())
+                             mdlCommon.AutoLogin("admin")
+                         End Sub)
+        Assert.Equal({DossierTests.ID_phong_ban.ToString}, codes.ToArray())
+    End Sub
+
+    <Fact>
+    Public Sub UsersListShowsTheLogins()
+        DossierTests.Prepare()
+        Dim names As New List(Of String)
+        Dim msgs = DossierTests.Run(Sub(d)
+                                        Dim frm As New frmUsersList
+                                        frm.Show()
+                                        names.AddRange(CType(frm.grdViewUser.DataSource, DataView).Cast(Of DataRowView)().Select(Function(r) r("UserName").ToString))
+                                        frm.Close()
+                                    End Sub)
+        Assert.Equal("", String.Join("|", msgs))
+        Assert.Contains("admin", names)
+    End Sub
+End Class
