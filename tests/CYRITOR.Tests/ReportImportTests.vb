@@ -109,7 +109,9 @@ Public Class ReportImportTests
     Public Sub SalaryListReportHasAColumnPerAllowance()
         Dept(602, "Phòng Lương C")
         Staff(6021, "C6L1", "Đỗ Văn Lương", 602, 0, Today.AddYears(-40))
-        Db.Exec("INSERT INTO hrLuong (ID_can_bo, Bac_luong, He_so_luong) VALUES (6021, 3, 3.33)")
+        Db.Exec("INSERT INTO hrNgachLuong (ID_ngach_luong, Ma_ngach_luong, Ten_ngach_luong, So_bac_luong, So_nam_nang_bac) VALUES (602, 'V.07.01.03', 'Giảng viên', 9, 3)")
+        Db.Exec("INSERT INTO hrLuong (ID_can_bo, ID_ngach_luong, Bac_luong, He_so_luong, Ngay_huong_luong, Ngay_xet_luong_lan_sau) VALUES (6021, 602, 3, 3.33, @Tu, @Den)", _
+                Db.P("@Tu", Today.AddYears(-1)), Db.P("@Den", Today.AddYears(2)))
         Db.Exec("INSERT INTO hrPhuCapQuaTrinh (ID_can_bo, ID_loai_phu_cap, He_so_phu_cap_qua_trinh) VALUES (6021, 2, 0.3)")
         Dim msgs As New List(Of String)
         Dim row As DataRowView = Nothing
@@ -140,6 +142,7 @@ Public Class ReportImportTests
         Assert.Equal(0.3, CDbl(row("Phu_cap_2")))
         Assert.Equal(DBNull.Value, row("Phu_cap_1"))
         Assert.Equal(3.33, CDbl(row("He_so_luong")))
+        Assert.Equal("V.07.01.03", row("Ma_ngach_luong").ToString)
     End Sub
 
     <Fact>
