@@ -18,7 +18,9 @@ Public Class PayTests
     Private Shared Function GiangVien(ByVal Ma As String, ByVal Ngay_bo_nhiem As Date) As Integer
         Dim id As Integer = HrTestData.CanBo(Ma, "Giảng viên " & Ma, New Date(1980, 1, 1), 0)
         Db.Exec("INSERT INTO hrHoSoChinhTri (ID_can_bo, ID_chuc_danh, Ngay_bo_nhiem_chuc_danh) VALUES (@ID, @CD, @Ngay)", Db.P("@ID", id), Db.P("@CD", ChucDanh()), Db.P("@Ngay", Ngay_bo_nhiem))
-        Db.Exec("INSERT INTO hrLuong (ID_can_bo, So_tien_luong, He_so_luong, Ngay_huong_luong) VALUES (@ID, 10000000, 3.0, '2020-01-01')", Db.P("@ID", id))
+        NgachLuong()
+        Db.Exec("INSERT INTO hrLuong (ID_can_bo, ID_ngach_luong, Bac_luong, So_tien_luong, He_so_luong, Phan_tram_huong_luong, Ngay_huong_luong, Ngay_xet_luong_lan_sau) " & _
+                "VALUES (@ID, 9631, 3, 10000000, 3.0, 100, '2020-01-01', '2023-01-01')", Db.P("@ID", id))
         Return id
     End Function
 
@@ -253,7 +255,7 @@ Public Class PayTests
         HrTestData.Prepare()
         Dim id As Integer = HrTestData.CanBo("BLA1", "Người nhận lương", New Date(1984, 4, 4), 1)
         Db.Exec("INSERT INTO hrLuong (ID_can_bo, ID_ngach_luong, Bac_luong, He_so_luong, Phan_tram_huong_luong, So_tien_luong, Ngay_huong_luong, Ngay_xet_luong_lan_sau) " & _
-                "VALUES (@ID, NULL, 3, 3.0, 100, 7020000, '2024-01-01', '2027-01-01')", Db.P("@ID", id))
+                "VALUES (@ID, 9631, 3, 3.0, 100, 7020000, '2024-01-01', '2027-01-01')", Db.P("@ID", id))
         Db.Exec("INSERT INTO hrLoaiPhuCap (ID_loai_phu_cap, Ma_phu_cap, Ten_phu_cap, Chuc_vu) VALUES (9641, 'CV6B', 'Phụ cấp chức vụ 6b', 1) ON CONFLICT DO NOTHING")
         Db.Exec("INSERT INTO hrPhuCap (ID_can_bo, ID_loai_phu_cap, He_so_phu_cap, Phan_tram_huong_phu_cap, So_tien_phu_cap, Ngay_huong_phu_cap) VALUES (@ID, 9641, 0.4, 100, 936000, '2024-01-01')", Db.P("@ID", id))
         Db.Exec("INSERT INTO hrNgayCongThang (ID_can_bo, Thang, Nam, So_ngay_cong_thang, So_ngay_cong_thuc_te) VALUES (@ID, 4, @Nam, 22, 11)", Db.P("@ID", id), Db.P("@Nam", Today.Year))
