@@ -60,7 +60,7 @@ Namespace GarviLin.MarkCore.Business
         ''' the attempts it took; DiemTongKet gets the averages of the scope and of all that passed.
         ''' </summary>
         Protected Function Bang_diem(ByVal Hoc_ky As Integer, ByVal Nam_hoc As String, ByVal Tot_nghiep As Boolean) As DataView
-            Dim dt As DataTable = UDB.SelectTable("SELECT DISTINCT ON (d.ID_diem) d.ID_diem, d.ID_sv, d.ID_dt, d.ID_mon, m.Ky_hieu, m.Ten_mon, m.Ten_tieng_anh, " & _
+            Dim dt As DataTable = UDB.SelectTable("SELECT DISTINCT ON (d.ID_diem) FALSE AS Chon, d.ID_diem, d.ID_sv, d.ID_dt, d.ID_mon, m.Ky_hieu, m.Ten_mon, m.Ten_tieng_anh, " & _
                 "COALESCE(c.So_hoc_trinh, m.So_hoc_trinh) AS So_hoc_trinh, COALESCE(c.Ky_thu, 0) AS Ky_thu, COALESCE(c.Mon_tot_nghiep, 0) AS Mon_tot_nghiep, " & _
                 "COALESCE(c.Mon_chung_chi, m.Mon_chung_chi, 0) AS Mon_chung_chi, GREATEST(COALESCE(c.Khong_tinh_TBCHT, 0), d.Khong_tinh_TBCHT, d.Huy_ket_qua) AS Khong_tinh_TBCHT, " & _
                 "h.Lan_hoc, h.Lan_thi, h.Hoc_ky, h.Nam_hoc, h.TBCBP, h.Diem_thi, h.TBCHP, h.Diem_so, h.Diem_chu, h.Dat, d.Ghi_chu_hp AS Ghi_chu, " & _
@@ -157,11 +157,11 @@ Namespace GarviLin.MarkCore.Business
             Return UDB.SelectTable("SELECT * FROM svDiemLog WHERE ID_diem=@ID_diem AND Loai='Thi' AND Hanh_dong='Xoa' ORDER BY Thoi_gian", P("@ID_diem", ID_diem))
         End Function
 
-        ''' <summary>The subjects of the student whose marks were deleted (kept in the log).</summary>
+        ''' <summary>The student's cancelled improvement attempts (Huy), which Diem_CaiThien_KhoiPhuc restores.</summary>
         Public Function BangDiemSinhVienXoa(ByVal ID_sv As Integer, ByVal ID_dt As Integer) As DataTable
-            Return UDB.SelectTable("SELECT l.ID_diem, d.ID_mon, m.Ky_hieu, m.Ten_mon, l.Loai, l.Lan, l.Lan_hoc, l.Hoc_ky, l.Nam_hoc, l.Diem_cu, l.UserName, l.Thoi_gian " & _
-                "FROM svDiemLog l INNER JOIN svDiem d ON d.ID_diem=l.ID_diem INNER JOIN svMonHoc m ON m.ID_mon=d.ID_mon WHERE d.ID_sv=@ID_sv AND (d.ID_dt=@ID_dt OR @ID_dt=0) AND l.Hanh_dong='Xoa' ORDER BY l.Thoi_gian", _
-                P("@ID_sv", ID_sv), P("@ID_dt", ID_dt))
+            Return UDB.SelectTable("SELECT FALSE AS Chon, h.ID_diem, d.ID_mon, m.Ky_hieu, m.Ten_mon, h.Lan_hoc, h.Lan_thi, h.Hoc_ky, h.Nam_hoc, h.TBCBP, h.Diem_thi, h.TBCHP, h.Diem_so, h.Diem_chu " & _
+                "FROM svDiemHocPhan h INNER JOIN svDiem d ON d.ID_diem=h.ID_diem INNER JOIN svMonHoc m ON m.ID_mon=d.ID_mon WHERE d.ID_sv=@ID_sv AND (d.ID_dt=@ID_dt OR @ID_dt=0) AND h.Huy=1 " & _
+                "ORDER BY m.Ten_mon, h.Lan_hoc, h.Lan_thi", P("@ID_sv", ID_sv), P("@ID_dt", ID_dt))
         End Function
 #End Region
 

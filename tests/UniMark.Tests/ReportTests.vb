@@ -1,0 +1,36 @@
+Imports UniMark
+
+''' <summary>Statistics and transcripts through their forms.</summary>
+Public Class ReportTests
+    <Fact>
+    Public Sub ClassificationStatisticsCountEachClass()
+        MarkEntryTests.DangNhap()
+        Dim d As New MarkData("TKX", 2, 3)
+        d.Nhap_diem(d.ID_mon(0), d.ID_sv(0), 9, 9, 9)
+        d.Nhap_diem(d.ID_mon(0), d.ID_sv(1), 6, 6, 6)
+        Call New GarviLin.MarkCore.Business.DiemTongHop(d.ID_he, "admin").TongHopDiemHocKy(1, d.Nam_hoc, d.Lop(), True)
+        Dim r() As Object = Ui.Run(Function()
+                                       Using dc As New DialogCloser()
+                                           Dim f As New frmThongKeXepLoaiHocTapTheoLop
+                                           f.Show()
+                                           StandingTests.Chon(f.HeKhoaKhoaLop1, d)
+                                           f.cmbKyThongKe.SelectedIndex = 0
+                                           f.cmbHoc_ky.SelectedIndex = 0
+                                           f.cmbNam_hoc.Text = d.Nam_hoc
+                                           f.cmbNhomTheo.SelectedIndex = 0
+                                           f.cmbThangDiem.SelectedIndex = 0
+                                           f.cmdThongKe.PerformClick()
+                                           Dim dv As DataView = CType(f.fgKetQuaThongKe.DataSource, DataView)
+                                           Dim kq() As Object = {dv.Count, dv(0)("Tong_so_sv"), dv(0)("Tong_so_sv_XL1"), dv(0)("Tong_pt_sv_XL1"), String.Join("; ", dc.Messages)}
+                                           f.Close()
+                                           Return kq
+                                       End Using
+                                   End Function)
+        Assert.Equal("", CStr(r(4)))
+        Assert.Equal(1, CInt(r(0)))
+        Assert.Equal(2, CInt(r(1)))
+        ' One of the two has 4.0 on the 4 scale: excellent, 50 percent.
+        Assert.Equal(1, CInt(r(2)))
+        Assert.Equal(50.0, CDbl(r(3)), 2)
+    End Sub
+End Class
