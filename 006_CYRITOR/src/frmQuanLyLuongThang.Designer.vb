@@ -181,30 +181,27 @@ Partial Class frmQuanLyLuongThang
         Me.ToolStrip1.Name = "ToolStrip1"
         Me.ToolStrip1.Dock = System.Windows.Forms.DockStyle.Top
         Me.cmdClose.Name = "cmdClose"
-        Me.cmdClose.Text = "cmdClose"
+        Me.cmdClose.Text = "Đóng"
         Me.uiPanelTruongHienThi.Name = "uiPanelTruongHienThi"
         Me.uiPanelTruongHienThi.Text = "Trường hiển thị"
         Me.uiPanel1Container.Name = "uiPanel1Container"
         Me.txtHo_ten.Name = "txtHo_ten"
         Me.Label6.Name = "Label6"
-        Me.Label6.AutoSize = True
         Me.DonViPhongBan.Name = "DonViPhongBan"
         Me.DonViPhongBan.Dock = System.Windows.Forms.DockStyle.Fill
         Me.TruongHienThi.Name = "TruongHienThi"
         Me.TruongHienThi.Dock = System.Windows.Forms.DockStyle.Fill
         Me.cmdExcel.Name = "cmdExcel"
-        Me.cmdExcel.Text = "cmdExcel"
+        Me.cmdExcel.Text = "Xuất Excel"
         Me.cmdSearch.Name = "cmdSearch"
-        Me.cmdSearch.Text = "cmdSearch"
+        Me.cmdSearch.Text = "Tìm kiếm"
         Me.ThongKeNamNu.Name = "ThongKeNamNu"
         Me.cmbThang.Name = "cmbThang"
         Me.Label9.Name = "Label9"
-        Me.Label9.AutoSize = True
         Me.cmbNam.Name = "cmbNam"
         Me.Label8.Name = "Label8"
-        Me.Label8.AutoSize = True
         Me.cmdSave.Name = "cmdSave"
-        Me.cmdSave.Text = "cmdSave"
+        Me.cmdSave.Text = "Ghi"
         Me.TabControl1.Name = "TabControl1"
         Me.TabControl1.Dock = System.Windows.Forms.DockStyle.Fill
         Me.TabPage1.Name = "TabPage1"
@@ -218,11 +215,11 @@ Partial Class frmQuanLyLuongThang
         Me.grdDanhSachLuongDaXet.Name = "grdDanhSachLuongDaXet"
         Me.grdDanhSachLuongDaXet.Dock = System.Windows.Forms.DockStyle.Fill
         Me.cmdPrint_.Name = "cmdPrint_"
-        Me.cmdPrint_.Text = "cmdPrint_"
+        Me.cmdPrint_.Text = "In"
         Me.cmdPrintDanhSachLuongMoi.Name = "cmdPrintDanhSachLuongMoi"
-        Me.cmdPrintDanhSachLuongMoi.Text = "cmdPrintDanhSachLuongMoi"
+        Me.cmdPrintDanhSachLuongMoi.Text = "Danh sách lương tháng"
         Me.cmdPrintLuongDaXet.Name = "cmdPrintLuongDaXet"
-        Me.cmdPrintLuongDaXet.Text = "cmdPrintLuongDaXet"
+        Me.cmdPrintLuongDaXet.Text = "Danh sách lương đã tính"
         Me.ToolStrip1.Items.Add(Me.cmdClose)
         Me.ToolStrip1.Items.Add(Me.cmdExcel)
         Me.ToolStrip1.Items.Add(Me.cmdSearch)
@@ -238,12 +235,12 @@ Partial Class frmQuanLyLuongThang
         Me.TabPage1.Controls.Add(Me.grdDanhSachChuaXet)
         Me.TabDaXet.Controls.Add(Me.grdDanhSachLuongDaXet)
         Me.Controls.Add(Me.ToolStrip1)
+        pnlDieuKien.Controls.Add(New System.Windows.Forms.Label With {.Text = "Họ tên", .AutoSize = True, .Margin = New System.Windows.Forms.Padding(6, 6, 0, 0)})
         pnlDieuKien.Controls.Add(Me.txtHo_ten)
-        pnlDieuKien.Controls.Add(Me.Label6)
+        pnlDieuKien.Controls.Add(New System.Windows.Forms.Label With {.Text = "Tháng", .AutoSize = True, .Margin = New System.Windows.Forms.Padding(6, 6, 0, 0)})
         pnlDieuKien.Controls.Add(Me.cmbThang)
-        pnlDieuKien.Controls.Add(Me.Label9)
+        pnlDieuKien.Controls.Add(New System.Windows.Forms.Label With {.Text = "Năm", .AutoSize = True, .Margin = New System.Windows.Forms.Padding(6, 6, 0, 0)})
         pnlDieuKien.Controls.Add(Me.cmbNam)
-        pnlDieuKien.Controls.Add(Me.Label8)
         Me.Controls.Add(pnlDieuKien)
         Me.UiPanelManager1.ContainerControl = Me
         Me.uiPanelDonViPhongBan.Id = System.Guid.NewGuid()

@@ -161,15 +161,15 @@ Partial Class frmQuanlyNghiHuu
         Me.ToolStrip1.Name = "ToolStrip1"
         Me.ToolStrip1.Dock = System.Windows.Forms.DockStyle.Top
         Me.cmdAddQDNghiHuu.Name = "cmdAddQDNghiHuu"
-        Me.cmdAddQDNghiHuu.Text = "cmdAddQDNghiHuu"
+        Me.cmdAddQDNghiHuu.Text = "Quyết định nghỉ hưu"
         Me.cmdViewHoSo.Name = "cmdViewHoSo"
-        Me.cmdViewHoSo.Text = "cmdViewHoSo"
+        Me.cmdViewHoSo.Text = "Xem hồ sơ"
         Me.cmdPrint_.Name = "cmdPrint_"
-        Me.cmdPrint_.Text = "cmdPrint_"
+        Me.cmdPrint_.Text = "In"
         Me.cmdPrint_DSCB_ChuanbiVehuu.Name = "cmdPrint_DSCB_ChuanbiVehuu"
-        Me.cmdPrint_DSCB_ChuanbiVehuu.Text = "cmdPrint_DSCB_ChuanbiVehuu"
+        Me.cmdPrint_DSCB_ChuanbiVehuu.Text = "Danh sách chuẩn bị nghỉ hưu"
         Me.cmdClose.Name = "cmdClose"
-        Me.cmdClose.Text = "cmdClose"
+        Me.cmdClose.Text = "Đóng"
         Me.grdViewDanhSachDuKienXet.Name = "grdViewDanhSachDuKienXet"
         Me.grdViewDanhSachDuKienXet.Dock = System.Windows.Forms.DockStyle.Top
         Me.grdViewDanhSachDuKienXet.Height = 260
@@ -178,26 +178,22 @@ Partial Class frmQuanlyNghiHuu
         Me.uiPanel1Container.Name = "uiPanel1Container"
         Me.cmbTrang_thai_lam_viec.Name = "cmbTrang_thai_lam_viec"
         Me.Label7.Name = "Label7"
-        Me.Label7.AutoSize = True
         Me.txtHo_ten.Name = "txtHo_ten"
         Me.Label6.Name = "Label6"
-        Me.Label6.AutoSize = True
         Me.DonViToChuc.Name = "DonViToChuc"
         Me.DonViToChuc.Dock = System.Windows.Forms.DockStyle.Fill
         Me.TruongHienThi.Name = "TruongHienThi"
         Me.TruongHienThi.Dock = System.Windows.Forms.DockStyle.Fill
         Me.cmbLoai_hop_dong.Name = "cmbLoai_hop_dong"
         Me.Label3.Name = "Label3"
-        Me.Label3.AutoSize = True
         Me.cmdExcel.Name = "cmdExcel"
-        Me.cmdExcel.Text = "cmdExcel"
+        Me.cmdExcel.Text = "Xuất Excel"
         Me.dtpNgay_canh_bao.Name = "dtpNgay_canh_bao"
         Me.Label1.Name = "Label1"
-        Me.Label1.AutoSize = True
         Me.cmdSearch.Name = "cmdSearch"
-        Me.cmdSearch.Text = "cmdSearch"
+        Me.cmdSearch.Text = "Tìm kiếm"
         Me.cmdPrint_Quyetdinh_Nghihuu.Name = "cmdPrint_Quyetdinh_Nghihuu"
-        Me.cmdPrint_Quyetdinh_Nghihuu.Text = "cmdPrint_Quyetdinh_Nghihuu"
+        Me.cmdPrint_Quyetdinh_Nghihuu.Text = "Quyết định nghỉ hưu"
         Me.ThongKeNamNu2.Name = "ThongKeNamNu2"
         Me.ThongKeNamNu2.Dock = System.Windows.Forms.DockStyle.Bottom
         Me.ThongKeNamNu2.Height = 40
@@ -208,50 +204,46 @@ Partial Class frmQuanlyNghiHuu
         Me.TabDaVeHuu.Name = "TabDaVeHuu"
         Me.TabDaVeHuu.Text = "Đã nghỉ hưu"
         Me.Label4.Name = "Label4"
-        Me.Label4.AutoSize = True
         Me.txtTuoiNu.Name = "txtTuoiNu"
         Me.txtTuoi_nam.Name = "txtTuoi_nam"
         Me.Label2.Name = "Label2"
-        Me.Label2.AutoSize = True
         Me.grdDanhSachDaXet.Name = "grdDanhSachDaXet"
         Me.grdDanhSachDaXet.Dock = System.Windows.Forms.DockStyle.Fill
         Me.chkAll.Name = "chkAll"
+        Me.chkAll.Text = "Chọn tất cả"
+        Me.chkAll.AutoSize = True
         Me.chkAll1.Name = "chkAll1"
+        Me.chkAll1.Text = "Chọn tất cả"
+        Me.chkAll1.AutoSize = True
         Me.txtLy_do.Name = "txtLy_do"
         Me.Label8.Name = "Label8"
-        Me.Label8.AutoSize = True
         Me.btnDelete.Name = "btnDelete"
+        Me.btnDelete.Text = "Xóa khỏi danh sách"
+        Me.btnDelete.AutoSize = True
         Me.btnAdd.Name = "btnAdd"
+        Me.btnAdd.Text = "Thêm vào danh sách"
+        Me.btnAdd.AutoSize = True
         Me.Label11.Name = "Label11"
-        Me.Label11.AutoSize = True
         Me.txtNgay_canh_bao_truoc.Name = "txtNgay_canh_bao_truoc"
         Me.Label10.Name = "Label10"
-        Me.Label10.AutoSize = True
         Me.cmbDot_nghi_huu.Name = "cmbDot_nghi_huu"
         Me.Label13.Name = "Label13"
-        Me.Label13.AutoSize = True
         Me.cmbNam_nghi_huu.Name = "cmbNam_nghi_huu"
         Me.Label12.Name = "Label12"
-        Me.Label12.AutoSize = True
         Me.grdDanhSachNghiHuu.Name = "grdDanhSachNghiHuu"
         Me.grdDanhSachNghiHuu.Dock = System.Windows.Forms.DockStyle.Fill
         Me.cmdPrint_DSCB_DaVehuu.Name = "cmdPrint_DSCB_DaVehuu"
-        Me.cmdPrint_DSCB_DaVehuu.Text = "cmdPrint_DSCB_DaVehuu"
+        Me.cmdPrint_DSCB_DaVehuu.Text = "Danh sách đã nghỉ hưu"
         Me.cmbThang_xet.Name = "cmbThang_xet"
         Me.Label5.Name = "Label5"
-        Me.Label5.AutoSize = True
         Me.cmbNam_xet.Name = "cmbNam_xet"
         Me.Label9.Name = "Label9"
-        Me.Label9.AutoSize = True
         Me.cmbDot_xet.Name = "cmbDot_xet"
         Me.Label14.Name = "Label14"
-        Me.Label14.AutoSize = True
         Me.Label15.Name = "Label15"
-        Me.Label15.AutoSize = True
         Me.txtNamDongBHXH.Name = "txtNamDongBHXH"
         Me.cmbThang_nghi_huu.Name = "cmbThang_nghi_huu"
         Me.Label16.Name = "Label16"
-        Me.Label16.AutoSize = True
         Me.Chon.Name = "Chon"
         Me.Chon.DataPropertyName = "Chon"
         Me.Chon.HeaderText = "Chon"
@@ -314,7 +306,6 @@ Partial Class frmQuanlyNghiHuu
         Me.ThongKeNamNu1.Height = 40
         Me.dtpDen_ngay_canh_bao.Name = "dtpDen_ngay_canh_bao"
         Me.Label17.Name = "Label17"
-        Me.Label17.AutoSize = True
         Me.ToolStrip1.Items.Add(Me.cmdAddQDNghiHuu)
         Me.ToolStrip1.Items.Add(Me.cmdViewHoSo)
         Me.ToolStrip1.Items.Add(Me.cmdPrint_)
@@ -352,45 +343,44 @@ Partial Class frmQuanlyNghiHuu
         Me.TabDaVeHuu.Controls.Add(Me.grdDanhSachNghiHuu)
         Me.Controls.Add(Me.ToolStrip1)
         Me.TabXetVeHuu.Controls.Add(Me.grdViewDanhSachDuKienXet)
+        pnlDieuKien.Controls.Add(New System.Windows.Forms.Label With {.Text = "Trạng thái", .AutoSize = True, .Margin = New System.Windows.Forms.Padding(6, 6, 0, 0)})
         pnlDieuKien.Controls.Add(Me.cmbTrang_thai_lam_viec)
-        pnlDieuKien.Controls.Add(Me.Label7)
+        pnlDieuKien.Controls.Add(New System.Windows.Forms.Label With {.Text = "Họ tên", .AutoSize = True, .Margin = New System.Windows.Forms.Padding(6, 6, 0, 0)})
         pnlDieuKien.Controls.Add(Me.txtHo_ten)
-        pnlDieuKien.Controls.Add(Me.Label6)
+        pnlDieuKien.Controls.Add(New System.Windows.Forms.Label With {.Text = "Loại hợp đồng", .AutoSize = True, .Margin = New System.Windows.Forms.Padding(6, 6, 0, 0)})
         pnlDieuKien.Controls.Add(Me.cmbLoai_hop_dong)
-        pnlDieuKien.Controls.Add(Me.Label3)
+        pnlDieuKien.Controls.Add(New System.Windows.Forms.Label With {.Text = "Ngày xét", .AutoSize = True, .Margin = New System.Windows.Forms.Padding(6, 6, 0, 0)})
         pnlDieuKien.Controls.Add(Me.dtpNgay_canh_bao)
-        pnlDieuKien.Controls.Add(Me.Label1)
         Me.TabXetVeHuu.Controls.Add(Me.ThongKeNamNu2)
-        pnlDieuKien.Controls.Add(Me.Label4)
+        pnlDieuKien.Controls.Add(New System.Windows.Forms.Label With {.Text = "Tuổi nữ", .AutoSize = True, .Margin = New System.Windows.Forms.Padding(6, 6, 0, 0)})
         pnlDieuKien.Controls.Add(Me.txtTuoiNu)
+        pnlDieuKien.Controls.Add(New System.Windows.Forms.Label With {.Text = "Tuổi nam", .AutoSize = True, .Margin = New System.Windows.Forms.Padding(6, 6, 0, 0)})
         pnlDieuKien.Controls.Add(Me.txtTuoi_nam)
-        pnlDieuKien.Controls.Add(Me.Label2)
         pnlDieuKien.Controls.Add(Me.chkAll)
         pnlDieuKien.Controls.Add(Me.chkAll1)
+        pnlDieuKien.Controls.Add(New System.Windows.Forms.Label With {.Text = "Lý do", .AutoSize = True, .Margin = New System.Windows.Forms.Padding(6, 6, 0, 0)})
         pnlDieuKien.Controls.Add(Me.txtLy_do)
-        pnlDieuKien.Controls.Add(Me.Label8)
         pnlDieuKien.Controls.Add(Me.btnDelete)
         pnlDieuKien.Controls.Add(Me.btnAdd)
-        pnlDieuKien.Controls.Add(Me.Label11)
+        pnlDieuKien.Controls.Add(New System.Windows.Forms.Label With {.Text = "Cảnh báo trước (ngày)", .AutoSize = True, .Margin = New System.Windows.Forms.Padding(6, 6, 0, 0)})
         pnlDieuKien.Controls.Add(Me.txtNgay_canh_bao_truoc)
-        pnlDieuKien.Controls.Add(Me.Label10)
+        pnlDieuKien.Controls.Add(New System.Windows.Forms.Label With {.Text = "Đợt nghỉ hưu", .AutoSize = True, .Margin = New System.Windows.Forms.Padding(6, 6, 0, 0)})
         pnlDieuKien.Controls.Add(Me.cmbDot_nghi_huu)
-        pnlDieuKien.Controls.Add(Me.Label13)
+        pnlDieuKien.Controls.Add(New System.Windows.Forms.Label With {.Text = "Năm nghỉ hưu", .AutoSize = True, .Margin = New System.Windows.Forms.Padding(6, 6, 0, 0)})
         pnlDieuKien.Controls.Add(Me.cmbNam_nghi_huu)
-        pnlDieuKien.Controls.Add(Me.Label12)
+        pnlDieuKien.Controls.Add(New System.Windows.Forms.Label With {.Text = "Tháng xét", .AutoSize = True, .Margin = New System.Windows.Forms.Padding(6, 6, 0, 0)})
         pnlDieuKien.Controls.Add(Me.cmbThang_xet)
-        pnlDieuKien.Controls.Add(Me.Label5)
+        pnlDieuKien.Controls.Add(New System.Windows.Forms.Label With {.Text = "Năm xét", .AutoSize = True, .Margin = New System.Windows.Forms.Padding(6, 6, 0, 0)})
         pnlDieuKien.Controls.Add(Me.cmbNam_xet)
-        pnlDieuKien.Controls.Add(Me.Label9)
+        pnlDieuKien.Controls.Add(New System.Windows.Forms.Label With {.Text = "Đợt xét", .AutoSize = True, .Margin = New System.Windows.Forms.Padding(6, 6, 0, 0)})
         pnlDieuKien.Controls.Add(Me.cmbDot_xet)
-        pnlDieuKien.Controls.Add(Me.Label14)
-        pnlDieuKien.Controls.Add(Me.Label15)
+        pnlDieuKien.Controls.Add(New System.Windows.Forms.Label With {.Text = "Số năm đóng BHXH", .AutoSize = True, .Margin = New System.Windows.Forms.Padding(6, 6, 0, 0)})
         pnlDieuKien.Controls.Add(Me.txtNamDongBHXH)
+        pnlDieuKien.Controls.Add(New System.Windows.Forms.Label With {.Text = "Tháng nghỉ hưu", .AutoSize = True, .Margin = New System.Windows.Forms.Padding(6, 6, 0, 0)})
         pnlDieuKien.Controls.Add(Me.cmbThang_nghi_huu)
-        pnlDieuKien.Controls.Add(Me.Label16)
         Me.TabDaVeHuu.Controls.Add(Me.ThongKeNamNu1)
+        pnlDieuKien.Controls.Add(New System.Windows.Forms.Label With {.Text = "Đến ngày", .AutoSize = True, .Margin = New System.Windows.Forms.Padding(6, 6, 0, 0)})
         pnlDieuKien.Controls.Add(Me.dtpDen_ngay_canh_bao)
-        pnlDieuKien.Controls.Add(Me.Label17)
         Me.Controls.Add(pnlDieuKien)
         Me.UiPanelManager1.ContainerControl = Me
         Me.uiPanelDonViPhongBan.Id = System.Guid.NewGuid()

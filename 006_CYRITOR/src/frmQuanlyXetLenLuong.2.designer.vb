@@ -195,11 +195,11 @@ Partial Class frmQuanlyXetLenLuong
         Me.Ghi_chu_luong_hien_tai1 = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.Ghi_chu_gian_doan = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.ToolStripDropDownButton1.Name = "ToolStripDropDownButton1"
-        Me.ToolStripDropDownButton1.Text = "ToolStripDropDownButton1"
+        Me.ToolStripDropDownButton1.Text = "Xuất Excel"
         Me.ToolStripMenuItem1.Name = "ToolStripMenuItem1"
-        Me.ToolStripMenuItem1.Text = "ToolStripMenuItem1"
+        Me.ToolStripMenuItem1.Text = "Danh sách lương hiện tại"
         Me.ToolStripMenuItem2.Name = "ToolStripMenuItem2"
-        Me.ToolStripMenuItem2.Text = "ToolStripMenuItem2"
+        Me.ToolStripMenuItem2.Text = "Danh sách xét lên lương"
         Me.grdQuanlyLuongHienTai.Name = "grdQuanlyLuongHienTai"
         Me.grdQuanlyLuongHienTai.Dock = System.Windows.Forms.DockStyle.Top
         Me.grdQuanlyLuongHienTai.Height = 260
@@ -209,38 +209,34 @@ Partial Class frmQuanlyXetLenLuong
         Me.ToolStrip1.Name = "ToolStrip1"
         Me.ToolStrip1.Dock = System.Windows.Forms.DockStyle.Top
         Me.cmdAddQDXetLenLuong.Name = "cmdAddQDXetLenLuong"
-        Me.cmdAddQDXetLenLuong.Text = "cmdAddQDXetLenLuong"
+        Me.cmdAddQDXetLenLuong.Text = "Quyết định lên lương"
         Me.cmdViewHoSo.Name = "cmdViewHoSo"
-        Me.cmdViewHoSo.Text = "cmdViewHoSo"
+        Me.cmdViewHoSo.Text = "Xem hồ sơ"
         Me.cmdPrint_.Name = "cmdPrint_"
-        Me.cmdPrint_.Text = "cmdPrint_"
+        Me.cmdPrint_.Text = "In"
         Me.cmdPrint_DSCB_ChuanbiLenLuong.Name = "cmdPrint_DSCB_ChuanbiLenLuong"
-        Me.cmdPrint_DSCB_ChuanbiLenLuong.Text = "cmdPrint_DSCB_ChuanbiLenLuong"
+        Me.cmdPrint_DSCB_ChuanbiLenLuong.Text = "Danh sách chuẩn bị lên lương"
         Me.cmdClose.Name = "cmdClose"
-        Me.cmdClose.Text = "cmdClose"
+        Me.cmdClose.Text = "Đóng"
         Me.uiPanelTruongHienThi.Name = "uiPanelTruongHienThi"
         Me.uiPanelTruongHienThi.Text = "Trường hiển thị"
         Me.uiPanel1Container.Name = "uiPanel1Container"
         Me.cmbTrang_thai_lam_viec.Name = "cmbTrang_thai_lam_viec"
         Me.Label7.Name = "Label7"
-        Me.Label7.AutoSize = True
         Me.txtHo_ten.Name = "txtHo_ten"
         Me.Label6.Name = "Label6"
-        Me.Label6.AutoSize = True
         Me.DonViToChuc.Name = "DonViToChuc"
         Me.DonViToChuc.Dock = System.Windows.Forms.DockStyle.Fill
         Me.TruongHienThi.Name = "TruongHienThi"
         Me.TruongHienThi.Dock = System.Windows.Forms.DockStyle.Fill
         Me.cmbLoai_hop_dong.Name = "cmbLoai_hop_dong"
         Me.Label3.Name = "Label3"
-        Me.Label3.AutoSize = True
         Me.dtpNgay_canh_bao.Name = "dtpNgay_canh_bao"
         Me.Label1.Name = "Label1"
-        Me.Label1.AutoSize = True
         Me.cmdSearch.Name = "cmdSearch"
-        Me.cmdSearch.Text = "cmdSearch"
+        Me.cmdSearch.Text = "Tìm kiếm"
         Me.cmdPrint_Quyetdinh_LenLuong.Name = "cmdPrint_Quyetdinh_LenLuong"
-        Me.cmdPrint_Quyetdinh_LenLuong.Text = "cmdPrint_Quyetdinh_LenLuong"
+        Me.cmdPrint_Quyetdinh_LenLuong.Text = "Quyết định lên lương"
         Me.ThongKeNamNu.Name = "ThongKeNamNu"
         Me.ThongKeNamNu.Dock = System.Windows.Forms.DockStyle.Bottom
         Me.ThongKeNamNu.Height = 40
@@ -252,49 +248,47 @@ Partial Class frmQuanlyXetLenLuong
         Me.TabDaXetLenLuong.Text = "Đã xét lên lương"
         Me.cmbDotXet.Name = "cmbDotXet"
         Me.Label5.Name = "Label5"
-        Me.Label5.AutoSize = True
         Me.chkAll.Name = "chkAll"
+        Me.chkAll.Text = "Chọn tất cả"
+        Me.chkAll.AutoSize = True
         Me.chkAll1.Name = "chkAll1"
+        Me.chkAll1.Text = "Chọn tất cả"
+        Me.chkAll1.AutoSize = True
         Me.txtLy_do.Name = "txtLy_do"
         Me.Label8.Name = "Label8"
-        Me.Label8.AutoSize = True
         Me.btnDelete.Name = "btnDelete"
+        Me.btnDelete.Text = "Xóa khỏi danh sách"
+        Me.btnDelete.AutoSize = True
         Me.btnAdd.Name = "btnAdd"
+        Me.btnAdd.Text = "Thêm vào danh sách"
+        Me.btnAdd.AutoSize = True
         Me.Label11.Name = "Label11"
-        Me.Label11.AutoSize = True
         Me.txtThoi_gian_canh_bao_truoc.Name = "txtThoi_gian_canh_bao_truoc"
         Me.Label10.Name = "Label10"
-        Me.Label10.AutoSize = True
         Me.cmbDot.Name = "cmbDot"
         Me.Label13.Name = "Label13"
-        Me.Label13.AutoSize = True
         Me.cmbNam.Name = "cmbNam"
         Me.Label12.Name = "Label12"
-        Me.Label12.AutoSize = True
         Me.cmdPrint_DSCB_DaLenLuong.Name = "cmdPrint_DSCB_DaLenLuong"
-        Me.cmdPrint_DSCB_DaLenLuong.Text = "cmdPrint_DSCB_DaLenLuong"
+        Me.cmdPrint_DSCB_DaLenLuong.Text = "Danh sách đã lên lương"
         Me.grdQuanlyLuongSapLen.Name = "grdQuanlyLuongSapLen"
         Me.grdQuanlyLuongSapLen.Dock = System.Windows.Forms.DockStyle.Fill
         Me.grdLuongDaXet.Name = "grdLuongDaXet"
         Me.grdLuongDaXet.Dock = System.Windows.Forms.DockStyle.Fill
         Me.cmbThang.Name = "cmbThang"
         Me.Label2.Name = "Label2"
-        Me.Label2.AutoSize = True
         Me.cmbThangXet.Name = "cmbThangXet"
         Me.Label4.Name = "Label4"
-        Me.Label4.AutoSize = True
         Me.cmbNamXet.Name = "cmbNamXet"
         Me.Label9.Name = "Label9"
-        Me.Label9.AutoSize = True
         Me.ThongKeNamNuDaXet.Name = "ThongKeNamNuDaXet"
         Me.ThongKeNamNuDaXet.Dock = System.Windows.Forms.DockStyle.Bottom
         Me.ThongKeNamNuDaXet.Height = 40
         Me.cmdUpdate_ngay_xet.Name = "cmdUpdate_ngay_xet"
-        Me.cmdUpdate_ngay_xet.Text = "cmdUpdate_ngay_xet"
+        Me.cmdUpdate_ngay_xet.Text = "Cập nhật ngày xét"
         Me.dtpDen_ngay_canh_bao.Name = "dtpDen_ngay_canh_bao"
         Me.cboVuot_khung.Name = "cboVuot_khung"
         Me.Label14.Name = "Label14"
-        Me.Label14.AutoSize = True
         Me.ToolStrip1.Items.Add(Me.ToolStripDropDownButton1)
         Me.ToolStripDropDownButton1.DropDownItems.Add(Me.ToolStripMenuItem1)
         Me.ToolStripDropDownButton1.DropDownItems.Add(Me.ToolStripMenuItem2)
@@ -316,40 +310,40 @@ Partial Class frmQuanlyXetLenLuong
         Me.TabDaXetLenLuong.Controls.Add(Me.grdLuongDaXet)
         Me.TabXetLenLuong.Controls.Add(Me.grdQuanlyLuongHienTai)
         Me.Controls.Add(Me.ToolStrip1)
+        pnlDieuKien.Controls.Add(New System.Windows.Forms.Label With {.Text = "Trạng thái", .AutoSize = True, .Margin = New System.Windows.Forms.Padding(6, 6, 0, 0)})
         pnlDieuKien.Controls.Add(Me.cmbTrang_thai_lam_viec)
-        pnlDieuKien.Controls.Add(Me.Label7)
+        pnlDieuKien.Controls.Add(New System.Windows.Forms.Label With {.Text = "Họ tên", .AutoSize = True, .Margin = New System.Windows.Forms.Padding(6, 6, 0, 0)})
         pnlDieuKien.Controls.Add(Me.txtHo_ten)
-        pnlDieuKien.Controls.Add(Me.Label6)
+        pnlDieuKien.Controls.Add(New System.Windows.Forms.Label With {.Text = "Loại hợp đồng", .AutoSize = True, .Margin = New System.Windows.Forms.Padding(6, 6, 0, 0)})
         pnlDieuKien.Controls.Add(Me.cmbLoai_hop_dong)
-        pnlDieuKien.Controls.Add(Me.Label3)
+        pnlDieuKien.Controls.Add(New System.Windows.Forms.Label With {.Text = "Ngày xét", .AutoSize = True, .Margin = New System.Windows.Forms.Padding(6, 6, 0, 0)})
         pnlDieuKien.Controls.Add(Me.dtpNgay_canh_bao)
-        pnlDieuKien.Controls.Add(Me.Label1)
         Me.TabXetLenLuong.Controls.Add(Me.ThongKeNamNu)
+        pnlDieuKien.Controls.Add(New System.Windows.Forms.Label With {.Text = "Đợt xét", .AutoSize = True, .Margin = New System.Windows.Forms.Padding(6, 6, 0, 0)})
         pnlDieuKien.Controls.Add(Me.cmbDotXet)
-        pnlDieuKien.Controls.Add(Me.Label5)
         pnlDieuKien.Controls.Add(Me.chkAll)
         pnlDieuKien.Controls.Add(Me.chkAll1)
+        pnlDieuKien.Controls.Add(New System.Windows.Forms.Label With {.Text = "Lý do", .AutoSize = True, .Margin = New System.Windows.Forms.Padding(6, 6, 0, 0)})
         pnlDieuKien.Controls.Add(Me.txtLy_do)
-        pnlDieuKien.Controls.Add(Me.Label8)
         pnlDieuKien.Controls.Add(Me.btnDelete)
         pnlDieuKien.Controls.Add(Me.btnAdd)
-        pnlDieuKien.Controls.Add(Me.Label11)
+        pnlDieuKien.Controls.Add(New System.Windows.Forms.Label With {.Text = "Cảnh báo trước (ngày)", .AutoSize = True, .Margin = New System.Windows.Forms.Padding(6, 6, 0, 0)})
         pnlDieuKien.Controls.Add(Me.txtThoi_gian_canh_bao_truoc)
-        pnlDieuKien.Controls.Add(Me.Label10)
+        pnlDieuKien.Controls.Add(New System.Windows.Forms.Label With {.Text = "Đợt", .AutoSize = True, .Margin = New System.Windows.Forms.Padding(6, 6, 0, 0)})
         pnlDieuKien.Controls.Add(Me.cmbDot)
-        pnlDieuKien.Controls.Add(Me.Label13)
+        pnlDieuKien.Controls.Add(New System.Windows.Forms.Label With {.Text = "Năm", .AutoSize = True, .Margin = New System.Windows.Forms.Padding(6, 6, 0, 0)})
         pnlDieuKien.Controls.Add(Me.cmbNam)
-        pnlDieuKien.Controls.Add(Me.Label12)
+        pnlDieuKien.Controls.Add(New System.Windows.Forms.Label With {.Text = "Tháng", .AutoSize = True, .Margin = New System.Windows.Forms.Padding(6, 6, 0, 0)})
         pnlDieuKien.Controls.Add(Me.cmbThang)
-        pnlDieuKien.Controls.Add(Me.Label2)
+        pnlDieuKien.Controls.Add(New System.Windows.Forms.Label With {.Text = "Tháng xét", .AutoSize = True, .Margin = New System.Windows.Forms.Padding(6, 6, 0, 0)})
         pnlDieuKien.Controls.Add(Me.cmbThangXet)
-        pnlDieuKien.Controls.Add(Me.Label4)
+        pnlDieuKien.Controls.Add(New System.Windows.Forms.Label With {.Text = "Năm xét", .AutoSize = True, .Margin = New System.Windows.Forms.Padding(6, 6, 0, 0)})
         pnlDieuKien.Controls.Add(Me.cmbNamXet)
-        pnlDieuKien.Controls.Add(Me.Label9)
         Me.TabDaXetLenLuong.Controls.Add(Me.ThongKeNamNuDaXet)
+        pnlDieuKien.Controls.Add(New System.Windows.Forms.Label With {.Text = "Đến ngày", .AutoSize = True, .Margin = New System.Windows.Forms.Padding(6, 6, 0, 0)})
         pnlDieuKien.Controls.Add(Me.dtpDen_ngay_canh_bao)
+        pnlDieuKien.Controls.Add(New System.Windows.Forms.Label With {.Text = "Vượt khung", .AutoSize = True, .Margin = New System.Windows.Forms.Padding(6, 6, 0, 0)})
         pnlDieuKien.Controls.Add(Me.cboVuot_khung)
-        pnlDieuKien.Controls.Add(Me.Label14)
         Me.Controls.Add(pnlDieuKien)
         Me.UiPanelManager1.ContainerControl = Me
         Me.uiPanelDonViPhongBan.Id = System.Guid.NewGuid()

@@ -22,7 +22,10 @@ Public Class frmUsersGanPhongBan
 
     Private Sub frmUsersGanPhongBan_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
-            DonViPhongBanPhanQuyen1.Load_DonViPhongBan(gobjUser.ID_phong_ban_access_list, New Users_BLL().Load_ID_phong_ban_access_list(mUserName))
+            ' A login without departments yet starts with none ticked ("" would stand for all of them).
+            Dim ds As String = New Users_BLL().Load_ID_phong_ban_access_list(mUserName)
+            If ds = "" Then ds = "0"
+            DonViPhongBanPhanQuyen1.Load_DonViPhongBan(gobjUser.ID_phong_ban_access_list, ds)
             SetQuyenTruyCap(cmdSave, Nothing, Nothing, Nothing)
         Catch ex As Exception
             Thongbao(ex.Message, MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)

@@ -92,6 +92,7 @@ Public Class DossierTests
         Dim names As New List(Of String)
         Dim msgs = Run(Sub(d)
                            Dim dv As DataView = New HoSoChinh_BLL().Load_HoSoChinh_List(ID_phong_ban.ToString).DefaultView
+                           dv.RowFilter = "Ma_can_bo IN ('HS6A01', 'HS6A02')"
                            dv.Sort = "Ma_can_bo"
                            Dim frm As New frmHoSoNhanSu(dv, id)
                            frm.Show()

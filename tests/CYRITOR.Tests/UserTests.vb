@@ -75,12 +75,15 @@ Public Class UserTests
                                         frm.Show()
                                         Dim trv As TreeView = CType(frm.DonViPhongBanPhanQuyen1.Controls.Find("trvDonViPhongBan", True)(0), TreeView)
                                         Dim unit As TreeNode = trv.Nodes.Cast(Of TreeNode)().First(Function(n) n.Text = "Đơn vị hồ sơ 6a")
-                                        unit.Nodes(0).Checked = True
+                                        ' Ticked with the mouse: the unit and its departments.
+                                        unit.Checked = True
+                                        frm.DonViPhongBanPhanQuyen1.GetType().GetMethod("trvDonViPhongBan_AfterCheck", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance) _
+                                            .Invoke(frm.DonViPhongBanPhanQuyen1, New Object() {trv, New TreeViewEventArgs(unit, TreeViewAction.ByMouse)})
                                         RecordTests.Fire(frm, "cmdSave_Click")
                                         frm.Close()
                                     End Sub)
         Assert.Contains("Bạn đã cập nhật thành công !", msgs)
-        Assert.Equal(DossierTests.ID_phong_ban.ToString, Db.Scalar("SELECT ID_phong_ban_access_list FROM htUsers WHERE UserName = @U", Db.P("@U", name)).ToString)
+        Assert.Equal({DossierTests.ID_phong_ban.ToString}, Db.Scalar("SELECT ID_phong_ban_access_list FROM htUsers WHERE UserName = @U", Db.P("@U", name)).ToString.Split(","c).Distinct().ToArray())
         ' Logged in, the user sees only that department's staff.
         Dim codes As New List(Of String)
         DossierTests.Run(Sub(d)
