@@ -1,0 +1,183 @@
+Imports UniMark
+
+''' <summary>Curriculum jobs through the forms the menus open: subjects, departments, programmes, merging subjects, lecturers.</summary>
+Public Class CurriculumTests
+    <Fact>
+    Public Sub SubjectIsAddedThroughItsDialog()
+        Dim d As New CurriculumData("CTMH", 0)
+        Dim f As frmMonHocList = UniMarkApp.Mo(Of frmMonHocList)("311")
+        Dim msgs = Ui.Run(Function()
+                              Using dc = UniMarkApp.Khi(Of frmMonHoc)(Sub(m)
+                                                                          m.txtKy_hieu.Text = "CTMH01"
+                                                                          m.txtTen_mon.Text = "Toán cao cấp CTMH"
+                                                                          m.cmbID_he.SelectedValue = d.ID_he
+                                                                          m.txtSo_hoc_trinh.Text = "3"
+                                                                          m.cmdSave.PerformClick()
+                                                                      End Sub)
+                                  f.cmdAdd.PerformClick()
+                                  Return dc.Messages
+                              End Using
+                          End Function)
+        UniMarkApp.Dong(f)
+        Assert.Contains("Đã cập nhật thành công !", msgs)
+        Assert.Equal(1, UniMarkApp.Dem("SELECT COUNT(*) FROM svMonHoc WHERE Ky_hieu = 'CTMH01' AND Ten_mon = 'Toán cao cấp CTMH' AND ID_he = @H", Db.P("@H", d.ID_he)))
+    End Sub
+
+    <Fact>
+    Public Sub DepartmentIsAddedAndGivenASubject()
+        Dim d As New CurriculumData("CTBM", 1)
+        Db.Exec("INSERT INTO tkbBoMon (Ma_bo_mon, Bo_mon) VALUES ('CTBM0', 'Bộ môn có sẵn')")
+        Dim f As frmBoMonList = UniMarkApp.Mo(Of frmBoMonList)("3794")
+        Dim msgs = Ui.Run(Function()
+                              Using dc = UniMarkApp.Khi(Of frmBoMon)(Sub(b)
+                                                                         b.txtMa_bo_mon.Text = "CTBM1"
+                                                                         b.txtBo_mon.Text = "Bộ môn Toán"
+                                                                         b.cmbID_khoa.SelectedValue = d.ID_khoa
+                                                                         b.cmdSave.PerformClick()
+                                                                     End Sub)
+                                  f.cmdAdd.PerformClick()
+                                  Return dc.Messages
+                              End Using
+                          End Function)
+        Assert.Contains("Đã cập nhật thành công !", msgs)
+        Dim ID_bm As Integer = UniMarkApp.Dem("SELECT ID_bm FROM tkbBoMon WHERE Ma_bo_mon = 'CTBM1' AND Bo_mon = 'Bộ môn Toán' AND ID_khoa = @K", Db.P("@K", d.ID_khoa))
+        ' Opened again, the list holds it; its page lists the subjects no department owns, and the one ticked is given to it.
+        UniMarkApp.Dong(f)
+        f = UniMarkApp.Mo(Of frmBoMonList)("3794")
+        Ui.Run(Sub()
+                   Using dc As New DialogCloser()
+                       For Each r As DataGridViewRow In f.grdViewBoMon.Rows
+                           If CInt(r.Cells("ID_bm").Value) = ID_bm Then f.grdViewBoMon.CurrentCell = r.Cells("Ma_bm")
+                       Next
+                       f.Reload()
+                       Dim mon As DataView = f.grdViewMonHoc.DataSource
+                       mon.RowFilter = "ID_mon = " & d.ID_mon(0)
+                       mon(0)("Chon") = 1
+                       f.btnThemMon.PerformClick()
+                   End Using
+               End Sub)
+        UniMarkApp.Dong(f)
+        Assert.Equal(ID_bm, UniMarkApp.Dem("SELECT ID_bm FROM svMonHoc WHERE ID_mon = @M", Db.P("@M", d.ID_mon(0))))
+    End Sub
+
+    <Fact>
+    Public Sub ProgrammeIsAddedWithItsSubjects()
+        Dim d As New CurriculumData("CTDT", 2)
+        d.ChuongTrinh(1, d.ID_mon(0))
+        Dim f As frmChuongTrinhDaoTaoList = UniMarkApp.Mo(Of frmChuongTrinhDaoTaoList)("312")
+        Dim msgs = Ui.Run(Function()
+                              Using dc As New DialogCloser()
+                                  dc.OnForm = Function(x)
+                                                  If TypeOf x Is frmChuongTrinhDaotaoAdd Then
+                                                      Dim a As frmChuongTrinhDaotaoAdd = x
+                                                      a.cmbID_he.SelectedValue = d.ID_he
+                                                      a.cmbID_khoa.SelectedValue = d.ID_khoa
+                                                      a.cmbKhoa_hoc.SelectedValue = 2024
+                                                      a.cmbID_chuyen_nganh.SelectedValue = d.ID_chuyen_nganh
+                                                      a.txtSo.Text = "2"
+                                                      a.txtSo_tin_chi.Text = "6"
+                                                      a.cmdSave.PerformClick()
+                                                      Return True
+                                                  ElseIf TypeOf x Is frmChuongTrinhDaoTaoChonMon Then
+                                                      Dim c As frmChuongTrinhDaoTaoChonMon = x
+                                                      Dim dv As DataView = c.grdViewMonHoc.DataSource
+                                                      For i As Integer = 0 To dv.Count - 1
+                                                          dv(i)("Chon") = 1
+                                                          dv(i)("Ky_thu") = 2
+                                                      Next
+                                                      c.cmdSave.PerformClick()
+                                                      Return True
+                                                  End If
+                                                  Return False
+                                              End Function
+                                  f.mnuAdd.PerformClick()
+                                  Return dc.Messages
+                              End Using
+                          End Function)
+        UniMarkApp.Dong(f)
+        Dim ID_dt As Integer = UniMarkApp.Dem("SELECT ID_dt FROM svChuongTrinhDaoTao WHERE ID_he = @H AND ID_khoa = @K AND Khoa_hoc = 2024 AND ID_chuyen_nganh = @C AND So = 2 AND So_tin_chi = 6",
+            Db.P("@H", d.ID_he), Db.P("@K", d.ID_khoa), Db.P("@C", d.ID_chuyen_nganh))
+        Assert.True(ID_dt > 0, String.Join(" | ", msgs))
+        Assert.Equal(2, UniMarkApp.Dem("SELECT COUNT(*) FROM svChuongTrinhDaoTaoChiTiet WHERE ID_dt = @D AND Ky_thu = 2", Db.P("@D", ID_dt)))
+    End Sub
+
+    <Fact>
+    Public Sub DuplicateSubjectIsMergedIntoTheOther()
+        Dim d As New CurriculumData("CTDB", 2)
+        Dim ID_dt As Integer = d.ChuongTrinh(1, d.ID_mon(1))
+        Dim f As frmMonHocList = UniMarkApp.Mo(Of frmMonHocList)("311")
+        Dim msgs = Ui.Run(Function()
+                              Using dc = UniMarkApp.Khi(Of frmChuongTrinhDaoTaoMonHocDongBo)(Sub(x)
+                                                                                                    x.txtKy_hieu.Text = "CTDBM1"
+                                                                                                    x.txtKy_hieu1.Text = "CTDBM2"
+                                                                                                    Dim dv As DataView = x.grdMonDongBo.DataSource
+                                                                                                    dv(0)("Chon") = 1
+                                                                                                    x.cmdSave.PerformClick()
+                                                                                                    x.Close()
+                                                                                                End Sub, MsgBoxResult.Yes)
+                                  f.cmdUpdate_MonHoctrung.PerformClick()
+                                  Return dc.Messages
+                              End Using
+                          End Function)
+        UniMarkApp.Dong(f)
+        Assert.Contains("Đã cập nhật thành công", msgs)
+        Assert.Equal(0, UniMarkApp.Dem("SELECT COUNT(*) FROM svMonHoc WHERE ID_mon = @M", Db.P("@M", d.ID_mon(1))))
+        Assert.Equal(1, UniMarkApp.Dem("SELECT COUNT(*) FROM svChuongTrinhDaoTaoChiTiet WHERE ID_dt = @D AND ID_mon = @M", Db.P("@D", ID_dt), Db.P("@M", d.ID_mon(0))))
+    End Sub
+
+    <Fact>
+    Public Sub LecturerIsAdded()
+        Dim d As New CurriculumData("CTGV", 0)
+        Dim f As frmGiaoVienList = UniMarkApp.Mo(Of frmGiaoVienList)("3793")
+        Dim msgs = Ui.Run(Function()
+                              Using dc = UniMarkApp.Khi(Of frmGiaoVien)(Sub(g)
+                                                                            g.txtMaCanBo.Text = "CTGV01"
+                                                                            g.txtHoTen.Text = "Nguyễn Văn Giảng"
+                                                                            g.dtpNgaySinh.Checked = True
+                                                                            g.dtpNgaySinh.Value = New Date(1980, 5, 1)
+                                                                            g.cmbKhoa.SelectedValue = d.ID_khoa
+                                                                            g.cmdAdd.PerformClick()
+                                                                        End Sub)
+                                  f.cmdAdd.PerformClick()
+                                  Return dc.Messages
+                              End Using
+                          End Function)
+        UniMarkApp.Dong(f)
+        Assert.Contains("Đã cập nhật thành công !", msgs)
+        Assert.Equal(1, UniMarkApp.Dem("SELECT COUNT(*) FROM tkbGiaoVien WHERE Ma_cb = 'CTGV01' AND Ho_ten = 'Nguyễn Văn Giảng' AND ID_khoa = @K", Db.P("@K", d.ID_khoa)))
+    End Sub
+
+    <Fact>
+    Public Sub DepartmentCodeMustBeNew()
+        Db.Exec("INSERT INTO tkbBoMon (Ma_bo_mon, Bo_mon) VALUES ('CTBMX', 'Bộ môn X')")
+        Dim f As frmBoMonList = UniMarkApp.Mo(Of frmBoMonList)("3794")
+        Dim msgs = Ui.Run(Function()
+                              Using dc As New DialogCloser()
+                                  dc.OnForm = Function(x) TypeOf x Is frmBoMon
+                                  ' The list shows its dialog again after a refused code: the code is typed the
+                                  ' first time, the dialog left the second.
+                                  Dim lan As Integer = 0
+                                  Dim t As New Timer With {.Interval = 50}
+                                  AddHandler t.Tick, Sub()
+                                                         Dim b = Application.OpenForms.OfType(Of frmBoMon)().FirstOrDefault(Function(x) x.Visible)
+                                                         If b Is Nothing OrElse Not b.Thoat Then Return
+                                                         lan += 1
+                                                         If lan = 1 Then
+                                                             b.txtMa_bo_mon.Text = "CTBMX"
+                                                             b.txtBo_mon.Text = "Bộ môn trùng"
+                                                             b.cmdSave.PerformClick()
+                                                         Else
+                                                             b.cmdClose.PerformClick()
+                                                         End If
+                                                     End Sub
+                                  t.Start()
+                                  f.cmdAdd.PerformClick()
+                                  t.Dispose()
+                                  Return dc.Messages
+                              End Using
+                          End Function)
+        UniMarkApp.Dong(f)
+        Assert.Contains("Mã bộ môn này đã tồn tại !", msgs)
+        Assert.Equal(1, UniMarkApp.Dem("SELECT COUNT(*) FROM tkbBoMon WHERE Ma_bo_mon = 'CTBMX'"))
+    End Sub
+End Class
