@@ -68,7 +68,7 @@ Partial Class frmQuanLyLuongThang
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
         Me.components = New System.ComponentModel.Container()
-        Dim pnlDieuKien As New System.Windows.Forms.FlowLayoutPanel With {.Dock = System.Windows.Forms.DockStyle.Top, .Height = 64, .Name = "pnlDieuKien"}
+        Dim pnlDieuKien As New System.Windows.Forms.FlowLayoutPanel With {.Dock = System.Windows.Forms.DockStyle.Top, .AutoSize = True, .Name = "pnlDieuKien"}
         Me.uiPanelDonViPhongBan = New Janus.Windows.UI.Dock.UIPanel()
         Me.uiPanel0Container = New Janus.Windows.UI.Dock.UIPanelInnerContainer()
         Me.ToolStrip1 = New System.Windows.Forms.ToolStrip()

@@ -60,7 +60,7 @@ Partial Class frmQuanlyNghiHuu
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
         Me.components = New System.ComponentModel.Container()
-        Dim pnlDieuKien As New System.Windows.Forms.FlowLayoutPanel With {.Dock = System.Windows.Forms.DockStyle.Top, .Height = 64, .Name = "pnlDieuKien"}
+        Dim pnlDieuKien As New System.Windows.Forms.FlowLayoutPanel With {.Dock = System.Windows.Forms.DockStyle.Top, .AutoSize = True, .Name = "pnlDieuKien"}
         Me.UiPanelManager1 = New Janus.Windows.UI.Dock.UIPanelManager()
         Me.uiPanelDonViPhongBan = New Janus.Windows.UI.Dock.UIPanel()
         Me.uiPanel0Container = New Janus.Windows.UI.Dock.UIPanelInnerContainer()
