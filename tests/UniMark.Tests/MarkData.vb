@@ -36,6 +36,27 @@ Public Class MarkData
         Db.Exec("UPDATE svChuongTrinhDaoTao SET So_tin_chi=(SELECT COALESCE(SUM(So_hoc_trinh), 0) FROM svChuongTrinhDaoTaoChiTiet WHERE ID_dt=@DT) WHERE ID_dt=@DT", Db.P("@DT", ID_dt))
     End Sub
 
+    ''' <summary>An exam of the subject in the first term with the class in two rooms of two seats: {ID_thi, ID_phong_thi of each room}.</summary>
+    Public Function To_chuc_thi(ByVal ID_mon As Integer) As Integer()
+        Dim bll As New GarviLin.BLL.Business.TochucThi_BLL()
+        Dim o As New GarviLin.Entity.Entity.TochucThi With {.ID_he = ID_he, .ID_khoa = ID_khoa, .Khoa_hoc = Khoa_hoc, .ID_mon = ID_mon, .Hoc_ky = 1, .Nam_hoc = Nam_hoc}
+        For Each r As DataRow In DanhSach().Rows
+            o.dsChiTietSinhVien.Add(New GarviLin.Entity.Entity.TochucThiChiTiet With {.ID_sv = CInt(r("ID_sv")), .Ma_sv = r("Ma_sv").ToString(), .Ho_ten = r("Ho_ten").ToString()})
+        Next
+        bll.Add(o)
+        Dim ph As DataTable = Db.Table("SELECT 'False' AS Chon, 0 AS ID_phong, '' AS Ten_phong, 2 AS So_cho_thi WHERE FALSE")
+        For i As Integer = 1 To 2
+            ph.Rows.Add("True", CInt(Db.Scalar("INSERT INTO svPhongHoc (Ten_phong, So_cho_thi) VALUES (@T, 2) RETURNING ID_phong", Db.P("@T", Ten & "-P" & i))), Ten & "-P" & i, 2)
+        Next
+        bll.TocChucThi(0, New Date(2024, 12, 20), 1, 1, "7h30", 2, "", 0, 0, False, ph, 0, False)
+        Dim kq As New List(Of Integer)
+        kq.Add(bll.ToChucThi(0).ID_thi)
+        For Each r As DataRow In bll.DanhSachPhongThi(kq(0)).Rows
+            kq.Add(CInt(r("ID_phong_thi")))
+        Next
+        Return kq.ToArray()
+    End Function
+
     Public ReadOnly Property dsID_lop As String
         Get
             Return "0," & ID_lop

@@ -338,10 +338,10 @@ Namespace GarviLin.MarkCore.Business
         ''' <summary>The student columns of the list a mark grid starts from, one row per student.</summary>
         Protected Function BangSinhVien() As DataTable
             Dim dt As New DataTable
-            For Each c As String In New String() {"ID_sv", "Ma_sv", "Ho_ten", "Ngay_sinh", "Ten_lop", "ID_lop", "ID_dt"}
+            For Each c As String In New String() {"ID_sv", "Ma_sv", "Ho_ten", "Ngay_sinh", "Ten_lop", "ID_lop", "ID_dt", "ID_dt2"}
                 If mdtSinhVien IsNot Nothing AndAlso mdtSinhVien.Columns.Contains(c) Then
                     dt.Columns.Add(c, mdtSinhVien.Columns(c).DataType)
-                ElseIf c = "ID_sv" OrElse c = "ID_lop" OrElse c = "ID_dt" Then
+                ElseIf c = "ID_sv" OrElse c = "ID_lop" OrElse c = "ID_dt" OrElse c = "ID_dt2" Then
                     dt.Columns.Add(c, GetType(Integer))
                 Else
                     dt.Columns.Add(c, GetType(String))
@@ -369,10 +369,12 @@ Namespace GarviLin.MarkCore.Business
                 If dsID.Contains(CInt(r("ID_sv"))) Then Continue For
                 dsID.Add(CInt(r("ID_sv")))
                 Dim nr As DataRow = dt.NewRow()
-                For Each c As String In New String() {"ID_sv", "Ma_sv", "Ho_ten", "Ngay_sinh", "Ten_lop", "ID_lop", "ID_dt"}
+                For Each c As String In New String() {"ID_sv", "Ma_sv", "Ho_ten", "Ngay_sinh", "Ten_lop", "ID_lop", "ID_dt", "ID_dt2"}
                     If mdtSinhVien.Columns.Contains(c) Then nr(c) = r(c)
                 Next
                 If IsDBNull(nr("ID_dt")) AndAlso mID_dt > 0 Then nr("ID_dt") = mID_dt
+                ' The second-major programme, 0 for a mark of the first programme.
+                If IsDBNull(nr("ID_dt2")) Then nr("ID_dt2") = 0
                 If IsDBNull(nr("ID_dt")) Then
                     Dim o As Object = UDB.ExecuteScalar("SELECT l.ID_dt FROM svSinhVien s INNER JOIN svLop l ON l.ID_lop=s.ID_lop WHERE s.ID_sv=@ID_sv", P("@ID_sv", nr("ID_sv")))
                     nr("ID_dt") = If(o Is Nothing OrElse IsDBNull(o), 0, o)
