@@ -34,9 +34,11 @@ Public NotInheritable Class UniMarkApp
     Public Shared Function Mo(Of T As Form)(ByVal ID As String) As T
         Dim m As frmMain = Main
         Return Ui.Run(Function()
-                          GetType(frmMain).GetMethod("Show_form", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(m, New Object() {ID})
-                          Application.DoEvents()
-                          Return m.MdiChildren.OfType(Of T)().LastOrDefault()
+                          Using dc As New DialogCloser()
+                              GetType(frmMain).GetMethod("Show_form", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(m, New Object() {ID})
+                              Application.DoEvents()
+                              Return m.MdiChildren.OfType(Of T)().LastOrDefault()
+                          End Using
                       End Function)
     End Function
 

@@ -1,0 +1,85 @@
+Imports UniMark
+
+''' <summary>Exam organisation jobs through the forms the menus open: rooms, sealing papers into bags by hand, improvement registration rules.</summary>
+Public Class ExamTests
+    <Fact>
+    Public Sub RoomsAreAddedAndRemoved()
+        Dim f As frmPhongHocList = UniMarkApp.Mo(Of frmPhongHocList)("3798")
+        Ui.Run(Sub()
+                   Using dc As New DialogCloser(MsgBoxResult.Yes)
+                       Dim dv As DataView = f.grdViewPhongHoc.DataSource
+                       Dim r As DataRowView = dv.AddNew()
+                       r("Ten_phong") = "P-ETR1"
+                       r("So_cho_thi") = 40
+                       r.EndEdit()
+                       f.cmdSave.PerformClick()
+                   End Using
+               End Sub)
+        Assert.Equal(40, UniMarkApp.Dem("SELECT So_cho_thi FROM svPhongHoc WHERE Ten_phong = 'P-ETR1'"))
+        Ui.Run(Sub()
+                   Using dc As New DialogCloser(MsgBoxResult.Yes)
+                       For Each g As DataGridViewRow In f.grdViewPhongHoc.Rows
+                           If g.Cells("Ten_phong").Value IsNot Nothing AndAlso g.Cells("Ten_phong").Value.ToString = "P-ETR1" Then f.grdViewPhongHoc.CurrentCell = g.Cells("Ten_phong")
+                       Next
+                       f.cmdDelete.PerformClick()
+                   End Using
+               End Sub)
+        UniMarkApp.Dong(f)
+        Assert.Equal(0, UniMarkApp.Dem("SELECT COUNT(*) FROM svPhongHoc WHERE Ten_phong = 'P-ETR1'"))
+    End Sub
+
+    <Fact>
+    Public Sub PapersAreSealedIntoBagsByHand()
+        Dim d As New CurriculumData("ETDT", 1)
+        Dim sv1 As Integer = CInt(Db.Scalar("INSERT INTO svSinhVien (Ma_sv, Ho_ten, ID_lop) VALUES ('ETDT01', 'Sinh viên A', @L) RETURNING ID_sv", Db.P("@L", d.ID_lop)))
+        Dim sv2 As Integer = CInt(Db.Scalar("INSERT INTO svSinhVien (Ma_sv, Ho_ten, ID_lop) VALUES ('ETDT02', 'Sinh viên B', @L) RETURNING ID_sv", Db.P("@L", d.ID_lop)))
+        Dim ID_thi As Integer = CInt(Db.Scalar("INSERT INTO svToChucThi (ID_he, ID_khoa, ID_mon, Hoc_ky, Nam_hoc, Lan_thi) VALUES (@H, @K, @M, 1, '2031-2032', 1) RETURNING ID_thi",
+            Db.P("@H", d.ID_he), Db.P("@K", d.ID_khoa), Db.P("@M", d.ID_mon(0))))
+        Dim ID_phong_thi As Integer = CInt(Db.Scalar("INSERT INTO svToChucThiPhong (ID_thi, Ten_phong, So_sv) VALUES (@T, 'P-ETDT', 2) RETURNING ID_phong_thi", Db.P("@T", ID_thi)))
+        For Each sv As Integer In {sv1, sv2}
+            Db.Exec("INSERT INTO svToChucThiChiTiet (ID_thi, ID_phong_thi, ID_sv, So_bao_danh, STT_ds_thi) VALUES (@T, @P, @S, @B, @S)",
+                Db.P("@T", ID_thi), Db.P("@P", ID_phong_thi), Db.P("@S", sv), Db.P("@B", "SBD" & sv))
+        Next
+        Dim f As frmToChucThiDongTuiThuCong = UniMarkApp.Mo(Of frmToChucThiDongTuiThuCong)("323")
+        Dim msgs = Ui.Run(Function()
+                              Using dc As New DialogCloser()
+                                  f.trvPhongThi.cmbHoc_ky.SelectedValue = 1
+                                  f.trvPhongThi.cmbNam_hoc.SelectedValue = 2031
+                                  Dim key As String = d.ID_he & "#" & d.ID_khoa & "#" & ID_thi & "#" & ID_phong_thi
+                                  Dim node As TreeNode = f.trvPhongThi.trvPhong.Nodes.Find(key, True).First()
+                                  f.trvPhongThi.trvPhong.SelectedNode = node
+                                  Dim dv As DataView = f.grdViewDanhSach.DataSource
+                                  For i As Integer = 0 To dv.Count - 1
+                                      dv(i)("So_phach") = "PH" & (i + 1)
+                                      dv(i)("Tui_so") = 1
+                                  Next
+                                  f.cmdSave.PerformClick()
+                                  Return dc.Messages
+                              End Using
+                          End Function)
+        UniMarkApp.Dong(f)
+        Assert.Contains("Đã cập nhật thành công !", msgs)
+        Assert.Equal(2, UniMarkApp.Dem("SELECT COUNT(*) FROM svToChucThiChiTiet WHERE ID_thi = @T AND Tui_so = 1 AND So_phach LIKE 'PH%'", Db.P("@T", ID_thi)))
+        Assert.Equal(1, UniMarkApp.Dem("SELECT COUNT(DISTINCT Tui_so) FROM svToChucThiChiTiet WHERE ID_thi = @T", Db.P("@T", ID_thi)))
+    End Sub
+
+    <Fact>
+    Public Sub ImprovementRegistrationRulesAreKept()
+        Dim f As frmLapDanhSachThiCaiThienDiem = UniMarkApp.Mo(Of frmLapDanhSachThiCaiThienDiem)("326")
+        Dim msgs = Ui.Run(Function()
+                              Using dc = UniMarkApp.Khi(Of frmQuyDinhDangKyThiCaiThienDiem)(Sub(q)
+                                                                                                   q.dtpTu_ngay.Value = New Date(2031, 3, 1)
+                                                                                                   q.dtpDen_ngay.Value = New Date(2031, 3, 15)
+                                                                                                   q.txtGioi_han.Text = "3"
+                                                                                                   q.cmdSave.PerformClick()
+                                                                                               End Sub)
+                                  f.cmdLich_dang_ky.PerformClick()
+                                  Return dc.Messages
+                              End Using
+                          End Function)
+        UniMarkApp.Dong(f)
+        Assert.Contains("Đã cập nhật thành công !", msgs)
+        Dim dt As DataTable = Db.Table("SELECT ID_tham_so, Gia_tri FROM htThamSoHeThong WHERE ID_tham_so LIKE 'Dang_ky_thi_cai_thien%' ORDER BY ID_tham_so")
+        Assert.Equal({"2031-03-15", "3", "2031-03-01"}, dt.Rows.Cast(Of DataRow).Select(Function(r) r("Gia_tri").ToString).ToArray())
+    End Sub
+End Class
