@@ -88,7 +88,7 @@ Public Class StaffTests
                                         ids.AddRange(Rows(frm.grdViewDanhSachCanBo).Select(Function(r) r("Ho_ten").ToString & " " & r("Ke_khai_tai_san").ToString))
                                         frm.Close()
                                     End Sub)
-        Assert.Contains("Bạn đã cập nhật thành công trạng thái kê khai tài sản !", msgs)
+        Assert.Equal({"Bạn đã cập nhật thành công trạng thái kê khai tài sản !"}, msgs.ToArray())
         Assert.Equal({"Nguyễn Văn HS6A01 1"}, ids.ToArray())
         Dim dr As DataRow = Db.Table("SELECT Ke_khai_tai_san, Ghi_chu_ke_khai_tai_san FROM hrHoSoChinh WHERE Ma_can_bo = 'HS6A01'").Rows(0)
         Assert.Equal(1, CInt(dr("Ke_khai_tai_san")))

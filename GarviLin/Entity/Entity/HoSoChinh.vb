@@ -36,7 +36,7 @@ Namespace GarviLin.Entity.Entity
         Public ID_tinh_trang_hon_nhan As Integer
         Public ID_ton_giao As Integer
         Public ID_trang_thai_lam_viec As Integer
-        Public Ke_khai_tai_san As String = ""
+        Public Ke_khai_tai_san As Boolean
         Public Ma_can_bo As String = ""
         Public Ma_so_tcn As String = ""
         Public ModifyDate As Date
