@@ -96,4 +96,31 @@ Public Class RecordTests
         Assert.Equal(New Date(2019, 12, 31), CDate(dr("Den_ngay_bao_hiem")))
         Assert.Equal(2.34D, CDec(dr("He_so_luong_dong_bhxh")))
     End Sub
+
+    ''' <summary>Recruitment data kept from the recruitment-and-contracts window (menu 4205), for the staff member picked.</summary>
+    <Fact>
+    Public Sub RecruitmentIsKeptFromTheRecruitmentWindow()
+        Dim id As Integer = DossierTests.Prepare()
+        Dim msgs = DossierTests.Run(Sub(d)
+                                        Dim frm As New frmQuanlyTuyendungHopdong
+                                        frm.Show()
+                                        frm.DonViCanBo1.Load_DanhSach_NhanSu_PhongBan_list(DossierTests.ID_phong_ban.ToString)
+                                        ' The staff member is found by name and picked in the list.
+                                        frm.DonViCanBo1.txtHo_ten.Text = "Văn HS6A01"
+                                        RecordTests.Fire(frm.DonViCanBo1, "grdViewDanhSachNhanSu_CurrentCellChanged")
+                                        Dim ctl As ThongTinTuyenDung = frm.TabQuaTrinh.TabPages(0).Controls.OfType(Of ThongTinTuyenDung)().First()
+                                        ctl.cmbHinh_thuc_tuyen_dung.SelectedIndex = 0
+                                        ctl.cmbID_phong_ban_tuyen_dung.SelectedValue = DossierTests.ID_phong_ban
+                                        ctl.txtDon_vi_tuyen_dung.Text = "Trường thử 6a"
+                                        ctl.dtpNgay_tuyen_dung.Value = New Date(2015, 9, 1)
+                                        ctl.dtpNgay_tuyen_dung.Checked = True
+                                        RecordTests.Fire(ctl, "cmdSave_Click")
+                                        frm.Close()
+                                    End Sub)
+        Assert.Contains("Bạn đã cập nhật thành công thông tin tuyển dụng nhân sự !", msgs)
+        Dim dr As DataRow = Db.Table("SELECT Don_vi_tuyen_dung, ID_phong_ban_tuyen_dung, Ngay_tuyen_dung FROM hrTuyenDung WHERE ID_can_bo = @ID", Db.P("@ID", id)).Rows(0)
+        Assert.Equal("Trường thử 6a", dr("Don_vi_tuyen_dung").ToString)
+        Assert.Equal(DossierTests.ID_phong_ban, CInt(dr("ID_phong_ban_tuyen_dung")))
+        Assert.Equal(New Date(2015, 9, 1), CDate(dr("Ngay_tuyen_dung")).Date)
+    End Sub
 End Class
