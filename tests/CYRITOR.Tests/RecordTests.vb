@@ -123,4 +123,33 @@ Public Class RecordTests
         Assert.Equal(DossierTests.ID_phong_ban, CInt(dr("ID_phong_ban_tuyen_dung")))
         Assert.Equal(New Date(2015, 9, 1), CDate(dr("Ngay_tuyen_dung")).Date)
     End Sub
+
+    ''' <summary>A further training course added in the dossier's training tab, then changed.</summary>
+    <Fact>
+    Public Sub TrainingCourseIsAddedThenChanged()
+        Dim id As Integer = DossierTests.Prepare()
+        Dim msgs = DossierTests.Run(Sub(d)
+                                        Dim ctl As New QuaTrinhBoiDuongNghiepVu
+                                        Dim f As New Form
+                                        f.Controls.Add(ctl)
+                                        f.Show()
+                                        ctl.Load_QuaTrinhBoiDuongNghiepVu(id)
+                                        ctl.cmdAdd.PerformClick()
+                                        ctl.txtTen_don_vi_boi_duong.Text = "Học viện 6a"
+                                        ctl.cmbLoai_boi_duong.SelectedIndex = 0
+                                        ctl.txtTu_thang_nam_boi_duong.Text = "03/2018"
+                                        ctl.txtDen_thang_nam_boi_duong.Text = "06/2018"
+                                        ctl.cmdSave.PerformClick()
+                                        ' The course picked in the list is changed in place.
+                                        RecordTests.Fire(ctl, "grdViewBoiDuong_CellClick", New DataGridViewCellEventArgs(0, 0))
+                                        ctl.txtGhi_chu_boi_duong.Text = "Loại giỏi"
+                                        ctl.cmdSave.PerformClick()
+                                        f.Close()
+                                    End Sub)
+        Assert.Equal({"Bạn đã cập nhật thành công !", "Bạn đã cập nhật thành công !"}, msgs.ToArray())
+        Dim dt As DataTable = Db.Table("SELECT Ten_don_vi_boi_duong, Tu_thang_nam_boi_duong, Ghi_chu_boi_duong FROM hrDaoTaoBoiDuong WHERE ID_can_bo = @ID", Db.P("@ID", id))
+        Assert.Equal(1, dt.Rows.Count)
+        Assert.Equal("Học viện 6a", dt.Rows(0)("Ten_don_vi_boi_duong").ToString)
+        Assert.Equal("Loại giỏi", dt.Rows(0)("Ghi_chu_boi_duong").ToString)
+    End Sub
 End Class
