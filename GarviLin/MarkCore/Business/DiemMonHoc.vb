@@ -577,18 +577,43 @@ Namespace GarviLin.MarkCore.Business
             Return dt.DefaultView
         End Function
 
-        ''' <summary>The exam marks of the one student of this instance, every subject and attempt.</summary>
+        ''' <summary>
+        ''' The exam marks of the one student of this instance: a row per subject of his programme
+        ''' and exam attempt already entered, and an empty row (attempt 1, term to fill) for a
+        ''' subject of the programme with no exam mark yet. The form enters the exam mark, its term,
+        ''' year and attempt on each row.
+        ''' </summary>
         Public Function Load_DanhSachDiemThiSinhVien() As DataView
-            Return Query("SELECT d.ID_diem, d.ID_mon, m.Ky_hieu, m.Ten_mon, h.Lan_hoc, h.Lan_thi, h.Hoc_ky, h.Nam_hoc, h.TBCBP, h.Diem_thi, h.TBCHP, h.Diem_so, h.Diem_chu " & _
-                "FROM svDiem d INNER JOIN svMonHoc m ON m.ID_mon=d.ID_mon LEFT JOIN svDiemHocPhan h ON h.ID_diem=d.ID_diem " & _
-                "WHERE d.ID_sv=@ID_sv AND (d.ID_dt=@ID_dt OR @ID_dt=0) ORDER BY h.Nam_hoc, h.Hoc_ky, m.Ten_mon", P("@ID_sv", mID_sv), P("@ID_dt", mID_dt)).DefaultView
+            Dim dt As DataTable = Query("WITH mon AS (" & _
+                "SELECT ct.ID_mon, ct.So_hoc_trinh, ct.Ky_thu FROM svChuongTrinhDaoTaoChiTiet ct WHERE ct.ID_dt=@ID_dt " & _
+                "UNION SELECT d.ID_mon, NULL::numeric, NULL::integer FROM svDiem d WHERE d.ID_sv=@ID_sv AND d.ID_dt=@ID_dt " & _
+                "AND NOT EXISTS (SELECT 1 FROM svChuongTrinhDaoTaoChiTiet c2 WHERE c2.ID_dt=@ID_dt AND c2.ID_mon=d.ID_mon)) " & _
+                "SELECT @ID_sv AS ID_sv, @ID_dt AS ID_dt, m.ID_mon, m.Ky_hieu, m.Ten_mon, mon.So_hoc_trinh, mon.Ky_thu, COALESCE(d.ID_diem, 0) AS ID_diem, " & _
+                "CASE WHEN d.ID_diem IS NULL THEN -1 ELSE 0 END AS idx_diem, CASE WHEN t.ID_diem IS NULL THEN -1 ELSE 0 END AS idx_diem_thi, " & _
+                "COALESCE(t.Lan_hoc, 1) AS Lan_hoc, COALESCE(t.Lan_thi, 1) AS Lan_thi, " & _
+                "t.Hoc_ky AS Hoc_ky, t.Nam_hoc AS Nam_hoc, t.Hoc_ky AS Hoc_ky_thi, t.Nam_hoc AS Nam_hoc_thi, " & _
+                "t.Diem_thi, th.Diem_thuc_hanh, COALESCE(t.Ghi_chu, '') AS Ghi_chu, COALESCE(t.Ghi_chu_khac, '') AS Ghi_chu_khac, " & _
+                "h.TBCBP, h.Diem_thi AS TB_diem_thi, h.TBCHP AS TBCMH, h.Diem_so, h.Diem_chu, h.Du_lieu_tinh_diem, '' AS Cong_thuc_tinh_diem, " & _
+                "COALESCE(d.Locked, 0)<>0 AS Locked, COALESCE(t.Locked, 0)<>0 AS Locked_diem_thi, COALESCE(th.Locked, 0)<>0 AS Locked_diem_thuc_hanh, " & _
+                "t.ID_diem IS NOT NULL AS status_edit " & _
+                "FROM mon INNER JOIN svMonHoc m ON m.ID_mon=mon.ID_mon " & _
+                "LEFT JOIN svDiem d ON d.ID_diem=(SELECT MIN(x.ID_diem) FROM svDiem x WHERE x.ID_sv=@ID_sv AND x.ID_mon=mon.ID_mon AND x.ID_dt=@ID_dt) " & _
+                "LEFT JOIN svDiemThi t ON t.ID_diem=d.ID_diem " & _
+                "LEFT JOIN svDiemThucHanh th ON th.ID_diem=t.ID_diem AND th.Lan_thi=t.Lan_thi AND th.Lan_hoc=t.Lan_hoc AND th.Hoc_ky=t.Hoc_ky AND th.Nam_hoc=t.Nam_hoc " & _
+                "LEFT JOIN svDiemHocPhan h ON h.ID_diem=t.ID_diem AND h.Lan_thi=t.Lan_thi AND h.Lan_hoc=t.Lan_hoc AND h.Hoc_ky=t.Hoc_ky AND h.Nam_hoc=t.Nam_hoc " & _
+                "ORDER BY mon.Ky_thu NULLS LAST, m.Ky_hieu, t.Nam_hoc, t.Hoc_ky, t.Lan_hoc, t.Lan_thi", P("@ID_sv", mID_sv), P("@ID_dt", mID_dt))
+            For Each c As DataColumn In dt.Columns
+                c.ReadOnly = False
+            Next
+            dt.AcceptChanges()
+            Return dt.DefaultView
         End Function
 #End Region
 
 #Region "Pushing and saving"
         Protected Function Tim_push(ByVal objDiem As Diem) As DiemPush
             For Each x As DiemPush In mPush
-                If x.Diem.ID_sv = objDiem.ID_sv Then Return x
+                If x.Diem.ID_sv = objDiem.ID_sv AndAlso x.Diem.ID_mon = objDiem.ID_mon AndAlso x.Diem.ID_dt = objDiem.ID_dt Then Return x
             Next
             Dim n As New DiemPush
             n.Diem = objDiem
@@ -697,6 +722,10 @@ Namespace GarviLin.MarkCore.Business
         ''' student of the list.
         ''' </summary>
         Public Sub Save_DiemThiLyThuyetVaThucHanh()
+            If mID_mon = 0 AndAlso mID_sv > 0 Then
+                Save_DiemThiSinhVien()
+                Exit Sub
+            End If
             Dim dsID_diem As New List(Of Integer)
             For Each x As DiemPush In mPush
                 Dim ID_diem As Integer = Get_ID_diem(x.Diem)
@@ -754,6 +783,28 @@ Namespace GarviLin.MarkCore.Business
                 Tinh_diem_hoc_phan(ID_diem)
             Next
             Load_Diem()
+        End Sub
+
+        ''' <summary>
+        ''' The exam marks pushed for the one student of this instance, each of its own subject and
+        ''' term: each is saved, and its subject mark computed, by the subject's own DiemMonHoc.
+        ''' </summary>
+        Protected Sub Save_DiemThiSinhVien()
+            Dim ds As New List(Of DiemPush)(mPush)
+            mPush.Clear()
+            For Each x As DiemPush In ds
+                Dim sv As New DataTable
+                sv.Columns.Add("ID_sv", GetType(Integer))
+                sv.Columns.Add("ID_dt", GetType(Integer))
+                sv.Rows.Add(x.Diem.ID_sv, x.Diem.ID_dt)
+                Dim Lan_hoc As Integer = If(x.DiemThi IsNot Nothing, x.DiemThi.Lan_hoc_thi, 1)
+                Dim Hoc_ky As Integer = If(x.DiemThi IsNot Nothing AndAlso x.DiemThi.Hoc_ky_thi > 0, x.DiemThi.Hoc_ky_thi, x.Diem.Hoc_ky)
+                Dim Nam_hoc As String = If(x.DiemThi IsNot Nothing AndAlso (x.DiemThi.Nam_hoc_thi & "") <> "", x.DiemThi.Nam_hoc_thi, x.Diem.Nam_hoc)
+                Dim mon As New DiemMonHoc(mID_he, Math.Max(Lan_hoc, 1), Hoc_ky, Nam_hoc, x.Diem.ID_mon, x.Diem.ID_dt, sv)
+                mon.Cap_nhat_diem_hoc_phan = Cap_nhat_diem_hoc_phan
+                mon.mPush.Add(x)
+                mon.Save_DiemThiLyThuyetVaThucHanh()
+            Next
         End Sub
 #End Region
     End Class
