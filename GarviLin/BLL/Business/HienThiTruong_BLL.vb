@@ -43,5 +43,19 @@ Namespace GarviLin.BLL.Business
             Return UDB.Execute("INSERT INTO htHienThiTruongNguoiDung (UserID, FieldGroup, FieldID, STT) VALUES (@UserID, @FieldGroup, @FieldID, @STT)", _
                 hrPar("@UserID", UserID), hrPar("@FieldGroup", FieldGroup), hrPar("@FieldID", FieldID), hrPar("@STT", STT))
         End Function
+        ''' <summary>Every field the lists can show, group by group.</summary>
+        Public Function Load_HienThiTruong_List() As DataTable
+            Return UDB.SelectTable("SELECT FieldID, FieldName, FieldGroup, FieldSize, FieldType, STT, Align FROM htHienThiTruong ORDER BY FieldGroup, STT")
+        End Function
+
+        ''' <summary>Adds the field of the row, or changes it when its FieldID is already there.</summary>
+        Public Function Save_HienThiTruong(ByVal dr As DataRow) As Integer
+            Return UDB.Execute("INSERT INTO htHienThiTruong (FieldID, FieldName, FieldGroup, FieldSize, FieldType, STT, Align) " & _
+                "VALUES (@FieldID, @FieldName, @FieldGroup, @FieldSize, @FieldType, @STT, @Align) ON CONFLICT (FieldID) DO UPDATE SET " & _
+                "FieldName = EXCLUDED.FieldName, FieldGroup = EXCLUDED.FieldGroup, FieldSize = EXCLUDED.FieldSize, FieldType = EXCLUDED.FieldType, " & _
+                "STT = EXCLUDED.STT, Align = EXCLUDED.Align", hrPar("@FieldID", dr("FieldID")), hrPar("@FieldName", dr("FieldName")), _
+                hrPar("@FieldGroup", dr("FieldGroup")), hrPar("@FieldSize", dr("FieldSize")), hrPar("@FieldType", dr("FieldType")), _
+                hrPar("@STT", dr("STT")), hrPar("@Align", dr("Align")))
+        End Function
     End Class
 End Namespace
