@@ -155,9 +155,10 @@ Public Class TreeViewTuiThi
             Return mPhong_thi
         End Get
     End Property
-    Public ReadOnly Property Tui_so() As Integer
+    ''' <summary>The chosen bag's number as text, "" when no bag is chosen (the forms test it against "").</summary>
+    Public ReadOnly Property Tui_so() As String
         Get
-            Return mTui_so
+            Return If(mTui_so > 0, mTui_so.ToString(), "")
         End Get
     End Property
 End Class

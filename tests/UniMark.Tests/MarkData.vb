@@ -57,6 +57,12 @@ Public Class MarkData
         Return kq.ToArray()
     End Function
 
+    ''' <summary>Seals the exam's papers into bags, a bag per room (room 1: bag 1), sealing codes from 1.</summary>
+    Public Sub Dong_tui(ByVal ID_thi As Integer)
+        Dim bll As New GarviLin.BLL.Business.TochucThi_BLL()
+        bll.DongTuiThi(bll.DanhSachPhongThi(ID_thi), bll.DanhSachSinhVienDongTuiThi(ID_thi, 0), ID_thi, 10, 0, 1, Ten)
+    End Sub
+
     Public ReadOnly Property dsID_lop As String
         Get
             Return "0," & ID_lop

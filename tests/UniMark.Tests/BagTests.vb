@@ -1,0 +1,63 @@
+Imports UniMark
+
+''' <summary>Exam marks entered by bag of sealed papers, and locked bag by bag for the exam round.</summary>
+Public Class BagTests
+    ''' <summary>Picks a bag of an exam in a bag tree.</summary>
+    Private Shared Sub Chon_tui(ByVal tv As TreeViewTuiThi, ByVal d As MarkData, ByVal ID_thi As Integer, ByVal ID_phong_thi As Integer, ByVal Tui_so As Integer)
+        tv.cmbHoc_ky.SelectedIndex = 0
+        tv.cmbNam_hoc.Text = d.Nam_hoc
+        Dim key As String = d.ID_he & "#" & d.ID_khoa & "#" & ID_thi & "#" & ID_phong_thi & "#" & Tui_so
+        tv.trvTui.SelectedNode = tv.trvTui.Nodes.Find(key, True)(0)
+    End Sub
+
+    <Fact>
+    Public Sub ExamMarksByBagAndTheRoundsLock()
+        MarkEntryTests.DangNhap()
+        Dim d As New MarkData("TUI", 3, 3)
+        For Each sv As Integer In d.ID_sv
+            d.Nhap_diem(d.ID_mon(0), sv, 8, 6, -1)
+        Next
+        Dim thi() As Integer = d.To_chuc_thi(d.ID_mon(0))
+        d.Dong_tui(thi(0))
+        Dim msgs As List(Of String) = Ui.Run(Function()
+                                                 Using dc As New DialogCloser()
+                                                     Dim f As New frmNhapDiemTuiThi
+                                                     f.Show()
+                                                     Chon_tui(f.trvPhongThi, d, thi(0), thi(1), 1)
+                                                     Dim dv As DataView = CType(f.grdViewDiem.DataSource, DataView)
+                                                     If dv Is Nothing Then Throw New Exception("no bag: " & String.Join("; ", dc.Messages))
+                                                     For i As Integer = 0 To dv.Count - 1
+                                                         dv(i)("Diem_thi") = 9
+                                                         dv(i).EndEdit()
+                                                     Next
+                                                     f.cmdSave.PerformClick()
+                                                     f.Close()
+                                                     Return dc.Messages
+                                                 End Using
+                                             End Function)
+        ' Bag 1 holds the first room's two papers: their subject mark is 6.5*0.4 + 9*0.6 = 8.
+        Const Sql As String = "SELECT h.TBCHP, t.Locked FROM svDiemHocPhan h JOIN svDiemThi t ON t.ID_diem=h.ID_diem AND t.Lan_thi=h.Lan_thi JOIN svDiem d ON d.ID_diem=h.ID_diem " &
+            "JOIN svToChucThiChiTiet c ON c.ID_sv=d.ID_sv WHERE c.ID_thi=@T AND c.Tui_so=1 AND d.ID_mon=@M"
+        Dim dt As DataTable = Db.Table(Sql, Db.P("@T", thi(0)), Db.P("@M", d.ID_mon(0)))
+        Assert.True(dt.Rows.Count = 2, String.Join("; ", msgs))
+        For Each r As DataRow In dt.Rows
+            Assert.Equal(8.0, CDbl(r("TBCHP")), 2)
+        Next
+        ' The round's lock, bag by bag: the chosen marks of bag 1 are locked.
+        Ui.Run(Sub()
+                   Using dc As New DialogCloser()
+                       Dim f As New frmKhoaDiemHocPhanDotThi
+                       f.Show()
+                       Chon_tui(f.trvPhongThi, d, thi(0), thi(1), 1)
+                       If f.grdViewDiem.DataSource Is Nothing Then Throw New Exception("no bag to lock: " & String.Join("; ", dc.Messages))
+                       f.chkAll.Checked = True
+                       f.cmdLock.PerformClick()
+                       f.Close()
+                   End Using
+               End Sub)
+        dt = Db.Table(Sql, Db.P("@T", thi(0)), Db.P("@M", d.ID_mon(0)))
+        For Each r As DataRow In dt.Rows
+            Assert.Equal(1, CInt(r("Locked")))
+        Next
+    End Sub
+End Class
