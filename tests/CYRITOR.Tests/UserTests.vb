@@ -107,4 +107,27 @@ Public Class UserTests
         Assert.Equal("", String.Join("|", msgs))
         Assert.Contains("admin", names)
     End Sub
+
+    ''' <summary>The report headings of a unit, added in the headings window (menu 4708) and read back by the reports.</summary>
+    <Fact>
+    Public Sub ReportHeadingsAreStored()
+        DossierTests.Prepare()
+        Dim msgs = DossierTests.Run(Sub(d)
+                                        Dim frm As New frmTieuDeBaoCao
+                                        frm.Show()
+                                        Dim dt As DataTable = CType(frm.grdViewTieuDe.DataSource, DataTable)
+                                        Dim r As DataRow = dt.NewRow()
+                                        r("ID_dv") = "Z6A"
+                                        r("Tieu_de_Ten_truong") = "TRƯỜNG THỬ 6A"
+                                        r("Tieu_de_noi_ky") = "Hà Nội"
+                                        dt.Rows.Add(r)
+                                        RecordTests.Fire(frm, "cmdSave_Click")
+                                        frm.Close()
+                                    End Sub)
+        Assert.Equal({"Bạn đã cập nhật thành công !"}, msgs.ToArray())
+        Dim td As New BaoCaoTieuDe_BLL("Z6A", 1)
+        Assert.Equal(1, td.Count)
+        Assert.Equal("TRƯỜNG THỬ 6A", td.BaoCaoTieuDe(0).Tieu_de_Ten_truong)
+        Assert.Equal("Hà Nội", td.BaoCaoTieuDe(0).Tieu_de_noi_ky)
+    End Sub
 End Class
