@@ -1,6 +1,6 @@
 Imports GarviLin.BLL.Business
 
-''' <summary>Log lookup (menu 4705): what the users did in CYRITOR between two dates.</summary>
+''' <summary>Log lookup (menu 4705): what the users did in the programs between two dates.</summary>
 Public Class frmTraCuuLog
     Inherits System.Windows.Forms.Form
 
@@ -24,7 +24,7 @@ Public Class frmTraCuuLog
 
     Private Sub cmdSearch_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdSearch.Click, MyBase.Load
         Try
-            grdViewLog.DataSource = New SuKienNguoiDung_BLL().Load_SuKienNguoiDung_List(gID_ph, dtpTu_ngay.Value.Date, dtpDen_ngay.Value.Date.AddDays(1), txtUserName.Text.Trim).DefaultView
+            grdViewLog.DataSource = New SuKienNguoiDung_BLL().Load_SuKienNguoiDung_List(dtpTu_ngay.Value.Date, dtpDen_ngay.Value.Date.AddDays(1), txtUserName.Text.Trim).DefaultView
         Catch ex As Exception
             Thongbao(ex.Message, MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
         End Try

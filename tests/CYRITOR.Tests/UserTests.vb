@@ -130,4 +130,22 @@ Public Class UserTests
         Assert.Equal("TRƯỜNG THỬ 6A", td.BaoCaoTieuDe(0).Tieu_de_Ten_truong)
         Assert.Equal("Hà Nội", td.BaoCaoTieuDe(0).Tieu_de_noi_ky)
     End Sub
+
+    ''' <summary>The log lookup lists the events of the dates chosen, of the user typed.</summary>
+    <Fact>
+    Public Sub LogLookupListsTheUsersEvents()
+        DossierTests.Prepare()
+        Db.Exec("INSERT INTO htSuKienNguoiDung (ID_phan_he, Su_kien, UserName, Thoi_diem, May_tram, Noi_dung, Chuc_nang) VALUES (9, 1, 'nhatky6a', LOCALTIMESTAMP, '127.0.0.1', 'Đăng nhập', 'Login')")
+        Dim rows As New List(Of String)
+        Dim msgs = DossierTests.Run(Sub(d)
+                                        Dim frm As New frmTraCuuLog
+                                        frm.Show()
+                                        frm.txtUserName.Text = "nhatky6a"
+                                        frm.cmdSearch.PerformClick()
+                                        rows.AddRange(CType(frm.grdViewLog.DataSource, DataView).Cast(Of DataRowView)().Select(Function(r) r("UserName").ToString & " " & r("Noi_dung").ToString))
+                                        frm.Close()
+                                    End Sub)
+        Assert.Equal("", String.Join("|", msgs))
+        Assert.Equal({"nhatky6a Đăng nhập"}, rows.ToArray())
+    End Sub
 End Class
