@@ -26,8 +26,8 @@ Namespace GarviLin.BLL.Business
 
         ''' <summary>The students of the classes this object was made for.</summary>
         Public Function Danh_sach_sinh_vien() As DataTable
-            ' ID_dt is the class's programme, ID_dt2 the second-major programme (0 when none): the marks forms enter marks on one or the other.
-            Return UDB.SelectTable("SELECT s.ID_sv, s.Ma_sv, s.Ho_ten, s.Ngay_sinh, s.ID_lop, l.Ten_lop, l.ID_dt, " & _
+            ' Chon is the tick of the lists; ID_dt is the class's programme, ID_dt2 the second-major programme (0 when none): the marks forms enter marks on one or the other.
+            Return UDB.SelectTable("SELECT FALSE AS Chon, s.ID_sv, s.Ma_sv, s.Ho_ten, s.Ngay_sinh, s.ID_lop, l.Ten_lop, l.ID_he, l.ID_khoa, l.Khoa_hoc, l.ID_dt, " & _
                 "COALESCE((SELECT MIN(n.ID_dt2) FROM svDanhSachNganh2 n WHERE n.ID_sv = s.ID_sv AND n.Ngung_hoc = 0 AND n.Thoi_hoc = 0), 0) AS ID_dt2 " & _
                 "FROM svSinhVien s JOIN svLop l ON l.ID_lop = s.ID_lop " & _
                 "WHERE s.ID_lop = ANY (string_to_array(@dsID_lop, ',')::integer[]) ORDER BY l.Ten_lop, s.Ma_sv", Lop(mdsID_lop))

@@ -1,0 +1,74 @@
+Imports UniMark
+
+''' <summary>A student's transcript (frmBangDiemChiTietSinhVien) and its printing through frmReportView.</summary>
+Public Class TranscriptTests
+    ''' <summary>Picks the test class in a system/faculty/intake/major/class selector.</summary>
+    Friend Shared Sub Chon_lop(ByVal h As HeKhoaKhoaLop, ByVal d As MarkData)
+        h.cmbID_he.SelectedValue = d.ID_he
+        h.cmbID_khoa.SelectedValue = d.ID_khoa
+        h.cmbKhoa_hoc.SelectedValue = d.Khoa_hoc
+        h.cmbID_chuyen_nganh.SelectedValue = d.ID_chuyen_nganh
+        h.cmbID_lop.SelectedValue = d.ID_lop
+    End Sub
+
+    ''' <summary>Makes the student's row the current row of a student list.</summary>
+    Friend Shared Sub Chon_sv(ByVal g As DataGridView, ByVal ID_sv As Integer)
+        Dim dv As DataView = CType(g.DataSource, DataView)
+        Dim c As Integer = -1
+        For Each col As DataGridViewColumn In g.Columns
+            If col.Visible Then c = col.Index : Exit For
+        Next
+        For i As Integer = 0 To dv.Count - 1
+            If CInt(dv(i)("ID_sv")) = ID_sv Then g.CurrentCell = g.Rows(i).Cells(c) : Return
+        Next
+        Throw New Exception("student not in the list")
+    End Sub
+
+    <Fact>
+    Public Sub WholeCourseTranscriptIsPrintedWithItsSubjects()
+        MarkEntryTests.DangNhap()
+        Dim d As New MarkData("BDT", 2, 3, 2)
+        d.Nhap_diem(d.ID_mon(0), d.ID_sv(0), 8, 6, 7)
+        d.Nhap_diem(d.ID_mon(1), d.ID_sv(0), 8, 6, 9)
+        Db.Exec("DELETE FROM svBaoCaoNoiDung WHERE Ten_bao_cao='BangDiemToanKhoaNienChe'")
+        Db.Exec("INSERT INTO svBaoCaoNoiDung (Ten_bao_cao, Noi_dung) VALUES ('BangDiemToanKhoaNienChe', @N)", Db.P("@N",
+            "<Reports><Report><Name>BangDiemToanKhoaNienChe</Name><Fields>" &
+            "<Field><Name>Tieu_de1</Name><Section>3</Section><Text></Text><Calculated>0</Calculated></Field>" &
+            "<Field><Name>Mon</Name><Section>0</Section><Text>Ten_mon &amp; "": "" &amp; TBCHP</Text><Calculated>-1</Calculated></Field>" &
+            "</Fields></Report></Reports>"))
+        Dim ten As String = "", rows As DataView = Nothing
+        Dim msgs As List(Of String) = Ui.Run(Function()
+                                                 Using dc As New DialogCloser()
+                                                     dc.OnForm = Function(x As Form)
+                                                                     Dim rv As frmReportView = TryCast(x, frmReportView)
+                                                                     If rv Is Nothing Then Return False
+                                                                     ten = rv.mReportName
+                                                                     rows = TryCast(rv.C1Report1.DataSource.Recordset, DataView)
+                                                                     rv.Close()
+                                                                     Return True
+                                                                 End Function
+                                                     Dim f As New frmBangDiemChiTietSinhVien
+                                                     f.Show()
+                                                     Chon_lop(f.HeKhoaKhoaLop1, d)
+                                                     f.cmbBangdiem.SelectedIndex = 2
+                                                     f.cmbMau.SelectedIndex = 0
+                                                     f.chkIn_truc_tiep.Checked = False
+                                                     Chon_sv(f.grdViewDanhSachSinhVien, d.ID_sv(0))
+                                                     f.cmdPrint.PerformClick()
+                                                     f.Close()
+                                                     Return dc.Messages
+                                                 End Using
+                                             End Function)
+        Assert.True(ten = "BangDiemToanKhoaNienChe", "printed: '" & ten & "' " & String.Join("; ", msgs))
+        Assert.Equal(2, rows.Count)
+        Dim diem As New Dictionary(Of Integer, Double)
+        For Each r As DataRowView In rows
+            diem(CInt(r("ID_mon"))) = CDbl(r("TBCHP"))
+        Next
+        ' The subjects' marks: 6.5*0.4 + exam*0.6.
+        Assert.Equal(6.8, diem(d.ID_mon(0)), 2)
+        Assert.Equal(8.0, diem(d.ID_mon(1)), 2)
+        ' Every row carries the student's average over the credits: (6.8*3 + 8*2) / 5 = 7.28.
+        Assert.Equal(7.28, CDbl(rows(0)("TBCHT10")), 2)
+    End Sub
+End Class
