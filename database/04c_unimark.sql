@@ -12,3 +12,23 @@ ALTER TABLE svDanhSachTotNghiep ADD COLUMN IF NOT EXISTS Ket_qua_tham_tra varcha
 -- ===== Nationalities the diploma details pick from =====
 CREATE TABLE IF NOT EXISTS svQuocTich (ID_quoc_tich serial PRIMARY KEY, Quoc_tich varchar(100) NOT NULL DEFAULT '');
 INSERT INTO svQuocTich (ID_quoc_tich, Quoc_tich) VALUES (1, 'Việt Nam') ON CONFLICT DO NOTHING;
+
+-- ===== Graduates as the review's grid reads them =====
+-- Its own names for the round, averages, class of degree and who reviewed, kept equal to the stored ones.
+ALTER TABLE svDanhSachTotNghiep ADD COLUMN IF NOT EXISTS Lan_thu integer GENERATED ALWAYS AS (Lan_xet) STORED;
+ALTER TABLE svDanhSachTotNghiep ADD COLUMN IF NOT EXISTS TBCHT_Toan_khoa numeric GENERATED ALWAYS AS (TBCHT10) STORED;
+ALTER TABLE svDanhSachTotNghiep ADD COLUMN IF NOT EXISTS TBCHT_Tot_nghiep10 numeric GENERATED ALWAYS AS (TBCHT10) STORED;
+ALTER TABLE svDanhSachTotNghiep ADD COLUMN IF NOT EXISTS Xep_loai_tot_nghiep varchar(50) GENERATED ALWAYS AS (Xep_loai) STORED;
+ALTER TABLE svDanhSachTotNghiep ADD COLUMN IF NOT EXISTS CreateUserName varchar(50) GENERATED ALWAYS AS (UserName) STORED;
+ALTER TABLE svDanhSachTotNghiep ADD COLUMN IF NOT EXISTS CreateDate timestamp GENERATED ALWAYS AS (Ngay_xet) STORED;
+-- The thesis subject and up to three condition (DK) and graduation exam (TN) subjects with their marks (blank: none).
+ALTER TABLE svDanhSachTotNghiep ADD COLUMN IF NOT EXISTS Ten_mon_khoa_luan varchar(300) NOT NULL DEFAULT '';
+ALTER TABLE svDanhSachTotNghiep ADD COLUMN IF NOT EXISTS TBCHP_Mon_khoa_luan numeric;
+DO $$ BEGIN
+  FOR i IN 1..3 LOOP
+    EXECUTE format('ALTER TABLE svDanhSachTotNghiep ADD COLUMN IF NOT EXISTS Ten_Mon_DK%s varchar(300) NOT NULL DEFAULT ''''', i);
+    EXECUTE format('ALTER TABLE svDanhSachTotNghiep ADD COLUMN IF NOT EXISTS TBCHP_Mon_DK%s numeric', i);
+    EXECUTE format('ALTER TABLE svDanhSachTotNghiep ADD COLUMN IF NOT EXISTS Ten_Mon_TN%s varchar(300) NOT NULL DEFAULT ''''', i);
+    EXECUTE format('ALTER TABLE svDanhSachTotNghiep ADD COLUMN IF NOT EXISTS TBCHP_Mon_TN%s numeric', i);
+  END LOOP;
+END $$;

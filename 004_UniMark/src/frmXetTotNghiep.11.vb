@@ -148,37 +148,20 @@ Partial Public Class frmXetTotNghiep
                     If Lock_diem = False Then
                         Lock_diem = True
                     End If
-                    Dim icCell As New System.Windows.Forms.DataGridViewImageCell()
-                    icCell.Value = My.Resources.Locked
-                    icCell.ImageLayout = System.Windows.Forms.DataGridViewImageCellLayout.Normal
-
-                    ' The whole cell is replaced by a new image cell rather than just having its
-                    ' Value set.
-                    grdViewTotNghiep.Rows.Item(id_row).Cells("imgLock") = icCell
-
-                    Dim icCell1 As New System.Windows.Forms.DataGridViewImageCell()
-                    icCell1.Value = My.Resources.Locked
-                    icCell1.ImageLayout = System.Windows.Forms.DataGridViewImageCellLayout.Normal
+                    ' The image cell keeps its place in the row and takes the icon as its Value
+                    ' (putting a new cell in its place shifts the row's cells under Mono).
+                    grdViewTotNghiep.Rows.Item(id_row).Cells("imgLock").Value = My.Resources.Locked
 
                     ' Uses the same index in the second grid. This only works because both grids
                     ' are bound to the same DefaultView and so have the same rows in the same
                     ' order.
-                    grdViewTotNghiepCapPhat.Rows.Item(id_row).Cells("imgLock1") = icCell1
+                    grdViewTotNghiepCapPhat.Rows.Item(id_row).Cells("imgLock1").Value = My.Resources.Locked
                     ' Locked rows become read-only in the issuing grid. The Else branch sets
                     ' ReadOnly back, so a row that is unlocked after a reload can be edited again.
                     grdViewTotNghiepCapPhat.Rows.Item(id_row).ReadOnly = True
                 Else
-                    Dim icCell As New System.Windows.Forms.DataGridViewImageCell()
-                    icCell.Value = My.Resources.Add
-                    icCell.ImageLayout = System.Windows.Forms.DataGridViewImageCellLayout.Normal
-
-                    grdViewTotNghiep.Rows.Item(id_row).Cells("imgLock") = icCell
-
-                    Dim icCell1 As New System.Windows.Forms.DataGridViewImageCell()
-                    icCell1.Value = My.Resources.Add
-                    icCell1.ImageLayout = System.Windows.Forms.DataGridViewImageCellLayout.Normal
-
-                    grdViewTotNghiepCapPhat.Rows.Item(id_row).Cells("imgLock1") = icCell1
+                    grdViewTotNghiep.Rows.Item(id_row).Cells("imgLock").Value = My.Resources.Add
+                    grdViewTotNghiepCapPhat.Rows.Item(id_row).Cells("imgLock1").Value = My.Resources.Add
                     grdViewTotNghiepCapPhat.Rows.Item(id_row).ReadOnly = False
                 End If
             Next
