@@ -148,4 +148,25 @@ Public Class UserTests
         Assert.Equal("", String.Join("|", msgs))
         Assert.Equal({"nhatky6a Đăng nhập"}, rows.ToArray())
     End Sub
+
+    ''' <summary>Outside hosts stay closed: the feedback mail goes through the licence client, which refuses; the database backup needs SQL Server with the licence server's login, and reports its failure.</summary>
+    <Fact>
+    Public Sub FeedbackAndBackupReportTheClosedLicencePath()
+        DossierTests.Prepare()
+        Dim msgs = DossierTests.Run(Sub(d)
+                                        Dim fb As New frmFeedback
+                                        fb.Show()
+                                        fb.txtTieu_de.Text = "Góp ý"
+                                        fb.txtNoi_dung.Text = "Nội dung góp ý"
+                                        fb.cmdSend.PerformClick()
+                                        fb.Close()
+                                        Dim bk As New frmBackUpDataBase
+                                        bk.Show()
+                                        bk.cmdBackUp.PerformClick()
+                                        bk.Close()
+                                    End Sub)
+        Assert.Equal(2, msgs.Count)
+        Assert.Equal("Không gửi được phản hồi, hãy thử lại sau !", msgs(0))
+        Assert.StartsWith("Bạn sao lưu không thành công cơ sở dữ liệu.", msgs(1))
+    End Sub
 End Class
