@@ -79,7 +79,9 @@ Public Class MarkData
     End Function
 
     ''' <summary>Stores one subject mark through DiemMonHoc: component marks (CC, GK) and the exam mark.</summary>
-    Public Sub Nhap_diem(ByVal ID_mon As Integer, ByVal ID_sv As Integer, ByVal CC As Double, ByVal GK As Double, ByVal Thi As Double, Optional ByVal Hoc_ky As Integer = 1, Optional ByVal Lan_thi As Integer = 1)
+    Public Sub Nhap_diem(ByVal ID_mon As Integer, ByVal ID_sv As Integer, ByVal CC As Double, ByVal GK As Double, ByVal Thi As Double, Optional ByVal Hoc_ky As Integer = 1, Optional ByVal Lan_thi As Integer = 1, Optional ByVal ID_dt As Integer = 0)
+        ' ID_dt: the programme the mark belongs to (another one for a second major); the class's by default.
+        If ID_dt = 0 Then ID_dt = Me.ID_dt
         Dim c As New GarviLin.MarkCore.Business.DiemMonHoc(ID_he, 1, Hoc_ky, Nam_hoc, ID_mon, dsID_lop, DanhSach(), False)
         Dim d As New GarviLin.MarkCore.Entity.Diem With {.ID_sv = ID_sv, .ID_mon = ID_mon, .ID_dt = ID_dt, .Hoc_ky = Hoc_ky, .Nam_hoc = Nam_hoc, .UserName = "admin"}
         If Lan_thi = 1 Then

@@ -115,7 +115,11 @@ Namespace GarviLin.MarkCore.Business
         ''' exam mark 0.
         ''' </summary>
         Public Sub Tinh_diem_hoc_phan(ByVal ID_diem As Integer)
-            Dim dtTP As DataTable = Query("SELECT ID_thanh_phan, Diem, Ty_le, Ty_le_nhom FROM svDiemThanhPhan WHERE ID_diem=@ID_diem AND Lan_hoc=@Lan_hoc AND Hoc_ky=@Hoc_ky AND Nam_hoc=@Nam_hoc ORDER BY Lan_kiem_tra", _
+            ' The component marks of the study attempt: those of this term, or, for an exam sat in a
+            ' later term than the course (a deferred or second exam), those of the attempt's latest term.
+            Dim dtTP As DataTable = Query("SELECT ID_thanh_phan, Diem, Ty_le, Ty_le_nhom FROM svDiemThanhPhan t WHERE ID_diem=@ID_diem AND Lan_hoc=@Lan_hoc " & _
+                "AND (Nam_hoc, Hoc_ky) = (SELECT x.Nam_hoc, x.Hoc_ky FROM svDiemThanhPhan x WHERE x.ID_diem=@ID_diem AND x.Lan_hoc=@Lan_hoc " & _
+                "ORDER BY (x.Hoc_ky=@Hoc_ky AND x.Nam_hoc=@Nam_hoc) DESC, x.Nam_hoc DESC, x.Hoc_ky DESC LIMIT 1) ORDER BY Lan_kiem_tra", _
                 P("@ID_diem", ID_diem), P("@Lan_hoc", mLan_hoc), P("@Hoc_ky", mHoc_ky), P("@Nam_hoc", mNam_hoc))
             Dim diem As New Dictionary(Of Integer, Double())
             For Each r As DataRow In dtTP.Rows
