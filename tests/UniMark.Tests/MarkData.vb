@@ -63,6 +63,17 @@ Public Class MarkData
         bll.DongTuiThi(bll.DanhSachPhongThi(ID_thi), bll.DanhSachSinhVienDongTuiThi(ID_thi, 0), ID_thi, 10, 0, 1, Ten)
     End Sub
 
+    ''' <summary>The subject taught in the first term as a credit class holding the whole class: {ID_mon_tc, ID_lop_tc}.</summary>
+    Public Function Lop_tin_chi(ByVal ID_mon As Integer) As Integer()
+        Dim tc As Integer = CInt(Db.Scalar("INSERT INTO svMonTinChi (ID_mon, ID_he, ID_khoa, Hoc_ky, Nam_hoc, So_tin_chi) VALUES (@M, @H, @K, 1, @NH, 3) RETURNING ID_mon_tc",
+            Db.P("@M", ID_mon), Db.P("@H", ID_he), Db.P("@K", ID_khoa), Db.P("@NH", Nam_hoc)))
+        Dim lop As Integer = CInt(Db.Scalar("INSERT INTO svLopTinChi (ID_mon_tc, Ten_lop_tc) VALUES (@TC, @T) RETURNING ID_lop_tc", Db.P("@TC", tc), Db.P("@T", Ten & "-TC")))
+        For Each sv As Integer In ID_sv
+            Db.Exec("INSERT INTO svDanhSachLopTinChi (ID_lop_tc, ID_sv) VALUES (@L, @S)", Db.P("@L", lop), Db.P("@S", sv))
+        Next
+        Return {tc, lop}
+    End Function
+
     Public ReadOnly Property dsID_lop As String
         Get
             Return "0," & ID_lop
