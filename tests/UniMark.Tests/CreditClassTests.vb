@@ -1,9 +1,9 @@
 Imports UniMark
 
-''' <summary>Exam marks entered by credit class.</summary>
+''' <summary>Exam marks entered and locked by credit class.</summary>
 Public Class CreditClassTests
     <Fact>
-    Public Sub ExamMarksByCreditClassGiveTheSubjectMark()
+    Public Sub ExamMarksByCreditClassAndTheClassLock()
         MarkEntryTests.DangNhap()
         Dim d As New MarkData("LTC", 3, 3)
         For Each sv As Integer In d.ID_sv
@@ -27,5 +27,23 @@ Public Class CreditClassTests
         For Each r As DataRow In dt.Rows
             Assert.True(Math.Abs(Math.Round(6.5 * 0.4 + CDbl(r("Diem_thi")) * 0.6, 1, MidpointRounding.AwayFromZero) - CDbl(r("TBCHP"))) < 0.01, String.Join("; ", msgs))
         Next
+        ' The credit class's lock: its exam marks are locked, chosen all at once.
+        msgs = Ui.Run(Function()
+                          Using dc As New DialogCloser()
+                              Dim f As New frmKhoaDulieuDiemThiLopTinChi
+                              f.Show()
+                              f.trvLopTinChi.cmbHoc_ky.SelectedIndex = 0
+                              f.trvLopTinChi.cmbNam_hoc.Text = d.Nam_hoc
+                              Dim key As String = d.ID_he & "#" & d.ID_khoa & "#" & tc(0) & "#" & tc(1)
+                              f.trvLopTinChi.trvLopTC.SelectedNode = f.trvLopTinChi.trvLopTC.Nodes.Find(key, True)(0)
+                              If f.grdViewDiem.DataSource Is Nothing Then Throw New Exception("no class to lock: " & String.Join("; ", dc.Messages))
+                              f.chkAll.Checked = True
+                              f.cmdLock.PerformClick()
+                              f.Close()
+                              Return dc.Messages
+                          End Using
+                      End Function)
+        Assert.True(CLng(Db.Scalar("SELECT COUNT(*) FROM svDiemThi t JOIN svDiem d ON d.ID_diem=t.ID_diem WHERE d.ID_mon=@M AND t.Locked=0", Db.P("@M", d.ID_mon(0)))) = 0,
+            String.Join("; ", msgs))
     End Sub
 End Class
