@@ -152,4 +152,41 @@ Public Class RecordTests
         Assert.Equal("Học viện 6a", dt.Rows(0)("Ten_don_vi_boi_duong").ToString)
         Assert.Equal("Loại giỏi", dt.Rows(0)("Ghi_chu_boi_duong").ToString)
     End Sub
+
+    ''' <summary>A period of the career and an appointment to a post, added in their dossier tabs.</summary>
+    <Fact>
+    Public Sub CareerPeriodAndAppointmentAreAdded()
+        Dim id As Integer = DossierTests.Prepare()
+        Dim msgs = DossierTests.Run(Sub(d)
+                                        Dim f As New Form
+                                        Dim ct As New QuaTrinhCongTac
+                                        Dim cv As New QuaTrinhChucVu
+                                        f.Controls.Add(ct)
+                                        f.Controls.Add(cv)
+                                        f.Show()
+                                        ct.Load_CongTacTrongNuoc(id)
+                                        Fire(ct, "cmdAdd_Click")
+                                        ct.dtpTu_ngay_cong_tac.Value = New Date(2010, 1, 1)
+                                        ct.dtpTu_ngay_cong_tac.Checked = True
+                                        ct.txtDon_vi_cong_tac.Text = "Sở Giáo dục 6a"
+                                        ct.txtChuc_vu_cong_tac.Text = "Chuyên viên"
+                                        Fire(ct, "cmdSave_Click")
+                                        cv.Load_QuaTrinhChucVu(id)
+                                        Fire(cv, "cmdAdd_Click")
+                                        cv.cmbChuc_vu.SelectedIndex = 0
+                                        cv.cmbHinh_thuc_bo_nhiem.SelectedIndex = 0
+                                        cv.dtpTu_ngay_bo_nhiem.Value = New Date(2020, 7, 1)
+                                        cv.dtpTu_ngay_bo_nhiem.Checked = True
+                                        cv.txtSo_quyet_dinh_bo_nhiem.Text = "BN-6A/2020"
+                                        cv.chkTrang_thai_hieu_luc.Checked = True
+                                        Fire(cv, "cmdSave_Click")
+                                        f.Close()
+                                    End Sub)
+        Assert.Equal({"Bạn đã thêm mới thành công!", "Bạn đã thêm mới thành công!"}, msgs.ToArray())
+        Assert.Equal("Sở Giáo dục 6a", Db.Scalar("SELECT Don_vi_cong_tac FROM hrCongTacTrongNuoc WHERE ID_can_bo = @ID", Db.P("@ID", id)).ToString)
+        Dim bn As DataRow = Db.Table("SELECT So_quyet_dinh_bo_nhiem, Trang_thai_hieu_luc, Tu_ngay_bo_nhiem FROM hrBoNhiemChucVu WHERE ID_can_bo = @ID", Db.P("@ID", id)).Rows(0)
+        Assert.Equal("BN-6A/2020", bn("So_quyet_dinh_bo_nhiem").ToString)
+        Assert.Equal(1, CInt(bn("Trang_thai_hieu_luc")))
+        Assert.Equal(New Date(2020, 7, 1), CDate(bn("Tu_ngay_bo_nhiem")).Date)
+    End Sub
 End Class
