@@ -58,6 +58,9 @@ Public Class frmToChucThiDongTuiThuCong
             grdViewDanhSach.EndEdit()
             Dim dv As DataView = grdViewDanhSach.DataSource
             If dv Is Nothing Then Exit Sub
+            ' The row under the cursor keeps its edit open until it is left; it is closed here so
+            ' that its changes count as well.
+            Me.BindingContext(dv).EndCurrentEdit()
             Dim n As Integer = 0
             For i As Integer = 0 To dv.Count - 1
                 If dv(i).Row.RowState = DataRowState.Modified Then

@@ -7,11 +7,11 @@ Public Class ExamTests
         Dim f As frmPhongHocList = UniMarkApp.Mo(Of frmPhongHocList)("3798")
         Ui.Run(Sub()
                    Using dc As New DialogCloser(MsgBoxResult.Yes)
-                       Dim dv As DataView = f.grdViewPhongHoc.DataSource
-                       Dim r As DataRowView = dv.AddNew()
+                       Dim dt As DataTable = CType(f.grdViewPhongHoc.DataSource, DataView).Table
+                       Dim r As DataRow = dt.NewRow()
                        r("Ten_phong") = "P-ETR1"
                        r("So_cho_thi") = 40
-                       r.EndEdit()
+                       dt.Rows.Add(r)
                        f.cmdSave.PerformClick()
                    End Using
                End Sub)

@@ -16,9 +16,11 @@ Public NotInheritable Class UniMarkApp
                                dc.OnForm = Function(f)
                                                Dim l As frmLogin = TryCast(f, frmLogin)
                                                If l Is Nothing Then Return False
-                                               l.txtUserName.Text = "admin"
-                                               l.txtPassWord.Text = "Admin@2026"
-                                               l.cmdDangNhap.PerformClick()
+                                               l.BeginInvoke(New MethodInvoker(Sub()
+                                                                                   l.txtUserName.Text = "admin"
+                                                                                   l.txtPassWord.Text = "Admin@2026"
+                                                                                   l.cmdDangNhap.PerformClick()
+                                                                               End Sub))
                                                Return True
                                            End Function
                                mMain = UniMark.My.MyProject.Forms.frmMain
@@ -37,7 +39,9 @@ Public NotInheritable Class UniMarkApp
                           Using dc As New DialogCloser()
                               GetType(frmMain).GetMethod("Show_form", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(m, New Object() {ID})
                               Application.DoEvents()
-                              Return m.MdiChildren.OfType(Of T)().LastOrDefault()
+                              Dim f As T = m.MdiChildren.OfType(Of T)().LastOrDefault()
+                              If f Is Nothing Then Throw New Exception("Function " & ID & " opened no " & GetType(T).Name & ": " & String.Join(" | ", dc.Messages))
+                              Return f
                           End Using
                       End Function)
     End Function
@@ -53,7 +57,9 @@ Public NotInheritable Class UniMarkApp
         dc.OnForm = Function(f)
                         Dim d As T = TryCast(f, T)
                         If d Is Nothing Then Return False
-                        fill(d)
+                        ' Filled from the dialog's own message loop, so that the messages its buttons
+                        ' show are answered by the next tick.
+                        d.BeginInvoke(New MethodInvoker(Sub() fill(d)))
                         Return True
                     End Function
         Return dc
