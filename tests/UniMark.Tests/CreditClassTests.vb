@@ -1,6 +1,6 @@
 Imports UniMark
 
-''' <summary>Exam marks entered and locked by credit class.</summary>
+''' <summary>Exam marks entered and locked by credit class, and entered by class of the teaching plan.</summary>
 Public Class CreditClassTests
     <Fact>
     Public Sub ExamMarksByCreditClassAndTheClassLock()
@@ -45,5 +45,32 @@ Public Class CreditClassTests
                       End Function)
         Assert.True(CLng(Db.Scalar("SELECT COUNT(*) FROM svDiemThi t JOIN svDiem d ON d.ID_diem=t.ID_diem WHERE d.ID_mon=@M AND t.Locked=0", Db.P("@M", d.ID_mon(0)))) = 0,
             String.Join("; ", msgs))
+    End Sub
+
+    <Fact>
+    Public Sub ExamMarksByPlanClassGiveTheSubjectMark()
+        MarkEntryTests.DangNhap()
+        Dim d As New MarkData("LKH", 3, 3)
+        For Each sv As Integer In d.ID_sv
+            d.Nhap_diem(d.ID_mon(0), sv, 8, 6, -1)
+        Next
+        ' The class studies the subject of its teaching plan in a credit class of the term.
+        d.Lop_tin_chi(d.ID_mon(0))
+        Dim msgs As List(Of String) = Ui.Run(Function()
+                                                 Using dc As New DialogCloser()
+                                                     Dim f As New frmNhapDiemThiLopKeHoach
+                                                     f.Show()
+                                                     Dim r As Boolean = f.AutoTest(d.ID_he, d.ID_lop, d.ID_mon(0), 1, d.Nam_hoc)
+                                                     dc.Messages.Add("AutoTest=" & r)
+                                                     f.Close()
+                                                     Return dc.Messages
+                                                 End Using
+                                             End Function)
+        Dim dt As DataTable = Db.Table("SELECT t.Diem_thi, h.TBCHP FROM svDiemThi t JOIN svDiem d ON d.ID_diem=t.ID_diem LEFT JOIN svDiemHocPhan h ON h.ID_diem=t.ID_diem AND h.Lan_thi=t.Lan_thi " &
+            "WHERE d.ID_mon=@M", Db.P("@M", d.ID_mon(0)))
+        Assert.True(dt.Rows.Count > 0, String.Join("; ", msgs))
+        For Each r As DataRow In dt.Rows
+            Assert.True(Math.Abs(Math.Round(6.5 * 0.4 + CDbl(r("Diem_thi")) * 0.6, 1, MidpointRounding.AwayFromZero) - CDbl(r("TBCHP"))) < 0.01, String.Join("; ", msgs))
+        Next
     End Sub
 End Class
