@@ -257,7 +257,7 @@ Public Class ThongTinChinhTri
       oHoSoChinhTri.Nhom_mau = cmbNhom_mau.Text
       oHoSoChinhTri.Noi_ket_nap_dang = txtNoi_ket_nap_dang.Text
       oHoSoChinhTri.Noi_vao_doan = txtNoi_vao_doan.Text
-      oHoSoChinhTri.Phan_tram_thuong_tat = txtPhan_tram_thuong_tat.Text
+      If txtPhan_tram_thuong_tat.Text <> "" Then oHoSoChinhTri.Phan_tram_thuong_tat = txtPhan_tram_thuong_tat.Text
       oHoSoChinhTri.So_the_dang_vien = txtSo_the_dang_vien.Text
       oHoSoChinhTri.So_truong_cong_tac = txtSo_truong_cong_tac.Text
       oHoSoChinhTri.Tham_gia_quan_doi = chkTham_gia_quan_doi.Checked

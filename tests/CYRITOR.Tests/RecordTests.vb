@@ -189,4 +189,34 @@ Public Class RecordTests
         Assert.Equal(1, CInt(bn("Trang_thai_hieu_luc")))
         Assert.Equal(New Date(2020, 7, 1), CDate(bn("Tu_ngay_bo_nhiem")).Date)
     End Sub
+
+    ''' <summary>The political data and a yearly evaluation kept from their dossier tabs.</summary>
+    <Fact>
+    Public Sub PoliticalDataAndEvaluationAreKept()
+        Dim id As Integer = DossierTests.Prepare()
+        Dim msgs = DossierTests.Run(Sub(d)
+                                        Dim f As New Form
+                                        Dim ct As New ThongTinChinhTri
+                                        Dim dg As New DanhGiaCanBoControl
+                                        f.Controls.Add(ct)
+                                        f.Controls.Add(dg)
+                                        f.Show()
+                                        ct.Load_ThongTinChinhTri(id)
+                                        ct.chkDang_vien.Checked = True
+                                        ct.txtDanh_hieu_phong_tang.Text = "Nhà giáo ưu tú"
+                                        Fire(ct, "cmdSave_Click")
+                                        dg.Load_QuaTrinhDanhGia(id)
+                                        Fire(dg, "cmdAdd_Click")
+                                        dg.cmbNamDanhGia.SelectedValue = 2024
+                                        dg.txtTong_diem_danh_gia.Text = "92"
+                                        dg.cmbKet_qua_danh_gia.SelectedIndex = 0
+                                        Fire(dg, "cmdSave_Click")
+                                        f.Close()
+                                    End Sub)
+        Assert.Equal({"Bạn đã cập nhật thành công thông tin nhân sự !", "Lưu thành công!"}, msgs.ToArray())
+        Dim ct2 As DataRow = Db.Table("SELECT Dang_vien, Danh_hieu_phong_tang, Trinh_do_ngoai_ngu FROM hrHoSoChinhTri WHERE ID_can_bo = @ID", Db.P("@ID", id)).Rows(0)
+        Assert.Equal(1, CInt(ct2("Dang_vien")))
+        Assert.Equal("Nhà giáo ưu tú", ct2("Danh_hieu_phong_tang").ToString)
+        Assert.Equal(92D, CDec(Db.Scalar("SELECT Tong_diem_danh_gia FROM hrDanhGiaCanBo WHERE ID_can_bo = @ID AND Nam_danh_gia = 2024", Db.P("@ID", id))))
+    End Sub
 End Class
