@@ -219,4 +219,72 @@ Public Class RecordTests
         Assert.Equal("Nhà giáo ưu tú", ct2("Danh_hieu_phong_tang").ToString)
         Assert.Equal(92D, CDec(Db.Scalar("SELECT Tong_diem_danh_gia FROM hrDanhGiaCanBo WHERE ID_can_bo = @ID AND Nam_danh_gia = 2024", Db.P("@ID", id))))
     End Sub
+
+    ''' <summary>
+    ''' The other record tabs of the dossier each add one record: professional training, work
+    ''' abroad, research project, published work, deputy's term, Party post, supervised student and
+    ''' own history.
+    ''' </summary>
+    <Fact>
+    Public Sub EveryOtherRecordTabAddsARecord()
+        Dim id As Integer = DossierTests.Prepare()
+        Dim msgs = DossierTests.Run(Sub(d)
+                                        Dim f As New Form
+                                        f.Show()
+                                        Dim dt As New QuaTrinhDaoTao : f.Controls.Add(dt) : dt.Load_QuaTrinhDapTaoChuyenMon(id)
+                                        Fire(dt, "cmdAdd_Click")
+                                        dt.cmbTrinh_do_dao_tao.SelectedIndex = 0
+                                        dt.txtChuyen_nganh_dao_tao.Text = "Toán học"
+                                        dt.txtTu_thang_nam_dao_tao.Text = "09/2000"
+                                        dt.txtDen_thang_nam_dao_tao.Text = "06/2004"
+                                        Fire(dt, "cmdSave_Click")
+                                        Dim nn As New QuaTrinhCongTacNuocNgoai : f.Controls.Add(nn) : nn.Load_CongTacNuocNgoai(id)
+                                        Fire(nn, "cmdAdd_Click")
+                                        nn.cmbQuoc_gia_cong_tac_NN.SelectedIndex = 0
+                                        nn.dtpTu_ngay_cong_tac_NN.Value = New Date(2019, 3, 1) : nn.dtpTu_ngay_cong_tac_NN.Checked = True
+                                        nn.dtpDen_ngay_cong_tac_NN.Value = New Date(2019, 3, 20) : nn.dtpDen_ngay_cong_tac_NN.Checked = True
+                                        Fire(nn, "cmdSave_Click")
+                                        Dim dtk As New DeTaiKhoaHoc : f.Controls.Add(dtk) : dtk.Load_ThongTin_DeTaiNghienCuuKhoaHoc(id)
+                                        Fire(dtk, "cmdAdd_Click_1")
+                                        dtk.txtTen_de_tai.Text = "Đề tài 6a"
+                                        dtk.txtCap_thuc_hien.Text = "Cấp bộ"
+                                        Fire(dtk, "cmdSave_Click")
+                                        Dim ctk As New frmCongTrinhKhoaHoc : f.Controls.Add(ctk) : ctk.Load_ThongTin_CongTrinh_KhoaHoc(id)
+                                        Fire(ctk, "cmdAdd_Click_1")
+                                        ctk.txtTen_cong_trinh_khoa_hoc.Text = "Bài báo 6a"
+                                        Fire(ctk, "cmdSave_Click")
+                                        Dim db As New QuaTrinhDBQHHDND : f.Controls.Add(db) : db.Load_QuaTrinhDaiBieuQHHDND(id)
+                                        Fire(db, "cmdAdd_Click")
+                                        db.radLoai_hinh_dai_bieu_HDND.Checked = True
+                                        db.txtNhiem_ky.Text = "2021-2026"
+                                        db.dtpTu_ngay_dai_bieu_QH.Value = New Date(2021, 6, 1) : db.dtpTu_ngay_dai_bieu_QH.Checked = True
+                                        db.dtpDen_ngay_dai_bieu_QH.Value = New Date(2026, 6, 1) : db.dtpDen_ngay_dai_bieu_QH.Checked = True
+                                        Fire(db, "cmdSave_Click")
+                                        Dim dd As New QuaTrinhDangDoan : f.Controls.Add(dd) : dd.Load_QuaTrinhDangDoan(id)
+                                        Fire(dd, "cmdAdd_Click")
+                                        dd.rdDang.Checked = True
+                                        dd.cmbChuc_vu_dang_doan.SelectedIndex = 0
+                                        dd.dtpTu_ngay_dang_doan.Value = New Date(2015, 1, 1) : dd.dtpTu_ngay_dang_doan.Checked = True
+                                        dd.dtpDen_ngay_dang_doan.Value = New Date(2020, 1, 1) : dd.dtpDen_ngay_dang_doan.Checked = True
+                                        Fire(dd, "cmdSave_Click")
+                                        Dim sdh As New DaoTaoTrenDaiHoc : f.Controls.Add(sdh) : sdh.Load_CongTacSauDaiHoc(id)
+                                        Fire(sdh, "cmdAdd_Click")
+                                        sdh.txtTen_hoc_vien.Text = "Lê Văn Học" : sdh.txtBac_dao_tao_hoc_vien.Text = "Thạc sĩ"
+                                        sdh.txtTen_de_tai_hoc_vien.Text = "Luận văn 6a" : sdh.txtChuyen_nganh_hoc_vien.Text = "Toán"
+                                        sdh.txtChuc_danh_huong_dan.Text = "Hướng dẫn chính"
+                                        Fire(sdh, "cmdSave_Click")
+                                        Dim ls As New LichSuBanThanNew : f.Controls.Add(ls) : ls.Load_ThongTin_LichSuBanThan(id)
+                                        Fire(ls, "cmdAdd_Click_1")
+                                        ls.txtThoi_gian1.Text = "2004-2008"
+                                        ls.txtLichSuBanThan1.Text = "Giảng viên"
+                                        Fire(ls, "cmdSave_Click")
+                                        f.Close()
+                                    End Sub)
+        Assert.Equal({"Bạn đã thêm mới thành công!", "Bạn đã thêm mới thành công!", "Bạn đã cập nhật thông tin đề tài khoa học!",
+                      "Bạn đã cập nhật thành công thông tin công trình khoa học !", "Bạn đã thêm mới thành công!", "Bạn đã thêm mới thành công!",
+                      "Bạn đã thêm mới thành công!", "Bạn đã cập nhật thành công thông tin về quan hệ gia đình !"}, msgs.ToArray())
+        For Each t As String In {"hrDaoTaoChuyenMon", "hrCongTacNuocNgoai", "hrDeTaiNghienCuuKhoaHoc", "hrCongTrinhKhoaHoc", "hrDaiBieuQHHDND", "hrChucVuDangDoan", "hrCongTacSauDaiHoc", "hrLichSuBanThan"}
+            Assert.True(CLng(Db.Scalar("SELECT COUNT(*) FROM " & t & " WHERE ID_can_bo = @ID", Db.P("@ID", id))) >= 1, t)
+        Next
+    End Sub
 End Class

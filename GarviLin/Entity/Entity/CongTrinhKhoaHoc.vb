@@ -7,7 +7,7 @@ Namespace GarviLin.Entity.Entity
         Public ID_cong_trinh_khoa_hoc As Integer
         Public ModifyDate As Date
         Public ModifyUserName As String = ""
-        Public Nam_thuc_hien As Integer
+        Public Nam_thuc_hien As String = ""
         Public Ngay_cong_bo As Date
         Public Noi_cong_bo As String = ""
         Public Ten_cong_trinh_khoa_hoc As String = ""
