@@ -6,7 +6,7 @@ Namespace GarviLin.BLL.Business
     ''' <summary>A pay raise reviewed and decideds (hrLuongDaXet): list, add, change, remove.</summary>
     Partial Public Class LuongDaXet_BLL
         Public Function Load_LuongDaXet_List(ByVal ID_phong_ban_list As String) As DataTable
-            Return UDB.SelectTable("SELECT 0 AS Chon, t.*, h.Ma_can_bo, h.Ho_ten, h.Ngay_sinh, n.Ma_ngach_luong, n.Ten_ngach_luong FROM hrLuongDaXet t JOIN hrHoSoChinh h ON h.ID_can_bo = t.ID_can_bo LEFT JOIN hrNgachLuong n ON n.ID_ngach_luong = t.ID_ngach_luong WHERE (@ID_phong_ban_list = '' OR h.ID_phong_ban = ANY (string_to_array(@ID_phong_ban_list, ',')::int[])) ORDER BY t.Nam_xet, t.Thang_xet, h.Ho_ten", hrPar("@ID_phong_ban_list", ID_phong_ban_list))
+            Return UDB.SelectTable("SELECT 0 AS Chon, t.*, h.Ma_can_bo, h.Ho_ten, h.Ngay_sinh, n.Ma_ngach_luong, n.Ten_ngach_luong, q.So_quyet_dinh AS So_quyet_dinh_len_luong, q.Ngay_quyet_dinh AS Ngay_quyet_dinh_len_luong, q.Nguoi_ky_quyet_dinh AS Nguoi_ky_quyet_dinh_len_luong FROM hrLuongDaXet t JOIN hrHoSoChinh h ON h.ID_can_bo = t.ID_can_bo LEFT JOIN hrNgachLuong n ON n.ID_ngach_luong = t.ID_ngach_luong LEFT JOIN hrQuyetDinh q ON q.ID_quyet_dinh = t.ID_quyet_dinh WHERE (@ID_phong_ban_list = '' OR h.ID_phong_ban = ANY (string_to_array(@ID_phong_ban_list, ',')::int[])) ORDER BY t.Nam_xet, t.Thang_xet, h.Ho_ten", hrPar("@ID_phong_ban_list", ID_phong_ban_list))
         End Function
 
         Public Function Insert_LuongDaXet(ByVal obj As LuongDaXet) As Integer
