@@ -25,12 +25,12 @@ Namespace GarviLin.BLL.Business
             Return UDB.SelectTable("SELECT 0 AS Chon, m.* FROM svMonHoc m ORDER BY m.Ten_mon")
         End Function
 
-        ''' <summary>The subjects of the programmes with their credits and term.</summary>
+        ''' <summary>The subjects of the programmes with their credits and term; ID_mon and Ten_mon first, as the subject combos take value and text from the first two columns.</summary>
         ''' <remarks>The class picker hands the programmes either as a list of IDs or as its query of them (ID_dt_list_new).</remarks>
         Public Function DanhSach_MonHoc() As DataTable
             Dim ds As String = "c.ID_dt = ANY(string_to_array(@dsID_dt, ',')::int[])"
             If mdsID_dt.TrimStart().StartsWith("SELECT", StringComparison.OrdinalIgnoreCase) Then ds = "(c.ID_dt IN (" & mdsID_dt & ") OR @dsID_dt='')"
-            Return UDB.SelectTable("SELECT DISTINCT 0 AS Chon, m.ID_mon, m.Ky_hieu, m.Ten_mon, m.ID_bm, c.So_hoc_trinh, c.Ky_thu FROM svMonHoc m INNER JOIN svChuongTrinhDaoTaoChiTiet c ON c.ID_mon=m.ID_mon " & _
+            Return UDB.SelectTable("SELECT DISTINCT m.ID_mon, m.Ten_mon, m.Ky_hieu, m.ID_bm, c.So_hoc_trinh, c.Ky_thu, 0 AS Chon FROM svMonHoc m INNER JOIN svChuongTrinhDaoTaoChiTiet c ON c.ID_mon=m.ID_mon " & _
                 "WHERE " & ds & " AND (c.Ky_thu=@Ky_thu OR @Ky_thu=0) ORDER BY m.Ten_mon", P("@dsID_dt", If(mdsID_dt = "", "0", mdsID_dt)), P("@Ky_thu", mKy_thu))
         End Function
 

@@ -1,0 +1,59 @@
+Imports System.Reflection
+Imports ClosedXML.Excel
+Imports UniMark
+
+''' <summary>Exam marks imported from an Excel workbook (frmNhapDiemExcel).</summary>
+Public Class ExcelImportTests
+    <Fact>
+    Public Sub ExamMarksImportedFromAWorkbookByStudentCode()
+        MarkEntryTests.DangNhap()
+        Dim d As New MarkData("XLS", 3, 3)
+        For Each sv As Integer In d.ID_sv
+            d.Nhap_diem(d.ID_mon(0), sv, 8, 6, -1)
+        Next
+        ' The workbook: a student code column and a mark column; the third student has no mark.
+        Dim tep As String = IO.Path.Combine(IO.Path.GetTempPath(), "diem_" & Guid.NewGuid().ToString("N") & ".xlsx")
+        Using wb As New XLWorkbook()
+            Dim ws As IXLWorksheet = wb.Worksheets.Add("Diem")
+            ws.Cell(1, 1).Value = "Ma_sv" : ws.Cell(1, 2).Value = "Diem"
+            ws.Cell(2, 1).Value = "XLS01" : ws.Cell(2, 2).Value = 7
+            ws.Cell(3, 1).Value = "xls02" : ws.Cell(3, 2).Value = 9
+            ws.Cell(4, 1).Value = "XLS03"
+            wb.SaveAs(tep)
+        End Using
+        Dim msgs As List(Of String) = Ui.Run(Function()
+                                                 Using dc As New DialogCloser()
+                                                     Dim f As New frmNhapDiemExcel
+                                                     f.Show()
+                                                     ' First the workbook, as chosen in the open dialog, and its sheet.
+                                                     Dim fl As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Instance
+                                                     f.GetType().GetField("xlsFileName", fl).SetValue(f, tep)
+                                                     FillCombo(f.cmbChonSheet, New GarviLin.UniLibrary.ExportToExcel().GetSheetNameTable(tep).DefaultView, "SheetName", "SheetName1")
+                                                     f.GetType().GetField("Loader", fl).SetValue(f, True)
+                                                     f.cmbChonSheet.SelectedIndex = 0
+                                                     f.GetType().GetMethod("cmbChonSheet_SelectedIndexChanged", fl).Invoke(f, {Nothing, EventArgs.Empty})
+                                                     ' Then the class, the term and the subject the marks are for.
+                                                     TranscriptTests.Chon_lop(f.HeKhoaKhoaLop1, d)
+                                                     f.cmbHoc_ky.SelectedIndex = 0
+                                                     f.cmbNam_hoc.SelectedIndex = f.cmbNam_hoc.FindStringExact(d.Nam_hoc)
+                                                     f.cmbID_mon.SelectedValue = d.ID_mon(0)
+                                                     f.radDiemThi.Checked = True
+                                                     f.cmbCot_ma.SelectedItem = "Ma_sv"
+                                                     f.cmbCot_diem.SelectedItem = "Diem"
+                                                     f.cmdSave.PerformClick()
+                                                     f.Close()
+                                                     Return dc.Messages
+                                                 End Using
+                                             End Function)
+        IO.File.Delete(tep)
+        ' The two marks found by code (any case) are stored; each gives 6.5*0.4 + exam*0.6.
+        Dim dt As DataTable = Db.Table("SELECT s.Ma_sv, t.Diem_thi, h.TBCHP FROM svDiemThi t JOIN svDiem d ON d.ID_diem=t.ID_diem JOIN svSinhVien s ON s.ID_sv=d.ID_sv " &
+            "LEFT JOIN svDiemHocPhan h ON h.ID_diem=t.ID_diem AND h.Lan_thi=t.Lan_thi WHERE d.ID_mon=@M ORDER BY s.Ma_sv", Db.P("@M", d.ID_mon(0)))
+        Assert.True(dt.Rows.Count = 2, String.Join("; ", msgs))
+        Assert.Equal("XLS01", dt.Rows(0)("Ma_sv").ToString())
+        Assert.Equal(7.0, CDbl(dt.Rows(0)("Diem_thi")), 2)
+        Assert.Equal(6.8, CDbl(dt.Rows(0)("TBCHP")), 2)
+        Assert.Equal(9.0, CDbl(dt.Rows(1)("Diem_thi")), 2)
+        Assert.Equal(8.0, CDbl(dt.Rows(1)("TBCHP")), 2)
+    End Sub
+End Class
