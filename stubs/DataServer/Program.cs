@@ -2,7 +2,10 @@
 // 127.0.0.1, runs each call on PostgreSQL and answers with the DataTable (schema included), the
 // count of rows changed, or the error text with status 500. SQL Server's dialect, which the
 // project's given SQL is written in, is turned into PostgreSQL's by SqlDialect.
-// Usage: DataServer <port> <npgsql connection string>
+// PostgreSQL folds unquoted names to lower case; SQL Server answers with the names as the schema and
+// the query spell them, so the answer's columns get back the spelling found in the query or in
+// database/*.sql.
+// Usage: DataServer <port> <npgsql connection string> [schema folder]
 using System.Data;
 using System.Net;
 using System.Text;
@@ -17,6 +20,7 @@ listener.Prefixes.Add($"http://127.0.0.1:{port}/");
 listener.Start();
 Console.WriteLine($"data server on http://127.0.0.1:{port}/ -> {connString}");
 SqlDialect.Prepare(connString);
+if (args.Length > 2) SqlDialect.LearnNames(Directory.GetFiles(args[2], "*.sql").Select(File.ReadAllText));
 while (true)
 {
     var ctx = await listener.GetContextAsync();
@@ -72,10 +76,10 @@ static string Run(XElement call, string connString)
             return "1";
         case "select":
             cmd.CommandText = SqlDialect.Translate(text);
-            return TableXml(cmd);
+            return TableXml(cmd, text);
         case "selectsp":
             cmd.CommandText = SqlDialect.CallFunction(text, names);
-            return TableXml(cmd);
+            return TableXml(cmd, text);
         case "execsp":
         {
             cmd.CommandText = SqlDialect.CallFunction(text, names);
@@ -90,7 +94,7 @@ static string Run(XElement call, string connString)
     }
 }
 
-static string TableXml(NpgsqlCommand cmd)
+static string TableXml(NpgsqlCommand cmd, string sql)
 {
     var dt = new DataTable("Table");
     using (var rd = cmd.ExecuteReader())
@@ -105,6 +109,7 @@ static string TableXml(NpgsqlCommand cmd)
         } while (!rd.IsClosed && rd.NextResult());
     }
     dt.TableName = "Table";
+    SqlDialect.SpellColumns(dt, sql);
     foreach (DataColumn c in dt.Columns)
     {
         c.ReadOnly = false; c.AllowDBNull = true; c.AutoIncrement = false; c.MaxLength = -1;
