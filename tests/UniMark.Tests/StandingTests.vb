@@ -53,4 +53,37 @@ Public Class StandingTests
         Assert.Equal(d.ID_sv(1), CInt(hv.Load_DanhSachSinhVien_NgungHoc_NienChe(d.Nam_hoc, d.Lop())(0)("ID_sv")))
         Assert.Equal(d.ID_sv(2), CInt(hv.Load_DanhSachSinhVien_ThoiHoc_NienChe(d.Nam_hoc, d.Lop())(0)("ID_sv")))
     End Sub
+
+    <Fact>
+    Public Sub YearReviewFormListsEachStudentUnderItsResult()
+        MarkEntryTests.DangNhap()
+        Dim d As New MarkData("HVF", 3, 3)
+        d.Nhap_diem(d.ID_mon(0), d.ID_sv(0), 8, 8, 8)
+        d.Nhap_diem(d.ID_mon(0), d.ID_sv(1), 4, 4, 4)
+        d.Nhap_diem(d.ID_mon(0), d.ID_sv(2), 2, 2, 2)
+        Dim ds(2) As List(Of Integer)
+        Dim msgs As List(Of String) = Ui.Run(Function()
+                                                 Using dc As New DialogCloser()
+                                                     Dim f As New frmXetHocTiepThoiHocNgungHoc
+                                                     f.Show()
+                                                     TranscriptTests.Chon_lop(f.HeKhoaKhoaLop1, d)
+                                                     f.cmbNam_hoc.Text = d.Nam_hoc
+                                                     f.cmdTongHop.PerformClick()
+                                                     Dim g() As DataGridView = {f.grdViewHocTiep, f.grdViewNgungHoc, f.grdViewThoiHoc}
+                                                     For i As Integer = 0 To 2
+                                                         ds(i) = New List(Of Integer)
+                                                         If g(i).DataSource Is Nothing Then Continue For
+                                                         For Each r As DataRowView In CType(g(i).DataSource, DataView)
+                                                             ds(i).Add(CInt(r("ID_sv")))
+                                                         Next
+                                                     Next
+                                                     f.Close()
+                                                     Return dc.Messages
+                                                 End Using
+                                             End Function)
+        ' Continue from a year average of 5, dismissed below 3.5, stopped between (the regulation's parameters).
+        Assert.True(ds(0).SequenceEqual({d.ID_sv(0)}), String.Join("; ", msgs))
+        Assert.Equal({d.ID_sv(1)}, ds(1).ToArray())
+        Assert.Equal({d.ID_sv(2)}, ds(2).ToArray())
+    End Sub
 End Class
