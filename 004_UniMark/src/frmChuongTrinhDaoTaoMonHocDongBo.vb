@@ -81,6 +81,11 @@ Public Class frmChuongTrinhDaoTaoMonHocDongBo
         If cn.ConnectDatabase Then
             SetUpDataGridView(grdMonChinh)
             SetUpDataGridView(grdMonDongBo)
+            ' Only the tick is edited in the list of subjects to merge: a code cell left current
+            ' while the filter changes would otherwise be written into the row that takes its place.
+            For Each c As DataGridViewColumn In grdMonDongBo.Columns
+                c.ReadOnly = c.Name <> "Chon"
+            Next
             LoadMonHoc()
         Else
             Thongbao("Không kết nối được đến CSDL, bạn hãy thiết lập lại kết nối !", MsgBoxStyle.Critical Or MsgBoxStyle.OkOnly, "Thông báo", ContentAlignment.MiddleCenter)

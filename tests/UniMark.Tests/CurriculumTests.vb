@@ -70,6 +70,7 @@ Public Class CurriculumTests
                                   dc.OnForm = Function(x)
                                                   If TypeOf x Is frmChuongTrinhDaotaoAdd Then
                                                       Dim a As frmChuongTrinhDaotaoAdd = x
+                                                      a.BeginInvoke(New MethodInvoker(Sub()
                                                       a.cmbID_he.SelectedValue = d.ID_he
                                                       a.cmbID_khoa.SelectedValue = d.ID_khoa
                                                       a.cmbKhoa_hoc.SelectedValue = 2024
@@ -77,15 +78,18 @@ Public Class CurriculumTests
                                                       a.txtSo.Text = "2"
                                                       a.txtSo_tin_chi.Text = "6"
                                                       a.cmdSave.PerformClick()
+                                                                                      End Sub))
                                                       Return True
                                                   ElseIf TypeOf x Is frmChuongTrinhDaoTaoChonMon Then
                                                       Dim c As frmChuongTrinhDaoTaoChonMon = x
+                                                      c.BeginInvoke(New MethodInvoker(Sub()
                                                       Dim dv As DataView = c.grdViewMonHoc.DataSource
                                                       For i As Integer = 0 To dv.Count - 1
                                                           dv(i)("Chon") = 1
                                                           dv(i)("Ky_thu") = 2
                                                       Next
                                                       c.cmdSave.PerformClick()
+                                                                                      End Sub))
                                                       Return True
                                                   End If
                                                   Return False
@@ -157,17 +161,20 @@ Public Class CurriculumTests
                                   ' The list shows its dialog again after a refused code: the code is typed the
                                   ' first time, the dialog left the second.
                                   Dim lan As Integer = 0
+                                  Dim dang As Boolean = False
                                   Dim t As New Timer With {.Interval = 50}
                                   AddHandler t.Tick, Sub()
                                                          Dim b = Application.OpenForms.OfType(Of frmBoMon)().FirstOrDefault(Function(x) x.Visible)
-                                                         If b Is Nothing OrElse Not b.Thoat Then Return
+                                                         If b Is Nothing Then dang = False
+                                                         If b Is Nothing OrElse dang Then Return
+                                                         dang = True
                                                          lan += 1
                                                          If lan = 1 Then
                                                              b.txtMa_bo_mon.Text = "CTBMX"
                                                              b.txtBo_mon.Text = "Bộ môn trùng"
-                                                             b.cmdSave.PerformClick()
+                                                             b.BeginInvoke(New MethodInvoker(Sub() b.cmdSave.PerformClick()))
                                                          Else
-                                                             b.cmdClose.PerformClick()
+                                                             b.BeginInvoke(New MethodInvoker(Sub() b.cmdClose.PerformClick()))
                                                          End If
                                                      End Sub
                                   t.Start()
