@@ -73,4 +73,30 @@ Public Class CreditClassTests
             Assert.True(Math.Abs(Math.Round(6.5 * 0.4 + CDbl(r("Diem_thi")) * 0.6, 1, MidpointRounding.AwayFromZero) - CDbl(r("TBCHP"))) < 0.01, String.Join("; ", msgs))
         Next
     End Sub
+
+    <Fact>
+    Public Sub CreditClassListShowsItsStudentsAndCounts()
+        MarkEntryTests.DangNhap()
+        Dim d As New MarkData("DSL", 3, 3)
+        Db.Exec("UPDATE svSinhVien SET ID_gioi_tinh=1 WHERE ID_sv=@S", Db.P("@S", d.ID_sv(2)))
+        Dim tc() As Integer = d.Lop_tin_chi(d.ID_mon(0))
+        Dim ma As New List(Of String), so() As String = Nothing
+        Ui.Run(Sub()
+                   Using dc As New DialogCloser()
+                       Dim f As New frmDanhSachSinhVienLopTinChi
+                       f.Show()
+                       f.trvLopTinChi.cmbHoc_ky.SelectedIndex = 0
+                       f.trvLopTinChi.cmbNam_hoc.Text = d.Nam_hoc
+                       f.trvLopTinChi.trvLopTC.SelectedNode = f.trvLopTinChi.trvLopTC.Nodes.Find(d.ID_he & "#" & d.ID_khoa & "#" & tc(0) & "#" & tc(1), True)(0)
+                       For Each r As DataRowView In CType(f.grdViewDanhSachSinhVien.DataSource, DataView)
+                           ma.Add(r("Ma_sv").ToString())
+                       Next
+                       so = {f.txtSo_sv.Text, f.txtNam.Text, f.txtNu.Text}
+                       f.Close()
+                   End Using
+               End Sub)
+        Assert.Equal({"DSL01", "DSL02", "DSL03"}, ma.ToArray())
+        ' Three students: two men, one woman.
+        Assert.Equal({"3", "2", "1"}, so)
+    End Sub
 End Class
