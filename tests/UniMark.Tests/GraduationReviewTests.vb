@@ -1,0 +1,41 @@
+Imports UniMark
+
+''' <summary>The graduation review (frmXetTotNghiep): who graduates, with the class of degree, and why the others do not.</summary>
+Public Class GraduationReviewTests
+    <Fact>
+    Public Sub ReviewGraduatesTheStudentWhoPassedTheWholeProgramme()
+        MarkEntryTests.DangNhap()
+        Dim d As New MarkData("TOT", 3, 3, 2)
+        d.Nhap_diem(d.ID_mon(0), d.ID_sv(0), 8, 8, 8)
+        d.Nhap_diem(d.ID_mon(1), d.ID_sv(0), 8, 8, 8)
+        d.Nhap_diem(d.ID_mon(0), d.ID_sv(1), 8, 8, 8)
+        d.Nhap_diem(d.ID_mon(1), d.ID_sv(1), 2, 2, 2)
+        d.Nhap_diem(d.ID_mon(0), d.ID_sv(2), 8, 8, 8)
+        Dim msgs As List(Of String) = Ui.Run(Function()
+                                                 Using dc As New DialogCloser()
+                                                     gNganh_xet_tot_nghiep = 1
+                                                     Dim f As New frmXetTotNghiep
+                                                     f.Show()
+                                                     TranscriptTests.Chon_lop(f.HeKhoaKhoaLop1, d)
+                                                     f.cmbNam_hoc.Text = "2027-2028"
+                                                     f.cmbLan_thu.SelectedIndex = 0
+                                                     f.cmdXet_tot_nghiep.PerformClick()
+                                                     f.Close()
+                                                     Return dc.Messages
+                                                 End Using
+                                             End Function)
+        ' Student 1 passed every subject: graduates with 8 (3.5 on the 4 scale, the regulation's
+        ' scale for the class of degree): "Giỏi" from 3.2.
+        Dim tn As DataTable = Db.Table("SELECT ID_sv, TBCHT10, TBCHT4, Xep_loai, Lan_xet, Nam_hoc FROM svDanhSachTotNghiep WHERE ID_dt=@DT", Db.P("@DT", d.ID_dt))
+        Assert.True(tn.Rows.Count = 1, String.Join("; ", msgs))
+        Assert.Equal(d.ID_sv(0), CInt(tn.Rows(0)("ID_sv")))
+        Assert.Equal(3.5, CDbl(tn.Rows(0)("TBCHT4")), 2)
+        Assert.Equal("Giỏi", tn.Rows(0)("Xep_loai").ToString())
+        Assert.Equal(1, CInt(tn.Rows(0)("Lan_xet")))
+        ' Student 2 failed a subject, student 3 has not taken one: not graduated, each with the reason.
+        Dim ctn As DataTable = Db.Table("SELECT ID_sv, Ly_do FROM svDanhSachChuaTotNghiep WHERE ID_dt=@DT ORDER BY ID_sv", Db.P("@DT", d.ID_dt))
+        Assert.Equal(2, ctn.Rows.Count)
+        Assert.Contains("Nợ 1 học phần", ctn.Rows(0)("Ly_do").ToString())
+        Assert.Contains("Chưa đạt 1 học phần bắt buộc", ctn.Rows(1)("Ly_do").ToString())
+    End Sub
+End Class
