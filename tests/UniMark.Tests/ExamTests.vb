@@ -82,4 +82,40 @@ Public Class ExamTests
         Dim dt As DataTable = Db.Table("SELECT ID_tham_so, Gia_tri FROM htThamSoHeThong WHERE ID_tham_so LIKE 'Dang_ky_thi_cai_thien%' ORDER BY ID_tham_so")
         Assert.Equal({"2031-03-15", "3", "2031-03-01"}, dt.Rows.Cast(Of DataRow).Select(Function(r) r("Gia_tri").ToString).ToArray())
     End Sub
+
+    <Fact>
+    Public Sub BarredStudentIsApproved()
+        Dim d As New MarkData("ETKT", 2, 3)
+        For Each sv As Integer In d.ID_sv
+            d.Nhap_diem(d.ID_mon(0), sv, 7, 7, 7)
+        Next
+        Db.Exec("INSERT INTO svDanhSachKhongThi (ID_sv, ID_mon, Hoc_ky, Nam_hoc, Ly_do, Lan_hoc, Ky_hieu_khong_thi, Duyet) VALUES (@S, @M, 1, @N, 'Nghỉ quá số tiết', 1, 'K', 0)",
+            Db.P("@S", d.ID_sv(0)), Db.P("@M", d.ID_mon(0)), Db.P("@N", d.Nam_hoc))
+        Dim f As frmDanhSachKhongDuDieuKienThi = UniMarkApp.Mo(Of frmDanhSachKhongDuDieuKienThi)("321")
+        Dim n As Integer = -1
+        Dim msgs = Ui.Run(Function()
+                              Using dc As New DialogCloser()
+                                  f.cmbHoc_ky.SelectedValue = 1
+                                  f.cmbNam_hoc.SelectedValue = 2024
+                                  TranscriptTests.Chon_lop(f.HeKhoaKhoaLop1, d)
+                                  f.cmdTongHop.PerformClick()
+                                  Dim dv As DataView = f.grdViewKhongDuThi.DataSource
+                                  n = dv.Count
+                                  ' Ticked in the grid, the cursor on another column (a ticked current cell
+                                  ' keeps its own unticked editing value, written back when the grid is left).
+                                  Dim grd As DataGridView = f.grdViewKhongDuThi
+                                  Dim col As DataGridViewColumn = grd.Columns.Cast(Of DataGridViewColumn).First(Function(c) c.Visible AndAlso c.Name <> "Chon")
+                                  grd.CurrentCell = grd.Rows(0).Cells(col.Index)
+                                  For Each g As DataGridViewRow In grd.Rows
+                                      g.Cells("Chon").Value = 1
+                                  Next
+                                  f.cmdDuyet.PerformClick()
+                                  Return dc.Messages
+                              End Using
+                          End Function)
+        UniMarkApp.Dong(f)
+        Assert.Equal(1, n)
+        Assert.Contains("Đã Duyệt 1 sinh viên không đủ điều kiện dự thi !", msgs)
+        Assert.Equal(1, UniMarkApp.Dem("SELECT Duyet FROM svDanhSachKhongThi WHERE ID_sv = @S AND ID_mon = @M", Db.P("@S", d.ID_sv(0)), Db.P("@M", d.ID_mon(0))))
+    End Sub
 End Class
