@@ -289,4 +289,18 @@ Public Class GraduationTests
         Assert.Equal(d.ID_dt, CInt(r("ID_dt")))
         Assert.Contains("CCAM1: 9", r("Noi_dung_hoc_phan").ToString())
     End Sub
+
+    <Fact>
+    Public Sub GraduationNeedsThePassMarkOfTheRegulationAndNoOtherDebt()
+        Dim d As MarkData = Lop_tot_nghiep("QTN", 94)
+        ThamSo(94, "TBC_tot_nghiep", "1.5")
+        ' The regulation's pass mark above the second student's 6, and another debt of the first.
+        ThamSo(94, "Diem_hoc_phan_dat", "6.5")
+        Db.Exec("INSERT INTO svDanhSachNoTotNghiepKhac (ID_sv, ID_loai_no_khac, Noi_dung) VALUES (@S, 1, 'Học phí')", Db.P("@S", d.ID_sv(0)))
+        Dim c As New GarviLin.MarkCore.Business.DiemHocVu(d.ID_he, "admin")
+        c.XetTotNghiepRaTruong(d.Lop(), d.Lop(), 1, "admin", 1, d.Nam_hoc)
+        Assert.Equal(0L, CLng(Db.Scalar("SELECT COUNT(*) FROM svDanhSachTotNghiep WHERE ID_sv IN (@A, @B)", Db.P("@A", d.ID_sv(0)), Db.P("@B", d.ID_sv(1)))))
+        Assert.Contains("Còn nợ khác", Db.Scalar("SELECT Ly_do FROM svDanhSachChuaTotNghiep WHERE ID_sv=@S", Db.P("@S", d.ID_sv(0))).ToString())
+        Assert.Contains("Nợ 2 học phần", Db.Scalar("SELECT Ly_do FROM svDanhSachChuaTotNghiep WHERE ID_sv=@S", Db.P("@S", d.ID_sv(1))).ToString())
+    End Sub
 End Class
