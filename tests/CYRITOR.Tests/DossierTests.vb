@@ -115,7 +115,20 @@ Public Class DossierTests
     ''' </summary>
     <Fact>
     Public Sub CvDataIsGatheredInBothTemplates()
-        Dim id As Integer = Prepare()
+        Prepare()
+        Dim id As Integer = IdOf("HS6A02")
+        ' Something in each list the CV shows.
+        If CLng(Db.Scalar("SELECT COUNT(*) FROM hrKhenThuong WHERE ID_can_bo = @ID", Db.P("@ID", id))) = 0 Then
+            For Each sql As String In {"INSERT INTO hrNgachLuong (Ma_ngach_luong, Ten_ngach_luong, So_bac_luong, So_nam_nang_bac) SELECT 'CV6A', 'Ngạch thử 6a', 9, 3 WHERE NOT EXISTS (SELECT 1 FROM hrNgachLuong WHERE Ma_ngach_luong = 'CV6A')",
+                                       "INSERT INTO hrDaoTaoChuyenMon (ID_can_bo, ID_trinh_do_dao_tao, Chuyen_nganh_dao_tao, Tu_thang_nam_dao_tao, Den_thang_nam_dao_tao) VALUES (@ID, 1, 'Vật lý', '09/1998', '06/2002')",
+                                       "INSERT INTO hrDaoTaoBoiDuong (ID_can_bo, ID_loai_boi_duong, ID_loai_van_bang_boi_duong, Ten_don_vi_boi_duong, Tu_thang_nam_boi_duong) VALUES (@ID, 1, 1, 'Trung tâm ngoại ngữ', '01/2010')",
+                                       "INSERT INTO hrKhenThuong (ID_can_bo, ID_cap_khen_thuong, ID_hinh_thuc_khen_thuong, So_QD_khen_thuong, Ngay_QD_khen_thuong) VALUES (@ID, 1, 1, 'KT-CV', '2019-05-01')",
+                                       "INSERT INTO hrKyLuat (ID_can_bo, ID_cap_ky_luat, ID_hinh_thuc_ky_luat, So_QD_ky_luat, Ngay_QD_ky_luat) VALUES (@ID, 1, 1, 'KL-CV', '2018-05-01')",
+                                       "INSERT INTO hrLuongQuaTrinh (ID_can_bo, ID_ngach_luong_qua_trinh, Bac_luong_qua_trinh, He_so_luong_qua_trinh, Tu_ngay_luong_qua_trinh) VALUES (@ID, (SELECT ID_ngach_luong FROM hrNgachLuong WHERE Ma_ngach_luong = 'CV6A'), 2, 3, '2016-01-01')",
+                                       "INSERT INTO hrCongTacTrongNuoc (ID_can_bo, Tu_ngay_cong_tac, Don_vi_cong_tac) VALUES (@ID, '2005-01-01', 'Trường cũ')"}
+                Db.Exec(sql, Db.P("@ID", id))
+            Next
+        End If
         For Each mau As String In {"0", "1"}
             Db.Exec("UPDATE htThamSoHeThong SET Gia_tri = @V WHERE ID_tham_so = 'In_mau_ho_so_2c_Bo_noi_vu'", Db.P("@V", mau))
             Dim msgs = Run(Sub(d)

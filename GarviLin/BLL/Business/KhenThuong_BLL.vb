@@ -18,7 +18,7 @@ Namespace GarviLin.BLL.Business
         End Function
 
         Public Function Load_KhenThuong_CaoNhat(ByVal ID_can_bo As Integer) As DataTable
-            Return UDB.SelectTable("SELECT 0 AS Chon, t.* FROM hrKhenThuong t WHERE t.ID_can_bo = @ID_can_bo ORDER BY t.ID_cap_khen_thuong DESC, t.Ngay_QD_khen_thuong DESC LIMIT 1", hrPar("@ID_can_bo", ID_can_bo))
+            Return UDB.SelectTable("SELECT 0 AS Chon, t.*, h.Hinh_thuc_khen_thuong AS Ten_hinh_thuc_khen_thuong FROM hrKhenThuong t LEFT JOIN hrHinhThucKhenThuong h ON h.ID_hinh_thuc_khen_thuong = t.ID_hinh_thuc_khen_thuong WHERE t.ID_can_bo = @ID_can_bo ORDER BY t.ID_cap_khen_thuong DESC, t.Ngay_QD_khen_thuong DESC LIMIT 1", hrPar("@ID_can_bo", ID_can_bo))
         End Function
 
         Public Function Insert_KhenThuong(ByVal obj As KhenThuong) As Integer

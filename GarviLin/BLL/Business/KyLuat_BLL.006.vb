@@ -21,7 +21,7 @@ Namespace GarviLin.BLL.Business
         End Function
 
         Public Function Load_KyLuat_CaoNhat(ByVal ID_can_bo As Integer) As DataTable
-            Return UDB.SelectTable("SELECT 0 AS Chon, t.* FROM hrKyLuat t WHERE t.ID_can_bo = @ID_can_bo ORDER BY t.ID_cap_ky_luat DESC, t.Ngay_QD_ky_luat DESC LIMIT 1", hrPar("@ID_can_bo", ID_can_bo))
+            Return UDB.SelectTable("SELECT 0 AS Chon, t.*, h.Hinh_thuc_ky_luat AS Ten_hinh_thuc_ky_luat FROM hrKyLuat t LEFT JOIN hrHinhThucKyLuat h ON h.ID_hinh_thuc_ky_luat = t.ID_hinh_thuc_ky_luat WHERE t.ID_can_bo = @ID_can_bo ORDER BY t.ID_cap_ky_luat DESC, t.Ngay_QD_ky_luat DESC LIMIT 1", hrPar("@ID_can_bo", ID_can_bo))
         End Function
 
         Public Function Insert_KyLuat(ByVal obj As KyLuat) As Integer
