@@ -24,7 +24,7 @@ start_db() {
 start_data_server() {
     local port=$1
     dotnet "$(find "$ROOT/stubs/DataServer/bin${BUILD_SLOT:+.$BUILD_SLOT}" -name DataServer.dll | head -1)" "$port" \
-        "Host=127.0.0.1;Port=$PGPORT;Username=postgres;Database=evrenia;Pooling=true" "$ROOT/database" >"${LOGDIR:-/tmp}/dataserver.log" 2>&1 &
+        "Host=127.0.0.1;Port=$PGPORT;Username=postgres;Database=evrenia;Pooling=true" >"${LOGDIR:-/tmp}/dataserver.log" 2>&1 &
     PIDS+=($!)
     for _ in $(seq 1 100); do
         curl -s -o /dev/null -X POST --data '<call op="ping"><text/></call>' "http://127.0.0.1:$port/udb" && return 0

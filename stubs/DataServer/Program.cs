@@ -2,10 +2,7 @@
 // 127.0.0.1, runs each call on PostgreSQL and answers with the DataTable (schema included), the
 // count of rows changed, or the error text with status 500. SQL Server's dialect, which the
 // project's given SQL is written in, is turned into PostgreSQL's by SqlDialect.
-// PostgreSQL folds unquoted names to lower case; SQL Server answers with the names as the schema and
-// the query spell them, so the answer's columns get back the spelling found in the query or in
-// database/*.sql.
-// Usage: DataServer <port> <npgsql connection string> [schema folder]
+// Usage: DataServer <port> <npgsql connection string>
 using System.Data;
 using System.Net;
 using System.Text;
@@ -20,7 +17,6 @@ listener.Prefixes.Add($"http://127.0.0.1:{port}/");
 listener.Start();
 Console.WriteLine($"data server on http://127.0.0.1:{port}/ -> {connString}");
 SqlDialect.Prepare(connString);
-if (args.Length > 2) SqlDialect.LearnNames(Directory.GetFiles(args[2], "*.sql").Select(File.ReadAllText));
 while (true)
 {
     var ctx = await listener.GetContextAsync();
@@ -76,10 +72,10 @@ static string Run(XElement call, string connString)
             return "1";
         case "select":
             cmd.CommandText = SqlDialect.Translate(text);
-            return TableXml(cmd, text);
+            return TableXml(cmd);
         case "selectsp":
             cmd.CommandText = SqlDialect.CallFunction(text, names);
-            return TableXml(cmd, text);
+            return TableXml(cmd);
         case "execsp":
         {
             cmd.CommandText = SqlDialect.CallFunction(text, names);
@@ -94,7 +90,7 @@ static string Run(XElement call, string connString)
     }
 }
 
-static string TableXml(NpgsqlCommand cmd, string sql)
+static string TableXml(NpgsqlCommand cmd)
 {
     var dt = new DataTable("Table");
     using (var rd = cmd.ExecuteReader())
@@ -109,7 +105,6 @@ static string TableXml(NpgsqlCommand cmd, string sql)
         } while (!rd.IsClosed && rd.NextResult());
     }
     dt.TableName = "Table";
-    SqlDialect.SpellColumns(dt, sql);
     foreach (DataColumn c in dt.Columns)
     {
         c.ReadOnly = false; c.AllowDBNull = true; c.AutoIncrement = false; c.MaxLength = -1;

@@ -20,30 +20,6 @@ static class SqlDialect
         cmd.ExecuteNonQuery();
     }
 
-    static readonly Dictionary<string, string> Spelling = new();
-    static readonly Regex Word = new(@"\b[A-Za-z_][A-Za-z0-9_]*\b");
-
-    // Mixed-case names as the schema files write them (the first spelling of each wins).
-    public static void LearnNames(IEnumerable<string> texts)
-    {
-        foreach (var t in texts)
-            foreach (Match m in Word.Matches(t))
-                if (m.Value != m.Value.ToLowerInvariant()) Spelling.TryAdd(m.Value.ToLowerInvariant(), m.Value);
-    }
-
-    // Columns come back lower-case; give each the spelling of the query, else of the schema.
-    public static void SpellColumns(System.Data.DataTable dt, string sql)
-    {
-        var local = new Dictionary<string, string>();
-        foreach (Match m in Word.Matches(sql)) local.TryAdd(m.Value.ToLowerInvariant(), m.Value);
-        foreach (System.Data.DataColumn c in dt.Columns)
-        {
-            if (c.ColumnName != c.ColumnName.ToLowerInvariant()) continue;
-            if (local.TryGetValue(c.ColumnName, out var n) && n != c.ColumnName || Spelling.TryGetValue(c.ColumnName, out n))
-                if (!dt.Columns.Contains(n) || dt.Columns[n] == c) c.ColumnName = n;
-        }
-    }
-
     public static string CallFunction(string name, List<string> paramNames)
     {
         var fn = Regex.Replace(name.Trim(), @"^(\[?dbo\]?\.)", "", RegexOptions.IgnoreCase).Trim('[', ']');
