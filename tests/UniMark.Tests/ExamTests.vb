@@ -118,4 +118,48 @@ Public Class ExamTests
         Assert.Contains("Đã Duyệt 1 sinh viên không đủ điều kiện dự thi !", msgs)
         Assert.Equal(1, UniMarkApp.Dem("SELECT Duyet FROM svDanhSachKhongThi WHERE ID_sv = @S AND ID_mon = @M", Db.P("@S", d.ID_sv(0)), Db.P("@M", d.ID_mon(0))))
     End Sub
+
+    <Fact>
+    Public Sub CandidateNumbersAreSavedAndClashesRefused()
+        Dim d As New MarkData("ETSB", 2, 3)
+        Dim ids() As Integer = d.To_chuc_thi(d.ID_mon(0))
+        ' The exam belongs to the class's specialisation, which the list filters on.
+        Db.Exec("UPDATE svToChucThi SET ID_chuyen_nganh = @C WHERE ID_thi = @T", Db.P("@C", d.ID_chuyen_nganh), Db.P("@T", ids(0)))
+        Dim f As frmToChucThiList = UniMarkApp.Mo(Of frmToChucThiList)("322")
+        Dim Luu = Function(sbd() As String) As List(Of String)
+                      Return Ui.Run(Function()
+                                        Using dc As New DialogCloser()
+                                            Dim sv As DataView = f.grdViewDanhSachSinhVien.DataSource
+                                            For i As Integer = 0 To sbd.Length - 1
+                                                If sbd(i) IsNot Nothing Then sv(i)("So_bao_danh") = sbd(i)
+                                                sv(i).EndEdit()
+                                            Next
+                                            f.BindingContext(sv).EndCurrentEdit()
+                                            f.btnLuuSBD.PerformClick()
+                                            Return dc.Messages.ToList()
+                                        End Using
+                                    End Function)
+                  End Function
+        Ui.Run(Sub()
+                   Using dc As New DialogCloser()
+                       f.cmbHoc_ky.SelectedValue = 1
+                       f.cmbNam_hoc.SelectedValue = 2024
+                       TranscriptTests.Chon_lop(f.HeKhoaKhoaLop1, d)
+                       f.cmdSearch.PerformClick()
+                       Dim g As DataGridView = f.grdViewDanhSachPhongThi
+                       Dim dv As DataView = g.DataSource
+                       Dim r As Integer = Enumerable.Range(0, dv.Count).First(Function(i) dv(i)("ID_phong_thi").ToString = ids(1).ToString)
+                       Dim col As DataGridViewColumn = g.Columns.Cast(Of DataGridViewColumn).First(Function(c) c.Visible)
+                       g.CurrentCell = g.Rows(r).Cells(col.Index)
+                       GetType(frmToChucThiList).GetMethod("grdViewDanhSachPhongThi_CellClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, New Object() {g, New DataGridViewCellEventArgs(col.Index, r)})
+                       If dc.Messages.Count > 0 Then Throw New Exception(String.Join(" | ", dc.Messages))
+                   End Using
+               End Sub)
+        Dim m1 = Luu({"ETSB-01", "ETSB-02"})
+        Dim m2 = Luu({"ETSB-01", "ETSB-01"})
+        UniMarkApp.Dong(f)
+        Assert.Contains("Đã cập nhật 2 sinh viên thành công !", m1)
+        Assert.Contains("Số báo danh sau bị trùng: ETSB-01", m2)
+        Assert.Equal(2, UniMarkApp.Dem("SELECT COUNT(DISTINCT So_bao_danh) FROM svToChucThiChiTiet WHERE ID_thi = @T AND So_bao_danh LIKE 'ETSB-%'", Db.P("@T", ids(0))))
+    End Sub
 End Class
