@@ -46,6 +46,7 @@ Public Class frmLogin
             End If
             gobjUser = daUser.Users(0)
             gobjUser.ID_phong_ban_access_list = daUser.Load_ID_phong_ban_access_list(gobjUser.UserName)
+            UniSystem.mdlCommon.gobjUser = gobjUser
             Me.Tag = 1
             Me.Close()
         Catch ex As Exception

@@ -260,6 +260,8 @@ Module mdlCommon
             If objUser_BLL.Count > 0 Then
                 gobjUser = objUser_BLL.Users(0)
                 gobjUser.ID_phong_ban_access_list = objUser_BLL.Load_ID_phong_ban_access_list(UserName)
+                ' The system windows of UniSystem that the menus open read the user from their own module.
+                UniSystem.mdlCommon.gobjUser = gobjUser
                 Return True
             End If
         End If

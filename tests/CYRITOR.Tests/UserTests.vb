@@ -169,4 +169,33 @@ Public Class UserTests
         Assert.Equal("Không gửi được phản hồi, hãy thử lại sau !", msgs(0))
         Assert.StartsWith("Bạn sao lưu không thành công cơ sở dữ liệu.", msgs(1))
     End Sub
+
+    ''' <summary>A login changes its own password from CYRITOR's system menu (UniSystem's window), then logs in with it.</summary>
+    <Fact>
+    Public Sub PasswordIsChangedFromTheSystemMenu()
+        DossierTests.Prepare()
+        Dim name As String = "m6a" & (Now.Ticks Mod 100000).ToString
+        AddUser(name)
+        Dim msgs = DossierTests.Run(Sub(d)
+                                        Assert.True(mdlCommon.AutoLogin(name))
+                                        Dim frm As New UniSystem.frmChangePassword
+                                        frm.Show()
+                                        frm.Controls.Find("txtNewPassword", True)(0).Text = "Moi6a@2026"
+                                        frm.Controls.Find("txtNewPasswordTry", True)(0).Text = "Moi6a@2026"
+                                        frm.cmdSave.PerformClick()
+                                        mdlCommon.AutoLogin("admin")
+                                    End Sub)
+        Assert.Contains("Bạn đã thay đổi mật khẩu thành công !", msgs)
+        Dim tag As Object = Nothing
+        DossierTests.Run(Sub(d)
+                             Dim frm As New frmLogin
+                             frm.Show()
+                             frm.txtUserName.Text = name
+                             frm.txtPassWord.Text = "Moi6a@2026"
+                             frm.cmdDangNhap.PerformClick()
+                             tag = frm.Tag
+                             mdlCommon.AutoLogin("admin")
+                         End Sub)
+        Assert.Equal("1", CStr(tag))
+    End Sub
 End Class
