@@ -93,6 +93,9 @@ Public Class frmMonHocTuongDuong
         SetUpDataGridView(grdMonHoc)
         SetUpDataGridView(grdMonHoc1)
         SetUpDataGridView(grdMonHocTuongDuong)
+        ' A list to pick from, like the first one: a cell left current while the filter changes
+        ' would otherwise be written into the row that takes its place.
+        grdMonHoc1.ReadOnly = True
         LoadMonHoc()
     End Sub
 #End Region

@@ -187,4 +187,27 @@ Public Class CurriculumTests
         Assert.Contains("Mã bộ môn này đã tồn tại !", msgs)
         Assert.Equal(1, UniMarkApp.Dem("SELECT COUNT(*) FROM tkbBoMon WHERE Ma_bo_mon = 'CTBMX'"))
     End Sub
+
+    <Fact>
+    Public Sub EquivalentSubjectsArePaired()
+        Dim d As New CurriculumData("CTTD", 2)
+        d.ChuongTrinh(1, d.ID_mon(0), d.ID_mon(1))
+        Dim f As frmChuongTrinhDaoTaoList = UniMarkApp.Mo(Of frmChuongTrinhDaoTaoList)("312")
+        Dim msgs = Ui.Run(Function()
+                              Using dc = UniMarkApp.Khi(Of frmMonHocTuongDuong)(Sub(x)
+                                                                                    x.txtKy_hieu.Text = "CTTDM1"
+                                                                                    x.txtKy_hieu1.Text = "CTTDM2"
+                                                                                    x.grdMonHoc.CurrentCell = x.grdMonHoc.Rows(0).Cells(1)
+                                                                                    x.grdMonHoc1.CurrentCell = x.grdMonHoc1.Rows(0).Cells(1)
+                                                                                    x.btnAdd1.PerformClick()
+                                                                                    x.Close()
+                                                                                End Sub)
+                                  f.mnuHocPhanTuongDuong.PerformClick()
+                                  Return dc.Messages
+                              End Using
+                          End Function)
+        UniMarkApp.Dong(f)
+        Assert.Contains("Đã thêm mới môn tương đương thành công !", msgs)
+        Assert.Equal(1, UniMarkApp.Dem("SELECT COUNT(*) FROM svMonHocTuongDuong WHERE ID_mon = @A AND ID_mon1 = @B", Db.P("@A", d.ID_mon(0)), Db.P("@B", d.ID_mon(1))))
+    End Sub
 End Class
