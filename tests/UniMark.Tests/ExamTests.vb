@@ -162,4 +162,24 @@ Public Class ExamTests
         Assert.Contains("Số báo danh sau bị trùng: ETSB-01", m2)
         Assert.Equal(2, UniMarkApp.Dem("SELECT COUNT(DISTINCT So_bao_danh) FROM svToChucThiChiTiet WHERE ID_thi = @T AND So_bao_danh LIKE 'ETSB-%'", Db.P("@T", ids(0))))
     End Sub
+
+    <Fact>
+    Public Sub RetakeListHoldsTheStudentsWhoFailed()
+        Dim d As New MarkData("ETTL", 2, 3)
+        d.Nhap_diem(d.ID_mon(0), d.ID_sv(0), 2, 2, 1)
+        d.Nhap_diem(d.ID_mon(0), d.ID_sv(1), 8, 8, 8)
+        Dim f As frmTongHopSinhVienThiLai = UniMarkApp.Mo(Of frmTongHopSinhVienThiLai)("343")
+        Dim ma As List(Of String) = Ui.Run(Function()
+                                               Using dc As New DialogCloser()
+                                                   TranscriptTests.Chon_lop(f.HeKhoaKhoaLop1, d)
+                                                   f.cmbHienThi.SelectedIndex = 0
+                                                   f.cmdTongHop.PerformClick()
+                                                   If dc.Messages.Count > 0 Then Throw New Exception(String.Join(" | ", dc.Messages))
+                                                   Dim dv As DataView = f.grdViewDanhsachChitiet.DataSource
+                                                   Return dv.Cast(Of DataRowView).Select(Function(r) r("Ma_sv").ToString).ToList()
+                                               End Using
+                                           End Function)
+        UniMarkApp.Dong(f)
+        Assert.Equal({"ETTL01"}, ma.ToArray())
+    End Sub
 End Class
