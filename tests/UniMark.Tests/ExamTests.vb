@@ -182,4 +182,33 @@ Public Class ExamTests
         UniMarkApp.Dong(f)
         Assert.Equal({"ETTL01"}, ma.ToArray())
     End Sub
+
+    <Fact>
+    Public Sub StudentIsRegisteredForAnImprovementExam()
+        Dim d As New MarkData("ETCT", 1, 3)
+        d.Nhap_diem(d.ID_mon(0), d.ID_sv(0), 6, 6, 6)
+        Dim f As frmLapDanhSachThiCaiThienDiem = UniMarkApp.Mo(Of frmLapDanhSachThiCaiThienDiem)("326")
+        Dim msgs = Ui.Run(Function()
+                              Using dc As New DialogCloser()
+                                  TranscriptTests.Chon_lop(f.HeKhoaKhoaLop1, d)
+                                  f.cmbHoc_ky.SelectedIndex = 1
+                                  f.cmbNam_hoc.SelectedValue = 2024
+                                  f.txtMa_ten_sv.Text = "ETCT01"
+                                  f.cmdLietkeBangdiem.PerformClick()
+                                  Dim grd As DataGridView = f.grdDanhSachSinhVien
+                                  Dim col As DataGridViewColumn = grd.Columns.Cast(Of DataGridViewColumn).First(Function(c) c.Visible AndAlso c.DataPropertyName <> "Chon")
+                                  grd.CurrentCell = grd.Rows(0).Cells(col.Index)
+                                  Dim dv As DataView = grd.DataSource
+                                  For i As Integer = 0 To dv.Count - 1
+                                      If CInt(dv(i)("ID_mon")) = d.ID_mon(0) Then grd.Rows(i).Cells(grd.Columns.Cast(Of DataGridViewColumn).First(Function(c) c.DataPropertyName = "Chon").Index).Value = True
+                                  Next
+                                  f.cmdThem.PerformClick()
+                                  Return dc.Messages
+                              End Using
+                          End Function)
+        UniMarkApp.Dong(f)
+        Assert.Contains("Đã đăng ký thi cải thiện điểm cho sinh viên thành công !", msgs)
+        Assert.Equal(1, UniMarkApp.Dem("SELECT COUNT(*) FROM svToChucThiDangKyCaiThienDiem WHERE ID_sv = @S AND ID_mon = @M AND Hoc_ky = 2 AND Nam_hoc = '2024-2025' AND Duyet = 0",
+            Db.P("@S", d.ID_sv(0)), Db.P("@M", d.ID_mon(0))))
+    End Sub
 End Class
