@@ -36,3 +36,7 @@ DO $$ BEGIN
     EXECUTE format('ALTER TABLE svDanhSachTotNghiep ADD COLUMN IF NOT EXISTS TBCHP_Mon_TN%s numeric', i);
   END LOOP;
 END $$;
+-- The others of a review, under the names of the not-graduated tab.
+ALTER TABLE svDanhSachChuaTotNghiep ADD COLUMN IF NOT EXISTS TBCHT_Tot_nghiep numeric GENERATED ALWAYS AS (TBCHT4) STORED;
+ALTER TABLE svDanhSachChuaTotNghiep ADD COLUMN IF NOT EXISTS TBCHT_Tot_nghiep10 numeric GENERATED ALWAYS AS (TBCHT10) STORED;
+ALTER TABLE svDanhSachChuaTotNghiep ADD COLUMN IF NOT EXISTS Tong_so_tin_chi_no numeric GENERATED ALWAYS AS (So_tin_chi_no) STORED;
