@@ -14,8 +14,12 @@ Public Class CreditClassTests
                                                  Using dc As New DialogCloser()
                                                      Dim f As New frmNhapDiemThiLopTinChi
                                                      f.Show()
-                                                     Dim r As Boolean = f.AutoTest(d.ID_he, tc(0), tc(1), d.ID_mon(0), 1, d.Nam_hoc)
-                                                     dc.Messages.Add("AutoTest=" & r)
+                                                     ' The steps of the form's AutoTest, exam marks 7, 8, 9.
+                                                     f.trvLopTinChi.KhoiTaoDuLieu(d.ID_he, tc(0), tc(1), d.ID_mon(0), 1, d.Nam_hoc)
+                                                     Goi(f, "frmNhapDiemThiLopTinChi_Load")
+                                                     Goi(f, "trvLopTinChi_Select")
+                                                     Ghi(f.grdViewDiem, Function(x) 7 + d.ID_sv.IndexOf(CInt(x("ID_sv"))), "Diem_thi")
+                                                     Goi(f, "cmdSave_Click")
                                                      f.Close()
                                                      Return dc.Messages
                                                  End Using
@@ -23,7 +27,7 @@ Public Class CreditClassTests
         ' Every exam mark stored gives the subject mark 6.5*0.4 + exam*0.6.
         Dim dt As DataTable = Db.Table("SELECT t.Diem_thi, h.TBCHP FROM svDiemThi t JOIN svDiem d ON d.ID_diem=t.ID_diem LEFT JOIN svDiemHocPhan h ON h.ID_diem=t.ID_diem AND h.Lan_thi=t.Lan_thi " &
             "WHERE d.ID_mon=@M", Db.P("@M", d.ID_mon(0)))
-        Assert.True(dt.Rows.Count > 0, String.Join("; ", msgs))
+        Assert.True(dt.Rows.Count = 3, String.Join("; ", msgs))
         For Each r As DataRow In dt.Rows
             Assert.True(Math.Abs(Math.Round(6.5 * 0.4 + CDbl(r("Diem_thi")) * 0.6, 1, MidpointRounding.AwayFromZero) - CDbl(r("TBCHP"))) < 0.01, String.Join("; ", msgs))
         Next
@@ -60,15 +64,19 @@ Public Class CreditClassTests
                                                  Using dc As New DialogCloser()
                                                      Dim f As New frmNhapDiemThiLopKeHoach
                                                      f.Show()
-                                                     Dim r As Boolean = f.AutoTest(d.ID_he, d.ID_lop, d.ID_mon(0), 1, d.Nam_hoc)
-                                                     dc.Messages.Add("AutoTest=" & r)
+                                                     ' The steps of the form's AutoTest, exam marks 7, 8, 9.
+                                                     f.trvLopKeHoach.KhoiTaoDuLieu(d.ID_he, d.ID_lop, d.ID_mon(0), 1, d.Nam_hoc)
+                                                     Goi(f, "frmNhapDiemThiLopKeHoach_Load")
+                                                     Goi(f, "trvLopKeHoach_Select")
+                                                     Ghi(f.grdViewDiem, Function(x) 7 + d.ID_sv.IndexOf(CInt(x("ID_sv"))), "Diem_thi")
+                                                     Goi(f, "cmdSave_Click")
                                                      f.Close()
                                                      Return dc.Messages
                                                  End Using
                                              End Function)
         Dim dt As DataTable = Db.Table("SELECT t.Diem_thi, h.TBCHP FROM svDiemThi t JOIN svDiem d ON d.ID_diem=t.ID_diem LEFT JOIN svDiemHocPhan h ON h.ID_diem=t.ID_diem AND h.Lan_thi=t.Lan_thi " &
             "WHERE d.ID_mon=@M", Db.P("@M", d.ID_mon(0)))
-        Assert.True(dt.Rows.Count > 0, String.Join("; ", msgs))
+        Assert.True(dt.Rows.Count = 3, String.Join("; ", msgs))
         For Each r As DataRow In dt.Rows
             Assert.True(Math.Abs(Math.Round(6.5 * 0.4 + CDbl(r("Diem_thi")) * 0.6, 1, MidpointRounding.AwayFromZero) - CDbl(r("TBCHP"))) < 0.01, String.Join("; ", msgs))
         Next

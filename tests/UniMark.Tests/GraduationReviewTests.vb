@@ -39,3 +39,46 @@ Public Class GraduationReviewTests
         Assert.Contains("Chưa đạt 1 học phần bắt buộc", ctn.Rows(1)("Ly_do").ToString())
     End Sub
 End Class
+
+''' <summary>The internship eligibility review (frmXetDienKienThucTap) from the whole-course summary.</summary>
+Public Class InternshipTests
+    <Fact>
+    Public Sub OnlyStudentsMeetingTheCreditAndAverageMinimaAreListed()
+        MarkEntryTests.DangNhap()
+        Dim d As New MarkData("TTP", 3, 3, 2)
+        d.Nhap_diem(d.ID_mon(0), d.ID_sv(0), 8, 8, 8)
+        d.Nhap_diem(d.ID_mon(1), d.ID_sv(0), 8, 8, 8)
+        d.Nhap_diem(d.ID_mon(0), d.ID_sv(1), 8, 8, 8)
+        d.Nhap_diem(d.ID_mon(0), d.ID_sv(2), 2, 2, 2)
+        Dim msgs As List(Of String) = Ui.Run(Function()
+                                                 Using dc As New DialogCloser()
+                                                     Dim f As New frmXetDienKienThucTap
+                                                     f.Show()
+                                                     TranscriptTests.Chon_lop(f.HeKhoaKhoaLop1, d)
+                                                     f.cmbHoc_ky.SelectedIndex = 1
+                                                     f.cmbNam_hoc.Text = "2026-2027"
+                                                     f.btnSeach.PerformClick()
+                                                     Dim dv As DataView = CType(f.grdViewDanhSach.DataSource, DataView)
+                                                     If dv Is Nothing Then Throw New Exception("no candidates: " & String.Join("; ", dc.Messages))
+                                                     f.grdViewDanhSach.CurrentCell = f.grdViewDanhSach.Rows(0).Cells(f.grdViewDanhSach.Columns.Cast(Of DataGridViewColumn)().First(Function(c) c.Visible AndAlso c.DataPropertyName <> "Chon").Index)
+                                                     For Each r As DataRowView In dv
+                                                         r("Chon") = True
+                                                         r.EndEdit()
+                                                     Next
+                                                     ' At least 5 credits accumulated and an average of 5.
+                                                     f.txtSo_tin_chi_tich_luy.Text = "5"
+                                                     f.txtTBCHT10_dat.Text = "5"
+                                                     ' The Add button, as clicked (PerformClick needs it on screen).
+                                                     f.GetType().GetMethod("btnThem1_Click", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, {f.btnThem, EventArgs.Empty})
+                                                     f.Close()
+                                                     Return dc.Messages
+                                                 End Using
+                                             End Function)
+        ' Only the first student passed 5 credits with an average of 8: listed as eligible.
+        Dim dt As DataTable = Db.Table("SELECT x.ID_sv, x.Du_dieu_kien_thuc_tap, x.So_tin_chi_tich_luy FROM svDanhSachXetThucTap x JOIN svSinhVien s ON s.ID_sv=x.ID_sv WHERE s.ID_lop=@L", Db.P("@L", d.ID_lop))
+        Assert.True(dt.Rows.Count = 1, String.Join("; ", msgs))
+        Assert.Equal(d.ID_sv(0), CInt(dt.Rows(0)("ID_sv")))
+        Assert.Equal(1, CInt(dt.Rows(0)("Du_dieu_kien_thuc_tap")))
+        Assert.Equal(5.0, CDbl(dt.Rows(0)("So_tin_chi_tich_luy")), 2)
+    End Sub
+End Class

@@ -27,18 +27,32 @@ Public Class MarkEntryTests
     Public Sub ComponentMarksByAdministrativeClass()
         DangNhap()
         Dim d As New MarkData("NTP", 4, 3)
+        Dim so_cot As Integer = 0
         Dim ok As Boolean = Ui.Run(Function()
                                        Using dc As New DialogCloser()
                                            Dim f As New frmNhapDiemThanhPhanLop
                                            f.Show()
-                                           Dim r As Boolean = f.AutoTest(d.ID_he, d.dsID_lop, "0," & d.ID_dt, d.ID_chuyen_nganh, "2024-2028", 1, d.Nam_hoc, d.ID_mon(0))
+                                           ' The steps of the form's AutoTest, every component mark 7.
+                                           f.TreeViewLop.KhoiTaoDuLieu(d.ID_he, d.dsID_lop, "0," & d.ID_dt, d.ID_chuyen_nganh, "2024-2028")
+                                           Goi(f, "frmNhapDiemThanhPhanLop_Load")
+                                           f.cmbHoc_ky.SelectedValue = 1
+                                           f.cmbNam_hoc.Text = d.Nam_hoc
+                                           Goi(f, "trvLop_Select")
+                                           f.cmbID_mon.SelectedValue = d.ID_mon(0)
+                                           Goi(f, "cmbMonHoc_SelectedIndexChanged")
+                                           so_cot = Cot_thanh_phan(f.grdViewDiem).Length
+                                           Ghi(f.grdViewDiem, Function(x) 7, Cot_thanh_phan(f.grdViewDiem))
+                                           Goi(f, "cmdSave_Click")
+                                           Dim r As Boolean = Not gError
                                            f.Close()
                                            Assert.True(r, String.Join("; ", dc.Messages))
                                            Return r
                                        End Using
                                    End Function)
         Assert.True(ok)
-        Assert.True(Dem("svDiemThanhPhan", d, d.ID_mon(0)) > 0)
+        ' Four students, each with a mark in every component the form shows.
+        Assert.True(so_cot > 0)
+        Assert.Equal(4 * so_cot, Dem("svDiemThanhPhan", d, d.ID_mon(0)))
         ' Each mark written is in the change log.
         Assert.Equal(Dem("svDiemThanhPhan", d, d.ID_mon(0)), CInt(Db.Scalar("SELECT COUNT(*) FROM svDiemLog g JOIN svDiem d ON d.ID_diem=g.ID_diem JOIN svSinhVien s ON s.ID_sv=d.ID_sv " &
             "WHERE s.ID_lop=@L AND g.Loai='ThanhPhan' AND g.Hanh_dong='Them'", Db.P("@L", d.ID_lop))))
@@ -55,7 +69,17 @@ Public Class MarkEntryTests
                                        Using dc As New DialogCloser()
                                            Dim f As New frmNhapDiemThiLop
                                            f.Show()
-                                           Dim r As Boolean = f.AutoTest(d.ID_he, d.dsID_lop, "0," & d.ID_dt, d.ID_chuyen_nganh, "2024-2028", 1, d.Nam_hoc, d.ID_mon(0))
+                                           ' The steps of the form's AutoTest, exam marks 7, 8, 9.
+                                           f.TreeViewLop.KhoiTaoDuLieu(d.ID_he, d.dsID_lop, "0," & d.ID_dt, d.ID_chuyen_nganh, "2024-2028")
+                                           Goi(f, "frmNhapDiemThi_Load")
+                                           f.cmbHoc_ky.SelectedValue = 1
+                                           f.cmbNam_hoc.Text = d.Nam_hoc
+                                           Goi(f, "trvLop_Select")
+                                           f.cmbID_mon.SelectedValue = d.ID_mon(0)
+                                           Goi(f, "cmbMonHoc_SelectedIndexChanged")
+                                           Ghi(f.grdViewDiem, Function(x) 7 + d.ID_sv.IndexOf(CInt(x("ID_sv"))), "Diem_thi")
+                                           Goi(f, "cmdSave_Click")
+                                           Dim r As Boolean = Not gError
                                            f.Close()
                                            Assert.True(r, String.Join("; ", dc.Messages))
                                            Return r
@@ -65,7 +89,7 @@ Public Class MarkEntryTests
         ' Every exam mark stored gives the subject mark 6.5*0.4 + exam*0.6.
         Dim dt As DataTable = Db.Table("SELECT t.Diem_thi, h.TBCHP FROM svDiemThi t JOIN svDiemHocPhan h ON h.ID_diem=t.ID_diem AND h.Lan_thi=t.Lan_thi JOIN svDiem d ON d.ID_diem=t.ID_diem " &
             "JOIN svSinhVien s ON s.ID_sv=d.ID_sv WHERE s.ID_lop=@L", Db.P("@L", d.ID_lop))
-        Assert.True(dt.Rows.Count > 0)
+        Assert.Equal(3, dt.Rows.Count)
         For Each r As DataRow In dt.Rows
             Assert.Equal(Math.Round(6.5 * 0.4 + CDbl(r("Diem_thi")) * 0.6, 1, MidpointRounding.AwayFromZero), CDbl(r("TBCHP")), 2)
         Next

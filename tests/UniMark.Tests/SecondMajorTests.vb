@@ -16,8 +16,22 @@ Public Class SecondMajorTests
                                                  Using dc As New DialogCloser()
                                                      Dim f As New frmNhapDiemThiNganh2
                                                      f.Show()
-                                                     Dim r As Boolean = f.AutoTest(d2.ID_he, d2.ID_chuyen_nganh, d2.ID_dt, d2.ID_mon(0), 1, d.Nam_hoc)
-                                                     dc.Messages.Add("AutoTest=" & r)
+                                                     ' As the form's AutoTest does, with fixed marks committed row by row: 7 and 9.
+                                                     Dim fl As Reflection.BindingFlags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+                                                     f.TreeViewNganh2.KhoiTaoDuLieu(d2.ID_he, d2.ID_chuyen_nganh, d2.ID_dt)
+                                                     f.GetType().GetMethod("frmNhapDiemThiNganh2_Load", fl).Invoke(f, {Nothing, EventArgs.Empty})
+                                                     f.GetType().GetField("Loader", fl).SetValue(f, False)
+                                                     f.cmbHoc_ky.SelectedIndex = 0
+                                                     f.cmbNam_hoc.Text = d.Nam_hoc
+                                                     f.GetType().GetField("Loader", fl).SetValue(f, True)
+                                                     f.GetType().GetMethod("trvLop_Select", fl).Invoke(f, Nothing)
+                                                     f.cmbID_mon.SelectedValue = d2.ID_mon(0)
+                                                     Dim dv As DataView = CType(f.grdViewDiem.DataSource, DataView)
+                                                     For k As Integer = 0 To dv.Count - 1
+                                                         dv(k)("Diem_thi") = If(CInt(dv(k)("ID_sv")) = d.ID_sv(0), 7, 9)
+                                                         dv(k).EndEdit()
+                                                     Next
+                                                     f.GetType().GetMethod("cmdSave_Click", fl).Invoke(f, {Nothing, EventArgs.Empty})
                                                      f.Close()
                                                      Return dc.Messages
                                                  End Using
@@ -27,7 +41,7 @@ Public Class SecondMajorTests
         ' year than the course, and the study attempt's component marks still count.
         Dim dt As DataTable = Db.Table("SELECT d.ID_sv, t.Diem_thi, h.TBCHP FROM svDiemThi t JOIN svDiem d ON d.ID_diem=t.ID_diem " &
             "LEFT JOIN svDiemHocPhan h ON h.ID_diem=t.ID_diem AND h.Lan_thi=t.Lan_thi WHERE d.ID_mon=@M", Db.P("@M", d2.ID_mon(0)))
-        Assert.True(dt.Rows.Count > 0, String.Join("; ", msgs))
+        Assert.True(dt.Rows.Count = 2, String.Join("; ", msgs))
         For Each r As DataRow In dt.Rows
             Assert.Contains(CInt(r("ID_sv")), {d.ID_sv(0), d.ID_sv(1)})
             Assert.True(Math.Abs(Math.Round(6.5 * 0.4 + CDbl(r("Diem_thi")) * 0.6, 1, MidpointRounding.AwayFromZero) - CDbl(r("TBCHP"))) < 0.01, String.Join("; ", msgs))

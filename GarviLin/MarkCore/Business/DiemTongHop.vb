@@ -300,6 +300,11 @@ Namespace GarviLin.MarkCore.Business
                     For Each c As String In New String() {"TBCHT10", "TBCHT4", "So_tin_chi_no", "Tong_so_tin_chi_dang_ky", "Tong_so_tin_chi_tich_luy", "So_mon_no", "Xep_loai10", "Xep_loai4", "Nguoi_tong_hop", "Ngay_tong_hop"}
                         sv(c) = th(0)(c)
                     Next
+                Else
+                    ' Not summarised yet: the figures as they stand (no summariser, no date).
+                    For Each c As String In New String() {"TBCHT10", "TBCHT4", "So_tin_chi_no", "Tong_so_tin_chi_dang_ky", "Tong_so_tin_chi_tich_luy", "So_mon_no", "Xep_loai10", "Xep_loai4"}
+                        sv(c) = ca(c)
+                    Next
                 End If
             Next
             dt.AcceptChanges()

@@ -1,0 +1,35 @@
+Imports System.Reflection
+
+''' <summary>
+''' The steps of a marks form's AutoTest, run with fixed marks: each grid row's edit is committed
+''' as a person's typing is (the AutoTest helpers leave the DataRowView edits pending, which Mono
+''' does not commit as .NET does, so a save may miss rows).
+''' </summary>
+Friend Module NhapLuoi
+    ''' <summary>Calls a form's own method: an event handler with (Nothing, EventArgs.Empty), else with no arguments.</summary>
+    Friend Sub Goi(ByVal f As Form, ByVal Ten As String)
+        Dim m As MethodInfo = f.GetType().GetMethod(Ten, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance)
+        m.Invoke(f, If(m.GetParameters().Length = 2, New Object() {Nothing, EventArgs.Empty}, Nothing))
+    End Sub
+
+    ''' <summary>Sets a field of a form (Loader and the like).</summary>
+    Friend Sub Dat(ByVal f As Form, ByVal Ten As String, ByVal Gia_tri As Object)
+        f.GetType().GetField(Ten, BindingFlags.NonPublic Or BindingFlags.Public Or BindingFlags.Instance).SetValue(f, Gia_tri)
+    End Sub
+
+    ''' <summary>Types a value into the given columns of every row of a mark grid, row by row.</summary>
+    Friend Sub Ghi(ByVal g As DataGridView, ByVal Gia_tri As Func(Of DataRowView, Object), ByVal ParamArray Cot() As String)
+        Dim dv As DataView = CType(g.DataSource, DataView)
+        For i As Integer = 0 To dv.Count - 1
+            For Each c As String In Cot
+                dv(i)(c) = Gia_tri(dv(i))
+            Next
+            dv(i).EndEdit()
+        Next
+    End Sub
+
+    ''' <summary>The component-mark columns (TP + ID_thanh_phan) of a mark grid that the form shows.</summary>
+    Friend Function Cot_thanh_phan(ByVal g As DataGridView) As String()
+        Return g.Columns.Cast(Of DataGridViewColumn)().Where(Function(c) c.DataPropertyName.StartsWith("TP") AndAlso c.Visible).Select(Function(c) c.DataPropertyName).ToArray()
+    End Function
+End Module
