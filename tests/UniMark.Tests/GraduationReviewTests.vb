@@ -82,3 +82,48 @@ Public Class InternshipTests
         Assert.Equal(5.0, CDbl(dt.Rows(0)("So_tin_chi_tich_luy")), 2)
     End Sub
 End Class
+
+''' <summary>The certificate review (frmXetMonChungChi): the certificate's subjects each passed, its class from the average.</summary>
+Public Class CertificateTests
+    <Fact>
+    Public Sub StudentsWhoPassedEveryCertificateSubjectAreEligible()
+        MarkEntryTests.DangNhap()
+        Dim d As New MarkData("CCH", 2, 3, 2)
+        d.Nhap_diem(d.ID_mon(0), d.ID_sv(0), 8, 8, 8)
+        d.Nhap_diem(d.ID_mon(1), d.ID_sv(0), 8, 8, 8)
+        d.Nhap_diem(d.ID_mon(0), d.ID_sv(1), 8, 8, 8)
+        d.Nhap_diem(d.ID_mon(1), d.ID_sv(1), 2, 2, 2)
+        Dim cc As Integer = CInt(Db.Scalar("INSERT INTO svLoaiChungChi (Ky_hieu, Loai_chung_chi) VALUES ('CCH', 'Chứng chỉ CCH') RETURNING ID_chung_chi"))
+        For Each m As Integer In d.ID_mon
+            Db.Exec("INSERT INTO svLoaiChungChiDanhSachMon (ID_chung_chi, ID_mon, ID_dt) VALUES (@C, @M, @DT)", Db.P("@C", cc), Db.P("@M", m), Db.P("@DT", d.ID_dt))
+        Next
+        Dim dat As New List(Of String), tat_ca As DataTable = Nothing
+        Dim msgs As List(Of String) = Ui.Run(Function()
+                                                 Using dc As New DialogCloser()
+                                                     gNganh_xet_tot_nghiep = 1
+                                                     Dim f As New frmXetMonChungChi
+                                                     f.Show()
+                                                     TranscriptTests.Chon_lop(f.HeKhoaKhoaLop1, d)
+                                                     f.cmbID_chung_chi.SelectedValue = cc
+                                                     f.cmbLan_xet1.SelectedIndex = 0
+                                                     ' Each subject at least 5.
+                                                     f.chkTung_hoc_phan.Checked = True
+                                                     f.txtDiem_HP_dat.Text = "5"
+                                                     f.chkTBC_hoc_phan.Checked = False
+                                                     f.cmdTongHop.PerformClick()
+                                                     Dim dv As DataView = TryCast(f.grdViewDanhSachChuaCap.DataSource, DataView)
+                                                     If dv IsNot Nothing Then
+                                                         For Each r As DataRowView In dv
+                                                             dat.Add(r("Ma_sv").ToString() & ":" & r("Xep_hang").ToString())
+                                                         Next
+                                                         tat_ca = dv.Table
+                                                     End If
+                                                     f.Close()
+                                                     Return dc.Messages
+                                                 End Using
+                                             End Function)
+        ' The first student passed both (average 8: "Đạt" from 5); the second has 2 in the second subject.
+        Assert.True(dat.SequenceEqual({"CCH01:Đạt"}), String.Join("; ", msgs) & " | " & String.Join(", ", dat))
+        Assert.Contains("CCHM2 < 5", tat_ca.Select("Ma_sv='CCH02'")(0)("Ly_do").ToString())
+    End Sub
+End Class
