@@ -127,3 +127,43 @@ Public Class CertificateTests
         Assert.Contains("CCHM2 < 5", tat_ca.Select("Ma_sv='CCH02'")(0)("Ly_do").ToString())
     End Sub
 End Class
+
+''' <summary>Thesis defence committees (frmXetLuanVanHoiDongList and its Add dialog).</summary>
+Public Class ThesisCommitteeTests
+    <Fact>
+    Public Sub CommitteeAddedInTheDialogIsListedForItsYear()
+        MarkEntryTests.DangNhap()
+        Dim ten As String = "Hội đồng " & Guid.NewGuid().ToString("N").Substring(0, 6)
+        Dim ds As New List(Of String)
+        Dim msgs As List(Of String) = Ui.Run(Function()
+                                                 Using dc As New DialogCloser()
+                                                     dc.OnForm = Function(x As Form)
+                                                                     Dim a As frmXetLuanVanHoiDongAdd = TryCast(x, frmXetLuanVanHoiDongAdd)
+                                                                     If a Is Nothing Then Return False
+                                                                     a.cmbNam_hoc.Text = "2025-2026"
+                                                                     a.txtTen_hoi_dong.Text = ten
+                                                                     a.txtSoQD_hoi_dong.Text = "12/QĐ"
+                                                                     a.dtmNgay_bao_ve.Checked = True
+                                                                     a.dtmNgay_bao_ve.Value = New Date(2026, 6, 15)
+                                                                     a.txtDia_diem_bao_ve.Text = "P.201"
+                                                                     a.Ho_ten_thanh_vien1.Text = "Nguyễn Văn Chủ"
+                                                                     a.Vai_tro_thanh_vien1.Text = "Chủ tịch"
+                                                                     ' Saved once this answer has returned, as a click would be.
+                                                                     a.BeginInvoke(New Action(Sub() a.cmdSave.PerformClick()))
+                                                                     Return True
+                                                                 End Function
+                                                     Dim f As New frmXetLuanVanHoiDongList
+                                                     f.Show()
+                                                     f.cmbNam_hoc.Text = "2025-2026"
+                                                     f.cmdAdd.PerformClick()
+                                                     For Each r As DataRowView In CType(f.grdViewHoiDong.DataSource, DataView)
+                                                         ds.Add(r("Ten_hoi_dong").ToString() & "|" & r("Ho_ten_thanh_vien1").ToString())
+                                                     Next
+                                                     f.Close()
+                                                     Return dc.Messages
+                                                 End Using
+                                             End Function)
+        Assert.True(ds.Contains(ten & "|Nguyễn Văn Chủ"), String.Join("; ", msgs) & " | " & String.Join(", ", ds))
+        Assert.Equal("P.201", Db.Scalar("SELECT Dia_diem_bao_ve FROM svHoiDongBaoVeLuanVanTotNghiep WHERE Ten_hoi_dong=@T", Db.P("@T", ten)).ToString())
+    End Sub
+End Class
