@@ -3,7 +3,7 @@ Imports UniMark
 ''' <summary>The graduation review (frmXetTotNghiep): who graduates, with the class of degree, and why the others do not.</summary>
 Public Class GraduationReviewTests
     <Fact>
-    Public Sub ReviewGraduatesTheStudentWhoPassedTheWholeProgramme()
+    Public Sub ReviewGraduatesTheStudentWhoPassedTheWholeProgrammeAndNumbersHisDiploma()
         MarkEntryTests.DangNhap()
         Dim d As New MarkData("TOT", 3, 3, 2)
         d.Nhap_diem(d.ID_mon(0), d.ID_sv(0), 8, 8, 8)
@@ -20,6 +20,20 @@ Public Class GraduationReviewTests
                                                      f.cmbNam_hoc.Text = "2027-2028"
                                                      f.cmbLan_thu.SelectedIndex = 0
                                                      f.cmdXet_tot_nghiep.PerformClick()
+                                                     ' Then the diplomas of the ticked graduates are numbered: "TN" and 4 digits from 7, "/2028".
+                                                     Dim dsTN As DataView = TryCast(f.grdViewTotNghiep.DataSource, DataView)
+                                                     If dsTN IsNot Nothing Then
+                                                         For Each r As DataRowView In dsTN
+                                                             r("Chon") = True
+                                                             r.EndEdit()
+                                                         Next
+                                                     End If
+                                                     f.txtTu_so.Text = "7"
+                                                     f.txtDau_so_bang.Text = "TN"
+                                                     f.txtDuoi_so_bang.Text = "/2028"
+                                                     f.txtSo_ky_tu.Text = "4"
+                                                     f.txtSo_quyet_dinh.Text = "125/QĐ-ĐT"
+                                                     Goi(f, "btnLap_so_vb_Click")
                                                      f.Close()
                                                      Return dc.Messages
                                                  End Using
@@ -32,6 +46,8 @@ Public Class GraduationReviewTests
         Assert.Equal(3.5, CDbl(tn.Rows(0)("TBCHT4")), 2)
         Assert.Equal("Giỏi", tn.Rows(0)("Xep_loai").ToString())
         Assert.Equal(1, CInt(tn.Rows(0)("Lan_xet")))
+        Assert.Equal("TN0007/2028", Db.Scalar("SELECT So_hieu_bang FROM svDanhSachTotNghiep WHERE ID_sv=@S", Db.P("@S", d.ID_sv(0))).ToString())
+        Assert.Equal("125/QĐ-ĐT", Db.Scalar("SELECT So_quyet_dinh FROM svDanhSachTotNghiep WHERE ID_sv=@S", Db.P("@S", d.ID_sv(0))).ToString())
         ' Student 2 failed a subject, student 3 has not taken one: not graduated, each with the reason.
         Dim ctn As DataTable = Db.Table("SELECT ID_sv, Ly_do FROM svDanhSachChuaTotNghiep WHERE ID_dt=@DT ORDER BY ID_sv", Db.P("@DT", d.ID_dt))
         Assert.Equal(2, ctn.Rows.Count)
