@@ -183,3 +183,48 @@ Public Class ThesisCommitteeTests
         Assert.Equal("P.201", Db.Scalar("SELECT Dia_diem_bao_ve FROM svHoiDongBaoVeLuanVanTotNghiep WHERE Ten_hoi_dong=@T", Db.P("@T", ten)).ToString())
     End Sub
 End Class
+
+''' <summary>The thesis and graduation-exam review (frmXetLuanVan): the best go to a thesis, the others to the exam, those in debt to neither.</summary>
+Public Class ThesisReviewTests
+    <Fact>
+    Public Sub BestStudentsWriteAThesisOthersSitTheExamDebtorsNeither()
+        MarkEntryTests.DangNhap()
+        Dim d As New MarkData("KLN", 3, 3, 2)
+        For Each m As Integer In d.ID_mon
+            d.Nhap_diem(m, d.ID_sv(0), 9, 9, 9)
+            d.Nhap_diem(m, d.ID_sv(1), 6, 6, 6)
+        Next
+        d.Nhap_diem(d.ID_mon(0), d.ID_sv(2), 6, 6, 6)
+        d.Nhap_diem(d.ID_mon(1), d.ID_sv(2), 2, 2, 2)
+        Dim msgs As List(Of String) = Ui.Run(Function()
+                                                 Using dc As New DialogCloser()
+                                                     Dim f As New frmXetLuanVan
+                                                     f.Show()
+                                                     TranscriptTests.Chon_lop(f.HeKhoaKhoaLop1, d)
+                                                     f.cmbNam_hoc.Text = "2027-2028"
+                                                     f.cmbLan_thu.SelectedIndex = 0
+                                                     f.cmbHoc_ky_xet.SelectedIndex = 1
+                                                     f.cmbNam_hoc_xet.Text = "2027-2028"
+                                                     ' A thesis from 8 (3.2 on the 4 scale), the exam from 5 (2.0), no failed subject for either.
+                                                     f.txtTBCHT10_do_an_khoa_luan.Text = "8"
+                                                     f.txtTBCHT4_do_an_khoa_luan.Text = "3.2"
+                                                     f.txtTBCHT10_thi_tot_nghiep.Text = "5"
+                                                     f.txtTBCHT4_thi_tot_nghiep.Text = "2"
+                                                     f.chkKhong_no_hoc_phan_do_an_khoa_luan.Checked = True
+                                                     f.chkKhong_no_hoc_phan_thi_tot_nghiep.Checked = True
+                                                     f.cmdXetTuDong.PerformClick()
+                                                     f.Close()
+                                                     Return dc.Messages
+                                                 End Using
+                                             End Function)
+        Dim lv As DataTable = Db.Table("SELECT ID_sv FROM svDanhSachLuanVan WHERE ID_sv = ANY(string_to_array(@S, ',')::int[])", Db.P("@S", String.Join(",", d.ID_sv)))
+        Assert.True(lv.Rows.Count = 1, String.Join("; ", msgs))
+        Assert.Equal(d.ID_sv(0), CInt(lv.Rows(0)("ID_sv")))
+        Dim thi As DataTable = Db.Table("SELECT ID_sv, Du_dieu_kien, Ly_do FROM svDanhSachThiTotNghiep WHERE ID_sv = ANY(string_to_array(@S, ',')::int[]) ORDER BY ID_sv", Db.P("@S", String.Join(",", d.ID_sv)))
+        Assert.Equal(2, thi.Rows.Count)
+        Assert.Equal(d.ID_sv(1), CInt(thi.Rows(0)("ID_sv")))
+        Assert.Equal(1, CInt(thi.Rows(0)("Du_dieu_kien")))
+        Assert.Equal(0, CInt(thi.Rows(1)("Du_dieu_kien")))
+        Assert.Contains("Nợ 2 tín chỉ", thi.Rows(1)("Ly_do").ToString())
+    End Sub
+End Class
