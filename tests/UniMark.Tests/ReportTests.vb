@@ -33,4 +33,34 @@ Public Class ReportTests
         Assert.Equal(1, CInt(r(2)))
         Assert.Equal(50.0, CDbl(r(3)), 2)
     End Sub
+
+    <Fact>
+    Public Sub MissingExamMarksListTheStudentWithoutOne()
+        MarkEntryTests.DangNhap()
+        Dim d As New MarkData("TKT", 2, 3)
+        d.Nhap_diem(d.ID_mon(0), d.ID_sv(0), 8, 6, 7)
+        d.Nhap_diem(d.ID_mon(0), d.ID_sv(1), 8, 6, -1)
+        Dim ma As New List(Of String)
+        Dim msgs As List(Of String) = Ui.Run(Function()
+                                                 Using dc As New DialogCloser()
+                                                     Dim f As New frmThongKeSinhVienThieuDiemThanhPhanVaDiemThi
+                                                     f.Show()
+                                                     TranscriptTests.Chon_lop(f.HeKhoaKhoaLop1, d)
+                                                     f.cmbHoc_ky.SelectedIndex = 0
+                                                     f.cmbNam_hoc.Text = d.Nam_hoc
+                                                     f.cmbID_mon.SelectedValue = d.ID_mon(0)
+                                                     f.cmbThongKeTheo.SelectedIndex = 1
+                                                     f.cmdThongKe.PerformClick()
+                                                     Dim dv As DataView = TryCast(f.grdViewHocPhan.DataSource, DataView)
+                                                     If dv IsNot Nothing Then
+                                                         For Each r As DataRowView In dv
+                                                             ma.Add(r("Ma_sv").ToString() & ":" & r("Ghi_chu").ToString())
+                                                         Next
+                                                     End If
+                                                     f.Close()
+                                                     Return dc.Messages
+                                                 End Using
+                                             End Function)
+        Assert.True(ma.SequenceEqual({"TKT02:Thiếu điểm thi"}), String.Join("; ", msgs) & " | " & String.Join(", ", ma))
+    End Sub
 End Class
