@@ -119,7 +119,7 @@ Public Class ExamTests
         Assert.Equal(1, UniMarkApp.Dem("SELECT Duyet FROM svDanhSachKhongThi WHERE ID_sv = @S AND ID_mon = @M", Db.P("@S", d.ID_sv(0)), Db.P("@M", d.ID_mon(0))))
     End Sub
 
-    <Fact(Skip:="Waits on TochucThi_BLL (004 helper B): Load_DanhsachTochucThi lacks Ten_khoa (read on a room's click), KiemTraSoBaoDanh answers the opposite of its caller")>
+    <Fact>
     Public Sub CandidateNumbersAreSavedAndClashesRefused()
         Dim d As New MarkData("ETSB", 2, 3)
         Dim ids() As Integer = d.To_chuc_thi(d.ID_mon(0))

@@ -375,10 +375,10 @@ Namespace GarviLin.BLL.Business
             Next
         End Sub
 
-        ''' <summary>True when no other candidate of the exam holds the number.</summary>
+        ''' <summary>True when another candidate of the exam already holds the number.</summary>
         Public Function KiemTraSoBaoDanh(ByVal ID_thi As Integer, ByVal ID_ds_thi As Integer, ByVal So_bao_danh As String) As Boolean
             Return CInt(UDB.ExecuteScalar("SELECT COUNT(*) FROM svToChucThiChiTiet WHERE ID_thi=@ID_thi AND ID_ds_thi<>@ID_ds_thi AND So_bao_danh=@SBD AND So_bao_danh<>''", _
-                P("@ID_thi", ID_thi), P("@ID_ds_thi", ID_ds_thi), P("@SBD", So_bao_danh))) = 0
+                P("@ID_thi", ID_thi), P("@ID_ds_thi", ID_ds_thi), P("@SBD", So_bao_danh))) > 0
         End Function
 
         ''' <summary>
@@ -459,8 +459,12 @@ Namespace GarviLin.BLL.Business
 
         ''' <summary>The exams of a term by room (department and faculty 0: all).</summary>
         Public Function Load_DanhsachTochucThi(ByVal Hoc_ky As Integer, ByVal Nam_hoc As String, ByVal ID_bm As Integer, ByVal ID_khoa As Integer) As DataTable
-            Return UDB.SelectTable("SELECT t.*, m.Ky_hieu, m.Ten_mon, p.ID_phong_thi, p.ID_phong, p.Ten_phong, p.So_sv, p.ID_giam_thi1, p.ID_giam_thi2, p.ID_giam_thi3, p.ID_giam_thi4 " & _
+            Return UDB.SelectTable("SELECT false AS Chon, t.*, m.Ky_hieu, m.Ten_mon, k.Ten_khoa, h.Ten_he, cn.Chuyen_nganh, ca.Ten_ca, p.ID_phong_thi, p.ID_phong, p.Ten_phong, p.So_sv, p.So_bai_thi, " & _
+                "p.ID_giam_thi1, p.ID_giam_thi2, p.ID_giam_thi3, p.ID_giam_thi4, g1.Ho_ten AS Ten_giam_thi1, g2.Ho_ten AS Ten_giam_thi2, g3.Ho_ten AS Ten_giam_thi3, g4.Ho_ten AS Ten_giam_thi4, " & _
+                "(SELECT COUNT(*) FROM svToChucThiChiTiet c WHERE c.ID_thi=t.ID_thi AND c.ID_phong_thi=p.ID_phong_thi) AS So_sv_thi " & _
                 "FROM svToChucThi t INNER JOIN svMonHoc m ON m.ID_mon=t.ID_mon LEFT JOIN svToChucThiPhong p ON p.ID_thi=t.ID_thi " & _
+                "LEFT JOIN svKhoa k ON k.ID_khoa=t.ID_khoa LEFT JOIN svHe h ON h.ID_he=t.ID_he LEFT JOIN svChuyenNganh cn ON cn.ID_chuyen_nganh=t.ID_chuyen_nganh LEFT JOIN svCaHoc ca ON ca.Ca=t.Ca_thi " & _
+                "LEFT JOIN tkbGiaoVien g1 ON g1.ID_cb=p.ID_giam_thi1 LEFT JOIN tkbGiaoVien g2 ON g2.ID_cb=p.ID_giam_thi2 LEFT JOIN tkbGiaoVien g3 ON g3.ID_cb=p.ID_giam_thi3 LEFT JOIN tkbGiaoVien g4 ON g4.ID_cb=p.ID_giam_thi4 " & _
                 "WHERE t.Hoc_ky=@Hoc_ky AND t.Nam_hoc=@Nam_hoc AND (m.ID_bm=@ID_bm OR @ID_bm=0) AND (t.ID_khoa=@ID_khoa OR @ID_khoa=0)", _
                 P("@Hoc_ky", Hoc_ky), P("@Nam_hoc", Nam_hoc), P("@ID_bm", ID_bm), P("@ID_khoa", ID_khoa))
         End Function
