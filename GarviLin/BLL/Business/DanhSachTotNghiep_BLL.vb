@@ -16,10 +16,12 @@ Namespace GarviLin.BLL.Business
 
 #Region "Registrations"
         Public Function DanhSachSinhVienDangKyXetTotNghiep(ByVal Nam_hoc As String, ByVal objLop As Lop) As DataTable
-            Return UDB.SelectTable("SELECT 0 AS Chon, d.ID_sv, d.Dot_xet, d.Nam_hoc, d.Ngay_dang_ky, d.Ly_do, t.TBCHT4, t.TBCHT10, t.Xep_loai AS Xep_loai_hoc_tap," &
-                " t.Tong_so_tin_chi_no," & String.Format(SinhVien, "svDanhSachTotNghiepDangKy") &
-                " LEFT JOIN (SELECT ID_sv, TBCHT4, TBCHT10, Xep_loai4 AS Xep_loai, So_tin_chi_no AS Tong_so_tin_chi_no FROM svTongHopDiem WHERE Loai = 'TK') t ON t.ID_sv = d.ID_sv" &
-                " WHERE d.Nam_hoc = @Nam_hoc AND" & TrongLop & "ORDER BY l.Ten_lop, s.Ma_sv", P("@Nam_hoc", Nam_hoc), P("@dsID_lop", If(objLop.dsID_lop, "")))
+            Return UDB.SelectTable("SELECT 0 AS Chon, s.ID_sv, CASE WHEN d.ID_sv IS NULL THEN 2 ELSE 1 END AS Trang_thai, d.Dot_xet, d.Nam_hoc, d.Ngay_dang_ky, d.Ly_do," &
+                " t.TBCHT4, t.TBCHT10, t.Xep_loai AS Xep_loai_hoc_tap, t.Tong_so_tin_chi_no, s.Ma_sv, s.Ho_ten, s.Ngay_sinh, CASE s.ID_gioi_tinh WHEN 1 THEN 'Nữ' ELSE 'Nam' END AS Gioi_tinh," &
+                " l.Ten_lop, c.Chuyen_nganh, reverse(split_part(reverse(s.Ho_ten), ' ', 1)) AS Ten FROM svSinhVien s LEFT JOIN svLop l ON l.ID_lop = s.ID_lop" &
+                " LEFT JOIN svChuyenNganh c ON c.ID_chuyen_nganh = l.ID_chuyen_nganh LEFT JOIN svDanhSachTotNghiepDangKy d ON d.ID_sv = s.ID_sv AND d.Nam_hoc = @Nam_hoc" &
+                " LEFT JOIN (SELECT ID_sv, TBCHT4, TBCHT10, Xep_loai4 AS Xep_loai, So_tin_chi_no AS Tong_so_tin_chi_no FROM svTongHopDiem WHERE Loai = 'TK') t ON t.ID_sv = s.ID_sv" &
+                " WHERE" & TrongLop & "ORDER BY l.Ten_lop, s.Ma_sv", P("@Nam_hoc", Nam_hoc), P("@dsID_lop", If(objLop.dsID_lop, "")))
         End Function
 
         Public Function CheckExist_DanhSachTotNghiepDangKy(ByVal ID_sv As Integer, ByVal Dot_xet As Integer, ByVal Nam_hoc As String) As Boolean
