@@ -9,16 +9,40 @@ Public NotInheritable Class Ui
     Private Shared mControl As Control
     Private Shared ReadOnly mReady As New ManualResetEvent(False)
 
+    ''' <summary>How long one call may hold the UI thread before the test fails instead of hanging.</summary>
+    Public Shared TimeoutSeconds As Integer = 120
+
     Public Shared Sub Run(ByVal action As Action)
         Start()
+        If Not mControl.InvokeRequired Then
+            action()
+            Return
+        End If
         Dim err As Exception = Nothing
-        mControl.Invoke(New MethodInvoker(Sub()
-                                              Try
-                                                  action()
-                                              Catch ex As Exception
-                                                  err = ex
-                                              End Try
-                                          End Sub))
+        Dim done As New ManualResetEvent(False)
+        mControl.BeginInvoke(New MethodInvoker(Sub()
+                                                   Try
+                                                       action()
+                                                   Catch ex As Exception
+                                                       err = ex
+                                                   Finally
+                                                       done.Set()
+                                                   End Try
+                                               End Sub))
+        If Not done.WaitOne(TimeSpan.FromSeconds(TimeoutSeconds)) Then
+            ' A dialog that nobody answers holds the UI thread: close the open forms until it is back.
+            Dim names As String = ""
+            For i As Integer = 1 To 10
+                mControl.BeginInvoke(New MethodInvoker(Sub()
+                                                           For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                                                               names &= f.GetType().Name & " "
+                                                               f.Close()
+                                                           Next
+                                                       End Sub))
+                If done.WaitOne(TimeSpan.FromSeconds(3)) Then Exit For
+            Next
+            Throw New TimeoutException("The UI thread was held past " & TimeoutSeconds & " s; open forms closed: " & names)
+        End If
         If err IsNot Nothing Then Throw New Exception(err.Message, err)
     End Sub
 
