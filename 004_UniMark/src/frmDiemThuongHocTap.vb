@@ -16,6 +16,7 @@ Public Class frmDiemThuongHocTap
     Friend WithEvents cmdClose As New ToolStripButton("Đóng")
 
     Public Sub New()
+        Me.Name = "frmDiemThuongHocTap"
         Me.Text = "Điểm thưởng học tập"
         Me.ClientSize = New Size(900, 520)
         cmdSave.Name = "cmdSave" : cmdClose.Name = "cmdClose"

@@ -8,6 +8,7 @@ Public Class frmHuyKetQuaDiemList
     Friend WithEvents cmdClose As New ToolStripButton("Đóng")
 
     Public Sub New()
+        Me.Name = "frmHuyKetQuaDiemList"
         Me.Text = "Huỷ kết quả điểm"
         Me.ClientSize = New Size(800, 480)
         cmdHuy.Name = "cmdHuy" : cmdClose.Name = "cmdClose"

@@ -14,6 +14,7 @@ Public Class frmPhongHocList
     Friend WithEvents cmdClose As New ToolStripButton("Đóng")
 
     Public Sub New()
+        Me.Name = "frmPhongHocList"
         Me.Text = "Danh mục phòng học"
         Me.ClientSize = New Size(600, 450)
         cmdSave.Name = "cmdSave" : cmdDelete.Name = "cmdDelete" : cmdClose.Name = "cmdClose"

@@ -16,6 +16,7 @@ Public Class frmQuyetDinhThoiHocList
     Friend WithEvents cmdClose As New ToolStripButton("Đóng")
 
     Public Sub New()
+        Me.Name = "frmQuyetDinhThoiHocList"
         Me.Text = "Quyết định thôi học"
         Me.ClientSize = New Size(900, 520)
         cmdAdd.Name = "cmdAdd" : cmdDelete.Name = "cmdDelete" : cmdPrint.Name = "cmdPrint" : cmdClose.Name = "cmdClose"

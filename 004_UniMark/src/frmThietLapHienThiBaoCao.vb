@@ -15,6 +15,7 @@ Public Class frmThietLapHienThiBaoCao
     Friend WithEvents cmdClose As New ToolStripButton("Đóng")
 
     Public Sub New()
+        Me.Name = "frmThietLapHienThiBaoCao"
         Me.Text = "Thiết lập hiển thị báo cáo"
         Me.ClientSize = New Size(700, 450)
         cmdSave.Name = "cmdSave" : cmdClose.Name = "cmdClose"

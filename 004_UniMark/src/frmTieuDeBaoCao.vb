@@ -11,6 +11,7 @@ Public Class frmTieuDeBaoCao
     Friend WithEvents cmdClose As New ToolStripButton("Đóng")
 
     Public Sub New()
+        Me.Name = "frmTieuDeBaoCao"
         Me.Text = "Thiết lập tiêu đề báo cáo"
         Me.ClientSize = New Size(520, 360)
         cmdSave.Name = "cmdSave" : cmdClose.Name = "cmdClose"

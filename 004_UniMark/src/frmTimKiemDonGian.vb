@@ -7,6 +7,7 @@ Public Class frmTimKiemDonGian
     Friend WithEvents grdViewSinhVien As New DataGridView
 
     Public Sub New()
+        Me.Name = "frmTimKiemDonGian"
         Me.Text = "Tìm kiếm đơn giản"
         Me.ClientSize = New Size(760, 480)
         Dim pnl As New Panel With {.Dock = DockStyle.Top, .Height = 34}

@@ -10,6 +10,7 @@ Public Class frmTimKiemNangCao
     Friend WithEvents grdViewSinhVien As New DataGridView
 
     Public Sub New()
+        Me.Name = "frmTimKiemNangCao"
         Me.Text = "Tìm kiếm nâng cao"
         Me.ClientSize = New Size(900, 520)
         trvLop.Name = "trvLop" : trvLop.Dock = DockStyle.Left : trvLop.Width = 260

@@ -15,6 +15,7 @@ Public Class frmToChucThiDongTuiThuCong
     Friend WithEvents cmdClose As New ToolStripButton("Đóng")
 
     Public Sub New()
+        Me.Name = "frmToChucThiDongTuiThuCong"
         Me.Text = "Đóng túi thi thủ công"
         Me.ClientSize = New Size(900, 560)
         ToolStrip1.Items.AddRange(New ToolStripItem() {cmdSave, cmdClose})

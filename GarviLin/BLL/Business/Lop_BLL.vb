@@ -47,7 +47,7 @@ Namespace GarviLin.BLL.Business
         End Function
 
         Public Function Chuyen_nganh_dao_tao() As DataTable
-            Return Lop("l.ID_chuyen_nganh, cn.Chuyen_nganh, n.ID_nganh, l.ID_he, l.ID_khoa, l.Khoa_hoc", "ORDER BY cn.Chuyen_nganh")
+            Return Lop("l.ID_chuyen_nganh, cn.Chuyen_nganh AS Ten_chuyen_nganh, cn.Chuyen_nganh, n.ID_nganh, l.ID_he, l.ID_khoa, l.Khoa_hoc", "ORDER BY cn.Chuyen_nganh")
         End Function
 
         Public Function Load_DanhMucHeDaoTao_List() As DataTable
