@@ -1,6 +1,7 @@
 # Sourced by tests/run and run.sh: starts what the programs need on this machine.
 #   start_db DIR PORT       a fresh PostgreSQL cluster in DIR on 127.0.0.1:PORT, database evrenia
 #                           loaded from database/*.sql in name order
+#   reset_db                the database evrenia anew from the loaded one
 #   start_data_server PORT  the data API server stand-in (stubs/DataServer) on 127.0.0.1:PORT
 #   start_xvfb              an X display on a free number (DISPLAY is set)
 #   stop_services           stops all of them
@@ -15,16 +16,22 @@ start_db() {
     runuser -u postgres -- "$PGBIN/pg_ctl" -D "$dir/data" -l "$dir/pg.log" -w \
         -o "-p $port -k $dir -c listen_addresses=127.0.0.1 -c fsync=off" start >/dev/null || { cat "$dir/pg.log"; return 1; }
     PG_DIR=$dir
-    psql -h 127.0.0.1 -p "$port" -U postgres -q -c "CREATE DATABASE evrenia" || return 1
+    psql -h 127.0.0.1 -p "$port" -U postgres -q -c "CREATE DATABASE evrenia_seed" || return 1
     for f in "$ROOT"/database/*.sql; do
-        PGOPTIONS="--client-min-messages=warning" psql -h 127.0.0.1 -p "$port" -U postgres -d evrenia -q -v ON_ERROR_STOP=1 -f "$f" >/dev/null || { echo "failed loading $f"; return 1; }
+        PGOPTIONS="--client-min-messages=warning" psql -h 127.0.0.1 -p "$port" -U postgres -d evrenia_seed -q -v ON_ERROR_STOP=1 -f "$f" >/dev/null || { echo "failed loading $f"; return 1; }
     done
+    reset_db
+}
+
+# evrenia anew from the loaded schema and seed rows
+reset_db() {
+    psql -h 127.0.0.1 -p "$PGPORT" -U postgres -q -c "DROP DATABASE IF EXISTS evrenia WITH (FORCE)" -c "CREATE DATABASE evrenia TEMPLATE evrenia_seed" || return 1
 }
 
 start_data_server() {
     local port=$1
     dotnet "$(find "$ROOT/stubs/DataServer/bin${BUILD_SLOT:+.$BUILD_SLOT}" -name DataServer.dll | head -1)" "$port" \
-        "Host=127.0.0.1;Port=$PGPORT;Username=postgres;Database=evrenia;Pooling=true" >"${LOGDIR:-/tmp}/dataserver.log" 2>&1 &
+        "Host=127.0.0.1;Port=$PGPORT;Username=postgres;Database=evrenia;Pooling=false" >"${LOGDIR:-/tmp}/dataserver.log" 2>&1 &
     PIDS+=($!)
     for _ in $(seq 1 100); do
         curl -s -o /dev/null -X POST --data '<call op="ping"><text/></call>' "http://127.0.0.1:$port/udb" && return 0

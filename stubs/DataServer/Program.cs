@@ -30,7 +30,13 @@ static void Handle(HttpListenerContext ctx, string connString)
     {
         using var reader = new StreamReader(ctx.Request.InputStream, Encoding.UTF8);
         var call = XElement.Parse(reader.ReadToEnd());
-        answer = Run(call, connString);
+        try { answer = Run(call, connString); }
+        catch (PostgresException pe) when (pe.SqlState == "42883" && pe.MessageText.StartsWith("operator does not exist") && pe.MessageText.Contains(" + "))
+        {
+            // A database made anew lacks the + on text: give it, then run the call again.
+            SqlDialect.Prepare(connString);
+            answer = Run(call, connString);
+        }
     }
     catch (Exception ex)
     {
