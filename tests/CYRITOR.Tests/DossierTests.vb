@@ -111,7 +111,7 @@ Public Class DossierTests
 
     ''' <summary>
     ''' The CV in both templates: the dossier, its lists and the photo are gathered for the report
-    ''' without an error (no layout is stored for the CV here, so no preview opens).
+    ''' without an error, and its preview opens (CvPrintTests reads what it shows).
     ''' </summary>
     <Fact>
     Public Sub CvDataIsGatheredInBothTemplates()
@@ -137,7 +137,7 @@ Public Class DossierTests
                                frm.cmdPrint.PerformClick()
                                frm.Close()
                            End Sub)
-            Assert.Equal("", String.Join("|", msgs))
+            Assert.Equal("frmReportView", String.Join("|", msgs))
         Next
         Db.Exec("UPDATE htThamSoHeThong SET Gia_tri = '0' WHERE ID_tham_so = 'In_mau_ho_so_2c_Bo_noi_vu'")
     End Sub

@@ -4,10 +4,12 @@
 ' the footer fields and any subreports.
 '
 ' Load reads a report definition from XML of this shape (Section is the SectionTypeEnum index,
-' Calculated fields hold expressions such as  Ho_ten  or  "Lớp: " & Ten_lop ):
+' Calculated fields hold expressions such as  Ho_ten  or  "Lớp: " & Ten_lop ; a field's
+' Subreport names another Report of the same document, loaded as the field's Subreport):
 '   <Reports><Report><Name>...</Name>
 '     <Fields><Field><Name>Tieu_de1</Name><Section>3</Section><Text>...</Text>
 '       <Calculated>0</Calculated><Left>0</Left><Top>0</Top><Width>0</Width><Height>0</Height>
+'       <Subreport>name of another Report</Subreport>
 '     </Field>...</Fields></Report>...</Reports>
 Imports System.ComponentModel
 Imports System.Xml
@@ -90,6 +92,11 @@ Namespace C1.C1Report
                 f.Width = Val(Child(fn, "Width", "0"))
                 f.Height = Val(Child(fn, "Height", "0"))
                 f.Visible = Child(fn, "Visible", "-1") <> "0"
+                Dim subName As String = Child(fn, "Subreport", "")
+                If subName <> "" Then
+                    f.Subreport = New C1Report
+                    f.Subreport.Load(fn.OwnerDocument, subName)
+                End If
                 AllFields.Add(f)
             Next
         End Sub
