@@ -175,6 +175,25 @@ Public Class PayTests
         Return id
     End Function
 
+    ''' <summary>
+    ''' Under Mono a grid cell left in edit mode (these grids edit on entering a cell) stays on a row
+    ''' the list no longer has once a filter or a new list shrinks it, and the next change fails: the
+    ''' review window's grids are driven here with editing on a keystroke.
+    ''' </summary>
+    Private Shared Sub EditOnKeystroke(ByVal frm As frmQuanlyXetLenLuong)
+        For Each g As DataGridView In {frm.grdQuanlyLuongHienTai, frm.grdQuanlyLuongSapLen, frm.grdLuongDaXet}
+            g.EditMode = DataGridViewEditMode.EditOnKeystrokeOrF2
+        Next
+    End Sub
+
+    ''' <summary>What the grid shows in its column bound to Field, on the rows of people whose code starts with Prefix.</summary>
+    Private Shared Function Shown(ByVal grd As DataGridView, ByVal Field As String, ByVal Prefix As String) As String
+        Dim col As DataGridViewColumn = grd.Columns.Cast(Of DataGridViewColumn).FirstOrDefault(Function(c) c.Visible AndAlso String.Equals(c.DataPropertyName, Field, StringComparison.OrdinalIgnoreCase))
+        Dim ma As DataGridViewColumn = grd.Columns.Cast(Of DataGridViewColumn).FirstOrDefault(Function(c) c.Visible AndAlso String.Equals(c.DataPropertyName, "Ma_can_bo", StringComparison.OrdinalIgnoreCase))
+        If col Is Nothing OrElse ma Is Nothing Then Return "no column " & Field
+        Return String.Join(";", grd.Rows.Cast(Of DataGridViewRow).Where(Function(r) r.Cells(ma.Index).FormattedValue.ToString.StartsWith(Prefix)).Select(Function(r) r.Cells(col.Index).FormattedValue.ToString))
+    End Function
+
     <Fact>
     Public Sub PayRaiseReviewList()
         HrTestData.Prepare()
@@ -183,6 +202,7 @@ Public Class PayTests
                               Using d As New DialogCloser()
                                   Dim frm As New frmQuanlyXetLenLuong
                                   frm.Show()
+                                  EditOnKeystroke(frm)
                                   HrTestData.ChonDonVi(frm.DonViToChuc)
                                   frm.TabControl1.SelectedTab = frm.TabXetLenLuong
                                   frm.dtpNgay_canh_bao.Checked = True
@@ -191,6 +211,9 @@ Public Class PayTests
                                   frm.cmdSearch.PerformClick()
                                   Dim rows = HrTestData.Rows(frm.grdQuanlyLuongHienTai, "LLA")
                                   Assert.True(rows.Count = 1, String.Join(";", d.Messages))
+                                  ' The grid shows the person in its columns: code, name, new pay start.
+                                  Assert.Equal("Người lên lương LLA1", Shown(frm.grdQuanlyLuongHienTai, "Ho_ten", "LLA"))
+                                  Assert.Equal("01/07/2025", Shown(frm.grdQuanlyLuongHienTai, "Ngay_huong_luong_moi", "LLA").Substring(0, 10))
                                   ' The next review comes So_nam_nang_bac (3) years after the new pay starts.
                                   Assert.Equal(New Date(2025, 7, 1), CDate(rows(0)("Ngay_huong_luong_moi")))
                                   Assert.Equal(New Date(2028, 7, 1), CDate(rows(0)("Ngay_xet_luong_moi")))
@@ -201,12 +224,14 @@ Public Class PayTests
                                   frm.btnAdd.PerformClick()
                                   Dim sapLen = HrTestData.Rows(frm.grdQuanlyLuongSapLen, "LLA")
                                   d.Messages.Add("saplen=" & sapLen.Count)
+                                  d.Messages.Add("bac moi=" & Shown(frm.grdQuanlyLuongSapLen, "Bac_luong_moi", "LLA"))
                                   frm.Close()
                                   Return d.Messages
                               End Using
                           End Function)
         Assert.Contains("Bạn đã thêm thành công danh sách sắp lên lương !", msgs)
-        Assert.Equal("saplen=1", msgs.Last)
+        Assert.True(msgs.Contains("saplen=1"), String.Join(vbLf, msgs))
+        Assert.Equal("bac moi=4", msgs.Last)
         Dim x = Db.Table("SELECT Bac_luong_cu, Bac_luong_moi, He_so_luong_moi, Ngay_huong_luong_moi, Ngay_xet_len_luong_moi FROM hrXetLenLuong WHERE ID_can_bo = @ID", Db.P("@ID", id))
         Assert.Equal(1, x.Rows.Count)
         Assert.Equal(4, CInt(x.Rows(0)("Bac_luong_moi")))
@@ -249,6 +274,22 @@ Public Class PayTests
         Assert.Equal(New Date(2028, 7, 1), CDate(l.Rows(0)("Ngay_xet_luong_lan_sau")).Date)
         Assert.Equal(5, CInt(Db.Scalar("SELECT Loai_quyet_dinh FROM hrQuyetDinh WHERE ID_can_bo = @ID AND So_quyet_dinh = 'LLB/QĐ-LL'", Db.P("@ID", id))))
         Assert.Equal(1L, CLng(Db.Scalar("SELECT COUNT(*) FROM hrLuongDaXet WHERE ID_can_bo = @ID", Db.P("@ID", id))))
+        ' The review window's reviewed tab lists him with his decision.
+        Dim daXet = HrTestData.Run(Function()
+                                       Using d As New DialogCloser()
+                                           Dim frm As New frmQuanlyXetLenLuong
+                                           frm.Show()
+                                           EditOnKeystroke(frm)
+                                           frm.TabControl1.SelectedTab = frm.TabDaXetLenLuong
+                                           HrTestData.ChonDonVi(frm.DonViToChuc)
+                                           frm.cmdSearch.PerformClick()
+                                           HrTestData.Chon(frm.cmbNam, 2025)
+                                           Dim r = Shown(frm.grdLuongDaXet, "So_quyet_dinh_len_luong", "LLB") & "|" & Shown(frm.grdLuongDaXet, "Bac_luong_moi", "LLB")
+                                           frm.Close()
+                                           Return r & String.Join(";", d.Messages)
+                                       End Using
+                                   End Function)
+        Assert.Equal("LLB/QĐ-LL|4", daXet)
     End Sub
     <Fact>
     Public Sub MonthlyPayroll()
