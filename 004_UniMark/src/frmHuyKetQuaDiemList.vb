@@ -1,5 +1,5 @@
 Imports GarviLin.BLL.Business
-''' <summary>The marks whose results were cancelled; Huỷ kết quả opens the cancelling screen, then the list is read again.</summary>
+''' <summary>The attempts whose results were cancelled (svDiemHocPhan.Huy); Huỷ kết quả opens the cancelling screen, then the list is read again.</summary>
 Public Class frmHuyKetQuaDiemList
     Inherits Form
     Friend WithEvents grdViewDiem As New DataGridView
@@ -26,9 +26,9 @@ Public Class frmHuyKetQuaDiemList
     End Sub
 
     Private Sub Reload()
-        grdViewDiem.DataSource = New DanhMuc_BLL().LoadDanhMuc("SELECT s.Ma_sv, s.Ho_ten, l.Ten_lop, m.Ky_hieu, m.Ten_mon, d.Hoc_ky, d.Nam_hoc, d.TBCHP, d.Diem_chu, d.UserName" &
-            " FROM svDiem d INNER JOIN svSinhVien s ON s.ID_sv = d.ID_sv LEFT JOIN svLop l ON l.ID_lop = s.ID_lop INNER JOIN svMonHoc m ON m.ID_mon = d.ID_mon" &
-            " WHERE d.Huy_ket_qua = 1 ORDER BY s.Ma_sv, m.Ten_mon").DefaultView
+        grdViewDiem.DataSource = New DanhMuc_BLL().LoadDanhMuc("SELECT s.Ma_sv, s.Ho_ten, l.Ten_lop, m.Ky_hieu, m.Ten_mon, h.Lan_hoc, h.Lan_thi, h.Hoc_ky, h.Nam_hoc, h.TBCHP, h.Diem_chu, d.UserName" &
+            " FROM svDiemHocPhan h INNER JOIN svDiem d ON d.ID_diem = h.ID_diem INNER JOIN svSinhVien s ON s.ID_sv = d.ID_sv LEFT JOIN svLop l ON l.ID_lop = s.ID_lop INNER JOIN svMonHoc m ON m.ID_mon = d.ID_mon" &
+            " WHERE h.Huy = 1 ORDER BY s.Ma_sv, m.Ten_mon, h.Lan_hoc, h.Lan_thi").DefaultView
     End Sub
 
     Private Sub cmdHuy_Click(ByVal sender As Object, ByVal e As EventArgs) Handles cmdHuy.Click

@@ -11,9 +11,11 @@ Namespace GarviLin.BLL.Business
 
         Private Const SinhVien As String = "SELECT 0 AS Chon, n.ID_sv, s.Ma_sv, s.Ho_ten, s.Ngay_sinh, s.ID_lop, l.Ten_lop, n.ID_dt2, n.ID_dt2 AS ID_dt, n.Khoa_hoc2, n.Hoc_ky, n.Nam_hoc," &
             " n.So_qd, n.Ngay_qd, n.Noi_dung AS Ghi_chu, n.Ngung_hoc, n.Thoi_hoc, CASE WHEN n.Thoi_hoc = 1 THEN 'Thôi học' WHEN n.Ngung_hoc = 1 THEN 'Ngừng học' ELSE 'Đang học' END AS Trang_thai," &
-            " c1.Chuyen_nganh AS Chuyen_nganh1, c2.Chuyen_nganh AS Chuyen_nganh2, k.Ten_khoa, d.ID_khoa" &
+            " c1.Chuyen_nganh AS Chuyen_nganh1, c2.Chuyen_nganh AS Chuyen_nganh2, k.Ten_khoa, d.ID_khoa, d.ID_he, d.Khoa_hoc, d.ID_chuyen_nganh, c2.ID_nganh," &
+            " g1.Ten_nganh AS Ten_nganh1, g2.Ten_nganh AS Ten_nganh2, n.Ra_truong_nganh2, n.ID_xep_hang" &
             " FROM svDanhSachNganh2 n INNER JOIN svSinhVien s ON s.ID_sv = n.ID_sv LEFT JOIN svLop l ON l.ID_lop = s.ID_lop LEFT JOIN svChuyenNganh c1 ON c1.ID_chuyen_nganh = l.ID_chuyen_nganh" &
-            " LEFT JOIN svChuongTrinhDaoTao d ON d.ID_dt = n.ID_dt2 LEFT JOIN svChuyenNganh c2 ON c2.ID_chuyen_nganh = d.ID_chuyen_nganh LEFT JOIN svKhoa k ON k.ID_khoa = d.ID_khoa "
+            " LEFT JOIN svChuongTrinhDaoTao d ON d.ID_dt = n.ID_dt2 LEFT JOIN svChuyenNganh c2 ON c2.ID_chuyen_nganh = d.ID_chuyen_nganh LEFT JOIN svKhoa k ON k.ID_khoa = d.ID_khoa" &
+            " LEFT JOIN svNganh g1 ON g1.ID_nganh = c1.ID_nganh LEFT JOIN svNganh g2 ON g2.ID_nganh = c2.ID_nganh "
 
 #Region "Curricula of second majors"
         ''' <summary>Every curriculum with its programme, faculty, cohort, field and major, sorted by programme, faculty and cohort.</summary>

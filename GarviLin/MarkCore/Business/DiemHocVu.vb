@@ -114,6 +114,8 @@ Namespace GarviLin.MarkCore.Business
                 dt.Columns.Add(c, GetType(String))
             Next
             dt.Columns.Add("Ngay_sinh", GetType(DateTime))
+            ' A second-major review names the programme of each student (ID_dt2), as its list does.
+            If Nganh2 Then dt.Columns.Add("ID_dt2", GetType(Integer))
             For Each c As String In New String() {"TBC_ky_xet", "TBCTK", "TBCTL", "Tong_so_tin_chi_no", "TBCHT10", "TBCTL10"}
                 dt.Columns.Add(c, GetType(Double))
             Next
@@ -136,6 +138,7 @@ Namespace GarviLin.MarkCore.Business
                 nr("ID_sv") = sv("ID_sv") : nr("Ma_sv") = sv("Ma_sv") : nr("Ho_ten") = sv("Ho_ten") : nr("Ngay_sinh") = sv("Ngay_sinh")
                 nr("ID_lop") = If(IsDBNull(sv("ID_lop")), 0, sv("ID_lop")) : nr("Ten_lop") = sv("Ten_lop")
                 nr("Hoc_ky") = Hoc_ky : nr("Nam_hoc") = Nam_hoc
+                If Nganh2 Then nr("ID_dt2") = sv("ID_dt")
                 nr("TBC_ky_xet") = Val(kqKy("TBCHT4").ToString())
                 nr("TBCHT10") = Val(kqKy("TBCHT10").ToString())
                 nr("TBCTK") = Val(kqTK("TBCHT4").ToString())
@@ -301,6 +304,10 @@ Namespace GarviLin.MarkCore.Business
         ''' does, continuing otherwise.
         ''' </summary>
         Protected Function Nganh2(ByVal Hoc_ky As Integer, ByVal Nam_hoc As String, ByVal objLop As Lop, ByVal Muc As Integer) As DataView
+            ' Made without a system (the second-major review window), it reviews under the regulation of the system chosen.
+            If mID_he = 0 AndAlso objLop.ID_he > 0 Then
+                mID_he = objLop.ID_he : mQuyChe = New QuyCheDiem(mID_he) : mTongHop = New DiemTongHop(mID_he, mUserName)
+            End If
             Dim dt As DataTable = Tinh_hoc_vu(Hoc_ky, Nam_hoc, objLop, True)
             For i As Integer = dt.Rows.Count - 1 To 0 Step -1
                 Dim r As DataRow = dt.Rows(i)

@@ -1,0 +1,456 @@
+Imports UniMark
+
+''' <summary>
+''' The curriculum, mark entry, locking and standing jobs that the other test classes leave out,
+''' each through the form the menu opens.
+''' </summary>
+Public Class MoreJobTests
+    Private Shared Function Luoi(ByVal g As DataGridView) As DataView
+        Return CType(g.DataSource, DataView)
+    End Function
+
+    ''' <summary>A class d and a programme d2 that two of d's students study as their second major, with their marks on d2's first subject.</summary>
+    Private Shared Function Nganh2(ByVal Ten As String, ByVal Thi As Double) As MarkData()
+        Dim d As New MarkData(Ten & "1", 3, 3)
+        Dim d2 As New MarkData(Ten & "2", 0, 3)
+        For Each sv As Integer In {d.ID_sv(0), d.ID_sv(1)}
+            Db.Exec("INSERT INTO svDanhSachNganh2 (ID_sv, ID_dt2, Khoa_hoc2, Hoc_ky, Nam_hoc) VALUES (@S, @DT, 2024, 1, @NH)", Db.P("@S", sv), Db.P("@DT", d2.ID_dt), Db.P("@NH", d.Nam_hoc))
+            If Thi >= 0 Then d.Nhap_diem(d2.ID_mon(0), sv, 8, 6, Thi, ID_dt:=d2.ID_dt)
+        Next
+        Return {d, d2}
+    End Function
+
+    Private Shared Function Dem(ByVal sql As String, ByVal ParamArray p() As System.Data.SqlClient.SqlParameter) As Integer
+        Return CInt(Db.Scalar(sql, p))
+    End Function
+
+#Region "Curriculum"
+    ''' <summary>Opens the programmes window and makes the programme the current row.</summary>
+    Private Shared Function Mo_ctdt(ByVal ID_dt As Integer) As frmChuongTrinhDaoTaoList
+        MarkEntryTests.DangNhap()
+        Return Ui.Run(Function()
+                          Using dc As New DialogCloser()
+                              Dim f As New frmChuongTrinhDaoTaoList
+                              f.Show()
+                              Dim dv As DataView = Luoi(f.grdViewCTDT)
+                              If dv Is Nothing Then Throw New Exception("no list: " & String.Join("; ", dc.Messages))
+                              Dim cot As Integer = f.grdViewCTDT.Columns.Cast(Of DataGridViewColumn)().First(Function(c) c.Visible).Index
+                              For i As Integer = 0 To dv.Count - 1
+                                  If CInt(dv(i)("ID_dt")) = ID_dt Then f.grdViewCTDT.CurrentCell = f.grdViewCTDT.Rows(i).Cells(cot)
+                              Next
+                              Return f
+                          End Using
+                      End Function)
+    End Function
+
+    <Fact>
+    Public Sub ProgrammeIsCopiedWithItsSubjects()
+        Dim d As New CurriculumData("CTSC", 2)
+        Dim ID_dt As Integer = d.ChuongTrinh(1, d.ID_mon(0), d.ID_mon(1))
+        Dim f As frmChuongTrinhDaoTaoList = Mo_ctdt(ID_dt)
+        Dim msgs As List(Of String) = Ui.Run(Function()
+                                                 ' The copy goes to the same major under number 2, as the dialog offers.
+                                                 Using dc As DialogCloser = UniMarkApp.Khi(Of frmChuongTrinhDaotaoSaoChep)(Sub(c) c.cmdSave.PerformClick())
+                                                     f.mnuCopy.PerformClick()
+                                                     Return dc.Messages
+                                                 End Using
+                                             End Function)
+        UniMarkApp.Dong(f)
+        Dim moi As Integer = Dem("SELECT COALESCE(MAX(ID_dt), 0) FROM svChuongTrinhDaoTao WHERE ID_chuyen_nganh=@C AND So=2", Db.P("@C", d.ID_chuyen_nganh))
+        Assert.True(moi > 0, String.Join("; ", msgs))
+        Assert.Equal(2, Dem("SELECT COUNT(*) FROM svChuongTrinhDaoTaoChiTiet WHERE ID_dt=@D", Db.P("@D", moi)))
+        Assert.Contains("Đã sao chép thành công chương trình đào tạo", msgs)
+    End Sub
+
+    <Fact>
+    Public Sub ElectiveGroupAndSubjectConstraintOfAProgramme()
+        Dim d As New CurriculumData("CTTC", 2)
+        Dim ID_dt As Integer = d.ChuongTrinh(1, d.ID_mon(0), d.ID_mon(1))
+        Dim f As frmChuongTrinhDaoTaoList = Mo_ctdt(ID_dt)
+        Dim so_rb As New List(Of Integer)
+        Dim msgs As List(Of String) = Ui.Run(Function()
+                                                 Dim m As New List(Of String)
+                                                 ' The second subject becomes an elective of group 1.
+                                                 Using dc As DialogCloser = UniMarkApp.Khi(Of frmChuongTrinhDaoTaoMonChon)(
+                                                     Sub(c)
+                                                         Dim dv As DataView = Luoi(c.grdViewMonHoc)
+                                                         dv.Sort = "ID_mon"
+                                                         dv(1)("Tu_chon") = 1
+                                                         dv(1)("Nhom_tu_chon") = 1
+                                                         dv(1).EndEdit()
+                                                         c.cmdSave.PerformClick()
+                                                         c.Close()
+                                                     End Sub)
+                                                     f.cmdNhomTuChon.PerformClick()
+                                                     m.AddRange(dc.Messages)
+                                                 End Using
+                                                 ' The second subject needs the first one (a prerequisite); then the constraint is removed.
+                                                 Using dc As DialogCloser = UniMarkApp.Khi(Of frmChuongTrinhDaoTaoMonHocRangBuoc)(
+                                                     Sub(c)
+                                                         c.cmbID_mon.SelectedValue = d.ID_mon(1)
+                                                         c.cmbID_mon_rb.SelectedValue = d.ID_mon(0)
+                                                         c.cmbLoai_rang_buoc.SelectedValue = 1
+                                                         c.cmdAdd.PerformClick()
+                                                         so_rb.Add(Luoi(c.grdViewRangBuoc).Count)
+                                                         so_rb.Add(Dem("SELECT COUNT(*) FROM svChuongTrinhDaoTaoRangBuoc WHERE ID_dt=@D AND ID_mon=@M AND ID_mon_rb=@R AND Loai_rang_buoc=1",
+                                                             Db.P("@D", ID_dt), Db.P("@M", d.ID_mon(1)), Db.P("@R", d.ID_mon(0))))
+                                                         c.grdViewRangBuoc.CurrentCell = c.grdViewRangBuoc.Rows(0).Cells(0)
+                                                         c.cmdDelete.PerformClick()
+                                                         so_rb.Add(Luoi(c.grdViewRangBuoc).Count)
+                                                         c.Close()
+                                                     End Sub)
+                                                     f.cmdLogicMonHoc.PerformClick()
+                                                     m.AddRange(dc.Messages)
+                                                 End Using
+                                                 Return m
+                                             End Function)
+        UniMarkApp.Dong(f)
+        Dim tc As DataTable = Db.Table("SELECT ID_mon, Tu_chon, Nhom_tu_chon FROM svChuongTrinhDaoTaoChiTiet WHERE ID_dt=@D ORDER BY ID_mon", Db.P("@D", ID_dt))
+        Assert.True(CInt(tc.Rows(1)("Tu_chon")) = 1 AndAlso CInt(tc.Rows(1)("Nhom_tu_chon")) = 1 AndAlso CInt(tc.Rows(0)("Tu_chon")) = 0, String.Join("; ", msgs))
+        Assert.Equal({1, 1, 0}, so_rb.ToArray())
+        Assert.Equal(0, Dem("SELECT COUNT(*) FROM svChuongTrinhDaoTaoRangBuoc WHERE ID_dt=@D", Db.P("@D", ID_dt)))
+    End Sub
+
+    <Fact>
+    Public Sub ProgrammeSubjectsImportedFromAWorkbook()
+        Dim d As New CurriculumData("CTXL", 2)
+        Dim ID_dt As Integer = d.ChuongTrinh(1)
+        ' The template's columns: subject code, term, credits; an unknown code is skipped.
+        Dim tep As String = IO.Path.Combine(IO.Path.GetTempPath(), "ctdt_" & Guid.NewGuid().ToString("N") & ".xlsx")
+        Using wb As New ClosedXML.Excel.XLWorkbook()
+            Dim ws = wb.Worksheets.Add("CTDT")
+            ws.Cell(1, 1).Value = "Ky_hieu" : ws.Cell(1, 2).Value = "Ky_thu" : ws.Cell(1, 3).Value = "So_tin_chi"
+            ws.Cell(2, 1).Value = "CTXLM1" : ws.Cell(2, 2).Value = 1 : ws.Cell(2, 3).Value = 3
+            ws.Cell(3, 1).Value = "CTXLM2" : ws.Cell(3, 2).Value = 2 : ws.Cell(3, 3).Value = 4
+            ws.Cell(4, 1).Value = "KHONGCO" : ws.Cell(4, 2).Value = 2 : ws.Cell(4, 3).Value = 2
+            wb.SaveAs(tep)
+        End Using
+        Dim f As frmChuongTrinhDaoTaoList = Mo_ctdt(ID_dt)
+        Dim msgs As List(Of String) = Ui.Run(Function()
+                                                 Using dc As DialogCloser = UniMarkApp.Khi(Of frmChuongTrinhDaoTaoImport)(
+                                                     Sub(c)
+                                                         c.cmbID_dt.SelectedValue = ID_dt
+                                                         c.txtFile.Text = tep
+                                                         c.cmdImport.PerformClick()
+                                                         c.Close()
+                                                     End Sub)
+                                                     f.mnuImport.PerformClick()
+                                                     Return dc.Messages
+                                                 End Using
+                                             End Function)
+        UniMarkApp.Dong(f)
+        Assert.Contains("Đã nhập 2 học phần. Không nhập được: KHONGCO", msgs)
+        Assert.Equal(2, Dem("SELECT Ky_thu FROM svChuongTrinhDaoTaoChiTiet WHERE ID_dt=@D AND ID_mon=@M AND So_hoc_trinh=4", Db.P("@D", ID_dt), Db.P("@M", d.ID_mon(1))))
+    End Sub
+
+    <Fact>
+    Public Sub ClassIsAssignedToAProgramme()
+        Dim d As New CurriculumData("CTGL", 1)
+        Dim ID_dt As Integer = d.ChuongTrinh(1, d.ID_mon(0))
+        Dim f As frmChuongTrinhDaoTaoList = Mo_ctdt(ID_dt)
+        Dim msgs As List(Of String) = Ui.Run(Function()
+                                                 Using dc As DialogCloser = UniMarkApp.Khi(Of frmChuongTrinhDaoTaoGanLop)(
+                                                     Sub(c)
+                                                         ' Every class of the major is ticked (the grid holds no cell in edit, as after a click on the box).
+                                                         c.grdViewLop.CurrentCell = Nothing
+                                                         c.chkAll1.Checked = True
+                                                         c.cmdSave.PerformClick()
+                                                         c.Close()
+                                                     End Sub)
+                                                     f.cmdGanLopHoc.PerformClick()
+                                                     Return dc.Messages
+                                                 End Using
+                                             End Function)
+        UniMarkApp.Dong(f)
+        Assert.True(Dem("SELECT COALESCE(ID_dt, 0) FROM svLop WHERE ID_lop=@L", Db.P("@L", d.ID_lop)) = ID_dt, String.Join("; ", msgs))
+    End Sub
+#End Region
+
+#Region "Mark entry"
+    <Fact>
+    Public Sub ClassListShowsItsStudentsAndCounts()
+        MarkEntryTests.DangNhap()
+        Dim d As New MarkData("DSC", 3)
+        Db.Exec("UPDATE svSinhVien SET ID_gioi_tinh=1 WHERE ID_sv=@S", Db.P("@S", d.ID_sv(0)))
+        Dim kq As String() = Ui.Run(Function()
+                                        Using dc As New DialogCloser()
+                                            Dim f As New frmDanhSachLop
+                                            f.Show()
+                                            MarkEntryTests.Chon_lop(f.trvLop, d)
+                                            Dim s As String = Luoi(f.grdDanhSachSinhVien).Count & "|" & f.txtSo_sv.Text & "|" & f.txtNam.Text & "|" & f.txtNu.Text
+                                            f.Close()
+                                            Return {s, String.Join("; ", dc.Messages)}
+                                        End Using
+                                    End Function)
+        ' Three students: two men, one woman.
+        Assert.True(kq(0) = "3|3|2|1", kq(0) & " " & kq(1))
+    End Sub
+
+    <Fact>
+    Public Sub ComponentMarksByCreditClass()
+        MarkEntryTests.DangNhap()
+        Dim d As New MarkData("TPC", 3, 3)
+        Dim tc() As Integer = d.Lop_tin_chi(d.ID_mon(0))
+        Dim so_cot As Integer = 0
+        Dim msgs As List(Of String) = Ui.Run(Function()
+                                                 Using dc As New DialogCloser()
+                                                     Dim f As New frmNhapDiemThanhPhanLopTinChi
+                                                     f.Show()
+                                                     ' The steps of the form's AutoTest, every component mark 7.
+                                                     f.trvLopTinChi.KhoiTaoDuLieu(d.ID_he, tc(0), tc(1), d.ID_mon(0), 1, d.Nam_hoc)
+                                                     Goi(f, "frmNhapDiemThanhPhanLopTinChi_Load")
+                                                     Goi(f, "trvLop_Select")
+                                                     so_cot = Cot_thanh_phan(f.grdViewDiem).Length
+                                                     Ghi(f.grdViewDiem, Function(x) 7, Cot_thanh_phan(f.grdViewDiem))
+                                                     Dat(f, "DataChange", True)
+                                                     Goi(f, "cmdSave_Click")
+                                                     f.Close()
+                                                     Return dc.Messages
+                                                 End Using
+                                             End Function)
+        Assert.True(so_cot > 0 AndAlso Dem("SELECT COUNT(*) FROM svDiemThanhPhan t JOIN svDiem x ON x.ID_diem=t.ID_diem WHERE x.ID_mon=@M AND t.Diem=7", Db.P("@M", d.ID_mon(0))) = 3 * so_cot,
+            String.Join("; ", msgs))
+    End Sub
+
+    <Fact>
+    Public Sub ComponentMarksByPlanClass()
+        MarkEntryTests.DangNhap()
+        Dim d As New MarkData("TPK", 3, 3)
+        d.Lop_tin_chi(d.ID_mon(0))
+        Dim so_cot As Integer = 0
+        Dim msgs As List(Of String) = Ui.Run(Function()
+                                                 Using dc As New DialogCloser()
+                                                     Dim f As New frmNhapDiemThanhPhanLopKeHoach
+                                                     f.Show()
+                                                     f.trvLopKeHoach.KhoiTaoDuLieu(d.ID_he, d.ID_lop, d.ID_mon(0), 1, d.Nam_hoc)
+                                                     Goi(f, "frmNhapDiemThanhPhanLopKeHoach_Load")
+                                                     Goi(f, "trvLop_Select")
+                                                     so_cot = Cot_thanh_phan(f.grdViewDiem).Length
+                                                     Ghi(f.grdViewDiem, Function(x) 7, Cot_thanh_phan(f.grdViewDiem))
+                                                     Dat(f, "DataChange", True)
+                                                     Goi(f, "cmdSave_Click")
+                                                     f.Close()
+                                                     Return dc.Messages
+                                                 End Using
+                                             End Function)
+        Assert.True(so_cot > 0 AndAlso Dem("SELECT COUNT(*) FROM svDiemThanhPhan t JOIN svDiem x ON x.ID_diem=t.ID_diem WHERE x.ID_mon=@M AND t.Diem=7", Db.P("@M", d.ID_mon(0))) = 3 * so_cot,
+            String.Join("; ", msgs))
+    End Sub
+
+    <Fact>
+    Public Sub BonusPointsOfATermAreSaved()
+        MarkEntryTests.DangNhap()
+        Dim d As New MarkData("THK", 2)
+        Dim msgs As List(Of String) = Ui.Run(Function()
+                                                 Using dc As New DialogCloser()
+                                                     Dim f As New frmDiemThuongHocTap
+                                                     f.Show()
+                                                     f.cmbHoc_ky.SelectedValue = 1
+                                                     f.cmbNam_hoc.Text = d.Nam_hoc
+                                                     MarkEntryTests.Chon_lop(f.trvLop, d)
+                                                     Dim dv As DataView = Luoi(f.grdViewDiem)
+                                                     dv(0)("Diem") = 0.5
+                                                     dv(0)("Ly_do") = "Giải Olympic"
+                                                     dv(0).EndEdit()
+                                                     f.cmdSave.PerformClick()
+                                                     f.Close()
+                                                     Return dc.Messages
+                                                 End Using
+                                             End Function)
+        Dim dt As DataTable = Db.Table("SELECT * FROM svDiemThuongHocTap WHERE ID_sv IN (@A, @B)", Db.P("@A", d.ID_sv(0)), Db.P("@B", d.ID_sv(1)))
+        Assert.True(dt.Rows.Count = 1, String.Join("; ", msgs))
+        Assert.Equal(d.ID_sv(0), CInt(dt.Rows(0)("ID_sv")))
+        Assert.Equal(0.5, CDbl(dt.Rows(0)("Diem")), 2)
+        Assert.Equal("Giải Olympic", dt.Rows(0)("Ly_do").ToString())
+    End Sub
+
+    <Fact>
+    Public Sub CancelledResultsAreListed()
+        MarkEntryTests.DangNhap()
+        Dim d As New MarkData("HKL", 1, 3)
+        d.Nhap_diem(d.ID_mon(0), d.ID_sv(0), 6, 6, 5)
+        d.Nhap_diem(d.ID_mon(0), d.ID_sv(0), 6, 6, 10, 1, 2)
+        Dim n As Integer = Ui.Run(Function()
+                                      Using dc As DialogCloser = UniMarkApp.Khi(Of frmHuyKetQuaDiem)(Sub(h)
+                                                                                                         h.txtMa_sv.Text = "HKL01"
+                                                                                                         Luoi(h.grdViewDiem)(0)("Chon") = True
+                                                                                                         Luoi(h.grdViewDiem)(0).EndEdit()
+                                                                                                         h.btnHuyDiem.PerformClick()
+                                                                                                         h.Close()
+                                                                                                     End Sub)
+                                          Dim f As New frmHuyKetQuaDiemList
+                                          f.Show()
+                                          f.cmdHuy.PerformClick()
+                                          Dim c As Integer = Luoi(f.grdViewDiem).Count
+                                          f.Close()
+                                          Return c
+                                      End Using
+                                  End Function)
+        ' The improvement attempt cancelled is listed.
+        Assert.Equal(1, n)
+    End Sub
+#End Region
+
+#Region "Second major"
+    <Fact>
+    Public Sub SecondMajorListIsFilteredAndAStudentStopped()
+        MarkEntryTests.DangNhap()
+        Dim x() As MarkData = Nganh2("DN", -1)
+        Dim kq As String = Ui.Run(Function()
+                                      Using dc As New DialogCloser(MsgBoxResult.Yes)
+                                          Dim f As New frmDanhSachSinhVienNganh2
+                                          f.Show()
+                                          f.cmdLocDanhSach.PerformClick()
+                                          f.HeKhoaKhoaNganh2.cmbID_he.SelectedValue = x(1).ID_he
+                                          f.txtHo_ten.Text = "DN101"
+                                          Dim dv As DataView = Luoi(f.grdViewSinhVienNganh2)
+                                          Dim c As Integer = dv.Count
+                                          dv(0)("Chon") = True
+                                          dv(0).EndEdit()
+                                          f.cmdNgungNganh2.PerformClick()
+                                          f.Close()
+                                          Return c & ": " & String.Join("; ", dc.Messages)
+                                      End Using
+                                  End Function)
+        Assert.True(kq.StartsWith("1:"), kq)
+        Assert.Equal(1, Dem("SELECT COUNT(*) FROM svDanhSachNganh2 WHERE ID_dt2=@DT AND Ngung_hoc=1", Db.P("@DT", x(1).ID_dt)))
+        Assert.Equal(1, Dem("SELECT COUNT(*) FROM svDanhSachNganh2 WHERE ID_dt2=@DT AND Ngung_hoc=1 AND ID_sv=@S", Db.P("@DT", x(1).ID_dt), Db.P("@S", x(0).ID_sv(0))))
+    End Sub
+
+    <Fact>
+    Public Sub SecondMajorComponentMarks()
+        MarkEntryTests.DangNhap()
+        Dim x() As MarkData = Nganh2("TN", -1)
+        Dim d As MarkData = x(0), d2 As MarkData = x(1)
+        Dim so_cot As Integer = 0
+        Dim msgs As List(Of String) = Ui.Run(Function()
+                                                 Using dc As New DialogCloser()
+                                                     Dim f As New frmNhapDiemThanhPhanNganh2
+                                                     f.Show()
+                                                     ' The steps of the form's AutoTest, every component mark 7.
+                                                     f.TreeViewNganh2.KhoiTaoDuLieu(d2.ID_he, d2.ID_chuyen_nganh, d2.ID_dt)
+                                                     Goi(f, "frmNhapDiemThanhPhanNganh2_Load")
+                                                     Dat(f, "Loader", False)
+                                                     f.cmbHoc_ky.SelectedIndex = 0
+                                                     f.cmbNam_hoc.Text = d.Nam_hoc
+                                                     Dat(f, "Loader", True)
+                                                     Goi(f, "trvLop_Select")
+                                                     f.cmbID_mon.SelectedValue = d2.ID_mon(0)
+                                                     so_cot = Cot_thanh_phan(f.grdViewDiem).Length
+                                                     Ghi(f.grdViewDiem, Function(r) 7, Cot_thanh_phan(f.grdViewDiem))
+                                                     Dat(f, "DataChange", True)
+                                                     Goi(f, "cmdSave_Click")
+                                                     f.Close()
+                                                     Return dc.Messages
+                                                 End Using
+                                             End Function)
+        ' Both second-major students get their marks, on the second programme.
+        Assert.True(so_cot > 0 AndAlso Dem("SELECT COUNT(*) FROM svDiemThanhPhan t JOIN svDiem x ON x.ID_diem=t.ID_diem WHERE x.ID_mon=@M AND x.ID_dt=@DT AND t.Diem=7",
+            Db.P("@M", d2.ID_mon(0)), Db.P("@DT", d2.ID_dt)) = 2 * so_cot, String.Join("; ", msgs))
+    End Sub
+
+    <Fact>
+    Public Sub SecondMajorComponentAndExamLocks()
+        MarkEntryTests.DangNhap()
+        Dim x() As MarkData = Nganh2("KN", 7)
+        Dim d As MarkData = x(0), d2 As MarkData = x(1)
+        Dim msgs As List(Of String) = Ui.Run(Function()
+                                                 Using dc As New DialogCloser()
+                                                     Dim f As New frmKhoaDiemThanhPhanNganh2
+                                                     f.Show()
+                                                     f.TreeViewNganh2.KhoiTaoDuLieu(d2.ID_he, d2.ID_chuyen_nganh, d2.ID_dt)
+                                                     f.cmbHoc_ky.SelectedIndex = 0
+                                                     f.cmbNam_hoc.Text = d.Nam_hoc
+                                                     Goi(f, "trvLop_Select")
+                                                     f.cmbID_mon.SelectedValue = d2.ID_mon(0)
+                                                     f.chkCheck_All.Checked = True
+                                                     f.cmdLock.PerformClick()
+                                                     f.Close()
+                                                     Dim g As New frmKhoaDiemThiNganh2
+                                                     g.Show()
+                                                     g.TreeViewNganh2.KhoiTaoDuLieu(d2.ID_he, d2.ID_chuyen_nganh, d2.ID_dt)
+                                                     g.cmbHoc_ky.SelectedIndex = 0
+                                                     g.cmbNam_hoc.Text = d.Nam_hoc
+                                                     Goi(g, "trvLop_Select")
+                                                     g.cmbID_mon.SelectedValue = d2.ID_mon(0)
+                                                     g.chkCheck_All.Checked = True
+                                                     g.cmdLock.PerformClick()
+                                                     g.Close()
+                                                     Return dc.Messages
+                                                 End Using
+                                             End Function)
+        Dim m As String = String.Join("; ", msgs)
+        Assert.True(Dem("SELECT COUNT(*) FROM svDiemThanhPhan t JOIN svDiem x ON x.ID_diem=t.ID_diem WHERE x.ID_mon=@M AND t.Locked=0", Db.P("@M", d2.ID_mon(0))) = 0 AndAlso
+                    Dem("SELECT COUNT(*) FROM svDiemThanhPhan t JOIN svDiem x ON x.ID_diem=t.ID_diem WHERE x.ID_mon=@M AND t.Locked=1", Db.P("@M", d2.ID_mon(0))) > 0, m)
+        Assert.True(Dem("SELECT COUNT(*) FROM svDiemThi t JOIN svDiem x ON x.ID_diem=t.ID_diem WHERE x.ID_mon=@M AND t.Locked=1", Db.P("@M", d2.ID_mon(0))) = 2, m)
+    End Sub
+
+    <Fact>
+    Public Sub SecondMajorStandingListsTheWeakStudentToStop()
+        MarkEntryTests.DangNhap()
+        Dim x() As MarkData = Nganh2("XN", -1)
+        Dim d As MarkData = x(0), d2 As MarkData = x(1)
+        d.Nhap_diem(d2.ID_mon(0), d.ID_sv(0), 2, 2, 2, ID_dt:=d2.ID_dt)
+        d.Nhap_diem(d2.ID_mon(0), d.ID_sv(1), 9, 9, 9, ID_dt:=d2.ID_dt)
+        Db.Exec("UPDATE svDanhSachNganh2 SET Ngung_hoc=1 WHERE ID_sv=@S", Db.P("@S", d.ID_sv(1)))
+        Dim ds(2) As List(Of Integer)
+        Dim msgs As List(Of String) = Ui.Run(Function()
+                                                 Using dc As New DialogCloser(MsgBoxResult.Yes)
+                                                     Dim f As New frmXetNgungHocThoiHocNganh2
+                                                     f.Show()
+                                                     f.HeKhoaKhoaNganh2.cmbID_he.SelectedValue = d2.ID_he
+                                                     f.HeKhoaKhoaNganh2.cmbID_khoa.SelectedValue = d2.ID_khoa
+                                                     f.cmbHoc_ky.SelectedIndex = 0
+                                                     f.cmbNam_hoc.Text = d.Nam_hoc
+                                                     For i As Integer = 0 To 2
+                                                         f.cmbHien_thi.SelectedIndex = i
+                                                         f.cmdLocDanhSach.PerformClick()
+                                                         ds(i) = Luoi(f.grdViewSinhVienNganh2).Cast(Of DataRowView)().Select(Function(r) CInt(r("ID_sv"))).ToList()
+                                                     Next
+                                                     ' The good student, stopped before, continues (the list shown last).
+                                                     f.chkAll.Checked = True
+                                                     f.cmdHocTiepNganh2.PerformClick()
+                                                     f.Close()
+                                                     Return dc.Messages
+                                                 End Using
+                                             End Function)
+        Dim m As String = String.Join("; ", msgs)
+        m &= " | " & String.Join(",", ds(0)) & " | " & String.Join(",", ds(1)) & " | " & String.Join(",", ds(2)) & " | " & d.ID_sv(0) & "," & d.ID_sv(1)
+        Assert.True(ds(2).SequenceEqual({d.ID_sv(1)}), m)
+        Assert.True((ds(0).Concat(ds(1))).SequenceEqual({d.ID_sv(0)}), m)
+        Assert.Contains("Đã xét học tiếp 1 sinh viên thành công !", msgs)
+        Assert.Equal(0, Dem("SELECT Ngung_hoc FROM svDanhSachNganh2 WHERE ID_sv=@S", Db.P("@S", d.ID_sv(1))))
+    End Sub
+#End Region
+
+#Region "Standing"
+    <Fact>
+    Public Sub DismissalDecisionIsRecordedListedAndDeleted()
+        MarkEntryTests.DangNhap()
+        Dim d As New MarkData("QDT", 2)
+        Dim n() As Integer = Ui.Run(Function()
+                                        Using dc As DialogCloser = UniMarkApp.Khi(Of frmQuyetDinhThoiHoc)(Sub(q)
+                                                                                                              q.cmbLoai_qd.SelectedValue = 2
+                                                                                                              q.txtSo_qd.Text = "15/QĐ-ĐT"
+                                                                                                              q.txtNoi_dung.Text = "Buộc thôi học"
+                                                                                                              q.txtMa_sv.Text = "QDT02"
+                                                                                                              q.cmdAdd.PerformClick()
+                                                                                                              q.cmdSave.PerformClick()
+                                                                                                          End Sub, MsgBoxResult.Yes)
+                                            Dim f As New frmQuyetDinhThoiHocList
+                                            f.Show()
+                                            MarkEntryTests.Chon_lop(f.trvLop, d)
+                                            f.cmdAdd.PerformClick()
+                                            Dim c As Integer = Luoi(f.grdViewQuyetDinh).Count
+                                            Dim so As Integer = Dem("SELECT COUNT(*) FROM svQuyetDinhThoiHoc WHERE ID_sv=@S AND Loai_qd=2 AND So_qd='15/QĐ-ĐT'", Db.P("@S", d.ID_sv(1)))
+                                            f.grdViewQuyetDinh.CurrentCell = f.grdViewQuyetDinh.Rows(0).Cells(0)
+                                            f.cmdDelete.PerformClick()
+                                            Dim c2 As Integer = Luoi(f.grdViewQuyetDinh).Count
+                                            f.Close()
+                                            Return {c, so, c2}
+                                        End Using
+                                    End Function)
+        Assert.Equal({1, 1, 0}, n)
+    End Sub
+#End Region
+End Class
