@@ -4,20 +4,17 @@ Imports GarviLin.BLL.Business
 ''' node sets the properties below and raises TreeNodeSelected_.
 ''' </summary>
 Public Class TreeViewLopTinChi
-    Private mID_he, mID_mon, mID_mon_tc, mID_mon_tc_thi, mID_lop_tc, mHoc_ky As Integer
-    Private mNam_hoc As String = ""
-    Private mTen_mon As String = ""
+    Inherits TreeViewHocKy
+    Private mID_mon_tc, mID_mon_tc_thi, mID_lop_tc As Integer
     Private mTen_lop_tc As String = ""
-    Private mTen_khoa As String = ""
     Private mdsID_lop_tc As String = ""
     Private mdsTen_lop_tc As String = ""
     Private mSo_tin_chi As String = ""
     Private mPhong_hoc As String = ""
-    Private mdt As DataTable
-    Private Loader As Boolean = False
-    Private mNode As New TreeNode
 
-    Public Event TreeNodeSelected_()
+    Public Sub New()
+        Cot_khoa = {"ID_he", "ID_khoa", "ID_mon_tc", "ID_lop_tc"}
+    End Sub
 
     Public Sub KhoiTaoDuLieu(ByVal ID_he As Integer, ByVal ID_mon_tc As Integer, ByVal ID_lop_tc As Integer, ByVal ID_mon As Integer, ByVal Hoc_ky As Integer, ByVal Nam_hoc As String)
         mID_he = ID_he
@@ -28,55 +25,17 @@ Public Class TreeViewLopTinChi
         mNam_hoc = Nam_hoc
     End Sub
 
-    Private Sub TreeViewLopTinChi_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
-        Add_Hocky(cmbHoc_ky)
-        Add_Namhoc(cmbNam_hoc)
-        Loader = True
-        cmbHoc_ky_SelectedIndexChanged(Nothing, Nothing)
-    End Sub
+    Protected Overrides Function Doc_du_lieu() As DataTable
+        Return New DanhSachLopTinChi_BLL().DanhSachLopTinChiHocKy(mHoc_ky, mNam_hoc, gobjUser.ID_khoa)
+    End Function
 
-    Private Sub cmbHoc_ky_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs) Handles cmbHoc_ky.SelectedIndexChanged, cmbNam_hoc.SelectedIndexChanged
-        If Not Loader Then Exit Sub
-        mHoc_ky = cmbHoc_ky.SelectedIndex + 1
-        mNam_hoc = cmbNam_hoc.Text
-        trvLopTC.Nodes.Clear()
-        If mHoc_ky <= 0 Or mNam_hoc = "" Then Exit Sub
-        Dim cls As New DanhSachLopTinChi_BLL
-        mdt = cls.DanhSachLopTinChiHocKy(mHoc_ky, mNam_hoc, gobjUser.ID_khoa)
-        Dim nHe As TreeNode = Nothing, nKhoa As TreeNode = Nothing, nMon As TreeNode = Nothing
-        For Each r As DataRow In mdt.Rows
-            Dim kHe As String = r("ID_he").ToString
-            Dim kKhoa As String = kHe & "#" & r("ID_khoa").ToString
-            Dim kMon As String = kKhoa & "#" & r("ID_mon_tc").ToString
-            If nHe Is Nothing OrElse nHe.Tag <> kHe Then
-                nHe = trvLopTC.Nodes.Add(kHe, My.Resources.He & r("Ten_he").ToString, 0, 0)
-                nHe.Tag = kHe
-                nHe.Expand()
-                nKhoa = Nothing
-            End If
-            If nKhoa Is Nothing OrElse nKhoa.Tag <> kKhoa Then
-                nKhoa = nHe.Nodes.Add(kKhoa, My.Resources.Khoa & r("Ten_khoa").ToString, 1, 1)
-                nKhoa.Tag = kKhoa
-                nMon = Nothing
-            End If
-            If nMon Is Nothing OrElse nMon.Tag <> kMon Then
-                nMon = nKhoa.Nodes.Add(kMon, r("Ten_mon").ToString & " (" & r("So_tin_chi").ToString & ")", 2, 2)
-                nMon.Tag = kMon
-            End If
-            If Not IsDBNull(r("ID_lop_tc")) Then
-                Dim n As TreeNode = nMon.Nodes.Add(kMon & "#" & r("ID_lop_tc").ToString, r("Ten_lop_tc").ToString, 3, 3)
-                n.Tag = kMon & "#" & r("ID_lop_tc").ToString
-            End If
-        Next
-    End Sub
+    Protected Overrides Function Ten_node(ByVal level As Integer, ByVal r As DataRow) As String
+        If level = 2 Then Return r("Ten_mon").ToString & " (" & r("So_tin_chi").ToString & ")"
+        If level = 3 Then Return r("Ten_lop_tc").ToString
+        Return MyBase.Ten_node(level, r)
+    End Function
 
-    Private Sub trvLopTC_AfterSelect(ByVal sender As Object, ByVal e As TreeViewEventArgs) Handles trvLopTC.AfterSelect
-        If e.Node Is Nothing Then Exit Sub
-        mNode.BackColor = trvLopTC.BackColor
-        mNode = e.Node
-        mNode.BackColor = Color.DeepSkyBlue
-        Dim tmp() As String = Split(e.Node.Tag, "#")
-        mID_he = CInt(tmp(0))
+    Protected Overrides Sub Chon_node(ByVal tmp() As String)
         mID_mon_tc = 0 : mID_mon_tc_thi = 0 : mID_lop_tc = 0 : mID_mon = 0
         mTen_mon = "" : mTen_lop_tc = "" : mPhong_hoc = "" : mSo_tin_chi = ""
         mdsID_lop_tc = "" : mdsTen_lop_tc = ""
@@ -101,25 +60,14 @@ Public Class TreeViewLopTinChi
                 End If
             Next
         End If
-        RaiseEvent TreeNodeSelected_()
     End Sub
 
-    Public Property ID_he() As Integer
+    Friend ReadOnly Property trvLopTC() As TreeView
         Get
-            Return mID_he
+            Return trvHocKy
         End Get
-        Set(ByVal value As Integer)
-            mID_he = value
-        End Set
     End Property
-    Public Property ID_mon() As Integer
-        Get
-            Return mID_mon
-        End Get
-        Set(ByVal value As Integer)
-            mID_mon = value
-        End Set
-    End Property
+
     Public Property ID_mon_tc() As Integer
         Get
             Return mID_mon_tc
@@ -144,28 +92,12 @@ Public Class TreeViewLopTinChi
             mID_lop_tc = value
         End Set
     End Property
-    Public Property Ten_mon() As String
-        Get
-            Return mTen_mon
-        End Get
-        Set(ByVal value As String)
-            mTen_mon = value
-        End Set
-    End Property
     Public Property Ten_lop_tc() As String
         Get
             Return mTen_lop_tc
         End Get
         Set(ByVal value As String)
             mTen_lop_tc = value
-        End Set
-    End Property
-    Public Property Ten_khoa() As String
-        Get
-            Return mTen_khoa
-        End Get
-        Set(ByVal value As String)
-            mTen_khoa = value
         End Set
     End Property
     Public Property dsID_lop_tc() As String
@@ -183,16 +115,6 @@ Public Class TreeViewLopTinChi
         Set(ByVal value As String)
             mdsTen_lop_tc = value
         End Set
-    End Property
-    Public ReadOnly Property Hoc_ky() As Integer
-        Get
-            Return mHoc_ky
-        End Get
-    End Property
-    Public ReadOnly Property Nam_hoc() As String
-        Get
-            Return mNam_hoc
-        End Get
     End Property
     Public ReadOnly Property So_tin_chi() As String
         Get

@@ -4,72 +4,30 @@ Imports GarviLin.BLL.Business
 ''' sets the properties below and raises TreeNodeSelected_.
 ''' </summary>
 Public Class TreeViewPhongThi
-    Private mID_he, mID_mon, mID_thi, mID_phong_thi, mLan_thi, mHoc_ky As Integer
-    Private mNam_hoc As String = ""
-    Private mTen_mon As String = ""
-    Private mTen_khoa As String = ""
+    Inherits TreeViewHocKy
+    Private mID_thi, mID_phong_thi, mLan_thi As Integer
     Private mTen_he As String = ""
     Private mPhong_thi As String = ""
-    Private mdt As DataTable
-    Private Loader As Boolean = False
-    Private mNode As New TreeNode
 
-    Public Event TreeNodeSelected_()
-
-    Private Sub TreeViewPhongThi_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
-        Add_Hocky(cmbHoc_ky)
-        Add_Namhoc(cmbNam_hoc)
-        Loader = True
-        cmbHoc_ky_SelectedIndexChanged(Nothing, Nothing)
+    Public Sub New()
+        Cot_khoa = {"ID_he", "ID_khoa", "ID_thi", "ID_phong_thi"}
     End Sub
 
-    Private Sub cmbHoc_ky_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs) Handles cmbHoc_ky.SelectedIndexChanged, cmbNam_hoc.SelectedIndexChanged
-        If Not Loader Then Exit Sub
-        mHoc_ky = cmbHoc_ky.SelectedIndex + 1
-        mNam_hoc = cmbNam_hoc.Text
-        trvPhong.Nodes.Clear()
-        If mHoc_ky <= 0 Or mNam_hoc = "" Then Exit Sub
-        Dim cls As New TochucThi_BLL
-        mdt = cls.DanhSachPhongThiHocKy(mHoc_ky, mNam_hoc, gobjUser.ID_khoa)
-        Dim nHe As TreeNode = Nothing, nKhoa As TreeNode = Nothing, nThi As TreeNode = Nothing
-        For Each r As DataRow In mdt.Rows
-            Dim kHe As String = r("ID_he").ToString
-            Dim kKhoa As String = kHe & "#" & r("ID_khoa").ToString
-            Dim kThi As String = kKhoa & "#" & r("ID_thi").ToString
-            If nHe Is Nothing OrElse nHe.Tag <> kHe Then
-                nHe = trvPhong.Nodes.Add(kHe, My.Resources.He & r("Ten_he").ToString, 0, 0)
-                nHe.Tag = kHe
-                nHe.Expand()
-                nKhoa = Nothing
-            End If
-            If nKhoa Is Nothing OrElse nKhoa.Tag <> kKhoa Then
-                nKhoa = nHe.Nodes.Add(kKhoa, My.Resources.Khoa & r("Ten_khoa").ToString, 1, 1)
-                nKhoa.Tag = kKhoa
-                nThi = Nothing
-            End If
-            If nThi Is Nothing OrElse nThi.Tag <> kThi Then
-                nThi = nKhoa.Nodes.Add(kThi, r("Ten_mon").ToString & " - " & My.Resources.Lan_thi & " " & r("Lan_thi").ToString, 2, 2)
-                nThi.Tag = kThi
+    Protected Overrides Function Doc_du_lieu() As DataTable
+        Return New TochucThi_BLL().DanhSachPhongThiHocKy(mHoc_ky, mNam_hoc, gobjUser.ID_khoa)
+    End Function
 
-            End If
-            If IsDBNull(r("ID_phong_thi")) Then Continue For
-            Dim n As TreeNode = nThi.Nodes.Add(kThi & "#" & r("ID_phong_thi").ToString, r("Ten_phong").ToString, 3, 3)
-            n.Tag = kThi & "#" & r("ID_phong_thi").ToString
-        Next
-    End Sub
+    Protected Overrides Function Ten_node(ByVal level As Integer, ByVal r As DataRow) As String
+        If level = 2 Then Return r("Ten_mon").ToString & " - " & My.Resources.Lan_thi & " " & r("Lan_thi").ToString
+        If level = 3 Then Return r("Ten_phong").ToString
+        Return MyBase.Ten_node(level, r)
+    End Function
 
-    Private Sub trvPhong_AfterSelect(ByVal sender As Object, ByVal e As TreeViewEventArgs) Handles trvPhong.AfterSelect
-        If e.Node Is Nothing Then Exit Sub
-        mNode.BackColor = trvPhong.BackColor
-        mNode = e.Node
-        mNode.BackColor = Color.DeepSkyBlue
-        Dim tmp() As String = Split(e.Node.Tag, "#")
-        mID_he = CInt(tmp(0))
+    Protected Overrides Sub Chon_node(ByVal tmp() As String)
         mID_thi = 0 : mID_phong_thi = 0 : mID_mon = 0 : mLan_thi = 0
         mTen_mon = "" : mPhong_thi = ""
         If tmp.Length >= 3 Then mID_thi = CInt(tmp(2))
         If tmp.Length >= 4 Then mID_phong_thi = CInt(tmp(3))
-
         For Each r As DataRow In mdt.Rows
             If r("ID_he").ToString = tmp(0) Then mTen_he = r("Ten_he").ToString
             If mID_thi > 0 AndAlso r("ID_thi") = mID_thi Then
@@ -80,9 +38,13 @@ Public Class TreeViewPhongThi
                 If Not IsDBNull(r("ID_phong_thi")) AndAlso r("ID_phong_thi") = mID_phong_thi Then mPhong_thi = r("Ten_phong").ToString
             End If
         Next
-        RaiseEvent TreeNodeSelected_()
     End Sub
 
+    Friend ReadOnly Property trvPhong() As TreeView
+        Get
+            Return trvHocKy
+        End Get
+    End Property
     Public Property Node() As TreeNode
         Get
             Return mNode
@@ -90,19 +52,6 @@ Public Class TreeViewPhongThi
         Set(ByVal value As TreeNode)
             mNode = value
         End Set
-    End Property
-    Public Property ID_he() As Integer
-        Get
-            Return mID_he
-        End Get
-        Set(ByVal value As Integer)
-            mID_he = value
-        End Set
-    End Property
-    Public ReadOnly Property ID_mon() As Integer
-        Get
-            Return mID_mon
-        End Get
     End Property
     Public ReadOnly Property ID_thi() As Integer
         Get
@@ -119,26 +68,6 @@ Public Class TreeViewPhongThi
             Return mLan_thi
         End Get
     End Property
-    Public ReadOnly Property Hoc_ky() As Integer
-        Get
-            Return mHoc_ky
-        End Get
-    End Property
-    Public ReadOnly Property Nam_hoc() As String
-        Get
-            Return mNam_hoc
-        End Get
-    End Property
-    Public ReadOnly Property Ten_mon() As String
-        Get
-            Return mTen_mon
-        End Get
-    End Property
-    Public ReadOnly Property Ten_khoa() As String
-        Get
-            Return mTen_khoa
-        End Get
-    End Property
     Public ReadOnly Property Ten_he() As String
         Get
             Return mTen_he
@@ -149,5 +78,4 @@ Public Class TreeViewPhongThi
             Return mPhong_thi
         End Get
     End Property
-
 End Class

@@ -1,5 +1,5 @@
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
-Partial Class TreeViewLopTinChi
+Partial Class TreeViewHocKy
     Inherits System.Windows.Forms.UserControl
 
     'UserControl overrides dispose to clean up the component list.
@@ -18,7 +18,7 @@ Partial Class TreeViewLopTinChi
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
         Me.components = New System.ComponentModel.Container()
-        Me.trvLopTC = New System.Windows.Forms.TreeView()
+        Me.trvHocKy = New System.Windows.Forms.TreeView()
         Me.ImageList = New System.Windows.Forms.ImageList(Me.components)
         Me.SuspendLayout()
         Me.cmbHoc_ky = New System.Windows.Forms.ComboBox()
@@ -38,12 +38,12 @@ Partial Class TreeViewLopTinChi
         Me.pnlKy.Name = "pnlKy"
         Me.pnlKy.Size = New System.Drawing.Size(250, 24)
         '
-        'trvLopTC
+        'trvHocKy
         '
-        Me.trvLopTC.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.trvLopTC.HideSelection = False
-        Me.trvLopTC.ImageList = Me.ImageList
-        Me.trvLopTC.Name = "trvLopTC"
+        Me.trvHocKy.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.trvHocKy.HideSelection = False
+        Me.trvHocKy.ImageList = Me.ImageList
+        Me.trvHocKy.Name = "trvHocKy"
         '
         'ImageList
         '
@@ -51,19 +51,19 @@ Partial Class TreeViewLopTinChi
         Me.ImageList.ImageSize = New System.Drawing.Size(16, 16)
         Me.ImageList.TransparentColor = System.Drawing.Color.Transparent
         '
-        'TreeViewLopTinChi
+        'TreeViewHocKy
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
-        Me.Controls.Add(Me.trvLopTC)
+        Me.Controls.Add(Me.trvHocKy)
         Me.Controls.Add(Me.pnlKy)
-        Me.Name = "TreeViewLopTinChi"
+        Me.Name = "TreeViewHocKy"
         Me.Size = New System.Drawing.Size(250, 450)
         Me.ResumeLayout(False)
         Me.PerformLayout()
 
     End Sub
-    Friend WithEvents trvLopTC As System.Windows.Forms.TreeView
+    Friend WithEvents trvHocKy As System.Windows.Forms.TreeView
     Friend WithEvents ImageList As System.Windows.Forms.ImageList
     Friend WithEvents cmbHoc_ky As System.Windows.Forms.ComboBox
     Friend WithEvents cmbNam_hoc As System.Windows.Forms.ComboBox
