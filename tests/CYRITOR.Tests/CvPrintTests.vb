@@ -8,32 +8,33 @@ Public Class CvPrintTests
         Return CType(m.Invoke(rpt, Nothing), List(Of C1.C1Report.ReportLine)).Select(Function(l) l.Text).ToList()
     End Function
 
-    ''' <summary>Each template (the parameter In_mau_ho_so_2c_Bo_noi_vu picks it): the person's data, then the lists.</summary>
-    <Theory>
-    <InlineData("0", "TRẦN THỊ LÝ LỊCH", "15 tháng 03 năm 1982")>
-    <InlineData("1", "Trần Thị Lý Lịch", "15/03/1982")>
-    Public Sub CvPreviewShowsThePersonAndHisWorkHistory(ByVal Mau As String, ByVal Ho_ten As String, ByVal Ngay_sinh As String)
-        Db.Exec("UPDATE htThamSoHeThong SET Gia_tri = @V WHERE ID_tham_so = 'In_mau_ho_so_2c_Bo_noi_vu'", Db.P("@V", Mau))
+    ''' <summary>In each template (the parameter In_mau_ho_so_2c_Bo_noi_vu picks it): the person's data, then the lists.</summary>
+    <Fact>
+    Public Sub CvPreviewShowsThePersonAndHisWorkHistory()
         Dim id As Integer = HrTestData.CanBo("CV6R01", "Trần Thị Lý Lịch", New Date(1982, 3, 15), 1)
         Db.Exec("INSERT INTO hrHoSoChinhTri (ID_can_bo) VALUES (@ID)", Db.P("@ID", id))
         Db.Exec("INSERT INTO hrCongTacTrongNuoc (ID_can_bo, Tu_ngay_cong_tac, Don_vi_cong_tac, Chuc_vu_cong_tac) VALUES (@ID, '2006-09-01', 'Trường Đại học Thử', 'Giảng viên')", _
                 Db.P("@ID", id))
-        Dim shown As List(Of String) = Nothing
-        Dim msgs As List(Of String) = DossierTests.Run(Sub(d)
-                                                           d.OnForm = Function(f As Form)
-                                                                          If TypeOf f IsNot frmReportView Then Return False
-                                                                          shown = Lines(CType(f, frmReportView).C1Report1)
-                                                                          f.Close()
-                                                                          Return True
-                                                                      End Function
-                                                           Dim frm As New frmHoSoNhanSu(Nothing, id)
-                                                           frm.Show()
-                                                           frm.cmdPrint.PerformClick()
-                                                           frm.Close()
-                                                       End Sub)
-        Assert.Empty(msgs)
-        Assert.Contains("Họ và tên khai sinh: " & Ho_ten, shown)
-        Assert.Contains("Sinh ngày: " & Ngay_sinh & "   Giới tính: Nữ", shown)
-        Assert.Contains(shown, Function(l) l.Contains("Trường Đại học Thử | Giảng viên"))
+        ' The template, then how it prints the name and the birth date.
+        For Each mau As String() In {New String() {"0", "TRẦN THỊ LÝ LỊCH", "15 tháng 03 năm 1982"}, New String() {"1", "Trần Thị Lý Lịch", "15/03/1982"}}
+            Db.Exec("UPDATE htThamSoHeThong SET Gia_tri = @V WHERE ID_tham_so = 'In_mau_ho_so_2c_Bo_noi_vu'", Db.P("@V", mau(0)))
+            Dim shown As List(Of String) = Nothing
+            Dim msgs As List(Of String) = DossierTests.Run(Sub(d)
+                                                               d.OnForm = Function(f As Form)
+                                                                              If TypeOf f IsNot frmReportView Then Return False
+                                                                              shown = Lines(CType(f, frmReportView).C1Report1)
+                                                                              f.Close()
+                                                                              Return True
+                                                                          End Function
+                                                               Dim frm As New frmHoSoNhanSu(Nothing, id)
+                                                               frm.Show()
+                                                               frm.cmdPrint.PerformClick()
+                                                               frm.Close()
+                                                           End Sub)
+            Assert.Empty(msgs)
+            Assert.Contains("Họ và tên khai sinh: " & mau(1), shown)
+            Assert.Contains("Sinh ngày: " & mau(2) & "   Giới tính: Nữ", shown)
+            Assert.Contains(shown, Function(l) l.Contains("Trường Đại học Thử | Giảng viên"))
+        Next
     End Sub
 End Class
