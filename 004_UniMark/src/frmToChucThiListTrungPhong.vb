@@ -18,6 +18,9 @@ Public Class frmToChucThiListTrungPhong
     Private Sub frmToChucThiList_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
             SetUpDataGridView(grdViewDanhSachPhongThi)
+            ' The columns built here replace the designer's columns; they are built before the
+            ' grid is bound, as clearing the columns of a bound grid fails under Mono.
+            FormatGridview_ToChucThi_List(grdViewDanhSachPhongThi)
             ' With zero rows no data source is bound, but the columns are still built, so the
             ' window opens with an empty grid.
             If dtPhongTrung.Rows.Count > 0 Then
@@ -27,9 +30,6 @@ Public Class frmToChucThiListTrungPhong
                 dtPhongTrung.DefaultView.Sort = "Ngay_thi,ID_phong,ID_mon"
                 grdViewDanhSachPhongThi.DataSource = dtPhongTrung.DefaultView
             End If
-            ' This runs after binding, so the columns built here replace both the designer's
-            ' columns and any columns generated from the table.
-            FormatGridview_ToChucThi_List(grdViewDanhSachPhongThi)
         Catch ex As Exception
             Thongbao(ex.Message, MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
         End Try

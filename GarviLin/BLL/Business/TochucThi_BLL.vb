@@ -274,15 +274,18 @@ Namespace GarviLin.BLL.Business
 
         ''' <summary>Other exams in the same room on the same day and shift whose periods overlap.</summary>
         Public Function CheckExist_TheoPhongThi_svTochucThi(ByVal ID_thi As Integer, ByVal Ca_thi As Integer, ByVal Tu_tiet As Integer, ByVal Den_tiet As Integer, ByVal Ngay_thi As Date, ByVal ID_phong As Integer) As DataTable
-            Return UDB.SelectTable("SELECT t.ID_thi, p.Ten_phong AS So_phong, m.Ten_mon, t.Ngay_thi FROM svToChucThi t INNER JOIN svToChucThiPhong p ON p.ID_thi=t.ID_thi INNER JOIN svMonHoc m ON m.ID_mon=t.ID_mon " & _
+            Return UDB.SelectTable("SELECT t.*, p.ID_phong_thi, p.Ten_phong AS So_phong, m.Ky_hieu, m.Ten_mon, h.Ten_he, k.Ten_khoa, ca.Ten_ca, g1.Ho_ten AS Ten_giam_thi1, g2.Ho_ten AS Ten_giam_thi2, g3.Ho_ten AS Ten_giam_thi3 " & _
+                "FROM svToChucThi t INNER JOIN svToChucThiPhong p ON p.ID_thi=t.ID_thi INNER JOIN svMonHoc m ON m.ID_mon=t.ID_mon LEFT JOIN svHe h ON h.ID_he=t.ID_he LEFT JOIN svKhoa k ON k.ID_khoa=t.ID_khoa LEFT JOIN svCaHoc ca ON ca.Ca=t.Ca_thi " & _
+                "LEFT JOIN tkbGiaoVien g1 ON g1.ID_cb=p.ID_giam_thi1 LEFT JOIN tkbGiaoVien g2 ON g2.ID_cb=p.ID_giam_thi2 LEFT JOIN tkbGiaoVien g3 ON g3.ID_cb=p.ID_giam_thi3 " & _
                 "WHERE t.ID_thi<>@ID_thi AND p.ID_phong=@ID_phong AND t.Ngay_thi::date=@Ngay_thi::date AND t.Ca_thi=@Ca_thi AND t.Tu_tiet<=@Den_tiet AND t.Den_tiet>=@Tu_tiet", _
                 P("@ID_thi", ID_thi), P("@ID_phong", ID_phong), P("@Ngay_thi", Ngay_thi), P("@Ca_thi", Ca_thi), P("@Tu_tiet", Tu_tiet), P("@Den_tiet", Den_tiet))
         End Function
 
         ''' <summary>Other exams of the student on the same day and shift whose periods overlap.</summary>
         Public Function CheckExist_TheoSinhVien_svTochucThi(ByVal ID_thi As Integer, ByVal Ca_thi As Integer, ByVal Tu_tiet As Integer, ByVal Den_tiet As Integer, ByVal Ngay_thi As Date, ByVal ID_sv As Integer) As DataTable
-            Return UDB.SelectTable("SELECT t.ID_thi, m.Ten_mon, t.Ngay_thi, t.Ca_thi, s.Ma_sv, s.Ho_ten FROM svToChucThi t INNER JOIN svToChucThiChiTiet c ON c.ID_thi=t.ID_thi INNER JOIN svMonHoc m ON m.ID_mon=t.ID_mon " & _
-                "INNER JOIN svSinhVien s ON s.ID_sv=c.ID_sv WHERE t.ID_thi<>@ID_thi AND c.ID_sv=@ID_sv AND t.Ngay_thi::date=@Ngay_thi::date AND t.Ca_thi=@Ca_thi AND t.Tu_tiet<=@Den_tiet AND t.Den_tiet>=@Tu_tiet", _
+            Return UDB.SelectTable("SELECT t.ID_thi, m.Ky_hieu, m.Ten_mon, t.Lan_thi, t.Dot_thi, t.Ngay_thi, t.Ca_thi, t.Gio_thi, t.Tu_tiet, t.Den_tiet, p.Ten_phong, s.Ma_sv, s.Ho_ten, l.Ten_lop " & _
+                "FROM svToChucThi t INNER JOIN svToChucThiChiTiet c ON c.ID_thi=t.ID_thi INNER JOIN svMonHoc m ON m.ID_mon=t.ID_mon LEFT JOIN svToChucThiPhong p ON p.ID_phong_thi=c.ID_phong_thi " & _
+                "INNER JOIN svSinhVien s ON s.ID_sv=c.ID_sv LEFT JOIN svLop l ON l.ID_lop=s.ID_lop WHERE t.ID_thi<>@ID_thi AND c.ID_sv=@ID_sv AND t.Ngay_thi::date=@Ngay_thi::date AND t.Ca_thi=@Ca_thi AND t.Tu_tiet<=@Den_tiet AND t.Den_tiet>=@Tu_tiet", _
                 P("@ID_thi", ID_thi), P("@ID_sv", ID_sv), P("@Ngay_thi", Ngay_thi), P("@Ca_thi", Ca_thi), P("@Tu_tiet", Tu_tiet), P("@Den_tiet", Den_tiet))
         End Function
 
@@ -299,8 +302,14 @@ Namespace GarviLin.BLL.Business
             Return UDB.SelectTable("SELECT ID_sv FROM svDanhSachKhongThi WHERE ID_mon=@ID_mon AND Hoc_ky=@Hoc_ky AND Nam_hoc=@Nam_hoc AND COALESCE(Duyet,1)=1", P("@ID_mon", ID_mon), P("@Hoc_ky", Hoc_ky), P("@Nam_hoc", Nam_hoc))
         End Function
 
+        ''' <summary>The rooms of an exam with its subject, date, shift ("Ca Sáng", "Ca Chiều", "Ca Tối") and periods, and their invigilators; the invigilator picker finds the names by position (the 17th column on).</summary>
         Public Function DanhSachPhongThi(ByVal ID_thi As Integer) As DataTable
-            Return UDB.SelectTable("SELECT p.*, (SELECT COUNT(*) FROM svToChucThiChiTiet c WHERE c.ID_phong_thi=p.ID_phong_thi) AS So_sv_thuc FROM svToChucThiPhong p WHERE p.ID_thi=@ID_thi ORDER BY p.Ten_phong, p.ID_phong_thi", P("@ID_thi", ID_thi))
+            Return UDB.SelectTable("SELECT p.ID_phong_thi, p.ID_thi, p.ID_phong, p.Ten_phong, p.So_sv, m.Ten_mon, t.Dot_thi, t.Ngay_thi, " & _
+                "CASE t.Ca_thi WHEN 0 THEN 'Ca Sáng' WHEN 1 THEN 'Ca Chiều' ELSE 'Ca Tối' END AS Ca_thi, t.Tu_tiet, t.Den_tiet, t.Gio_thi, p.ID_giam_thi1, p.ID_giam_thi2, p.ID_giam_thi3, p.ID_giam_thi4, " & _
+                "g1.Ho_ten AS Ten_giam_thi1, g2.Ho_ten AS Ten_giam_thi2, g3.Ho_ten AS Ten_giam_thi3, g4.Ho_ten AS Ten_giam_thi4, p.So_bai_thi, " & _
+                "(SELECT COUNT(*) FROM svToChucThiChiTiet c WHERE c.ID_phong_thi=p.ID_phong_thi) AS So_sv_thuc FROM svToChucThiPhong p INNER JOIN svToChucThi t ON t.ID_thi=p.ID_thi LEFT JOIN svMonHoc m ON m.ID_mon=t.ID_mon " & _
+                "LEFT JOIN tkbGiaoVien g1 ON g1.ID_cb=p.ID_giam_thi1 LEFT JOIN tkbGiaoVien g2 ON g2.ID_cb=p.ID_giam_thi2 LEFT JOIN tkbGiaoVien g3 ON g3.ID_cb=p.ID_giam_thi3 LEFT JOIN tkbGiaoVien g4 ON g4.ID_cb=p.ID_giam_thi4 " & _
+                "WHERE p.ID_thi=@ID_thi ORDER BY p.Ten_phong, p.ID_phong_thi", P("@ID_thi", ID_thi))
         End Function
 
         Public Function Load_DanhsachPhongThi(ByVal ID_thi As Integer) As DataTable
