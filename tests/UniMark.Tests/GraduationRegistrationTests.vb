@@ -49,7 +49,9 @@ Public Class GraduationRegistrationTests
         f.Show()
         Application.DoEvents()
         Using dc As New DialogCloser()
-            ' Class and status first; picking the year lists them (under Mono the grid fails when it is bound a second time).
+            ' Class and status first; picking the year lists them. Under Mono, a status filter that empties the listed grid while its
+            ' current cell is in edit mode (EditOnEnter) leaves the grid on a row it no longer has: it then shows no rows and the
+            ' next listing fails with "Index was out of range" (Mono's DataGridView, not the form).
             TranscriptTests.Chon_lop(f.HeKhoaKhoaLop1, d)
             f.cmbTrang_thai.SelectedIndex = Trang_thai
             f.cmbNam_hoc.SelectedValue = 2024
