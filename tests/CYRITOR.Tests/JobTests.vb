@@ -1,0 +1,152 @@
+Imports CYRITOR
+
+''' <summary>
+''' Jobs the other test classes leave out: the dossier's family, income, books, other-data and
+''' file-keeping tabs; a record window of the staff menu; interruption periods; advanced search;
+''' the staff figures.
+''' </summary>
+Public Class JobTests
+    Private Shared Sub Fire(ByVal target As Object, ByVal handler As String)
+        RecordTests.Fire(target, handler)
+    End Sub
+
+    ''' <summary>What a grid shows, row by row, in its visible column bound to Field (any case).</summary>
+    Private Shared Function Shown(ByVal grd As DataGridView, ByVal Field As String) As List(Of String)
+        Dim col As DataGridViewColumn = grd.Columns.Cast(Of DataGridViewColumn).FirstOrDefault(Function(c) c.Visible AndAlso String.Equals(c.DataPropertyName, Field, StringComparison.OrdinalIgnoreCase))
+        If col Is Nothing Then Return New List(Of String) From {"no column " & Field}
+        Return grd.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells(col.Index).FormattedValue.ToString).ToList()
+    End Function
+
+    <Fact>
+    Public Sub FamilyIncomeBooksOtherDataAndFileKeepingAreKept()
+        Dim id As Integer = DossierTests.Prepare()
+        Db.Exec("INSERT INTO hrQuanHe (ID_quan_he, Quan_he) VALUES (9691, 'Bố đẻ 6d') ON CONFLICT DO NOTHING")
+        Dim msgs = DossierTests.Run(Sub(d)
+                                        Dim f As New Form
+                                        f.Show()
+                                        Dim gd As New ThongTinGiaDinh : f.Controls.Add(gd) : gd.Load_ThongTin_QuanHeGiaDinh(id)
+                                        Fire(gd, "cmdAdd_Click_1")
+                                        gd.txtHo_ten_gia_dinh.Text = "Nguyễn Văn Bố"
+                                        gd.cmbQuan_he.SelectedValue = 9691
+                                        gd.cmbGioi_tinh_gia_dinh.SelectedValue = 0
+                                        gd.txtNam_sinh_gia_dinh.Text = "1950"
+                                        Fire(gd, "cmdSave_Click")
+                                        Dim tn As New ThuNhapKhac_Ctr : f.Controls.Add(tn) : tn.Load_ThuNhapKhac(id)
+                                        Fire(tn, "cmdAdd_Click")
+                                        tn.txtLuongGiaDinh.Text = "12000000"
+                                        tn.txtNhaDuocCap.Text = "Nhà tập thể"
+                                        Fire(tn, "cmdSave_Click")
+                                        Dim s As New frmSachDaXuatBan : f.Controls.Add(s) : s.Load_ThongTin_SachXuatBan(id)
+                                        Fire(s, "cmdAdd_Click_1")
+                                        s.txtSach_da_cong_bo.Text = "Giáo trình Giải tích"
+                                        s.txtNha_xuat_ban.Text = "NXB Giáo dục"
+                                        s.txtNam_xuat_ban.Text = "2020"
+                                        Fire(s, "cmdSave_Click")
+                                        Dim k As New ThongTinHoSoKhac : f.Controls.Add(k) : k.Load_ThongTinChinh(id)
+                                        k.txtCapUyHienTai.Text = "Đảng ủy trường"
+                                        Fire(k, "cmdSave_Click")
+                                        Dim q As New ThongTinQuanLyHoSo : f.Controls.Add(q) : q.Load_ThongTinQuanLyHoSo(id)
+                                        q.txtTen_kho.Text = "Kho hồ sơ A"
+                                        q.txtThong_tin_luu_tru.Text = "Tủ 3, ngăn 2"
+                                        Fire(q, "cmdSave_Click")
+                                        f.Close()
+                                    End Sub)
+        Assert.Equal({"Bạn đã cập nhật thành công thông tin về quan hệ gia đình !", "Bạn đã thêm mới thành công!",
+                      "Bạn đã cập nhật thành công thông tin sách xuất bản !", "Bạn đã cập nhật thành công thông tin nhân sự !",
+                      "Bạn đã cập nhật thành công thông tin lưu trữ !"}, msgs.ToArray())
+        Assert.Equal("Nguyễn Văn Bố", Db.Scalar("SELECT Ho_ten_gia_dinh FROM hrQuanHeGiaDinh WHERE ID_can_bo = @ID AND ID_quan_he = 9691", Db.P("@ID", id)).ToString)
+        Assert.Equal("12000000", Db.Scalar("SELECT luong_gia_dinh FROM hrThuNhapKhac WHERE ID_can_bo = @ID", Db.P("@ID", id)).ToString)
+        Assert.Equal(2020, CInt(Db.Scalar("SELECT Nam_xuat_ban FROM hrSachXuatBan WHERE ID_can_bo = @ID", Db.P("@ID", id))))
+        Assert.Equal("Đảng ủy trường", Db.Scalar("SELECT cap_uy_hien_tai FROM hrThongTinKhac WHERE ID_can_bo = @ID", Db.P("@ID", id)).ToString)
+        Assert.Equal("Kho hồ sơ A", Db.Scalar("SELECT Ten_kho FROM hrThongTinLuuTru WHERE ID_can_bo = @ID", Db.P("@ID", id)).ToString)
+    End Sub
+
+    ''' <summary>The appointments window of the staff menu: the person picked in its list, a removal from his post in its second tab.</summary>
+    <Fact>
+    Public Sub RemovalFromPostInTheAppointmentsWindow()
+        Dim id As Integer = DossierTests.Prepare()
+        Db.Exec("INSERT INTO hrChucVu (ID_chuc_vu, Ten_chuc_vu) VALUES (9692, 'Trưởng bộ môn 6d') ON CONFLICT DO NOTHING")
+        Dim idBoNhiem As Integer = CInt(Db.Scalar("INSERT INTO hrBoNhiemChucVu (ID_can_bo, ID_chuc_vu, Tu_ngay_bo_nhiem, Trang_thai_hieu_luc) VALUES (@ID, 9692, '2020-01-01', 1) RETURNING ID_bo_nhiem_chuc_vu", Db.P("@ID", id)))
+        Dim msgs = DossierTests.Run(Sub(d)
+                                        Dim frm As New frmQuanlyBonhiemChucvu
+                                        frm.Show()
+                                        frm.DonViCanBo1.txtHo_ten.Text = "HS6A01"
+                                        Dim grd As DataGridView = frm.DonViCanBo1.grdViewDanhSachNhanSu
+                                        grd.CurrentCell = grd.Rows(0).Cells.Cast(Of DataGridViewCell).First(Function(c) c.Visible)
+                                        Fire(frm.DonViCanBo1, "grdViewDanhSachNhanSu_CurrentCellChanged")
+                                        frm.TabQuaTrinh.SelectedIndex = 1
+                                        Dim mn As QuaTrinhMienNhiemChucVu = CType(frm.TabQuaTrinh.SelectedTab.Controls(0), QuaTrinhMienNhiemChucVu)
+                                        Fire(mn, "cmdAdd_Click")
+                                        mn.cmbChuc_vu.SelectedValue = idBoNhiem
+                                        mn.cmbHinh_thuc_mien_nhiem.SelectedIndex = 1
+                                        mn.txtSo_quyet_dinh_mien_nhiem.Text = "MN/6d"
+                                        mn.txtLy_do_mien_nhiem.Text = "Chuyển công tác"
+                                        Fire(mn, "cmdSave_Click")
+                                        frm.Close()
+                                    End Sub)
+        Assert.Equal({"Bạn đã thêm thành công!"}, msgs.ToArray())
+        Dim dr As DataRow = Db.Table("SELECT ID_can_bo, Hinh_thuc_mien_nhiem, So_quyet_dinh_mien_nhiem FROM hrMienNhiemChucVu WHERE ID_bo_nhiem_chuc_vu = @B", Db.P("@B", idBoNhiem)).Rows(0)
+        Assert.Equal(id, CInt(dr("ID_can_bo")))
+        Assert.Equal(1, CInt(dr("Hinh_thuc_mien_nhiem")))
+        Assert.Equal("MN/6d", dr("So_quyet_dinh_mien_nhiem").ToString)
+    End Sub
+
+    <Fact>
+    Public Sub InterruptionPeriodsOfTheUnitAreListed()
+        Dim id As Integer = DossierTests.Prepare()
+        Db.Exec("INSERT INTO hrThoiGianGianDoan (ID_can_bo, Tu_ngay, Den_ngay, Noi_dung_gian_doan, Khong_xet_len_luong) VALUES (@ID, '2024-02-01', '2024-06-30', 'Nghỉ không lương 6d', 1)", Db.P("@ID", id))
+        Dim shownRows As New List(Of String)
+        Dim msgs = DossierTests.Run(Sub(d)
+                                        Dim frm As New frmQuanLyThoiGianGianDoan
+                                        frm.Show()
+                                        Dim trv As TreeView = CType(frm.DonViPhongBan.Controls.Find("trvDonViPhongBan", True)(0), TreeView)
+                                        trv.SelectedNode = trv.Nodes.Cast(Of TreeNode).First(Function(n) n.Text = "Đơn vị hồ sơ 6a")
+                                        shownRows.AddRange(Shown(frm.grdViewGianDoan, "Noi_dung_gian_doan"))
+                                        frm.Close()
+                                    End Sub)
+        Assert.Equal("", String.Join("|", msgs))
+        Assert.Contains("Nghỉ không lương 6d", shownRows)
+    End Sub
+
+    ''' <summary>Advanced search: a name searched in the unit picked, shown in the columns of the fields the user shows.</summary>
+    <Fact>
+    Public Sub AdvancedSearchShowsTheChosenFields()
+        DossierTests.Prepare()
+        Dim names As New List(Of String), codes As New List(Of String)
+        Dim msgs = DossierTests.Run(Sub(d)
+                                        Dim frm As New frmTimKiemNangCao
+                                        frm.Show()
+                                        Dim trv As TreeView = CType(frm.DonViPhongBan.Controls.Find("trvDonViPhongBan", True)(0), TreeView)
+                                        trv.SelectedNode = trv.Nodes.Cast(Of TreeNode).First(Function(n) n.Text = "Đơn vị hồ sơ 6a")
+                                        frm.txtHo_ten.Text = "HS6A02"
+                                        frm.cmdSearch.PerformClick()
+                                        names.AddRange(Shown(frm.grdViewDanhSachCanBo, "Ho_ten"))
+                                        codes.AddRange(Shown(frm.grdViewDanhSachCanBo, "Ma_can_bo"))
+                                        frm.Close()
+                                    End Sub)
+        Assert.Equal("", String.Join("|", msgs))
+        Assert.Equal({"Nguyễn Văn HS6A02"}, names.ToArray())
+        Assert.Equal({"HS6A02"}, codes.ToArray())
+    End Sub
+
+    ''' <summary>The staff figures: each department's staff counted in all and the women among them.</summary>
+    <Fact>
+    Public Sub StaffFiguresCountEachDepartment()
+        DossierTests.Prepare()
+        Dim dept As New List(Of String), total As New List(Of String), women As New List(Of String)
+        Dim msgs = DossierTests.Run(Sub(d)
+                                        Dim frm As New frmThongKeSoLieu
+                                        frm.Show()
+                                        dept.AddRange(Shown(frm.grdViewThongKe, "Ten_phong_ban"))
+                                        total.AddRange(Shown(frm.grdViewThongKe, "Tong_so"))
+                                        women.AddRange(Shown(frm.grdViewThongKe, "So_luong_nu"))
+                                        frm.Close()
+                                    End Sub)
+        Assert.Equal("", String.Join("|", msgs))
+        Dim i As Integer = dept.IndexOf("Phòng hồ sơ 6a")
+        Assert.True(i >= 0, String.Join("|", dept))
+        ' Both staff of the department are women (DossierTests.Prepare).
+        Assert.Equal("2", total(i))
+        Assert.Equal("2", women(i))
+    End Sub
+End Class
