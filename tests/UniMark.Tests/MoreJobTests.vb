@@ -238,6 +238,46 @@ Public Class MoreJobTests
     End Sub
 
     <Fact>
+    Public Sub ComponentLeftOutOfASubjectLeavesItsColumn()
+        MarkEntryTests.DangNhap()
+        Dim d As New MarkData("TDT", 1, 3)
+        Dim tc() As Integer = d.Lop_tin_chi(d.ID_mon(0))
+        Dim dc0 As New List(Of String)
+        Dim so() As Integer = Ui.Run(Function()
+                                         Using dc As DialogCloser = UniMarkApp.Khi(Of frmThayDoiThanhPhan)(
+                                             Sub(t)
+                                                 ' The first component chosen is left out (no cell in edit, as after a click on the box).
+                                                 t.grdViewTP.CurrentCell = Nothing
+                                                 Dim dv As DataView = Luoi(t.grdViewTP)
+                                                 For i As Integer = 0 To dv.Count - 1
+                                                     If CBool(dv(i)("Chon")) Then
+                                                         dv(i)("Chon") = False
+                                                         dv(i).EndEdit()
+                                                         Exit For
+                                                     End If
+                                                 Next
+                                                 t.cmdSave.PerformClick()
+                                             End Sub)
+                                             Dim f As New frmNhapDiemThanhPhanLopTinChi
+                                             f.Show()
+                                             f.trvLopTinChi.KhoiTaoDuLieu(d.ID_he, tc(0), tc(1), d.ID_mon(0), 1, d.Nam_hoc)
+                                             Goi(f, "frmNhapDiemThanhPhanLopTinChi_Load")
+                                             Goi(f, "trvLop_Select")
+                                             Dim truoc As Integer = Cot_thanh_phan(f.grdViewDiem).Length
+                                             ' Mono paints the grid's lock-icon cells from the row's first value and throws, which
+                                             ' would end the dialog's loop: the grid is hidden while the dialog is open.
+                                             f.grdViewDiem.Visible = False
+                                             f.cmdThanh_phan_diem.PerformClick()
+                                             Dim sau As Integer = Cot_thanh_phan(f.grdViewDiem).Length
+                                             f.Close()
+                                             dc0.AddRange(dc.Messages)
+                                             Return {truoc, sau}
+                                         End Using
+                                     End Function)
+        Assert.True(so(0) > 1 AndAlso so(1) = so(0) - 1, so(0) & "/" & so(1) & " " & String.Join(" | ", dc0))
+    End Sub
+
+    <Fact>
     Public Sub BonusPointsOfATermAreSaved()
         MarkEntryTests.DangNhap()
         Dim d As New MarkData("THK", 2)
@@ -315,6 +355,42 @@ Public Class MoreJobTests
         Assert.True(kq.StartsWith("1:"), kq)
         Assert.Equal(1, Dem("SELECT COUNT(*) FROM svDanhSachNganh2 WHERE ID_dt2=@DT AND Ngung_hoc=1", Db.P("@DT", x(1).ID_dt)))
         Assert.Equal(1, Dem("SELECT COUNT(*) FROM svDanhSachNganh2 WHERE ID_dt2=@DT AND Ngung_hoc=1 AND ID_sv=@S", Db.P("@DT", x(1).ID_dt), Db.P("@S", x(0).ID_sv(0))))
+    End Sub
+
+    <Fact>
+    Public Sub StudentsAreAdmittedToASecondMajor()
+        MarkEntryTests.DangNhap()
+        Dim d As New MarkData("XH1", 2)
+        Dim d2 As New MarkData("XH2", 0, 3)
+        Dim msgs As List(Of String) = Ui.Run(Function()
+                                                 Using dc As DialogCloser = UniMarkApp.Khi(Of frmXetHocNganh2)(
+                                                     Sub(x)
+                                                         x.cmbID_dt2.SelectedValue = d2.ID_dt
+                                                         x.txtSo_qd.Text = "7/QĐ-N2"
+                                                         MarkEntryTests.Chon_lop(x.trvLop, d)
+                                                         Dim dv As DataView = Luoi(x.grdViewSinhVien)
+                                                         dv.Sort = "Ma_sv"
+                                                         dv(1)("Chon") = 1
+                                                         dv(1).EndEdit()
+                                                         x.cmdSave.PerformClick()
+                                                         x.Close()
+                                                     End Sub)
+                                                     Dim f As New frmDanhSachSinhVienNganh2
+                                                     f.Show()
+                                                     f.cmdThemNganh2.PerformClick()
+                                                     f.txtHo_ten.Text = "XH102"
+                                                     dc.Messages.Add("listed=" & Luoi(f.grdViewSinhVienNganh2).Count)
+                                                     f.Close()
+                                                     Return dc.Messages
+                                                 End Using
+                                             End Function)
+        ' The second student only, in d2's programme under the decision, and the reloaded list shows him.
+        Dim dt As DataTable = Db.Table("SELECT ID_sv, Khoa_hoc2, So_qd FROM svDanhSachNganh2 WHERE ID_dt2=@DT", Db.P("@DT", d2.ID_dt))
+        Assert.True(dt.Rows.Count = 1, String.Join("; ", msgs))
+        Assert.Equal(d.ID_sv(1), CInt(dt.Rows(0)("ID_sv")))
+        Assert.Equal("7/QĐ-N2", dt.Rows(0)("So_qd").ToString())
+        Assert.Equal(2024, CInt(dt.Rows(0)("Khoa_hoc2")))
+        Assert.Contains("listed=1", msgs)
     End Sub
 
     <Fact>
