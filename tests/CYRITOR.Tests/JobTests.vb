@@ -149,4 +149,24 @@ Public Class JobTests
         Assert.Equal("2", total(i))
         Assert.Equal("2", women(i))
     End Sub
+    ''' <summary>Logins for a department's staff, from the users list's staff button: a name from the person's name, a password, both kept.</summary>
+    <Fact>
+    Public Sub StaffLoginsAreMadeForADepartment()
+        DossierTests.Prepare()
+        Dim msgs = DossierTests.Run(Sub(d)
+                                        Dim frm As New frmCanBoListUser
+                                        frm.Show()
+                                        frm.cmbPhong_ban.SelectedValue = DossierTests.ID_phong_ban
+                                        frm.cmdCreateTenDangNhap.PerformClick()
+                                        frm.cmdCreateMatKhau.PerformClick()
+                                        frm.cmdLuu.PerformClick()
+                                        frm.Close()
+                                    End Sub)
+        Assert.Equal({"Cập nhật thành công!"}, msgs.ToArray())
+        Dim t As DataTable = Db.Table("SELECT UserName, PassWord FROM hrHoSoChinh WHERE ID_phong_ban = @PB ORDER BY Ma_can_bo", Db.P("@PB", DossierTests.ID_phong_ban))
+        ' The given name (last word) and the initials of the others: Nguyễn Văn HS6A01 -> HS6A01NV.
+        Assert.Equal("HS6A01NV", t.Rows(0)("UserName").ToString)
+        Assert.Equal("HS6A02NV", t.Rows(1)("UserName").ToString)
+        Assert.Equal(10, t.Rows(0)("PassWord").ToString.Length)
+    End Sub
 End Class
