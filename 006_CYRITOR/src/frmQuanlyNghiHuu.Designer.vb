@@ -317,6 +317,42 @@ Partial Class frmQuanlyNghiHuu
         Me.TabControl1.TabPages.Add(Me.TabXetVeHuu)
         Me.TabControl1.TabPages.Add(Me.TabDaVeHuu)
         Me.cmdPrint_.DropDownItems.Add(Me.cmdPrint_DSCB_DaVehuu)
+        Me.DataGridViewCheckBoxColumn1.Name = "DataGridViewCheckBoxColumn1"
+        Me.DataGridViewCheckBoxColumn1.DataPropertyName = "Chon"
+        Me.DataGridViewCheckBoxColumn1.HeaderText = "Chon"
+        Me.DataGridViewTextBoxColumn1.Name = "DataGridViewTextBoxColumn1"
+        Me.DataGridViewTextBoxColumn1.DataPropertyName = "Ma_can_bo"
+        Me.DataGridViewTextBoxColumn1.HeaderText = "Ma_can_bo"
+        Me.DataGridViewTextBoxColumn2.Name = "DataGridViewTextBoxColumn2"
+        Me.DataGridViewTextBoxColumn2.DataPropertyName = "Ho_ten"
+        Me.DataGridViewTextBoxColumn2.HeaderText = "Ho_ten"
+        Me.DataGridViewTextBoxColumn3.Name = "DataGridViewTextBoxColumn3"
+        Me.DataGridViewTextBoxColumn3.DataPropertyName = "Ngay_sinh"
+        Me.DataGridViewTextBoxColumn3.HeaderText = "Ngay_sinh"
+        Me.DataGridViewTextBoxColumn4.Name = "DataGridViewTextBoxColumn4"
+        Me.DataGridViewTextBoxColumn4.DataPropertyName = "Gioi_tinh"
+        Me.DataGridViewTextBoxColumn4.HeaderText = "Gioi_tinh"
+        Me.DataGridViewTextBoxColumn5.Name = "DataGridViewTextBoxColumn5"
+        Me.DataGridViewTextBoxColumn5.DataPropertyName = "Ten_phong_ban"
+        Me.DataGridViewTextBoxColumn5.HeaderText = "Ten_phong_ban"
+        Me.DataGridViewCheckBoxColumn2.Name = "DataGridViewCheckBoxColumn2"
+        Me.DataGridViewCheckBoxColumn2.DataPropertyName = "Chon"
+        Me.DataGridViewCheckBoxColumn2.HeaderText = "Chon"
+        Me.DataGridViewTextBoxColumn6.Name = "DataGridViewTextBoxColumn6"
+        Me.DataGridViewTextBoxColumn6.DataPropertyName = "Ma_can_bo"
+        Me.DataGridViewTextBoxColumn6.HeaderText = "Ma_can_bo"
+        Me.DataGridViewTextBoxColumn7.Name = "DataGridViewTextBoxColumn7"
+        Me.DataGridViewTextBoxColumn7.DataPropertyName = "Ho_ten"
+        Me.DataGridViewTextBoxColumn7.HeaderText = "Ho_ten"
+        Me.DataGridViewTextBoxColumn8.Name = "DataGridViewTextBoxColumn8"
+        Me.DataGridViewTextBoxColumn8.DataPropertyName = "Ngay_sinh"
+        Me.DataGridViewTextBoxColumn8.HeaderText = "Ngay_sinh"
+        Me.DataGridViewTextBoxColumn9.Name = "DataGridViewTextBoxColumn9"
+        Me.DataGridViewTextBoxColumn9.DataPropertyName = "Gioi_tinh"
+        Me.DataGridViewTextBoxColumn9.HeaderText = "Gioi_tinh"
+        Me.DataGridViewTextBoxColumn10.Name = "DataGridViewTextBoxColumn10"
+        Me.DataGridViewTextBoxColumn10.DataPropertyName = "Ten_phong_ban"
+        Me.DataGridViewTextBoxColumn10.HeaderText = "Ten_phong_ban"
         Me.grdViewDanhSachDuKienXet.Columns.Add(Me.Chon)
         Me.grdViewDanhSachDuKienXet.Columns.Add(Me.Ma_can_bo)
         Me.grdViewDanhSachDuKienXet.Columns.Add(Me.Ho_ten)
@@ -327,11 +363,23 @@ Partial Class frmQuanlyNghiHuu
         Me.grdViewDanhSachDuKienXet.Columns.Add(Me.Ten_chuc_vu)
         Me.grdViewDanhSachDuKienXet.Columns.Add(Me.So_nam_dong_bhxh)
         Me.grdViewDanhSachDuKienXet.Columns.Add(Me.Ngay_nghi_huu_du_kien)
+        Me.grdDanhSachDaXet.Columns.Add(Me.DataGridViewCheckBoxColumn1)
+        Me.grdDanhSachDaXet.Columns.Add(Me.DataGridViewTextBoxColumn1)
+        Me.grdDanhSachDaXet.Columns.Add(Me.DataGridViewTextBoxColumn2)
+        Me.grdDanhSachDaXet.Columns.Add(Me.DataGridViewTextBoxColumn3)
         Me.grdDanhSachDaXet.Columns.Add(Me.Tuoi_xet_nghi_huu1)
+        Me.grdDanhSachDaXet.Columns.Add(Me.DataGridViewTextBoxColumn4)
+        Me.grdDanhSachDaXet.Columns.Add(Me.DataGridViewTextBoxColumn5)
         Me.grdDanhSachDaXet.Columns.Add(Me.Chuc_vu_truoc_khi_xet_nghi_huu)
         Me.grdDanhSachDaXet.Columns.Add(Me.So_nam_dong_bhxh1)
         Me.grdDanhSachDaXet.Columns.Add(Me.Ngay_du_kien_nghi_huu)
         Me.grdDanhSachDaXet.Columns.Add(Me.Ly_do_xet_nghi_huu)
+        Me.grdDanhSachNghiHuu.Columns.Add(Me.DataGridViewCheckBoxColumn2)
+        Me.grdDanhSachNghiHuu.Columns.Add(Me.DataGridViewTextBoxColumn6)
+        Me.grdDanhSachNghiHuu.Columns.Add(Me.DataGridViewTextBoxColumn7)
+        Me.grdDanhSachNghiHuu.Columns.Add(Me.DataGridViewTextBoxColumn8)
+        Me.grdDanhSachNghiHuu.Columns.Add(Me.DataGridViewTextBoxColumn9)
+        Me.grdDanhSachNghiHuu.Columns.Add(Me.DataGridViewTextBoxColumn10)
         Me.grdDanhSachNghiHuu.Columns.Add(Me.Chuc_vu_truoc_nghi_huu)
         Me.grdDanhSachNghiHuu.Columns.Add(Me.So_quyet_dinh)
         Me.grdDanhSachNghiHuu.Columns.Add(Me.Ngay_quyet_dinh)

@@ -169,4 +169,26 @@ Public Class JobTests
         Assert.Equal("HS6A02NV", t.Rows(1)("UserName").ToString)
         Assert.Equal(10, t.Rows(0)("PassWord").ToString.Length)
     End Sub
+    ''' <summary>The retirement window's list of the retired shows each person's code and name beside the decision.</summary>
+    <Fact>
+    Public Sub RetiredListShowsThePeopleAndTheirDecision()
+        Dim id As Integer = HrTestData.CanBo("NH6D1", "Vũ Văn Nghỉ", New Date(1960, 2, 2), 0)
+        Dim q As Integer = CInt(Db.Scalar("INSERT INTO hrQuyetDinh (ID_can_bo, Loai_quyet_dinh, So_quyet_dinh) VALUES (@ID, 0, 'NH6D/QĐ') RETURNING ID_quyet_dinh", Db.P("@ID", id)))
+        Db.Exec("INSERT INTO hrNghiHuu (ID_can_bo, ID_quyet_dinh_nghi_huu, Nam_nghi_huu, Thang_nghi_huu, Dot_nghi_huu, Ngay_nghi_huu, ID_phong_ban_nghi_huu) " & _
+                "VALUES (@ID, @Q, 2024, 5, 1, '2024-06-01', @PB)", Db.P("@ID", id), Db.P("@Q", q), Db.P("@PB", HrTestData.ID_phong_ban))
+        Dim shownRow As String = ""
+        Dim msgs = DossierTests.Run(Sub(d)
+                                        Dim frm As New frmQuanlyNghiHuu
+                                        frm.Show()
+                                        HrTestData.ChonDonVi(frm.DonViToChuc)
+                                        frm.TabControl1.SelectedTab = frm.TabDaVeHuu
+                                        HrTestData.Chon(frm.cmbNam_nghi_huu, 2024)
+                                        frm.cmdSearch.PerformClick()
+                                        Dim i As Integer = Shown(frm.grdDanhSachNghiHuu, "Ma_can_bo").IndexOf("NH6D1")
+                                        If i >= 0 Then shownRow = Shown(frm.grdDanhSachNghiHuu, "Ho_ten")(i) & "|" & Shown(frm.grdDanhSachNghiHuu, "So_quyet_dinh")(i)
+                                        frm.Close()
+                                    End Sub)
+        Assert.Equal("", String.Join("|", msgs))
+        Assert.Equal("Vũ Văn Nghỉ|NH6D/QĐ", shownRow)
+    End Sub
 End Class
