@@ -89,25 +89,25 @@ Public Class frmToChucThiPhanGiamThi
             Dim i As Integer    'Ho tro xoa du lieu cua moot vung nhu EXCEL
             ' Only the rightmost selected column decides which slot is cleared. These positions
             ' also count hidden columns. A cleared slot is written back as ID 0 on save.
-            If fgLop.Selection.RightCol = 15 Then
+            If fgLop.Selection.RightCol = 17 Then
                 For i = fgLop.Selection.TopRow To fgLop.Selection.BottomRow
                     fgLop.Item(i, "ID_giam_thi1") = 0
                     fgLop.Item(i, "Ten_giam_thi1") = ""
                 Next
             End If
-            If fgLop.Selection.RightCol = 16 Then
+            If fgLop.Selection.RightCol = 18 Then
                 For i = fgLop.Selection.TopRow To fgLop.Selection.BottomRow
                     fgLop.Item(i, "ID_giam_thi2") = 0
                     fgLop.Item(i, "Ten_giam_thi2") = ""
                 Next
             End If
-            If fgLop.Selection.RightCol = 17 Then
+            If fgLop.Selection.RightCol = 19 Then
                 For i = fgLop.Selection.TopRow To fgLop.Selection.BottomRow
                     fgLop.Item(i, "ID_giam_thi3") = 0
                     fgLop.Item(i, "Ten_giam_thi3") = ""
                 Next
             End If
-            If fgLop.Selection.RightCol = 18 Then
+            If fgLop.Selection.RightCol = 20 Then
                 For i = fgLop.Selection.TopRow To fgLop.Selection.BottomRow
                     fgLop.Item(i, "ID_giam_thi4") = 0
                     fgLop.Item(i, "Ten_giam_thi4") = ""

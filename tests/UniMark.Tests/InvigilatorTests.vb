@@ -34,11 +34,16 @@ Public Class InvigilatorTests
         t.GetField("ID_cb", bf).SetValue(q, CInt(q.fgGiaoVien.Item(gv, "ID_cb")))
         t.GetField("Ho_ten", bf).SetValue(q, q.fgGiaoVien.Item(gv, "Ho_ten").ToString)
         t.GetField("Drop", bf).SetValue(q, True)
-        Dim row As Integer = Enumerable.Range(1, q.fgLop.Rows.Count - 1).First(Function(i) q.fgLop.Item(i, "ID_phong_thi").ToString = ID_phong_thi.ToString)
+        Dim row As Integer = Hang(q, ID_phong_thi)
         Dim r As Rectangle = q.fgLop.GetCellDisplayRectangle(Col, row, False)
         Dim p As Point = q.fgLop.PointToScreen(New Point(r.X + r.Width \ 2, r.Y + r.Height \ 2))
         t.GetMethod("fgLop_DragDrop", bf).Invoke(q, New Object() {q.fgLop, New DragEventArgs(New DataObject("x"), 0, p.X, p.Y, DragDropEffects.Copy, DragDropEffects.Copy)})
     End Sub
+
+    ''' <summary>The room's row in the picker's room grid.</summary>
+    Private Shared Function Hang(ByVal q As frmToChucThiPhanGiamThi, ByVal ID_phong_thi As Integer) As Integer
+        Return Enumerable.Range(1, q.fgLop.Rows.Count - 1).First(Function(i) q.fgLop.Item(i, "ID_phong_thi").ToString = ID_phong_thi.ToString)
+    End Function
 
     <Fact>
     Public Sub InvigilatorsAreGivenToRoomsOnceAtATime()
@@ -47,7 +52,9 @@ Public Class InvigilatorTests
         Lich(ids(0), New Date(2024, 12, 20))
         Dim gA As Integer = CInt(Db.Scalar("INSERT INTO tkbGiaoVien (Ma_cb, Ho_ten) VALUES ('GTH-A', 'Giảng viên GTH A') RETURNING ID_cb"))
         Dim gB As Integer = CInt(Db.Scalar("INSERT INTO tkbGiaoVien (Ma_cb, Ho_ten) VALUES ('GTH-B', 'Giảng viên GTH B') RETURNING ID_cb"))
+        Db.Exec("INSERT INTO tkbGiaoVien (Ma_cb, Ho_ten) VALUES ('GTH-C', 'Giảng viên GTH C')")
         Dim f As frmToChucThiList = Mo(d, ids(0))
+        Dim Ten_C As String = ""
         Dim msgs = Ui.Run(Function()
                               f.cmdSearch.PerformClick()
                               ' The exam's first room is the current row of the list.
@@ -62,6 +69,11 @@ Public Class InvigilatorTests
                                                                                         Keo(q, "GTH-A", ids(1), 17)
                                                                                         Keo(q, "GTH-A", ids(2), 17)
                                                                                         Keo(q, "GTH-B", ids(2), 17)
+                                                                                        ' C as the first room's invigilator 2, taken off again with Delete on his cell.
+                                                                                        Keo(q, "GTH-C", ids(1), 18)
+                                                                                        Ten_C = q.fgLop.Item(Hang(q, ids(1)), "Ten_giam_thi2").ToString
+                                                                                        q.fgLop.CurrentCell = CType(q.fgLop, DataGridView)(18, Hang(q, ids(1)))
+                                                                                        GetType(frmToChucThiPhanGiamThi).GetMethod("frmPhanPhongHoc_KeyDown", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(q, New Object() {q, New KeyEventArgs(Keys.Delete)})
                                                                                         q.cmdSave.PerformClick()
                                                                                     End Sub)
                                   f.cmdPhanGiamThi.PerformClick()
@@ -72,6 +84,8 @@ Public Class InvigilatorTests
         Assert.Equal({"Tại thời điểm này, Giám thị này đã được phân thi rồi, bạn chọn giám thị khác !", "Đã lưu thành công "}, msgs.ToArray())
         Assert.Equal(gA, UniMarkApp.Dem("SELECT ID_giam_thi1 FROM svToChucThiPhong WHERE ID_phong_thi = @P", Db.P("@P", ids(1))))
         Assert.Equal(gB, UniMarkApp.Dem("SELECT ID_giam_thi1 FROM svToChucThiPhong WHERE ID_phong_thi = @P", Db.P("@P", ids(2))))
+        Assert.Equal("Giảng viên GTH C", Ten_C)
+        Assert.Equal(0, UniMarkApp.Dem("SELECT ID_giam_thi2 FROM svToChucThiPhong WHERE ID_phong_thi = @P", Db.P("@P", ids(1))))
     End Sub
 
     <Fact>
