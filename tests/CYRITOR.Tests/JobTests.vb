@@ -191,4 +191,51 @@ Public Class JobTests
         Assert.Equal("", String.Join("|", msgs))
         Assert.Equal("Vũ Văn Nghỉ|NH6D/QĐ", shownRow)
     End Sub
+    ''' <summary>Current salaries imported from a workbook (kind 5 of the import window): the scale found by its name, the grade and share kept.</summary>
+    <Fact>
+    Public Sub CurrentSalariesAreImportedFromExcel()
+        Dim id As Integer = HrTestData.CanBo("IL6D1", "Đặng Văn Nhập", New Date(1982, 8, 8), 0)
+        Db.Exec("INSERT INTO hrNgachLuong (ID_ngach_luong, Ma_ngach_luong, Ten_ngach_luong, So_nam_nang_bac, So_bac_luong) VALUES (9661, 'V.07.6D', 'Giảng viên 6d', 3, 9) ON CONFLICT DO NOTHING")
+        Db.Exec("INSERT INTO hrLuong (ID_can_bo, ID_ngach_luong, Bac_luong, He_so_luong) VALUES (@ID, 9661, 1, 2.34)", Db.P("@ID", id))
+        Dim file As String = IO.Path.Combine(IO.Path.GetTempPath(), "luong6d.xlsx")
+        Using wb As New ClosedXML.Excel.XLWorkbook()
+            Dim ws = wb.Worksheets.Add("Luong")
+            Dim rows As Object()() = {New Object() {"Ma_can_bo", "ID_ngach_luong", "Bac_luong", "Phan_tram_huong_luong"},
+                                      New Object() {"Mã cán bộ", "Ngạch", "Bậc", "% hưởng"},
+                                      New Object() {"IL6D1", "Giảng viên 6d", 4, 100}}
+            For r As Integer = 0 To rows.Length - 1
+                For c As Integer = 0 To rows(r).Length - 1
+                    ws.Cell(r + 1, c + 1).Value = rows(r)(c)
+                Next
+            Next
+            wb.SaveAs(file)
+        End Using
+        Dim msgs = DossierTests.Run(Sub(d)
+                                        d.OnForm = Function(f)
+                                                       If f.GetType().Name <> "DialogForm" Then Return False
+                                                       Dim boxes As New List(Of ComboBox)
+                                                       Dim walk As Action(Of Control) = Sub(c)
+                                                                                            For Each x As Control In c.Controls
+                                                                                                If x.GetType() Is GetType(ComboBox) AndAlso CType(x, ComboBox).DropDownStyle = ComboBoxStyle.DropDown Then boxes.Add(CType(x, ComboBox))
+                                                                                                walk(x)
+                                                                                            Next
+                                                                                        End Sub
+                                                       walk(f)
+                                                       boxes.First().Text = file
+                                                       CType(f.AcceptButton, Button).PerformClick()
+                                                       Return True
+                                                   End Function
+                                        Dim frm As New frmNhapKhauDuLieu
+                                        frm.Show()
+                                        frm.cmdOpen.PerformClick()
+                                        frm.cmbLoaiDuLieu.SelectedIndex = 5
+                                        frm.cmdUpdate.PerformClick()
+                                        frm.Close()
+                                    End Sub)
+        Assert.Contains("Bạn đã cập nhật dữ liệu thành công", msgs.Last())
+        Dim dr As DataRow = Db.Table("SELECT ID_ngach_luong, Bac_luong, Phan_tram_huong_luong FROM hrLuong WHERE ID_can_bo = @ID", Db.P("@ID", id)).Rows(0)
+        Assert.Equal(9661, CInt(dr("ID_ngach_luong")))
+        Assert.Equal(4, CInt(dr("Bac_luong")))
+        Assert.Equal(100D, CDec(dr("Phan_tram_huong_luong")))
+    End Sub
 End Class
