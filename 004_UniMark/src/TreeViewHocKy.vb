@@ -13,7 +13,7 @@ Public MustInherit Class TreeViewHocKy
     Private Loader As Boolean = False
     Protected mNode As New TreeNode
     ''' <summary>The key column of each level, from the programme down.</summary>
-    Protected Cot_khoa() As String = {"ID_he", "ID_khoa"}
+    Protected Cot_khoa() As String
 
     Public Event TreeNodeSelected_()
 
