@@ -285,11 +285,17 @@ Public Class PayTests
                                            frm.cmdSearch.PerformClick()
                                            HrTestData.Chon(frm.cmbNam, 2025)
                                            Dim r = Shown(frm.grdLuongDaXet, "So_quyet_dinh_len_luong", "LLB") & "|" & Shown(frm.grdLuongDaXet, "Bac_luong_moi", "LLB")
+                                           ' His next review moved a year on, ticked and stored with the tool bar's button.
+                                           Dim row = HrTestData.Rows(frm.grdLuongDaXet, "LLB")(0)
+                                           row("Chon") = 1
+                                           row("Ngay_xet_len_luong_moi") = New Date(2029, 7, 1)
+                                           frm.cmdUpdate_ngay_xet.PerformClick()
                                            frm.Close()
-                                           Return r & String.Join(";", d.Messages)
+                                           Return r & "|" & String.Join(";", d.Messages)
                                        End Using
                                    End Function)
-        Assert.Equal("LLB/QĐ-LL|4", daXet)
+        Assert.Equal("LLB/QĐ-LL|4|Bạn đã nhập ngày xét lên lương thành công !", daXet)
+        Assert.Equal(New Date(2029, 7, 1), CDate(Db.Scalar("SELECT Ngay_xet_len_luong_moi FROM hrLuongDaXet WHERE ID_can_bo = @ID", Db.P("@ID", id))).Date)
     End Sub
     <Fact>
     Public Sub MonthlyPayroll()
