@@ -2,3 +2,8 @@
 -- second major, which its status filter reads (Ra_truong_nganh2 > 0 graduated, ID_xep_hang).
 ALTER TABLE svDanhSachNganh2 ADD COLUMN IF NOT EXISTS Ra_truong_nganh2 integer NOT NULL DEFAULT 0;
 ALTER TABLE svDanhSachNganh2 ADD COLUMN IF NOT EXISTS ID_xep_hang integer NOT NULL DEFAULT 0;
+
+-- Catalogues the new-student dialog of the class list (frmDanhsach_lop_add) fills its lists from:
+-- provinces (svSinhVien.ID_tinh_ns) and beneficiary categories (svSinhVien.ID_doi_tuong_TC).
+CREATE TABLE IF NOT EXISTS svTinh (ID_tinh varchar(20) PRIMARY KEY, Ten_tinh varchar(100) NOT NULL DEFAULT '');
+CREATE TABLE IF NOT EXISTS svDoiTuong (ID_dt serial PRIMARY KEY, Ten_dt varchar(200) NOT NULL DEFAULT '');

@@ -187,6 +187,44 @@ Public Class MoreJobTests
     End Sub
 
     <Fact>
+    Public Sub ClassListTakesANewStudentAndLetsOneGo()
+        MarkEntryTests.DangNhap()
+        Dim d As New MarkData("DSA", 2)
+        Dim so() As Integer = Ui.Run(Function()
+                                         Using dc As New DialogCloser(MsgBoxResult.Yes)
+                                             Dim f As New frmDanhSachLop
+                                             f.Show()
+                                             MarkEntryTests.Chon_lop(f.trvLop, d)
+                                             ' The new student's window opens beside the list; the class is picked again to see him.
+                                             f.cmdAdd.PerformClick()
+                                             Dim a As frmDanhsach_lop_add = Application.OpenForms.OfType(Of frmDanhsach_lop_add)().Last()
+                                             a.cmbID_lop.SelectedValue = d.ID_lop
+                                             a.txtMa_sv.Text = "DSA03"
+                                             a.txtHo_Ten.Text = "Phạm Văn Mới"
+                                             a.dtmNgay_sinh.Checked = True
+                                             a.dtmNgay_sinh.Value = New Date(2005, 5, 5)
+                                             a.cmdSave.PerformClick()
+                                             Goi(f, "trvLop_Select")
+                                             Dim dv As DataView = Luoi(f.grdDanhSachSinhVien)
+                                             Dim sau_them As Integer = dv.Count
+                                             ' The first student leaves the class.
+                                             f.grdDanhSachSinhVien.CurrentCell = f.grdDanhSachSinhVien.Rows(0).Cells("Ma_sv")
+                                             For i As Integer = 0 To dv.Count - 1
+                                                 dv(i)("Chon") = (dv(i)("Ma_sv").ToString() = "DSA01")
+                                                 dv(i).EndEdit()
+                                             Next
+                                             f.cmdDelete.PerformClick()
+                                             Dim sau_xoa As Integer = Luoi(f.grdDanhSachSinhVien).Count
+                                             f.Close()
+                                             Return {sau_them, sau_xoa}
+                                         End Using
+                                     End Function)
+        Assert.Equal({3, 2}, so)
+        Assert.Equal(d.ID_lop, Dem("SELECT ID_lop FROM svSinhVien WHERE Ma_sv='DSA03'"))
+        Assert.Equal(0, Dem("SELECT ID_lop FROM svSinhVien WHERE Ma_sv='DSA01'"))
+    End Sub
+
+    <Fact>
     Public Sub ComponentMarksByCreditClass()
         MarkEntryTests.DangNhap()
         Dim d As New MarkData("TPC", 3, 3)
