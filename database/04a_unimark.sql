@@ -323,10 +323,10 @@ ALTER TABLE svBaoCaoTieuDe ADD COLUMN IF NOT EXISTS Tieu_de_nguoi_ky3 varchar(20
 ALTER TABLE svBaoCaoTieuDe ADD COLUMN IF NOT EXISTS Tieu_de_nguoi_ky4 varchar(200) NOT NULL DEFAULT '';
 ALTER TABLE svBaoCaoTieuDe ADD COLUMN IF NOT EXISTS Tieu_de_noi_ky varchar(200) NOT NULL DEFAULT '';
 
--- Exam shifts
+-- Exam shifts, by the codes the exam form stores (the shift list's index: 0 morning, 1 afternoon, 2 evening)
 CREATE TABLE IF NOT EXISTS svCaHoc (Ca integer PRIMARY KEY);
 ALTER TABLE svCaHoc ADD COLUMN IF NOT EXISTS Ten_ca varchar(50) NOT NULL DEFAULT '';
-INSERT INTO svCaHoc (Ca, Ten_ca) VALUES (1, 'Sáng'), (2, 'Chiều'), (3, 'Tối') ON CONFLICT DO NOTHING;
+INSERT INTO svCaHoc (Ca, Ten_ca) VALUES (0, 'Sáng'), (1, 'Chiều'), (2, 'Tối') ON CONFLICT DO NOTHING;
 
 -- The term and school year in which each subject of a curriculum falls: term Ky_thu of the cohort
 -- that entered in Khoa_hoc is term ((Ky_thu - 1) % 2) + 1 of school year Khoa_hoc + (Ky_thu - 1) / 2.
