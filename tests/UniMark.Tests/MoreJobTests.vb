@@ -20,6 +20,13 @@ Public Class MoreJobTests
         Return {d, d2}
     End Function
 
+    ''' <summary>Chooses the programme's system, faculty and cohort in a second-major selector (it starts from the last ones chosen).</summary>
+    Private Shared Sub Chon_nganh2(ByVal hk As HeKhoaKhoaNganh2, ByVal d2 As MarkData)
+        hk.cmbID_he.SelectedValue = d2.ID_he
+        hk.cmbID_khoa.SelectedValue = d2.ID_khoa
+        hk.cmbKhoa_hoc.SelectedValue = d2.Khoa_hoc
+    End Sub
+
     Private Shared Function Dem(ByVal sql As String, ByVal ParamArray p() As System.Data.SqlClient.SqlParameter) As Integer
         Return CInt(Db.Scalar(sql, p))
     End Function
@@ -38,6 +45,8 @@ Public Class MoreJobTests
                               For i As Integer = 0 To dv.Count - 1
                                   If CInt(dv(i)("ID_dt")) = ID_dt Then f.grdViewCTDT.CurrentCell = f.grdViewCTDT.Rows(i).Cells(cot)
                               Next
+                              ' As a click on the row does: its subjects are listed.
+                              Goi(f, "grdViewCTDT_CellClick")
                               Return f
                           End Using
                       End Function)
@@ -141,6 +150,37 @@ Public Class MoreJobTests
         UniMarkApp.Dong(f)
         Assert.Contains("Đã nhập 2 học phần. Không nhập được: KHONGCO", msgs)
         Assert.Equal(2, Dem("SELECT Ky_thu FROM svChuongTrinhDaoTaoChiTiet WHERE ID_dt=@D AND ID_mon=@M AND So_hoc_trinh=4", Db.P("@D", ID_dt), Db.P("@M", d.ID_mon(1))))
+    End Sub
+
+    <Fact>
+    Public Sub MarkedSubjectAndProgrammeAreKeptOthersDeleted()
+        Dim d As New CurriculumData("CTXO", 2)
+        Dim ID_dt As Integer = d.ChuongTrinh(1, d.ID_mon(0), d.ID_mon(1))
+        ' A student has a mark of the second subject in the programme.
+        Dim sv As Integer = CInt(Db.Scalar("INSERT INTO svSinhVien (Ma_sv, Ho_ten, Ngay_sinh, ID_lop) VALUES ('CTXO01', 'Sinh viên CTXO', '2005-01-01', @L) RETURNING ID_sv", Db.P("@L", d.ID_lop)))
+        Dim ID_diem As Integer = CInt(Db.Scalar("INSERT INTO svDiem (ID_sv, ID_mon, ID_dt, Hoc_ky, Nam_hoc, TBCHP) VALUES (@S, @M, @D, 1, '2024-2025', 7) RETURNING ID_diem",
+            Db.P("@S", sv), Db.P("@M", d.ID_mon(1)), Db.P("@D", ID_dt)))
+        Dim f As frmChuongTrinhDaoTaoList = Mo_ctdt(ID_dt)
+        Dim msgs As List(Of String) = Ui.Run(Function()
+                                                 Using dc As New DialogCloser(MsgBoxResult.Yes)
+                                                     Dim dv As DataView = Luoi(f.grdViewCTDTChiTiet)
+                                                     For Each m As Integer In d.ID_mon
+                                                         For i As Integer = 0 To dv.Count - 1
+                                                             If CInt(dv(i)("ID_mon")) = m Then f.grdViewCTDTChiTiet.CurrentCell = f.grdViewCTDTChiTiet.Rows(i).Cells("Ten_mon") : Exit For
+                                                         Next
+                                                         f.mnuDelete_mon.PerformClick()
+                                                     Next
+                                                     f.mnuDelete.PerformClick()
+                                                     ' Without the mark the programme goes.
+                                                     Db.Exec("DELETE FROM svDiem WHERE ID_diem=@D", Db.P("@D", ID_diem))
+                                                     f.mnuDelete.PerformClick()
+                                                     Return dc.Messages
+                                                 End Using
+                                             End Function)
+        UniMarkApp.Dong(f)
+        Assert.Equal({"Xoá học phần thành công", "Học phần này đã nhập điểm, bạn không thể xoá được", "Chương trình đào tạo này đã nhập điểm, bạn không thể xoá được",
+                      "Xoá chương trình đào tạo thành công"}, msgs.Where(Function(m) m.StartsWith("Xoá") OrElse m.Contains("không thể")).ToArray())
+        Assert.Equal(0, Dem("SELECT COUNT(*) FROM svChuongTrinhDaoTao WHERE ID_dt=@D", Db.P("@D", ID_dt)) + Dem("SELECT COUNT(*) FROM svChuongTrinhDaoTaoChiTiet WHERE ID_dt=@D", Db.P("@D", ID_dt)))
     End Sub
 
     <Fact>
@@ -379,7 +419,7 @@ Public Class MoreJobTests
                                           Dim f As New frmDanhSachSinhVienNganh2
                                           f.Show()
                                           f.cmdLocDanhSach.PerformClick()
-                                          f.HeKhoaKhoaNganh2.cmbID_he.SelectedValue = x(1).ID_he
+                                          Chon_nganh2(f.HeKhoaKhoaNganh2, x(1))
                                           f.txtHo_ten.Text = "DN101"
                                           Dim dv As DataView = Luoi(f.grdViewSinhVienNganh2)
                                           Dim c As Integer = dv.Count
@@ -416,6 +456,7 @@ Public Class MoreJobTests
                                                      Dim f As New frmDanhSachSinhVienNganh2
                                                      f.Show()
                                                      f.cmdThemNganh2.PerformClick()
+                                                     Chon_nganh2(f.HeKhoaKhoaNganh2, d2)
                                                      f.txtHo_ten.Text = "XH102"
                                                      dc.Messages.Add("listed=" & Luoi(f.grdViewSinhVienNganh2).Count)
                                                      f.Close()
@@ -429,6 +470,53 @@ Public Class MoreJobTests
         Assert.Equal("7/QĐ-N2", dt.Rows(0)("So_qd").ToString())
         Assert.Equal(2024, CInt(dt.Rows(0)("Khoa_hoc2")))
         Assert.Contains("listed=1", msgs)
+    End Sub
+
+    <Fact>
+    Public Sub OnlineRegistrationsForASecondMajorAreApproved()
+        MarkEntryTests.DangNhap()
+        Dim d As New MarkData("DKO", 2, 3)
+        ' The first student has a good first year, the second a weak one.
+        d.Nhap_diem(d.ID_mon(0), d.ID_sv(0), 8, 8, 8)
+        d.Nhap_diem(d.ID_mon(0), d.ID_sv(1), 4.5, 4.5, 4.5)
+        Dim cn2 As Integer = CInt(Db.Scalar("INSERT INTO svChuyenNganh (Ma_chuyen_nganh, Chuyen_nganh) VALUES ('DKO2', 'Chuyên ngành DKO2') RETURNING ID_chuyen_nganh"))
+        Dim dt2 As Integer = CInt(Db.Scalar("INSERT INTO svChuongTrinhDaoTao (ID_he, ID_khoa, Khoa_hoc, ID_chuyen_nganh) VALUES (@H, @K, 2024, @C) RETURNING ID_dt",
+            Db.P("@H", d.ID_he), Db.P("@K", d.ID_khoa), Db.P("@C", cn2)))
+        For Each sv As Integer In d.ID_sv
+            Db.Exec("INSERT INTO svDanhSachNganh2DangKy (ID_sv, ID_chuyen_nganh2, Ngay_dang_ky) VALUES (@S, @C, '2025-09-01')", Db.P("@S", sv), Db.P("@C", cn2))
+        Next
+        Dim trang_thai As New List(Of String)
+        Dim msgs As List(Of String) = Ui.Run(Function()
+                                                 Using dc As DialogCloser = UniMarkApp.Khi(Of frmDanhSachSinhVienNganh2Online)(
+                                                     Sub(x)
+                                                         TranscriptTests.Chon_lop(x.HeKhoaKhoaLop1, d)
+                                                         x.cmbHoc_ky.SelectedIndex = 0
+                                                         x.cmbNam_hoc.Text = "2025-2026"
+                                                         x.cmdSearch.PerformClick()
+                                                         Dim dv As DataView = Luoi(x.grdViewSinhVienNganh2DangKy)
+                                                         dv.Sort = "Ma_sv"
+                                                         trang_thai.AddRange(dv.Cast(Of DataRowView).Select(Function(r) r("Trang_thai").ToString()))
+                                                         x.grdViewSinhVienNganh2DangKy.CurrentCell = x.grdViewSinhVienNganh2DangKy.Rows(0).Cells(1)
+                                                         x.chkAll.Checked = True
+                                                         x.txtSo_QD.Text = "9/QĐ-N2"
+                                                         x.dtmNgay_qd.Checked = True
+                                                         x.cmbKhoa_hoc2.SelectedValue = 2024
+                                                         x.cmdDuyet_dang_ky.PerformClick()
+                                                         x.Close()
+                                                     End Sub)
+                                                     Dim f As New frmDanhSachSinhVienNganh2
+                                                     f.Show()
+                                                     f.cmdXetSinhVienDangkyOnline.PerformClick()
+                                                     f.Close()
+                                                     Return dc.Messages
+                                                 End Using
+                                             End Function)
+        Dim m As String = String.Join("; ", msgs)
+        Assert.True(trang_thai.SequenceEqual({"Đủ điều kiện học ngành 2", "Không đủ điều kiện học ngành 2"}), String.Join(", ", trang_thai) & " | " & m)
+        Assert.Contains("Đã xét duyệt 1 sinh viên đủ điều kiện ngành 2 thành công !", msgs)
+        Assert.Equal(dt2, Dem("SELECT ID_dt2 FROM svDanhSachNganh2 WHERE ID_sv=@S AND So_qd='9/QĐ-N2'", Db.P("@S", d.ID_sv(0))))
+        Assert.Equal(0, Dem("SELECT COUNT(*) FROM svDanhSachNganh2 WHERE ID_sv=@S", Db.P("@S", d.ID_sv(1))))
+        Assert.StartsWith("Không đủ điều kiện", Db.Scalar("SELECT Ghi_chu FROM svDanhSachNganh2DangKy WHERE ID_sv=@S", Db.P("@S", d.ID_sv(1))).ToString())
     End Sub
 
     <Fact>
@@ -512,8 +600,7 @@ Public Class MoreJobTests
                                                  Using dc As New DialogCloser(MsgBoxResult.Yes)
                                                      Dim f As New frmXetNgungHocThoiHocNganh2
                                                      f.Show()
-                                                     f.HeKhoaKhoaNganh2.cmbID_he.SelectedValue = d2.ID_he
-                                                     f.HeKhoaKhoaNganh2.cmbID_khoa.SelectedValue = d2.ID_khoa
+                                                     Chon_nganh2(f.HeKhoaKhoaNganh2, d2)
                                                      f.cmbHoc_ky.SelectedIndex = 0
                                                      f.cmbNam_hoc.Text = d.Nam_hoc
                                                      For i As Integer = 0 To 2

@@ -73,7 +73,7 @@ Namespace GarviLin.BLL.Business
         ''' <summary>The students of the classes who applied for a second major, with the major they asked for.</summary>
         Public Function Load_DanhSachSinhVienDangKyXetNganh2_List(ByVal dsID_lop As String) As DataTable
             Return UDB.SelectTable("SELECT 0 AS Chon, r.ID_sv, s.Ma_sv, s.Ho_ten, s.Ngay_sinh, s.ID_lop, l.Ten_lop, l.Khoa_hoc, r.ID_chuyen_nganh2, c.Chuyen_nganh AS Chuyen_nganh2," &
-                " n.Ten_nganh AS Ten_nganh2, r.Ngay_dang_ky, r.Ghi_chu, t.TBCHT4 AS TBCHT4_tich_luy, t.TBCHT10 AS TBCHT10_tich_luy" &
+                " n.Ten_nganh AS Ten_nganh2, c.Chuyen_nganh, n.Ten_nganh, l.Nien_khoa, l.ID_dt, r.Ngay_dang_ky, r.Ghi_chu, t.TBCHT4 AS TBCHT4_tich_luy, t.TBCHT10 AS TBCHT10_tich_luy" &
                 " FROM svDanhSachNganh2DangKy r INNER JOIN svSinhVien s ON s.ID_sv = r.ID_sv LEFT JOIN svLop l ON l.ID_lop = s.ID_lop" &
                 " LEFT JOIN svChuyenNganh c ON c.ID_chuyen_nganh = r.ID_chuyen_nganh2 LEFT JOIN svNganh n ON n.ID_nganh = c.ID_nganh" &
                 " LEFT JOIN (SELECT ID_sv, TBCHT4, TBCHT10 FROM svTongHopDiem WHERE Loai = 'TL') t ON t.ID_sv = r.ID_sv" &
