@@ -184,6 +184,29 @@ Public Class MoreJobTests
     End Sub
 
     <Fact>
+    Public Sub ProgrammeAndSubjectDetailsAreSaved()
+        Dim d As New CurriculumData("CTSV", 1)
+        Dim ID_dt As Integer = d.ChuongTrinh(1, d.ID_mon(0))
+        Dim f As frmChuongTrinhDaoTaoList = Mo_ctdt(ID_dt)
+        Dim msgs As List(Of String) = Ui.Run(Function()
+                                                 Using dc As New DialogCloser()
+                                                     ' The programme takes 8 terms and 120 credits; its subject moves to term 3 with 4 credits.
+                                                     Dim dv As DataView = Luoi(f.grdViewCTDT)
+                                                     Dim r As DataRowView = dv.Cast(Of DataRowView).First(Function(x) CInt(x("ID_dt")) = ID_dt)
+                                                     r("So_tin_chi") = 120 : r("So_ky_hoc") = 8 : r.EndEdit()
+                                                     Dim m As DataRowView = Luoi(f.grdViewCTDTChiTiet)(0)
+                                                     m("Ky_thu") = 3 : m("So_hoc_trinh") = 4 : m.EndEdit()
+                                                     f.cmdSave.PerformClick()
+                                                     Return dc.Messages
+                                                 End Using
+                                             End Function)
+        UniMarkApp.Dong(f)
+        Assert.True(Dem("SELECT So_tin_chi * 100 + So_ky_hoc FROM svChuongTrinhDaoTao WHERE ID_dt=@D", Db.P("@D", ID_dt)) = 12008, String.Join("; ", msgs))
+        Assert.Equal(34, Dem("SELECT Ky_thu * 10 + So_hoc_trinh FROM svChuongTrinhDaoTaoChiTiet WHERE ID_dt=@D", Db.P("@D", ID_dt)))
+        Assert.Contains("Cập nhật thành công", msgs)
+    End Sub
+
+    <Fact>
     Public Sub ClassIsAssignedToAProgramme()
         Dim d As New CurriculumData("CTGL", 1)
         Dim ID_dt As Integer = d.ChuongTrinh(1, d.ID_mon(0))
