@@ -207,6 +207,36 @@ Public Class MoreJobTests
     End Sub
 
     <Fact>
+    Public Sub MarksOfASubjectMoveToItsReplacement()
+        Dim d As New CurriculumData("CTTT", 2)
+        Dim ID_dt As Integer = d.ChuongTrinh(1, d.ID_mon(0), d.ID_mon(1))
+        Db.Exec("UPDATE svLop SET ID_dt=@D WHERE ID_lop=@L", Db.P("@D", ID_dt), Db.P("@L", d.ID_lop))
+        Dim sv As Integer = CInt(Db.Scalar("INSERT INTO svSinhVien (Ma_sv, Ho_ten, Ngay_sinh, ID_lop) VALUES ('CTTT01', 'Sinh viên CTTT', '2005-01-01', @L) RETURNING ID_sv", Db.P("@L", d.ID_lop)))
+        Dim ID_diem As Integer = CInt(Db.Scalar("INSERT INTO svDiem (ID_sv, ID_mon, ID_dt, Hoc_ky, Nam_hoc, TBCHP) VALUES (@S, @M, @D, 1, '2024-2025', 7) RETURNING ID_diem",
+            Db.P("@S", sv), Db.P("@M", d.ID_mon(0)), Db.P("@D", ID_dt)))
+        Dim f As frmChuongTrinhDaoTaoList = Mo_ctdt(ID_dt)
+        Dim msgs As List(Of String) = Ui.Run(Function()
+                                                 ' The first subject's marks of the programme's class go to the second; a second run finds the second one marked.
+                                                 Using dc As DialogCloser = UniMarkApp.Khi(Of frmChuongTrinhDaotaoChuyenDiemMonHoc)(
+                                                     Sub(t)
+                                                         ' The lists hold the codes as text.
+                                                         t.cmbID_mon_cu.SelectedValue = d.ID_mon(0).ToString()
+                                                         t.cmbID_mon_moi.SelectedValue = d.ID_mon(1).ToString()
+                                                         t.btnUpdateMon.PerformClick()
+                                                         t.btnUpdateMon.PerformClick()
+                                                         t.Close()
+                                                     End Sub, MsgBoxResult.Yes)
+                                                     f.mnuThaythe_mon.PerformClick()
+                                                     Return dc.Messages
+                                                 End Using
+                                             End Function)
+        UniMarkApp.Dong(f)
+        Assert.True(Dem("SELECT ID_mon FROM svDiem WHERE ID_diem=@D", Db.P("@D", ID_diem)) = d.ID_mon(1), String.Join("; ", msgs))
+        Assert.Contains("Đã cập nhật thành công thay thế điểm giữa hai môn", msgs)
+        Assert.Contains("Môn học mới đã có điểm, bạn phải xóa hết điểm của môn học mới trước", msgs)
+    End Sub
+
+    <Fact>
     Public Sub ClassIsAssignedToAProgramme()
         Dim d As New CurriculumData("CTGL", 1)
         Dim ID_dt As Integer = d.ChuongTrinh(1, d.ID_mon(0))
