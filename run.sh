@@ -8,7 +8,7 @@ ROOT=$(cd "$(dirname "$0")" && pwd)
 cd "$ROOT"
 dotnet build EvreNia.sln -nologo -v q -clp:ErrorsOnly || exit 1
 gcc -shared -fPIC -O2 -o stubs/kernel32/libkernel32.so stubs/kernel32/kernel32.c || exit 1
-export PGPORT=${PGPORT:-55432} DATA_PORT=${DATA_PORT:-55480} UPDATE_PORT=${UPDATE_PORT:-55470}
+export PGPORT=${PGPORT:-25432} DATA_PORT=${DATA_PORT:-25480} UPDATE_PORT=${UPDATE_PORT:-25470}
 RUN=$ROOT/run
 export LOGDIR=$RUN/logs
 . tests/services.sh

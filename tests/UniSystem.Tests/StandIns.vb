@@ -26,7 +26,7 @@ Public NotInheritable Class StandIns
         For Each name As String In {"EvreniaSetup.ini", "EvreNiaSetup.ini"}
             TestEnv.WriteIni(Path.Combine(Path.GetDirectoryName(Application.ExecutablePath).ToLower(), name))
         Next
-        Dim basePort As Integer = CInt(If(Environment.GetEnvironmentVariable("DATA_PORT"), "55480"))
+        Dim basePort As Integer = CInt(If(Environment.GetEnvironmentVariable("DATA_PORT"), "25480"))
         Directory.CreateDirectory(MailFolder)
         Launch("MoodleServer", (basePort + 10).ToString & " unisystem-token")
         Launch("SmtpSink", (basePort + 11).ToString & " """ & MailFolder & """")
