@@ -669,7 +669,6 @@ Public Class MoreJobTests
                                                  End Using
                                              End Function)
         Dim m As String = String.Join("; ", msgs)
-        m &= " | " & String.Join(",", ds(0)) & " | " & String.Join(",", ds(1)) & " | " & String.Join(",", ds(2)) & " | " & d.ID_sv(0) & "," & d.ID_sv(1)
         Assert.True(ds(2).SequenceEqual({d.ID_sv(1)}), m)
         Assert.True((ds(0).Concat(ds(1))).SequenceEqual({d.ID_sv(0)}), m)
         Assert.Contains("Đã xét học tiếp 1 sinh viên thành công !", msgs)
