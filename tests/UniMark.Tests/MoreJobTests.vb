@@ -237,6 +237,40 @@ Public Class MoreJobTests
     End Sub
 
     <Fact>
+    Public Sub MarkFormulaIsGivenToAProgrammeSubjectAndTakenBack()
+        MarkEntryTests.DangNhap()
+        Dim d As New CurriculumData("CTCT", 1)
+        Dim ID_dt As Integer = d.ChuongTrinh(1, d.ID_mon(0))
+        Dim ID_cong_thuc As Integer = CInt(Db.Scalar("INSERT INTO svDiemCongThuc (Ten_cong_thuc, Cong_thuc_tinh_diem_TBCHP) VALUES ('CTCT', '(CC+GK)/2*0.3+THI*0.7') RETURNING ID_cong_thuc"))
+        Dim Sql As String = "SELECT COALESCE(ID_cong_thuc, 0) FROM svChuongTrinhDaoTaoChiTiet WHERE ID_dt=@D"
+        Dim gan As Integer = -1
+        Dim msgs As List(Of String) = Ui.Run(Function()
+                                                 Using dc As New DialogCloser(MsgBoxResult.Yes)
+                                                     Dim f As New frmChuongTrinhDaotaoCongthucDiem
+                                                     f.Show()
+                                                     f.cmbID_he.SelectedValue = d.ID_he
+                                                     f.cmbID_khoa.SelectedValue = d.ID_khoa
+                                                     f.cmbKhoa_hoc.SelectedValue = 2024
+                                                     f.cmbID_chuyen_nganh.SelectedValue = d.ID_chuyen_nganh
+                                                     Dim cot As Integer = f.grdCong_thuc_diem.Columns.Cast(Of DataGridViewColumn)().First(Function(c) c.Visible).Index
+                                                     Dim k As Integer = Luoi(f.grdCong_thuc_diem).Cast(Of DataRowView)().ToList().FindIndex(Function(r) CInt(r("ID_cong_thuc")) = ID_cong_thuc)
+                                                     f.grdCong_thuc_diem.CurrentCell = f.grdCong_thuc_diem.Rows(k).Cells(cot)
+                                                     ' The programme's subject ticked, given the formula, then ticked again and cleared.
+                                                     f.grdViewCTDTChiTiet.CurrentCell = Nothing
+                                                     Ghi(f.grdViewCTDTChiTiet, Function(r) 1, "Chon")
+                                                     f.cmdSave.PerformClick()
+                                                     gan = Dem(Sql, Db.P("@D", ID_dt))
+                                                     Ghi(f.grdViewCTDTChiTiet, Function(r) 1, "Chon")
+                                                     f.cmdDelete_cong_thuc.PerformClick()
+                                                     f.Close()
+                                                     Return dc.Messages
+                                                 End Using
+                                             End Function)
+        Assert.True(gan = ID_cong_thuc, String.Join("; ", msgs))
+        Assert.Equal(0, Dem(Sql, Db.P("@D", ID_dt)))
+    End Sub
+
+    <Fact>
     Public Sub ClassIsAssignedToAProgramme()
         Dim d As New CurriculumData("CTGL", 1)
         Dim ID_dt As Integer = d.ChuongTrinh(1, d.ID_mon(0))
