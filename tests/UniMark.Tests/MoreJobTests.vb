@@ -271,6 +271,43 @@ Public Class MoreJobTests
     End Sub
 
     <Fact>
+    Public Sub SubjectsOfTwoProgrammesAreMappedAndUnmapped()
+        Dim d As New CurriculumData("CTAX", 2)
+        d.ChuongTrinh(1, d.ID_mon(0))
+        d.ChuongTrinh(2, d.ID_mon(1))
+        Dim f As frmChuongTrinhDaoTaoList = Mo_ctdt(0)
+        Dim so As New List(Of Integer)
+        Dim msgs As List(Of String) = Ui.Run(Function()
+                                                 ' The first subject of programme 1 stands for the second one of programme 2 of the same major.
+                                                 Using dc As DialogCloser = UniMarkApp.Khi(Of frmChuongTrinhDaoTaoMonHocAnhXa)(
+                                                     Sub(x)
+                                                         For Each c As Object() In {New Object() {x.cmbID_he1, x.cmbID_khoa1, x.cmbKhoa_hoc1, x.cmbSoCTDT1, x.cmbID_chuyen_nganh1, 0},
+                                                                                    New Object() {x.cmbID_he2, x.cmbID_khoa2, x.cmbKhoa_hoc2, x.cmbSoCTDT2, x.cmbID_chuyen_nganh2, 1}}
+                                                             CType(c(0), ComboBox).SelectedValue = d.ID_he
+                                                             CType(c(1), ComboBox).SelectedValue = d.ID_khoa
+                                                             CType(c(2), ComboBox).SelectedValue = 2024
+                                                             CType(c(3), ComboBox).SelectedIndex = CInt(c(5))
+                                                             CType(c(4), ComboBox).SelectedValue = d.ID_chuyen_nganh
+                                                         Next
+                                                         x.grdMonCTDT1.CurrentCell = x.grdMonCTDT1.Rows(0).Cells(x.grdMonCTDT1.Columns.Cast(Of DataGridViewColumn)().First(Function(k) k.Visible).Index)
+                                                         x.grdMonCTDT2.CurrentCell = x.grdMonCTDT2.Rows(0).Cells(x.grdMonCTDT2.Columns.Cast(Of DataGridViewColumn)().First(Function(k) k.Visible).Index)
+                                                         x.btnAdd.PerformClick()
+                                                         so.Add(Luoi(x.grdMonAnhXa).Count)
+                                                         so.Add(Dem("SELECT COUNT(*) FROM svChuongTrinhDaoTaoMonAnhXa WHERE ID_mon1=@A AND ID_mon2=@B", Db.P("@A", d.ID_mon(0)), Db.P("@B", d.ID_mon(1))))
+                                                         x.btnDel.PerformClick()
+                                                         so.Add(Luoi(x.grdMonAnhXa).Count)
+                                                         x.Close()
+                                                     End Sub)
+                                                     f.mnuHocPhanAnhXa.PerformClick()
+                                                     Return dc.Messages
+                                                 End Using
+                                             End Function)
+        UniMarkApp.Dong(f)
+        Assert.True(so.SequenceEqual({1, 1, 0}), String.Join(",", so) & " | " & String.Join("; ", msgs))
+        Assert.Equal({"Đã thêm thành công !", "Đã xóa thành công !"}, msgs.ToArray())
+    End Sub
+
+    <Fact>
     Public Sub ClassIsAssignedToAProgramme()
         Dim d As New CurriculumData("CTGL", 1)
         Dim ID_dt As Integer = d.ChuongTrinh(1, d.ID_mon(0))

@@ -29,7 +29,8 @@ Namespace GarviLin.BLL.Business
         End Function
 
         Public Function Khoa_hoc1(ByVal ID_he As Integer, ByVal ID_khoa As Integer) As DataTable
-            Return Lop("l.Khoa_hoc, l.Khoa_hoc AS Khoa_hoc1", Loc & "ORDER BY l.Khoa_hoc DESC", Ps(ID_he, ID_khoa, 0, 0))
+            ' With the programme of each cohort, which the curriculum windows filter these rows on.
+            Return Lop("l.Khoa_hoc, l.Khoa_hoc AS Khoa_hoc1, l.ID_he", Loc & "ORDER BY l.Khoa_hoc DESC", Ps(ID_he, ID_khoa, 0, 0))
         End Function
 
         ''' <summary>The cohorts of each programme (a row per programme and cohort).</summary>
