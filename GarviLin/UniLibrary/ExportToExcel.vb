@@ -65,7 +65,8 @@ Namespace GarviLin.UniLibrary
             Return dt
         End Function
 
-        ''' <summary>The rows of a sheet below row HeaderRow, whose cells name the columns.</summary>
+        ''' <summary>The rows of a sheet below row HeaderRow, whose cells name the columns. Cells keep their
+        ''' type (numbers as Double, dates as Date, text as String); an empty cell gives "".</summary>
         Public Function GetDataTable(ByVal FileName As String, ByVal SheetName As String, ByVal HeaderRow As Integer) As DataTable
             Dim dt As New DataTable
             Using wb As New XLWorkbook(FileName)
@@ -74,13 +75,14 @@ Namespace GarviLin.UniLibrary
                 For c As Integer = 1 To lastCol
                     Dim name As String = ws.Cell(HeaderRow, c).GetString().Trim
                     If name = "" OrElse dt.Columns.Contains(name) Then name = "F" & c
-                    dt.Columns.Add(name)
+                    dt.Columns.Add(name, GetType(Object))
                 Next
                 Dim lastRow As Integer = ws.LastRowUsed().RowNumber
                 For r As Integer = HeaderRow + 1 To lastRow
                     Dim dr As DataRow = dt.NewRow
                     For c As Integer = 1 To lastCol
-                        dr(c - 1) = ws.Cell(r, c).GetFormattedString()
+                        Dim cell As IXLCell = ws.Cell(r, c)
+                        dr(c - 1) = If(cell.IsEmpty(), CObj(""), cell.Value)
                     Next
                     dt.Rows.Add(dr)
                 Next
