@@ -191,7 +191,7 @@ Public Class JobTests
         Assert.Equal("", String.Join("|", msgs))
         Assert.Equal("Vũ Văn Nghỉ|NH6D/QĐ", shownRow)
     End Sub
-    ''' <summary>Current salaries imported from a workbook (kind 5 of the import window): the scale found by its name, the grade and share kept.</summary>
+    ''' <summary>Current salaries imported from a workbook (kind 5 of the import window): the scale found by its name, the grade, share, coefficient and date kept.</summary>
     <Fact>
     Public Sub CurrentSalariesAreImportedFromExcel()
         Dim id As Integer = HrTestData.CanBo("IL6D1", "Đặng Văn Nhập", New Date(1982, 8, 8), 0)
@@ -200,9 +200,9 @@ Public Class JobTests
         Dim file As String = IO.Path.Combine(IO.Path.GetTempPath(), "luong6d.xlsx")
         Using wb As New ClosedXML.Excel.XLWorkbook()
             Dim ws = wb.Worksheets.Add("Luong")
-            Dim rows As Object()() = {New Object() {"Ma_can_bo", "ID_ngach_luong", "Bac_luong", "Phan_tram_huong_luong"},
-                                      New Object() {"Mã cán bộ", "Ngạch", "Bậc", "% hưởng"},
-                                      New Object() {"IL6D1", "Giảng viên 6d", 4, 100}}
+            Dim rows As Object()() = {New Object() {"Ma_can_bo", "ID_ngach_luong", "Bac_luong", "Phan_tram_huong_luong", "He_so_luong", "Ngay_huong_luong"},
+                                      New Object() {"Mã cán bộ", "Ngạch", "Bậc", "% hưởng", "Hệ số", "Ngày hưởng"},
+                                      New Object() {"IL6D1", "Giảng viên 6d", 4, 100, 3.33, New Date(2024, 7, 1)}}
             For r As Integer = 0 To rows.Length - 1
                 For c As Integer = 0 To rows(r).Length - 1
                     ws.Cell(r + 1, c + 1).Value = rows(r)(c)
@@ -233,9 +233,12 @@ Public Class JobTests
                                         frm.Close()
                                     End Sub)
         Assert.Contains("Bạn đã cập nhật dữ liệu thành công", msgs.Last())
-        Dim dr As DataRow = Db.Table("SELECT ID_ngach_luong, Bac_luong, Phan_tram_huong_luong FROM hrLuong WHERE ID_can_bo = @ID", Db.P("@ID", id)).Rows(0)
+        Dim dr As DataRow = Db.Table("SELECT ID_ngach_luong, Bac_luong, Phan_tram_huong_luong, He_so_luong, Ngay_huong_luong FROM hrLuong WHERE ID_can_bo = @ID", Db.P("@ID", id)).Rows(0)
         Assert.Equal(9661, CInt(dr("ID_ngach_luong")))
         Assert.Equal(4, CInt(dr("Bac_luong")))
         Assert.Equal(100D, CDec(dr("Phan_tram_huong_luong")))
+        ' Numbers and dates keep their type from the workbook, so the users' culture reads them right.
+        Assert.Equal(3.33D, CDec(dr("He_so_luong")))
+        Assert.Equal(New Date(2024, 7, 1), CDate(dr("Ngay_huong_luong")))
     End Sub
 End Class
