@@ -62,11 +62,6 @@ Public Class TreeViewLopTinChi
         End If
     End Sub
 
-    Friend ReadOnly Property trvLopTC() As TreeView
-        Get
-            Return trvHocKy
-        End Get
-    End Property
 
     Public Property ID_mon_tc() As Integer
         Get

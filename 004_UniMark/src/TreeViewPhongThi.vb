@@ -40,11 +40,6 @@ Public Class TreeViewPhongThi
         Next
     End Sub
 
-    Friend ReadOnly Property trvPhong() As TreeView
-        Get
-            Return trvHocKy
-        End Get
-    End Property
     Public Property Node() As TreeNode
         Get
             Return mNode

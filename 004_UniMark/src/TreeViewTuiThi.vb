@@ -25,11 +25,6 @@ Public Class TreeViewTuiThi
         MyBase.Chon_node(tmp)
     End Sub
 
-    Friend ReadOnly Property trvTui() As TreeView
-        Get
-            Return trvHocKy
-        End Get
-    End Property
     ''' <summary>The chosen bag's number as text, "" when no bag is chosen (the forms test it against "").</summary>
     Public ReadOnly Property Tui_so() As String
         Get

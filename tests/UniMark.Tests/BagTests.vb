@@ -2,14 +2,6 @@ Imports UniMark
 
 ''' <summary>Exam marks entered by bag of sealed papers, and locked bag by bag for the exam round.</summary>
 Public Class BagTests
-    ''' <summary>Picks a bag of an exam in a bag tree.</summary>
-    Private Shared Sub Chon_tui(ByVal tv As TreeViewTuiThi, ByVal d As MarkData, ByVal ID_thi As Integer, ByVal ID_phong_thi As Integer, ByVal Tui_so As Integer)
-        tv.cmbHoc_ky.SelectedIndex = 0
-        tv.cmbNam_hoc.Text = d.Nam_hoc
-        Dim key As String = d.ID_he & "#" & d.ID_khoa & "#" & ID_thi & "#" & ID_phong_thi & "#" & Tui_so
-        tv.trvTui.SelectedNode = tv.trvTui.Nodes.Find(key, True)(0)
-    End Sub
-
     <Fact>
     Public Sub ExamMarksByBagAndTheRoundsLock()
         MarkEntryTests.DangNhap()
@@ -23,7 +15,7 @@ Public Class BagTests
                                                  Using dc As New DialogCloser()
                                                      Dim f As New frmNhapDiemTuiThi
                                                      f.Show()
-                                                     Chon_tui(f.trvPhongThi, d, thi(0), thi(1), 1)
+                                                     MarkEntryTests.Chon_node(f.trvPhongThi, d, thi(0), thi(1), 1)
                                                      Dim dv As DataView = CType(f.grdViewDiem.DataSource, DataView)
                                                      If dv Is Nothing Then Throw New Exception("no bag: " & String.Join("; ", dc.Messages))
                                                      For i As Integer = 0 To dv.Count - 1
@@ -48,7 +40,7 @@ Public Class BagTests
                    Using dc As New DialogCloser()
                        Dim f As New frmKhoaDiemHocPhanDotThi
                        f.Show()
-                       Chon_tui(f.trvPhongThi, d, thi(0), thi(1), 1)
+                       MarkEntryTests.Chon_node(f.trvPhongThi, d, thi(0), thi(1), 1)
                        If f.grdViewDiem.DataSource Is Nothing Then Throw New Exception("no bag to lock: " & String.Join("; ", dc.Messages))
                        f.chkAll.Checked = True
                        f.cmdLock.PerformClick()

@@ -36,10 +36,7 @@ Public Class CreditClassTests
                           Using dc As New DialogCloser()
                               Dim f As New frmKhoaDulieuDiemThiLopTinChi
                               f.Show()
-                              f.trvLopTinChi.cmbHoc_ky.SelectedIndex = 0
-                              f.trvLopTinChi.cmbNam_hoc.Text = d.Nam_hoc
-                              Dim key As String = d.ID_he & "#" & d.ID_khoa & "#" & tc(0) & "#" & tc(1)
-                              f.trvLopTinChi.trvLopTC.SelectedNode = f.trvLopTinChi.trvLopTC.Nodes.Find(key, True)(0)
+                              MarkEntryTests.Chon_node(f.trvLopTinChi, d, tc(0), tc(1))
                               If f.grdViewDiem.DataSource Is Nothing Then Throw New Exception("no class to lock: " & String.Join("; ", dc.Messages))
                               f.chkAll.Checked = True
                               f.cmdLock.PerformClick()
@@ -93,9 +90,7 @@ Public Class CreditClassTests
                    Using dc As New DialogCloser()
                        Dim f As New frmDanhSachSinhVienLopTinChi
                        f.Show()
-                       f.trvLopTinChi.cmbHoc_ky.SelectedIndex = 0
-                       f.trvLopTinChi.cmbNam_hoc.Text = d.Nam_hoc
-                       f.trvLopTinChi.trvLopTC.SelectedNode = f.trvLopTinChi.trvLopTC.Nodes.Find(d.ID_he & "#" & d.ID_khoa & "#" & tc(0) & "#" & tc(1), True)(0)
+                       MarkEntryTests.Chon_node(f.trvLopTinChi, d, tc(0), tc(1))
                        For Each r As DataRowView In CType(f.grdViewDanhSachSinhVien.DataSource, DataView)
                            ma.Add(r("Ma_sv").ToString())
                        Next
@@ -120,9 +115,7 @@ Public Class CreditClassTests
                                                  Using dc As New DialogCloser()
                                                      Dim f As New frmKhoaDulieuDiemThanhPhanLopTinChi
                                                      f.Show()
-                                                     f.trvLopTinChi.cmbHoc_ky.SelectedIndex = 0
-                                                     f.trvLopTinChi.cmbNam_hoc.Text = d.Nam_hoc
-                                                     f.trvLopTinChi.trvLopTC.SelectedNode = f.trvLopTinChi.trvLopTC.Nodes.Find(d.ID_he & "#" & d.ID_khoa & "#" & tc(0) & "#" & tc(1), True)(0)
+                                                     MarkEntryTests.Chon_node(f.trvLopTinChi, d, tc(0), tc(1))
                                                      If f.grdViewDiem.DataSource Is Nothing Then Throw New Exception("no class to lock: " & String.Join("; ", dc.Messages))
                                                      f.chkAll.Checked = True
                                                      f.cmdLock.PerformClick()

@@ -2,14 +2,6 @@ Imports UniMark
 
 ''' <summary>Exam marks entered and locked by exam room.</summary>
 Public Class ExamRoomTests
-    ''' <summary>Picks a room of an exam in an exam-room tree.</summary>
-    Private Shared Sub Chon_phong(ByVal tv As TreeViewPhongThi, ByVal d As MarkData, ByVal ID_thi As Integer, ByVal ID_phong_thi As Integer)
-        tv.cmbHoc_ky.SelectedIndex = 0
-        tv.cmbNam_hoc.Text = d.Nam_hoc
-        Dim key As String = d.ID_he & "#" & d.ID_khoa & "#" & ID_thi & "#" & ID_phong_thi
-        tv.trvPhong.SelectedNode = tv.trvPhong.Nodes.Find(key, True)(0)
-    End Sub
-
     <Fact>
     Public Sub ExamMarksByRoomAndTheRoomsLock()
         MarkEntryTests.DangNhap()
@@ -22,7 +14,7 @@ Public Class ExamRoomTests
                                                  Using dc As New DialogCloser()
                                                      Dim f As New frmNhapDiemThiPhong
                                                      f.Show()
-                                                     Chon_phong(f.trvPhongThi, d, thi(0), thi(1))
+                                                     MarkEntryTests.Chon_node(f.trvPhongThi, d, thi(0), thi(1))
                                                      Dim dv As DataView = CType(f.grdViewDiem.DataSource, DataView)
                                                      For i As Integer = 0 To dv.Count - 1
                                                          dv(i)("Diem_thi") = 7
@@ -45,7 +37,7 @@ Public Class ExamRoomTests
                    Using dc As New DialogCloser()
                        Dim f As New frmKhoaDulieuDiemThiTheoPhong
                        f.Show()
-                       Chon_phong(f.trvPhongThi, d, thi(0), thi(1))
+                       MarkEntryTests.Chon_node(f.trvPhongThi, d, thi(0), thi(1))
                        f.chkAll.Checked = True
                        f.cmdLock.PerformClick()
                        f.Close()

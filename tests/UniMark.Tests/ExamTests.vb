@@ -46,8 +46,8 @@ Public Class ExamTests
                                   f.trvPhongThi.cmbHoc_ky.SelectedValue = 1
                                   f.trvPhongThi.cmbNam_hoc.SelectedValue = 2031
                                   Dim key As String = d.ID_he & "#" & d.ID_khoa & "#" & ID_thi & "#" & ID_phong_thi
-                                  Dim node As TreeNode = f.trvPhongThi.trvPhong.Nodes.Find(key, True).First()
-                                  f.trvPhongThi.trvPhong.SelectedNode = node
+                                  Dim node As TreeNode = f.trvPhongThi.trvHocKy.Nodes.Find(key, True).First()
+                                  f.trvPhongThi.trvHocKy.SelectedNode = node
                                   Dim dv As DataView = f.grdViewDanhSach.DataSource
                                   For i As Integer = 0 To dv.Count - 1
                                       dv(i)("So_phach") = "PH" & (i + 1)

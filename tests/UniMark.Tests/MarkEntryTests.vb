@@ -18,6 +18,15 @@ Public Class MarkEntryTests
         tv.trvLop.SelectedNode = tv.trvLop.Nodes.Find(key, True)(0)
     End Sub
 
+    ''' <summary>Picks a node of the first term of the test year in a term tree (credit class, exam room,
+    ''' bag), as a click does: keys are its key values below the programme and faculty.</summary>
+    Friend Shared Sub Chon_node(ByVal tv As TreeViewHocKy, ByVal d As MarkData, ByVal ParamArray keys() As Integer)
+        tv.cmbHoc_ky.SelectedIndex = 0
+        tv.cmbNam_hoc.Text = d.Nam_hoc
+        Dim key As String = d.ID_he & "#" & d.ID_khoa & String.Concat(keys.Select(Function(k) "#" & k))
+        tv.trvHocKy.SelectedNode = tv.trvHocKy.Nodes.Find(key, True)(0)
+    End Sub
+
     Private Shared Function Dem(ByVal Bang As String, ByVal d As MarkData, ByVal ID_mon As Integer) As Integer
         Return CInt(Db.Scalar("SELECT COUNT(*) FROM " & Bang & " x JOIN svDiem d ON d.ID_diem=x.ID_diem JOIN svSinhVien s ON s.ID_sv=d.ID_sv WHERE s.ID_lop=@L AND d.ID_mon=@M",
             Db.P("@L", d.ID_lop), Db.P("@M", ID_mon)))
