@@ -3,12 +3,13 @@ Imports UniMark
 ''' <summary>Locking and cancelling marks through their forms.</summary>
 Public Class LockTests
     <Fact>
-    Public Sub ComponentMarksOfAClassAreLocked()
+    Public Sub ComponentMarksOfAClassAreLockedAndUnlocked()
         MarkEntryTests.DangNhap()
         Dim d As New MarkData("KTP", 2, 3)
         For Each sv As Integer In d.ID_sv
             d.Nhap_diem(d.ID_mon(0), sv, 8, 6, -1)
         Next
+        Dim Chua_khoa As Long, Sau_khoa As Double
         Dim msgs As List(Of String) = Ui.Run(Function()
                                                  Using dc As New DialogCloser()
                                                      Dim f As New frmKhoaDuLieuDiemThanhPhanLop
@@ -17,21 +18,28 @@ Public Class LockTests
                                                      f.cmbNam_hoc.Text = d.Nam_hoc
                                                      MarkEntryTests.Chon_lop(f.TreeViewLop, d)
                                                      f.cmbID_mon.SelectedValue = d.ID_mon(0)
-                                                     Dim dv As DataView = CType(f.grdViewDiem.DataSource, DataView)
-                                                     For i As Integer = 0 To dv.Count - 1
-                                                         dv(i)("Chon") = True
-                                                         dv(i).EndEdit()
+                                                     ' Every student ticked and locked; then, after a later entry, ticked again and unlocked.
+                                                     For Each nut As ToolStripItem In {f.cmdLocked, f.cmdUnLock}
+                                                         Ghi(f.grdViewDiem, Function(r) True, "Chon")
+                                                         nut.PerformClick()
+                                                         If nut Is f.cmdLocked Then
+                                                             Chua_khoa = CLng(Db.Scalar("SELECT COUNT(*) FROM svDiemThanhPhan tp JOIN svDiem d ON d.ID_diem=tp.ID_diem JOIN svSinhVien s ON s.ID_sv=d.ID_sv WHERE s.ID_lop=@L AND tp.Locked=0", Db.P("@L", d.ID_lop)))
+                                                             d.Nhap_diem(d.ID_mon(0), d.ID_sv(0), 2, 2, -1)
+                                                             Sau_khoa = CDbl(Db.Scalar("SELECT MAX(tp.Diem) FROM svDiemThanhPhan tp JOIN svDiem d ON d.ID_diem=tp.ID_diem WHERE d.ID_sv=@S", Db.P("@S", d.ID_sv(0))))
+                                                         End If
                                                      Next
-                                                     f.cmdLocked.PerformClick()
                                                      f.Close()
                                                      Return dc.Messages
                                                  End Using
                                              End Function)
-        Assert.Equal(0L, CLng(Db.Scalar("SELECT COUNT(*) FROM svDiemThanhPhan tp JOIN svDiem d ON d.ID_diem=tp.ID_diem JOIN svSinhVien s ON s.ID_sv=d.ID_sv WHERE s.ID_lop=@L AND tp.Locked=0",
-            Db.P("@L", d.ID_lop))))
+        Assert.Equal(0L, Chua_khoa)
         ' A locked mark is not changed by a later entry.
-        d.Nhap_diem(d.ID_mon(0), d.ID_sv(0), 2, 2, -1)
-        Assert.Equal(8.0, CDbl(Db.Scalar("SELECT MAX(tp.Diem) FROM svDiemThanhPhan tp JOIN svDiem d ON d.ID_diem=tp.ID_diem WHERE d.ID_sv=@S", Db.P("@S", d.ID_sv(0)))), 2)
+        Assert.Equal(8.0, Sau_khoa, 2)
+        Assert.Contains("Mở khoá điểm thành công !", msgs)
+        Assert.Equal(0L, CLng(Db.Scalar("SELECT COUNT(*) FROM svDiemThanhPhan tp JOIN svDiem d ON d.ID_diem=tp.ID_diem JOIN svSinhVien s ON s.ID_sv=d.ID_sv WHERE s.ID_lop=@L AND tp.Locked=1", Db.P("@L", d.ID_lop))))
+        ' An unlocked mark takes a new entry.
+        d.Nhap_diem(d.ID_mon(0), d.ID_sv(0), 9, 9, -1)
+        Assert.Equal(9.0, CDbl(Db.Scalar("SELECT MAX(tp.Diem) FROM svDiemThanhPhan tp JOIN svDiem d ON d.ID_diem=tp.ID_diem WHERE d.ID_sv=@S", Db.P("@S", d.ID_sv(0)))), 2)
     End Sub
 
     <Fact>

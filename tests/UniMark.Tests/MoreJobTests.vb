@@ -747,40 +747,6 @@ Public Class MoreJobTests
     End Sub
 #End Region
 
-#Region "Locking"
-    <Fact>
-    Public Sub ComponentMarksOfAClassAreUnlockedAgain()
-        MarkEntryTests.DangNhap()
-        Dim d As New MarkData("MKP", 2, 3)
-        For Each sv As Integer In d.ID_sv
-            d.Nhap_diem(d.ID_mon(0), sv, 8, 6, -1)
-        Next
-        Dim msgs As List(Of String) = Ui.Run(Function()
-                                                 Using dc As New DialogCloser()
-                                                     Dim f As New frmKhoaDuLieuDiemThanhPhanLop
-                                                     f.Show()
-                                                     f.cmbHoc_ky.SelectedValue = 1
-                                                     f.cmbNam_hoc.Text = d.Nam_hoc
-                                                     MarkEntryTests.Chon_lop(f.TreeViewLop, d)
-                                                     f.cmbID_mon.SelectedValue = d.ID_mon(0)
-                                                     ' Locked, then every student ticked again and unlocked.
-                                                     For Each nut As ToolStripItem In {f.cmdLocked, f.cmdUnLock}
-                                                         Ghi(f.grdViewDiem, Function(r) True, "Chon")
-                                                         nut.PerformClick()
-                                                     Next
-                                                     f.Close()
-                                                     Return dc.Messages
-                                                 End Using
-                                             End Function)
-        Assert.Contains("Mở khoá điểm thành công !", msgs)
-        Assert.Equal(0, Dem("SELECT COUNT(*) FROM svDiemThanhPhan tp JOIN svDiem x ON x.ID_diem=tp.ID_diem JOIN svSinhVien s ON s.ID_sv=x.ID_sv WHERE s.ID_lop=@L AND tp.Locked=1",
-            Db.P("@L", d.ID_lop)))
-        ' An unlocked mark takes a new entry.
-        d.Nhap_diem(d.ID_mon(0), d.ID_sv(0), 9, 9, -1)
-        Assert.Equal(9, Dem("SELECT MAX(tp.Diem) FROM svDiemThanhPhan tp JOIN svDiem x ON x.ID_diem=tp.ID_diem WHERE x.ID_sv=@S", Db.P("@S", d.ID_sv(0))))
-    End Sub
-#End Region
-
 #Region "Standing"
     <Fact>
     Public Sub DismissalDecisionIsRecordedListedAndDeleted()
