@@ -1,8 +1,59 @@
 -- 006 CYRITOR: the CV layouts the staff dossier prints (frmHoSoNhanSu.cmdPrint), one for each template
 -- the parameter In_mau_ho_so_2c_Bo_noi_vu picks: the main report (Section 1: the person's data, 0: the
 -- row's line, 2: the sub-report fields) and, after it, the report each sub-report field names.
-INSERT INTO svBaoCaoNoiDung (Ten_bao_cao, Noi_dung) VALUES
-('SoYeuLyLichMau2CBanTCTW', '<Reports><Report><Name>SoYeuLyLichMau2CBanTCTW</Name><Fields>
+-- The sub-reports both templates share are written once (chung) and joined into each layout.
+WITH chung (x) AS (SELECT '<Report><Name>QuaTrinhDaoTaoBoiDuong</Name><Fields>
+<Field><Name>Tieu_de</Name><Section>1</Section><Text>ĐÀO TẠO, BỒI DƯỠNG</Text></Field>
+<Field><Name>lblCot</Name><Section>1</Section><Text>Cơ sở đào tạo | Chuyên ngành | Thời gian | Hình thức | Văn bằng</Text><Top>300</Top></Field>
+<Field><Name>fTen_co_so_dao_tao_boi_duong</Name><Section>0</Section><Text>Ten_co_so_dao_tao_boi_duong</Text><Calculated>-1</Calculated></Field>
+<Field><Name>fChuyen_nganh_dao_tao_boi_duong</Name><Section>0</Section><Text>Chuyen_nganh_dao_tao_boi_duong</Text><Calculated>-1</Calculated><Left>1000</Left></Field>
+<Field><Name>fTu_thang_nam_den_thang_nam</Name><Section>0</Section><Text>Tu_thang_nam_den_thang_nam</Text><Calculated>-1</Calculated><Left>2000</Left></Field>
+<Field><Name>fHinh_thuc_dao_tao_boi_duong</Name><Section>0</Section><Text>Hinh_thuc_dao_tao_boi_duong</Text><Calculated>-1</Calculated><Left>3000</Left></Field>
+<Field><Name>fVan_bang_dao_tao_boi_duong</Name><Section>0</Section><Text>Van_bang_dao_tao_boi_duong</Text><Calculated>-1</Calculated><Left>4000</Left></Field>
+</Fields></Report>
+<Report><Name>QuaTrinhCongTac</Name><Fields>
+<Field><Name>Tieu_de</Name><Section>1</Section><Text>QUÁ TRÌNH CÔNG TÁC</Text></Field>
+<Field><Name>lblCot</Name><Section>1</Section><Text>Từ ngày | Đến ngày | Đơn vị | Chức vụ | Nội dung</Text><Top>300</Top></Field>
+<Field><Name>fTu_ngay_cong_tac</Name><Section>0</Section><Text>Tu_ngay_cong_tac</Text><Calculated>-1</Calculated></Field>
+<Field><Name>fDen_ngay_cong_tac</Name><Section>0</Section><Text>Den_ngay_cong_tac</Text><Calculated>-1</Calculated><Left>1000</Left></Field>
+<Field><Name>fDon_vi_cong_tac</Name><Section>0</Section><Text>Don_vi_cong_tac</Text><Calculated>-1</Calculated><Left>2000</Left></Field>
+<Field><Name>fChuc_vu_cong_tac</Name><Section>0</Section><Text>Chuc_vu_cong_tac</Text><Calculated>-1</Calculated><Left>3000</Left></Field>
+<Field><Name>fNoi_dung_cong_tac</Name><Section>0</Section><Text>Noi_dung_cong_tac</Text><Calculated>-1</Calculated><Left>4000</Left></Field>
+</Fields></Report>
+<Report><Name>LichSuBanThan1</Name><Fields>
+<Field><Name>Tieu_de</Name><Section>1</Section><Text>LỊCH SỬ BẢN THÂN: HỌC TẬP, LÀM VIỆC</Text></Field>
+<Field><Name>fThoi_gian</Name><Section>0</Section><Text>Thoi_gian</Text><Calculated>-1</Calculated></Field>
+<Field><Name>fLich_su_ban_than</Name><Section>0</Section><Text>Lich_su_ban_than</Text><Calculated>-1</Calculated><Left>1000</Left></Field>
+</Fields></Report>
+<Report><Name>LichSuBanThan2</Name><Fields>
+<Field><Name>Tieu_de</Name><Section>1</Section><Text>LỊCH SỬ BẢN THÂN: QUÂN ĐỘI</Text></Field>
+<Field><Name>fThoi_gian</Name><Section>0</Section><Text>Thoi_gian</Text><Calculated>-1</Calculated></Field>
+<Field><Name>fLich_su_ban_than</Name><Section>0</Section><Text>Lich_su_ban_than</Text><Calculated>-1</Calculated><Left>1000</Left></Field>
+</Fields></Report>
+<Report><Name>LichSuBanThan3</Name><Fields>
+<Field><Name>Tieu_de</Name><Section>1</Section><Text>LỊCH SỬ BẢN THÂN: NƯỚC NGOÀI</Text></Field>
+<Field><Name>fThoi_gian</Name><Section>0</Section><Text>Thoi_gian</Text><Calculated>-1</Calculated></Field>
+<Field><Name>fLich_su_ban_than</Name><Section>0</Section><Text>Lich_su_ban_than</Text><Calculated>-1</Calculated><Left>1000</Left></Field>
+</Fields></Report>
+<Report><Name>QuaTrinhLuong</Name><Fields>
+<Field><Name>Tieu_de</Name><Section>1</Section><Text>QUÁ TRÌNH LƯƠNG</Text></Field>
+<Field><Name>fcotTieuDe</Name><Section>0</Section><Text>cotTieuDe</Text><Calculated>-1</Calculated></Field>
+<Field><Name>fcot0</Name><Section>0</Section><Text>cot0</Text><Calculated>-1</Calculated><Left>1000</Left></Field>
+<Field><Name>fcot1</Name><Section>0</Section><Text>cot1</Text><Calculated>-1</Calculated><Left>2000</Left></Field>
+<Field><Name>fcot2</Name><Section>0</Section><Text>cot2</Text><Calculated>-1</Calculated><Left>3000</Left></Field>
+<Field><Name>fcot3</Name><Section>0</Section><Text>cot3</Text><Calculated>-1</Calculated><Left>4000</Left></Field>
+<Field><Name>fcot4</Name><Section>0</Section><Text>cot4</Text><Calculated>-1</Calculated><Left>5000</Left></Field>
+<Field><Name>fcot5</Name><Section>0</Section><Text>cot5</Text><Calculated>-1</Calculated><Left>6000</Left></Field>
+<Field><Name>fcot6</Name><Section>0</Section><Text>cot6</Text><Calculated>-1</Calculated><Left>7000</Left></Field>
+<Field><Name>fcot7</Name><Section>0</Section><Text>cot7</Text><Calculated>-1</Calculated><Left>8000</Left></Field>
+<Field><Name>fcot8</Name><Section>0</Section><Text>cot8</Text><Calculated>-1</Calculated><Left>9000</Left></Field>
+<Field><Name>fcot9</Name><Section>0</Section><Text>cot9</Text><Calculated>-1</Calculated><Left>10000</Left></Field>
+<Field><Name>fcot10</Name><Section>0</Section><Text>cot10</Text><Calculated>-1</Calculated><Left>11000</Left></Field>
+<Field><Name>fcot11</Name><Section>0</Section><Text>cot11</Text><Calculated>-1</Calculated><Left>12000</Left></Field>
+</Fields></Report>')
+INSERT INTO svBaoCaoNoiDung (Ten_bao_cao, Noi_dung)
+SELECT v.Ten, '<Reports>' || v.Rieng || chung.x || '</Reports>' FROM chung, (VALUES
+('SoYeuLyLichMau2CBanTCTW', '<Report><Name>SoYeuLyLichMau2CBanTCTW</Name><Fields>
 <Field><Name>Tieu_de</Name><Section>1</Section><Text>SƠ YẾU LÝ LỊCH</Text></Field>
 <Field><Name>f1a</Name><Section>1</Section><Text>"Đơn vị: " &amp; Ten_phong_ban</Text><Calculated>-1</Calculated><Top>300</Top></Field>
 <Field><Name>f2a</Name><Section>1</Section><Text>"Số hiệu cán bộ: " &amp; Ma_can_bo</Text><Calculated>-1</Calculated><Top>600</Top></Field>
@@ -30,39 +81,6 @@ INSERT INTO svBaoCaoNoiDung (Ten_bao_cao, Noi_dung) VALUES
 <Field><Name>QuanHeGiaDinhBenVo</Name><Section>2</Section><Subreport>QuanHeGiaDinhBenVo</Subreport></Field>
 <Field><Name>QuaTrinhLuong</Name><Section>2</Section><Subreport>QuaTrinhLuong</Subreport></Field>
 </Fields></Report>
-<Report><Name>QuaTrinhDaoTaoBoiDuong</Name><Fields>
-<Field><Name>Tieu_de</Name><Section>1</Section><Text>ĐÀO TẠO, BỒI DƯỠNG</Text></Field>
-<Field><Name>lblCot</Name><Section>1</Section><Text>Cơ sở đào tạo | Chuyên ngành | Thời gian | Hình thức | Văn bằng</Text><Top>300</Top></Field>
-<Field><Name>fTen_co_so_dao_tao_boi_duong</Name><Section>0</Section><Text>Ten_co_so_dao_tao_boi_duong</Text><Calculated>-1</Calculated></Field>
-<Field><Name>fChuyen_nganh_dao_tao_boi_duong</Name><Section>0</Section><Text>Chuyen_nganh_dao_tao_boi_duong</Text><Calculated>-1</Calculated><Left>1000</Left></Field>
-<Field><Name>fTu_thang_nam_den_thang_nam</Name><Section>0</Section><Text>Tu_thang_nam_den_thang_nam</Text><Calculated>-1</Calculated><Left>2000</Left></Field>
-<Field><Name>fHinh_thuc_dao_tao_boi_duong</Name><Section>0</Section><Text>Hinh_thuc_dao_tao_boi_duong</Text><Calculated>-1</Calculated><Left>3000</Left></Field>
-<Field><Name>fVan_bang_dao_tao_boi_duong</Name><Section>0</Section><Text>Van_bang_dao_tao_boi_duong</Text><Calculated>-1</Calculated><Left>4000</Left></Field>
-</Fields></Report>
-<Report><Name>QuaTrinhCongTac</Name><Fields>
-<Field><Name>Tieu_de</Name><Section>1</Section><Text>QUÁ TRÌNH CÔNG TÁC</Text></Field>
-<Field><Name>lblCot</Name><Section>1</Section><Text>Từ ngày | Đến ngày | Đơn vị | Chức vụ | Nội dung</Text><Top>300</Top></Field>
-<Field><Name>fTu_ngay_cong_tac</Name><Section>0</Section><Text>Tu_ngay_cong_tac</Text><Calculated>-1</Calculated></Field>
-<Field><Name>fDen_ngay_cong_tac</Name><Section>0</Section><Text>Den_ngay_cong_tac</Text><Calculated>-1</Calculated><Left>1000</Left></Field>
-<Field><Name>fDon_vi_cong_tac</Name><Section>0</Section><Text>Don_vi_cong_tac</Text><Calculated>-1</Calculated><Left>2000</Left></Field>
-<Field><Name>fChuc_vu_cong_tac</Name><Section>0</Section><Text>Chuc_vu_cong_tac</Text><Calculated>-1</Calculated><Left>3000</Left></Field>
-<Field><Name>fNoi_dung_cong_tac</Name><Section>0</Section><Text>Noi_dung_cong_tac</Text><Calculated>-1</Calculated><Left>4000</Left></Field>
-</Fields></Report>
-<Report><Name>LichSuBanThan1</Name><Fields>
-<Field><Name>Tieu_de</Name><Section>1</Section><Text>LỊCH SỬ BẢN THÂN: HỌC TẬP, LÀM VIỆC</Text></Field>
-<Field><Name>fThoi_gian</Name><Section>0</Section><Text>Thoi_gian</Text><Calculated>-1</Calculated></Field>
-<Field><Name>fLich_su_ban_than</Name><Section>0</Section><Text>Lich_su_ban_than</Text><Calculated>-1</Calculated><Left>1000</Left></Field>
-</Fields></Report>
-<Report><Name>LichSuBanThan2</Name><Fields>
-<Field><Name>Tieu_de</Name><Section>1</Section><Text>LỊCH SỬ BẢN THÂN: QUÂN ĐỘI</Text></Field>
-<Field><Name>fThoi_gian</Name><Section>0</Section><Text>Thoi_gian</Text><Calculated>-1</Calculated></Field>
-<Field><Name>fLich_su_ban_than</Name><Section>0</Section><Text>Lich_su_ban_than</Text><Calculated>-1</Calculated><Left>1000</Left></Field>
-</Fields></Report>
-<Report><Name>LichSuBanThan3</Name><Fields>
-<Field><Name>Tieu_de</Name><Section>1</Section><Text>LỊCH SỬ BẢN THÂN: NƯỚC NGOÀI</Text></Field>
-<Field><Name>fThoi_gian</Name><Section>0</Section><Text>Thoi_gian</Text><Calculated>-1</Calculated></Field>
-<Field><Name>fLich_su_ban_than</Name><Section>0</Section><Text>Lich_su_ban_than</Text><Calculated>-1</Calculated><Left>1000</Left></Field>
-</Fields></Report>
 <Report><Name>LichSuBanThan4</Name><Fields>
 <Field><Name>Tieu_de</Name><Section>1</Section><Text>CHỨC VỤ ĐẢNG, ĐOÀN THỂ</Text></Field>
 <Field><Name>fThoi_gian</Name><Section>0</Section><Text>Thoi_gian</Text><Calculated>-1</Calculated></Field>
@@ -88,24 +106,8 @@ INSERT INTO svBaoCaoNoiDung (Ten_bao_cao, Noi_dung) VALUES
 <Field><Name>fNoi_lam_viec_gia_dinh</Name><Section>0</Section><Text>Noi_lam_viec_gia_dinh</Text><Calculated>-1</Calculated><Left>4000</Left></Field>
 <Field><Name>fNoi_o_hien_nay_gia_dinh</Name><Section>0</Section><Text>Noi_o_hien_nay_gia_dinh</Text><Calculated>-1</Calculated><Left>5000</Left></Field>
 </Fields></Report>
-<Report><Name>QuaTrinhLuong</Name><Fields>
-<Field><Name>Tieu_de</Name><Section>1</Section><Text>QUÁ TRÌNH LƯƠNG</Text></Field>
-<Field><Name>fcotTieuDe</Name><Section>0</Section><Text>cotTieuDe</Text><Calculated>-1</Calculated></Field>
-<Field><Name>fcot0</Name><Section>0</Section><Text>cot0</Text><Calculated>-1</Calculated><Left>1000</Left></Field>
-<Field><Name>fcot1</Name><Section>0</Section><Text>cot1</Text><Calculated>-1</Calculated><Left>2000</Left></Field>
-<Field><Name>fcot2</Name><Section>0</Section><Text>cot2</Text><Calculated>-1</Calculated><Left>3000</Left></Field>
-<Field><Name>fcot3</Name><Section>0</Section><Text>cot3</Text><Calculated>-1</Calculated><Left>4000</Left></Field>
-<Field><Name>fcot4</Name><Section>0</Section><Text>cot4</Text><Calculated>-1</Calculated><Left>5000</Left></Field>
-<Field><Name>fcot5</Name><Section>0</Section><Text>cot5</Text><Calculated>-1</Calculated><Left>6000</Left></Field>
-<Field><Name>fcot6</Name><Section>0</Section><Text>cot6</Text><Calculated>-1</Calculated><Left>7000</Left></Field>
-<Field><Name>fcot7</Name><Section>0</Section><Text>cot7</Text><Calculated>-1</Calculated><Left>8000</Left></Field>
-<Field><Name>fcot8</Name><Section>0</Section><Text>cot8</Text><Calculated>-1</Calculated><Left>9000</Left></Field>
-<Field><Name>fcot9</Name><Section>0</Section><Text>cot9</Text><Calculated>-1</Calculated><Left>10000</Left></Field>
-<Field><Name>fcot10</Name><Section>0</Section><Text>cot10</Text><Calculated>-1</Calculated><Left>11000</Left></Field>
-<Field><Name>fcot11</Name><Section>0</Section><Text>cot11</Text><Calculated>-1</Calculated><Left>12000</Left></Field>
-</Fields></Report>
-</Reports>'),
-('SoYeuLyLichMau2C', '<Reports><Report><Name>SoYeuLyLichMau2C</Name><Fields>
+'),
+('SoYeuLyLichMau2C', '<Report><Name>SoYeuLyLichMau2C</Name><Fields>
 <Field><Name>Tieu_de</Name><Section>1</Section><Text>SƠ YẾU LÝ LỊCH</Text></Field>
 <Field><Name>f1a</Name><Section>1</Section><Text>"Đơn vị: " &amp; Ten_phong_ban</Text><Calculated>-1</Calculated><Top>300</Top></Field>
 <Field><Name>f2a</Name><Section>1</Section><Text>"Số hiệu cán bộ: " &amp; Ma_can_bo</Text><Calculated>-1</Calculated><Top>600</Top></Field>
@@ -131,39 +133,6 @@ INSERT INTO svBaoCaoNoiDung (Ten_bao_cao, Noi_dung) VALUES
 <Field><Name>QuanHeGiaDinhThanToc</Name><Section>2</Section><Subreport>QuanHeGiaDinhThanToc</Subreport></Field>
 <Field><Name>QuanHeGiaDinh</Name><Section>2</Section><Subreport>QuanHeGiaDinh</Subreport></Field>
 <Field><Name>QuaTrinhLuong</Name><Section>2</Section><Subreport>QuaTrinhLuong</Subreport></Field>
-</Fields></Report>
-<Report><Name>QuaTrinhDaoTaoBoiDuong</Name><Fields>
-<Field><Name>Tieu_de</Name><Section>1</Section><Text>ĐÀO TẠO, BỒI DƯỠNG</Text></Field>
-<Field><Name>lblCot</Name><Section>1</Section><Text>Cơ sở đào tạo | Chuyên ngành | Thời gian | Hình thức | Văn bằng</Text><Top>300</Top></Field>
-<Field><Name>fTen_co_so_dao_tao_boi_duong</Name><Section>0</Section><Text>Ten_co_so_dao_tao_boi_duong</Text><Calculated>-1</Calculated></Field>
-<Field><Name>fChuyen_nganh_dao_tao_boi_duong</Name><Section>0</Section><Text>Chuyen_nganh_dao_tao_boi_duong</Text><Calculated>-1</Calculated><Left>1000</Left></Field>
-<Field><Name>fTu_thang_nam_den_thang_nam</Name><Section>0</Section><Text>Tu_thang_nam_den_thang_nam</Text><Calculated>-1</Calculated><Left>2000</Left></Field>
-<Field><Name>fHinh_thuc_dao_tao_boi_duong</Name><Section>0</Section><Text>Hinh_thuc_dao_tao_boi_duong</Text><Calculated>-1</Calculated><Left>3000</Left></Field>
-<Field><Name>fVan_bang_dao_tao_boi_duong</Name><Section>0</Section><Text>Van_bang_dao_tao_boi_duong</Text><Calculated>-1</Calculated><Left>4000</Left></Field>
-</Fields></Report>
-<Report><Name>QuaTrinhCongTac</Name><Fields>
-<Field><Name>Tieu_de</Name><Section>1</Section><Text>QUÁ TRÌNH CÔNG TÁC</Text></Field>
-<Field><Name>lblCot</Name><Section>1</Section><Text>Từ ngày | Đến ngày | Đơn vị | Chức vụ | Nội dung</Text><Top>300</Top></Field>
-<Field><Name>fTu_ngay_cong_tac</Name><Section>0</Section><Text>Tu_ngay_cong_tac</Text><Calculated>-1</Calculated></Field>
-<Field><Name>fDen_ngay_cong_tac</Name><Section>0</Section><Text>Den_ngay_cong_tac</Text><Calculated>-1</Calculated><Left>1000</Left></Field>
-<Field><Name>fDon_vi_cong_tac</Name><Section>0</Section><Text>Don_vi_cong_tac</Text><Calculated>-1</Calculated><Left>2000</Left></Field>
-<Field><Name>fChuc_vu_cong_tac</Name><Section>0</Section><Text>Chuc_vu_cong_tac</Text><Calculated>-1</Calculated><Left>3000</Left></Field>
-<Field><Name>fNoi_dung_cong_tac</Name><Section>0</Section><Text>Noi_dung_cong_tac</Text><Calculated>-1</Calculated><Left>4000</Left></Field>
-</Fields></Report>
-<Report><Name>LichSuBanThan1</Name><Fields>
-<Field><Name>Tieu_de</Name><Section>1</Section><Text>LỊCH SỬ BẢN THÂN: HỌC TẬP, LÀM VIỆC</Text></Field>
-<Field><Name>fThoi_gian</Name><Section>0</Section><Text>Thoi_gian</Text><Calculated>-1</Calculated></Field>
-<Field><Name>fLich_su_ban_than</Name><Section>0</Section><Text>Lich_su_ban_than</Text><Calculated>-1</Calculated><Left>1000</Left></Field>
-</Fields></Report>
-<Report><Name>LichSuBanThan2</Name><Fields>
-<Field><Name>Tieu_de</Name><Section>1</Section><Text>LỊCH SỬ BẢN THÂN: QUÂN ĐỘI</Text></Field>
-<Field><Name>fThoi_gian</Name><Section>0</Section><Text>Thoi_gian</Text><Calculated>-1</Calculated></Field>
-<Field><Name>fLich_su_ban_than</Name><Section>0</Section><Text>Lich_su_ban_than</Text><Calculated>-1</Calculated><Left>1000</Left></Field>
-</Fields></Report>
-<Report><Name>LichSuBanThan3</Name><Fields>
-<Field><Name>Tieu_de</Name><Section>1</Section><Text>LỊCH SỬ BẢN THÂN: NƯỚC NGOÀI</Text></Field>
-<Field><Name>fThoi_gian</Name><Section>0</Section><Text>Thoi_gian</Text><Calculated>-1</Calculated></Field>
-<Field><Name>fLich_su_ban_than</Name><Section>0</Section><Text>Lich_su_ban_than</Text><Calculated>-1</Calculated><Left>1000</Left></Field>
 </Fields></Report>
 <Report><Name>KhenThuong</Name><Fields>
 <Field><Name>Tieu_de</Name><Section>1</Section><Text>KHEN THƯỞNG</Text></Field>
@@ -199,21 +168,6 @@ INSERT INTO svBaoCaoNoiDung (Ten_bao_cao, Noi_dung) VALUES
 <Field><Name>fNoi_lam_viec_gia_dinh</Name><Section>0</Section><Text>Noi_lam_viec_gia_dinh</Text><Calculated>-1</Calculated><Left>4000</Left></Field>
 <Field><Name>fNoi_o_hien_nay_gia_dinh</Name><Section>0</Section><Text>Noi_o_hien_nay_gia_dinh</Text><Calculated>-1</Calculated><Left>5000</Left></Field>
 </Fields></Report>
-<Report><Name>QuaTrinhLuong</Name><Fields>
-<Field><Name>Tieu_de</Name><Section>1</Section><Text>QUÁ TRÌNH LƯƠNG</Text></Field>
-<Field><Name>fcotTieuDe</Name><Section>0</Section><Text>cotTieuDe</Text><Calculated>-1</Calculated></Field>
-<Field><Name>fcot0</Name><Section>0</Section><Text>cot0</Text><Calculated>-1</Calculated><Left>1000</Left></Field>
-<Field><Name>fcot1</Name><Section>0</Section><Text>cot1</Text><Calculated>-1</Calculated><Left>2000</Left></Field>
-<Field><Name>fcot2</Name><Section>0</Section><Text>cot2</Text><Calculated>-1</Calculated><Left>3000</Left></Field>
-<Field><Name>fcot3</Name><Section>0</Section><Text>cot3</Text><Calculated>-1</Calculated><Left>4000</Left></Field>
-<Field><Name>fcot4</Name><Section>0</Section><Text>cot4</Text><Calculated>-1</Calculated><Left>5000</Left></Field>
-<Field><Name>fcot5</Name><Section>0</Section><Text>cot5</Text><Calculated>-1</Calculated><Left>6000</Left></Field>
-<Field><Name>fcot6</Name><Section>0</Section><Text>cot6</Text><Calculated>-1</Calculated><Left>7000</Left></Field>
-<Field><Name>fcot7</Name><Section>0</Section><Text>cot7</Text><Calculated>-1</Calculated><Left>8000</Left></Field>
-<Field><Name>fcot8</Name><Section>0</Section><Text>cot8</Text><Calculated>-1</Calculated><Left>9000</Left></Field>
-<Field><Name>fcot9</Name><Section>0</Section><Text>cot9</Text><Calculated>-1</Calculated><Left>10000</Left></Field>
-<Field><Name>fcot10</Name><Section>0</Section><Text>cot10</Text><Calculated>-1</Calculated><Left>11000</Left></Field>
-<Field><Name>fcot11</Name><Section>0</Section><Text>cot11</Text><Calculated>-1</Calculated><Left>12000</Left></Field>
-</Fields></Report>
-</Reports>')
+')
+) AS v (Ten, Rieng)
 ON CONFLICT DO NOTHING;
