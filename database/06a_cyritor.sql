@@ -87,6 +87,20 @@ ON CONFLICT DO NOTHING;
 INSERT INTO htHienThiTruongMacDinh (FieldGroup, FieldID, STT)
 SELECT 102, f, n FROM (VALUES ('Ma_can_bo', 1), ('Ho_ten', 2), ('Ten_phong_ban', 3), ('Ke_khai_tai_san', 4), ('Ghi_chu_ke_khai_tai_san', 5)) v(f, n)
 WHERE NOT EXISTS (SELECT 1 FROM htHienThiTruongMacDinh WHERE FieldGroup = 102);
+-- The payroll's fields (group 103): both its lists (pay computed, pay stored) hold these columns.
+INSERT INTO htHienThiTruong (FieldID, FieldGroup, FieldName, FieldSize, FieldType, STT, Align) VALUES
+    ('Ma_ngach_luong_thang', 103, 'Mã ngạch', 2, 1, 2, 32), ('Bac_luong_thang', 103, 'Bậc', 1, 3, 3, 32),
+    ('He_so_luong_thang', 103, 'Hệ số lương tháng', 2, 3, 4, 64), ('So_ngay_cong_thuc_te', 103, 'Ngày công', 2, 3, 5, 64),
+    ('Phu_cap_chuc_vu_thang', 103, 'PC chức vụ', 2, 3, 6, 64), ('Phu_cap_trach_nhiem_thang', 103, 'PC trách nhiệm', 2, 3, 7, 64),
+    ('Thanh_tien_phu_cap_tham_nien_thang', 103, 'Tiền thâm niên', 3, 3, 8, 64), ('Tong_he_so_thang', 103, 'Tổng hệ số', 2, 3, 9, 64),
+    ('Tong_luong_thang', 103, 'Lương tháng', 3, 3, 10, 64), ('Bhxh_thang', 103, 'BHXH', 3, 3, 11, 64), ('Bhyt_thang', 103, 'BHYT', 3, 3, 12, 64),
+    ('Bhtn_thang', 103, 'BHTN', 3, 3, 13, 64), ('Phi_cong_doan_thang', 103, 'Công đoàn', 3, 3, 14, 64),
+    ('Tong_khoan_khau_tru_thang', 103, 'Khấu trừ', 3, 3, 15, 64), ('Tong_luong_thuc_linh_thang', 103, 'Thực lĩnh', 3, 3, 16, 64)
+ON CONFLICT DO NOTHING;
+INSERT INTO htHienThiTruongMacDinh (FieldGroup, FieldID, STT)
+SELECT 103, f, n FROM (VALUES ('Ma_can_bo', 1), ('Ho_ten', 2), ('Ma_ngach_luong_thang', 3), ('Bac_luong_thang', 4), ('He_so_luong_thang', 5),
+    ('So_ngay_cong_thuc_te', 6), ('Tong_he_so_thang', 7), ('Tong_luong_thang', 8), ('Tong_khoan_khau_tru_thang', 9), ('Tong_luong_thuc_linh_thang', 10)) v(f, n)
+WHERE NOT EXISTS (SELECT 1 FROM htHienThiTruongMacDinh WHERE FieldGroup = 103);
 
 -- CYRITOR's menus (ID_ph 4): 42xx staff records, 43xx salary, 46xx search and reports, 47xx system, 48xx catalogues.
 INSERT INTO htQuyen (ID_quyen, Ten_quyen, ID_nhom_quyen, ID_ph, STT) VALUES

@@ -41,7 +41,7 @@ ALTER TABLE hrBacLuong ADD COLUMN IF NOT EXISTS He_so_luong numeric;
 CREATE TABLE IF NOT EXISTS hrLoaiPhuCap (ID_loai_phu_cap serial PRIMARY KEY);
 ALTER TABLE hrLoaiPhuCap ADD COLUMN IF NOT EXISTS Ma_phu_cap varchar(50), ADD COLUMN IF NOT EXISTS Ten_phu_cap varchar(200),
     ADD COLUMN IF NOT EXISTS Chuc_vu integer DEFAULT 0, ADD COLUMN IF NOT EXISTS Trach_nhiem integer DEFAULT 0,
-    ADD COLUMN IF NOT EXISTS Uu_dai integer DEFAULT 0;
+    ADD COLUMN IF NOT EXISTS Uu_dai integer DEFAULT 0, ADD COLUMN IF NOT EXISTS He_so_phu_cap numeric DEFAULT 0;
 -- Ben_vo_chong 1: a relation on the spouse's side (for the CV's two family lists).
 CREATE TABLE IF NOT EXISTS hrQuanHe (ID_quan_he serial PRIMARY KEY);
 ALTER TABLE hrQuanHe ADD COLUMN IF NOT EXISTS Quan_he varchar(100), ADD COLUMN IF NOT EXISTS Ben_vo_chong integer DEFAULT 0;
@@ -272,6 +272,10 @@ ALTER TABLE hrLuongCoBan ADD COLUMN IF NOT EXISTS Luong_co_ban numeric, ADD COLU
     ADD COLUMN IF NOT EXISTS Active integer DEFAULT 0;
 INSERT INTO hrLuongCoBan (Luong_co_ban, Ngay_ap_dung, Active)
 SELECT 2340000, '2024-07-01', 1 WHERE NOT EXISTS (SELECT 1 FROM hrLuongCoBan);
+-- The period each base pay covers (an allowance period's amount takes the one covering it); the one in
+-- force runs until a later one replaces it.
+ALTER TABLE hrLuongCoBan ADD COLUMN IF NOT EXISTS Tu_ngay timestamp, ADD COLUMN IF NOT EXISTS Den_ngay timestamp;
+UPDATE hrLuongCoBan SET Tu_ngay = Ngay_ap_dung, Den_ngay = '2099-12-31' WHERE Tu_ngay IS NULL AND Active = 1;
 
 -- The seniority allowance rule: it starts at He_so_bat_dau_huong_tham_nien percent after
 -- Sau_x_nam_huong_tham_nien years in the title.

@@ -466,9 +466,6 @@ Public Class MoreJobTests
                                              Goi(f, "frmNhapDiemThanhPhanLopTinChi_Load")
                                              Goi(f, "trvLop_Select")
                                              Dim truoc As Integer = Cot_thanh_phan(f.grdViewDiem).Length
-                                             ' Mono paints the grid's lock-icon cells from the row's first value and throws, which
-                                             ' would end the dialog's loop: the grid is hidden while the dialog is open.
-                                             f.grdViewDiem.Visible = False
                                              f.cmdThanh_phan_diem.PerformClick()
                                              Dim sau As Integer = Cot_thanh_phan(f.grdViewDiem).Length
                                              f.Close()
