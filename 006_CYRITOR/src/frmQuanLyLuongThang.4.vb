@@ -7,10 +7,8 @@ Partial Public Class frmQuanLyLuongThang
             Next
             cmbThang.Text = Today.Month.ToString
             Add_Nam(cmbNam)
-            SetUpDataGridView(grdDanhSachChuaXet)
-            SetUpDataGridView(grdDanhSachLuongDaXet)
-            grdDanhSachChuaXet.AutoGenerateColumns = True
-            grdDanhSachLuongDaXet.AutoGenerateColumns = True
+            FormatGridView(New TimKiemNangCao_BLL, "103", grdDanhSachChuaXet)
+            FormatGridView(New TimKiemNangCao_BLL, "103", grdDanhSachLuongDaXet)
             mID_phong_ban_list = ""
             DonViPhongBan.Load_DonViPhongBan()
             TruongHienThi.Load_Truong_HienThi(103, "103")
@@ -51,7 +49,16 @@ Partial Public Class frmQuanLyLuongThang
         cmdSearch_Click(Nothing, Nothing)
     End Sub
 
+    ''' <summary>The fields chosen (group 103) become the columns of both lists.</summary>
     Private Sub TruongHienThi_Select() Handles TruongHienThi.TreeNodeTruongHienThiSelected_
+        Try
+            ' Mono's grid fails on clearing the columns of a list that holds a current cell.
+            grdDanhSachChuaXet.CurrentCell = Nothing : grdDanhSachLuongDaXet.CurrentCell = Nothing
+            FormatGridView(New TimKiemNangCao_BLL, "103", grdDanhSachChuaXet)
+            FormatGridView(New TimKiemNangCao_BLL, "103", grdDanhSachLuongDaXet)
+        Catch ex As Exception
+            Thongbao(ex.Message, MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
+        End Try
         cmdSearch_Click(Nothing, Nothing)
     End Sub
 End Class

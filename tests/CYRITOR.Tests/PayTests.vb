@@ -119,6 +119,31 @@ Public Class PayTests
         Assert.True(IsDBNull(qt.Rows(0)("Den_ngay_phu_cap_qua_trinh")))
     End Sub
 
+    ''' <summary>An allowance type picked fills its catalogue coefficient; over a period the amount comes from the base pay in force.</summary>
+    <Fact>
+    Public Sub AllowanceTypeGivesItsCoefficientAndAmount()
+        Dim id As Integer = HrTestData.CanBo("PCD1", "Người phụ cấp PCD1", New Date(1981, 1, 1), 0)
+        Db.Exec("INSERT INTO hrLoaiPhuCap (ID_loai_phu_cap, Ma_phu_cap, Ten_phu_cap, He_so_phu_cap) VALUES (9651, 'TN6B', 'Phụ cấp trách nhiệm 6b', 0.5) ON CONFLICT DO NOTHING")
+        Dim msgs = HrTestData.Run(Function()
+                                      Using d As New DialogCloser()
+                                          Dim frm As New Form
+                                          Dim ctl As New LuongVaPhuCap
+                                          frm.Controls.Add(ctl)
+                                          frm.Show()
+                                          ctl.Load_ThongLuongPhuCapHienTai(id)
+                                          ctl.cmbLoai_phu_cap.SelectedValue = 9651
+                                          ctl.dtpTu_ngay_phu_cap_qua_trinh.Value = New Date(2025, 1, 1)
+                                          ctl.dtpDen_ngay_phu_cap_qua_trinh.Value = New Date(2025, 12, 31)
+                                          ctl.cmbLoai_phu_cap_qua_trinh.SelectedValue = 9651
+                                          d.Messages.Add(ctl.txtHe_so_phu_cap.Text & "|" & ctl.txtHe_so_phu_cap_qua_trinh.Text & "|" & ctl.txtThanh_tien_phu_cap_qua_trinh.Text)
+                                          frm.Close()
+                                          Return d.Messages
+                                      End Using
+                                  End Function)
+        ' 0.5 of the base pay 2,340,000 in force over 2025, at 100 %.
+        Assert.Equal({"0,5|0,5|1.170.000"}, msgs.ToArray())
+    End Sub
+
     <Fact>
     Public Sub WorkdaysFromExcel()
         HrTestData.Prepare()
@@ -360,6 +385,34 @@ Public Class PayTests
         Assert.Equal(1, lt.Rows.Count)
         Assert.Equal(3510000D, CDec(lt.Rows(0)("Tong_luong_thang")))
         Assert.Equal(2340000D, CDec(lt.Rows(0)("Luong_co_so_thang")))
+    End Sub
+    ''' <summary>The payroll's lists show the fields chosen for them (group 103); a field ticked joins both lists.</summary>
+    <Fact>
+    Public Sub PayrollListsShowTheChosenFields()
+        NgachLuong()
+        Dim id As Integer = HrTestData.CanBo("BLB1", "Người xem lương", New Date(1984, 4, 4), 1)
+        Db.Exec("INSERT INTO hrLuong (ID_can_bo, ID_ngach_luong, Bac_luong, He_so_luong, Phan_tram_huong_luong, So_tien_luong, Ngay_huong_luong) VALUES (@ID, 9631, 3, 3.0, 100, 7020000, '2024-01-01')", Db.P("@ID", id))
+        Dim msgs = HrTestData.Run(Function()
+                                      Using d As New DialogCloser()
+                                          Dim frm As New frmQuanLyLuongThang
+                                          frm.Show()
+                                          HrTestData.ChonDonVi(frm.DonViPhongBan)
+                                          HrTestData.Chon(frm.cmbThang, 5)
+                                          frm.cmdSearch.PerformClick()
+                                          Dim heads = Function(g As DataGridView) String.Join("|", g.Columns.Cast(Of DataGridViewColumn).Where(Function(c) c.Visible).Select(Function(c) c.HeaderText))
+                                          d.Messages.Add(heads(frm.grdDanhSachChuaXet))
+                                          d.Messages.Add(Shown(frm.grdDanhSachChuaXet, "Ma_ngach_luong_thang", "BLB") & "|" & Shown(frm.grdDanhSachChuaXet, "He_so_luong_thang", "BLB"))
+                                          ' The user ticks social insurance among the fields.
+                                          Dim trv As TreeView = frm.TruongHienThi.trvFields
+                                          Dim node As TreeNode = trv.Nodes.Cast(Of TreeNode).SelectMany(Function(g) g.Nodes.Cast(Of TreeNode)).First(Function(n) CStr(n.Tag).Contains("$#Bhxh_thang$#"))
+                                          node.Checked = True
+                                          RecordTests.Fire(frm.TruongHienThi, "trvFields_AfterCheck", New TreeViewEventArgs(node, TreeViewAction.ByMouse))
+                                          d.Messages.Add(heads(frm.grdDanhSachChuaXet).EndsWith("|BHXH") & "|" & heads(frm.grdDanhSachLuongDaXet).EndsWith("|BHXH"))
+                                          frm.Close()
+                                          Return d.Messages
+                                      End Using
+                                  End Function)
+        Assert.Equal({"Mã cán bộ|Họ và tên|Mã ngạch|Bậc|Hệ số lương tháng|Ngày công|Tổng hệ số|Lương tháng|Khấu trừ|Thực lĩnh", "V.07.6B|3,0", "True|True"}, msgs.ToArray())
     End Sub
     <Fact>
     Public Sub SalarySavedWithNextReviewFromTheScale()

@@ -80,7 +80,7 @@ Public Class RecordTests
                                         f.Show()
                                         ctl.Load_BaoHiemQuaTrinh(id)
                                         Fire(ctl, "cmdAdd_Click")
-                                        ctl.cmbLoai_phat_sinh_bao_hiem.SelectedIndex = 0
+                                        ctl.cmbLoai_phat_sinh_bao_hiem.SelectedValue = 1
                                         ctl.dtpTu_thang_nam_bh.Value = New Date(2019, 3, 17)
                                         ctl.dtpTu_thang_nam_bh.Checked = True
                                         ctl.dtpDen_thang_nam_bh.Value = New Date(2019, 12, 5)
@@ -88,10 +88,14 @@ Public Class RecordTests
                                         ctl.txtHe_so_luong_dong_bhxh.Text = "2,34"
                                         ctl.txtTy_le_dong_BHXH.Text = "8"
                                         Fire(ctl, "cmdSave_Click")
+                                        ' The list shows the period's kind and the total counts its ten months.
+                                        d.Messages.Add(ctl.grdViewBaoHiemQuaTrinh.Rows(0).Cells("Ten_bao_hiem_loai_phat_sinh").FormattedValue.ToString & "|" & ctl.lblTong_so_nam.Text & "|" & ctl.lblTong_so_thang.Text)
                                         f.Close()
                                     End Sub)
         Assert.Contains("Bạn đã thêm mới thành công!", msgs)
-        Dim dr As DataRow = Db.Table("SELECT Tu_ngay_bao_hiem, Den_ngay_bao_hiem, He_so_luong_dong_bhxh FROM hrBaoHiemQuanTrinh WHERE ID_can_bo = @ID", Db.P("@ID", id)).Rows(0)
+        Assert.Equal("Tăng mới|0|10", msgs.Last)
+        Dim dr As DataRow = Db.Table("SELECT Tu_ngay_bao_hiem, Den_ngay_bao_hiem, He_so_luong_dong_bhxh, So_thang_dong_bao_hiem FROM hrBaoHiemQuanTrinh WHERE ID_can_bo = @ID", Db.P("@ID", id)).Rows(0)
+        Assert.Equal(10, CInt(dr("So_thang_dong_bao_hiem")))
         Assert.Equal(New Date(2019, 3, 1), CDate(dr("Tu_ngay_bao_hiem")))
         Assert.Equal(New Date(2019, 12, 31), CDate(dr("Den_ngay_bao_hiem")))
         Assert.Equal(2.34D, CDec(dr("He_so_luong_dong_bhxh")))

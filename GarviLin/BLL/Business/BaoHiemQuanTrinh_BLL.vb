@@ -6,7 +6,7 @@ Namespace GarviLin.BLL.Business
     ''' <summary>An insurance period of a staff member (contributions, months, rates)s (hrBaoHiemQuanTrinh): list, add, change, remove.</summary>
     Partial Public Class BaoHiemQuanTrinh_BLL
         Public Function Load_BaoHiemQuanTrinh_List(ByVal ID_can_bo As Integer) As DataTable
-            Return UDB.SelectTable("SELECT 0 AS Chon, t.* FROM hrBaoHiemQuanTrinh t WHERE t.ID_can_bo = @ID_can_bo ORDER BY t.Tu_ngay_bao_hiem", hrPar("@ID_can_bo", ID_can_bo))
+            Return UDB.SelectTable("SELECT 0 AS Chon, t.*, ps.Ten_bao_hiem_loai_phat_sinh FROM hrBaoHiemQuanTrinh t LEFT JOIN hrBaoHiemLoaiPhatSinh ps ON ps.ID_bao_hiem_loai_phat_sinh = t.ID_loai_phat_sinh WHERE t.ID_can_bo = @ID_can_bo ORDER BY t.Tu_ngay_bao_hiem", hrPar("@ID_can_bo", ID_can_bo))
         End Function
 
         Public Function Insert_BaoHiemQuanTrinh(ByVal obj As BaoHiemQuanTrinh) As Integer
@@ -41,7 +41,9 @@ Namespace GarviLin.BLL.Business
                 "WHERE ID_can_bo = @ID_can_bo AND ID_loai_phat_sinh = @ID_loai_phat_sinh AND Tu_ngay_bao_hiem = @Tu_ngay_bao_hiem", Params(obj))
         End Function
 
+        ''' <summary>The parameters of a period; a closed period given no months counts them from its first to its last month, both included.</summary>
         Private Function Params(ByVal obj As BaoHiemQuanTrinh) As SqlParameter()
+            If obj.So_thang_dong_bao_hiem = 0 AndAlso obj.Tu_ngay_bao_hiem <> Nothing AndAlso obj.Den_ngay_bao_hiem > obj.Tu_ngay_bao_hiem Then obj.So_thang_dong_bao_hiem = CInt(DateDiff(DateInterval.Month, obj.Tu_ngay_bao_hiem, obj.Den_ngay_bao_hiem.AddDays(1)))
             Return New SqlParameter() {hrPar("@CreateUserName", obj.CreateUserName), _
                 hrPar("@Den_ngay_bao_hiem", obj.Den_ngay_bao_hiem), _
                 hrPar("@Dien_giai_bao_hiem", obj.Dien_giai_bao_hiem), _
