@@ -59,9 +59,37 @@ Public NotInheritable Class StandIns
         AddHandler AppDomain.CurrentDomain.ProcessExit, Sub() If Not p.HasExited Then p.Kill()
     End Sub
 
-    ''' <summary>Clicks a button or a tool strip button through its own OnClick.</summary>
+    ''' <summary>Clicks a button or a tool strip button through its own OnClick, once the pointer
+    ''' at its middle reaches it (no other control of its window lies over it).</summary>
     Public Shared Sub Click(ByVal item As Object)
+        Dim ctl As Control = If(TypeOf item Is ToolStripItem, CType(item, ToolStripItem).Owner, TryCast(item, Control))
+        Dim b As Rectangle = If(TypeOf item Is ToolStripItem, CType(item, ToolStripItem).Bounds, ctl.ClientRectangle)
+        Dim hit As Control = ctl.FindForm()
+        Dim pt As Point = ctl.PointToScreen(New Point(b.X + b.Width \ 2, b.Y + b.Height \ 2))
+        Do While hit IsNot ctl
+            Dim under As Control = hit.GetChildAtPoint(hit.PointToClient(pt), GetChildAtPointSkip.Invisible)
+            Assert.True(under IsNot Nothing, hit.Name & " lies over " & ctl.Name)
+            hit = under
+        Loop
         item.GetType().GetMethod("OnClick", BindingFlags.Instance Or BindingFlags.NonPublic, Nothing, {GetType(EventArgs)}, Nothing).Invoke(item, {EventArgs.Empty})
+    End Sub
+
+    ''' <summary>A user's click on the cell of column Field in the shown row whose KeyField holds Key
+    ''' (the grid's own mouse handlers: down, click, up).</summary>
+    Public Shared Sub ClickCell(ByVal grd As DataGridView, ByVal KeyField As String, ByVal Key As Object, ByVal Field As String)
+        Dim col As DataGridViewColumn = grd.Columns.Cast(Of DataGridViewColumn).First(Function(c) c.Visible AndAlso String.Equals(c.DataPropertyName, Field, StringComparison.OrdinalIgnoreCase))
+        Dim row As DataGridViewRow = grd.Rows.Cast(Of DataGridViewRow).First(Function(r) CType(r.DataBoundItem, DataRowView)(KeyField).ToString = Key.ToString)
+        Dim rc As Rectangle = grd.GetCellDisplayRectangle(col.Index, row.Index, False)
+        Dim e As New MouseEventArgs(MouseButtons.Left, 1, rc.X + rc.Width \ 2, rc.Y + rc.Height \ 2, 0)
+        For Each m As String In {"OnMouseDown", "OnMouseClick", "OnMouseUp"}
+            GetType(DataGridView).GetMethod(m, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(grd, {e})
+        Next
+    End Sub
+
+    ''' <summary>Clicks the cell, then types Text into it (its editing box).</summary>
+    Public Shared Sub TypeIn(ByVal grd As DataGridView, ByVal KeyField As String, ByVal Key As Object, ByVal Field As String, ByVal Text As String)
+        ClickCell(grd, KeyField, Key, Field)
+        grd.EditingControl.Text = Text
     End Sub
 
     ''' <summary>Makes the row of the grid whose column Field holds Value the current one.</summary>

@@ -49,6 +49,7 @@ Public Class SystemTests
                 frm.Show()
                 StandIns.Click(frm.cmdSave)
                 Dim n As Integer = CType(frm.grdViewBackup.DataSource, DataView).Count
+                Assert.Equal({"Tên bản sao lưu", "Tệp sao lưu", "Cơ sở dữ liệu", "Người sao lưu", "Bắt đầu", "Kết thúc"}, frm.grdViewBackup.Columns.Cast(Of DataGridViewColumn).Select(Function(c) c.HeaderText))
                 Assert.Contains("Đã sao lưu xong CSDL !", d.Messages)
                 frm.Close()
                 Return n
