@@ -89,7 +89,11 @@ string Handle(HttpListenerRequest req)
         {
             var ids = Indexed(f, "userids").Select(k => int.Parse(f[k])).ToList();
             if (ids.Any(id => !users.Any(u => (int)u["id"] == id))) return Error("invaliduser", "Invalid user");
+            var names = users.Where(u => ids.Contains((int)u["id"])).Select(u => (string)u["username"]).ToList();
             users.RemoveAll(u => ids.Contains((int)u["id"]));
+            foreach (var c in cohorts)
+                foreach (var m in ((JsonArray)c["members"]).Where(m => names.Contains((string)m)).ToList())
+                    ((JsonArray)c["members"]).Remove(m);
             enrolments.RemoveAll(e => ids.Contains((int)e["userid"]));
             return "null";
         }

@@ -63,6 +63,7 @@ Public Class MoodleTests
         End Function)
         Assert.Contains("Đã xóa thành công 1 tài khoản học viên khỏi hệ thống LMS Moodle !", msgs)
         Assert.DoesNotContain(State()("users").Cast(Of JObject), Function(u) u.Value(Of String)("username") = "sv900")
+        Assert.Empty(State()("cohorts").Cast(Of JObject).Single(Function(c) c.Value(Of String)("idnumber") = lop.ToString)("members"))
     End Sub
 
     <Fact>

@@ -50,11 +50,10 @@ Public NotInheritable Class StandIns
     Private Shared Sub Launch(ByVal name As String, ByVal args As String)
         Dim root As String = GetType(StandIns).Assembly.GetCustomAttributes(Of AssemblyMetadataAttribute)().First(Function(a) a.Key = "RepoRoot").Value
         Dim proj As String = Path.Combine(root, "stubs", name)
-        Dim dll As String = Directory.GetFiles(proj, name & ".dll", SearchOption.AllDirectories).FirstOrDefault(Function(f) f.Contains("bin"))
-        If dll Is Nothing Then
-            Process.Start(New ProcessStartInfo("dotnet", "build """ & proj & """ -nologo -v q") With {.UseShellExecute = False}).WaitForExit()
-            dll = Directory.GetFiles(proj, name & ".dll", SearchOption.AllDirectories).First(Function(f) f.Contains("bin"))
-        End If
+        ' Built (or brought up to date) into this run's build slot, as the projects under test.
+        Process.Start(New ProcessStartInfo("dotnet", "build """ & proj & """ -nologo -v q") With {.UseShellExecute = False}).WaitForExit()
+        Dim slot As String = Environment.GetEnvironmentVariable("BUILD_SLOT")
+        Dim dll As String = Directory.GetFiles(Path.Combine(proj, "bin" & If(String.IsNullOrEmpty(slot), "", "." & slot)), name & ".dll", SearchOption.AllDirectories).First()
         Dim p As Process = Process.Start(New ProcessStartInfo("dotnet", """" & dll & """ " & args) With {.UseShellExecute = False, .RedirectStandardOutput = True})
         AddHandler AppDomain.CurrentDomain.ProcessExit, Sub() If Not p.HasExited Then p.Kill()
     End Sub
