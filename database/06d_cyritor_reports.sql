@@ -171,3 +171,93 @@ SELECT v.Ten, '<Reports>' || v.Rieng || chung.x || '</Reports>' FROM chung, (VAL
 ')
 ) AS v (Ten, Rieng)
 ON CONFLICT DO NOTHING;
+
+
+-- The lists the pay and retirement windows print (frmQuanLyLuongThang, frmQuanlyXetLenLuong, frmQuanlyNghiHuu):
+-- the titles the window passes (Section 1), a line naming the columns (3: page header), a line for each
+-- person (0), the signature lines (2).
+INSERT INTO svBaoCaoNoiDung (Ten_bao_cao, Noi_dung) VALUES
+('rpDanhSachLuongThangMoi', '<Reports><Report><Name>rpDanhSachLuongThangMoi</Name><Fields>
+<Field><Name>Tieu_de_Ten_truong</Name><Section>1</Section><Text></Text><Top>0</Top></Field>
+<Field><Name>Tieu_de1</Name><Section>1</Section><Text></Text><Top>300</Top></Field>
+<Field><Name>Tieu_de2</Name><Section>1</Section><Text></Text><Top>600</Top></Field>
+<Field><Name>lblCot</Name><Section>3</Section><Text>Mã cán bộ | Họ và tên | Ngạch | Bậc | Hệ số | Ngày công | Tổng hệ số | Lương tháng | Khấu trừ | Thực lĩnh</Text><Top>0</Top></Field>
+<Field><Name>fMa_can_bo</Name><Section>0</Section><Text>Ma_can_bo</Text><Calculated>-1</Calculated><Left>0</Left></Field>
+<Field><Name>fHo_ten</Name><Section>0</Section><Text>Ho_ten</Text><Calculated>-1</Calculated><Left>100</Left></Field>
+<Field><Name>fMa_ngach_luong_thang</Name><Section>0</Section><Text>Ma_ngach_luong_thang</Text><Calculated>-1</Calculated><Left>200</Left></Field>
+<Field><Name>fBac_luong_thang</Name><Section>0</Section><Text>Bac_luong_thang</Text><Calculated>-1</Calculated><Left>300</Left></Field>
+<Field><Name>fHe_so_luong_thang</Name><Section>0</Section><Text>He_so_luong_thang</Text><Calculated>-1</Calculated><Left>400</Left></Field>
+<Field><Name>fSo_ngay_cong_thuc_te</Name><Section>0</Section><Text>So_ngay_cong_thuc_te</Text><Calculated>-1</Calculated><Left>500</Left></Field>
+<Field><Name>fTong_he_so_thang</Name><Section>0</Section><Text>Tong_he_so_thang</Text><Calculated>-1</Calculated><Left>600</Left></Field>
+<Field><Name>fTong_luong_thang</Name><Section>0</Section><Text>Tong_luong_thang</Text><Calculated>-1</Calculated><Left>700</Left></Field>
+<Field><Name>fTong_khoan_khau_tru_thang</Name><Section>0</Section><Text>Tong_khoan_khau_tru_thang</Text><Calculated>-1</Calculated><Left>800</Left></Field>
+<Field><Name>fTong_luong_thuc_linh_thang</Name><Section>0</Section><Text>Tong_luong_thuc_linh_thang</Text><Calculated>-1</Calculated><Left>900</Left></Field>
+<Field><Name>Tieu_de_noi_ky</Name><Section>2</Section><Text></Text><Top>0</Top></Field>
+<Field><Name>Tieu_de_nguoi_ky1</Name><Section>2</Section><Text></Text><Top>300</Top></Field>
+</Fields></Report></Reports>'),
+('rpDanhSachLuongThangDaXet', '<Reports><Report><Name>rpDanhSachLuongThangDaXet</Name><Fields>
+<Field><Name>Tieu_de_Ten_truong</Name><Section>1</Section><Text></Text><Top>0</Top></Field>
+<Field><Name>Tieu_de1</Name><Section>1</Section><Text></Text><Top>300</Top></Field>
+<Field><Name>Tieu_de2</Name><Section>1</Section><Text></Text><Top>600</Top></Field>
+<Field><Name>lblCot</Name><Section>3</Section><Text>Mã cán bộ | Họ và tên | Ngạch | Bậc | Hệ số | Ngày công | Tổng hệ số | Lương tháng | Khấu trừ | Thực lĩnh</Text><Top>0</Top></Field>
+<Field><Name>fMa_can_bo</Name><Section>0</Section><Text>Ma_can_bo</Text><Calculated>-1</Calculated><Left>0</Left></Field>
+<Field><Name>fHo_ten</Name><Section>0</Section><Text>Ho_ten</Text><Calculated>-1</Calculated><Left>100</Left></Field>
+<Field><Name>fMa_ngach_luong_thang</Name><Section>0</Section><Text>Ma_ngach_luong_thang</Text><Calculated>-1</Calculated><Left>200</Left></Field>
+<Field><Name>fBac_luong_thang</Name><Section>0</Section><Text>Bac_luong_thang</Text><Calculated>-1</Calculated><Left>300</Left></Field>
+<Field><Name>fHe_so_luong_thang</Name><Section>0</Section><Text>He_so_luong_thang</Text><Calculated>-1</Calculated><Left>400</Left></Field>
+<Field><Name>fSo_ngay_cong_thuc_te</Name><Section>0</Section><Text>So_ngay_cong_thuc_te</Text><Calculated>-1</Calculated><Left>500</Left></Field>
+<Field><Name>fTong_he_so_thang</Name><Section>0</Section><Text>Tong_he_so_thang</Text><Calculated>-1</Calculated><Left>600</Left></Field>
+<Field><Name>fTong_luong_thang</Name><Section>0</Section><Text>Tong_luong_thang</Text><Calculated>-1</Calculated><Left>700</Left></Field>
+<Field><Name>fTong_khoan_khau_tru_thang</Name><Section>0</Section><Text>Tong_khoan_khau_tru_thang</Text><Calculated>-1</Calculated><Left>800</Left></Field>
+<Field><Name>fTong_luong_thuc_linh_thang</Name><Section>0</Section><Text>Tong_luong_thuc_linh_thang</Text><Calculated>-1</Calculated><Left>900</Left></Field>
+<Field><Name>Tieu_de_noi_ky</Name><Section>2</Section><Text></Text><Top>0</Top></Field>
+<Field><Name>Tieu_de_nguoi_ky1</Name><Section>2</Section><Text></Text><Top>300</Top></Field>
+</Fields></Report></Reports>'),
+('DanhSachDaXetLenLuong', '<Reports><Report><Name>DanhSachDaXetLenLuong</Name><Fields>
+<Field><Name>Tieu_de_Ten_truong</Name><Section>1</Section><Text></Text><Top>0</Top></Field>
+<Field><Name>Tieu_de1</Name><Section>1</Section><Text></Text><Top>300</Top></Field>
+<Field><Name>Tieu_de2</Name><Section>1</Section><Text></Text><Top>600</Top></Field>
+<Field><Name>lblCot</Name><Section>3</Section><Text>Mã cán bộ | Họ và tên | Ngạch | Bậc cũ | Bậc mới | Hệ số mới | Hưởng từ | Xét lần sau</Text><Top>0</Top></Field>
+<Field><Name>fMa_can_bo</Name><Section>0</Section><Text>Ma_can_bo</Text><Calculated>-1</Calculated><Left>0</Left></Field>
+<Field><Name>fHo_ten</Name><Section>0</Section><Text>Ho_ten</Text><Calculated>-1</Calculated><Left>100</Left></Field>
+<Field><Name>fMa_ngach_luong</Name><Section>0</Section><Text>Ma_ngach_luong</Text><Calculated>-1</Calculated><Left>200</Left></Field>
+<Field><Name>fBac_luong_cu</Name><Section>0</Section><Text>Bac_luong_cu</Text><Calculated>-1</Calculated><Left>300</Left></Field>
+<Field><Name>fBac_luong_moi</Name><Section>0</Section><Text>Bac_luong_moi</Text><Calculated>-1</Calculated><Left>400</Left></Field>
+<Field><Name>fHe_so_luong_moi</Name><Section>0</Section><Text>He_so_luong_moi</Text><Calculated>-1</Calculated><Left>500</Left></Field>
+<Field><Name>fNgay_huong_luong_moi</Name><Section>0</Section><Text>Ngay_huong_luong_moi</Text><Calculated>-1</Calculated><Left>600</Left></Field>
+<Field><Name>fNgay_xet_len_luong_moi</Name><Section>0</Section><Text>Ngay_xet_len_luong_moi</Text><Calculated>-1</Calculated><Left>700</Left></Field>
+<Field><Name>Tieu_de_noi_ky</Name><Section>2</Section><Text></Text><Top>0</Top></Field>
+<Field><Name>Tieu_de_nguoi_ky1</Name><Section>2</Section><Text></Text><Top>300</Top></Field>
+</Fields></Report></Reports>'),
+('DanhSachCanBoChuanBiNghiHuu', '<Reports><Report><Name>DanhSachCanBoChuanBiNghiHuu</Name><Fields>
+<Field><Name>Tieu_de_Ten_truong</Name><Section>1</Section><Text></Text><Top>0</Top></Field>
+<Field><Name>Tieu_de1</Name><Section>1</Section><Text></Text><Top>300</Top></Field>
+<Field><Name>Tieu_de2</Name><Section>1</Section><Text></Text><Top>600</Top></Field>
+<Field><Name>lblCot</Name><Section>3</Section><Text>Mã cán bộ | Họ và tên | Ngày sinh | Giới tính | Phòng ban | Chức vụ | Năm đóng BHXH | Ngày nghỉ hưu dự kiến</Text><Top>0</Top></Field>
+<Field><Name>fMa_can_bo</Name><Section>0</Section><Text>Ma_can_bo</Text><Calculated>-1</Calculated><Left>0</Left></Field>
+<Field><Name>fHo_ten</Name><Section>0</Section><Text>Ho_ten</Text><Calculated>-1</Calculated><Left>100</Left></Field>
+<Field><Name>fNgay_sinh</Name><Section>0</Section><Text>Ngay_sinh</Text><Calculated>-1</Calculated><Left>200</Left></Field>
+<Field><Name>fGioi_tinh</Name><Section>0</Section><Text>Gioi_tinh</Text><Calculated>-1</Calculated><Left>300</Left></Field>
+<Field><Name>fTen_phong_ban</Name><Section>0</Section><Text>Ten_phong_ban</Text><Calculated>-1</Calculated><Left>400</Left></Field>
+<Field><Name>fTen_chuc_vu</Name><Section>0</Section><Text>Ten_chuc_vu</Text><Calculated>-1</Calculated><Left>500</Left></Field>
+<Field><Name>fSo_nam_dong_BHXH</Name><Section>0</Section><Text>So_nam_dong_BHXH</Text><Calculated>-1</Calculated><Left>600</Left></Field>
+<Field><Name>fNgay_nghi_huu_du_kien</Name><Section>0</Section><Text>Ngay_nghi_huu_du_kien</Text><Calculated>-1</Calculated><Left>700</Left></Field>
+<Field><Name>Tieu_de_noi_ky</Name><Section>2</Section><Text></Text><Top>0</Top></Field>
+<Field><Name>Tieu_de_nguoi_ky1</Name><Section>2</Section><Text></Text><Top>300</Top></Field>
+</Fields></Report></Reports>'),
+('DanhSachCanBoDaNghiHuu', '<Reports><Report><Name>DanhSachCanBoDaNghiHuu</Name><Fields>
+<Field><Name>Tieu_de_Ten_truong</Name><Section>1</Section><Text></Text><Top>0</Top></Field>
+<Field><Name>Tieu_de1</Name><Section>1</Section><Text></Text><Top>300</Top></Field>
+<Field><Name>Tieu_de2</Name><Section>1</Section><Text></Text><Top>600</Top></Field>
+<Field><Name>lblCot</Name><Section>3</Section><Text>Mã cán bộ | Họ và tên | Ngày sinh | Giới tính | Phòng ban | Ngày nghỉ hưu | Số quyết định</Text><Top>0</Top></Field>
+<Field><Name>fMa_can_bo</Name><Section>0</Section><Text>Ma_can_bo</Text><Calculated>-1</Calculated><Left>0</Left></Field>
+<Field><Name>fHo_ten</Name><Section>0</Section><Text>Ho_ten</Text><Calculated>-1</Calculated><Left>100</Left></Field>
+<Field><Name>fNgay_sinh</Name><Section>0</Section><Text>Ngay_sinh</Text><Calculated>-1</Calculated><Left>200</Left></Field>
+<Field><Name>fGioi_tinh</Name><Section>0</Section><Text>Gioi_tinh</Text><Calculated>-1</Calculated><Left>300</Left></Field>
+<Field><Name>fTen_phong_ban</Name><Section>0</Section><Text>Ten_phong_ban</Text><Calculated>-1</Calculated><Left>400</Left></Field>
+<Field><Name>fNgay_nghi_huu</Name><Section>0</Section><Text>Ngay_nghi_huu</Text><Calculated>-1</Calculated><Left>500</Left></Field>
+<Field><Name>fSo_quyet_dinh</Name><Section>0</Section><Text>So_quyet_dinh</Text><Calculated>-1</Calculated><Left>600</Left></Field>
+<Field><Name>Tieu_de_noi_ky</Name><Section>2</Section><Text></Text><Top>0</Top></Field>
+<Field><Name>Tieu_de_nguoi_ky1</Name><Section>2</Section><Text></Text><Top>300</Top></Field>
+</Fields></Report></Reports>')
+ON CONFLICT DO NOTHING;

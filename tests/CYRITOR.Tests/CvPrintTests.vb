@@ -3,7 +3,7 @@ Imports System.Reflection
 ''' <summary>The CV printed from the staff dossier, as its preview shows it.</summary>
 Public Class CvPrintTests
     ''' <summary>The lines of the report shown (its Document lists them on its pages).</summary>
-    Private Shared Function Lines(ByVal rpt As C1.C1Report.C1Report) As List(Of String)
+    Friend Shared Function Lines(ByVal rpt As C1.C1Report.C1Report) As List(Of String)
         Dim m As MethodInfo = GetType(C1.C1Report.C1Report).GetMethod("RenderLines", BindingFlags.NonPublic Or BindingFlags.Instance)
         Return CType(m.Invoke(rpt, Nothing), List(Of C1.C1Report.ReportLine)).Select(Function(l) l.Text).ToList()
     End Function

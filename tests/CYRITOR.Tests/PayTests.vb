@@ -414,6 +414,45 @@ Public Class PayTests
                                   End Function)
         Assert.Equal({"Mã cán bộ|Họ và tên|Mã ngạch|Bậc|Hệ số lương tháng|Ngày công|Tổng hệ số|Lương tháng|Khấu trừ|Thực lĩnh", "V.07.6B|3,0", "True|True"}, msgs.ToArray())
     End Sub
+    ''' <summary>The payroll computed and the raises to come printed from their windows: the preview lists each person's line.</summary>
+    <Fact>
+    Public Sub PayListsPrint()
+        Dim id As Integer = NguoiLenLuong("INL1")
+        Db.Exec("INSERT INTO hrXetLenLuong (ID_can_bo, ID_ngach_luong, Nam_xet, Thang_xet, Dot_xet, Bac_luong_cu, Bac_luong_moi, He_so_luong_moi, Ngay_huong_luong_moi, Ngay_xet_len_luong_moi) " & _
+                "VALUES (@ID, 9631, 2025, 6, 1, 3, 4, 3.33, '2025-07-01', '2028-07-01')", Db.P("@ID", id))
+        Dim shown As New List(Of String)
+        Dim msgs = HrTestData.Run(Function()
+                                      Using d As New DialogCloser()
+                                          d.OnForm = Function(f As Form)
+                                                         If TypeOf f IsNot frmReportView Then Return False
+                                                         shown.AddRange(CvPrintTests.Lines(CType(f, frmReportView).C1Report1))
+                                                         f.Close()
+                                                         Return True
+                                                     End Function
+                                          Dim frm As New frmQuanLyLuongThang
+                                          frm.Show()
+                                          HrTestData.ChonDonVi(frm.DonViPhongBan)
+                                          HrTestData.Chon(frm.cmbThang, 5)
+                                          frm.cmdSearch.PerformClick()
+                                          frm.cmdPrintDanhSachLuongMoi.PerformClick()
+                                          frm.Close()
+                                          Dim xet As New frmQuanlyXetLenLuong
+                                          xet.Show()
+                                          HrTestData.ChonDonVi(xet.DonViToChuc)
+                                          xet.cmdSearch.PerformClick()
+                                          HrTestData.Chon(xet.cmbNamXet, 2025)
+                                          xet.cmdPrint_DSCB_ChuanbiLenLuong.PerformClick()
+                                          xet.Close()
+                                          Return d.Messages
+                                      End Using
+                                  End Function)
+        Assert.Empty(msgs)
+        Assert.Contains("DANH SÁCH LƯƠNG THÁNG 5 - NĂM " & Today.Year, shown)
+        Assert.Contains(shown, Function(l) l.StartsWith("INL1 | Người lên lương INL1 | V.07.6B | 3 | 3"))
+        Assert.Contains("DANH SÁCH CÁN BỘ CHUẨN BỊ XÉT LÊN LƯƠNG", shown)
+        Assert.Contains(shown, Function(l) l.StartsWith("INL1 | Người lên lương INL1 | V.07.6B | 3 | 4 | 3,33 | 01/07/2025"))
+    End Sub
+
     <Fact>
     Public Sub SalarySavedWithNextReviewFromTheScale()
         HrTestData.Prepare()

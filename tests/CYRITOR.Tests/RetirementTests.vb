@@ -149,9 +149,18 @@ Public Class RetirementTests
                        Assert.Equal("NHD/QĐ", rows(0)("So_quyet_dinh").ToString)
                        ' The retired person is no longer a candidate.
                        Assert.DoesNotContain("NHD1", Codes(Search(frm, "60", "55", "20"), "NHD"))
-                       ' The list printed opens the report preview (closed and noted by the dialog closer).
+                       ' Both lists printed: the preview lists the people shown.
+                       Dim shown As New List(Of String)
+                       d.OnForm = Function(f As Form)
+                                      shown.AddRange(CvPrintTests.Lines(CType(f, frmReportView).C1Report1))
+                                      f.Close()
+                                      Return True
+                                  End Function
                        frm.cmdPrint_DSCB_ChuanbiVehuu.PerformClick()
-                       Assert.NotEmpty(d.Messages)
+                       frm.cmdPrint_DSCB_DaVehuu.PerformClick()
+                       Assert.Empty(d.Messages)
+                       Assert.Contains(shown, Function(l) l.StartsWith("NHD2 | Lê Thị Hưu | 20/05/1968"))
+                       Assert.Contains(shown, Function(l) l.StartsWith("NHD1 | Trần Văn Hưu | 10/03/1960") AndAlso l.EndsWith("NHD/QĐ"))
                        ' The list exported: a workbook with the people shown.
                        Dim before As String = GarviLin.UniLibrary.ExportToExcel.LastFile
                        frm.cmdExcel.PerformClick()
