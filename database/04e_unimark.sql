@@ -7,3 +7,12 @@ ALTER TABLE svDanhSachNganh2 ADD COLUMN IF NOT EXISTS ID_xep_hang integer NOT NU
 -- provinces (svSinhVien.ID_tinh_ns) and beneficiary categories (svSinhVien.ID_doi_tuong_TC).
 CREATE TABLE IF NOT EXISTS svTinh (ID_tinh varchar(20) PRIMARY KEY, Ten_tinh varchar(100) NOT NULL DEFAULT '');
 CREATE TABLE IF NOT EXISTS svDoiTuong (ID_dt serial PRIMARY KEY, Ten_dt varchar(200) NOT NULL DEFAULT '');
+
+-- Improvement registrations (frmLapDanhSachThiCaiThienDiem, ToChucThiDangKyCaiThienDiem_BLL) go to the
+-- improvement list that Tổng hợp sv thi lại registers to and lists (svDanhSachThiCaiThien), with the
+-- term of the mark and the approval.
+ALTER TABLE svDanhSachThiCaiThien ADD COLUMN IF NOT EXISTS Hoc_ky_thi integer NOT NULL DEFAULT 0;
+ALTER TABLE svDanhSachThiCaiThien ADD COLUMN IF NOT EXISTS Nam_hoc_thi varchar(20) NOT NULL DEFAULT '';
+ALTER TABLE svDanhSachThiCaiThien ADD COLUMN IF NOT EXISTS Duyet bit_ NOT NULL DEFAULT 0;
+ALTER TABLE svDanhSachThiCaiThien ADD COLUMN IF NOT EXISTS Nguoi_duyet varchar(50) NOT NULL DEFAULT '';
+ALTER TABLE svDanhSachThiCaiThien ADD COLUMN IF NOT EXISTS Ngay_duyet timestamp;

@@ -203,13 +203,35 @@ Public Class ExamTests
                                       If CInt(dv(i)("ID_mon")) = d.ID_mon(0) Then grd.Rows(i).Cells(grd.Columns.Cast(Of DataGridViewColumn).First(Function(c) c.DataPropertyName = "Chon").Index).Value = True
                                   Next
                                   f.cmdThem.PerformClick()
+                                  dc.Messages.Add(grd.Rows(0).Cells(grd.Columns.Cast(Of DataGridViewColumn).First(Function(c) c.DataPropertyName = "Ho_ten").Index).FormattedValue.ToString())
                                   Return dc.Messages
                               End Using
                           End Function)
         UniMarkApp.Dong(f)
-        Assert.Contains("Đã đăng ký thi cải thiện điểm cho sinh viên thành công !", msgs)
-        Assert.Equal(1, UniMarkApp.Dem("SELECT COUNT(*) FROM svToChucThiDangKyCaiThienDiem WHERE ID_sv = @S AND ID_mon = @M AND Hoc_ky = 2 AND Nam_hoc = '2024-2025' AND Duyet = 0",
+        ' The transcript, filtered on the code typed, names the student; the registration is the one the registered list of 343 shows.
+        Assert.Equal({"Đã đăng ký thi cải thiện điểm cho sinh viên thành công !", "Sinh viên ETCT 1"}, msgs.ToArray())
+        Assert.Equal(1, UniMarkApp.Dem("SELECT COUNT(*) FROM svDanhSachThiCaiThien WHERE ID_sv = @S AND ID_mon = @M AND Hoc_ky = 2 AND Nam_hoc = '2024-2025' AND Duyet = 0",
             Db.P("@S", d.ID_sv(0)), Db.P("@M", d.ID_mon(0))))
+        Dim th As frmTongHopSinhVienThiLai = UniMarkApp.Mo(Of frmTongHopSinhVienThiLai)("343")
+        Dim ds = Ui.Run(Function()
+                            Dim ma As New List(Of String)
+                            Using dc = UniMarkApp.Khi(Of frmDanhSachDangKyThiCaiThien)(Sub(l)
+                                                                                            l.cmbHoc_ky.SelectedValue = 2
+                                                                                            l.cmbNam_hoc.SelectedValue = 2024
+                                                                                            Dim g As DataGridView = l.grdDanhSachMon
+                                                                                            g.CurrentCell = g.Rows(0).Cells(g.Columns.Cast(Of DataGridViewColumn).First(Function(c) c.Visible).Index)
+                                                                                            For Each r As DataRowView In CType(l.grdDanhSachSinhVienThiCaiThien.DataSource, DataView)
+                                                                                                ma.Add(r("Ma_sv").ToString() & " " & r("Ky_hieu").ToString())
+                                                                                            Next
+                                                                                            l.Close()
+                                                                                        End Sub)
+                                th.cmdDSDaDangKyThiCaiThien.PerformClick()
+                                ma.AddRange(dc.Messages)
+                            End Using
+                            Return ma
+                        End Function)
+        UniMarkApp.Dong(th)
+        Assert.Equal({"ETCT01 ETCTM1"}, ds.ToArray())
     End Sub
 
     <Fact>
