@@ -32,6 +32,13 @@ Module mdlCommon
             .SelectionMode = DataGridViewSelectionMode.RowHeaderSelect
             .MultiSelect = False
         End With
+        ' Mono: a toolbar click commits neither the current cell's edit nor the row its list manager keeps in edit; commit both first.
+        For Each bar As ToolStrip In myDataGridView.FindForm().Controls.OfType(Of ToolStrip)()
+            AddHandler bar.ItemClicked, Sub()
+                                            myDataGridView.EndEdit()
+                                            If myDataGridView.DataSource IsNot Nothing Then myDataGridView.BindingContext(myDataGridView.DataSource, myDataGridView.DataMember).EndCurrentEdit()
+                                        End Sub
+        Next
     End Sub
     Public Sub Danh_muc(ByVal [combobox] As ComboBox, ByVal TableName As String, ByVal FieldID As String, ByVal FiledName As String)
         Dim DanhMucbll As New DanhMuc_BLL

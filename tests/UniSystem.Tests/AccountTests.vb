@@ -23,19 +23,24 @@ Public Class AccountTests
     Public Sub TeacherAccountsSubjectsAndClasses()
         StandIns.Admin()
         Dim cb As Integer = NewTeacher("GV001", "Nguyễn Văn Bình")
+        Dim cb2 As Integer = NewTeacher("GV002", "Trần Thị Hoa")
         Dim mon As Integer = CInt(Db.Scalar("INSERT INTO svMonHoc (Ky_hieu, Ten_mon) VALUES ('LT01', 'Lập trình') RETURNING ID_mon"))
-        Dim lop As Integer = CInt(Db.Scalar("INSERT INTO svLop (Ten_lop, ID_he, ID_khoa, Khoa_hoc, ID_chuyen_nganh) VALUES ('CNTT-K24B', 1, 1, 2024, 1) RETURNING ID_lop"))
+        Dim lops As New List(Of Integer)
+        For Each t As String In {"CNTT-K24B", "CNTT-K24C"}
+            lops.Add(CInt(Db.Scalar("INSERT INTO svLop (Ten_lop, ID_he, ID_khoa, Khoa_hoc, ID_chuyen_nganh) VALUES (@t, 1, 1, 2024, 1) RETURNING ID_lop", Db.P("@t", t))))
+        Next
         Dim msgs As List(Of String) = Ui.Run(Function()
             Using d As New DialogCloser(MsgBoxResult.Yes)
                 d.OnForm = Function(f)
                                If TypeOf f Is frmBoMonChonMonHoc Then
                                    Dim m = CType(f, frmBoMonChonMonHoc)
-                                   StandIns.SetCell(m.grdMonHoc, "ID_mon", mon, "Chon", True)
+                                   StandIns.ClickCell(m.grdMonHoc, "ID_mon", mon, "Chon")
                                    m.BeginInvoke(Sub() StandIns.Click(m.cmdChon))
                                    Return True
                                ElseIf TypeOf f Is frmGiaoVienGanMonLop Then
+                                   ' Two classes ticked, the second still the current cell when Lưu is clicked.
                                    Dim g = CType(f, frmGiaoVienGanMonLop)
-                                   StandIns.SetCell(g.grdLopAccess, "ID_lop", lop, "Chon", True)
+                                   lops.ForEach(Sub(l) StandIns.ClickCell(g.grdLopAccess, "ID_lop", l, "Chon"))
                                    g.BeginInvoke(Sub() StandIns.Click(g.cmdSave))
                                    Return True
                                End If
@@ -45,22 +50,21 @@ Public Class AccountTests
                 frm.Show()
                 StandIns.Click(frm.cmdCreateTenDangNhap)
                 StandIns.Click(frm.cmdCreateMatKhau)
-                StandIns.Commit(frm.grdViewGiangVien)
                 StandIns.Click(frm.cmdLuu)
-                StandIns.SelectRow(frm.grdViewGiangVien, "ID_cb", cb)
+                StandIns.ClickCell(frm.grdViewGiangVien, "ID_cb", cb, "Ho_ten")
                 StandIns.Click(frm.cmdAddMon)
-                StandIns.SelectRow(frm.grdViewMon, "ID_mon", mon)
+                StandIns.ClickCell(frm.grdViewMon, "ID_mon", mon, "Ten_mon")
                 StandIns.Click(frm.cmdAddLop)
                 frm.Close()
                 Return d.Messages
             End Using
         End Function)
-        Assert.Contains("Đã cập nhật lại tên đăng nhập và mật khẩu cho 1 giảng viên thành công !", msgs)
-        Dim dt As DataTable = Db.Table("SELECT Ten_dang_nhap, Mat_khau FROM tkbGiaoVien WHERE ID_cb = @cb", Db.P("@cb", cb))
-        Assert.Equal("BinhNV", dt.Rows(0)("Ten_dang_nhap").ToString)
-        Assert.Equal(10, dt.Rows(0)("Mat_khau").ToString.Length)
+        Assert.Contains("Đã cập nhật lại tên đăng nhập và mật khẩu cho 2 giảng viên thành công !", msgs)
+        Dim dt As DataTable = Db.Table("SELECT Ten_dang_nhap, Mat_khau FROM tkbGiaoVien WHERE ID_cb IN (@cb, @cb2) ORDER BY ID_cb", Db.P("@cb", cb), Db.P("@cb2", cb2))
+        Assert.Equal({"BinhNV", "HoaTT"}, dt.Rows.Cast(Of DataRow).Select(Function(r) r("Ten_dang_nhap").ToString))
+        Assert.All(dt.Rows.Cast(Of DataRow), Sub(r) Assert.Equal(10, r("Mat_khau").ToString.Length))
         Assert.Equal(1, CInt(Db.Scalar("SELECT COUNT(*) FROM tkbGiaoVienMonDay WHERE ID_cb = @cb AND ID_mon = @m", Db.P("@cb", cb), Db.P("@m", mon))))
-        Assert.Equal(1, CInt(Db.Scalar("SELECT COUNT(*) FROM tkbGiaoVienMonLop WHERE ID_cb = @cb AND ID_mon = @m AND ID_lop = @l", Db.P("@cb", cb), Db.P("@m", mon), Db.P("@l", lop))))
+        Assert.Equal(2, CInt(Db.Scalar("SELECT COUNT(*) FROM tkbGiaoVienMonLop WHERE ID_cb = @cb AND ID_mon = @m", Db.P("@cb", cb), Db.P("@m", mon))))
     End Sub
 
     <Fact>

@@ -58,7 +58,7 @@ Public NotInheritable Class StandIns
         AddHandler AppDomain.CurrentDomain.ProcessExit, Sub() If Not p.HasExited Then p.Kill()
     End Sub
 
-    ''' <summary>Clicks a button or a tool strip button through its own OnClick, once the pointer
+    ''' <summary>Clicks a button (its OnClick) or a tool strip button (its strip's mouse path), once the pointer
     ''' at its middle reaches it (no other control of its window lies over it).</summary>
     Public Shared Sub Click(ByVal item As Object)
         Dim ctl As Control = If(TypeOf item Is ToolStripItem, CType(item, ToolStripItem).Owner, TryCast(item, Control))
@@ -70,7 +70,15 @@ Public NotInheritable Class StandIns
             Assert.True(under IsNot Nothing, hit.Name & " lies over " & ctl.Name)
             hit = under
         Loop
-        item.GetType().GetMethod("OnClick", BindingFlags.Instance Or BindingFlags.NonPublic, Nothing, {GetType(EventArgs)}, Nothing).Invoke(item, {EventArgs.Empty})
+        If TypeOf item Is ToolStripItem Then
+            ' The tool strip's own mouse path (it raises ItemClicked, then the item's Click).
+            Dim e As New MouseEventArgs(MouseButtons.Left, 1, b.X + b.Width \ 2, b.Y + b.Height \ 2, 0)
+            For Each m As String In {"OnMouseMove", "OnMouseDown", "OnMouseUp"}
+                GetType(ToolStrip).GetMethod(m, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(ctl, {e})
+            Next
+        Else
+            item.GetType().GetMethod("OnClick", BindingFlags.Instance Or BindingFlags.NonPublic, Nothing, {GetType(EventArgs)}, Nothing).Invoke(item, {EventArgs.Empty})
+        End If
     End Sub
 
     ''' <summary>A user's click on the cell of column Field in the shown row whose KeyField holds Key
