@@ -383,13 +383,11 @@ Public Class frmFieldManager
     Private Sub cmbID_nhom_truong_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbID_nhom_truong.SelectedIndexChanged
         Try
             If TabControl1.SelectedIndex = 0 Then
-                ' Data is bound before the columns are rebuilt, so the new columns attach to the
-                ' freshly loaded view.
-                Load_TruongHienThi_List(cmbID_nhom_truong.SelectedValue)
                 FormatGridviewTruongHienThi(grdViewTruongHienThi)
+                Load_TruongHienThi_List(cmbID_nhom_truong.SelectedValue)
             Else
-                Load_TruongTimKiem_List(cmbID_nhom_truong.SelectedValue)
                 FormatGridviewTruongTimKiem(grdViewTruongTimKiem)
+                Load_TruongTimKiem_List(cmbID_nhom_truong.SelectedValue)
             End If
         Catch ex As Exception
             mdlMsg.Thongbao(ex.Message, MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)

@@ -64,22 +64,25 @@ Public Class SystemTests
     <Fact>
     Public Sub DisplayAndSearchFieldsAreAddedNamedAndTrimmed()
         StandIns.Admin()
-        Ui.Run(Sub()
-                   Using d As New DialogCloser()
-                       Dim frm As New frmFieldManager
-                       frm.Show()
-                       frm.cmbID_nhom_truong.SelectedIndex = 0
-                       StandIns.Click(frm.cmdAddField)
-                       Assert.Equal(5, CType(frm.grdViewTruongHienThi.DataSource, DataView).Count)
-                       StandIns.SetCell(frm.grdViewTruongHienThi, "FieldID", "fullname", "FieldName", "Họ tên")
-                       StandIns.Click(frm.cmdSaveField)
-                       frm.TabControl1.SelectedIndex = 1
-                       StandIns.Click(frm.cmdAddField)
-                       ' (Under Mono the first choice of a group may also report the grid's stale current cell.)
-                       Assert.Equal({"Đã thêm trường mới thành công !", "Đã cập nhật thành công !", "Đã thêm trường mới thành công !"}, d.Messages.Skip(d.Messages.Count - 3))
-                       frm.Close()
-                   End Using
-               End Sub)
+        Dim shown As New List(Of Integer)
+        Dim msgs As List(Of String) = Ui.Run(Function()
+            Using d As New DialogCloser()
+                Dim frm As New frmFieldManager
+                frm.Show()
+                frm.cmbID_nhom_truong.SelectedIndex = 0
+                StandIns.Click(frm.cmdAddField)
+                shown.Add(frm.grdViewTruongHienThi.Rows.Count)
+                StandIns.TypeIn(frm.grdViewTruongHienThi, "FieldID", "fullname", "FieldName", "Họ tên")
+                StandIns.Click(frm.cmdSaveField)
+                frm.TabControl1.SelectedIndex = 1
+                StandIns.Click(frm.cmdAddField)
+                shown.Add(frm.grdViewTruongTimKiem.Rows.Count)
+                frm.Close()
+                Return d.Messages
+            End Using
+        End Function)
+        Assert.Equal({"Đã thêm trường mới thành công !", "Đã cập nhật thành công !", "Đã thêm trường mới thành công !"}, msgs)
+        Assert.Equal({5, 5}, shown)
         Assert.Equal("fullname:Họ tên", CStr(Db.Scalar("SELECT string_agg(FieldID || ':' || FieldName, ',') FROM htHienThiTruong WHERE FieldGroup = 1")))
         Assert.Equal(5, CInt(Db.Scalar("SELECT COUNT(*) FROM htTimKiemTruong WHERE FieldGroup = 1 AND WTable = 'vwhtUsers'")))
     End Sub
