@@ -284,5 +284,71 @@ Public Class ExamTests
         Assert.Contains("Đã tổ chức thi thành công !", msgs)
         Assert.Equal(1, UniMarkApp.Dem("SELECT COUNT(*) FROM svToChucThi WHERE ID_mon = @M AND Hoc_ky = 1 AND Nam_hoc = '2024-2025' AND Lan_thi = 1 AND Dot_thi = 1 AND Ca_thi = 1 AND Gio_thi = '7h30' AND Ngay_thi::date = '2024-12-23'",
             Db.P("@M", d.ID_mon(0))))
+        ' The room ticked is the planned exam's.
+        Assert.Equal(1, UniMarkApp.Dem("SELECT COUNT(*) FROM svToChucThiPhong p JOIN svToChucThi t ON t.ID_thi = p.ID_thi WHERE t.ID_mon = @M AND p.Ten_phong = 'ETKH-P1'", Db.P("@M", d.ID_mon(0))))
+    End Sub
+
+    <Fact>
+    Public Sub ExamIsMadeFromAListOfStudents()
+        Dim d As New MarkData("ETDS", 3, 3)
+        Db.Exec("INSERT INTO svPhongHoc (Ten_phong, So_cho_thi) VALUES ('ETDS-P1', 30)")
+        Dim f As frmToChucThiList = UniMarkApp.Mo(Of frmToChucThiList)("322")
+        Dim so_sv As String = ""
+        Dim msgs = Ui.Run(Function()
+                              Using dc As New DialogCloser()
+                                  dc.OnForm = Function(x)
+                                                  If TypeOf x Is frmToChucThiAdd Then
+                                                      Dim a As frmToChucThiAdd = x
+                                                      a.BeginInvoke(New MethodInvoker(Sub()
+                                                                                          TranscriptTests.Chon_lop(a.HeKhoaKhoaLop1, d)
+                                                                                          a.cmbID_mon.SelectedIndex = -1
+                                                                                          a.cmbID_mon.SelectedValue = d.ID_mon(0)
+                                                                                          a.dtpNgay_thi.Checked = True
+                                                                                          a.dtpNgay_thi.Value = New Date(2024, 12, 23)
+                                                                                          a.cmbCa.SelectedIndex = 1
+                                                                                          a.cmbTu_tiet.SelectedIndex = 0
+                                                                                          a.cmbDen_tiet.SelectedIndex = 1
+                                                                                          a.txtGio_thi.Text = "7h30"
+                                                                                          a.cmdAdd_sinh_vien.PerformClick()
+                                                                                          so_sv = a.txtSo_sv.Text
+                                                                                          a.cmdChon_phongthi.PerformClick()
+                                                                                          a.cmdToChucThi.PerformClick()
+                                                                                          a.Close()
+                                                                                      End Sub))
+                                                      Return True
+                                                  ElseIf TypeOf x Is frmToChucThiThemSinhVien Then
+                                                      ' "Theo lớp": the class's three students, all ticked, added and written.
+                                                      Dim t As frmToChucThiThemSinhVien = x
+                                                      t.BeginInvoke(New MethodInvoker(Sub()
+                                                                                          t.cmbLocTheo.SelectedIndex = 0
+                                                                                          t.chkAll1.Checked = True
+                                                                                          t.btnAdd.PerformClick()
+                                                                                          t.cmdSave.PerformClick()
+                                                                                      End Sub))
+                                                      Return True
+                                                  ElseIf TypeOf x Is frmToChucThiPhong Then
+                                                      Dim p As frmToChucThiPhong = x
+                                                      p.BeginInvoke(New MethodInvoker(Sub()
+                                                                                          For Each r As DataRow In p.dtPhongHoc.Rows
+                                                                                              If r("Ten_phong").ToString = "ETDS-P1" Then r("Chon") = "True"
+                                                                                          Next
+                                                                                          p.cmdChon.PerformClick()
+                                                                                      End Sub))
+                                                      Return True
+                                                  End If
+                                                  Return False
+                                              End Function
+                                  f.cmbHoc_ky.SelectedValue = 1
+                                  f.cmbNam_hoc.SelectedValue = 2024
+                                  TranscriptTests.Chon_lop(f.HeKhoaKhoaLop1, d)
+                                  f.cmbLan_thi.SelectedIndex = 0
+                                  f.cmdLapDanhSachThi.PerformClick()
+                                  Return dc.Messages
+                              End Using
+                          End Function)
+        UniMarkApp.Dong(f)
+        Assert.True(so_sv = "3", so_sv & " | " & String.Join("; ", msgs))
+        Assert.Contains("Đã tổ chức thi thành công !", msgs)
+        Assert.Equal(3, UniMarkApp.Dem("SELECT COUNT(*) FROM svToChucThiChiTiet c JOIN svToChucThi t ON t.ID_thi = c.ID_thi JOIN svToChucThiPhong p ON p.ID_phong_thi = c.ID_phong_thi WHERE t.ID_mon = @M AND p.Ten_phong = 'ETDS-P1'", Db.P("@M", d.ID_mon(0))))
     End Sub
 End Class

@@ -166,6 +166,12 @@ Namespace GarviLin.BLL.Business
                     If r.RowState <> DataRowState.Deleted AndAlso r("Chon").ToString().ToLower() = "true" Then phong.Add(r)
                 Next
             End If
+            ' Every room ticked is the exam's, the candidates spread over them in turn.
+            Dim ID_phong As New List(Of Integer)
+            For Each r As DataRow In phong
+                ID_phong.Add(CInt(UDB.ExecuteScalar("INSERT INTO svToChucThiPhong (ID_thi, ID_phong, Ten_phong, So_sv) VALUES (@ID_thi, @ID_phong, @Ten_phong, 0) RETURNING ID_phong_thi", _
+                    P("@ID_thi", o.ID_thi), P("@ID_phong", r("ID_phong")), P("@Ten_phong", r("Ten_phong")))))
+            Next
             Dim moi_phong As Integer = CInt(Val(So_sv))
             Dim k As Integer = 0
             Dim ID_phong_thi As Integer = 0
@@ -173,8 +179,7 @@ Namespace GarviLin.BLL.Business
             For stt As Integer = 0 To ds.Count - 1
                 If con_cho = 0 AndAlso k < phong.Count Then
                     con_cho = If(moi_phong > 0, moi_phong, CInt(phong(k)("So_cho_thi")))
-                    ID_phong_thi = CInt(UDB.ExecuteScalar("INSERT INTO svToChucThiPhong (ID_thi, ID_phong, Ten_phong, So_sv) VALUES (@ID_thi, @ID_phong, @Ten_phong, 0) RETURNING ID_phong_thi", _
-                        P("@ID_thi", o.ID_thi), P("@ID_phong", phong(k)("ID_phong")), P("@Ten_phong", phong(k)("Ten_phong"))))
+                    ID_phong_thi = ID_phong(k)
                     k += 1
                 End If
                 Dim c As TochucThiChiTiet = ds(stt)
@@ -320,8 +325,22 @@ Namespace GarviLin.BLL.Business
             "regexp_replace(s.Ho_ten, '^.* ', '') AS Ten, regexp_replace(s.Ho_ten, ' ?[^ ]*$', '') AS Ho_dem, regexp_replace(s.Ho_ten, '^.* ', '') || ' ' || s.Ho_ten AS OrderBy, 0 AS Chon " & _
             "FROM svToChucThiChiTiet c INNER JOIN svSinhVien s ON s.ID_sv=c.ID_sv LEFT JOIN svLop l ON l.ID_lop=s.ID_lop LEFT JOIN svToChucThiPhong p ON p.ID_phong_thi=c.ID_phong_thi "
 
+        ''' <summary>The candidates of the exam; of an exam in hand not stored yet (ID_thi 0), those picked for it.</summary>
         Public Function DanhSachSinhVienTheoDotThi(ByVal ID_thi As Integer) As DataTable
-            Return UDB.SelectTable(SQL_SV & "WHERE c.ID_thi=@ID_thi ORDER BY c.STT_ds_thi", P("@ID_thi", ID_thi))
+            Dim dt As DataTable = UDB.SelectTable(SQL_SV & "WHERE c.ID_thi=@ID_thi ORDER BY c.STT_ds_thi", P("@ID_thi", ID_thi))
+            Dim idx As Integer = If(ID_thi > 0, -1, Tim_idx(ID_thi))
+            If idx < 0 Then Return dt
+            For i As Integer = 0 To mList(idx).dsChiTietSinhVien.Count - 1
+                Dim c As TochucThiChiTiet = mList(idx).dsChiTietSinhVien(i)
+                Dim r As DataRow = dt.NewRow()
+                r("ID_thi") = ID_thi : r("ID_sv") = c.ID_sv : r("ID_lop") = c.ID_lop : r("ID_phong_thi") = 0 : r("STT_ds_thi") = i + 1
+                r("Ma_sv") = c.Ma_sv : r("Ho_ten") = c.Ho_ten : r("Ten_lop") = c.Ten_lop : r("OrderBy") = Ten(c.Ho_ten)
+                r("So_bao_danh") = c.So_bao_danh : r("Ky_hieu_thi") = c.Ky_hieu_thi : r("Ghi_chu_thi") = c.Ghi_chu_thi : r("Hoc_ky_thi") = c.Hoc_ky_thi : r("Nam_hoc_thi") = c.Nam_hoc_thi : r("Chon") = 0
+                If c.Ngay_sinh <> Date.MinValue Then r("Ngay_sinh") = c.Ngay_sinh
+                dt.Rows.Add(r)
+            Next
+            dt.AcceptChanges()
+            Return dt
         End Function
 
         Public Function DanhSachSinhVienTheoPhongThi(ByVal ID_thi As Integer, ByVal ID_phong_thi As Integer) As DataTable
