@@ -48,6 +48,7 @@ Public Class frmUsersFunction
     Private Sub cmbPhan_he_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbPhan_he.SelectedIndexChanged
         Dim ChucNangList As DataView
         ChucNangList = grdViewChucNang.DataSource
+        grdViewChucNang.EndEdit() ' Mono's grid keeps no rows if a filter empties it while a cell is in edit
         ' Empty text means no subsystem is chosen, so the filter is cleared and every function row
         ' shows.
         If cmbPhan_he.Text <> "" Then

@@ -63,16 +63,19 @@ Public Class UsersTests
     Public Sub UserRightsScopesAndAdvisedClasses()
         StandIns.Admin()
         Dim id As Integer = CInt(Db.Scalar("INSERT INTO htUsers (UserName, FullName) VALUES ('cv01', 'Trần Thị B') RETURNING UserID"))
+        Dim vt As Integer = CInt(Db.Scalar("INSERT INTO htVaiTro (Ten_vai_tro) VALUES ('Quản lý đơn vị') RETURNING ID_vai_tro"))
+        Db.Exec("INSERT INTO htVaiTroQuyen (ID_vai_tro, ID_quyen) VALUES (@v, 921), (@v, 922)", Db.P("@v", vt))
+        Db.Exec("INSERT INTO htUsersVaiTro (UserID, ID_vai_tro) VALUES (@u, @v)", Db.P("@u", id), Db.P("@v", vt))
         Dim lop As Integer = NewClass("CNTT-K24A")
         Dim rights As New List(Of String)
         Dim msgs As List(Of String) = Ui.Run(Function()
             Using d As New DialogCloser()
                 d.OnForm = Function(f)
                                If TypeOf f Is frmUsersFunction Then
-                                   Dim dv As DataView = CType(f, frmUsersFunction).grdViewChucNang.DataSource
-                                   For i As Integer = 0 To dv.Count - 1
-                                       rights.Add(dv(i)("Ten_quyen").ToString)
-                                   Next
+                                   ' The rights shown once the user's subsystem is chosen.
+                                   Dim u = CType(f, frmUsersFunction)
+                                   u.cmbPhan_he.SelectedIndex = u.cmbPhan_he.FindStringExact("Quản trị hệ thống")
+                                   rights.AddRange(u.grdViewChucNang.Rows.Cast(Of DataGridViewRow).Select(Function(r) CType(r.DataBoundItem, DataRowView)("Ten_quyen").ToString))
                                    Return False
                                ElseIf TypeOf f Is frmVaiTroGanLop Then
                                    Dim g = CType(f, frmVaiTroGanLop)
@@ -97,7 +100,7 @@ Public Class UsersTests
                            End Function
                 Dim frm As New frmUsersList
                 frm.Show()
-                StandIns.SelectRow(frm.grdViewVaiTro, "UserName", "admin")
+                StandIns.SelectRow(frm.grdViewVaiTro, "UserName", "cv01")
                 StandIns.Click(frm.cmdXem_chuc_nang)
                 StandIns.SelectRow(frm.grdViewVaiTro, "UserName", "cv01")
                 StandIns.Click(frm.cmdGan_lop)
@@ -109,7 +112,7 @@ Public Class UsersTests
                 Return d.Messages
             End Using
         End Function)
-        Assert.Contains("Người dùng", rights)
+        Assert.Equal({"Đơn vị", "Phòng ban"}, rights)
         Assert.Equal("0," & lop, CStr(Db.Scalar("SELECT ID_lops FROM htUsersHeAccess WHERE UserID = @id", Db.P("@id", id))))
         Assert.Equal(1, CInt(Db.Scalar("SELECT COUNT(*) FROM svCoVanHocTap WHERE UserName = 'cv01' AND ID_lop = @l", Db.P("@l", lop))))
         Assert.Contains("User này đã được gán lớp rồi không xóa được", msgs)
