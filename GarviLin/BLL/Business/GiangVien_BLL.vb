@@ -7,9 +7,11 @@ Namespace GarviLin.BLL.Business
     Partial Public Class GiangVien_BLL
         ''' <summary>The teachers with their accounts, as read (unchanged rows): the caller saves those edited since.</summary>
         Public Function DanhSachGiaoVienList() As DataTable
-            Dim dt As DataTable = UDB.SelectTable("SELECT g.ID_cb, g.Ma_cb, g.Ho_ten, g.Ngay_sinh, hh.Hoc_ham, hv.Hoc_vi, cd.Chuc_danh, cv.Chuc_vu, " & _
+            Dim dt As DataTable = UDB.SelectTable("SELECT g.ID_cb, g.Ma_cb, g.Ten, g.Ho_ten, g.Ngay_sinh, g.ID_gioi_tinh, CASE g.ID_gioi_tinh WHEN 1 THEN 'Nữ' ELSE 'Nam' END AS Gioi_tinh, " & _
+                "g.So_dien_thoai, g.Dia_chi_lien_he, k.Ten_khoa, g.ID_hoc_ham, hh.Hoc_ham, g.ID_hoc_vi, hv.Hoc_vi, g.ID_chuc_danh, cd.Chuc_danh, g.ID_chuc_vu, cv.Chuc_vu, " & _
+                "g.Not_active, g.Co_huu, g.Thinh_giang, g.Kiem_giang, " & _
                 "g.Ten_dang_nhap, g.Mat_khau, g.Locked, g.Email, g.ID_khoa, bg.ID_bm FROM tkbGiaoVien g " & _
-                "LEFT JOIN tkbBoMonGiangVien bg ON bg.ID_cb = g.ID_cb LEFT JOIN svHocHam hh ON hh.ID_hoc_ham = g.ID_hoc_ham " & _
+                "LEFT JOIN svKhoa k ON k.ID_khoa = g.ID_khoa LEFT JOIN tkbBoMonGiangVien bg ON bg.ID_cb = g.ID_cb LEFT JOIN svHocHam hh ON hh.ID_hoc_ham = g.ID_hoc_ham " & _
                 "LEFT JOIN svHocVi hv ON hv.ID_hoc_vi = g.ID_hoc_vi LEFT JOIN svChucDanh cd ON cd.ID_chuc_danh = g.ID_chuc_danh " & _
                 "LEFT JOIN svChucVu cv ON cv.ID_chuc_vu = g.ID_chuc_vu ORDER BY g.Ho_ten")
             dt.AcceptChanges()
@@ -69,7 +71,7 @@ Namespace GarviLin.BLL.Business
 
         Private Shared Function Params(ByVal obj As GiangVien) As SqlParameter()
             Return New SqlParameter() {New SqlParameter("@Ma_cb", obj.Ma_cb), New SqlParameter("@Ho_ten", obj.Ho_ten), _
-                New SqlParameter("@Ngay_sinh", If(obj.Ngay_sinh = Date.MinValue, CObj(DBNull.Value), obj.Ngay_sinh)), _
+                New SqlParameter("@Ngay_sinh", If(obj.Ngay_sinh.ToString() = "", CObj(DBNull.Value), obj.Ngay_sinh)), _
                 New SqlParameter("@ID_gioi_tinh", obj.ID_gioi_tinh), New SqlParameter("@So_dien_thoai", obj.So_dien_thoai), _
                 New SqlParameter("@Email", obj.Email), New SqlParameter("@ID_khoa", obj.ID_khoa)}
         End Function

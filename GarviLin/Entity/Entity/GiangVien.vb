@@ -4,7 +4,7 @@ Namespace GarviLin.Entity.Entity
         Public ID_cb As Integer
         Public Ma_cb As String = ""
         Public Ho_ten As String = ""
-        Public Ngay_sinh As Date = Date.MinValue
+        Public Ngay_sinh As Object = ""
         Public ID_gioi_tinh As Integer = -1
         Public So_dien_thoai As String = ""
         Public Email As String = ""

@@ -1,0 +1,31 @@
+Imports UniMark
+
+''' <summary>The lecturer list (frmGiaoVienList) and its edit dialog (frmGiaoVien).</summary>
+Public Class LecturerTests
+    <Fact>
+    Public Sub LecturerIsEdited()
+        Dim d As New CurriculumData("LTGV", 0)
+        Db.Exec("INSERT INTO tkbGiaoVien (Ma_cb, Ho_ten, Ten, ID_gioi_tinh, ID_khoa, So_dien_thoai) VALUES ('LTGV01', 'Trần Thị Hoa', 'Hoa', 1, @K, '0900000000')", Db.P("@K", d.ID_khoa))
+        Dim f As frmGiaoVienList = UniMarkApp.Mo(Of frmGiaoVienList)("3793")
+        Dim ten As String = ""
+        Dim msgs = Ui.Run(Function()
+                              Using dc = UniMarkApp.Khi(Of frmGiaoVien)(Sub(g)
+                                                                            ten = g.txtHoTen.Text
+                                                                            g.txtSo_dien_thoai.Text = "0912345678"
+                                                                            g.cmdAdd.PerformClick()
+                                                                        End Sub)
+                                  f.cmdSearch.PerformClick()
+                                  Dim grd As DataGridView = f.grdViewGiangVien
+                                  Dim dv As DataView = grd.DataSource
+                                  Dim i As Integer = Enumerable.Range(0, dv.Count).First(Function(k) dv(k)("Ma_cb").ToString = "LTGV01")
+                                  grd.CurrentCell = grd.Rows(i).Cells(grd.Columns.Cast(Of DataGridViewColumn).First(Function(c) c.Visible).Index)
+                                  f.cmdEdit.PerformClick()
+                                  Return dc.Messages
+                              End Using
+                          End Function)
+        UniMarkApp.Dong(f)
+        Assert.True(ten = "Trần Thị Hoa", ten & " | " & String.Join("; ", msgs))
+        Assert.Contains("Đã cập nhật thành công !", msgs)
+        Assert.Equal(1, UniMarkApp.Dem("SELECT COUNT(*) FROM tkbGiaoVien WHERE Ma_cb = 'LTGV01' AND So_dien_thoai = '0912345678' AND ID_gioi_tinh = 1 AND ID_khoa = @K", Db.P("@K", d.ID_khoa)))
+    End Sub
+End Class
