@@ -35,6 +35,34 @@ Public Class ReportTests
     End Sub
 
     <Fact>
+    Public Sub ScholarshipStatisticsCountTheScholarshipSummary()
+        MarkEntryTests.DangNhap()
+        Dim d As New MarkData("TKHB", 2, 3)
+        d.Nhap_diem(d.ID_mon(0), d.ID_sv(0), 9, 9, 9)
+        d.Nhap_diem(d.ID_mon(0), d.ID_sv(1), 6, 6, 6)
+        Call New GarviLin.MarkCore.Business.DiemTongHop(d.ID_he, "admin").TongHopDiemHocKy_XetHocBong(1, d.Nam_hoc, d.Lop())
+        Dim r() As Object = Ui.Run(Function()
+                                       Using dc As New DialogCloser()
+                                           Dim f As New frmThongKeXepLoaiHocTapTheoLop
+                                           f.Show()
+                                           StandingTests.Chon(f.HeKhoaKhoaLop1, d)
+                                           f.cmbKyThongKe.SelectedIndex = 3
+                                           f.cmbHoc_ky.SelectedIndex = 0
+                                           f.cmbNam_hoc.Text = d.Nam_hoc
+                                           f.cmbNhomTheo.SelectedIndex = 0
+                                           f.cmbThangDiem.SelectedIndex = 0
+                                           f.cmdThongKe.PerformClick()
+                                           Dim dv As DataView = CType(f.fgKetQuaThongKe.DataSource, DataView)
+                                           Dim kq() As Object = {dv.Count, If(dv.Count > 0, dv(0)("Tong_so_sv"), 0), String.Join("; ", dc.Messages)}
+                                           f.Close()
+                                           Return kq
+                                       End Using
+                                   End Function)
+        Assert.True(CInt(r(0)) = 1, CStr(r(2)))
+        Assert.Equal(2, CInt(r(1)))
+    End Sub
+
+    <Fact>
     Public Sub MissingExamMarksListTheStudentWithoutOne()
         MarkEntryTests.DangNhap()
         Dim d As New MarkData("TKT", 2, 3)

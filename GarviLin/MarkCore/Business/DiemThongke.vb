@@ -78,18 +78,18 @@ Namespace GarviLin.MarkCore.Business
         End Property
 
         ''' <summary>
-        ''' Ky_thong_ke 0: term summary, 1: year, 2: whole course; Nhom_theo 0: class, 1: faculty,
+        ''' Ky_thong_ke 0: term summary, 1: year, 2: whole course, 3 and 4: term and year for scholarships, 5 and 6: accumulated; Nhom_theo 0: class, 1: faculty,
         ''' 2: cohort; Thang_diem 0: 4 scale, 1: 10 scale. One row per group: Ten_lop, Tong_so_sv,
         ''' Tong_so_sv_XLn and Tong_pt_sv_XLn for each class n of the scale.
         ''' </summary>
         Public Function ThongKeXepLoaiHocTap(ByVal Ky_thong_ke As Integer, ByVal Hoc_ky As Integer, ByVal Nam_hoc As String, ByVal objLop As Lop, ByVal Nhom_theo As Integer, ByVal Thang_diem As Integer) As DataView
-            Dim Loai As String = If(Ky_thong_ke = 1, "NH", If(Ky_thong_ke = 2, "TK", "HK"))
+            Dim Loai As String = Choose(Ky_thong_ke + 1, "HK", "NH", "TK", "HK_HB", "NH_HB", "TK", "TK")
             Dim nhom As String = If(Nhom_theo = 1, "k.Ten_khoa", If(Nhom_theo = 2, "CAST(l.Khoa_hoc AS varchar)", "l.Ten_lop"))
             Dim t As DateTime = DateTime.Now
             Dim dtTH As DataTable = UDB.SelectTable("SELECT " & nhom & " AS Ten_lop, x.TBCHT4, x.TBCHT10, x.Ngay_tong_hop FROM (" & DiemMonHoc.SQL_SinhVienLop & ") sv " & _
                 "INNER JOIN svLop l ON l.ID_lop=sv.ID_lop LEFT JOIN svKhoa k ON k.ID_khoa=l.ID_khoa INNER JOIN svTongHopDiem x ON x.ID_sv=sv.ID_sv " & _
                 "WHERE x.Loai=@Loai AND x.Hoc_ky=@Hoc_ky AND x.Nam_hoc=@Nam_hoc ORDER BY 1", _
-                Noi(DiemMonHoc.P_Lop(objLop), New SqlParameter("@Loai", Loai), New SqlParameter("@Hoc_ky", If(Loai = "HK", Hoc_ky, 0)), New SqlParameter("@Nam_hoc", If(Loai = "TK", "", Nam_hoc))))
+                Noi(DiemMonHoc.P_Lop(objLop), New SqlParameter("@Loai", Loai), New SqlParameter("@Hoc_ky", If(Loai.StartsWith("HK"), Hoc_ky, 0)), New SqlParameter("@Nam_hoc", If(Loai = "TK", "", Nam_hoc))))
             mSeconds_Database += (DateTime.Now - t).TotalSeconds
             Dim xl As XepLoaiHocTapList = If(Thang_diem = 1, mXepLoai10, mXepLoai4)
             Dim dt As New DataTable
