@@ -12,7 +12,7 @@ CREATE TABLE IF NOT EXISTS htUsers (
     PassWord varchar(200) NOT NULL DEFAULT '',
     FullName varchar(200) NOT NULL DEFAULT '',
     Email varchar(200) NOT NULL DEFAULT '',
-    Active integer NOT NULL DEFAULT 1,
+    Active bit_ NOT NULL DEFAULT 1,
     Supervisor integer NOT NULL DEFAULT 0,
     UserGroup integer NOT NULL DEFAULT 0,
     ID_dv varchar(20) NOT NULL DEFAULT '',
@@ -37,9 +37,9 @@ CREATE TABLE IF NOT EXISTS htVaiTro (
 CREATE TABLE IF NOT EXISTS htVaiTroQuyen (
     ID_vai_tro integer NOT NULL REFERENCES htVaiTro(ID_vai_tro),
     ID_quyen integer NOT NULL REFERENCES htQuyen(ID_quyen),
-    Them integer NOT NULL DEFAULT 1,
-    Sua integer NOT NULL DEFAULT 1,
-    Xoa integer NOT NULL DEFAULT 1,
+    Them bit_ NOT NULL DEFAULT 1,
+    Sua bit_ NOT NULL DEFAULT 1,
+    Xoa bit_ NOT NULL DEFAULT 1,
     PRIMARY KEY (ID_vai_tro, ID_quyen)
 );
 CREATE TABLE IF NOT EXISTS htUsersVaiTro (

@@ -12,13 +12,13 @@ CREATE TABLE IF NOT EXISTS svChuyenNganh (ID_chuyen_nganh serial PRIMARY KEY, Ma
 CREATE TABLE IF NOT EXISTS svMonHoc (
     ID_mon serial PRIMARY KEY, Ky_hieu varchar(20) NOT NULL DEFAULT '', Ten_mon varchar(200) NOT NULL DEFAULT '',
     Ten_tieng_anh varchar(200) NOT NULL DEFAULT '', ID_bm integer NOT NULL DEFAULT 0, ID_he integer NOT NULL DEFAULT 0,
-    Chat_luong_cao integer NOT NULL DEFAULT 0, HP_thuc_hanh integer NOT NULL DEFAULT 0, Mon_chung_chi integer NOT NULL DEFAULT 0);
+    Chat_luong_cao bit_ NOT NULL DEFAULT 0, HP_thuc_hanh bit_ NOT NULL DEFAULT 0, Mon_chung_chi bit_ NOT NULL DEFAULT 0);
 CREATE TABLE IF NOT EXISTS tkbBoMon (ID_bm serial PRIMARY KEY, Ma_bo_mon varchar(20) NOT NULL DEFAULT '', Bo_mon varchar(200) NOT NULL DEFAULT '', ID_khoa integer NOT NULL DEFAULT 0);
 CREATE TABLE IF NOT EXISTS tkbGiaoVien (
     ID_cb serial PRIMARY KEY, Ma_cb varchar(20) NOT NULL DEFAULT '', Ho_ten varchar(200) NOT NULL DEFAULT '', Ten varchar(50) NOT NULL DEFAULT '',
     Ngay_sinh timestamp NULL, ID_gioi_tinh integer NOT NULL DEFAULT 0, ID_khoa integer NOT NULL DEFAULT 0, ID_hoc_ham integer NOT NULL DEFAULT 0,
     ID_hoc_vi integer NOT NULL DEFAULT 0, ID_chuc_danh integer NOT NULL DEFAULT 0, ID_chuc_vu integer NOT NULL DEFAULT 0,
-    Co_huu integer NOT NULL DEFAULT 0, Thinh_giang integer NOT NULL DEFAULT 0, Kiem_giang integer NOT NULL DEFAULT 0, Not_active integer NOT NULL DEFAULT 0,
+    Co_huu bit_ NOT NULL DEFAULT 0, Thinh_giang bit_ NOT NULL DEFAULT 0, Kiem_giang bit_ NOT NULL DEFAULT 0, Not_active bit_ NOT NULL DEFAULT 0,
     Dia_chi_lien_he varchar(500) NOT NULL DEFAULT '', So_dien_thoai varchar(50) NOT NULL DEFAULT '', Email varchar(200) NOT NULL DEFAULT '');
 CREATE TABLE IF NOT EXISTS tkbBoMonGiangVien (ID_bm integer NOT NULL, ID_cb integer NOT NULL, PRIMARY KEY (ID_bm, ID_cb));
 CREATE TABLE IF NOT EXISTS svHocHam (ID_hoc_ham serial PRIMARY KEY, Hoc_ham varchar(100) NOT NULL DEFAULT '');
@@ -28,10 +28,10 @@ CREATE TABLE IF NOT EXISTS svChucDanh (ID_chuc_danh serial PRIMARY KEY, Chuc_dan
 CREATE TABLE IF NOT EXISTS svLop (
     ID_lop serial PRIMARY KEY, Ten_lop varchar(100) NOT NULL DEFAULT '', ID_he integer NOT NULL DEFAULT 0, ID_khoa integer NOT NULL DEFAULT 0,
     Khoa_hoc integer NOT NULL DEFAULT 0, ID_chuyen_nganh integer NOT NULL DEFAULT 0, ID_dt integer NOT NULL DEFAULT 0,
-    Nien_khoa varchar(20) NOT NULL DEFAULT '', Ra_truong integer NOT NULL DEFAULT 0);
+    Nien_khoa varchar(20) NOT NULL DEFAULT '', Ra_truong bit_ NOT NULL DEFAULT 0);
 CREATE TABLE IF NOT EXISTS svSinhVien (
     ID_sv serial PRIMARY KEY, Ma_sv varchar(20) NOT NULL DEFAULT '', Ho_ten varchar(200) NOT NULL DEFAULT '', Ngay_sinh timestamp NULL,
-    ID_gioi_tinh integer NOT NULL DEFAULT 0, ID_lop integer NOT NULL DEFAULT 0, Mat_khau varchar(100) NOT NULL DEFAULT '', Active integer NOT NULL DEFAULT 1);
+    ID_gioi_tinh integer NOT NULL DEFAULT 0, ID_lop integer NOT NULL DEFAULT 0, Mat_khau varchar(100) NOT NULL DEFAULT '', Active bit_ NOT NULL DEFAULT 1);
 
 ALTER TABLE svHe ADD COLUMN IF NOT EXISTS Quy_che integer NOT NULL DEFAULT 0;
 ALTER TABLE svSinhVien ADD COLUMN IF NOT EXISTS Email varchar(200) NOT NULL DEFAULT '';
@@ -39,7 +39,7 @@ ALTER TABLE svSinhVien ADD COLUMN IF NOT EXISTS Mat_khau_phu_huynh varchar(100) 
 -- A teacher's portal account; Locked = 1 keeps it from being changed here.
 ALTER TABLE tkbGiaoVien ADD COLUMN IF NOT EXISTS Ten_dang_nhap varchar(50) NOT NULL DEFAULT '';
 ALTER TABLE tkbGiaoVien ADD COLUMN IF NOT EXISTS Mat_khau varchar(100) NOT NULL DEFAULT '';
-ALTER TABLE tkbGiaoVien ADD COLUMN IF NOT EXISTS Locked integer NOT NULL DEFAULT 0;
+ALTER TABLE tkbGiaoVien ADD COLUMN IF NOT EXISTS Locked bit_ NOT NULL DEFAULT 0;
 
 -- Users: staff code, groups, access scopes, event log
 ALTER TABLE htUsers ADD COLUMN IF NOT EXISTS Ma_can_bo_user varchar(50) NOT NULL DEFAULT '';
@@ -66,7 +66,7 @@ CREATE TABLE IF NOT EXISTS tkbGiaoVienMonLop (
 ALTER TABLE htThamSoHeThong ADD COLUMN IF NOT EXISTS Ten_tham_so varchar(200) NOT NULL DEFAULT '';
 ALTER TABLE htThamSoHeThong ADD COLUMN IF NOT EXISTS Nhom_tham_so varchar(100) NOT NULL DEFAULT '';
 ALTER TABLE htThamSoHeThong ADD COLUMN IF NOT EXISTS Ghi_chu varchar(500) NOT NULL DEFAULT '';
-ALTER TABLE htThamSoHeThong ADD COLUMN IF NOT EXISTS Active integer NOT NULL DEFAULT 1;
+ALTER TABLE htThamSoHeThong ADD COLUMN IF NOT EXISTS Active bit_ NOT NULL DEFAULT 1;
 ALTER TABLE htThamSoHeThong ADD COLUMN IF NOT EXISTS UserName varchar(50) NOT NULL DEFAULT '';
 ALTER TABLE htThamSoHeThong ADD COLUMN IF NOT EXISTS DateModify timestamp NULL;
 INSERT INTO htThamSoHeThong (ID_tham_so, Gia_tri, Ten_tham_so, Nhom_tham_so, ID_ph) VALUES
@@ -185,7 +185,7 @@ CREATE TABLE IF NOT EXISTS hrPhongBan (
     ID_phong_ban serial PRIMARY KEY, Ma_phong_ban varchar(50) NOT NULL DEFAULT '', Ten_phong_ban varchar(300) NOT NULL DEFAULT '',
     Ten_phong_ban_viet_tat varchar(100) NOT NULL DEFAULT '', ID_don_vi integer NOT NULL DEFAULT 0, ID_phong_ban_cha integer NOT NULL DEFAULT 0,
     Email_phong_ban varchar(200) NOT NULL DEFAULT '', Fax_phong_ban varchar(50) NOT NULL DEFAULT '', So_dien_thoai_phong_ban varchar(50) NOT NULL DEFAULT '',
-    Ghi_chu_phong_ban varchar(500) NOT NULL DEFAULT '', Hien_thi integer NOT NULL DEFAULT 1);
+    Ghi_chu_phong_ban varchar(500) NOT NULL DEFAULT '', Hien_thi bit_ NOT NULL DEFAULT 1);
 
 -- The functions of subsystem 9 (UniSystem's menus): group 1 users, 2 system, 3 units, 4 portal
 -- accounts, 5 Moodle, 6 marks.

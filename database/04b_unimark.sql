@@ -20,7 +20,7 @@ ALTER TABLE svLop ADD COLUMN IF NOT EXISTS Khoa_hoc integer NOT NULL DEFAULT 0;
 ALTER TABLE svLop ADD COLUMN IF NOT EXISTS Nien_khoa varchar(20) NOT NULL DEFAULT '';
 ALTER TABLE svLop ADD COLUMN IF NOT EXISTS ID_chuyen_nganh integer NOT NULL DEFAULT 0;
 ALTER TABLE svLop ADD COLUMN IF NOT EXISTS ID_dt integer NOT NULL DEFAULT 0;
-ALTER TABLE svLop ADD COLUMN IF NOT EXISTS Ra_truong integer NOT NULL DEFAULT 0;
+ALTER TABLE svLop ADD COLUMN IF NOT EXISTS Ra_truong bit_ NOT NULL DEFAULT 0;
 
 CREATE TABLE IF NOT EXISTS svSinhVien (ID_sv serial PRIMARY KEY);
 ALTER TABLE svSinhVien ADD COLUMN IF NOT EXISTS Ma_sv varchar(30) NOT NULL DEFAULT '';
@@ -36,9 +36,9 @@ ALTER TABLE svMonHoc ADD COLUMN IF NOT EXISTS Ten_tieng_anh varchar(300) NOT NUL
 ALTER TABLE svMonHoc ADD COLUMN IF NOT EXISTS ID_bm integer NOT NULL DEFAULT 0;
 ALTER TABLE svMonHoc ADD COLUMN IF NOT EXISTS ID_he integer NOT NULL DEFAULT 0;
 ALTER TABLE svMonHoc ADD COLUMN IF NOT EXISTS So_hoc_trinh numeric NOT NULL DEFAULT 0;
-ALTER TABLE svMonHoc ADD COLUMN IF NOT EXISTS Chat_luong_cao integer NOT NULL DEFAULT 0;
-ALTER TABLE svMonHoc ADD COLUMN IF NOT EXISTS HP_thuc_hanh integer NOT NULL DEFAULT 0;
-ALTER TABLE svMonHoc ADD COLUMN IF NOT EXISTS Mon_chung_chi integer NOT NULL DEFAULT 0;
+ALTER TABLE svMonHoc ADD COLUMN IF NOT EXISTS Chat_luong_cao bit_ NOT NULL DEFAULT 0;
+ALTER TABLE svMonHoc ADD COLUMN IF NOT EXISTS HP_thuc_hanh bit_ NOT NULL DEFAULT 0;
+ALTER TABLE svMonHoc ADD COLUMN IF NOT EXISTS Mon_chung_chi bit_ NOT NULL DEFAULT 0;
 
 CREATE TABLE IF NOT EXISTS svChuongTrinhDaoTao (ID_dt serial PRIMARY KEY);
 ALTER TABLE svChuongTrinhDaoTao ADD COLUMN IF NOT EXISTS ID_he integer NOT NULL DEFAULT 0;
@@ -52,12 +52,12 @@ CREATE TABLE IF NOT EXISTS svChuongTrinhDaoTaoChiTiet (ID_dt integer NOT NULL, I
 ALTER TABLE svChuongTrinhDaoTaoChiTiet ADD COLUMN IF NOT EXISTS So_hoc_trinh numeric NOT NULL DEFAULT 0;
 ALTER TABLE svChuongTrinhDaoTaoChiTiet ADD COLUMN IF NOT EXISTS Ky_thu integer NOT NULL DEFAULT 1;
 ALTER TABLE svChuongTrinhDaoTaoChiTiet ADD COLUMN IF NOT EXISTS STT_mon integer NOT NULL DEFAULT 0;
-ALTER TABLE svChuongTrinhDaoTaoChiTiet ADD COLUMN IF NOT EXISTS Mon_thuc_hanh integer NOT NULL DEFAULT 0;
-ALTER TABLE svChuongTrinhDaoTaoChiTiet ADD COLUMN IF NOT EXISTS Mon_ly_thuyet_thuc_hanh integer NOT NULL DEFAULT 0;
-ALTER TABLE svChuongTrinhDaoTaoChiTiet ADD COLUMN IF NOT EXISTS Mon_tot_nghiep integer NOT NULL DEFAULT 0;
-ALTER TABLE svChuongTrinhDaoTaoChiTiet ADD COLUMN IF NOT EXISTS Mon_khoa_luan integer NOT NULL DEFAULT 0;
-ALTER TABLE svChuongTrinhDaoTaoChiTiet ADD COLUMN IF NOT EXISTS Khong_tinh_TBCHT integer NOT NULL DEFAULT 0;
-ALTER TABLE svChuongTrinhDaoTaoChiTiet ADD COLUMN IF NOT EXISTS Tu_chon integer NOT NULL DEFAULT 0;
+ALTER TABLE svChuongTrinhDaoTaoChiTiet ADD COLUMN IF NOT EXISTS Mon_thuc_hanh bit_ NOT NULL DEFAULT 0;
+ALTER TABLE svChuongTrinhDaoTaoChiTiet ADD COLUMN IF NOT EXISTS Mon_ly_thuyet_thuc_hanh bit_ NOT NULL DEFAULT 0;
+ALTER TABLE svChuongTrinhDaoTaoChiTiet ADD COLUMN IF NOT EXISTS Mon_tot_nghiep bit_ NOT NULL DEFAULT 0;
+ALTER TABLE svChuongTrinhDaoTaoChiTiet ADD COLUMN IF NOT EXISTS Mon_khoa_luan bit_ NOT NULL DEFAULT 0;
+ALTER TABLE svChuongTrinhDaoTaoChiTiet ADD COLUMN IF NOT EXISTS Khong_tinh_TBCHT bit_ NOT NULL DEFAULT 0;
+ALTER TABLE svChuongTrinhDaoTaoChiTiet ADD COLUMN IF NOT EXISTS Tu_chon bit_ NOT NULL DEFAULT 0;
 ALTER TABLE svChuongTrinhDaoTaoChiTiet ADD COLUMN IF NOT EXISTS Nhom_tu_chon integer NOT NULL DEFAULT 0;
 ALTER TABLE svChuongTrinhDaoTaoChiTiet ADD COLUMN IF NOT EXISTS Thang_nhap_diem integer NOT NULL DEFAULT 0;
 ALTER TABLE svChuongTrinhDaoTaoChiTiet ADD COLUMN IF NOT EXISTS ID_cong_thuc integer NOT NULL DEFAULT 0;
@@ -69,7 +69,7 @@ ALTER TABLE svThamSoQuyChe ADD COLUMN IF NOT EXISTS Nhom_quy_che varchar(100) NO
 ALTER TABLE svThamSoQuyChe ADD COLUMN IF NOT EXISTS Ma_tham_so varchar(100) NOT NULL DEFAULT '';
 ALTER TABLE svThamSoQuyChe ADD COLUMN IF NOT EXISTS Ten_tham_so varchar(300) NOT NULL DEFAULT '';
 ALTER TABLE svThamSoQuyChe ADD COLUMN IF NOT EXISTS Gia_tri varchar(100) NOT NULL DEFAULT '';
-ALTER TABLE svThamSoQuyChe ADD COLUMN IF NOT EXISTS Active integer NOT NULL DEFAULT 1;
+ALTER TABLE svThamSoQuyChe ADD COLUMN IF NOT EXISTS Active bit_ NOT NULL DEFAULT 1;
 ALTER TABLE svThamSoQuyChe ADD COLUMN IF NOT EXISTS DateModify timestamp;
 ALTER TABLE svThamSoQuyChe ADD COLUMN IF NOT EXISTS UserName varchar(50) NOT NULL DEFAULT '';
 
@@ -111,7 +111,7 @@ CREATE TABLE IF NOT EXISTS svDanhSachKhongThi (ID_sv integer NOT NULL, ID_mon in
 ALTER TABLE svDanhSachKhongThi ADD COLUMN IF NOT EXISTS ID_diem integer NOT NULL DEFAULT 0;
 ALTER TABLE svDanhSachKhongThi ADD COLUMN IF NOT EXISTS Lan_hoc integer NOT NULL DEFAULT 1;
 ALTER TABLE svDanhSachKhongThi ADD COLUMN IF NOT EXISTS Ky_hieu_khong_thi varchar(20) NOT NULL DEFAULT '';
-ALTER TABLE svDanhSachKhongThi ADD COLUMN IF NOT EXISTS Duyet integer NOT NULL DEFAULT 1;
+ALTER TABLE svDanhSachKhongThi ADD COLUMN IF NOT EXISTS Duyet bit_ NOT NULL DEFAULT 1;
 ALTER TABLE svDanhSachKhongThi ADD COLUMN IF NOT EXISTS UserName varchar(50) NOT NULL DEFAULT '';
 
 -- ===== Marks =====
@@ -128,10 +128,10 @@ CREATE TABLE IF NOT EXISTS svDiem (
     Diem_so numeric,
     Diem_chu varchar(5),
     Dat integer NOT NULL DEFAULT 0,
-    Khong_tinh_TBCHT integer NOT NULL DEFAULT 0,
+    Khong_tinh_TBCHT bit_ NOT NULL DEFAULT 0,
     Ghi_chu_hp varchar(500) NOT NULL DEFAULT '',
     Huy_ket_qua integer NOT NULL DEFAULT 0,
-    Locked integer NOT NULL DEFAULT 0,
+    Locked bit_ NOT NULL DEFAULT 0,
     UserName varchar(50) NOT NULL DEFAULT ''
 );
 CREATE INDEX IF NOT EXISTS ix_svdiem_sv ON svDiem (ID_sv, ID_mon);
@@ -140,26 +140,26 @@ CREATE TABLE IF NOT EXISTS svDiemThanhPhan (
     ID_diem integer NOT NULL, ID_thanh_phan integer NOT NULL, Lan_kiem_tra integer NOT NULL DEFAULT 1,
     Lan_hoc integer NOT NULL DEFAULT 1, Hoc_ky integer NOT NULL DEFAULT 0, Nam_hoc varchar(20) NOT NULL DEFAULT '',
     Diem numeric NOT NULL, Ty_le numeric NOT NULL DEFAULT 0, Nhom_thanh_phan integer NOT NULL DEFAULT 1, Ty_le_nhom numeric NOT NULL DEFAULT 0,
-    Hash_code integer NOT NULL DEFAULT 0, Locked integer NOT NULL DEFAULT 0, UserName varchar(50) NOT NULL DEFAULT '', DateModify timestamp
+    Hash_code integer NOT NULL DEFAULT 0, Locked bit_ NOT NULL DEFAULT 0, UserName varchar(50) NOT NULL DEFAULT '', DateModify timestamp
 );
 CREATE TABLE IF NOT EXISTS svDiemDanh (
     ID_diem integer NOT NULL, Lan_hoc integer NOT NULL DEFAULT 1, Hoc_ky integer NOT NULL DEFAULT 0, Nam_hoc varchar(20) NOT NULL DEFAULT '',
-    So_tiet_nghi numeric, So_tiet_nghi_TH numeric, Thieu_bai_thuc_hanh integer NOT NULL DEFAULT 0, Khong_thi_lan integer NOT NULL DEFAULT 0,
-    Ghi_chu varchar(500) NOT NULL DEFAULT '', Locked integer NOT NULL DEFAULT 0, UserName varchar(50) NOT NULL DEFAULT ''
+    So_tiet_nghi numeric, So_tiet_nghi_TH numeric, Thieu_bai_thuc_hanh bit_ NOT NULL DEFAULT 0, Khong_thi_lan bit_ NOT NULL DEFAULT 0,
+    Ghi_chu varchar(500) NOT NULL DEFAULT '', Locked bit_ NOT NULL DEFAULT 0, UserName varchar(50) NOT NULL DEFAULT ''
 );
 CREATE TABLE IF NOT EXISTS svDiemThi (
     ID_diem integer NOT NULL, Lan_thi integer NOT NULL DEFAULT 1, Lan_hoc integer NOT NULL DEFAULT 1, Hoc_ky integer NOT NULL DEFAULT 0,
     Nam_hoc varchar(20) NOT NULL DEFAULT '', Diem_thi numeric, Ghi_chu varchar(50) NOT NULL DEFAULT '', Ghi_chu_khac varchar(500) NOT NULL DEFAULT '',
-    Hash_code integer NOT NULL DEFAULT 0, Locked integer NOT NULL DEFAULT 0, UserName varchar(50) NOT NULL DEFAULT '', DateModify timestamp
+    Hash_code integer NOT NULL DEFAULT 0, Locked bit_ NOT NULL DEFAULT 0, UserName varchar(50) NOT NULL DEFAULT '', DateModify timestamp
 );
 CREATE TABLE IF NOT EXISTS svDiemThucHanh (
     ID_diem integer NOT NULL, Lan_thi integer NOT NULL DEFAULT 1, Lan_hoc integer NOT NULL DEFAULT 1, Hoc_ky integer NOT NULL DEFAULT 0,
-    Nam_hoc varchar(20) NOT NULL DEFAULT '', Diem_thuc_hanh numeric, Locked integer NOT NULL DEFAULT 0, UserName varchar(50) NOT NULL DEFAULT ''
+    Nam_hoc varchar(20) NOT NULL DEFAULT '', Diem_thuc_hanh numeric, Locked bit_ NOT NULL DEFAULT 0, UserName varchar(50) NOT NULL DEFAULT ''
 );
 CREATE TABLE IF NOT EXISTS svDiemHocPhan (
     ID_diem integer NOT NULL, Lan_hoc integer NOT NULL DEFAULT 1, Lan_thi integer NOT NULL DEFAULT 1, Hoc_ky integer NOT NULL DEFAULT 0,
     Nam_hoc varchar(20) NOT NULL DEFAULT '', TBCBP numeric, Diem_thi numeric, TBCHP numeric, Diem_so numeric, Diem_chu varchar(5),
-    Dat integer NOT NULL DEFAULT 0, Du_lieu_tinh_diem varchar(500) NOT NULL DEFAULT '', Locked integer NOT NULL DEFAULT 0,
+    Dat integer NOT NULL DEFAULT 0, Du_lieu_tinh_diem varchar(500) NOT NULL DEFAULT '', Locked bit_ NOT NULL DEFAULT 0,
     Huy integer NOT NULL DEFAULT 0
 );
 CREATE TABLE IF NOT EXISTS svDiemLog (
@@ -229,7 +229,7 @@ ALTER TABLE svDanhSachTotNghiep ADD COLUMN IF NOT EXISTS TBCHT10 numeric;
 ALTER TABLE svDanhSachTotNghiep ADD COLUMN IF NOT EXISTS TBCHT4 numeric;
 ALTER TABLE svDanhSachTotNghiep ADD COLUMN IF NOT EXISTS Xep_loai varchar(50) NOT NULL DEFAULT '';
 ALTER TABLE svDanhSachTotNghiep ADD COLUMN IF NOT EXISTS Tong_so_tin_chi numeric NOT NULL DEFAULT 0;
-ALTER TABLE svDanhSachTotNghiep ADD COLUMN IF NOT EXISTS Locked integer NOT NULL DEFAULT 0;
+ALTER TABLE svDanhSachTotNghiep ADD COLUMN IF NOT EXISTS Locked bit_ NOT NULL DEFAULT 0;
 ALTER TABLE svDanhSachTotNghiep ADD COLUMN IF NOT EXISTS UserName varchar(50) NOT NULL DEFAULT '';
 ALTER TABLE svDanhSachTotNghiep ADD COLUMN IF NOT EXISTS Ngay_xet timestamp;
 CREATE TABLE IF NOT EXISTS svDanhSachChuaTotNghiep (ID_sv integer NOT NULL);
@@ -252,12 +252,12 @@ CREATE TABLE IF NOT EXISTS svLopTinChiLich (ID_lop_tc integer NOT NULL, Thu inte
 -- Registrations to sit an exam again to improve a mark
 CREATE TABLE IF NOT EXISTS svToChucThiDangKyCaiThienDiem (
     ID_sv integer NOT NULL, ID_mon integer NOT NULL, Hoc_ky integer NOT NULL, Nam_hoc varchar(20) NOT NULL, Hoc_ky_thi integer NOT NULL DEFAULT 0,
-    Nam_hoc_thi varchar(20) NOT NULL DEFAULT '', Duyet integer NOT NULL DEFAULT 0, Nguoi_duyet varchar(50) NOT NULL DEFAULT '', Ngay_duyet timestamp, Ghi_chu varchar(500) NOT NULL DEFAULT '',
+    Nam_hoc_thi varchar(20) NOT NULL DEFAULT '', Duyet bit_ NOT NULL DEFAULT 0, Nguoi_duyet varchar(50) NOT NULL DEFAULT '', Ngay_duyet timestamp, Ghi_chu varchar(500) NOT NULL DEFAULT '',
     PRIMARY KEY (ID_sv, ID_mon, Hoc_ky, Nam_hoc)
 );
 -- Equivalent subjects, bonus points, stored report layouts, elective groups, conduct marks
 CREATE TABLE IF NOT EXISTS svMonHocTuongDuong (ID_mon integer NOT NULL, ID_mon1 integer NOT NULL, So_tin_chi numeric NOT NULL DEFAULT 0, So_tin_chi1 numeric NOT NULL DEFAULT 0, PRIMARY KEY (ID_mon, ID_mon1));
-CREATE TABLE IF NOT EXISTS svDiemThuongToanKhoa (ID_sv integer PRIMARY KEY, Diem numeric NOT NULL DEFAULT 0, Ly_do varchar(500) NOT NULL DEFAULT '', Locked integer NOT NULL DEFAULT 0);
+CREATE TABLE IF NOT EXISTS svDiemThuongToanKhoa (ID_sv integer PRIMARY KEY, Diem numeric NOT NULL DEFAULT 0, Ly_do varchar(500) NOT NULL DEFAULT '', Locked bit_ NOT NULL DEFAULT 0);
 CREATE TABLE IF NOT EXISTS svBaoCaoNoiDung (Ten_bao_cao varchar(200) PRIMARY KEY, Noi_dung text NOT NULL DEFAULT '');
 CREATE TABLE IF NOT EXISTS svChuongTrinhDaoTaoNhomTuChon (ID_dt integer NOT NULL, Nhom_tu_chon integer NOT NULL, So_mon_chon integer NOT NULL DEFAULT 1, PRIMARY KEY (ID_dt, Nhom_tu_chon));
 CREATE TABLE IF NOT EXISTS svDiemRenLuyen (ID_sv integer NOT NULL, Hoc_ky integer NOT NULL, Nam_hoc varchar(20) NOT NULL, Diem numeric NOT NULL DEFAULT 0, PRIMARY KEY (ID_sv, Hoc_ky, Nam_hoc));
@@ -270,12 +270,12 @@ ALTER TABLE svDanhSachLuanVan ADD COLUMN IF NOT EXISTS Don_vi_cong_tac varchar(2
 ALTER TABLE svDanhSachLuanVan ADD COLUMN IF NOT EXISTS Ho_ten_huong_dan1 varchar(200) NOT NULL DEFAULT '';
 ALTER TABLE svDanhSachLuanVan ADD COLUMN IF NOT EXISTS Hoc_ham_huong_dan1 varchar(100) NOT NULL DEFAULT '';
 ALTER TABLE svDanhSachLuanVan ADD COLUMN IF NOT EXISTS ID_cb_huong_dan1 integer NOT NULL DEFAULT 0;
-ALTER TABLE svDanhSachLuanVan ADD COLUMN IF NOT EXISTS Duyet_huong_dan integer NOT NULL DEFAULT 0;
-ALTER TABLE svDanhSachLuanVan ADD COLUMN IF NOT EXISTS Duyet_phan_bien integer NOT NULL DEFAULT 0;
+ALTER TABLE svDanhSachLuanVan ADD COLUMN IF NOT EXISTS Duyet_huong_dan bit_ NOT NULL DEFAULT 0;
+ALTER TABLE svDanhSachLuanVan ADD COLUMN IF NOT EXISTS Duyet_phan_bien bit_ NOT NULL DEFAULT 0;
 ALTER TABLE svDanhSachLuanVan ADD COLUMN IF NOT EXISTS Ngay_bao_ve timestamp;
 ALTER TABLE svDanhSachLuanVan ADD COLUMN IF NOT EXISTS Ngay_giao_de_tai timestamp;
 ALTER TABLE svDanhSachLuanVan ADD COLUMN IF NOT EXISTS ID_hoi_dong integer NOT NULL DEFAULT 0;
-ALTER TABLE svDanhSachLuanVan ADD COLUMN IF NOT EXISTS Hoan_thanh_sua_chua integer NOT NULL DEFAULT 0;
+ALTER TABLE svDanhSachLuanVan ADD COLUMN IF NOT EXISTS Hoan_thanh_sua_chua bit_ NOT NULL DEFAULT 0;
 CREATE TABLE IF NOT EXISTS svHoiDongBaoVeLuanVanTotNghiep (
     ID_hoi_dong serial PRIMARY KEY, Ten_hoi_dong varchar(200) NOT NULL DEFAULT '', Nam_hoc varchar(20) NOT NULL DEFAULT '', SoQD_hoi_dong varchar(50) NOT NULL DEFAULT '',
     NgayQD_hoi_dong timestamp, Ngay_bao_ve timestamp, Dia_diem_bao_ve varchar(200) NOT NULL DEFAULT '',

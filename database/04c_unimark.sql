@@ -22,9 +22,9 @@ ALTER TABLE svDanhSachTotNghiep ADD COLUMN IF NOT EXISTS Xep_loai_tot_nghiep var
 ALTER TABLE svDanhSachTotNghiep ADD COLUMN IF NOT EXISTS CreateUserName varchar(50) GENERATED ALWAYS AS (UserName) STORED;
 ALTER TABLE svDanhSachTotNghiep ADD COLUMN IF NOT EXISTS CreateDate timestamp GENERATED ALWAYS AS (Ngay_xet) STORED;
 -- The papers handed back, under the names the documents tab reads.
-ALTER TABLE svDanhSachTotNghiep ADD COLUMN IF NOT EXISTS Bang_diem_TN integer GENERATED ALWAYS AS (Bang_diem_TN_da_tra) STORED;
-ALTER TABLE svDanhSachTotNghiep ADD COLUMN IF NOT EXISTS Bang_TN integer GENERATED ALWAYS AS (Bang_TN_da_tra) STORED;
-ALTER TABLE svDanhSachTotNghiep ADD COLUMN IF NOT EXISTS Ban_sao_BTN integer GENERATED ALWAYS AS (Ban_sao_BTN_da_tra) STORED;
+ALTER TABLE svDanhSachTotNghiep ADD COLUMN IF NOT EXISTS Bang_diem_TN bit_ GENERATED ALWAYS AS (Bang_diem_TN_da_tra) STORED;
+ALTER TABLE svDanhSachTotNghiep ADD COLUMN IF NOT EXISTS Bang_TN bit_ GENERATED ALWAYS AS (Bang_TN_da_tra) STORED;
+ALTER TABLE svDanhSachTotNghiep ADD COLUMN IF NOT EXISTS Ban_sao_BTN bit_ GENERATED ALWAYS AS (Ban_sao_BTN_da_tra) STORED;
 -- The thesis subject and up to three condition (DK) and graduation exam (TN) subjects with their marks (blank: none).
 ALTER TABLE svDanhSachTotNghiep ADD COLUMN IF NOT EXISTS Ten_mon_khoa_luan varchar(300) NOT NULL DEFAULT '';
 ALTER TABLE svDanhSachTotNghiep ADD COLUMN IF NOT EXISTS TBCHP_Mon_khoa_luan numeric;

@@ -13,10 +13,10 @@ ALTER TABLE hrHoSoChinh ADD COLUMN IF NOT EXISTS Ma_can_bo varchar(50), ADD COLU
     ADD COLUMN IF NOT EXISTS ID_phong_ban integer, ADD COLUMN IF NOT EXISTS ID_trang_thai_lam_viec integer;
 CREATE TABLE IF NOT EXISTS hrBienCheHopDong (ID_bien_che_hop_dong serial PRIMARY KEY);
 ALTER TABLE hrBienCheHopDong ADD COLUMN IF NOT EXISTS ID_can_bo integer, ADD COLUMN IF NOT EXISTS ID_loai_hop_dong integer,
-    ADD COLUMN IF NOT EXISTS Hieu_luc_hop_dong integer, ADD COLUMN IF NOT EXISTS Ngay_bat_dau_hop_dong timestamp;
+    ADD COLUMN IF NOT EXISTS Hieu_luc_hop_dong bit_, ADD COLUMN IF NOT EXISTS Ngay_bat_dau_hop_dong timestamp;
 CREATE TABLE IF NOT EXISTS hrBoNhiemChucVu (ID_bo_nhiem_chuc_vu serial PRIMARY KEY);
 ALTER TABLE hrBoNhiemChucVu ADD COLUMN IF NOT EXISTS ID_can_bo integer, ADD COLUMN IF NOT EXISTS ID_chuc_vu integer,
-    ADD COLUMN IF NOT EXISTS Trang_thai_hieu_luc integer, ADD COLUMN IF NOT EXISTS Tu_ngay_bo_nhiem timestamp;
+    ADD COLUMN IF NOT EXISTS Trang_thai_hieu_luc bit_, ADD COLUMN IF NOT EXISTS Tu_ngay_bo_nhiem timestamp;
 CREATE TABLE IF NOT EXISTS hrBaoHiemQuanTrinh (ID_bao_hiem serial PRIMARY KEY);
 ALTER TABLE hrBaoHiemQuanTrinh ADD COLUMN IF NOT EXISTS ID_can_bo integer, ADD COLUMN IF NOT EXISTS So_thang_dong_bao_hiem integer;
 CREATE TABLE IF NOT EXISTS hrLuong (ID_can_bo integer PRIMARY KEY);
@@ -40,8 +40,8 @@ ALTER TABLE hrBacLuong ADD COLUMN IF NOT EXISTS He_so_luong numeric;
 -- Chuc_vu, Trach_nhiem, Uu_dai (0/1): the type is for a post, for a responsibility, a preference.
 CREATE TABLE IF NOT EXISTS hrLoaiPhuCap (ID_loai_phu_cap serial PRIMARY KEY);
 ALTER TABLE hrLoaiPhuCap ADD COLUMN IF NOT EXISTS Ma_phu_cap varchar(50), ADD COLUMN IF NOT EXISTS Ten_phu_cap varchar(200),
-    ADD COLUMN IF NOT EXISTS Chuc_vu integer DEFAULT 0, ADD COLUMN IF NOT EXISTS Trach_nhiem integer DEFAULT 0,
-    ADD COLUMN IF NOT EXISTS Uu_dai integer DEFAULT 0, ADD COLUMN IF NOT EXISTS He_so_phu_cap numeric DEFAULT 0;
+    ADD COLUMN IF NOT EXISTS Chuc_vu bit_ DEFAULT 0, ADD COLUMN IF NOT EXISTS Trach_nhiem bit_ DEFAULT 0,
+    ADD COLUMN IF NOT EXISTS Uu_dai bit_ DEFAULT 0, ADD COLUMN IF NOT EXISTS He_so_phu_cap numeric DEFAULT 0;
 -- Ben_vo_chong 1: a relation on the spouse's side (for the CV's two family lists).
 CREATE TABLE IF NOT EXISTS hrQuanHe (ID_quan_he serial PRIMARY KEY);
 ALTER TABLE hrQuanHe ADD COLUMN IF NOT EXISTS Quan_he varchar(100), ADD COLUMN IF NOT EXISTS Ben_vo_chong integer DEFAULT 0;
@@ -165,7 +165,7 @@ CREATE TABLE IF NOT EXISTS hrQuanHeGiaDinh (
     Nghe_nghiep_gia_dinh varchar(300),
     Noi_lam_viec_gia_dinh varchar(300),
     Noi_o_hien_nay_gia_dinh varchar(300),
-    La_nguoi_phu_thuoc integer NOT NULL DEFAULT 0,
+    La_nguoi_phu_thuoc bit_ NOT NULL DEFAULT 0,
     Ghi_chu_gia_dinh varchar(1000),
     CreateUserName varchar(50), CreateDate timestamp, ModifyUserName varchar(50), ModifyDate timestamp
 );
@@ -205,7 +205,7 @@ CREATE TABLE IF NOT EXISTS hrThoiGianGianDoan (
     Tu_ngay timestamp,
     Den_ngay timestamp,
     Noi_dung_gian_doan varchar(1000),
-    Khong_xet_len_luong integer NOT NULL DEFAULT 0
+    Khong_xet_len_luong bit_ NOT NULL DEFAULT 0
 );
 CREATE TABLE IF NOT EXISTS hrThongTinKhac (
     id_thong_tin_khac serial PRIMARY KEY,

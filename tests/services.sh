@@ -2,7 +2,8 @@
 #   start_db DIR PORT       a fresh PostgreSQL cluster in DIR on 127.0.0.1:PORT, database evrenia
 #                           loaded from database/*.sql in name order
 #   reset_db                the database evrenia anew from the loaded one
-#   start_data_server PORT  the data API server stand-in (stubs/DataServer) on 127.0.0.1:PORT
+#   start_data_server PORT  the data API server stand-in (stubs/DataServer) on 127.0.0.1:PORT; it reads
+#                           database/ for the columns' declared names and bit_ columns
 #   start_xvfb              an X display on a free number (DISPLAY is set)
 #   stop_services           stops all of them
 ROOT=${ROOT:-$(cd "$(dirname "${BASH_SOURCE[0]}")/.." && pwd)}
@@ -31,7 +32,7 @@ reset_db() {
 start_data_server() {
     local port=$1
     dotnet "$(find "$ROOT/stubs/DataServer/bin${BUILD_SLOT:+.$BUILD_SLOT}" -name DataServer.dll | head -1)" "$port" \
-        "Host=127.0.0.1;Port=$PGPORT;Username=postgres;Database=evrenia;Pooling=false" >"${LOGDIR:-/tmp}/dataserver.log" 2>&1 &
+        "Host=127.0.0.1;Port=$PGPORT;Username=postgres;Database=evrenia;Pooling=false" "$ROOT/database" >"${LOGDIR:-/tmp}/dataserver.log" 2>&1 &
     PIDS+=($!)
     for _ in $(seq 1 100); do
         curl -s -o /dev/null -X POST --data '<call op="ping"><text/></call>' "http://127.0.0.1:$port/udb" && return 0

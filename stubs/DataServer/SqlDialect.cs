@@ -20,9 +20,12 @@ static class SqlDialect
         cmd.ExecuteNonQuery();
     }
 
+    public static string FunctionName(string name) =>
+        Regex.Replace(name.Trim(), @"^(\[?dbo\]?\.)", "", RegexOptions.IgnoreCase).Trim('[', ']').ToLowerInvariant();
+
     public static string CallFunction(string name, List<string> paramNames)
     {
-        var fn = Regex.Replace(name.Trim(), @"^(\[?dbo\]?\.)", "", RegexOptions.IgnoreCase).Trim('[', ']');
+        var fn = FunctionName(name);
         var args = string.Join(", ", paramNames.Select(n => $"{n.ToLowerInvariant()} => @{n}"));
         return $"SELECT * FROM {fn.ToLowerInvariant()}({args})";
     }

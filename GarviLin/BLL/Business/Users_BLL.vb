@@ -53,7 +53,7 @@ Namespace GarviLin.BLL.Business
             obj.PassWord = dr("PassWord").ToString
             obj.FullName = dr("FullName").ToString
             obj.Email = dr("Email").ToString
-            obj.Active = CInt("0" & dr("Active").ToString)
+            obj.Active = If(CBool(dr("Active")), 1, 0)
             obj.Supervisor = CInt("0" & dr("Supervisor").ToString)
             obj.UserGroup = CInt("0" & dr("UserGroup").ToString)
             obj.ID_dv = dr("ID_dv").ToString
