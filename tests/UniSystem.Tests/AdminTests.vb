@@ -64,15 +64,21 @@ Public Class AdminTests
     Public Sub RightsOfARoleAreTickedAndSaved()
         StandIns.Admin()
         Dim id As Integer = CInt(Db.Scalar("INSERT INTO htVaiTro (Ten_vai_tro) VALUES ('Quản lý đơn vị') RETURNING ID_vai_tro"))
+        Db.Exec("INSERT INTO htVaiTroQuyen (ID_vai_tro, ID_quyen, Them, Sua, Xoa) VALUES (@id, 921, 1, 0, 0), (@id, 922, 1, 1, 1)", Db.P("@id", id))
+        Dim ticked As New List(Of String)
         Ui.Run(Sub()
                    Using d As New DialogCloser()
                        d.OnForm = Function(f)
                                       Dim q = TryCast(f, frmVaiTroGanQuyen)
                                       If q Is Nothing Then Return False
-                                      For Each idq As Integer In {921, 922}
-                                          StandIns.SetCell(q.grdQuyen, "ID_quyen", idq, "Chon", 1)
-                                          StandIns.SetCell(q.grdQuyen, "ID_quyen", idq, "Them", 1)
+                                      q.cmbPhan_he.SelectedIndex = q.cmbPhan_he.FindStringExact("Quản trị hệ thống")
+                                      For Each r As DataGridViewRow In q.grdQuyen.Rows
+                                          Dim marks As String = String.Join("", {"Chon", "Them", "Sua", "Xoa"}.Select(Function(c) If(Equals(r.Cells(c).FormattedValue, True), "x", "-")))
+                                          If marks <> "----" Then ticked.Add(CType(r.DataBoundItem, DataRowView)("ID_quyen").ToString & marks)
                                       Next
+                                      StandIns.ClickCell(q.grdQuyen, "ID_quyen", 922, "Chon")
+                                      StandIns.ClickCell(q.grdQuyen, "ID_quyen", 931, "Chon")
+                                      StandIns.ClickCell(q.grdQuyen, "ID_quyen", 931, "Sua")
                                       q.BeginInvoke(Sub()
                                                         StandIns.Click(q.cmdSave)
                                                         q.Close()
@@ -86,10 +92,9 @@ Public Class AdminTests
                        frm.Close()
                    End Using
                End Sub)
-        Dim dt As DataTable = Db.Table("SELECT ID_quyen, Them, Sua FROM htVaiTroQuyen WHERE ID_vai_tro = @id ORDER BY ID_quyen", Db.P("@id", id))
-        Assert.Equal({921, 922}, dt.Rows.Cast(Of DataRow).Select(Function(r) CInt(r("ID_quyen"))).ToArray)
-        Assert.Equal(1, CInt(dt.Rows(0)("Them")))
-        Assert.Equal(0, CInt(dt.Rows(0)("Sua")))
+        Assert.Equal({"921xx--", "922xxxx"}, ticked)
+        Dim dt As DataTable = Db.Table("SELECT ID_quyen, CAST(Them AS integer), CAST(Sua AS integer) FROM htVaiTroQuyen WHERE ID_vai_tro = @id ORDER BY ID_quyen", Db.P("@id", id))
+        Assert.Equal({"921|1|0", "931|0|1"}, dt.Rows.Cast(Of DataRow).Select(Function(r) String.Join("|", r.ItemArray)))
     End Sub
 
     <Fact>

@@ -51,22 +51,22 @@ Namespace GarviLin.BLL.Business
 
         ''' <summary>Every right of every subsystem; Chon = 1 and Them/Sua/Xoa where the role has it.</summary>
         Public Function Load_VaiTroQuyen_List(ByVal ID_vai_tro As Integer) As DataTable
-            Return UDB.SelectTable("SELECT CASE WHEN vq.ID_quyen IS NULL THEN 0 ELSE 1 END AS Chon, q.ID_quyen, q.ID_ph, p.Ten_phan_he, q.Ten_quyen, " & _
-                "COALESCE(vq.Them, 0) AS Them, COALESCE(vq.Sua, 0) AS Sua, COALESCE(vq.Xoa, 0) AS Xoa " & _
+            Return UDB.SelectTable("SELECT vq.ID_quyen IS NOT NULL AS Chon, q.ID_quyen, q.ID_ph, p.Ten_phan_he, q.Ten_quyen, " & _
+                "COALESCE(vq.Them, 0) = 1 AS Them, COALESCE(vq.Sua, 0) = 1 AS Sua, COALESCE(vq.Xoa, 0) = 1 AS Xoa " & _
                 "FROM htQuyen q JOIN htPhanHe p ON p.ID_ph = q.ID_ph " & _
                 "LEFT JOIN htVaiTroQuyen vq ON vq.ID_quyen = q.ID_quyen AND vq.ID_vai_tro = @ID_vai_tro " & _
                 "ORDER BY q.ID_ph, q.ID_nhom_quyen, q.STT, q.ID_quyen", New SqlParameter("@ID_vai_tro", ID_vai_tro))
         End Function
 
-        ''' <summary>The role's rights become the rows of dt with Chon = 1.</summary>
+        ''' <summary>The role's rights become the rows of dt ticked in Chon.</summary>
         Public Function Update_VaiTroQuyen(ByVal ID_vai_tro As Integer, ByVal dt As DataTable) As Integer
             Dim n As Integer = 0
             UDB.Execute("DELETE FROM htVaiTroQuyen WHERE ID_vai_tro = @ID_vai_tro", New SqlParameter("@ID_vai_tro", ID_vai_tro))
             For Each dr As DataRow In dt.Rows
-                If CInt(dr("Chon")) = 1 Then
+                If CBool(dr("Chon")) Then
                     UDB.Execute("INSERT INTO htVaiTroQuyen (ID_vai_tro, ID_quyen, Them, Sua, Xoa) VALUES (@ID_vai_tro, @ID_quyen, @Them, @Sua, @Xoa)", _
                         New SqlParameter("@ID_vai_tro", ID_vai_tro), New SqlParameter("@ID_quyen", dr("ID_quyen")), _
-                        New SqlParameter("@Them", CInt(dr("Them"))), New SqlParameter("@Sua", CInt(dr("Sua"))), New SqlParameter("@Xoa", CInt(dr("Xoa"))))
+                        New SqlParameter("@Them", If(CBool(dr("Them")), 1, 0)), New SqlParameter("@Sua", If(CBool(dr("Sua")), 1, 0)), New SqlParameter("@Xoa", If(CBool(dr("Xoa")), 1, 0)))
                     n += 1
                 End If
             Next
