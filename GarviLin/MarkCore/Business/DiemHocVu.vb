@@ -123,7 +123,8 @@ Namespace GarviLin.MarkCore.Business
             Dim ky As Integer = Ma_ky(If(Hoc_ky = 0, 9, Hoc_ky), Nam_hoc)
             For Each sv As DataRow In dtSV.Rows
                 Dim tat_ca As New List(Of DataRow), trong_ky As New List(Of DataRow), dat As New List(Of DataRow)
-                For Each r As DataRow In dtDiem.Select("ID_sv=" & sv("ID_sv").ToString())
+                ' The main programme's review counts its own marks only, not a second major's.
+                For Each r As DataRow In dtDiem.Select("ID_sv=" & sv("ID_sv").ToString() & If(Nganh2, "", " AND ID_dt=" & Val(sv("ID_dt").ToString())))
                     Dim k As Integer = Ma_ky(CInt(r("Hoc_ky")), r("Nam_hoc").ToString())
                     If k > ky Then Continue For
                     tat_ca.Add(r)
