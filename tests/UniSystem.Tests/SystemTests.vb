@@ -25,19 +25,22 @@ Public Class SystemTests
     <Fact>
     Public Sub RegulationParameterIsChanged()
         StandIns.Admin()
-        Dim id As Integer = CInt(Db.Scalar("INSERT INTO svThamSoQuyChe (Quy_che, Nhom_quy_che, Ma_tham_so, Ten_tham_so, Gia_tri) VALUES (1, 'Tốt nghiệp', 'TBC_tot_nghiep', 'Trung bình tốt nghiệp', '2') RETURNING ID_tham_so_qc"))
+        Dim shown As Integer
         Dim msgs As List(Of String) = Ui.Run(Function()
             Using d As New DialogCloser()
                 Dim frm As New frmThamSoQuyChe
                 frm.Show()
-                StandIns.SetCell(frm.grdThamSoQC, "ID_tham_so_qc", id, "Gia_tri", "2.5")
+                shown = frm.grdThamSoQC.Rows.Count
+                StandIns.TypeIn(frm.grdThamSoQC, "Ma_tham_so", "Thi_he_so", "Gia_tri", "70")
                 StandIns.Click(frm.cmdSave)
                 frm.Close()
                 Return d.Messages
             End Using
         End Function)
+        ' The seeded parameters of the programmes' regulation (1), the one the window offers first.
+        Assert.Equal(CInt(Db.Scalar("SELECT COUNT(*) FROM svThamSoQuyChe WHERE Quy_che = 1")), shown)
         Assert.Contains("Đã thay đổi 1 tham số quy chế thành công ", msgs)
-        Assert.Equal(2.5, CDbl(Db.Scalar("SELECT Gia_tri FROM svThamSoQuyChe WHERE ID_tham_so_qc = @id", Db.P("@id", id))), 3)
+        Assert.Equal(70, CInt(New GarviLin.MarkCore.Entity.QuyCheDiem(1).ThamSo("Thi_he_so")))
     End Sub
 
     <Fact>
