@@ -11,7 +11,7 @@ Partial Public Class frmNhapKhauDuLieu
 
             If CheckInputData() = False Then Exit Sub
             ' The import is chosen by the item's position in the combo box, so reordering its
-            ' items changes which import runs. Positions 8, 12, 14, 15, 20 and 21 do nothing.
+            ' items changes which import runs.
             If cmbLoaiDuLieu.SelectedIndex = 0 Then : Import_HoSoChinh(False)
             ElseIf cmbLoaiDuLieu.SelectedIndex = 1 Then : Import_HoSoChinhTri(False)
             ElseIf cmbLoaiDuLieu.SelectedIndex = 2 Then : Import_QuanHeGiaDinh(False)
@@ -20,18 +20,20 @@ Partial Public Class frmNhapKhauDuLieu
             ElseIf cmbLoaiDuLieu.SelectedIndex = 5 Then : Import_Luong_HienTai(False)
             ElseIf cmbLoaiDuLieu.SelectedIndex = 6 Then : Import_Luong_QuaTrinh(False)
             ElseIf cmbLoaiDuLieu.SelectedIndex = 7 Then : Import_PhuCap_QuaTrinh(False)
-            ElseIf cmbLoaiDuLieu.SelectedIndex = 8 Then
+            ElseIf cmbLoaiDuLieu.SelectedIndex = 8 Then : Import_QuaTrinh(GetType(PhuCapThamNien), New PhuCapThamNien_BLL, "Insert_PhuCapThamNien", "ID_chuc_danh", "hrChucDanh")
             ElseIf cmbLoaiDuLieu.SelectedIndex = 9 Then : Import_BaoHiem_QuaTrinh(False)
             ElseIf cmbLoaiDuLieu.SelectedIndex = 10 Then : Import_QuaTrinh_CongTac_TrongNuoc(False)
             ElseIf cmbLoaiDuLieu.SelectedIndex = 11 Then : Import_QuaTrinh_CongTac_NuocNgoai(False)
-            ElseIf cmbLoaiDuLieu.SelectedIndex = 12 Then
+            ElseIf cmbLoaiDuLieu.SelectedIndex = 12 Then : Import_QuaTrinh(GetType(DaiBieuQHHDND), New DaiBieuQHHDND_BLL, "Insert_DaiBieuQHHDND")
             ElseIf cmbLoaiDuLieu.SelectedIndex = 13 Then : Import_BoNhiem_ChucVu(False)
-            ElseIf cmbLoaiDuLieu.SelectedIndex = 14 Then
-            ElseIf cmbLoaiDuLieu.SelectedIndex = 15 Then
+            ElseIf cmbLoaiDuLieu.SelectedIndex = 14 Then : Import_QuaTrinh(GetType(ChucVuDangDoan), New ChucVuDangDoan_BLL, "Insert_ChucVuDangDoan", "ID_chuc_vu_dang", "hrChucVuDang")
+            ElseIf cmbLoaiDuLieu.SelectedIndex = 15 Then : Import_QuaTrinh(GetType(MienNhiemChucVu), New MienNhiemChucVu_BLL, "Insert_MienNhiemChucVu")
             ElseIf cmbLoaiDuLieu.SelectedIndex = 16 Then : Import_DaoTao_ChuyenMon(False)
             ElseIf cmbLoaiDuLieu.SelectedIndex = 17 Then : Import_DaoTao_BoiDuong(False)
             ElseIf cmbLoaiDuLieu.SelectedIndex = 18 Then : Import_KhenThuong(False)
             ElseIf cmbLoaiDuLieu.SelectedIndex = 19 Then : Import_KyLuat(False)
+            ElseIf cmbLoaiDuLieu.SelectedIndex = 20 Then : Import_QuaTrinh(GetType(DeTaiNghienCuuKhoaHoc), New DeTaiNghienCuuKhoaHoc_BLL, "Insert_DeTaiNghienCuuKhoaHoc")
+            ElseIf cmbLoaiDuLieu.SelectedIndex = 21 Then : Import_QuaTrinh(GetType(SachXuatBan), New SachXuatBan_BLL, "Insert_SachXuatBan")
             ElseIf cmbLoaiDuLieu.SelectedIndex = 22 Then : Import_PhuCap_HienTai(False)
             Else
             End If

@@ -277,7 +277,7 @@ Partial Public Class frmNhapKhauDuLieu
                         End If
                     Else
                         If ojb.Ma_can_bo <> "" And ojb.Ho_ten <> "" Then
-                            oBo.Update_HoSoChinh_TheoMa(ojb)
+                            oBo.Update_HoSoChinh_TheoMa(ojb, dtSrc.Columns)
                         Else
                             Dim drow As DataRow = dtNotImport.NewRow
                             drow.ItemArray = row.ItemArray

@@ -1,0 +1,62 @@
+Imports ClosedXML.Excel
+Imports CYRITOR
+
+''' <summary>Data imported from a workbook through the import window (menu 4202), each kind as its combo lists it.</summary>
+Public Class ImportTests
+    ''' <summary>Writes the sheet (field names, a caption row, then the data rows) and imports it as kind Loai, opening it through the window's file dialog.</summary>
+    Private Shared Function Import(ByVal Loai As Integer, ByVal ParamArray rows As Object()()) As List(Of String)
+        Dim file As String = IO.Path.Combine(IO.Path.GetTempPath(), "nhap6d_" & Loai & ".xlsx")
+        Using wb As New XLWorkbook()
+            Dim ws = wb.Worksheets.Add("Nhap")
+            For r As Integer = 0 To rows.Length - 1
+                For c As Integer = 0 To rows(r).Length - 1
+                    ws.Cell(r + 1, c + 1).Value = rows(r)(c)
+                Next
+            Next
+            wb.SaveAs(file)
+        End Using
+        Return DossierTests.Run(Sub(d)
+                                    d.OnForm = Function(f)
+                                                   If f.GetType().Name <> "DialogForm" Then Return False
+                                                   Dim box = f.Controls.Cast(Of Control).SelectMany(Function(c) c.Controls.Cast(Of Control)).Concat(f.Controls.Cast(Of Control)) _
+                                                       .OfType(Of ComboBox).First(Function(x) x.DropDownStyle = ComboBoxStyle.DropDown)
+                                                   box.Text = file
+                                                   CType(f.AcceptButton, Button).PerformClick()
+                                                   Return True
+                                               End Function
+                                    Dim frm As New frmNhapKhauDuLieu
+                                    frm.Show()
+                                    frm.cmdOpen.PerformClick()
+                                    frm.cmbLoaiDuLieu.SelectedIndex = Loai
+                                    frm.cmdUpdate.PerformClick()
+                                    frm.Close()
+                                End Sub)
+    End Function
+
+    ''' <summary>A sheet of main data changes the columns it holds; the birth date, department and status it lacks stay.</summary>
+    <Fact>
+    Public Sub MainDataSheetChangesOnlyItsColumns()
+        Dim id As Integer = HrTestData.CanBo("IM6D1", "Ngô Văn Nhập", New Date(1958, 2, 2), 0)
+        Db.Exec("UPDATE hrHoSoChinh SET ID_trang_thai_lam_viec = 2 WHERE ID_can_bo = @ID", Db.P("@ID", id))
+        Dim msgs = Import(0, {"Ma_can_bo", "Ho_ten", "Email"}, {"Mã cán bộ", "Họ tên", "Thư"}, {"IM6D1", "Ngô Văn Nhập Mới", "nhap@example.org"})
+        Assert.Contains("Bạn đã cập nhật dữ liệu thành công", msgs.Last())
+        Dim dr As DataRow = Db.Table("SELECT Ho_ten, Email, Ngay_sinh, ID_phong_ban, ID_trang_thai_lam_viec FROM hrHoSoChinh WHERE ID_can_bo = @ID", Db.P("@ID", id)).Rows(0)
+        Assert.Equal("Ngô Văn Nhập Mới|nhap@example.org", dr("Ho_ten").ToString & "|" & dr("Email").ToString)
+        Assert.Equal(New Date(1958, 2, 2), CDate(dr("Ngay_sinh")))
+        Assert.Equal(HrTestData.ID_phong_ban, CInt(dr("ID_phong_ban")))
+        Assert.Equal(2, CInt(dr("ID_trang_thai_lam_viec")))
+    End Sub
+
+    ''' <summary>A sheet of research projects (a kind the staff's tabs keep) adds each to its person; a code not found is listed.</summary>
+    <Fact>
+    Public Sub ResearchSheetAddsEachProjectToItsPerson()
+        Dim id As Integer = HrTestData.CanBo("IM6D2", "Lý Thị Đề Tài", New Date(1979, 9, 9), 1)
+        Dim msgs = Import(20, {"Ma_can_bo", "Ten_de_tai", "Cap_thuc_hien_de_tai", "Tu_ngay_thuc_hien"}, {"Mã", "Tên đề tài", "Cấp", "Từ ngày"},
+                          {"IM6D2", "Vật liệu mới", "Bộ", New Date(2021, 3, 1)}, {"IM6DX", "Không ai", "Trường", New Date(2022, 1, 1)})
+        Assert.Contains("Bạn đã chuyển dữ liệu thành công", msgs.Last())
+        Dim dt As DataTable = Db.Table("SELECT Ten_de_tai, Cap_thuc_hien_de_tai, Tu_ngay_thuc_hien FROM hrDeTaiNghienCuuKhoaHoc WHERE ID_can_bo = @ID", Db.P("@ID", id))
+        Assert.Equal("Vật liệu mới|Bộ", dt.Rows(0)("Ten_de_tai").ToString & "|" & dt.Rows(0)("Cap_thuc_hien_de_tai").ToString)
+        Assert.Equal(New Date(2021, 3, 1), CDate(dt.Rows(0)("Tu_ngay_thuc_hien")))
+        Assert.Equal(0L, CLng(Db.Scalar("SELECT COUNT(*) FROM hrDeTaiNghienCuuKhoaHoc WHERE Ten_de_tai = 'Không ai'")))
+    End Sub
+End Class
