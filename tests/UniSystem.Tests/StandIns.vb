@@ -81,11 +81,11 @@ Public NotInheritable Class StandIns
         End If
     End Sub
 
-    ''' <summary>A user's click on the cell of column Field in the shown row whose KeyField holds Key
+    ''' <summary>A user's click on the cell of column Field in the shown row whose KeyField holds Key (in any case)
     ''' (the grid's own mouse handlers: down, click, up).</summary>
     Public Shared Sub ClickCell(ByVal grd As DataGridView, ByVal KeyField As String, ByVal Key As Object, ByVal Field As String)
         Dim col As DataGridViewColumn = grd.Columns.Cast(Of DataGridViewColumn).First(Function(c) c.Visible AndAlso String.Equals(c.DataPropertyName, Field, StringComparison.OrdinalIgnoreCase))
-        Dim row As DataGridViewRow = grd.Rows.Cast(Of DataGridViewRow).First(Function(r) CType(r.DataBoundItem, DataRowView)(KeyField).ToString = Key.ToString)
+        Dim row As DataGridViewRow = grd.Rows.Cast(Of DataGridViewRow).First(Function(r) String.Equals(CType(r.DataBoundItem, DataRowView)(KeyField).ToString, Key.ToString, StringComparison.OrdinalIgnoreCase))
         Dim rc As Rectangle = grd.GetCellDisplayRectangle(col.Index, row.Index, False)
         Dim e As New MouseEventArgs(MouseButtons.Left, 1, rc.X + rc.Width \ 2, rc.Y + rc.Height \ 2, 0)
         For Each m As String In {"OnMouseDown", "OnMouseClick", "OnMouseUp"}

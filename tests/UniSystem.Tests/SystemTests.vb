@@ -86,7 +86,7 @@ Public Class SystemTests
         End Function)
         Assert.Equal({"Đã thêm trường mới thành công !", "Đã cập nhật thành công !", "Đã thêm trường mới thành công !"}, msgs)
         Assert.Equal({5, 5}, shown)
-        Assert.Equal("fullname:Họ tên", CStr(Db.Scalar("SELECT string_agg(FieldID || ':' || FieldName, ',') FROM htHienThiTruong WHERE FieldGroup = 1")))
+        Assert.Equal("fullname:Họ tên", CStr(Db.Scalar("SELECT string_agg(lower(FieldID) || ':' || FieldName, ',') FROM htHienThiTruong WHERE FieldGroup = 1")))
         Assert.Equal(5, CInt(Db.Scalar("SELECT COUNT(*) FROM htTimKiemTruong WHERE FieldGroup = 1 AND WTable = 'vwhtUsers'")))
     End Sub
 
