@@ -391,7 +391,7 @@ Public Class PayTests
     Public Sub PayrollListsShowTheChosenFields()
         NgachLuong()
         Dim id As Integer = HrTestData.CanBo("BLB1", "Người xem lương", New Date(1984, 4, 4), 1)
-        Db.Exec("INSERT INTO hrLuong (ID_can_bo, ID_ngach_luong, Bac_luong, He_so_luong, Phan_tram_huong_luong, So_tien_luong, Ngay_huong_luong) VALUES (@ID, 9631, 3, 3.0, 100, 7020000, '2024-01-01')", Db.P("@ID", id))
+        Db.Exec("INSERT INTO hrLuong (ID_can_bo, ID_ngach_luong, Bac_luong, He_so_luong, Phan_tram_huong_luong, So_tien_luong, Ngay_huong_luong, Ngay_xet_luong_lan_sau) VALUES (@ID, 9631, 3, 3.0, 100, 7020000, '2024-01-01', '2027-01-01')", Db.P("@ID", id))
         Dim msgs = HrTestData.Run(Function()
                                       Using d As New DialogCloser()
                                           Dim frm As New frmQuanLyLuongThang
@@ -418,8 +418,9 @@ Public Class PayTests
     <Fact>
     Public Sub PayListsPrint()
         Dim id As Integer = NguoiLenLuong("INL1")
-        Db.Exec("INSERT INTO hrXetLenLuong (ID_can_bo, ID_ngach_luong, Nam_xet, Thang_xet, Dot_xet, Bac_luong_cu, Bac_luong_moi, He_so_luong_moi, Ngay_huong_luong_moi, Ngay_xet_len_luong_moi) " & _
-                "VALUES (@ID, 9631, 2025, 6, 1, 3, 4, 3.33, '2025-07-01', '2028-07-01')", Db.P("@ID", id))
+        Db.Exec("INSERT INTO hrXetLenLuong (ID_can_bo, ID_ngach_luong, Nam_xet, Thang_xet, Dot_xet, Bac_luong_cu, He_so_luong_cu, Phan_tram_huong_luong_cu, So_tien_luong_cu, " & _
+                "Ngay_huong_luong_cu, Bac_luong_moi, He_so_luong_moi, Phan_tram_huong_luong_moi, So_tien_luong_moi, Ngay_huong_luong_moi, Ngay_xet_len_luong_moi, Phan_tram_vuot_khung_moi) " & _
+                "VALUES (@ID, 9631, 2025, 6, 1, 3, 3.0, 100, 7020000, '2022-07-01', 4, 3.33, 100, 7792200, '2025-07-01', '2028-07-01', 0)", Db.P("@ID", id))
         Dim shown As New List(Of String)
         Dim msgs = HrTestData.Run(Function()
                                       Using d As New DialogCloser()
