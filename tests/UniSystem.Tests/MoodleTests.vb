@@ -18,7 +18,7 @@ Public Class MoodleTests
                 Dim frm As New frmMoodleUserSinhVien
                 frm.Show()
                 AccountTests.SelectClass(frm.trvLop, lop)
-                StandIns.SetCell(frm.grdViewDanhSachSinhVien, "Ma_sv", "SV900", "Chon", True)
+                StandIns.ClickCell(frm.grdViewDanhSachSinhVien, "Ma_sv", "SV900", "Chon")
                 StandIns.Click(frm.cmdCreateUserMoodle)
                 frm.Close()
                 Return d.Messages
@@ -55,7 +55,7 @@ Public Class MoodleTests
                 Dim frm As New frmMoodleUserSinhVien
                 frm.Show()
                 AccountTests.SelectClass(frm.trvLop, lop)
-                StandIns.SetCell(frm.grdViewUserMoodle, "username", "sv900", "Chon", True)
+                StandIns.ClickCell(frm.grdViewUserMoodle, "username", "sv900", "Chon")
                 StandIns.Click(frm.cmdDeleteUserMoodle)
                 frm.Close()
                 Return d.Messages
@@ -76,7 +76,7 @@ Public Class MoodleTests
                 Dim frm As New frmMoodleUserGiangVien
                 frm.Show()
                 frm.cmbKhoa.SelectedValue = 1
-                StandIns.SetCell(frm.grdViewDanhSachGiangVien, "ID_cb", cb, "Chon", True)
+                StandIns.ClickCell(frm.grdViewDanhSachGiangVien, "ID_cb", cb, "Chon")
                 StandIns.Click(frm.cmdCreateUserMoodle)
                 frm.Close()
                 Dim reg As New frmMoodleUserTeacherRegisterCourse
@@ -84,10 +84,10 @@ Public Class MoodleTests
                 reg.cmbCategories.SelectedIndex = 0
                 reg.cmbCourses.SelectedIndex = 0
                 reg.cmbKhoa.SelectedValue = 1
-                StandIns.SetCell(reg.grdViewUserMoodle, "username", "emdv", "Chon", True)
+                StandIns.ClickCell(reg.grdViewUserMoodle, "username", "emdv", "Chon")
                 StandIns.Click(reg.cmdRegisterCourse)
                 Assert.Equal("3", State()("enrolments")(0)("roleid").ToString)
-                StandIns.SetCell(reg.grdViewUserMoodle, "username", "emdv", "Chon", True)
+                ' The teacher stays ticked: the same tick takes him off the course.
                 StandIns.Click(reg.cmdRemoveCourse)
                 reg.Close()
                 Return d.Messages

@@ -10,7 +10,7 @@ Public Class SystemTests
                 Dim frm As New frmThamSoHeThong
                 frm.Show()
                 frm.cmbNhomThamso.SelectedValue = "Đơn vị"
-                StandIns.SetCell(frm.grdThamSoHeThong, "ID_tham_so", "Ten_truong", "Gia_tri", "Trường Đại học Mẫu")
+                StandIns.TypeIn(frm.grdThamSoHeThong, "ID_tham_so", "Ten_truong", "Gia_tri", "Trường Đại học Mẫu")
                 StandIns.Click(frm.cmdSave)
                 frm.Close()
                 Return d.Messages

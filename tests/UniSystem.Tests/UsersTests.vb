@@ -24,7 +24,7 @@ Public Class UsersTests
                                    Return True
                                ElseIf TypeOf f Is frmUsersGanVaiTro Then
                                    Dim g = CType(f, frmUsersGanVaiTro)
-                                   StandIns.SetCell(g.grdVaiTro, "ID_vai_tro", 1, "Chon", 1)
+                                   StandIns.ClickCell(g.grdVaiTro, "ID_vai_tro", 1, "Chon")
                                    g.BeginInvoke(Sub()
                                                      StandIns.Click(g.cmdSave)
                                                      g.Close()
@@ -80,7 +80,7 @@ Public Class UsersTests
                                ElseIf TypeOf f Is frmVaiTroGanLop Then
                                    Dim g = CType(f, frmVaiTroGanLop)
                                    g.cmbID_he.SelectedValue = 1
-                                   StandIns.SetCell(g.dgLop, "ID_lop", lop, "Chon", 1)
+                                   StandIns.ClickCell(g.dgLop, "ID_lop", lop, "Chon")
                                    g.BeginInvoke(Sub()
                                                      StandIns.Click(g.cmdAdd)
                                                      StandIns.Click(g.cmdSave)
@@ -89,7 +89,7 @@ Public Class UsersTests
                                    Return True
                                ElseIf TypeOf f Is frmUsersCoVanHocTap Then
                                    Dim c = CType(f, frmUsersCoVanHocTap)
-                                   StandIns.SetCell(c.grdLop, "ID_lop", lop, "Chon", True)
+                                   StandIns.ClickCell(c.grdLop, "ID_lop", lop, "Chon")
                                    c.BeginInvoke(Sub()
                                                      StandIns.Click(c.cmdSave)
                                                      c.Close()
