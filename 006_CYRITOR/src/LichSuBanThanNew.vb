@@ -159,7 +159,7 @@ Public Class LichSuBanThanNew
             ElseIf edit Then
                 oLichSuBanthan.Update_LichSuBanThan(oLichSuBanthanEntity)
             End If
-            Thongbao("Bạn đã cập nhật thành công thông tin về quan hệ gia đình !", MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
+            Thongbao("Bạn đã cập nhật thành công thông tin về lịch sử bản thân !", MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
             VisibleCmd(True)
             Enable_control(GroupBox1, False)
             ' The flags are cleared before the reload. Rebinding fires the selection handler,

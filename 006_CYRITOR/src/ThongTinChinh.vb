@@ -206,6 +206,7 @@ Public Class ThongTinChinh
                 ' missing date. Leaving the picker unchecked also avoids assigning a value below
                 ' DateTimePicker.MinDate.
                 If objEntityHoSoChinh.Ngay_sinh <> Nothing Then
+                    dtpNgay_sinh.Checked = True
                     dtpNgay_sinh.Value = objEntityHoSoChinh.Ngay_sinh
                 Else
                     dtpNgay_sinh.Checked = False
@@ -243,6 +244,7 @@ Public Class ThongTinChinh
 
                 txtSo_cmnd.Text = objEntityHoSoChinh.So_CMND
                 If objEntityHoSoChinh.Ngay_cap_CMND <> Nothing Then
+                    dtpNgay_cap_cmnd.Checked = True
                     dtpNgay_cap_cmnd.Value = objEntityHoSoChinh.Ngay_cap_CMND
                 Else
                     dtpNgay_cap_cmnd.Checked = False
@@ -260,6 +262,7 @@ Public Class ThongTinChinh
                 txtNoi_cap_bhxh.Text = objEntityHoSoChinh.Noi_cap_so_BHXH
 
                 If objEntityHoSoChinh.Ngay_cap_so_BHXH <> Nothing Then
+                    dtpNgay_cap_BHXH.Checked = True
                     dtpNgay_cap_BHXH.Value = objEntityHoSoChinh.Ngay_cap_so_BHXH
                 Else
                     dtpNgay_cap_BHXH.Checked = False
@@ -268,6 +271,7 @@ Public Class ThongTinChinh
                 chkCo_so_bhxh_khong.Checked = objEntityHoSoChinh.Co_so_BHXH_khong
 
                 If objEntityHoSoChinh.Ngay_tham_gia_BHXH <> Nothing Then
+                    dtpNgay_tham_gia_bhxh.Checked = True
                     dtpNgay_tham_gia_bhxh.Value = objEntityHoSoChinh.Ngay_tham_gia_BHXH
                 Else
                     dtpNgay_tham_gia_bhxh.Checked = False

@@ -54,12 +54,15 @@ Public Class ThongTinTuyenDung
             ' A Date compared with Nothing is compared with its default value, so an unset date
             ' leaves the picker as it is.
             If dtuyendung.Ngay_bat_dau_lam_viec <> Nothing Then
+                dtpNgay_bat_dau_lam_viec.Checked = True
                 dtpNgay_bat_dau_lam_viec.Value = dtuyendung.Ngay_bat_dau_lam_viec.Date
             End If
             If dtuyendung.Ngay_tuyen_dung <> Nothing Then
+                dtpNgay_tuyen_dung.Checked = True
                 dtpNgay_tuyen_dung.Value = dtuyendung.Ngay_tuyen_dung.Date
             End If
             If dtuyendung.Ngay_vao_nganh <> Nothing Then
+                dtpNgay_vao_nganh.Checked = True
                 dtpNgay_vao_nganh.Value = dtuyendung.Ngay_vao_nganh.Date
             End If
             txtNghe_nghiep_tuyen_dung.Text = dtuyendung.Nghe_nghiep_tuyen_dung
@@ -104,9 +107,9 @@ Public Class ThongTinTuyenDung
             dttd.ID_doi_tuong_can_bo = cmbID_doi_tuong_can_bo.SelectedValue
 
             ' Whether to insert or update is decided by the staff ID. The update is aimed at
-            ' mID_tuyen_dung, so Load_ThongTinTuyenDung must have run for this staff member first.
+            ' mID_tuyen_dung: the row Load_ThongTinTuyenDung read, or the one inserted on this visit.
             If bltd.CheckExist_hrTuyenDung(mID_can_bo) = False Then
-                bltd.Insert_TuyenDung(dttd)
+                mID_tuyen_dung = bltd.Insert_TuyenDung(dttd)
             Else
                 bltd.Update_TuyenDung(dttd, mID_tuyen_dung)
             End If

@@ -473,6 +473,7 @@ Public Class frmMain
             Me.Load_chuc_nang()
             Me.Panel_setting()
             Loader = True
+            Me.FormSelected(New frmBangDieuKhien, "")
         Else
             ' Without a login, no rights are loaded and the main window closes from inside Load.
             Me.Close()

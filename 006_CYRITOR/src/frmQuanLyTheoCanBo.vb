@@ -9,7 +9,8 @@ Public Class frmQuanLyTheoCanBo
     Friend WithEvents DonViCanBo1 As New NhanSuTimNhanh With {.Dock = DockStyle.Left, .Width = 320}
     Friend WithEvents TabQuaTrinh As New TabControl With {.Dock = DockStyle.Fill}
     Private mLoaders As New Dictionary(Of TabPage, Action(Of Integer))
-    Private mDaNap As New Dictionary(Of TabPage, Integer)
+    Private mDaNap As New Dictionary(Of TabPage, String)
+    Private mSoQD As New Dictionary(Of TabPage, Func(Of String))
     Protected mID_can_bo As Integer = 0
 
     Public Sub New()
@@ -24,6 +25,15 @@ Public Class frmQuanLyTheoCanBo
         pg.Controls.Add(ctl)
         TabQuaTrinh.TabPages.Add(pg)
         mLoaders(pg) = Loader
+    End Sub
+
+    ''' <summary>
+    ''' A tab of one decision for many people: shown, it loads the decision SoQD gives (the one
+    ''' picked in the person's tab, or none for a new one), whether a person is picked or not.
+    ''' </summary>
+    Protected Sub AddTab(ByVal Caption As String, ByVal ctl As Control, ByVal Loader As Action(Of String), ByVal SoQD As Func(Of String))
+        AddTab(Caption, ctl, Sub(ID_can_bo As Integer) Loader(SoQD()))
+        mSoQD(TabQuaTrinh.TabPages(TabQuaTrinh.TabPages.Count - 1)) = SoQD
     End Sub
 
     Private Sub frmQuanLyTheoCanBo_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
@@ -52,11 +62,14 @@ Public Class frmQuanLyTheoCanBo
 
     Private Sub Nap_tab()
         Dim pg As TabPage = TabQuaTrinh.SelectedTab
-        If pg Is Nothing OrElse mID_can_bo <= 0 Then Exit Sub
-        If mDaNap.ContainsKey(pg) AndAlso mDaNap(pg) = mID_can_bo Then Exit Sub
+        If pg Is Nothing OrElse (mID_can_bo <= 0 AndAlso Not mSoQD.ContainsKey(pg)) Then Exit Sub
+        Dim Khoa As String = If(mSoQD.ContainsKey(pg), mSoQD(pg)(), mID_can_bo.ToString)
+        If mDaNap.ContainsKey(pg) AndAlso mDaNap(pg) = Khoa Then Exit Sub
         Try
             mLoaders(pg)(mID_can_bo)
-            mDaNap(pg) = mID_can_bo
+            ' A decision saved for many people may change the person's own list: it loads anew.
+            If mSoQD.ContainsKey(pg) Then mDaNap.Clear()
+            mDaNap(pg) = Khoa
         Catch ex As Exception
             Thongbao(ex.Message, MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
         End Try

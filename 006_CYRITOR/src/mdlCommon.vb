@@ -61,7 +61,23 @@ Module mdlCommon
             .GridColor = Color.SandyBrown
             .SelectionMode = DataGridViewSelectionMode.RowHeaderSelect
             .MultiSelect = False
+            ' Mono: a grid begins an edit on entry even when it has no focus, and ending that edit
+            ' (a new filter or list) takes the keyboard; a tick stays in its cell until the cell is
+            ' left. Edit only in the grid the user is in, and commit a tick as it changes.
+            RemoveHandler .CellBeginEdit, AddressOf EditWhenFocused
+            AddHandler .CellBeginEdit, AddressOf EditWhenFocused
+            RemoveHandler .CellContentClick, AddressOf CommitTick
+            AddHandler .CellContentClick, AddressOf CommitTick
         End With
+    End Sub
+
+    Private Sub EditWhenFocused(ByVal sender As Object, ByVal e As DataGridViewCellCancelEventArgs)
+        If Not CType(sender, DataGridView).ContainsFocus Then e.Cancel = True
+    End Sub
+
+    Private Sub CommitTick(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs)
+        Dim grd As DataGridView = CType(sender, DataGridView)
+        If grd.IsCurrentCellInEditMode AndAlso TypeOf grd.CurrentCell Is DataGridViewCheckBoxCell Then grd.CommitEdit(DataGridViewDataErrorContexts.Commit)
     End Sub
 
     ''' <summary>

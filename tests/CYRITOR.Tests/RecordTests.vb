@@ -226,8 +226,8 @@ Public Class RecordTests
 
     ''' <summary>
     ''' The other record tabs of the dossier each add one record: professional training, work
-    ''' abroad, research project, published work, deputy's term, Party post, supervised student and
-    ''' own history.
+    ''' abroad, research project, published work, deputy's term, Party post and supervised student
+    ''' (the own history: StaffRecordTests).
     ''' </summary>
     <Fact>
     Public Sub EveryOtherRecordTabAddsARecord()
@@ -277,17 +277,12 @@ Public Class RecordTests
                                         sdh.txtTen_de_tai_hoc_vien.Text = "Luận văn 6a" : sdh.txtChuyen_nganh_hoc_vien.Text = "Toán"
                                         sdh.txtChuc_danh_huong_dan.Text = "Hướng dẫn chính"
                                         Fire(sdh, "cmdSave_Click")
-                                        Dim ls As New LichSuBanThanNew : f.Controls.Add(ls) : ls.Load_ThongTin_LichSuBanThan(id)
-                                        Fire(ls, "cmdAdd_Click_1")
-                                        ls.txtThoi_gian1.Text = "2004-2008"
-                                        ls.txtLichSuBanThan1.Text = "Giảng viên"
-                                        Fire(ls, "cmdSave_Click")
                                         f.Close()
                                     End Sub)
         Assert.Equal({"Bạn đã thêm mới thành công!", "Bạn đã thêm mới thành công!", "Bạn đã cập nhật thông tin đề tài khoa học!",
                       "Bạn đã cập nhật thành công thông tin công trình khoa học !", "Bạn đã thêm mới thành công!", "Bạn đã thêm mới thành công!",
-                      "Bạn đã thêm mới thành công!", "Bạn đã cập nhật thành công thông tin về quan hệ gia đình !"}, msgs.ToArray())
-        For Each t As String In {"hrDaoTaoChuyenMon", "hrCongTacNuocNgoai", "hrDeTaiNghienCuuKhoaHoc", "hrCongTrinhKhoaHoc", "hrDaiBieuQHHDND", "hrChucVuDangDoan", "hrCongTacSauDaiHoc", "hrLichSuBanThan"}
+                      "Bạn đã thêm mới thành công!"}, msgs.ToArray())
+        For Each t As String In {"hrDaoTaoChuyenMon", "hrCongTacNuocNgoai", "hrDeTaiNghienCuuKhoaHoc", "hrCongTrinhKhoaHoc", "hrDaiBieuQHHDND", "hrChucVuDangDoan", "hrCongTacSauDaiHoc"}
             Assert.True(CLng(Db.Scalar("SELECT COUNT(*) FROM " & t & " WHERE ID_can_bo = @ID", Db.P("@ID", id))) >= 1, t)
         Next
     End Sub

@@ -47,8 +47,7 @@ Public Class StartTests
                        tv.SelectedNode = tv.Nodes(3)
                        frm.GetType().GetMethod("trvChuc_nang_DoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(frm, New Object() {tv, EventArgs.Empty})
                        frm.GetType().GetMethod("trvChuc_nang_DoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(frm, New Object() {tv, EventArgs.Empty})
-                       Assert.Single(frm.MdiChildren)
-                       Assert.IsType(Of frmBaoCaoThongKe)(frm.MdiChildren(0))
+                       Assert.Single(frm.MdiChildren.OfType(Of frmBaoCaoThongKe)())
                        Assert.Equal(4604, mdlCommon.gFunctionID)
                    Finally
                        frm.Close()

@@ -20,8 +20,8 @@ Namespace GarviLin.BLL.Business
         End Function
 
         Public Function Insert_TuyenDung(ByVal obj As TuyenDung) As Integer
-            Return UDB.Execute("INSERT INTO hrTuyenDung (ID_can_bo, " & Fields & ", CreateUserName, CreateDate) VALUES (@ID_can_bo, @" & _
-                Fields.Replace(", ", ", @") & ", @CreateUserName, LOCALTIMESTAMP)", Params(obj, 0))
+            Return CInt(UDB.ExecuteScalar("INSERT INTO hrTuyenDung (ID_can_bo, " & Fields & ", CreateUserName, CreateDate) VALUES (@ID_can_bo, @" & _
+                Fields.Replace(", ", ", @") & ", @CreateUserName, LOCALTIMESTAMP) RETURNING ID_tuyen_dung", Params(obj, 0)))
         End Function
 
         Public Function Update_TuyenDung(ByVal obj As TuyenDung, ByVal ID_tuyen_dung As Integer) As Integer

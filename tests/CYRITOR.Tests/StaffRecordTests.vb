@@ -1,0 +1,236 @@
+''' <summary>Staff records kept through the dossier and the record windows of the staff menu.</summary>
+Public Class StaffRecordTests
+    ''' <summary>Opens the dossier of person ID on an inner tab, its outer tab and then itself clicked as a user does.</summary>
+    Private Shared Function Dossier(ByVal ID As Integer, ByVal Page As Func(Of frmHoSoNhanSu, TabPage)) As frmHoSoNhanSu
+        Dim frm As New frmHoSoNhanSu(Nothing, ID)
+        frm.Show()
+        Dim pg As TabPage = Page(frm)
+        UserInput.ClickTab(frm.TabNhanSu, CType(pg.Parent.Parent, TabPage))
+        UserInput.ClickTab(CType(pg.Parent, TabControl), pg)
+        Return frm
+    End Function
+
+    ''' <summary>Item 1: a foreign-language course entered on the short-course tab, printed for a person with no political record.</summary>
+    <Fact>
+    Public Sub CvPrintsACourseEnteredInTheDossier()
+        Dim id As Integer = HrTestData.CanBo("CV6S01", "Phạm Văn Khóa", New Date(1985, 6, 1), 0)
+        Dim msgs = DossierTests.Run(Sub(d)
+                                        Dim frm = Dossier(id, Function(f) f.Tab2BoiDuongNghiepVu)
+                                        With frm.QuaTrinhBoiDuongNghiepVu
+                                            .cmdAdd.PerformClick()
+                                            .cmbLoai_boi_duong.SelectedValue = 1
+                                            .txtTu_thang_nam_boi_duong.Text = "03/2015"
+                                            .txtTen_don_vi_boi_duong.Text = "Trung tâm ngoại ngữ"
+                                            .cmdSave.PerformClick()
+                                        End With
+                                        frm.cmdPrint.PerformClick()
+                                        frm.Close()
+                                    End Sub)
+        Assert.Equal("Bạn đã cập nhật thành công !|frmReportView", String.Join("|", msgs))
+    End Sub
+
+    ''' <summary>Item 2: a period of the person's history saved on the history tab shows in its list.</summary>
+    <Fact>
+    Public Sub HistorySavedShowsInTheList()
+        Dim id As Integer = HrTestData.CanBo("LS6S01", "Đỗ Thị Lịch", New Date(1984, 2, 2), 1)
+        Dim shown As String = ""
+        Dim msgs = DossierTests.Run(Sub(d)
+                                        Dim frm = Dossier(id, Function(f) f.Tab2LichSuBanThan)
+                                        With frm.LichSuBanThan
+                                            .cmdAdd.PerformClick()
+                                            .txtThoi_gian1.Text = "2000-2004"
+                                            .txtLichSuBanThan1.Text = "Sinh viên Trường Đại học Thử"
+                                            .cmdSave.PerformClick()
+                                            shown = .grdViewLichSuBanThan.Rows(0).Cells("LichSuBanThan1").FormattedValue.ToString
+                                        End With
+                                        frm.Close()
+                                    End Sub)
+        Assert.Equal("Bạn đã cập nhật thành công thông tin về lịch sử bản thân !", String.Join("|", msgs))
+        Assert.Equal("Sinh viên Trường Đại học Thử", shown)
+    End Sub
+
+    ''' <summary>Item 3: the main data of a person saved as loaded keeps the birth date and the ID card's date.</summary>
+    <Fact>
+    Public Sub MainDataSavedAsLoadedKeepsItsDates()
+        Dim id As Integer = HrTestData.CanBo("TC6S01", "Vũ Văn Chính", New Date(1979, 11, 30), 0)
+        Db.Exec("UPDATE hrHoSoChinh SET So_CMND = '012345678', Ngay_cap_CMND = '2010-04-05' WHERE ID_can_bo = @ID", Db.P("@ID", id))
+        Dim msgs = DossierTests.Run(Sub(d)
+                                        Dim frm = Dossier(id, Function(f) f.Tab2ThongTinChinh)
+                                        frm.HoSoChinh.cmdSave.PerformClick()
+                                        frm.Close()
+                                    End Sub)
+        Assert.Equal("Bạn đã cập nhật thành công thông tin nhân sự !", String.Join("|", msgs))
+        Dim r As DataRow = Db.Table("SELECT Ngay_sinh, Ngay_cap_CMND FROM hrHoSoChinh WHERE ID_can_bo = @ID", Db.P("@ID", id)).Rows(0)
+        Assert.Equal(New Date(1979, 11, 30), CDate(r("Ngay_sinh")).Date)
+        Assert.Equal(New Date(2010, 4, 5), CDate(r("Ngay_cap_CMND")).Date)
+    End Sub
+
+    ''' <summary>Item 4: recruitment data saved, changed and saved again on one visit.</summary>
+    <Fact>
+    Public Sub RecruitmentSavedTwiceOnOneVisit()
+        Dim id As Integer = HrTestData.CanBo("TD6S01", "Hoàng Văn Tuyển", New Date(1988, 8, 8), 0)
+        Dim msgs = DossierTests.Run(Sub(d)
+                                        Dim frm = Dossier(id, Function(f) f.Tab2TuyenDung)
+                                        With frm.TuyenDung
+                                            .txtDon_vi_tuyen_dung.Text = "Phòng tổ chức"
+                                            .dtpNgay_tuyen_dung.Checked = True
+                                            .dtpNgay_tuyen_dung.Value = New Date(2012, 9, 1)
+                                            .cmdSave.PerformClick()
+                                            .txtCong_viec_duoc_giao.Text = "Giảng dạy"
+                                            .cmdSave.PerformClick()
+                                        End With
+                                        frm.Close()
+                                    End Sub)
+        Assert.Equal(2, msgs.Count)
+        Dim t As DataTable = Db.Table("SELECT Cong_viec_duoc_giao, Ngay_tuyen_dung FROM hrTuyenDung WHERE ID_can_bo = @ID", Db.P("@ID", id))
+        Assert.Equal(1, t.Rows.Count)
+        Assert.Equal("Giảng dạy", t.Rows(0)("Cong_viec_duoc_giao").ToString)
+        Assert.Equal(New Date(2012, 9, 1), CDate(t.Rows(0)("Ngay_tuyen_dung")).Date)
+    End Sub
+
+    ''' <summary>Item 5: a person ticked with the mouse in the asset declaration list is marked as declared.</summary>
+    <Fact>
+    Public Sub AssetDeclarationTickedWithTheMouseIsSaved()
+        Dim id As Integer = HrTestData.CanBo("KK6S01", "Lý Thị Kê", New Date(1983, 3, 3), 1)
+        Dim msgs = DossierTests.Run(Sub(d)
+                                        Dim frm As New frmDanhSachKeKhaiTaiSan
+                                        frm.Show()
+                                        HrTestData.ChonDonVi(frm.DonViPhongBan)
+                                        Dim dv As DataView = CType(frm.grdViewDanhSachCanBo.DataSource, DataView)
+                                        UserInput.ClickCell(frm.grdViewDanhSachCanBo, "Chon", dv.Cast(Of DataRowView).ToList().FindIndex(Function(r) CInt(r("ID_can_bo")) = id))
+                                        frm.cmdAdd.PerformClick()
+                                        frm.Close()
+                                    End Sub)
+        Assert.Equal("Bạn đã cập nhật thành công trạng thái kê khai tài sản !", String.Join("|", msgs))
+        Assert.Equal(1, CInt(Db.Scalar("SELECT Ke_khai_tai_san FROM hrHoSoChinh WHERE ID_can_bo = @ID", Db.P("@ID", id))))
+    End Sub
+
+    ''' <summary>Item 6: a name typed into the quick search stays in its box and narrows the list.</summary>
+    <Fact>
+    Public Sub QuickSearchKeepsTheKeyboard()
+        HrTestData.CanBo("TN6S01", "Trần Binh", New Date(1980, 1, 1), 1)
+        HrTestData.CanBo("TN6S02", "Lê Bich", New Date(1981, 1, 1), 1)
+        Dim typed As String = "", ma As String = ""
+        Dim msgs = DossierTests.Run(Sub(d)
+                                        Dim frm As New frmQuanlyKhenthuong
+                                        frm.Show()
+                                        frm.DonViCanBo1.txtHo_ten.Focus()
+                                        UserInput.Type(frm, "Binh")
+                                        typed = frm.DonViCanBo1.txtHo_ten.Text
+                                        ma = String.Join(",", CType(frm.DonViCanBo1.grdViewDanhSachNhanSu.DataSource, DataView).Cast(Of DataRowView).Select(Function(r) r("Ma_can_bo").ToString))
+                                        frm.Close()
+                                    End Sub)
+        Assert.Equal("", String.Join("|", msgs))
+        Assert.Equal("Binh", typed)
+        Assert.Equal("TN6S01", ma)
+    End Sub
+    ''' <summary>Picks person Ma in a record window's staff list with a click.</summary>
+    Private Shared Sub ChonNguoi(ByVal frm As frmQuanLyTheoCanBo, ByVal Ma As String)
+        Dim dv As DataView = CType(frm.DonViCanBo1.grdViewDanhSachNhanSu.DataSource, DataView)
+        UserInput.ClickCell(frm.DonViCanBo1.grdViewDanhSachNhanSu, "Ho_ten", dv.Cast(Of DataRowView).ToList().FindIndex(Function(r) r("Ma_can_bo").ToString = Ma))
+    End Sub
+
+    ''' <summary>Item 7: the reward decision of the person picked in the rewards window (4211) is given to one more person.</summary>
+    <Fact>
+    Public Sub RewardOfThePersonPickedIsGivenToMorePeople()
+        Dim id As Integer = HrTestData.CanBo("KN6S01", "Mai Văn Thưởng", New Date(1980, 4, 4), 0)
+        HrTestData.CanBo("KN6S02", "Mai Thị Thưởng", New Date(1981, 4, 4), 1)
+        Db.Exec("INSERT INTO hrKhenThuong (ID_can_bo, ID_cap_khen_thuong, ID_hinh_thuc_khen_thuong, So_QD_khen_thuong, Ngay_QD_khen_thuong, Ly_do_khen_thuong) VALUES (@ID, 1, 1, 'KN6/QĐ', '2025-03-01', 'Giỏi')", Db.P("@ID", id))
+        Dim msgs = DossierTests.Run(Sub(d)
+                                        d.OnForm = Function(f)
+                                                       Dim s As frmSearchNhanSu = TryCast(f, frmSearchNhanSu)
+                                                       If s Is Nothing Then Return False
+                                                       For Each r As DataRowView In CType(s.grdViewNhanSu.DataSource, DataView)
+                                                           If r("Ma_can_bo").ToString = "KN6S02" Then r("Chon") = 1
+                                                       Next
+                                                       s.cmdChon.PerformClick()
+                                                       Return True
+                                                   End Function
+                                        Dim frm As New frmQuanlyKhenthuong
+                                        frm.Show()
+                                        ChonNguoi(frm, "KN6S01")
+                                        UserInput.ClickTab(frm.TabQuaTrinh, frm.TabQuaTrinh.TabPages(1))
+                                        Dim c As QuaTrinhKhenThuongNhieuNguoi = CType(frm.TabQuaTrinh.TabPages(1).Controls(0), QuaTrinhKhenThuongNhieuNguoi)
+                                        d.Messages.Add(c.txtSo_QD_khen_thuong.Text)
+                                        c.cmdAddNhanSu.PerformClick()
+                                        c.cmdSave.PerformClick()
+                                        frm.Close()
+                                    End Sub)
+        Assert.Equal("KN6/QĐ|Đã thêm 1 nhân sự thành công !|Đã cập nhật quyết định thành công cho 2 nhân sự !", String.Join("|", msgs))
+        Assert.Equal(2L, CLng(Db.Scalar("SELECT COUNT(*) FROM hrKhenThuong WHERE So_QD_khen_thuong = 'KN6/QĐ' AND Ly_do_khen_thuong = 'Giỏi'")))
+    End Sub
+
+    ''' <summary>Item 7: the decision picked in the decisions window (4215) is edited for everyone it names.</summary>
+    <Fact>
+    Public Sub DecisionPickedIsEditedForEveryoneItNames()
+        For i As Integer = 1 To 2
+            Dim id As Integer = HrTestData.CanBo("QN6S0" & i, "Người quyết định " & i, New Date(1980, i, 1), 0)
+            Db.Exec("INSERT INTO hrQuyetDinh (ID_can_bo, Loai_quyet_dinh, So_quyet_dinh, Ngay_quyet_dinh, Noi_dung_quyet_dinh) VALUES (@ID, 6, 'QN6/QĐ', '2025-01-02', 'Trở lại')", Db.P("@ID", id))
+        Next
+        Dim msgs = DossierTests.Run(Sub(d)
+                                        d.OnForm = Function(f)
+                                                       Dim s As frmSuaQuyetDinhNhieuNguoi = TryCast(f, frmSuaQuyetDinhNhieuNguoi)
+                                                       If s Is Nothing Then Return False
+                                                       d.Messages.Add(CType(s.SuaQuyetDinhNhieuNguoi1.grdViewDanhSachCanBo.DataSource, DataView).Count.ToString)
+                                                       s.SuaQuyetDinhNhieuNguoi1.txtNguoi_ky_quyet_dinh.Text = "Hiệu trưởng"
+                                                       s.BeginInvoke(New MethodInvoker(Sub()
+                                                                                           s.SuaQuyetDinhNhieuNguoi1.cmdSave.PerformClick()
+                                                                                           s.Close()
+                                                                                       End Sub))
+                                                       Return True
+                                                   End Function
+                                        Dim frm As New frmQuanlyQuyetDinh
+                                        frm.Show()
+                                        ChonNguoi(frm, "QN6S01")
+                                        Dim c As Quyet_Dinh = CType(frm.TabQuaTrinh.TabPages(0).Controls(0), Quyet_Dinh)
+                                        c.ToolStrip.Items(c.ToolStrip.Items.Count - 1).PerformClick()
+                                        frm.Close()
+                                    End Sub)
+        Assert.Equal("2|Bạn đã sửa thành công thông tin quyết định!", String.Join("|", msgs))
+        Assert.Equal(2L, CLng(Db.Scalar("SELECT COUNT(*) FROM hrQuyetDinh WHERE So_quyet_dinh = 'QN6/QĐ' AND Nguoi_ky_quyet_dinh = 'Hiệu trưởng'")))
+    End Sub
+
+    ''' <summary>Item 8: once logged in, the main window shows the dashboard.</summary>
+    <Fact>
+    Public Sub DashboardOpensOnceLoggedIn()
+        Dim msgs As New List(Of String)
+        Dim shown As String = Ui.Run(Function()
+                                         Dim frm As frmMain = StartTests.OpenMain(msgs)
+                                         Dim names As String = String.Join(",", frm.MdiChildren.Select(Function(f) f.Name))
+                                         frm.Close()
+                                         Return names
+                                     End Function)
+        Assert.Equal("", String.Join("|", msgs))
+        Assert.Equal("frmBangDieuKhien", shown)
+    End Sub
+
+    ''' <summary>Item 9: after a department is added from CYRITOR, the advanced search still shows the unit tree and searches.</summary>
+    <Fact>
+    Public Sub UnitTreeStaysAfterADepartmentIsAdded()
+        HrTestData.CanBo("PB6S01", "Đinh Văn Phòng", New Date(1982, 2, 2), 0)
+        Dim units As String = "", ma As New List(Of String)
+        Dim msgs = DossierTests.Run(Sub(d)
+                                        Dim pb As New UniSystem.frmDanhSachPhongBan
+                                        pb.Show()
+                                        ' UniSystem's window keeps its controls to itself (Friend).
+                                        Dim c = Function(n As String) pb.GetType().GetProperty(n, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(pb)
+                                        CType(c("cmdAdd"), ToolStripButton).PerformClick()
+                                        CType(c("txtMa_phong_ban"), TextBox).Text = "PB6S"
+                                        CType(c("txtTen_phong_ban"), TextBox).Text = "Phòng mới 6s"
+                                        CType(c("cmbDon_vi"), ComboBox).SelectedValue = HrTestData.ID_don_vi
+                                        CType(c("cmdSave"), ToolStripButton).PerformClick()
+                                        pb.Close()
+                                        Dim frm As New frmTimKiemNangCao
+                                        frm.Show()
+                                        Dim trv As TreeView = CType(frm.DonViPhongBan.Controls.Find("trvDonViPhongBan", True)(0), TreeView)
+                                        units = String.Join(",", trv.Nodes.Cast(Of TreeNode).Select(Function(n) n.Text))
+                                        HrTestData.ChonDonVi(frm.DonViPhongBan)
+                                        ma = CType(frm.grdViewDanhSachCanBo.DataSource, DataView).Cast(Of DataRowView).Select(Function(r) r("Ma_can_bo").ToString).ToList()
+                                        frm.Close()
+                                    End Sub)
+        Assert.Equal("Bạn đã cập nhật thành công phòng ban !", String.Join("|", msgs))
+        Assert.StartsWith(",", mdlCommon.gobjUser.ID_phong_ban_access_list)
+        Assert.Equal(HrTestData.Ten_don_vi, units)
+        Assert.Contains("PB6S01", ma)
+    End Sub
+End Class
