@@ -177,6 +177,8 @@ Module mdlCommon
             .GridColor = Color.SandyBrown
             .SelectionMode = DataGridViewSelectionMode.RowHeaderSelect
             .MultiSelect = False
+            AddHandler .CellBeginEdit, Sub(s As Object, e As DataGridViewCellCancelEventArgs) e.Cancel = Not CType(s, DataGridView).ContainsFocus
+            AddHandler .CellContentClick, Sub(s As Object, e As DataGridViewCellEventArgs) If TypeOf CType(s, DataGridView).CurrentCell Is DataGridViewCheckBoxCell Then CType(s, DataGridView).CommitEdit(DataGridViewDataErrorContexts.Commit)
         End With
     End Sub
 

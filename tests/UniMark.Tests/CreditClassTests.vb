@@ -49,6 +49,31 @@ Public Class CreditClassTests
     End Sub
 
     <Fact>
+    Public Sub ComponentMarksByCreditClassFromTheMenu()
+        Dim d As New MarkData("TPC", 3, 3)
+        Dim tc() As Integer = d.Lop_tin_chi(d.ID_mon(0))
+        Dim f As frmNhapDiemThanhPhanLopTinChi = UniMarkApp.Mo(Of frmNhapDiemThanhPhanLopTinChi)("334")
+        ' The credit class picked in the tree; every component mark of student i typed as 5 + i, then saved.
+        Dim kq As String() = Ui.Run(Function()
+                                        Using dc As New DialogCloser()
+                                            MarkEntryTests.Chon_node(f.trvLopTinChi, d, tc(0), tc(1))
+                                            Dim so_sv As String = f.grdViewDiem.RowCount & "/" & String.Join("; ", dc.Messages)
+                                            Dim cot As Integer = Cot_thanh_phan(f.grdViewDiem).Length
+                                            Ghi(f.grdViewDiem, Function(x) 6 + d.ID_sv.IndexOf(CInt(x("ID_sv"))), Cot_thanh_phan(f.grdViewDiem))
+                                            f.cmdSave.PerformClick()
+                                            Dim tb As String = String.Join(" ", f.grdViewDiem.Rows.Cast(Of DataGridViewRow)().Select(Function(r) CDbl(r.Cells("TBCBP").Value).ToString("0.0", Globalization.CultureInfo.InvariantCulture)))
+                                            Return {so_sv, tb, String.Join("; ", dc.Messages), cot.ToString()}
+                                        End Using
+                                    End Function)
+        UniMarkApp.Dong(f)
+        Assert.Equal("3/", kq(0))
+        ' Shown again after the save with each student's component average.
+        Assert.Equal("6.0 7.0 8.0", kq(1))
+        Assert.Contains("Đã lưu điểm thành công", kq(2))
+        Assert.Equal(3L * CInt(kq(3)), CLng(Db.Scalar("SELECT COUNT(*) FROM svDiemThanhPhan t JOIN svDiem d ON d.ID_diem=t.ID_diem WHERE d.ID_mon=@M AND t.Diem>=6", Db.P("@M", d.ID_mon(0)))))
+    End Sub
+
+    <Fact>
     Public Sub ExamMarksByPlanClassGiveTheSubjectMark()
         MarkEntryTests.DangNhap()
         Dim d As New MarkData("LKH", 3, 3)

@@ -56,9 +56,7 @@ Public Class LockTests
                                                      Dim f As New frmHuyKetQuaDiem
                                                      f.Show()
                                                      f.txtMa_sv.Text = "HKQ01"
-                                                     Dim dv As DataView = CType(f.grdViewDiem.DataSource, DataView)
-                                                     dv(0)("Chon") = True
-                                                     dv(0).EndEdit()
+                                                     Bam(f.grdViewDiem, 0, "Chon")
                                                      f.btnHuyDiem.PerformClick()
                                                      Dim xoa As Integer = CType(f.grdViewDiemXoa.DataSource, DataView).Count
                                                      f.Close()

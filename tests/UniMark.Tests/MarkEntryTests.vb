@@ -24,6 +24,7 @@ Public Class MarkEntryTests
         tv.cmbHoc_ky.SelectedIndex = 0
         tv.cmbNam_hoc.Text = d.Nam_hoc
         Dim key As String = d.ID_he & "#" & d.ID_khoa & String.Concat(keys.Select(Function(k) "#" & k))
+        tv.trvHocKy.Focus()
         tv.trvHocKy.SelectedNode = tv.trvHocKy.Nodes.Find(key, True)(0)
     End Sub
 

@@ -28,6 +28,16 @@ Friend Module NhapLuoi
         Next
     End Sub
 
+    ''' <summary>Clicks the cell of a grid's row bound to column Cot with the left button, as a person's click reaches the grid.</summary>
+    Friend Sub Bam(ByVal g As DataGridView, ByVal Hang As Integer, ByVal Cot As String)
+        g.Focus()
+        Dim r As Rectangle = g.GetCellDisplayRectangle(g.Columns.Cast(Of DataGridViewColumn)().First(Function(c) c.DataPropertyName = Cot).Index, Hang, False)
+        Dim m As New MouseEventArgs(MouseButtons.Left, 1, r.X + r.Width \ 2, r.Y + r.Height \ 2, 0)
+        For Each Ten As String In {"OnMouseDown", "OnMouseUp", "OnMouseClick"}
+            g.GetType().GetMethod(Ten, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(g, {m})
+        Next
+    End Sub
+
     ''' <summary>The component-mark columns (TP + ID_thanh_phan) of a mark grid that the form shows.</summary>
     Friend Function Cot_thanh_phan(ByVal g As DataGridView) As String()
         Return g.Columns.Cast(Of DataGridViewColumn)().Where(Function(c) c.DataPropertyName.StartsWith("TP") AndAlso c.Visible).Select(Function(c) c.DataPropertyName).ToArray()
