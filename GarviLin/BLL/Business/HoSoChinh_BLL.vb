@@ -10,7 +10,7 @@ Namespace GarviLin.BLL.Business
         End Function
 
         Public Function Load_HoSoChinh_List(ByVal ID_phong_ban_list As String) As DataTable
-            Return UDB.SelectTable("SELECT 0 AS Chon, h.*, pb.Ten_phong_ban, gt.Gioi_tinh FROM hrHoSoChinh h LEFT JOIN hrPhongBan pb ON pb.ID_phong_ban = h.ID_phong_ban LEFT JOIN hrGioiTinh gt ON gt.ID_gioi_tinh = h.ID_gioi_tinh WHERE (@ID_phong_ban_list IN ('', '0') OR h.ID_phong_ban = ANY (array_remove(string_to_array(@ID_phong_ban_list, ','), '')::int[])) ORDER BY h.Ho_ten", hrPar("@ID_phong_ban_list", ID_phong_ban_list))
+            Return UDB.SelectTable("SELECT 0 AS Chon, h.*, pb.Ten_phong_ban, gt.Gioi_tinh FROM hrHoSoChinh h LEFT JOIN hrPhongBan pb ON pb.ID_phong_ban = h.ID_phong_ban LEFT JOIN hrGioiTinh gt ON gt.ID_gioi_tinh = h.ID_gioi_tinh WHERE (@ID_phong_ban_list IN ('', '0') OR h.ID_phong_ban = ANY (hr_id_list(@ID_phong_ban_list))) ORDER BY h.Ho_ten", hrPar("@ID_phong_ban_list", ID_phong_ban_list))
         End Function
 
         Public Function Load_HoSoChinh_TheoMa(ByVal Ma_can_bo As String) As DataTable

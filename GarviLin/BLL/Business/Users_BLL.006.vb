@@ -12,7 +12,7 @@ Namespace GarviLin.BLL.Business
         Public Function Load_Users_List(ByVal UserID As Integer, ByVal ID_phong_ban_list As String) As DataTable
             Return UDB.SelectTable("SELECT 0 AS Chon, u.UserID, u.UserName, u.FullName, u.Email, u.Active, u.Supervisor, COALESCE(h.ID_phong_ban, 0) AS ID_phong_ban, " & _
                 "pb.Ten_phong_ban, h.ID_can_bo, h.Ma_can_bo FROM htUsers u LEFT JOIN hrHoSoChinh h ON h.UserName = u.UserName " & _
-                "LEFT JOIN hrPhongBan pb ON pb.ID_phong_ban = h.ID_phong_ban WHERE @List = '' OR h.ID_phong_ban = ANY (array_remove(string_to_array(@List, ','), '')::int[]) " & _
+                "LEFT JOIN hrPhongBan pb ON pb.ID_phong_ban = h.ID_phong_ban WHERE @List = '' OR h.ID_phong_ban = ANY (hr_id_list(@List)) " & _
                 "ORDER BY u.UserName", New SqlParameter("@List", ID_phong_ban_list & ""))
         End Function
         ''' <summary>The departments (comma list of IDs) whose staff the login may see; "" for all.</summary>
