@@ -67,7 +67,7 @@ Public Class SummaryTests
                                            Dim ok As Boolean = f.AutoTest(d.ID_he, d.ID_khoa, d.Khoa_hoc, d.dsID_lop)
                                            Dim dv As DataView = CType(f.fgTongHopToanKhoa.DataSource, DataView)
                                            For Each c As DataColumn In dv.Table.Columns
-                                               If c.ColumnName.StartsWith("M") AndAlso c.ColumnName.Contains("_") Then cot += 1
+                                               If c.ColumnName Like "M#*_*" Then cot += 1
                                            Next
                                            Return ok
                                        End Function)
