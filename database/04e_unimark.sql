@@ -16,3 +16,7 @@ ALTER TABLE svDanhSachThiCaiThien ADD COLUMN IF NOT EXISTS Nam_hoc_thi varchar(2
 ALTER TABLE svDanhSachThiCaiThien ADD COLUMN IF NOT EXISTS Duyet bit_ NOT NULL DEFAULT 0;
 ALTER TABLE svDanhSachThiCaiThien ADD COLUMN IF NOT EXISTS Nguoi_duyet varchar(50) NOT NULL DEFAULT '';
 ALTER TABLE svDanhSachThiCaiThien ADD COLUMN IF NOT EXISTS Ngay_duyet timestamp;
+
+-- Marks by class of the teaching plan (frmMain opens the plan-class entry windows from the menus
+-- "Nhập điểm thành phần/thi lớp theo nhóm ngành 2" when it is 1, the credit-class ones otherwise).
+INSERT INTO htThamSoHeThong (ID_tham_so, Gia_tri, Mo_ta, ID_ph) VALUES ('Nhap_diem_lop_ke_hoach', '0', 'Nhập điểm theo lớp kế hoạch', 3) ON CONFLICT DO NOTHING;

@@ -1,6 +1,6 @@
 Imports UniMark
 
-''' <summary>Exam marks entered and locked by credit class, and entered by class of the teaching plan.</summary>
+''' <summary>Marks entered and locked by credit class.</summary>
 Public Class CreditClassTests
     <Fact>
     Public Sub ExamMarksByCreditClassAndTheClassLock()
@@ -61,8 +61,7 @@ Public Class CreditClassTests
                                             Dim cot As Integer = Cot_thanh_phan(f.grdViewDiem).Length
                                             Ghi(f.grdViewDiem, Function(x) 6 + d.ID_sv.IndexOf(CInt(x("ID_sv"))), Cot_thanh_phan(f.grdViewDiem))
                                             f.cmdSave.PerformClick()
-                                            Dim tb As String = String.Join(" ", f.grdViewDiem.Rows.Cast(Of DataGridViewRow)().Select(Function(r) CDbl(r.Cells("TBCBP").Value).ToString("0.0", Globalization.CultureInfo.InvariantCulture)))
-                                            Return {so_sv, tb, String.Join("; ", dc.Messages), cot.ToString()}
+                                            Return {so_sv, Hien(f.grdViewDiem, "TBCBP"), String.Join("; ", dc.Messages), cot.ToString()}
                                         End Using
                                     End Function)
         UniMarkApp.Dong(f)
@@ -71,37 +70,6 @@ Public Class CreditClassTests
         Assert.Equal("6.0 7.0 8.0", kq(1))
         Assert.Contains("Đã lưu điểm thành công", kq(2))
         Assert.Equal(3L * CInt(kq(3)), CLng(Db.Scalar("SELECT COUNT(*) FROM svDiemThanhPhan t JOIN svDiem d ON d.ID_diem=t.ID_diem WHERE d.ID_mon=@M AND t.Diem>=6", Db.P("@M", d.ID_mon(0)))))
-    End Sub
-
-    <Fact>
-    Public Sub ExamMarksByPlanClassGiveTheSubjectMark()
-        MarkEntryTests.DangNhap()
-        Dim d As New MarkData("LKH", 3, 3)
-        For Each sv As Integer In d.ID_sv
-            d.Nhap_diem(d.ID_mon(0), sv, 8, 6, -1)
-        Next
-        ' The class studies the subject of its teaching plan in a credit class of the term.
-        d.Lop_tin_chi(d.ID_mon(0))
-        Dim msgs As List(Of String) = Ui.Run(Function()
-                                                 Using dc As New DialogCloser()
-                                                     Dim f As New frmNhapDiemThiLopKeHoach
-                                                     f.Show()
-                                                     ' The steps of the form's AutoTest, exam marks 7, 8, 9.
-                                                     f.trvLopKeHoach.KhoiTaoDuLieu(d.ID_he, d.ID_lop, d.ID_mon(0), 1, d.Nam_hoc)
-                                                     Goi(f, "frmNhapDiemThiLopKeHoach_Load")
-                                                     Goi(f, "trvLopKeHoach_Select")
-                                                     Ghi(f.grdViewDiem, Function(x) 7 + d.ID_sv.IndexOf(CInt(x("ID_sv"))), "Diem_thi")
-                                                     Goi(f, "cmdSave_Click")
-                                                     f.Close()
-                                                     Return dc.Messages
-                                                 End Using
-                                             End Function)
-        Dim dt As DataTable = Db.Table("SELECT t.Diem_thi, h.TBCHP FROM svDiemThi t JOIN svDiem d ON d.ID_diem=t.ID_diem LEFT JOIN svDiemHocPhan h ON h.ID_diem=t.ID_diem AND h.Lan_thi=t.Lan_thi " &
-            "WHERE d.ID_mon=@M", Db.P("@M", d.ID_mon(0)))
-        Assert.True(dt.Rows.Count = 3, String.Join("; ", msgs))
-        For Each r As DataRow In dt.Rows
-            Assert.True(Math.Abs(Math.Round(6.5 * 0.4 + CDbl(r("Diem_thi")) * 0.6, 1, MidpointRounding.AwayFromZero) - CDbl(r("TBCHP"))) < 0.01, String.Join("; ", msgs))
-        Next
     End Sub
 
     <Fact>

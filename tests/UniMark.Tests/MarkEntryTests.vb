@@ -15,6 +15,7 @@ Public Class MarkEntryTests
     ''' <summary>Picks a test class in a class tree, as a click on its node does.</summary>
     Friend Shared Sub Chon_lop(ByVal tv As TreeViewLop, ByVal d As MarkData)
         Dim key As String = d.ID_he & "#" & d.ID_khoa & "#" & d.Khoa_hoc & "#" & d.ID_chuyen_nganh & "#" & d.ID_lop
+        tv.trvLop.Focus()
         tv.trvLop.SelectedNode = tv.trvLop.Nodes.Find(key, True)(0)
     End Sub
 
@@ -35,34 +36,26 @@ Public Class MarkEntryTests
 
     <Fact>
     Public Sub ComponentMarksByAdministrativeClass()
-        DangNhap()
         Dim d As New MarkData("NTP", 4, 3)
-        Dim so_cot As Integer = 0
-        Dim ok As Boolean = Ui.Run(Function()
-                                       Using dc As New DialogCloser()
-                                           Dim f As New frmNhapDiemThanhPhanLop
-                                           f.Show()
-                                           ' The steps of the form's AutoTest, every component mark 7.
-                                           f.TreeViewLop.KhoiTaoDuLieu(d.ID_he, d.dsID_lop, "0," & d.ID_dt, d.ID_chuyen_nganh, "2024-2028")
-                                           Goi(f, "frmNhapDiemThanhPhanLop_Load")
-                                           f.cmbHoc_ky.SelectedValue = 1
-                                           f.cmbNam_hoc.Text = d.Nam_hoc
-                                           Goi(f, "trvLop_Select")
-                                           f.cmbID_mon.SelectedValue = d.ID_mon(0)
-                                           Goi(f, "cmbMonHoc_SelectedIndexChanged")
-                                           so_cot = Cot_thanh_phan(f.grdViewDiem).Length
-                                           Ghi(f.grdViewDiem, Function(x) 7, Cot_thanh_phan(f.grdViewDiem))
-                                           Goi(f, "cmdSave_Click")
-                                           Dim r As Boolean = Not gError
-                                           f.Close()
-                                           Assert.True(r, String.Join("; ", dc.Messages))
-                                           Return r
-                                       End Using
-                                   End Function)
-        Assert.True(ok)
-        ' Four students, each with a mark in every component the form shows.
-        Assert.True(so_cot > 0)
-        Assert.Equal(4 * so_cot, Dem("svDiemThanhPhan", d, d.ID_mon(0)))
+        Dim f As frmNhapDiemThanhPhanLop = UniMarkApp.Mo(Of frmNhapDiemThanhPhanLop)("333")
+        ' Term, year, the class in the tree and the subject; every component mark 7, saved.
+        Dim kq() As String = Ui.Run(Function()
+                                        Using dc As New DialogCloser()
+                                            f.cmbHoc_ky.SelectedValue = 1
+                                            f.cmbNam_hoc.Text = d.Nam_hoc
+                                            Chon_lop(f.TreeViewLop, d)
+                                            f.cmbID_mon.SelectedValue = d.ID_mon(0)
+                                            Dim so_cot As Integer = Cot_thanh_phan(f.grdViewDiem).Length
+                                            Ghi(f.grdViewDiem, Function(x) 7, Cot_thanh_phan(f.grdViewDiem))
+                                            f.cmdSave.PerformClick()
+                                            Return {so_cot.ToString(), Hien(f.grdViewDiem, "TBCBP"), String.Join("; ", dc.Messages)}
+                                        End Using
+                                    End Function)
+        UniMarkApp.Dong(f)
+        ' Four students, each with a mark in every component the form shows, shown again with their average.
+        Assert.True(CInt(kq(0)) > 0, kq(2))
+        Assert.Equal("7.0 7.0 7.0 7.0", kq(1))
+        Assert.Equal(4 * CInt(kq(0)), Dem("svDiemThanhPhan", d, d.ID_mon(0)))
         ' Each mark written is in the change log.
         Assert.Equal(Dem("svDiemThanhPhan", d, d.ID_mon(0)), CInt(Db.Scalar("SELECT COUNT(*) FROM svDiemLog g JOIN svDiem d ON d.ID_diem=g.ID_diem JOIN svSinhVien s ON s.ID_sv=d.ID_sv " &
             "WHERE s.ID_lop=@L AND g.Loai='ThanhPhan' AND g.Hanh_dong='Them'", Db.P("@L", d.ID_lop))))
@@ -70,33 +63,25 @@ Public Class MarkEntryTests
 
     <Fact>
     Public Sub ExamMarksByAdministrativeClassGiveTheSubjectMark()
-        DangNhap()
         Dim d As New MarkData("NTL", 3, 3)
         For Each sv As Integer In d.ID_sv
             d.Nhap_diem(d.ID_mon(0), sv, 8, 6, -1)
         Next
-        Dim ok As Boolean = Ui.Run(Function()
-                                       Using dc As New DialogCloser()
-                                           Dim f As New frmNhapDiemThiLop
-                                           f.Show()
-                                           ' The steps of the form's AutoTest, exam marks 7, 8, 9.
-                                           f.TreeViewLop.KhoiTaoDuLieu(d.ID_he, d.dsID_lop, "0," & d.ID_dt, d.ID_chuyen_nganh, "2024-2028")
-                                           Goi(f, "frmNhapDiemThi_Load")
-                                           f.cmbHoc_ky.SelectedValue = 1
-                                           f.cmbNam_hoc.Text = d.Nam_hoc
-                                           Goi(f, "trvLop_Select")
-                                           f.cmbID_mon.SelectedValue = d.ID_mon(0)
-                                           Goi(f, "cmbMonHoc_SelectedIndexChanged")
-                                           Ghi(f.grdViewDiem, Function(x) 7 + d.ID_sv.IndexOf(CInt(x("ID_sv"))), "Diem_thi")
-                                           Goi(f, "cmdSave_Click")
-                                           Dim r As Boolean = Not gError
-                                           f.Close()
-                                           Assert.True(r, String.Join("; ", dc.Messages))
-                                           Return r
-                                       End Using
-                                   End Function)
-        Assert.True(ok)
-        ' Every exam mark stored gives the subject mark 6.5*0.4 + exam*0.6.
+        Dim f As frmNhapDiemThiLop = UniMarkApp.Mo(Of frmNhapDiemThiLop)("335")
+        ' Exam marks 7, 8, 9, saved and shown again with the subject mark 6.5*0.4 + exam*0.6.
+        Dim kq() As String = Ui.Run(Function()
+                                        Using dc As New DialogCloser()
+                                            f.cmbHoc_ky.SelectedValue = 1
+                                            f.cmbNam_hoc.Text = d.Nam_hoc
+                                            Chon_lop(f.TreeViewLop, d)
+                                            f.cmbID_mon.SelectedValue = d.ID_mon(0)
+                                            Ghi(f.grdViewDiem, Function(x) 7 + d.ID_sv.IndexOf(CInt(x("ID_sv"))), "Diem_thi")
+                                            f.cmdSave.PerformClick()
+                                            Return {Hien(f.grdViewDiem, "TBCMH"), String.Join("; ", dc.Messages)}
+                                        End Using
+                                    End Function)
+        UniMarkApp.Dong(f)
+        Assert.True(kq(0) = "6.8 7.4 8.0", kq(0) & " | " & kq(1))
         Dim dt As DataTable = Db.Table("SELECT t.Diem_thi, h.TBCHP FROM svDiemThi t JOIN svDiemHocPhan h ON h.ID_diem=t.ID_diem AND h.Lan_thi=t.Lan_thi JOIN svDiem d ON d.ID_diem=t.ID_diem " &
             "JOIN svSinhVien s ON s.ID_sv=d.ID_sv WHERE s.ID_lop=@L", Db.P("@L", d.ID_lop))
         Assert.Equal(3, dt.Rows.Count)

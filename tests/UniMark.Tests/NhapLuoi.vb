@@ -38,6 +38,11 @@ Friend Module NhapLuoi
         Next
     End Sub
 
+    ''' <summary>What a grid shows in a column, row by row ("" for an empty cell, else the number with one decimal).</summary>
+    Friend Function Hien(ByVal g As DataGridView, ByVal Cot As String) As String
+        Return String.Join(" ", g.Rows.Cast(Of DataGridViewRow)().Select(Function(r) If(IsNumeric(r.Cells(Cot).Value), CDbl(r.Cells(Cot).Value).ToString("0.0", Globalization.CultureInfo.InvariantCulture), "")))
+    End Function
+
     ''' <summary>The component-mark columns (TP + ID_thanh_phan) of a mark grid that the form shows.</summary>
     Friend Function Cot_thanh_phan(ByVal g As DataGridView) As String()
         Return g.Columns.Cast(Of DataGridViewColumn)().Where(Function(c) c.DataPropertyName.StartsWith("TP") AndAlso c.Visible).Select(Function(c) c.DataPropertyName).ToArray()
