@@ -4,48 +4,44 @@ Imports UniMark
 Public Class CreditClassTests
     <Fact>
     Public Sub ExamMarksByCreditClassAndTheClassLock()
-        MarkEntryTests.DangNhap()
         Dim d As New MarkData("LTC", 3, 3)
         For Each sv As Integer In d.ID_sv
             d.Nhap_diem(d.ID_mon(0), sv, 8, 6, -1)
         Next
         Dim tc() As Integer = d.Lop_tin_chi(d.ID_mon(0))
+        ' Exam marks 7, 8, 9 typed and saved: shown again with the subject mark 6.5*0.4 + exam*0.6.
+        Dim f As frmNhapDiemThiLopTinChi = UniMarkApp.Mo(Of frmNhapDiemThiLopTinChi)("336")
+        Dim kq() As String = Ui.Run(Function()
+                                        Using dc As New DialogCloser()
+                                            MarkEntryTests.Chon_node(f.trvLopTinChi, d, tc(0), tc(1))
+                                            Ghi(f.grdViewDiem, Function(x) 7 + d.ID_sv.IndexOf(CInt(x("ID_sv"))), "Diem_thi")
+                                            f.cmdSave.PerformClick()
+                                            Return {Hien(f.grdViewDiem, "TBCMH"), String.Join("; ", dc.Messages)}
+                                        End Using
+                                    End Function)
+        UniMarkApp.Dong(f)
+        Assert.True(kq(0) = "6.8 7.4 8.0", kq(0) & " | " & kq(1))
+        ' The credit class's lock: its exam marks are locked, chosen all at once.
+        Dim k As frmKhoaDulieuDiemThiLopTinChi = UniMarkApp.Mo(Of frmKhoaDulieuDiemThiLopTinChi)("370")
         Dim msgs As List(Of String) = Ui.Run(Function()
                                                  Using dc As New DialogCloser()
-                                                     Dim f As New frmNhapDiemThiLopTinChi
-                                                     f.Show()
-                                                     ' The steps of the form's AutoTest, exam marks 7, 8, 9.
-                                                     f.trvLopTinChi.KhoiTaoDuLieu(d.ID_he, tc(0), tc(1), d.ID_mon(0), 1, d.Nam_hoc)
-                                                     Goi(f, "frmNhapDiemThiLopTinChi_Load")
-                                                     Goi(f, "trvLopTinChi_Select")
-                                                     Ghi(f.grdViewDiem, Function(x) 7 + d.ID_sv.IndexOf(CInt(x("ID_sv"))), "Diem_thi")
-                                                     Goi(f, "cmdSave_Click")
-                                                     f.Close()
+                                                     MarkEntryTests.Chon_node(k.trvLopTinChi, d, tc(0), tc(1))
+                                                     k.chkAll.Checked = True
+                                                     k.cmdLock.PerformClick()
                                                      Return dc.Messages
                                                  End Using
                                              End Function)
-        ' Every exam mark stored gives the subject mark 6.5*0.4 + exam*0.6.
-        Dim dt As DataTable = Db.Table("SELECT t.Diem_thi, h.TBCHP FROM svDiemThi t JOIN svDiem d ON d.ID_diem=t.ID_diem LEFT JOIN svDiemHocPhan h ON h.ID_diem=t.ID_diem AND h.Lan_thi=t.Lan_thi " &
-            "WHERE d.ID_mon=@M", Db.P("@M", d.ID_mon(0)))
-        Assert.True(dt.Rows.Count = 3, String.Join("; ", msgs))
-        For Each r As DataRow In dt.Rows
-            Assert.True(Math.Abs(Math.Round(6.5 * 0.4 + CDbl(r("Diem_thi")) * 0.6, 1, MidpointRounding.AwayFromZero) - CDbl(r("TBCHP"))) < 0.01, String.Join("; ", msgs))
-        Next
-        ' The credit class's lock: its exam marks are locked, chosen all at once.
-        msgs = Ui.Run(Function()
-                          Using dc As New DialogCloser()
-                              Dim f As New frmKhoaDulieuDiemThiLopTinChi
-                              f.Show()
-                              MarkEntryTests.Chon_node(f.trvLopTinChi, d, tc(0), tc(1))
-                              If f.grdViewDiem.DataSource Is Nothing Then Throw New Exception("no class to lock: " & String.Join("; ", dc.Messages))
-                              f.chkAll.Checked = True
-                              f.cmdLock.PerformClick()
-                              f.Close()
-                              Return dc.Messages
-                          End Using
-                      End Function)
+        UniMarkApp.Dong(k)
         Assert.True(CLng(Db.Scalar("SELECT COUNT(*) FROM svDiemThi t JOIN svDiem d ON d.ID_diem=t.ID_diem WHERE d.ID_mon=@M AND t.Locked=0", Db.P("@M", d.ID_mon(0)))) = 0,
             String.Join("; ", msgs))
+        ' A locked mark is refused: the entry window shows the marks read-only and offers no save.
+        f = UniMarkApp.Mo(Of frmNhapDiemThiLopTinChi)("336")
+        Dim khoa As String = Ui.Run(Function()
+                                        MarkEntryTests.Chon_node(f.trvLopTinChi, d, tc(0), tc(1))
+                                        Return f.grdViewDiem.Rows.Cast(Of DataGridViewRow)().Count(Function(r) r.Cells("Diem_thi").ReadOnly) & "/" & f.cmdSave.Enabled
+                                    End Function)
+        UniMarkApp.Dong(f)
+        Assert.Equal("3/False", khoa)
     End Sub
 
     <Fact>
