@@ -9,13 +9,11 @@ Public Class StudentEntryTests
 
     <Fact>
     Public Sub ExamMarkOfOneStudentGivesHisSubjectMark()
-        MarkEntryTests.DangNhap()
         Dim d As New MarkData("TSV", 2, 3, 2)
         d.Nhap_diem(d.ID_mon(0), d.ID_sv(1), 8, 6, -1)
+        Dim f As frmNhapDiemTungSinhVien = UniMarkApp.Mo(Of frmNhapDiemTungSinhVien)("3315")
         Dim msgs As List(Of String) = Ui.Run(Function()
                                                  Using dc As New DialogCloser()
-                                                     Dim f As New frmNhapDiemTungSinhVien
-                                                     f.Show()
                                                      ' The class, as picked in the selector: system, faculty, intake, major, class.
                                                      With f.HeKhoaKhoaLop1
                                                          .cmbID_he.SelectedValue = d.ID_he
@@ -52,10 +50,13 @@ Public Class StudentEntryTests
                                                          End If
                                                      Next
                                                      f.cmdSave.PerformClick()
-                                                     f.Close()
+                                                     ' Shown again with the subject mark.
+                                                     dc.Messages.Add(String.Join(" ", f.grdViewDiem.Rows.Cast(Of DataGridViewRow)().Where(Function(r) CInt(CType(r.DataBoundItem, DataRowView)("ID_mon")) = d.ID_mon(0)).Select(Function(r) CDbl(r.Cells("TBCMH").Value).ToString(Globalization.CultureInfo.InvariantCulture))))
                                                      Return dc.Messages
                                                  End Using
                                              End Function)
+        UniMarkApp.Dong(f)
+        Assert.Contains("6.8", msgs)
         ' The subject's mark: 6.5*0.4 + 7*0.6 = 6.8, on his programme's mark record; none for the other student.
         Dim dt As DataTable = Db.Table("SELECT d.ID_sv, h.TBCHP, d.TBCHP AS Diem FROM svDiemHocPhan h JOIN svDiem d ON d.ID_diem=h.ID_diem WHERE d.ID_mon=@M AND d.ID_dt=@DT",
             Db.P("@M", d.ID_mon(0)), Db.P("@DT", d.ID_dt))
