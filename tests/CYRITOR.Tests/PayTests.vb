@@ -200,17 +200,6 @@ Public Class PayTests
         Return id
     End Function
 
-    ''' <summary>
-    ''' Under Mono a grid cell left in edit mode (these grids edit on entering a cell) stays on a row
-    ''' the list no longer has once a filter or a new list shrinks it, and the next change fails: the
-    ''' review window's grids are driven here with editing on a keystroke.
-    ''' </summary>
-    Private Shared Sub EditOnKeystroke(ByVal frm As frmQuanlyXetLenLuong)
-        For Each g As DataGridView In {frm.grdQuanlyLuongHienTai, frm.grdQuanlyLuongSapLen, frm.grdLuongDaXet}
-            g.EditMode = DataGridViewEditMode.EditOnKeystrokeOrF2
-        Next
-    End Sub
-
     ''' <summary>What the grid shows in its column bound to Field, on the rows of people whose code starts with Prefix.</summary>
     Private Shared Function Shown(ByVal grd As DataGridView, ByVal Field As String, ByVal Prefix As String) As String
         Dim col As DataGridViewColumn = grd.Columns.Cast(Of DataGridViewColumn).FirstOrDefault(Function(c) c.Visible AndAlso String.Equals(c.DataPropertyName, Field, StringComparison.OrdinalIgnoreCase))
@@ -227,7 +216,6 @@ Public Class PayTests
                               Using d As New DialogCloser()
                                   Dim frm As New frmQuanlyXetLenLuong
                                   frm.Show()
-                                  EditOnKeystroke(frm)
                                   HrTestData.ChonDonVi(frm.DonViToChuc)
                                   frm.TabControl1.SelectedTab = frm.TabXetLenLuong
                                   frm.dtpNgay_canh_bao.Checked = True
@@ -304,16 +292,20 @@ Public Class PayTests
                                        Using d As New DialogCloser()
                                            Dim frm As New frmQuanlyXetLenLuong
                                            frm.Show()
-                                           EditOnKeystroke(frm)
                                            frm.TabControl1.SelectedTab = frm.TabDaXetLenLuong
                                            HrTestData.ChonDonVi(frm.DonViToChuc)
                                            frm.cmdSearch.PerformClick()
                                            HrTestData.Chon(frm.cmbNam, 2025)
                                            Dim r = Shown(frm.grdLuongDaXet, "So_quyet_dinh_len_luong", "LLB") & "|" & Shown(frm.grdLuongDaXet, "Bac_luong_moi", "LLB")
-                                           ' His next review moved a year on, ticked and stored with the tool bar's button.
-                                           Dim row = HrTestData.Rows(frm.grdLuongDaXet, "LLB")(0)
-                                           row("Chon") = 1
-                                           row("Ngay_xet_len_luong_moi") = New Date(2029, 7, 1)
+                                           ' The user types his next review date a year on, ticks him, and stores it with the tool bar's button.
+                                           Dim i As Integer = CType(frm.grdLuongDaXet.DataSource, DataView).Cast(Of DataRowView).ToList().FindIndex(Function(x) x("Ma_can_bo").ToString = "LLB1")
+                                           Dim at = Function(c As DataGridViewColumn)
+                                                        Dim rc As Rectangle = frm.grdLuongDaXet.GetCellDisplayRectangle(c.Index, i, False)
+                                                        Return New Point(rc.X + rc.Width \ 2, rc.Y + rc.Height \ 2)
+                                                    End Function
+                                           UserInput.Click(frm.grdLuongDaXet, at(frm.Ngay_xet_len_luong_moi1))
+                                           UserInput.Type(frm, "01/07/2029")
+                                           UserInput.Click(frm.grdLuongDaXet, at(frm.DataGridViewTextBoxColumn6))
                                            frm.cmdUpdate_ngay_xet.PerformClick()
                                            frm.Close()
                                            Return r & "|" & String.Join(";", d.Messages)
@@ -333,7 +325,6 @@ Public Class PayTests
                               Using d As New DialogCloser()
                                   Dim frm As New frmQuanlyXetLenLuong
                                   frm.Show()
-                                  EditOnKeystroke(frm)
                                   HrTestData.ChonDonVi(frm.DonViToChuc)
                                   frm.cmdSearch.PerformClick()
                                   HrTestData.Chon(frm.cmbNamXet, 2025)
