@@ -6,7 +6,6 @@ Imports UniMark
 Public Class ExcelImportTests
     <Fact>
     Public Sub ExamMarksImportedFromAWorkbookByStudentCode()
-        MarkEntryTests.DangNhap()
         Dim d As New MarkData("XLS", 3, 3)
         For Each sv As Integer In d.ID_sv
             d.Nhap_diem(d.ID_mon(0), sv, 8, 6, -1)
@@ -21,10 +20,9 @@ Public Class ExcelImportTests
             ws.Cell(4, 1).Value = "XLS03"
             wb.SaveAs(tep)
         End Using
+        Dim f As frmNhapDiemExcel = UniMarkApp.Mo(Of frmNhapDiemExcel)("339")
         Dim msgs As List(Of String) = Ui.Run(Function()
                                                  Using dc As New DialogCloser()
-                                                     Dim f As New frmNhapDiemExcel
-                                                     f.Show()
                                                      ' First the workbook, as chosen in the open dialog, and its sheet.
                                                      Dim fl As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Instance
                                                      f.GetType().GetField("xlsFileName", fl).SetValue(f, tep)
@@ -41,11 +39,14 @@ Public Class ExcelImportTests
                                                      f.cmbCot_ma.SelectedItem = "Ma_sv"
                                                      f.cmbCot_diem.SelectedItem = "Diem"
                                                      f.cmdSave.PerformClick()
-                                                     f.Close()
+                                                     dc.Messages.Add(Hien(f.grdViewDiem, "TBCMH"))
                                                      Return dc.Messages
                                                  End Using
                                              End Function)
+        UniMarkApp.Dong(f)
         IO.File.Delete(tep)
+        ' Shown again with the subject marks.
+        Assert.Contains("6.8 8.0 ", msgs)
         ' The two marks found by code (any case) are stored; each gives 6.5*0.4 + exam*0.6.
         Dim dt As DataTable = Db.Table("SELECT s.Ma_sv, t.Diem_thi, h.TBCHP FROM svDiemThi t JOIN svDiem d ON d.ID_diem=t.ID_diem JOIN svSinhVien s ON s.ID_sv=d.ID_sv " &
             "LEFT JOIN svDiemHocPhan h ON h.ID_diem=t.ID_diem AND h.Lan_thi=t.Lan_thi WHERE d.ID_mon=@M ORDER BY s.Ma_sv", Db.P("@M", d.ID_mon(0)))
