@@ -642,66 +642,56 @@ Public Class MoreJobTests
 
     <Fact>
     Public Sub SecondMajorComponentMarks()
-        MarkEntryTests.DangNhap()
         Dim x() As MarkData = Nganh2("TN", -1)
         Dim d As MarkData = x(0), d2 As MarkData = x(1)
         Dim so_cot As Integer = 0
+        Dim f As frmNhapDiemThanhPhanNganh2 = UniMarkApp.Mo(Of frmNhapDiemThanhPhanNganh2)("382")
         Dim msgs As List(Of String) = Ui.Run(Function()
                                                  Using dc As New DialogCloser()
-                                                     Dim f As New frmNhapDiemThanhPhanNganh2
-                                                     f.Show()
-                                                     ' The steps of the form's AutoTest, every component mark 7.
-                                                     f.TreeViewNganh2.KhoiTaoDuLieu(d2.ID_he, d2.ID_chuyen_nganh, d2.ID_dt)
-                                                     Goi(f, "frmNhapDiemThanhPhanNganh2_Load")
-                                                     Dat(f, "Loader", False)
+                                                     ' Term, year, the second programme's major and the subject; every component mark 7.
                                                      f.cmbHoc_ky.SelectedIndex = 0
                                                      f.cmbNam_hoc.Text = d.Nam_hoc
-                                                     Dat(f, "Loader", True)
-                                                     Goi(f, "trvLop_Select")
+                                                     SecondMajorTests.Chon(f.TreeViewNganh2, d2)
                                                      f.cmbID_mon.SelectedValue = d2.ID_mon(0)
                                                      so_cot = Cot_thanh_phan(f.grdViewDiem).Length
-                                                     Ghi(f.grdViewDiem, Function(r) 7, Cot_thanh_phan(f.grdViewDiem))
-                                                     Dat(f, "DataChange", True)
-                                                     Goi(f, "cmdSave_Click")
-                                                     f.Close()
+                                                     Go(f.grdViewDiem, Function(r) 7, Cot_thanh_phan(f.grdViewDiem))
+                                                     f.cmdSave.PerformClick()
+                                                     dc.Messages.Add(Hien(f.grdViewDiem, "TBCBP"))
                                                      Return dc.Messages
                                                  End Using
                                              End Function)
-        ' Both second-major students get their marks, on the second programme.
+        UniMarkApp.Dong(f)
+        ' Both second-major students get their marks, on the second programme, shown again with their average.
+        Assert.Contains("7.0 7.0", msgs)
         Assert.True(so_cot > 0 AndAlso Dem("SELECT COUNT(*) FROM svDiemThanhPhan t JOIN svDiem x ON x.ID_diem=t.ID_diem WHERE x.ID_mon=@M AND x.ID_dt=@DT AND t.Diem=7",
             Db.P("@M", d2.ID_mon(0)), Db.P("@DT", d2.ID_dt)) = 2 * so_cot, String.Join("; ", msgs))
     End Sub
 
     <Fact>
     Public Sub SecondMajorComponentAndExamLocks()
-        MarkEntryTests.DangNhap()
         Dim x() As MarkData = Nganh2("KN", 7)
         Dim d As MarkData = x(0), d2 As MarkData = x(1)
+        Dim f As frmKhoaDiemThanhPhanNganh2 = UniMarkApp.Mo(Of frmKhoaDiemThanhPhanNganh2)("387")
+        Dim g As frmKhoaDiemThiNganh2 = UniMarkApp.Mo(Of frmKhoaDiemThiNganh2)("388")
         Dim msgs As List(Of String) = Ui.Run(Function()
                                                  Using dc As New DialogCloser()
-                                                     Dim f As New frmKhoaDiemThanhPhanNganh2
-                                                     f.Show()
-                                                     f.TreeViewNganh2.KhoiTaoDuLieu(d2.ID_he, d2.ID_chuyen_nganh, d2.ID_dt)
                                                      f.cmbHoc_ky.SelectedIndex = 0
                                                      f.cmbNam_hoc.Text = d.Nam_hoc
-                                                     Goi(f, "trvLop_Select")
+                                                     SecondMajorTests.Chon(f.TreeViewNganh2, d2)
                                                      f.cmbID_mon.SelectedValue = d2.ID_mon(0)
                                                      f.chkCheck_All.Checked = True
                                                      f.cmdLock.PerformClick()
-                                                     f.Close()
-                                                     Dim g As New frmKhoaDiemThiNganh2
-                                                     g.Show()
-                                                     g.TreeViewNganh2.KhoiTaoDuLieu(d2.ID_he, d2.ID_chuyen_nganh, d2.ID_dt)
                                                      g.cmbHoc_ky.SelectedIndex = 0
                                                      g.cmbNam_hoc.Text = d.Nam_hoc
-                                                     Goi(g, "trvLop_Select")
+                                                     SecondMajorTests.Chon(g.TreeViewNganh2, d2)
                                                      g.cmbID_mon.SelectedValue = d2.ID_mon(0)
                                                      g.chkCheck_All.Checked = True
                                                      g.cmdLock.PerformClick()
-                                                     g.Close()
                                                      Return dc.Messages
                                                  End Using
                                              End Function)
+        UniMarkApp.Dong(f)
+        UniMarkApp.Dong(g)
         Dim m As String = String.Join("; ", msgs)
         Assert.True(Dem("SELECT COUNT(*) FROM svDiemThanhPhan t JOIN svDiem x ON x.ID_diem=t.ID_diem WHERE x.ID_mon=@M AND t.Locked=0", Db.P("@M", d2.ID_mon(0))) = 0 AndAlso
                     Dem("SELECT COUNT(*) FROM svDiemThanhPhan t JOIN svDiem x ON x.ID_diem=t.ID_diem WHERE x.ID_mon=@M AND t.Locked=1", Db.P("@M", d2.ID_mon(0))) > 0, m)

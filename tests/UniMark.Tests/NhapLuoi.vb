@@ -28,6 +28,17 @@ Friend Module NhapLuoi
         Next
     End Sub
 
+    ''' <summary>Types a value into the given columns of every row through the grid's cells (raising the grid's
+    ''' change events, as typing does), each row's edit committed.</summary>
+    Friend Sub Go(ByVal g As DataGridView, ByVal Gia_tri As Func(Of DataRowView, Object), ByVal ParamArray Cot() As String)
+        For Each r As DataGridViewRow In g.Rows
+            For Each c As String In Cot
+                r.Cells(c).Value = Gia_tri(CType(r.DataBoundItem, DataRowView))
+            Next
+            CType(r.DataBoundItem, DataRowView).EndEdit()
+        Next
+    End Sub
+
     ''' <summary>Clicks the cell of a grid's row bound to column Cot with the left button, as a person's click reaches the grid.</summary>
     Friend Sub Bam(ByVal g As DataGridView, ByVal Hang As Integer, ByVal Cot As String)
         g.Focus()

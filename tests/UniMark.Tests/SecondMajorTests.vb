@@ -2,9 +2,22 @@ Imports UniMark
 
 ''' <summary>Second-major students and their exam marks, entered on the second programme.</summary>
 Public Class SecondMajorTests
+    ''' <summary>Picks the second programme's major in a second-major tree, as a click on its node does.</summary>
+    Friend Shared Sub Chon(ByVal tv As TreeViewNganh2, ByVal d2 As MarkData)
+        Dim q As New Queue(Of TreeNode)(tv.trvNganh2.Nodes.Cast(Of TreeNode)())
+        While q.Count > 0
+            Dim n As TreeNode = q.Dequeue()
+            For Each c As TreeNode In n.Nodes : q.Enqueue(c) : Next
+            If n.Tag IsNot Nothing AndAlso n.Tag.ToString().EndsWith("#" & d2.ID_chuyen_nganh & "#" & d2.ID_dt) Then
+                tv.trvNganh2.Focus()
+                tv.trvNganh2.SelectedNode = n
+                Return
+            End If
+        End While
+    End Sub
+
     <Fact>
     Public Sub SecondMajorExamMarksGoToTheSecondProgramme()
-        MarkEntryTests.DangNhap()
         Dim d As New MarkData("NG1", 3, 3)
         Dim d2 As New MarkData("NG2", 0, 3)
         ' Two students of d's class study d2's programme as their second major.
@@ -12,30 +25,22 @@ Public Class SecondMajorTests
             Db.Exec("INSERT INTO svDanhSachNganh2 (ID_sv, ID_dt2, Khoa_hoc2, Hoc_ky, Nam_hoc) VALUES (@S, @DT, 2024, 1, @NH)", Db.P("@S", sv), Db.P("@DT", d2.ID_dt), Db.P("@NH", d.Nam_hoc))
             d.Nhap_diem(d2.ID_mon(0), sv, 8, 6, -1, ID_dt:=d2.ID_dt)
         Next
+        Dim f As frmNhapDiemThiNganh2 = UniMarkApp.Mo(Of frmNhapDiemThiNganh2)("383")
         Dim msgs As List(Of String) = Ui.Run(Function()
                                                  Using dc As New DialogCloser()
-                                                     Dim f As New frmNhapDiemThiNganh2
-                                                     f.Show()
-                                                     ' As the form's AutoTest does, with fixed marks committed row by row: 7 and 9.
-                                                     Dim fl As Reflection.BindingFlags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
-                                                     f.TreeViewNganh2.KhoiTaoDuLieu(d2.ID_he, d2.ID_chuyen_nganh, d2.ID_dt)
-                                                     f.GetType().GetMethod("frmNhapDiemThiNganh2_Load", fl).Invoke(f, {Nothing, EventArgs.Empty})
-                                                     f.GetType().GetField("Loader", fl).SetValue(f, False)
+                                                     ' Term, year, the second programme's major and the subject; exam marks 7 and 9.
                                                      f.cmbHoc_ky.SelectedIndex = 0
                                                      f.cmbNam_hoc.Text = d.Nam_hoc
-                                                     f.GetType().GetField("Loader", fl).SetValue(f, True)
-                                                     f.GetType().GetMethod("trvLop_Select", fl).Invoke(f, Nothing)
+                                                     Chon(f.TreeViewNganh2, d2)
                                                      f.cmbID_mon.SelectedValue = d2.ID_mon(0)
-                                                     Dim dv As DataView = CType(f.grdViewDiem.DataSource, DataView)
-                                                     For k As Integer = 0 To dv.Count - 1
-                                                         dv(k)("Diem_thi") = If(CInt(dv(k)("ID_sv")) = d.ID_sv(0), 7, 9)
-                                                         dv(k).EndEdit()
-                                                     Next
-                                                     f.GetType().GetMethod("cmdSave_Click", fl).Invoke(f, {Nothing, EventArgs.Empty})
-                                                     f.Close()
+                                                     Go(f.grdViewDiem, Function(r) If(CInt(r("ID_sv")) = d.ID_sv(0), 7, 9), "Diem_thi")
+                                                     f.cmdSave.PerformClick()
+                                                     dc.Messages.Add(Hien(f.grdViewDiem, "TBCMH"))
                                                      Return dc.Messages
                                                  End Using
                                              End Function)
+        UniMarkApp.Dong(f)
+        Assert.Contains("6.8 8.0", msgs)
         ' The exam marks sit on the second programme's mark records of the two students only, each
         ' giving the subject mark 6.5*0.4 + exam*0.6: the exam is sat in the form's exam term, a later
         ' year than the course, and the study attempt's component marks still count.
