@@ -4,23 +4,23 @@ Imports UniMark
 Public Class LockTests
     <Fact>
     Public Sub ComponentMarksOfAClassAreLockedAndUnlocked()
-        MarkEntryTests.DangNhap()
         Dim d As New MarkData("KTP", 2, 3)
         For Each sv As Integer In d.ID_sv
             d.Nhap_diem(d.ID_mon(0), sv, 8, 6, -1)
         Next
         Dim Chua_khoa As Long, Sau_khoa As Double
+        Dim f As frmKhoaDuLieuDiemThanhPhanLop = UniMarkApp.Mo(Of frmKhoaDuLieuDiemThanhPhanLop)("380")
         Dim msgs As List(Of String) = Ui.Run(Function()
                                                  Using dc As New DialogCloser()
-                                                     Dim f As New frmKhoaDuLieuDiemThanhPhanLop
-                                                     f.Show()
                                                      f.cmbHoc_ky.SelectedValue = 1
                                                      f.cmbNam_hoc.Text = d.Nam_hoc
                                                      MarkEntryTests.Chon_lop(f.TreeViewLop, d)
                                                      f.cmbID_mon.SelectedValue = d.ID_mon(0)
                                                      ' Every student ticked and locked; then, after a later entry, ticked again and unlocked.
                                                      For Each nut As ToolStripItem In {f.cmdLocked, f.cmdUnLock}
-                                                         Ghi(f.grdViewDiem, Function(r) True, "Chon")
+                                                         For i As Integer = 0 To f.grdViewDiem.RowCount - 1
+                                                             Bam(f.grdViewDiem, i, "Chon")
+                                                         Next
                                                          nut.PerformClick()
                                                          If nut Is f.cmdLocked Then
                                                              Chua_khoa = CLng(Db.Scalar("SELECT COUNT(*) FROM svDiemThanhPhan tp JOIN svDiem d ON d.ID_diem=tp.ID_diem JOIN svSinhVien s ON s.ID_sv=d.ID_sv WHERE s.ID_lop=@L AND tp.Locked=0", Db.P("@L", d.ID_lop)))
@@ -28,10 +28,10 @@ Public Class LockTests
                                                              Sau_khoa = CDbl(Db.Scalar("SELECT MAX(tp.Diem) FROM svDiemThanhPhan tp JOIN svDiem d ON d.ID_diem=tp.ID_diem WHERE d.ID_sv=@S", Db.P("@S", d.ID_sv(0))))
                                                          End If
                                                      Next
-                                                     f.Close()
                                                      Return dc.Messages
                                                  End Using
                                              End Function)
+        UniMarkApp.Dong(f)
         Assert.Equal(0L, Chua_khoa)
         ' A locked mark is not changed by a later entry.
         Assert.Equal(8.0, Sau_khoa, 2)
