@@ -94,24 +94,22 @@ Public Class CreditClassTests
 
     <Fact>
     Public Sub CreditClassComponentLockLocksEveryComponentMark()
-        MarkEntryTests.DangNhap()
         Dim d As New MarkData("KTP", 3, 3)
         For Each sv As Integer In d.ID_sv
             d.Nhap_diem(d.ID_mon(0), sv, 8, 6, -1)
         Next
         Dim tc() As Integer = d.Lop_tin_chi(d.ID_mon(0))
+        Dim f As frmKhoaDulieuDiemThanhPhanLopTinChi = UniMarkApp.Mo(Of frmKhoaDulieuDiemThanhPhanLopTinChi)("369")
         Dim msgs As List(Of String) = Ui.Run(Function()
                                                  Using dc As New DialogCloser()
-                                                     Dim f As New frmKhoaDulieuDiemThanhPhanLopTinChi
-                                                     f.Show()
                                                      MarkEntryTests.Chon_node(f.trvLopTinChi, d, tc(0), tc(1))
                                                      If f.grdViewDiem.DataSource Is Nothing Then Throw New Exception("no class to lock: " & String.Join("; ", dc.Messages))
                                                      f.chkAll.Checked = True
                                                      f.cmdLock.PerformClick()
-                                                     f.Close()
                                                      Return dc.Messages
                                                  End Using
                                              End Function)
+        UniMarkApp.Dong(f)
         Const Sql As String = "SELECT COUNT(*) FROM svDiemThanhPhan t JOIN svDiem d ON d.ID_diem=t.ID_diem WHERE d.ID_mon=@M AND t.Locked=@L"
         Assert.True(CLng(Db.Scalar(Sql, Db.P("@M", d.ID_mon(0)), Db.P("@L", 1))) = 6, String.Join("; ", msgs))
         Assert.Equal(0L, CLng(Db.Scalar(Sql, Db.P("@M", d.ID_mon(0)), Db.P("@L", 0))))
