@@ -52,8 +52,6 @@ Partial Public Class frmQuanLyLuongThang
     ''' <summary>The fields chosen (group 103) become the columns of both lists.</summary>
     Private Sub TruongHienThi_Select() Handles TruongHienThi.TreeNodeTruongHienThiSelected_
         Try
-            ' Mono's grid fails on clearing the columns of a list that holds a current cell.
-            grdDanhSachChuaXet.CurrentCell = Nothing : grdDanhSachLuongDaXet.CurrentCell = Nothing
             FormatGridView(New TimKiemNangCao_BLL, "103", grdDanhSachChuaXet)
             FormatGridView(New TimKiemNangCao_BLL, "103", grdDanhSachLuongDaXet)
         Catch ex As Exception

@@ -393,11 +393,13 @@ Public Class PayTests
                                           Dim heads = Function(g As DataGridView) String.Join("|", g.Columns.Cast(Of DataGridViewColumn).Where(Function(c) c.Visible).Select(Function(c) c.HeaderText))
                                           d.Messages.Add(heads(frm.grdDanhSachChuaXet))
                                           d.Messages.Add(Shown(frm.grdDanhSachChuaXet, "Ma_ngach_luong_thang", "BLB") & "|" & Shown(frm.grdDanhSachChuaXet, "He_so_luong_thang", "BLB"))
-                                          ' The user ticks social insurance among the fields.
+                                          ' The user looks at his row, then ticks social insurance among the fields.
+                                          Dim rc As Rectangle = frm.grdDanhSachChuaXet.GetCellDisplayRectangle(1, 0, False)
+                                          UserInput.Click(frm.grdDanhSachChuaXet, New Point(rc.X + rc.Width \ 2, rc.Y + rc.Height \ 2))
                                           Dim trv As TreeView = frm.TruongHienThi.trvFields
                                           Dim node As TreeNode = trv.Nodes.Cast(Of TreeNode).SelectMany(Function(g) g.Nodes.Cast(Of TreeNode)).First(Function(n) CStr(n.Tag).Contains("$#Bhxh_thang$#"))
-                                          node.Checked = True
-                                          RecordTests.Fire(frm.TruongHienThi, "trvFields_AfterCheck", New TreeViewEventArgs(node, TreeViewAction.ByMouse))
+                                          ' Its tick box lies left of the node's text, past the tree's lines.
+                                          UserInput.Click(trv, New Point(node.Bounds.X - 28, node.Bounds.Y + node.Bounds.Height \ 2))
                                           d.Messages.Add(heads(frm.grdDanhSachChuaXet).EndsWith("|BHXH") & "|" & heads(frm.grdDanhSachLuongDaXet).EndsWith("|BHXH"))
                                           frm.Close()
                                           Return d.Messages
