@@ -129,6 +129,6 @@ Public Class AccountTests
         End Function)
         Assert.Contains("Cập nhật thành công mật khẩu và trạng thái kích hoạt mật khẩu sinh viên !", msgs)
         Dim dt As DataTable = Db.Table("SELECT Mat_khau, Mat_khau_phu_huynh, Active FROM svSinhVien WHERE Ma_sv = 'SV001'")
-        Assert.Equal("SV00107032005|07032005|1", String.Join("|", dt.Rows(0).ItemArray))
+        Assert.Equal("SV00107032005|07032005|True", String.Join("|", dt.Rows(0).ItemArray))
     End Sub
 End Class
