@@ -88,23 +88,6 @@ Public Class StaffRecordTests
         Assert.Equal(New Date(2012, 9, 1), CDate(t.Rows(0)("Ngay_tuyen_dung")).Date)
     End Sub
 
-    ''' <summary>Item 5: a person ticked with the mouse in the asset declaration list is marked as declared.</summary>
-    <Fact>
-    Public Sub AssetDeclarationTickedWithTheMouseIsSaved()
-        Dim id As Integer = HrTestData.CanBo("KK6S01", "Lý Thị Kê", New Date(1983, 3, 3), 1)
-        Dim msgs = DossierTests.Run(Sub(d)
-                                        Dim frm As New frmDanhSachKeKhaiTaiSan
-                                        frm.Show()
-                                        HrTestData.ChonDonVi(frm.DonViPhongBan)
-                                        Dim dv As DataView = CType(frm.grdViewDanhSachCanBo.DataSource, DataView)
-                                        UserInput.ClickCell(frm.grdViewDanhSachCanBo, "Chon", dv.Cast(Of DataRowView).ToList().FindIndex(Function(r) CInt(r("ID_can_bo")) = id))
-                                        frm.cmdAdd.PerformClick()
-                                        frm.Close()
-                                    End Sub)
-        Assert.Equal("Bạn đã cập nhật thành công trạng thái kê khai tài sản !", String.Join("|", msgs))
-        Assert.Equal(1, CInt(Db.Scalar("SELECT Ke_khai_tai_san FROM hrHoSoChinh WHERE ID_can_bo = @ID", Db.P("@ID", id))))
-    End Sub
-
     ''' <summary>Item 6: a name typed into the quick search stays in its box and narrows the list.</summary>
     <Fact>
     Public Sub QuickSearchKeepsTheKeyboard()

@@ -5,24 +5,6 @@ Public Class StaffTests
     End Function
 
     <Fact>
-    Public Sub QuickSearchFindsStaffByName()
-        DossierTests.Prepare()
-        Dim found As New List(Of String)
-        Dim msgs = DossierTests.Run(Sub(d)
-                                        Dim ctl As New NhanSuTimNhanh
-                                        Dim f As New Form
-                                        f.Controls.Add(ctl)
-                                        f.Show()
-                                        ctl.Load_DanhSach_NhanSu_PhongBan_list(DossierTests.ID_phong_ban.ToString)
-                                        ctl.txtHo_ten.Text = "Văn HS6A02"
-                                        found.AddRange(Rows(ctl.grdViewDanhSachNhanSu).Select(Function(r) r("Ho_ten").ToString))
-                                        f.Close()
-                                    End Sub)
-        Assert.Equal("", String.Join("|", msgs))
-        Assert.Equal({"Nguyễn Văn HS6A02"}, found.ToArray())
-    End Sub
-
-    <Fact>
     Public Sub QuickAddCreatesAStaffMemberInTheDepartmentChosen()
         DossierTests.Prepare()
         Dim ma As String = "HS6N" & (Now.Ticks Mod 100000).ToString
@@ -77,10 +59,11 @@ Public Class StaffTests
                                             If n.Text = "Đơn vị hồ sơ 6a" Then trv.SelectedNode = n
                                         Next
                                         frm.cmbKeKhaiTaiSan.SelectedIndex = 2
-                                        For Each r In Rows(frm.grdViewDanhSachCanBo).Where(Function(x) x("Ma_can_bo").ToString = "HS6A01")
-                                            r("Chon") = 1
-                                            r("Ghi_chu_ke_khai_tai_san") = "Kê khai năm nay"
-                                        Next
+                                        ' The note typed into its cell, then the row ticked, with the mouse and keyboard.
+                                        Dim i As Integer = Rows(frm.grdViewDanhSachCanBo).FindIndex(Function(x) x("Ma_can_bo").ToString = "HS6A01")
+                                        UserInput.ClickCell(frm.grdViewDanhSachCanBo, "Ghi_chu_ke_khai_tai_san", i)
+                                        UserInput.Type(frm, "Ke khai nam nay")
+                                        UserInput.ClickCell(frm.grdViewDanhSachCanBo, "Chon", i)
                                         frm.cmdAdd.PerformClick()
                                         ' Declared only.
                                         frm.cmbKeKhaiTaiSan.SelectedIndex = 0
@@ -89,10 +72,10 @@ Public Class StaffTests
                                         frm.Close()
                                     End Sub)
         Assert.Equal({"Bạn đã cập nhật thành công trạng thái kê khai tài sản !"}, msgs.ToArray())
-        Assert.Equal({"Nguyễn Văn HS6A01 1"}, ids.ToArray())
+        Assert.Equal({"Nguyễn Văn HS6A01 True"}, ids.ToArray())
         Dim dr As DataRow = Db.Table("SELECT Ke_khai_tai_san, Ghi_chu_ke_khai_tai_san FROM hrHoSoChinh WHERE Ma_can_bo = 'HS6A01'").Rows(0)
-        Assert.Equal(1, CInt(dr("Ke_khai_tai_san")))
-        Assert.Equal("Kê khai năm nay", dr("Ghi_chu_ke_khai_tai_san").ToString)
+        Assert.True(CBool(dr("Ke_khai_tai_san")))
+        Assert.Equal("Ke khai nam nay", dr("Ghi_chu_ke_khai_tai_san").ToString)
     End Sub
 
     <Fact>
