@@ -1,6 +1,6 @@
 Imports CYRITOR
 
-''' <summary>Decisions for one person and for many, rewards and discipline for one person and for many.</summary>
+''' <summary>Decisions, rewards and discipline for one person; discipline for many (the other many-people jobs: StaffRecordTests).</summary>
 Public Class DecisionTests
     ''' <summary>Runs a user control of a person's records on a shown form.</summary>
     Private Shared Function OnForm(Of T As {Control, New})(ByVal load As Action(Of T), ByVal act As Action(Of T)) As List(Of String)
@@ -45,35 +45,6 @@ Public Class DecisionTests
     End Sub
 
     <Fact>
-    Public Sub DecisionForManyPeopleEditedTogether()
-        HrTestData.Prepare()
-        Dim ids As New List(Of Integer)
-        For i As Integer = 1 To 3
-            ids.Add(HrTestData.CanBo("QDB" & i, "Người nhận quyết định " & i, New Date(1980 + i, 1, 1), i Mod 2))
-            Db.Exec("INSERT INTO hrQuyetDinh (ID_can_bo, Loai_quyet_dinh, So_quyet_dinh, Ngay_quyet_dinh, Noi_dung_quyet_dinh) VALUES (@ID, 6, 'QDB/QĐ', '2025-01-02', 'Trở lại')", _
-                    Db.P("@ID", ids.Last))
-        Next
-        Dim msgs = OnForm(Of SuaQuyetDinhNhieuNguoi)(Sub(c) c.Load_QuyetDinh("QDB/QĐ"),
-                                                     Sub(c)
-                                                         Assert.Equal(3, CType(c.grdViewDanhSachCanBo.DataSource, DataView).Count)
-                                                         Assert.Equal(6, c.cmbLoai_quyet_dinh.SelectedIndex)
-                                                         Assert.Equal(New Date(2025, 1, 2), c.dtpNgay_quyet_dinh.Value.Date)
-                                                         c.txtNoi_dung_quyet_dinh.Text = "Trở lại làm việc sau nghỉ phép"
-                                                         c.txtNguoi_ky_quyet_dinh.Text = "Giám đốc"
-                                                         c.dtpNgay_quyet_dinh.Value = New Date(2025, 2, 3)
-                                                         c.cmdSave.PerformClick()
-                                                     End Sub)
-        Assert.Equal("Bạn đã sửa thành công thông tin quyết định!", msgs.Last)
-        Dim q = Db.Table("SELECT Noi_dung_quyet_dinh, Nguoi_ky_quyet_dinh, Ngay_quyet_dinh FROM hrQuyetDinh WHERE So_quyet_dinh = 'QDB/QĐ'")
-        Assert.Equal(3, q.Rows.Count)
-        For Each r As DataRow In q.Rows
-            Assert.Equal("Trở lại làm việc sau nghỉ phép", r("Noi_dung_quyet_dinh").ToString)
-            Assert.Equal("Giám đốc", r("Nguoi_ky_quyet_dinh").ToString)
-            Assert.Equal(New Date(2025, 2, 3), CDate(r("Ngay_quyet_dinh")).Date)
-        Next
-    End Sub
-
-    <Fact>
     Public Sub RewardForOnePerson()
         HrTestData.Prepare()
         Dim id As Integer = HrTestData.CanBo("KTA1", "Người được khen", New Date(1982, 3, 3), 1)
@@ -112,13 +83,14 @@ Public Class DecisionTests
         Assert.Contains("Bạn đã thêm mới thành công!", msgs)
         Assert.Equal(6, CInt(Db.Scalar("SELECT So_thang_khong_nang_luong FROM hrKyLuat WHERE ID_can_bo = @ID AND So_QD_ky_luat = 'KLA/QĐ-KL'", Db.P("@ID", id))))
     End Sub
-    ''' <summary>Answers the staff picker by ticking the people whose code starts with Prefix.</summary>
+    ''' <summary>Answers the staff picker by ticking, with the mouse, the people whose code starts with Prefix.</summary>
     Private Shared Function ChonNhanSu(ByVal d As DialogCloser, ByVal Prefix As String) As Func(Of Form, Boolean)
         Return Function(f)
                    Dim frm As frmSearchNhanSu = TryCast(f, frmSearchNhanSu)
                    If frm Is Nothing Then Return False
-                   For Each r As DataRowView In CType(frm.grdViewNhanSu.DataSource, DataView)
-                       If r("Ma_can_bo").ToString.StartsWith(Prefix) Then r("Chon") = 1
+                   Dim dv As DataView = CType(frm.grdViewNhanSu.DataSource, DataView)
+                   For i As Integer = 0 To dv.Count - 1
+                       If dv(i)("Ma_can_bo").ToString.StartsWith(Prefix) Then UserInput.ClickCell(frm.grdViewNhanSu, "Chon", i)
                    Next
                    frm.cmdChon.PerformClick()
                    Return True
@@ -126,51 +98,19 @@ Public Class DecisionTests
     End Function
 
     <Fact>
-    Public Sub RewardForManyPeople()
-        HrTestData.Prepare()
-        Dim ids As New List(Of Integer)
-        For i As Integer = 1 To 3
-            ids.Add(HrTestData.CanBo("KTB" & i, "Tập thể khen " & i, New Date(1980, i, 1), 0))
-        Next
-        Dim msgs = HrTestData.Run(Function()
-                                      Using d As New DialogCloser()
-                                          d.OnForm = ChonNhanSu(d, "KTB")
-                                          Dim frm As New Form
-                                          Dim c As New QuaTrinhKhenThuongNhieuNguoi
-                                          frm.Controls.Add(c)
-                                          frm.Show()
-                                          c.Load_QuaTrinhKhenThuong("")
-                                          c.cmdAddNhanSu.PerformClick()
-                                          c.txtSo_QD_khen_thuong.Text = "KTB/QĐ-KT"
-                                          c.cmbCap_khen_thuong.SelectedValue = 1
-                                          c.cmbHinh_thuc_khen_thuong.SelectedValue = 1
-                                          c.dtpNgay_QD_khen_thuong.Checked = True
-                                          c.dtpNgay_QD_khen_thuong.Value = New Date(2025, 9, 2)
-                                          c.txtLy_do_khen_thuong.Text = "Tập thể lao động tiên tiến"
-                                          c.cmdSave.PerformClick()
-                                          frm.Close()
-                                          Return d.Messages
-                                      End Using
-                                  End Function)
-        Assert.Contains("Đã thêm 3 nhân sự thành công !", msgs)
-        Assert.Equal("Đã cập nhật quyết định thành công cho 3 nhân sự !", msgs.Last)
-        Assert.Equal(3L, CLng(Db.Scalar("SELECT COUNT(*) FROM hrKhenThuong WHERE So_QD_khen_thuong = 'KTB/QĐ-KT' AND Ly_do_khen_thuong = 'Tập thể lao động tiên tiến'")))
-    End Sub
-
-    <Fact>
     Public Sub DisciplineForManyPeople()
         HrTestData.Prepare()
         For i As Integer = 1 To 2
             HrTestData.CanBo("KLB" & i, "Tập thể kỷ luật " & i, New Date(1981, i, 1), 1)
         Next
+        ' A new decision from the discipline window's (4212) tab for many people, no person picked.
         Dim msgs = HrTestData.Run(Function()
                                       Using d As New DialogCloser()
                                           d.OnForm = ChonNhanSu(d, "KLB")
-                                          Dim frm As New Form
-                                          Dim c As New QuaTrinhKyLuatNhieuNguoi
-                                          frm.Controls.Add(c)
+                                          Dim frm As New frmQuanlyKyluat
                                           frm.Show()
-                                          c.Load_QuaTrinhKyLuat("")
+                                          UserInput.ClickTab(frm.TabQuaTrinh, frm.TabQuaTrinh.TabPages(1))
+                                          Dim c As QuaTrinhKyLuatNhieuNguoi = CType(frm.TabQuaTrinh.TabPages(1).Controls(0), QuaTrinhKyLuatNhieuNguoi)
                                           c.cmdAddNhanSu.PerformClick()
                                           c.txtSo_QD_ky_luat.Text = "KLB/QĐ-KL"
                                           c.cmbCap_ky_luat.SelectedValue = 1

@@ -123,9 +123,8 @@ Public Class StaffRecordTests
                                         d.OnForm = Function(f)
                                                        Dim s As frmSearchNhanSu = TryCast(f, frmSearchNhanSu)
                                                        If s Is Nothing Then Return False
-                                                       For Each r As DataRowView In CType(s.grdViewNhanSu.DataSource, DataView)
-                                                           If r("Ma_can_bo").ToString = "KN6S02" Then r("Chon") = 1
-                                                       Next
+                                                       Dim dv As DataView = CType(s.grdViewNhanSu.DataSource, DataView)
+                                                       UserInput.ClickCell(s.grdViewNhanSu, "Chon", dv.Cast(Of DataRowView).ToList().FindIndex(Function(r) r("Ma_can_bo").ToString = "KN6S02"))
                                                        s.cmdChon.PerformClick()
                                                        Return True
                                                    End Function
