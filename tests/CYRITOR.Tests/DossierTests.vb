@@ -68,13 +68,10 @@ Public Class DossierTests
                            Dim frm As New frmHoSoNhanSu(Nothing, id)
                            frm.Show()
                            For Each p1 As TabPage In frm.TabNhanSu.TabPages
-                               frm.TabNhanSu.SelectedTab = p1
-                               Application.DoEvents()
+                               UserInput.ClickTab(frm.TabNhanSu, p1)
                                For Each tc As TabControl In p1.Controls.OfType(Of TabControl)()
                                    For Each p2 As TabPage In tc.TabPages
-                                       tc.SelectedTab = p2
-                                       ' Tab1_Click serves the inner tab controls (the evaluation tab is loaded by the outer one).
-                                       If tc IsNot frm.TabControl1 Then frm.GetType().GetMethod("Tab1_Click", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(frm, New Object() {tc, EventArgs.Empty})
+                                       UserInput.ClickTab(tc, p2)
                                        shown.Add(p2.Name)
                                    Next
                                Next
