@@ -431,7 +431,7 @@ Public Class frmMain
 
     ''' <summary>
     ''' Steps run in this order: version check, automatic login from the command line, the login
-    ''' dialog as a fallback, and only then the trees and menus.
+    ''' dialog as a fallback, and only then the trees and menus and the dashboard.
     ''' </summary>
     Private Sub frmMain_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
