@@ -44,7 +44,7 @@ Public Class BagTests
         UniMarkApp.Dong(k)
         dt = Db.Table(Sql, Db.P("@T", thi(0)), Db.P("@M", d.ID_mon(0)))
         For Each r As DataRow In dt.Rows
-            Assert.Equal(1, CInt(r("Locked")))
+            Assert.True(CBool(r("Locked")))
         Next
     End Sub
 End Class

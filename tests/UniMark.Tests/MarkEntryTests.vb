@@ -90,6 +90,29 @@ Public Class MarkEntryTests
         Next
     End Sub
     <Fact>
+    Public Sub StudentsBarredFromTheExamAreShownByTheirChoice()
+        Dim d As New MarkData("KDK", 3, 3)
+        For Each sv As Integer In d.ID_sv
+            d.Nhap_diem(d.ID_mon(0), sv, 8, 6, -1)
+        Next
+        ' The second student is barred from the subject's exam.
+        Db.Exec("INSERT INTO svDanhSachKhongThi (ID_sv, ID_mon, Hoc_ky, Nam_hoc, Lan_hoc) VALUES (@S, @M, 1, @NH, 1)", Db.P("@S", d.ID_sv(1)), Db.P("@M", d.ID_mon(0)), Db.P("@NH", d.Nam_hoc))
+        Dim f As frmNhapDiemThanhPhanLop = UniMarkApp.Mo(Of frmNhapDiemThanhPhanLop)("333")
+        Dim kq As String = Ui.Run(Function()
+                                      Using dc As New DialogCloser()
+                                          f.cmbHoc_ky.SelectedValue = 1
+                                          f.cmbNam_hoc.Text = d.Nam_hoc
+                                          Chon_lop(f.TreeViewLop, d)
+                                          f.cmbID_mon.SelectedValue = d.ID_mon(0)
+                                          f.cmbHien_thi.SelectedIndex = 2
+                                          Return String.Join(" ", f.grdViewDiem.Rows.Cast(Of DataGridViewRow)().Select(Function(r) CType(r.DataBoundItem, DataRowView)("Ma_sv"))) & String.Join("; ", dc.Messages)
+                                      End Using
+                                  End Function)
+        UniMarkApp.Dong(f)
+        Assert.Equal("KDK02", kq)
+    End Sub
+
+    <Fact>
     Public Sub ChangeLogListsAddedAndChangedMarks()
         DangNhap()
         Dim d As New MarkData("LOG", 1, 3)

@@ -446,7 +446,7 @@ Namespace GarviLin.MarkCore.Business
             dt.Columns.Add("So_tiet_nghi_TH", GetType(Double))
             dt.Columns.Add("Thieu_bai_thuc_hanh", GetType(Boolean))
             dt.Columns.Add("Khong_thi_lan", GetType(Boolean))
-            dt.Columns.Add("Khong_du_dieu_kien_thi", GetType(Boolean))
+            dt.Columns.Add("Khong_du_dieu_kien_thi", GetType(String))
             dt.Columns.Add("Ghi_chu", GetType(String))
             For i As Integer = 0 To mThanhPhan.Count - 1
                 dt.Columns.Add("TP" & mThanhPhan(i).ID_thanh_phan, GetType(Double))
@@ -464,7 +464,7 @@ Namespace GarviLin.MarkCore.Business
                 r("idx_diem_danh") = -1
                 r("Thieu_bai_thuc_hanh") = False
                 r("Khong_thi_lan") = False
-                r("Khong_du_dieu_kien_thi") = False
+                r("Khong_du_dieu_kien_thi") = ""
                 r("Lan_thi") = Lan_kiem_tra
                 Dim ID_diem As Integer = CInt(r("ID_diem"))
                 If ID_diem = 0 Then Continue For
@@ -484,7 +484,7 @@ Namespace GarviLin.MarkCore.Business
                     r("Ghi_chu") = dd(0)("Ghi_chu")
                     If CInt(dd(0)("Locked")) <> 0 Then r("Locked") = True
                 End If
-                r("Khong_du_dieu_kien_thi") = dtKT.Select("ID_diem=" & ID_diem).Length > 0
+                r("Khong_du_dieu_kien_thi") = If(dtKT.Select("ID_diem=" & ID_diem).Length > 0, "x", "")
                 Dim tb As Object = Tinh_TBCBP(diem)
                 If tb IsNot Nothing Then r("TBCBP") = tb
             Next
