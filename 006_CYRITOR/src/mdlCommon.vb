@@ -63,7 +63,7 @@ Module mdlCommon
             .MultiSelect = False
             ' Mono: a grid begins an edit on entry even when it has no focus, and ending that edit
             ' (a new filter or list) takes the keyboard; a tick stays in its cell until the cell is
-            ' left. Edit only in the grid the user is in, and commit a tick as it changes.
+            ' left. Edit only in the grid the user is in, and commit a tick as it is clicked.
             RemoveHandler .CellBeginEdit, AddressOf EditWhenFocused
             AddHandler .CellBeginEdit, AddressOf EditWhenFocused
             RemoveHandler .CellContentClick, AddressOf CommitTick
