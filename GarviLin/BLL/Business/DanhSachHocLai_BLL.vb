@@ -5,7 +5,7 @@ Imports GarviLin.Entity.Entity
 Namespace GarviLin.BLL.Business
     ''' <summary>Students listed to retake subjects (svDanhSachHocLai), by term and retake class. A class list is comma separated; empty means every class.</summary>
     Partial Public Class DanhSachHocLai_BLL
-        Private Const Mon As String = "SELECT d.ID_mon, m.Ky_hieu, m.Ten_mon, d.Ten_lop_hoc_lai, MAX(d.So_hoc_trinh) AS So_hoc_trinh, COUNT(*) AS So_sv" &
+        Private Const Mon As String = "SELECT d.ID_mon, m.Ky_hieu, m.Ten_mon, d.Ten_lop_hoc_lai, MAX(d.ID_lop) AS ID_lop_hoc_lai, MAX(d.So_hoc_trinh) AS So_hoc_trinh, COUNT(*) AS So_sv" &
             " FROM svDanhSachHocLai d INNER JOIN svMonHoc m ON m.ID_mon = d.ID_mon INNER JOIN svSinhVien s ON s.ID_sv = d.ID_sv" &
             " WHERE d.Hoc_ky = @Hoc_ky AND d.Nam_hoc = @Nam_hoc "
 

@@ -38,7 +38,9 @@ Namespace GarviLin.MarkCore.Business
         ''' </summary>
         Public Function Load_DanhSachHocPhan_ThiLai_HocLai_ChiTietNhieuMon(ByVal objLop As Lop, ByVal Thi_lai As Boolean, ByVal ID_mon As Integer, ByVal Khong_du_dieu_kien As Boolean, ByVal Vang_thi As Boolean, ByVal Tat_ca As Boolean) As DataView
             Dim dt As DataTable = UDB.SelectTable("SELECT 0 AS Chon, sv.ID_sv, sv.Ma_sv, sv.Ho_ten, sv.Ngay_sinh, sv.ID_lop, sv.Ten_lop, d.ID_dt, d.ID_diem, d.ID_mon, m.Ky_hieu, m.Ten_mon, m.So_hoc_trinh, " & _
-                "h.Lan_hoc, h.Hoc_ky, h.Nam_hoc, h.TBCBP, h.Diem_thi, h.TBCHP, h.Diem_chu, " & _
+                "h.Lan_hoc, h.Hoc_ky, h.Nam_hoc, h.Lan_hoc AS Lan_hoc_hp, h.Hoc_ky AS Hoc_ky_hp, h.Nam_hoc AS Nam_hoc_hp, h.TBCBP, h.Diem_thi, h.TBCHP, h.Diem_chu, " & _
+                "COALESCE((SELECT MAX(lt.Ten_lop_tc) FROM svDanhSachLopTinChi x INNER JOIN svLopTinChi lt ON lt.ID_lop_tc=x.ID_lop_tc INNER JOIN svMonTinChi mt ON mt.ID_mon_tc=lt.ID_mon_tc " & _
+                "WHERE x.ID_sv=d.ID_sv AND mt.ID_mon=d.ID_mon AND mt.Hoc_ky=h.Hoc_ky AND mt.Nam_hoc=h.Nam_hoc), '') AS Ten_lop_tc, " & _
                 "(SELECT COUNT(*) FROM svDiemHocPhan x WHERE x.ID_diem=d.ID_diem AND x.Lan_hoc=h.Lan_hoc) AS So_lan_thi, " & _
                 "(SELECT COUNT(*) FROM svDanhSachKhongThi k WHERE k.ID_sv=d.ID_sv AND k.ID_mon=d.ID_mon AND COALESCE(k.Duyet,1)=1) AS Khong_du_dieu_kien, " & _
                 "(SELECT COUNT(*) FROM svDiemThi t WHERE t.ID_diem=d.ID_diem AND COALESCE(t.Ghi_chu,'')<>'') AS Vang_thi " & _

@@ -1,0 +1,83 @@
+Imports UniMark
+
+''' <summary>Students who must study a subject again, registered to retake classes from Tổng hợp sv thi lại (343) and listed as registered.</summary>
+Public Class RetakeTests
+    Private Shared Sub Dong(ByVal g As DataGridView, ByVal i As Integer)
+        g.CurrentCell = g.Rows(i).Cells(g.Columns.Cast(Of DataGridViewColumn).First(Function(c) c.Visible AndAlso TypeOf c Is DataGridViewTextBoxColumn).Index)
+    End Sub
+
+    ''' <summary>Answers the retake-class dialog: term 2 of 2024-2025, a new class by its name or (name "") the listed one.</summary>
+    Private Shared Sub Lop_hoc_lai(ByVal dc As DialogCloser, ByVal Ten As String)
+        dc.OnForm = Function(x As Form)
+                        Dim a As frmDanhSachLopHocLai = TryCast(x, frmDanhSachLopHocLai)
+                        If a Is Nothing Then Return False
+                        a.BeginInvoke(New MethodInvoker(Sub()
+                                                            Try
+                                                                a.cmbHoc_ky.SelectedValue = 2
+                                                                a.cmbNam_hoc.SelectedValue = 2024
+                                                                a.txtTen_lop_hoc_lai.Text = Ten
+                                                                If Ten = "" Then Dong(a.grdDsLopHocLai, 0)
+                                                                a.cmdAdd.PerformClick()
+                                                            Catch ex As Exception
+                                                                dc.Messages.Add(ex.Message)
+                                                                a.Close()
+                                                            End Try
+                                                        End Sub))
+                        Return True
+                    End Function
+    End Sub
+
+    <Fact>
+    Public Sub StudentsToStudyAgainAreRegisteredToARetakeClassAndListed()
+        MarkEntryTests.DangNhap()
+        ' Two students failed both exam attempts, the third passed.
+        Dim d As New MarkData("HLA", 3, 3)
+        For Each sv As Integer In {d.ID_sv(0), d.ID_sv(1)}
+            d.Nhap_diem(d.ID_mon(0), sv, 2, 2, 2)
+            d.Nhap_diem(d.ID_mon(0), sv, 2, 2, 2, Lan_thi:=2)
+        Next
+        d.Nhap_diem(d.ID_mon(0), d.ID_sv(2), 8, 8, 8)
+        Dim f As frmTongHopSinhVienThiLai = UniMarkApp.Mo(Of frmTongHopSinhVienThiLai)("343")
+        Dim kq = Ui.Run(Function()
+                            Dim o As New List(Of String)
+                            Using dc As New DialogCloser()
+                                TranscriptTests.Chon_lop(f.HeKhoaKhoaLop1, d)
+                                f.cmbHienThi.SelectedIndex = 1
+                                f.cmdTongHop.PerformClick()
+                                ' The list narrowed to the subject and the term it was studied in.
+                                f.cmbID_mon.SelectedValue = d.ID_mon(0)
+                                f.cmbHoc_ky.SelectedIndex = 0
+                                f.cmbNam_hoc.SelectedValue = 2024
+                                Dim dv As DataView = CType(f.grdViewDanhsachChitiet.DataSource, DataView)
+                                o.Add(dv.Count.ToString())
+                                ' The first goes to a new retake class, the second to the class now listed.
+                                dv(0)("Chon") = 1 : dv(0).EndEdit()
+                                Lop_hoc_lai(dc, "HL-A")
+                                f.cmdDangKyHocLai.PerformClick()
+                                dv(0)("Chon") = 0 : dv(1)("Chon") = 1 : dv(1).EndEdit()
+                                Lop_hoc_lai(dc, "")
+                                f.cmdDangKyHocLai.PerformClick()
+                                dc.OnForm = Function(x As Form)
+                                                Dim l As frmDanhSachDangKyHocLai = TryCast(x, frmDanhSachDangKyHocLai)
+                                                If l Is Nothing Then Return False
+                                                l.BeginInvoke(New MethodInvoker(Sub()
+                                                                                    l.cmbHoc_ky.SelectedValue = 2
+                                                                                    l.cmbNam_hoc.SelectedValue = 2024
+                                                                                    Dong(l.grdDanhSachMon, 0)
+                                                                                    For Each r As DataRowView In CType(l.grdDanhSachSinhVienHocLai.DataSource, DataView)
+                                                                                        o.Add(r("Ma_sv").ToString() & " " & r("Ten_lop_hoc_lai").ToString())
+                                                                                    Next
+                                                                                    l.Close()
+                                                                                End Sub))
+                                                Return True
+                                            End Function
+                                f.cmdDSDaDangKyHocLai.PerformClick()
+                                o.AddRange(dc.Messages)
+                            End Using
+                            Return o
+                        End Function)
+        UniMarkApp.Dong(f)
+        Dim ok As String = "Đã đăng ký học lại thành công, bạn kiểm tra trong danh sách đăng ký học lại !"
+        Assert.Equal({"2", "HLA01 HL-A", "HLA02 HL-A", ok, ok}, kq.ToArray())
+    End Sub
+End Class
