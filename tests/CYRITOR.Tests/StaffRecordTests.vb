@@ -81,7 +81,7 @@ Public Class StaffRecordTests
                                         End With
                                         frm.Close()
                                     End Sub)
-        Assert.Equal(2, msgs.Count)
+        Assert.Equal(String.Join("|", Enumerable.Repeat("Bạn đã cập nhật thành công thông tin tuyển dụng nhân sự !", 2)), String.Join("|", msgs))
         Dim t As DataTable = Db.Table("SELECT Cong_viec_duoc_giao, Ngay_tuyen_dung FROM hrTuyenDung WHERE ID_can_bo = @ID", Db.P("@ID", id))
         Assert.Equal(1, t.Rows.Count)
         Assert.Equal("Giảng dạy", t.Rows(0)("Cong_viec_duoc_giao").ToString)
