@@ -57,4 +57,51 @@ Public Class ExcelImportTests
         Assert.Equal(9.0, CDbl(dt.Rows(1)("Diem_thi")), 2)
         Assert.Equal(8.0, CDbl(dt.Rows(1)("TBCHP")), 2)
     End Sub
+    <Fact>
+    Public Sub ExamMarksOfARoomImportedFromAWorkbookByCandidateNumber()
+        Dim d As New MarkData("XLP", 3, 3)
+        For Each sv As Integer In d.ID_sv
+            d.Nhap_diem(d.ID_mon(0), sv, 8, 6, -1)
+        Next
+        Dim thi() As Integer = d.To_chuc_thi(d.ID_mon(0))
+        ' Candidate numbers 1, 2, 3 (as the exam window numbers them); the workbook: each candidate of the first room by number, with the mark 7.
+        Db.Exec("UPDATE svToChucThiChiTiet c SET So_bao_danh=s.n::text FROM (SELECT ID_sv, row_number() OVER (ORDER BY ID_sv) AS n FROM svToChucThiChiTiet WHERE ID_thi=@T) s WHERE c.ID_sv=s.ID_sv AND c.ID_thi=@T", Db.P("@T", thi(0)))
+        Dim tep As String = IO.Path.Combine(IO.Path.GetTempPath(), "phong_" & Guid.NewGuid().ToString("N") & ".xlsx")
+        Using wb As New XLWorkbook()
+            Dim ws As IXLWorksheet = wb.Worksheets.Add("Diem")
+            ws.Cell(1, 1).Value = "SBD" : ws.Cell(1, 2).Value = "Diem"
+            Dim h As Integer = 2
+            For Each r As DataRow In Db.Table("SELECT So_bao_danh FROM svToChucThiChiTiet WHERE ID_phong_thi=@P", Db.P("@P", thi(1))).Rows
+                ws.Cell(h, 1).Value = CInt(r(0)) : ws.Cell(h, 2).Value = 7 : h += 1
+            Next
+            wb.SaveAs(tep)
+        End Using
+        Dim f As frmNhapDiemThiPhong = UniMarkApp.Mo(Of frmNhapDiemThiPhong)("337")
+        Dim msgs As List(Of String) = Ui.Run(Function()
+                                                 Using dc As DialogCloser = UniMarkApp.Khi(Of frmNhapDiemThiPhongImportExcel)(
+                                                     Sub(x)
+                                                         MarkEntryTests.Chon_node(x.trvPhongThi, d, thi(0), thi(1))
+                                                         ' The workbook as chosen in the open dialog, and its sheet.
+                                                         Dat(x, "xlsFileName", tep)
+                                                         FillCombo(x.cmbChonFile, New GarviLin.UniLibrary.ExportToExcel().GetSheetNameTable(tep).DefaultView, "SheetName", "SheetName1")
+                                                         x.cmbChonFile.SelectedIndex = 0
+                                                         x.cmbCot_SBD.SelectedItem = "SBD"
+                                                         x.cmbCot_diem.SelectedItem = "Diem"
+                                                         x.cmdSave.PerformClick()
+                                                         x.Close()
+                                                     End Sub)
+                                                     f.cmdImportExcel.PerformClick()
+                                                     Return dc.Messages
+                                                 End Using
+                                             End Function)
+        UniMarkApp.Dong(f)
+        IO.File.Delete(tep)
+        ' The room's two candidates have the mark and the subject mark 6.5*0.4 + 7*0.6 = 6.8.
+        Dim dt As DataTable = Db.Table("SELECT h.TBCHP FROM svDiemHocPhan h JOIN svDiem d ON d.ID_diem=h.ID_diem JOIN svToChucThiChiTiet c ON c.ID_sv=d.ID_sv " &
+            "WHERE c.ID_phong_thi=@P AND d.ID_mon=@M", Db.P("@P", thi(1)), Db.P("@M", d.ID_mon(0)))
+        Assert.True(dt.Rows.Count = 2, String.Join("; ", msgs))
+        For Each r As DataRow In dt.Rows
+            Assert.Equal(6.8, CDbl(r("TBCHP")), 2)
+        Next
+    End Sub
 End Class

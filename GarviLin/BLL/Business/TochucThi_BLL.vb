@@ -322,7 +322,7 @@ Namespace GarviLin.BLL.Business
         End Function
 
         Protected Const SQL_SV As String = "SELECT c.*, s.Ma_sv, s.Ho_ten, s.Ngay_sinh, s.ID_lop, l.Ten_lop, p.Ten_phong, " & _
-            "regexp_replace(s.Ho_ten, '^.* ', '') AS Ten, regexp_replace(s.Ho_ten, ' ?[^ ]*$', '') AS Ho_dem, regexp_replace(s.Ho_ten, '^.* ', '') || ' ' || s.Ho_ten AS OrderBy, 0 AS Chon " & _
+            "regexp_replace(s.Ho_ten, '^.* ', '') AS Ten, regexp_replace(s.Ho_ten, ' ?[^ ]*$', '') AS Ho_dem, regexp_replace(s.Ho_ten, '^.* ', '') || ' ' || s.Ho_ten AS OrderBy, 0 AS Chon, CASE WHEN c.So_bao_danh ~ '^[0-9]{1,9}$' THEN c.So_bao_danh::int ELSE 0 END AS So_bao_danh_excel " & _
             "FROM svToChucThiChiTiet c INNER JOIN svSinhVien s ON s.ID_sv=c.ID_sv LEFT JOIN svLop l ON l.ID_lop=s.ID_lop LEFT JOIN svToChucThiPhong p ON p.ID_phong_thi=c.ID_phong_thi "
 
         ''' <summary>The candidates of the exam; of an exam in hand not stored yet (ID_thi 0), those picked for it.</summary>
