@@ -13,6 +13,8 @@ Namespace GarviLin.BLL.Business
             " reverse(split_part(reverse(s.Ho_ten), ' ', 1)) AS Ten FROM {0} d INNER JOIN svSinhVien s ON s.ID_sv = d.ID_sv LEFT JOIN svLop l ON l.ID_lop = s.ID_lop" &
             " LEFT JOIN svChuyenNganh c ON c.ID_chuyen_nganh = l.ID_chuyen_nganh "
         Private Const TrongLop As String = " s.ID_lop = ANY (string_to_array(@dsID_lop, ',')::int[]) "
+        ''' <summary>In the classes, or for a second major (Nganh 2) in its programmes (dsID_dt).</summary>
+        Private Const TrongLopNganh As String = " (" & TrongLop & "OR (@Nganh = 2 AND d.ID_dt = ANY (string_to_array(@dsID_dt, ',')::int[]))) "
 
 #Region "Registrations"
         Public Function DanhSachSinhVienDangKyXetTotNghiep(ByVal Nam_hoc As String, ByVal objLop As Lop) As DataTable
@@ -44,14 +46,14 @@ Namespace GarviLin.BLL.Business
         ''' <summary>The graduates of the round and year among the classes, of the major; Thang_diem (4 or 10) says which average ranks them.</summary>
         Public Function DanhSachTotNghiep(ByVal Lan_xet As Integer, ByVal Nam_hoc As String, ByVal objLop As Lop, ByVal Nganh As Integer, ByVal Thang_diem As Integer) As DataTable
             Return UDB.SelectTable("SELECT 0 AS Chon, d.*, CASE WHEN @Thang_diem = 10 THEN d.TBCHT10 ELSE d.TBCHT4 END AS TBCHT_Tot_nghiep," & String.Format(SinhVien, "svDanhSachTotNghiep") &
-                "WHERE d.Lan_xet = @Lan_xet AND d.Nam_hoc = @Nam_hoc AND d.Nganh = @Nganh AND" & TrongLop & "ORDER BY l.Ten_lop, s.Ma_sv",
-                P("@Thang_diem", Thang_diem), P("@Lan_xet", Lan_xet), P("@Nam_hoc", Nam_hoc), P("@Nganh", Nganh), P("@dsID_lop", If(objLop.dsID_lop, "")))
+                "WHERE d.Lan_xet = @Lan_xet AND d.Nam_hoc = @Nam_hoc AND d.Nganh = @Nganh AND" & TrongLopNganh & "ORDER BY l.Ten_lop, s.Ma_sv",
+                P("@Thang_diem", Thang_diem), P("@Lan_xet", Lan_xet), P("@Nam_hoc", Nam_hoc), P("@Nganh", Nganh), P("@dsID_lop", If(objLop.dsID_lop, "")), P("@dsID_dt", If(objLop.dsID_dt, "")))
         End Function
 
         Public Function DanhSachSinhVienChuaTotNghiep(ByVal Nam_hoc As String, ByVal objLop As Lop, ByVal Nganh As Integer) As DataTable
             Return UDB.SelectTable("SELECT 0 AS Chon, d.*," & String.Format(SinhVien, "svDanhSachChuaTotNghiep") &
-                "WHERE d.Nam_hoc = @Nam_hoc AND d.Nganh = @Nganh AND" & TrongLop & "ORDER BY l.Ten_lop, s.Ma_sv",
-                P("@Nam_hoc", Nam_hoc), P("@Nganh", Nganh), P("@dsID_lop", If(objLop.dsID_lop, "")))
+                "WHERE d.Nam_hoc = @Nam_hoc AND d.Nganh = @Nganh AND" & TrongLopNganh & "ORDER BY l.Ten_lop, s.Ma_sv",
+                P("@Nam_hoc", Nam_hoc), P("@Nganh", Nganh), P("@dsID_lop", If(objLop.dsID_lop, "")), P("@dsID_dt", If(objLop.dsID_dt, "")))
         End Function
 
         ''' <summary>The graduates of a cohort, best first, for the commendation list.</summary>

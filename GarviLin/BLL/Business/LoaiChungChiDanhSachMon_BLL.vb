@@ -47,8 +47,8 @@ Namespace GarviLin.BLL.Business
         Public Function Load_danhsach_chungchi_sinhvien_dacap(ByVal objLop As Lop, ByVal objLop2 As Lop, ByVal ID_chung_chi As Integer, ByVal Lan_xet As String, ByVal Nganh As Integer) As DataTable
             Dim l As Lop = If(Nganh = 2, objLop2, objLop)
             Return UDB.SelectTable(CapSinhVien & "WHERE c.ID_chung_chi = @ID_chung_chi AND (@Lan_xet = '' OR c.Lan_xet::text = @Lan_xet) AND c.Nganh = @Nganh" &
-                " AND s.ID_lop = ANY (string_to_array(@dsID_lop, ',')::int[]) ORDER BY l.Ten_lop, s.Ma_sv",
-                P("@ID_chung_chi", ID_chung_chi), P("@Lan_xet", If(Lan_xet, "")), P("@Nganh", Nganh), P("@dsID_lop", If(l.dsID_lop, "")))
+                " AND (s.ID_lop = ANY (string_to_array(@dsID_lop, ',')::int[]) OR (@Nganh = 2 AND c.ID_dt = ANY (string_to_array(@dsID_dt, ',')::int[]))) ORDER BY l.Ten_lop, s.Ma_sv",
+                P("@ID_chung_chi", ID_chung_chi), P("@Lan_xet", If(Lan_xet, "")), P("@Nganh", Nganh), P("@dsID_lop", If(l.dsID_lop, "")), P("@dsID_dt", If(l.dsID_dt, "")))
         End Function
 
         Public Function Insert_ChungChiTheoSinhVien(ByVal obj As LoaiChungChiDanhSachMon) As Integer
