@@ -65,8 +65,8 @@ Public Class RecordTests
         Dim dt As DataTable = Db.Table("SELECT So_quyet_dinh_hop_dong, Hieu_luc_hop_dong, Thoi_han_hop_dong FROM hrBienCheHopDong WHERE ID_can_bo = @ID ORDER BY Ngay_bat_dau_hop_dong", Db.P("@ID", id))
         Assert.Equal(2, dt.Rows.Count)
         ' Only the newest contract stays in force.
-        Assert.Equal("0", dt.Rows(0)("Hieu_luc_hop_dong").ToString)
-        Assert.Equal("1", dt.Rows(1)("Hieu_luc_hop_dong").ToString)
+        Assert.False(CBool(dt.Rows(0)("Hieu_luc_hop_dong")))
+        Assert.True(CBool(dt.Rows(1)("Hieu_luc_hop_dong")))
         Assert.Equal("12", dt.Rows(1)("Thoi_han_hop_dong").ToString)
     End Sub
 
@@ -190,7 +190,7 @@ Public Class RecordTests
         Assert.Equal("Sở Giáo dục 6a", Db.Scalar("SELECT Don_vi_cong_tac FROM hrCongTacTrongNuoc WHERE ID_can_bo = @ID", Db.P("@ID", id)).ToString)
         Dim bn As DataRow = Db.Table("SELECT So_quyet_dinh_bo_nhiem, Trang_thai_hieu_luc, Tu_ngay_bo_nhiem FROM hrBoNhiemChucVu WHERE ID_can_bo = @ID", Db.P("@ID", id)).Rows(0)
         Assert.Equal("BN-6A/2020", bn("So_quyet_dinh_bo_nhiem").ToString)
-        Assert.Equal(1, CInt(bn("Trang_thai_hieu_luc")))
+        Assert.True(CBool(bn("Trang_thai_hieu_luc")))
         Assert.Equal(New Date(2020, 7, 1), CDate(bn("Tu_ngay_bo_nhiem")).Date)
     End Sub
 

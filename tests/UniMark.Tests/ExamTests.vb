@@ -116,7 +116,7 @@ Public Class ExamTests
         UniMarkApp.Dong(f)
         Assert.Equal(1, n)
         Assert.Contains("Đã Duyệt 1 sinh viên không đủ điều kiện dự thi !", msgs)
-        Assert.Equal(1, UniMarkApp.Dem("SELECT Duyet FROM svDanhSachKhongThi WHERE ID_sv = @S AND ID_mon = @M", Db.P("@S", d.ID_sv(0)), Db.P("@M", d.ID_mon(0))))
+        Assert.True(CBool(Db.Scalar("SELECT Duyet FROM svDanhSachKhongThi WHERE ID_sv = @S AND ID_mon = @M", Db.P("@S", d.ID_sv(0)), Db.P("@M", d.ID_mon(0)))))
     End Sub
 
     <Fact>

@@ -94,7 +94,7 @@ Public Class InternshipTests
         Dim dt As DataTable = Db.Table("SELECT x.ID_sv, x.Du_dieu_kien_thuc_tap, x.So_tin_chi_tich_luy FROM svDanhSachXetThucTap x JOIN svSinhVien s ON s.ID_sv=x.ID_sv WHERE s.ID_lop=@L", Db.P("@L", d.ID_lop))
         Assert.True(dt.Rows.Count = 1, String.Join("; ", msgs))
         Assert.Equal(d.ID_sv(0), CInt(dt.Rows(0)("ID_sv")))
-        Assert.Equal(1, CInt(dt.Rows(0)("Du_dieu_kien_thuc_tap")))
+        Assert.True(CBool(dt.Rows(0)("Du_dieu_kien_thuc_tap")))
         Assert.Equal(5.0, CDbl(dt.Rows(0)("So_tin_chi_tich_luy")), 2)
     End Sub
 End Class

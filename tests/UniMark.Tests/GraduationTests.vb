@@ -169,7 +169,7 @@ Public Class GraduationTests
         Assert.Equal("A0012/TN", dt.Rows(0)("So_hieu_bang").ToString())
         Assert.Equal("QĐ-15", dt.Rows(0)("So_quyet_dinh").ToString())
         Assert.Equal("", dt.Rows(1)("So_hieu_bang").ToString())
-        Assert.Equal(1, CInt(dt.Rows(1)("Locked")))
+        Assert.True(CBool(dt.Rows(1)("Locked")))
         Assert.Equal("TT-7", dt.Rows(0)("So_QD_tham_tra").ToString())
         Assert.Equal("Đúng", dt.Rows(0)("Ket_qua_tham_tra").ToString())
     End Sub
@@ -277,8 +277,23 @@ Public Class GraduationTests
                                 Next
                                 Bam(f.btnThem1)
                                 Dim n2 As Integer = CType(f.grdViewDanhSachDaCap.DataSource, DataView).Count
+                                ' Cấp chứng chỉ: the class's certificates, printed.
+                                f.cmdCap_cc.PerformClick()
+                                Dim p As frmInChungChiSinhVien = Application.OpenForms.OfType(Of frmInChungChiSinhVien)().Last()
+                                MarkEntryTests.Chon_lop(p.trvLop, d)
+                                Dim ban_in As String = ""
+                                dc.OnForm = Function(x As Form)
+                                                Dim rv As frmReportView = TryCast(x, frmReportView)
+                                                If rv Is Nothing Then Return False
+                                                Dim rs As DataTable = CType(rv.C1Report1.DataSource.Recordset, DataTable)
+                                                ban_in = rv.mReportName & ": " & String.Join(",", rs.Rows.Cast(Of DataRow).Select(Function(x1) x1("Ma_sv").ToString()))
+                                                rv.Close()
+                                                Return True
+                                            End Function
+                                p.cmdPrint.PerformClick()
+                                p.Close()
                                 f.Close()
-                                Return New Object() {n, n2, dc.Messages}
+                                Return New Object() {n, n2, dc.Messages, ban_in}
                             End Using
                         End Function)
         Assert.Equal(1, CInt(kq(0)))
@@ -288,6 +303,7 @@ Public Class GraduationTests
         Assert.Equal(d.ID_sv(0), CInt(r("ID_sv")))
         Assert.Equal(d.ID_dt, CInt(r("ID_dt")))
         Assert.Contains("CCAM1: 9", r("Noi_dung_hoc_phan").ToString())
+        Assert.Equal("ChungChiSinhVien: CCA01", CStr(kq(3)))
     End Sub
 
     <Fact>

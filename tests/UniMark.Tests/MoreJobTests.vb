@@ -115,7 +115,7 @@ Public Class MoreJobTests
                                              End Function)
         UniMarkApp.Dong(f)
         Dim tc As DataTable = Db.Table("SELECT ID_mon, Tu_chon, Nhom_tu_chon FROM svChuongTrinhDaoTaoChiTiet WHERE ID_dt=@D ORDER BY ID_mon", Db.P("@D", ID_dt))
-        Assert.True(CInt(tc.Rows(1)("Tu_chon")) = 1 AndAlso CInt(tc.Rows(1)("Nhom_tu_chon")) = 1 AndAlso CInt(tc.Rows(0)("Tu_chon")) = 0, String.Join("; ", msgs))
+        Assert.True(CBool(tc.Rows(1)("Tu_chon")) AndAlso CInt(tc.Rows(1)("Nhom_tu_chon")) = 1 AndAlso Not CBool(tc.Rows(0)("Tu_chon")), String.Join("; ", msgs))
         Assert.Equal({1, 1, 0}, so_rb.ToArray())
         Assert.Equal(0, Dem("SELECT COUNT(*) FROM svChuongTrinhDaoTaoRangBuoc WHERE ID_dt=@D", Db.P("@D", ID_dt)))
     End Sub
