@@ -224,13 +224,25 @@ Public Class GraduationTests
     <Fact>
     Public Sub InternshipPlacesTheEligibleStudents()
         DangNhap()
-        Dim d As New MarkData("TTA", 2, 3)
+        ' The second subject is the programme's internship (a knowledge group named so); the first student passed the first subject, the second failed it.
+        Dim d As New MarkData("TTA", 2, 3, 2)
+        d.Nhap_diem(d.ID_mon(0), d.ID_sv(0), 8, 8, 8)
+        d.Nhap_diem(d.ID_mon(0), d.ID_sv(1), 2, 2, 2)
+        Dim kt As Integer = CInt(Db.Scalar("INSERT INTO svChuongTrinhDaoTaoKienThuc (Ma_kien_thuc, Ten_kien_thuc) VALUES ('TTA', 'Thực tập tốt nghiệp') RETURNING ID_kien_thuc"))
+        Db.Exec("UPDATE svChuongTrinhDaoTaoChiTiet SET Kien_thuc=@K WHERE ID_dt=@D AND ID_mon=@M", Db.P("@K", kt), Db.P("@D", d.ID_dt), Db.P("@M", d.ID_mon(1)))
         Dim ID_noi As Integer = CInt(Db.Scalar("INSERT INTO svNoiThucTap (Noi_thuc_tap) VALUES ('Công ty TTA') RETURNING ID_noi_thuc_tap"))
-        ' Only the first student was reviewed as fit for the internship (358).
-        Db.Exec("INSERT INTO svDanhSachXetThucTap (ID_sv, ID_mon, Hoc_ky, Nam_hoc, Du_dieu_kien_thuc_tap, So_tin_chi_tich_luy, Ly_do, Ghi_chu) VALUES (@S, @M, 1, @N, 1, 3, '', '')",
-                Db.P("@S", d.ID_sv(0)), Db.P("@M", d.ID_mon(0)), Db.P("@N", d.Nam_hoc))
         Dim kq = Ui.Run(Function()
                             Using dc As New DialogCloser()
+                                ' 358: both ticked against 3 accumulated credits; only the first is fit.
+                                Dim x As frmXetDienKienThucTap = Mo(Of frmXetDienKienThucTap)(358)
+                                TranscriptTests.Chon_lop(x.HeKhoaKhoaLop1, d)
+                                x.cmbMonThucTap.SelectedValue = d.ID_mon(1)
+                                x.btnSeach.PerformClick()
+                                Dim ds As DataView = CType(x.grdViewDanhSach.DataSource, DataView)
+                                Chon(ds, 0) : Chon(ds, 1)
+                                x.txtSo_tin_chi_tich_luy.Text = "3"
+                                x.btnThem.PerformClick()
+                                x.Close()
                                 Dim f As frmPhanCongThucTap = Mo(Of frmPhanCongThucTap)(355)
                                 Chon_lop(f.HeKhoaKhoaLop1, d)
                                 f.HeKhoaKhoaLop1.cmbID_chuyen_nganh.SelectedValue = d.ID_chuyen_nganh
