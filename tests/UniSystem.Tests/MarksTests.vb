@@ -5,7 +5,7 @@ Public Class MarksTests
         StandIns.Admin()
         Dim mon As Integer = CInt(Db.Scalar("INSERT INTO svMonHoc (Ky_hieu, Ten_mon) VALUES ('CSDL', 'Cơ sở dữ liệu') RETURNING ID_mon"))
         Dim diem As Integer
-        Dim states As New List(Of Integer)
+        Dim states As New List(Of Boolean)
         Dim msgs As List(Of String) = Ui.Run(Function()
             Using d As New DialogCloser()
                 Dim frm As New frmKhoaDulieuDiemThiLopHC
@@ -25,10 +25,10 @@ Public Class MarksTests
                 frm.cmbMonHoc.SelectedIndex = 0
                 StandIns.SetCell(frm.grdViewDiem, "Ma_sv", "SV950", "Chon", True)
                 StandIns.Click(frm.cmdLock)
-                states.Add(CInt(Db.Scalar("SELECT Locked FROM svDiemThi WHERE ID_diem = @d", Db.P("@d", diem))))
+                states.Add(CBool(Db.Scalar("SELECT Locked FROM svDiemThi WHERE ID_diem = @d", Db.P("@d", diem))))
                 StandIns.SetCell(frm.grdViewDiem, "Ma_sv", "SV950", "Chon", True)
                 StandIns.Click(frm.cmdUnLock)
-                states.Add(CInt(Db.Scalar("SELECT Locked FROM svDiemThi WHERE ID_diem = @d", Db.P("@d", diem))))
+                states.Add(CBool(Db.Scalar("SELECT Locked FROM svDiemThi WHERE ID_diem = @d", Db.P("@d", diem))))
                 frm.Close()
                 Return d.Messages
             End Using
@@ -36,6 +36,6 @@ Public Class MarksTests
         ' (Mono's grid fails to paint the icon column while the lock's message is up, which may end that
         ' message early; the stored state is what counts.)
         Assert.Contains("Đã mở khóa điểm thành công !", msgs)
-        Assert.Equal({1, 0}, states)
+        Assert.Equal({True, False}, states)
     End Sub
 End Class
