@@ -176,25 +176,38 @@ Public Class GraduationTests
     <Fact>
     Public Sub ThesisReviewAndDefenceCommittee()
         Dim d As MarkData = Lop_tot_nghiep("KLV", 93)
+        ' The committees' list opens inside the main window.
+        Dim main As frmMain = UniMarkApp.Main
         Dim m = Ui.Run(Function()
                            Using dc As New DialogCloser()
-                               ' 354: thesis for an average of 3.0 and more (scale 4), the graduation exam from 1.5.
+                               ' 354: thesis for an average of 3 and more (scale 4), the graduation exam from 1,5 (typed with the users' decimal comma).
                                Dim f As frmXetLuanVan = Mo(Of frmXetLuanVan)(354)
                                Chon_lop(f.HeKhoaKhoaLop1, d)
                                Nam_hoc(f.cmbNam_hoc, d.Nam_hoc) : Nam_hoc(f.cmbNam_hoc_xet, d.Nam_hoc)
                                f.cmbHoc_ky_xet.SelectedIndex = 0 : f.cmbLan_thu.SelectedIndex = 0
-                               f.txtTBCHT4_do_an_khoa_luan.Text = "3" : f.txtTBCHT4_thi_tot_nghiep.Text = "1.5"
+                               f.txtTBCHT4_do_an_khoa_luan.Text = "3" : f.txtTBCHT4_thi_tot_nghiep.Text = "1,5"
                                f.cmdXetTuDong.PerformClick()
                                f.Close()
-                               ' The committee, as the list's Add opens it.
-                               Dim a As New frmXetLuanVanHoiDongAdd(0, False)
-                               a.Show()
-                               Nam_hoc(a.cmbNam_hoc, d.Nam_hoc)
-                               a.txtTen_hoi_dong.Text = "Hội đồng KLV" : a.Ho_ten_thanh_vien1.Text = "Nguyễn Chủ Tịch" : a.Vai_tro_thanh_vien1.Text = "Chủ tịch"
-                               a.dtmNgay_bao_ve.Checked = True
-                               a.cmdSave.PerformClick()
-                               ' 359: the thesis student goes to the committee.
+                               ' 359, and its committees' list: a committee added there.
                                Dim g As frmXetLuanVanDeTaiCaoHoc = Mo(Of frmXetLuanVanDeTaiCaoHoc)(359)
+                               g.cmdQuanLyHoiDong.PerformClick()
+                               Dim l As frmXetLuanVanHoiDongList = Application.OpenForms.OfType(Of frmXetLuanVanHoiDongList)().Last()
+                               Nam_hoc(l.cmbNam_hoc, d.Nam_hoc)
+                               dc.OnForm = Function(x As Form)
+                                               Dim a As frmXetLuanVanHoiDongAdd = TryCast(x, frmXetLuanVanHoiDongAdd)
+                                               If a Is Nothing Then Return False
+                                               a.BeginInvoke(New MethodInvoker(Sub()
+                                                                                   Nam_hoc(a.cmbNam_hoc, d.Nam_hoc)
+                                                                                   a.txtTen_hoi_dong.Text = "Hội đồng KLV" : a.Ho_ten_thanh_vien1.Text = "Nguyễn Chủ Tịch" : a.Vai_tro_thanh_vien1.Text = "Chủ tịch"
+                                                                                   a.dtmNgay_bao_ve.Checked = True
+                                                                                   a.cmdSave.PerformClick()
+                                                                               End Sub))
+                                               Return True
+                                           End Function
+                               l.cmdAdd.PerformClick()
+                               dc.Messages.Add(CType(l.grdViewHoiDong.DataSource, DataView)(0)("Ten_hoi_dong").ToString())
+                               l.Close()
+                               ' The thesis student goes to the committee.
                                Chon_lop(g.HeKhoaKhoaLop1, d)
                                Nam_hoc(g.cmbNam_hoc, d.Nam_hoc)
                                g.cmbLan_thu.SelectedIndex = 0
@@ -214,6 +227,7 @@ Public Class GraduationTests
                        End Function)
         Assert.Contains("Đã xét đồ án/khóa luận và thi tốt nghiệp thành công !", m)
         Assert.Contains("Đã cập nhật hội đồng bảo vệ thành công !", m)
+        Assert.Contains("Hội đồng KLV", m)
         Assert.Contains("Đã phân hội đồng thành công !", m)
         Assert.Equal(0L, CLng(Db.Scalar("SELECT COUNT(*) FROM svDanhSachLuanVan WHERE ID_sv=@S", Db.P("@S", d.ID_sv(1)))))
         Assert.Equal(1L, CLng(Db.Scalar("SELECT COUNT(*) FROM svDanhSachThiTotNghiep WHERE ID_sv=@S AND Du_dieu_kien=1", Db.P("@S", d.ID_sv(1)))))
