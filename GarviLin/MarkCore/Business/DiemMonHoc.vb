@@ -513,7 +513,7 @@ Namespace GarviLin.MarkCore.Business
             Next
             dt.Columns.Add("Locked_diem_thi", GetType(Boolean))
             dt.Columns.Add("Locked_diem_thuc_hanh", GetType(Boolean))
-            dt.Columns.Add("KhongDuDKThi", GetType(Boolean))
+            dt.Columns.Add("KhongDuDKThi", GetType(String))
             ' 1 for a student sitting the exam again: an earlier attempt of this study round failed.
             dt.Columns.Add("Thi_lai", GetType(Integer))
             Dim dsSV As String = dsID_sv()
@@ -537,7 +537,7 @@ Namespace GarviLin.MarkCore.Business
                 r("idx_diem_thuc_hanh") = -1
                 r("Locked_diem_thi") = False
                 r("Locked_diem_thuc_hanh") = False
-                r("KhongDuDKThi") = False
+                r("KhongDuDKThi") = ""
                 r("Thi_lai") = 0
                 r("Lan_thi") = Lan_thi
                 r("Cong_thuc_tinh_diem") = mCong_thuc_TBCHP
@@ -569,7 +569,7 @@ Namespace GarviLin.MarkCore.Business
                     r("Diem_chu") = hp(0)("Diem_chu")
                     r("Du_lieu_tinh_diem") = hp(0)("Du_lieu_tinh_diem")
                 End If
-                r("KhongDuDKThi") = dtKT.Select("ID_diem=" & ID_diem).Length > 0
+                r("KhongDuDKThi") = If(dtKT.Select("ID_diem=" & ID_diem).Length > 0, "x", "")
                 r("Thi_lai") = If(dtTL.Select("ID_diem=" & ID_diem).Length > 0, 1, 0)
             Next
             Them_cot_sinh_vien(dt)
