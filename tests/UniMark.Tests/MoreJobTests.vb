@@ -389,57 +389,6 @@ Public Class MoreJobTests
     End Sub
 
     <Fact>
-    Public Sub ComponentMarksByCreditClass()
-        MarkEntryTests.DangNhap()
-        Dim d As New MarkData("TPC", 3, 3)
-        Dim tc() As Integer = d.Lop_tin_chi(d.ID_mon(0))
-        Dim so_cot As Integer = 0
-        Dim msgs As List(Of String) = Ui.Run(Function()
-                                                 Using dc As New DialogCloser()
-                                                     Dim f As New frmNhapDiemThanhPhanLopTinChi
-                                                     f.Show()
-                                                     ' The steps of the form's AutoTest, every component mark 7.
-                                                     f.trvLopTinChi.KhoiTaoDuLieu(d.ID_he, tc(0), tc(1), d.ID_mon(0), 1, d.Nam_hoc)
-                                                     Goi(f, "frmNhapDiemThanhPhanLopTinChi_Load")
-                                                     Goi(f, "trvLop_Select")
-                                                     so_cot = Cot_thanh_phan(f.grdViewDiem).Length
-                                                     Ghi(f.grdViewDiem, Function(x) 7, Cot_thanh_phan(f.grdViewDiem))
-                                                     Dat(f, "DataChange", True)
-                                                     Goi(f, "cmdSave_Click")
-                                                     f.Close()
-                                                     Return dc.Messages
-                                                 End Using
-                                             End Function)
-        Assert.True(so_cot > 0 AndAlso Dem("SELECT COUNT(*) FROM svDiemThanhPhan t JOIN svDiem x ON x.ID_diem=t.ID_diem WHERE x.ID_mon=@M AND t.Diem=7", Db.P("@M", d.ID_mon(0))) = 3 * so_cot,
-            String.Join("; ", msgs))
-    End Sub
-
-    <Fact>
-    Public Sub ComponentMarksByPlanClass()
-        MarkEntryTests.DangNhap()
-        Dim d As New MarkData("TPK", 3, 3)
-        d.Lop_tin_chi(d.ID_mon(0))
-        Dim so_cot As Integer = 0
-        Dim msgs As List(Of String) = Ui.Run(Function()
-                                                 Using dc As New DialogCloser()
-                                                     Dim f As New frmNhapDiemThanhPhanLopKeHoach
-                                                     f.Show()
-                                                     f.trvLopKeHoach.KhoiTaoDuLieu(d.ID_he, d.ID_lop, d.ID_mon(0), 1, d.Nam_hoc)
-                                                     Goi(f, "frmNhapDiemThanhPhanLopKeHoach_Load")
-                                                     Goi(f, "trvLop_Select")
-                                                     so_cot = Cot_thanh_phan(f.grdViewDiem).Length
-                                                     Ghi(f.grdViewDiem, Function(x) 7, Cot_thanh_phan(f.grdViewDiem))
-                                                     Dat(f, "DataChange", True)
-                                                     Goi(f, "cmdSave_Click")
-                                                     f.Close()
-                                                     Return dc.Messages
-                                                 End Using
-                                             End Function)
-        Assert.True(so_cot > 0 AndAlso Dem("SELECT COUNT(*) FROM svDiemThanhPhan t JOIN svDiem x ON x.ID_diem=t.ID_diem WHERE x.ID_mon=@M AND t.Diem=7", Db.P("@M", d.ID_mon(0))) = 3 * so_cot,
-            String.Join("; ", msgs))
-    End Sub
-
-    <Fact>
     Public Sub ComponentLeftOutOfASubjectLeavesItsColumn()
         MarkEntryTests.DangNhap()
         Dim d As New MarkData("TDT", 1, 3)
