@@ -413,7 +413,7 @@ Partial Class frmHuyKetQuaDiem
         Me.btnAdd.ImageAlign = System.Drawing.ContentAlignment.MiddleLeft
         Me.btnAdd.Location = New System.Drawing.Point(365, 298)
         Me.btnAdd.Name = "btnAdd"
-        Me.btnAdd.Size = New System.Drawing.Size(137, 25)
+        Me.btnAdd.Size = New System.Drawing.Size(137, 30)
         Me.btnAdd.TabIndex = 129
         Me.btnAdd.TabStop = False
         Me.btnAdd.Text = "&Khôi phục điểm"
@@ -431,7 +431,7 @@ Partial Class frmHuyKetQuaDiem
         Me.btnHuyDiem.ImageAlign = System.Drawing.ContentAlignment.MiddleLeft
         Me.btnHuyDiem.Location = New System.Drawing.Point(266, 298)
         Me.btnHuyDiem.Name = "btnHuyDiem"
-        Me.btnHuyDiem.Size = New System.Drawing.Size(93, 25)
+        Me.btnHuyDiem.Size = New System.Drawing.Size(93, 30)
         Me.btnHuyDiem.TabIndex = 130
         Me.btnHuyDiem.TabStop = False
         Me.btnHuyDiem.Text = "&Hủy điểm"
