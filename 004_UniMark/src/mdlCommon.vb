@@ -179,6 +179,14 @@ Module mdlCommon
             .MultiSelect = False
             AddHandler .CellBeginEdit, Sub(s As Object, e As DataGridViewCellCancelEventArgs) e.Cancel = Not CType(s, DataGridView).ContainsFocus
             AddHandler .CellContentClick, Sub(s As Object, e As DataGridViewCellEventArgs) If TypeOf CType(s, DataGridView).CurrentCell Is DataGridViewCheckBoxCell Then CType(s, DataGridView).CommitEdit(DataGridViewDataErrorContexts.Commit)
+            ' A combo column bound to a table shows the name of its value (Mono's combo cell shows the value).
+            AddHandler .CellFormatting, Sub(s As Object, e As DataGridViewCellFormattingEventArgs)
+                                            Dim c As DataGridViewComboBoxColumn = TryCast(CType(s, DataGridView).Columns(e.ColumnIndex), DataGridViewComboBoxColumn)
+                                            If c Is Nothing OrElse Not TypeOf c.DataSource Is DataTable OrElse e.Value Is Nothing OrElse IsDBNull(e.Value) Then Exit Sub
+                                            For Each r As DataRow In CType(c.DataSource, DataTable).Select(c.ValueMember & " = '" & e.Value.ToString().Replace("'", "''") & "'")
+                                                e.Value = r(c.DisplayMember) : e.FormattingApplied = True
+                                            Next
+                                        End Sub
         End With
     End Sub
 

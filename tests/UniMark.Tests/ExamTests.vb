@@ -289,6 +289,42 @@ Public Class ExamTests
     End Sub
 
     <Fact>
+    Public Sub ExamListNamesItsShiftsAndShowsItsButtons()
+        Dim d As New MarkData("ETCA", 3, 3, 3)
+        Dim a() As Integer = d.To_chuc_thi(d.ID_mon(0))
+        Dim b() As Integer = d.To_chuc_thi(d.ID_mon(1))
+        ' Both exams of the class's specialisation in periods 1-2, the second's first room the first's.
+        Db.Exec("UPDATE svToChucThi SET ID_chuyen_nganh = @C, Tu_tiet = 1, Den_tiet = 2 WHERE ID_thi IN (@A, @B)", Db.P("@C", d.ID_chuyen_nganh), Db.P("@A", a(0)), Db.P("@B", b(0)))
+        Db.Exec("UPDATE svToChucThiPhong SET ID_phong = (SELECT ID_phong FROM svToChucThiPhong WHERE ID_phong_thi = @A) WHERE ID_phong_thi = @B", Db.P("@A", a(1)), Db.P("@B", b(1)))
+        Dim f As frmToChucThiList = UniMarkApp.Mo(Of frmToChucThiList)("322")
+        Dim kq As List(Of String) = Ui.Run(Function()
+                                               Using dc As New DialogCloser()
+                                                   Dim ca As New List(Of String)
+                                                   dc.OnForm = Function(x)
+                                                                   Dim p As frmToChucThiListTrungPhong = TryCast(x, frmToChucThiListTrungPhong)
+                                                                   If p Is Nothing Then Return False
+                                                                   ca.Add("trùng " & p.grdViewDanhSachPhongThi.Rows(0).Cells("Ca_thi").FormattedValue.ToString())
+                                                                   p.Close()
+                                                                   Return True
+                                                               End Function
+                                                   f.cmbHoc_ky.SelectedValue = 1
+                                                   f.cmbNam_hoc.SelectedValue = 2024
+                                                   TranscriptTests.Chon_lop(f.HeKhoaKhoaLop1, d)
+                                                   f.cmdSearch.PerformClick()
+                                                   ca.Add(f.grdViewDanhSachPhongThi.Rows(0).Cells("Ca_thi").FormattedValue.ToString())
+                                                   f.cmdCheckLichPhong.PerformClick()
+                                                   For Each btn As Button In {f.btnLapSBD, f.btnLuuSBD}
+                                                       If btn.Right > btn.Parent.ClientSize.Width Then ca.Add(btn.Text & " ngoài cửa sổ")
+                                                   Next
+                                                   ca.AddRange(dc.Messages)
+                                                   Return ca
+                                               End Using
+                                           End Function)
+        UniMarkApp.Dong(f)
+        Assert.Equal({"Chiều", "trùng Chiều"}, kq.ToArray())
+    End Sub
+
+    <Fact>
     Public Sub ExamIsMadeFromAListOfStudents()
         Dim d As New MarkData("ETDS", 3, 3)
         Db.Exec("INSERT INTO svPhongHoc (Ten_phong, So_cho_thi) VALUES ('ETDS-P1', 30)")

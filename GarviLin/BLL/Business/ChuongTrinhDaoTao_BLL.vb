@@ -308,17 +308,21 @@ Namespace GarviLin.BLL.Business
 #End Region
 
 #Region "Marks under a subject"
+        ''' <summary>Each component mark (Hoc_ky_tp, Nam_hoc_tp, Diem_tp) and exam mark (Hoc_ky_thi, Nam_hoc_thi, Lan_thi, Diem_thi) of a subject mark d, one a row.</summary>
+        Private Const Diem_TP_Thi As String = " LEFT JOIN (SELECT ID_diem, Hoc_ky AS Hoc_ky_tp, Nam_hoc AS Nam_hoc_tp, Diem AS Diem_tp, CAST(NULL AS integer) AS Hoc_ky_thi, CAST(NULL AS varchar) AS Nam_hoc_thi, CAST(NULL AS integer) AS Lan_thi, CAST(NULL AS numeric) AS Diem_thi FROM svDiemThanhPhan" & _
+            " UNION ALL SELECT ID_diem, NULL, NULL, NULL, Hoc_ky, Nam_hoc, Lan_thi, Diem_thi FROM svDiemThi) x ON x.ID_diem = d.ID_diem"
+
         ''' <summary>Students of the curriculum with a mark in the subject.</summary>
         Public Function Diem_SinhVien_MonHoc_CTDT(ByVal ID_dt As Integer, ByVal ID_mon As Integer) As DataTable
-            Return UDB.SelectTable("SELECT s.Ma_sv, s.Ho_ten, l.Ten_lop, m.Ky_hieu, m.Ten_mon, d.Hoc_ky, d.Nam_hoc, d.TBCHP, d.Diem_chu" &
-                " FROM svDiem d INNER JOIN svSinhVien s ON s.ID_sv = d.ID_sv LEFT JOIN svLop l ON l.ID_lop = s.ID_lop INNER JOIN svMonHoc m ON m.ID_mon = d.ID_mon" &
+            Return UDB.SelectTable("SELECT s.Ma_sv, s.Ho_ten, l.Ten_lop, d.ID_mon, m.Ky_hieu, m.Ten_mon, d.Hoc_ky, d.Nam_hoc, d.TBCHP, d.Diem_chu, x.*" &
+                " FROM svDiem d INNER JOIN svSinhVien s ON s.ID_sv = d.ID_sv LEFT JOIN svLop l ON l.ID_lop = s.ID_lop INNER JOIN svMonHoc m ON m.ID_mon = d.ID_mon" & Diem_TP_Thi &
                 " WHERE d.ID_dt = @ID_dt AND d.ID_mon = @ID_mon ORDER BY l.Ten_lop, s.Ma_sv", P("@ID_dt", ID_dt), P("@ID_mon", ID_mon))
         End Function
 
         ''' <summary>Students with marks in both subjects, the old and the new.</summary>
         Public Function Diem_SinhVien_TrungMonHoc(ByVal ID_mon_moi As Integer, ByVal ID_mon_cu As Integer) As DataTable
-            Return UDB.SelectTable("SELECT s.Ma_sv, s.Ho_ten, l.Ten_lop, m.Ky_hieu, m.Ten_mon, d.Hoc_ky, d.Nam_hoc, d.TBCHP, d.Diem_chu" &
-                " FROM svDiem d INNER JOIN svSinhVien s ON s.ID_sv = d.ID_sv LEFT JOIN svLop l ON l.ID_lop = s.ID_lop INNER JOIN svMonHoc m ON m.ID_mon = d.ID_mon" &
+            Return UDB.SelectTable("SELECT s.Ma_sv, s.Ho_ten, l.Ten_lop, d.ID_mon, m.Ky_hieu, m.Ten_mon, d.Hoc_ky, d.Nam_hoc, d.TBCHP, d.Diem_chu, x.*" &
+                " FROM svDiem d INNER JOIN svSinhVien s ON s.ID_sv = d.ID_sv LEFT JOIN svLop l ON l.ID_lop = s.ID_lop INNER JOIN svMonHoc m ON m.ID_mon = d.ID_mon" & Diem_TP_Thi &
                 " WHERE d.ID_mon IN (@ID_mon_moi, @ID_mon_cu) AND d.ID_sv IN (SELECT ID_sv FROM svDiem WHERE ID_mon = @ID_mon_moi INTERSECT SELECT ID_sv FROM svDiem WHERE ID_mon = @ID_mon_cu)" &
                 " ORDER BY l.Ten_lop, s.Ma_sv, m.Ten_mon", P("@ID_mon_moi", ID_mon_moi), P("@ID_mon_cu", ID_mon_cu))
         End Function
