@@ -143,12 +143,10 @@ Public Class MarkEntryTests
 
     <Fact>
     Public Sub BonusPointsOverTheCourseAreSaved()
-        DangNhap()
         Dim d As New MarkData("THG", 2)
+        Dim f As frmDiemThuongToanKhoa = UniMarkApp.Mo(Of frmDiemThuongToanKhoa)("3313")
         Ui.Run(Sub()
                    Using dc As New DialogCloser()
-                       Dim f As New frmDiemThuongToanKhoa
-                       f.Show()
                        Chon_lop(f.trvLop, d)
                        Dim dv As DataView = CType(f.grdDanhSachSinhVien.DataSource, DataView)
                        dv.Sort = "Ma_sv"
@@ -157,9 +155,9 @@ Public Class MarkEntryTests
                        dv(0).EndEdit()
                        f.cmdSave.PerformClick()
                        Assert.Contains("Đã cập nhập điểm thưởng", dc.Last)
-                       f.Close()
                    End Using
                End Sub)
+        UniMarkApp.Dong(f)
         Dim r As DataRow = Db.Table("SELECT * FROM svDiemThuongToanKhoa WHERE ID_sv=@S", Db.P("@S", d.ID_sv(0))).Rows(0)
         Assert.Equal(0.5, CDbl(r("Diem")), 2)
         Assert.Equal("Giải Olympic", r("Ly_do").ToString())
