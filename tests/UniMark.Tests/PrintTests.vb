@@ -1,6 +1,6 @@
 Imports UniMark
 
-''' <summary>Diplomas (frmXetTotNghiep) and certificates (frmInChungChiSinhVien) printed through frmReportView with the layouts stored for them.</summary>
+''' <summary>Diplomas (frmXetTotNghiep), certificates (frmInChungChiSinhVien) and term summaries (frmTongHopHocKy) printed through frmReportView with the layouts stored for them.</summary>
 Public Class PrintTests
     ''' <summary>Runs a print on the UI thread and returns what the preview was given: {report name, its rows, its first title, the messages}.</summary>
     Private Shared Function In_ra(ByVal print As Action) As Object()
@@ -87,5 +87,39 @@ Public Class PrintTests
         Assert.Equal(1, rows.Count)
         Assert.Equal("ICC02", rows(0)("Ma_sv").ToString)
         Assert.Equal("Giáo dục thể chất", rows(0)("Loai_chung_chi").ToString)
+    End Sub
+
+    <Fact>
+    Public Sub TermSummaryIsPrintedWithItsSubjects()
+        MarkEntryTests.DangNhap()
+        Dim d As New MarkData("ITH", 2, 3)
+        For Each sv As Integer In d.ID_sv
+            d.Nhap_diem(d.ID_mon(0), sv, 8, 8, 8)
+        Next
+        Dim kq() As Object = Ui.Run(Function()
+                                        Dim ten As String = ""
+                                        Using dc As New DialogCloser()
+                                            dc.OnForm = Function(x As Form)
+                                                            Dim rv As frmReportView = TryCast(x, frmReportView)
+                                                            If rv Is Nothing Then Return False
+                                                            ten = rv.mReportName
+                                                            rv.Close()
+                                                            Return True
+                                                        End Function
+                                            Dim f As New frmTongHopHocKy
+                                            f.Show()
+                                            f.AutoTest(d.ID_he, d.ID_khoa, d.Khoa_hoc, d.dsID_lop, 1, d.Nam_hoc, 1)
+                                            f.cmdInBangDiemChiTiet.PerformClick()
+                                            ' The subject's column in each student's line, the classification under the list.
+                                            Dim r As C1.C1Report.C1Report = f.C1Report1
+                                            Dim kq_in() As Object = {ten, r.Fields.Contains("1M" & d.ID_mon(0) & "_3") AndAlso r.Fields("1M" & d.ID_mon(0) & "_3").Calculated,
+                                                                     r.Fields("PhanLoaiKetQuaHocTap").Text, String.Join("; ", dc.Messages)}
+                                            f.Close()
+                                            Return kq_in
+                                        End Using
+                                    End Function)
+        Assert.True(CStr(kq(0)) = "TongHopKetQuaDiemTheoHocKyA4Ngang", CStr(kq(3)))
+        Assert.True(CBool(kq(1)))
+        Assert.NotEqual("", CStr(kq(2)))
     End Sub
 End Class
