@@ -63,6 +63,39 @@ Public Class ReportTests
     End Sub
 
     <Fact>
+    Public Sub TermSummaryShowsAStudentsTranscript()
+        MarkEntryTests.DangNhap()
+        Dim d As New MarkData("TKBD", 2, 3)
+        d.Nhap_diem(d.ID_mon(0), d.ID_sv(0), 8, 8, 8)
+        d.Nhap_diem(d.ID_mon(0), d.ID_sv(1), 6, 6, 6)
+        Dim kq As List(Of String) = Ui.Run(Function()
+                                               Using dc As New DialogCloser()
+                                                   Dim diem As New List(Of String)
+                                                   dc.OnForm = Function(x)
+                                                                   Dim v As frmBangDiemView = TryCast(x, frmBangDiemView)
+                                                                   If v Is Nothing Then Return False
+                                                                   For Each r As DataGridViewRow In v.BangDiemSinhVien.grdViewDiem.Rows
+                                                                       diem.Add(r.Cells("Ky_hieu").FormattedValue.ToString() & " " & r.Cells("So_tin_chi").FormattedValue.ToString() & " " & r.Cells("TBCMH_max").FormattedValue.ToString())
+                                                                   Next
+                                                                   v.Close()
+                                                                   Return True
+                                                               End Function
+                                                   Dim f As New frmTongHopHocKy
+                                                   f.Show()
+                                                   f.AutoTest(d.ID_he, d.ID_khoa, d.Khoa_hoc, d.dsID_lop, 1, d.Nam_hoc, 1)
+                                                   ' The first student's line picked, then "Xem bảng điểm".
+                                                   Dim g As DataGridView = f.fgTongHopKy
+                                                   g.CurrentCell = g.Rows(f.fgTongHopKy.Rows.Fixed).Cells(g.Columns.Cast(Of DataGridViewColumn).First(Function(c) c.Visible).Index)
+                                                   f.cmdViewBangDiem.PerformClick()
+                                                   f.Close()
+                                                   diem.AddRange(dc.Messages)
+                                                   Return diem
+                                               End Using
+                                           End Function)
+        Assert.Equal({"TKBDM1 3 8"}, kq.ToArray())
+    End Sub
+
+    <Fact>
     Public Sub MissingExamMarksListTheStudentWithoutOne()
         MarkEntryTests.DangNhap()
         Dim d As New MarkData("TKT", 2, 3)

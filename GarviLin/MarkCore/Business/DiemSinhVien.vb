@@ -61,9 +61,10 @@ Namespace GarviLin.MarkCore.Business
         ''' </summary>
         Protected Function Bang_diem(ByVal Hoc_ky As Integer, ByVal Nam_hoc As String, ByVal Tot_nghiep As Boolean) As DataView
             Dim dt As DataTable = UDB.SelectTable("SELECT DISTINCT ON (d.ID_diem) FALSE AS Chon, d.ID_diem, d.ID_sv, s.Ma_sv, s.Ho_ten, d.ID_dt, d.ID_mon, m.Ky_hieu, m.Ten_mon, m.Ten_tieng_anh, " & _
-                "COALESCE(c.So_hoc_trinh, m.So_hoc_trinh) AS So_hoc_trinh, COALESCE(c.Ky_thu, 0) AS Ky_thu, COALESCE(c.Mon_tot_nghiep, 0) AS Mon_tot_nghiep, " & _
+                "COALESCE(c.So_hoc_trinh, m.So_hoc_trinh) AS So_hoc_trinh, COALESCE(c.So_hoc_trinh, m.So_hoc_trinh) AS So_tin_chi, COALESCE(c.Ky_thu, 0) AS Ky_thu, COALESCE(c.Mon_tot_nghiep, 0) AS Mon_tot_nghiep, " & _
                 "COALESCE(c.Mon_chung_chi, m.Mon_chung_chi, 0) AS Mon_chung_chi, GREATEST(COALESCE(c.Khong_tinh_TBCHT, 0), d.Khong_tinh_TBCHT, d.Huy_ket_qua) AS Khong_tinh_TBCHT, " & _
-                "h.Lan_hoc, h.Lan_thi, h.Hoc_ky, h.Nam_hoc, h.TBCBP, h.Diem_thi, h.TBCHP, h.Diem_so, h.Diem_chu, h.Dat, d.Ghi_chu_hp AS Ghi_chu, " & _
+                "h.Lan_hoc, h.Lan_thi, h.Hoc_ky, h.Nam_hoc, h.TBCBP, h.Diem_thi, h.TBCHP, h.TBCHP AS TBCMH_max, " & _
+                "(SELECT x.TBCHP FROM svDiemHocPhan x WHERE x.ID_diem=d.ID_diem AND COALESCE(x.Huy,0)=0 ORDER BY x.Lan_hoc, x.Lan_thi LIMIT 1) AS TBCMH_lan1, h.Diem_so, h.Diem_chu, h.Dat, d.Ghi_chu_hp AS Ghi_chu, " & _
                 "(SELECT COUNT(*) FROM svDiemHocPhan x WHERE x.ID_diem=d.ID_diem) AS So_lan_thi, (SELECT MAX(x.Lan_hoc) FROM svDiemHocPhan x WHERE x.ID_diem=d.ID_diem) AS So_lan_hoc " & _
                 "FROM svDiem d INNER JOIN svSinhVien s ON s.ID_sv=d.ID_sv INNER JOIN svDiemHocPhan h ON h.ID_diem=d.ID_diem AND COALESCE(h.Huy,0)=0 INNER JOIN svMonHoc m ON m.ID_mon=d.ID_mon " & _
                 "LEFT JOIN svChuongTrinhDaoTaoChiTiet c ON c.ID_dt=d.ID_dt AND c.ID_mon=d.ID_mon " & _
