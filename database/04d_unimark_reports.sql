@@ -385,3 +385,1149 @@ INSERT INTO svBaoCaoNoiDung (Ten_bao_cao, Noi_dung) VALUES
 <Field><Name>Tieu_de4</Name><Section>2</Section><Text></Text><Left>5000</Left><Top>600</Top></Field>
 </Fields></Report></Reports>')
 ON CONFLICT DO NOTHING;
+
+-- The lists and sheets the other print buttons of 004 ask for by name through frmReportView: the titles
+-- the code fills, no detail field (the report stand-in then lists every column of each data row),
+-- the signatures.
+INSERT INTO svBaoCaoNoiDung (Ten_bao_cao, Noi_dung) VALUES
+('BangChamDiemThiHocPhanLyThuyet', '<Reports><Report><Name>BangChamDiemThiHocPhanLyThuyet</Name><Fields>
+<Field><Name>Tieu_de_Ten_truong</Name><Section>1</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de1</Name><Section>1</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de2</Name><Section>1</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+<Field><Name>Tieu_de3</Name><Section>1</Section><Text></Text><Left>0</Left><Top>900</Top></Field>
+<Field><Name>Tieu_de4</Name><Section>1</Section><Text></Text><Left>0</Left><Top>1200</Top></Field>
+<Field><Name>Tieu_de_noi_ky</Name><Section>2</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de_chuc_danh1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de_nguoi_ky1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+</Fields></Report></Reports>'),
+('BangChamDiemThiHocPhanLyThuyetTrungCap', '<Reports><Report><Name>BangChamDiemThiHocPhanLyThuyetTrungCap</Name><Fields>
+<Field><Name>Tieu_de_Ten_truong</Name><Section>1</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de1</Name><Section>1</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de2</Name><Section>1</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+<Field><Name>Tieu_de3</Name><Section>1</Section><Text></Text><Left>0</Left><Top>900</Top></Field>
+<Field><Name>Tieu_de4</Name><Section>1</Section><Text></Text><Left>0</Left><Top>1200</Top></Field>
+<Field><Name>Tieu_de_noi_ky</Name><Section>2</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de_chuc_danh1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de_nguoi_ky1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+</Fields></Report></Reports>'),
+('BangChamDiemThiVanDapTheoPhongThi', '<Reports><Report><Name>BangChamDiemThiVanDapTheoPhongThi</Name><Fields>
+<Field><Name>Tieu_de_Ten_truong</Name><Section>1</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de1</Name><Section>1</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de2</Name><Section>1</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+<Field><Name>Tieu_de3</Name><Section>1</Section><Text></Text><Left>0</Left><Top>900</Top></Field>
+<Field><Name>Tieu_de4</Name><Section>1</Section><Text></Text><Left>0</Left><Top>1200</Top></Field>
+<Field><Name>Tieu_de_noi_ky</Name><Section>2</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de_chuc_danh1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de_nguoi_ky1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+</Fields></Report></Reports>'),
+('BangDiemDanhTrenLop', '<Reports><Report><Name>BangDiemDanhTrenLop</Name><Fields>
+<Field><Name>Tieu_de_Ten_truong</Name><Section>1</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de1</Name><Section>1</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de2</Name><Section>1</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+<Field><Name>Tieu_de3</Name><Section>1</Section><Text></Text><Left>0</Left><Top>900</Top></Field>
+<Field><Name>Tieu_de4</Name><Section>1</Section><Text></Text><Left>0</Left><Top>1200</Top></Field>
+<Field><Name>Tieu_de_noi_ky</Name><Section>2</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de_chuc_danh1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de_nguoi_ky1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+</Fields></Report></Reports>'),
+('BangDiemHocKyTinChiEn', '<Reports><Report><Name>BangDiemHocKyTinChiEn</Name><Fields>
+<Field><Name>Tieu_de_Ten_truong</Name><Section>1</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de1</Name><Section>1</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de2</Name><Section>1</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+<Field><Name>Tieu_de3</Name><Section>1</Section><Text></Text><Left>0</Left><Top>900</Top></Field>
+<Field><Name>Tieu_de4</Name><Section>1</Section><Text></Text><Left>0</Left><Top>1200</Top></Field>
+<Field><Name>Tieu_de_noi_ky</Name><Section>2</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de_chuc_danh1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de_nguoi_ky1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+</Fields></Report></Reports>'),
+('BangDiemNamHocTinChiEn', '<Reports><Report><Name>BangDiemNamHocTinChiEn</Name><Fields>
+<Field><Name>Tieu_de_Ten_truong</Name><Section>1</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de1</Name><Section>1</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de2</Name><Section>1</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+<Field><Name>Tieu_de3</Name><Section>1</Section><Text></Text><Left>0</Left><Top>900</Top></Field>
+<Field><Name>Tieu_de4</Name><Section>1</Section><Text></Text><Left>0</Left><Top>1200</Top></Field>
+<Field><Name>Tieu_de_noi_ky</Name><Section>2</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de_chuc_danh1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de_nguoi_ky1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+</Fields></Report></Reports>'),
+('BangDiemQuaTrinhMacDinh', '<Reports><Report><Name>BangDiemQuaTrinhMacDinh</Name><Fields>
+<Field><Name>Tieu_de_Ten_truong</Name><Section>1</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de1</Name><Section>1</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de2</Name><Section>1</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+<Field><Name>Tieu_de3</Name><Section>1</Section><Text></Text><Left>0</Left><Top>900</Top></Field>
+<Field><Name>Tieu_de4</Name><Section>1</Section><Text></Text><Left>0</Left><Top>1200</Top></Field>
+<Field><Name>Tieu_de_noi_ky</Name><Section>2</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de_chuc_danh1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de_nguoi_ky1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+</Fields></Report></Reports>'),
+('BangDiemQuaTrinhMacDinhTrungCap', '<Reports><Report><Name>BangDiemQuaTrinhMacDinhTrungCap</Name><Fields>
+<Field><Name>Tieu_de_Ten_truong</Name><Section>1</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de1</Name><Section>1</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de2</Name><Section>1</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+<Field><Name>Tieu_de3</Name><Section>1</Section><Text></Text><Left>0</Left><Top>900</Top></Field>
+<Field><Name>Tieu_de4</Name><Section>1</Section><Text></Text><Left>0</Left><Top>1200</Top></Field>
+<Field><Name>Tieu_de_noi_ky</Name><Section>2</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de_chuc_danh1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de_nguoi_ky1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+</Fields></Report></Reports>'),
+('BangDiemThiGhepPhachDayDuNienChe', '<Reports><Report><Name>BangDiemThiGhepPhachDayDuNienChe</Name><Fields>
+<Field><Name>Tieu_de_Ten_truong</Name><Section>1</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de1</Name><Section>1</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de2</Name><Section>1</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+<Field><Name>Tieu_de3</Name><Section>1</Section><Text></Text><Left>0</Left><Top>900</Top></Field>
+<Field><Name>Tieu_de4</Name><Section>1</Section><Text></Text><Left>0</Left><Top>1200</Top></Field>
+<Field><Name>Tieu_de_noi_ky</Name><Section>2</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de_chuc_danh1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de_nguoi_ky1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+</Fields></Report></Reports>'),
+('BangDiemThiGhepPhachDayDuTinChi', '<Reports><Report><Name>BangDiemThiGhepPhachDayDuTinChi</Name><Fields>
+<Field><Name>Tieu_de_Ten_truong</Name><Section>1</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de1</Name><Section>1</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de2</Name><Section>1</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+<Field><Name>Tieu_de3</Name><Section>1</Section><Text></Text><Left>0</Left><Top>900</Top></Field>
+<Field><Name>Tieu_de4</Name><Section>1</Section><Text></Text><Left>0</Left><Top>1200</Top></Field>
+<Field><Name>Tieu_de_noi_ky</Name><Section>2</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de_chuc_danh1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de_nguoi_ky1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+</Fields></Report></Reports>'),
+('BangDiemThiSoChu', '<Reports><Report><Name>BangDiemThiSoChu</Name><Fields>
+<Field><Name>Tieu_de_Ten_truong</Name><Section>1</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de1</Name><Section>1</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de2</Name><Section>1</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+<Field><Name>Tieu_de3</Name><Section>1</Section><Text></Text><Left>0</Left><Top>900</Top></Field>
+<Field><Name>Tieu_de4</Name><Section>1</Section><Text></Text><Left>0</Left><Top>1200</Top></Field>
+<Field><Name>Tieu_de_noi_ky</Name><Section>2</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de_chuc_danh1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de_nguoi_ky1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+</Fields></Report></Reports>'),
+('BangDiemThiSoChuGhepPhach', '<Reports><Report><Name>BangDiemThiSoChuGhepPhach</Name><Fields>
+<Field><Name>Tieu_de_Ten_truong</Name><Section>1</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de1</Name><Section>1</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de2</Name><Section>1</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+<Field><Name>Tieu_de3</Name><Section>1</Section><Text></Text><Left>0</Left><Top>900</Top></Field>
+<Field><Name>Tieu_de4</Name><Section>1</Section><Text></Text><Left>0</Left><Top>1200</Top></Field>
+<Field><Name>Tieu_de_noi_ky</Name><Section>2</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de_chuc_danh1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de_nguoi_ky1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+</Fields></Report></Reports>'),
+('BangDiemThi_DotThi', '<Reports><Report><Name>BangDiemThi_DotThi</Name><Fields>
+<Field><Name>Tieu_de_Ten_truong</Name><Section>1</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de1</Name><Section>1</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de2</Name><Section>1</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+<Field><Name>Tieu_de3</Name><Section>1</Section><Text></Text><Left>0</Left><Top>900</Top></Field>
+<Field><Name>Tieu_de4</Name><Section>1</Section><Text></Text><Left>0</Left><Top>1200</Top></Field>
+<Field><Name>Tieu_de_noi_ky</Name><Section>2</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de_chuc_danh1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de_nguoi_ky1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+</Fields></Report></Reports>'),
+('BangDiemToanKhoaNienCheEn', '<Reports><Report><Name>BangDiemToanKhoaNienCheEn</Name><Fields>
+<Field><Name>Tieu_de_Ten_truong</Name><Section>1</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de1</Name><Section>1</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de2</Name><Section>1</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+<Field><Name>Tieu_de3</Name><Section>1</Section><Text></Text><Left>0</Left><Top>900</Top></Field>
+<Field><Name>Tieu_de4</Name><Section>1</Section><Text></Text><Left>0</Left><Top>1200</Top></Field>
+<Field><Name>Tieu_de_noi_ky</Name><Section>2</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de_chuc_danh1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de_nguoi_ky1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+</Fields></Report></Reports>'),
+('BangDiemToanKhoaNienChe_TotNghiep', '<Reports><Report><Name>BangDiemToanKhoaNienChe_TotNghiep</Name><Fields>
+<Field><Name>Tieu_de_Ten_truong</Name><Section>1</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de1</Name><Section>1</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de2</Name><Section>1</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+<Field><Name>Tieu_de3</Name><Section>1</Section><Text></Text><Left>0</Left><Top>900</Top></Field>
+<Field><Name>Tieu_de4</Name><Section>1</Section><Text></Text><Left>0</Left><Top>1200</Top></Field>
+<Field><Name>Tieu_de_noi_ky</Name><Section>2</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de_chuc_danh1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de_nguoi_ky1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+</Fields></Report></Reports>'),
+('BangDiemToanKhoaTinChiEn', '<Reports><Report><Name>BangDiemToanKhoaTinChiEn</Name><Fields>
+<Field><Name>Tieu_de_Ten_truong</Name><Section>1</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de1</Name><Section>1</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de2</Name><Section>1</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+<Field><Name>Tieu_de3</Name><Section>1</Section><Text></Text><Left>0</Left><Top>900</Top></Field>
+<Field><Name>Tieu_de4</Name><Section>1</Section><Text></Text><Left>0</Left><Top>1200</Top></Field>
+<Field><Name>Tieu_de_noi_ky</Name><Section>2</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de_chuc_danh1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de_nguoi_ky1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+</Fields></Report></Reports>'),
+('BangDiemToanKhoaTinChi_TotNghiep', '<Reports><Report><Name>BangDiemToanKhoaTinChi_TotNghiep</Name><Fields>
+<Field><Name>Tieu_de_Ten_truong</Name><Section>1</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de1</Name><Section>1</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de2</Name><Section>1</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+<Field><Name>Tieu_de3</Name><Section>1</Section><Text></Text><Left>0</Left><Top>900</Top></Field>
+<Field><Name>Tieu_de4</Name><Section>1</Section><Text></Text><Left>0</Left><Top>1200</Top></Field>
+<Field><Name>Tieu_de_noi_ky</Name><Section>2</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de_chuc_danh1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de_nguoi_ky1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+</Fields></Report></Reports>'),
+('BangDiemTotNghiepNienChe', '<Reports><Report><Name>BangDiemTotNghiepNienChe</Name><Fields>
+<Field><Name>Tieu_de_Ten_truong</Name><Section>1</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de1</Name><Section>1</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de2</Name><Section>1</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+<Field><Name>Tieu_de3</Name><Section>1</Section><Text></Text><Left>0</Left><Top>900</Top></Field>
+<Field><Name>Tieu_de4</Name><Section>1</Section><Text></Text><Left>0</Left><Top>1200</Top></Field>
+<Field><Name>Tieu_de_noi_ky</Name><Section>2</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de_chuc_danh1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de_nguoi_ky1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+</Fields></Report></Reports>'),
+('BangDiemTotNghiepNienChe2', '<Reports><Report><Name>BangDiemTotNghiepNienChe2</Name><Fields>
+<Field><Name>Tieu_de_Ten_truong</Name><Section>1</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de1</Name><Section>1</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de2</Name><Section>1</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+<Field><Name>Tieu_de3</Name><Section>1</Section><Text></Text><Left>0</Left><Top>900</Top></Field>
+<Field><Name>Tieu_de4</Name><Section>1</Section><Text></Text><Left>0</Left><Top>1200</Top></Field>
+<Field><Name>Tieu_de_noi_ky</Name><Section>2</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de_chuc_danh1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de_nguoi_ky1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+</Fields></Report></Reports>'),
+('BangDiemTotNghiepNienCheMau2', '<Reports><Report><Name>BangDiemTotNghiepNienCheMau2</Name><Fields>
+<Field><Name>Tieu_de_Ten_truong</Name><Section>1</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de1</Name><Section>1</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de2</Name><Section>1</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+<Field><Name>Tieu_de3</Name><Section>1</Section><Text></Text><Left>0</Left><Top>900</Top></Field>
+<Field><Name>Tieu_de4</Name><Section>1</Section><Text></Text><Left>0</Left><Top>1200</Top></Field>
+<Field><Name>Tieu_de_noi_ky</Name><Section>2</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de_chuc_danh1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de_nguoi_ky1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+</Fields></Report></Reports>'),
+('BangDiemTotNghiepTinChi', '<Reports><Report><Name>BangDiemTotNghiepTinChi</Name><Fields>
+<Field><Name>Tieu_de_Ten_truong</Name><Section>1</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de1</Name><Section>1</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de2</Name><Section>1</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+<Field><Name>Tieu_de3</Name><Section>1</Section><Text></Text><Left>0</Left><Top>900</Top></Field>
+<Field><Name>Tieu_de4</Name><Section>1</Section><Text></Text><Left>0</Left><Top>1200</Top></Field>
+<Field><Name>Tieu_de_noi_ky</Name><Section>2</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de_chuc_danh1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de_nguoi_ky1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+</Fields></Report></Reports>'),
+('BangDiemTotNghiepTinChiChuaTN', '<Reports><Report><Name>BangDiemTotNghiepTinChiChuaTN</Name><Fields>
+<Field><Name>Tieu_de_Ten_truong</Name><Section>1</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de1</Name><Section>1</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de2</Name><Section>1</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+<Field><Name>Tieu_de3</Name><Section>1</Section><Text></Text><Left>0</Left><Top>900</Top></Field>
+<Field><Name>Tieu_de4</Name><Section>1</Section><Text></Text><Left>0</Left><Top>1200</Top></Field>
+<Field><Name>Tieu_de_noi_ky</Name><Section>2</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de_chuc_danh1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de_nguoi_ky1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+</Fields></Report></Reports>'),
+('BangKetQuaDiemQuaTrinhHocPhanLyThuyetNienChe', '<Reports><Report><Name>BangKetQuaDiemQuaTrinhHocPhanLyThuyetNienChe</Name><Fields>
+<Field><Name>Tieu_de_Ten_truong</Name><Section>1</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de1</Name><Section>1</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de2</Name><Section>1</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+<Field><Name>Tieu_de3</Name><Section>1</Section><Text></Text><Left>0</Left><Top>900</Top></Field>
+<Field><Name>Tieu_de4</Name><Section>1</Section><Text></Text><Left>0</Left><Top>1200</Top></Field>
+<Field><Name>Tieu_de_noi_ky</Name><Section>2</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de_chuc_danh1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de_nguoi_ky1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+</Fields></Report></Reports>'),
+('BangKetQuaDiemQuaTrinhHocPhanLyThuyetNienCheKhongCoTBCBP', '<Reports><Report><Name>BangKetQuaDiemQuaTrinhHocPhanLyThuyetNienCheKhongCoTBCBP</Name><Fields>
+<Field><Name>Tieu_de_Ten_truong</Name><Section>1</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de1</Name><Section>1</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de2</Name><Section>1</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+<Field><Name>Tieu_de3</Name><Section>1</Section><Text></Text><Left>0</Left><Top>900</Top></Field>
+<Field><Name>Tieu_de4</Name><Section>1</Section><Text></Text><Left>0</Left><Top>1200</Top></Field>
+<Field><Name>Tieu_de_noi_ky</Name><Section>2</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de_chuc_danh1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de_nguoi_ky1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+</Fields></Report></Reports>'),
+('BangKetQuaDiemTuiThi', '<Reports><Report><Name>BangKetQuaDiemTuiThi</Name><Fields>
+<Field><Name>Tieu_de_Ten_truong</Name><Section>1</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de1</Name><Section>1</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de2</Name><Section>1</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+<Field><Name>Tieu_de3</Name><Section>1</Section><Text></Text><Left>0</Left><Top>900</Top></Field>
+<Field><Name>Tieu_de4</Name><Section>1</Section><Text></Text><Left>0</Left><Top>1200</Top></Field>
+<Field><Name>Tieu_de_noi_ky</Name><Section>2</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de_chuc_danh1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de_nguoi_ky1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+</Fields></Report></Reports>'),
+('BangTongHopPhachDiem', '<Reports><Report><Name>BangTongHopPhachDiem</Name><Fields>
+<Field><Name>Tieu_de_Ten_truong</Name><Section>1</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de1</Name><Section>1</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de2</Name><Section>1</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+<Field><Name>Tieu_de3</Name><Section>1</Section><Text></Text><Left>0</Left><Top>900</Top></Field>
+<Field><Name>Tieu_de4</Name><Section>1</Section><Text></Text><Left>0</Left><Top>1200</Top></Field>
+<Field><Name>Tieu_de_noi_ky</Name><Section>2</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de_chuc_danh1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de_nguoi_ky1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+</Fields></Report></Reports>'),
+('ChuongTrinhDaoTaoKhoiKienThuc', '<Reports><Report><Name>ChuongTrinhDaoTaoKhoiKienThuc</Name><Fields>
+<Field><Name>Tieu_de_Ten_truong</Name><Section>1</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de1</Name><Section>1</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de2</Name><Section>1</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+<Field><Name>Tieu_de3</Name><Section>1</Section><Text></Text><Left>0</Left><Top>900</Top></Field>
+<Field><Name>Tieu_de4</Name><Section>1</Section><Text></Text><Left>0</Left><Top>1200</Top></Field>
+<Field><Name>Tieu_de_noi_ky</Name><Section>2</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de_chuc_danh1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de_nguoi_ky1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+</Fields></Report></Reports>'),
+('ChuongTrinhDaoTaotheoky', '<Reports><Report><Name>ChuongTrinhDaoTaotheoky</Name><Fields>
+<Field><Name>Tieu_de_Ten_truong</Name><Section>1</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de1</Name><Section>1</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de2</Name><Section>1</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+<Field><Name>Tieu_de3</Name><Section>1</Section><Text></Text><Left>0</Left><Top>900</Top></Field>
+<Field><Name>Tieu_de4</Name><Section>1</Section><Text></Text><Left>0</Left><Top>1200</Top></Field>
+<Field><Name>Tieu_de_noi_ky</Name><Section>2</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de_chuc_danh1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de_nguoi_ky1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+</Fields></Report></Reports>'),
+('DSSV_Mau2', '<Reports><Report><Name>DSSV_Mau2</Name><Fields>
+<Field><Name>Tieu_de_Ten_truong</Name><Section>1</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de1</Name><Section>1</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de2</Name><Section>1</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+<Field><Name>Tieu_de3</Name><Section>1</Section><Text></Text><Left>0</Left><Top>900</Top></Field>
+<Field><Name>Tieu_de4</Name><Section>1</Section><Text></Text><Left>0</Left><Top>1200</Top></Field>
+<Field><Name>Tieu_de_noi_ky</Name><Section>2</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de_chuc_danh1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de_nguoi_ky1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+</Fields></Report></Reports>'),
+('DanhSachChuaTotNghiep', '<Reports><Report><Name>DanhSachChuaTotNghiep</Name><Fields>
+<Field><Name>Tieu_de_Ten_truong</Name><Section>1</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de1</Name><Section>1</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de2</Name><Section>1</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+<Field><Name>Tieu_de3</Name><Section>1</Section><Text></Text><Left>0</Left><Top>900</Top></Field>
+<Field><Name>Tieu_de4</Name><Section>1</Section><Text></Text><Left>0</Left><Top>1200</Top></Field>
+<Field><Name>Tieu_de_noi_ky</Name><Section>2</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de_chuc_danh1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de_nguoi_ky1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+</Fields></Report></Reports>'),
+('DanhSachChuaTotNghiep40', '<Reports><Report><Name>DanhSachChuaTotNghiep40</Name><Fields>
+<Field><Name>Tieu_de_Ten_truong</Name><Section>1</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de1</Name><Section>1</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de2</Name><Section>1</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+<Field><Name>Tieu_de3</Name><Section>1</Section><Text></Text><Left>0</Left><Top>900</Top></Field>
+<Field><Name>Tieu_de4</Name><Section>1</Section><Text></Text><Left>0</Left><Top>1200</Top></Field>
+<Field><Name>Tieu_de_noi_ky</Name><Section>2</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de_chuc_danh1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de_nguoi_ky1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+</Fields></Report></Reports>'),
+('DanhSachChuaTotNghiepMau2', '<Reports><Report><Name>DanhSachChuaTotNghiepMau2</Name><Fields>
+<Field><Name>Tieu_de_Ten_truong</Name><Section>1</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de1</Name><Section>1</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de2</Name><Section>1</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+<Field><Name>Tieu_de3</Name><Section>1</Section><Text></Text><Left>0</Left><Top>900</Top></Field>
+<Field><Name>Tieu_de4</Name><Section>1</Section><Text></Text><Left>0</Left><Top>1200</Top></Field>
+<Field><Name>Tieu_de_noi_ky</Name><Section>2</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de_chuc_danh1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de_nguoi_ky1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+</Fields></Report></Reports>'),
+('DanhSachChuaTotNghiep_LT', '<Reports><Report><Name>DanhSachChuaTotNghiep_LT</Name><Fields>
+<Field><Name>Tieu_de_Ten_truong</Name><Section>1</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de1</Name><Section>1</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de2</Name><Section>1</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+<Field><Name>Tieu_de3</Name><Section>1</Section><Text></Text><Left>0</Left><Top>900</Top></Field>
+<Field><Name>Tieu_de4</Name><Section>1</Section><Text></Text><Left>0</Left><Top>1200</Top></Field>
+<Field><Name>Tieu_de_noi_ky</Name><Section>2</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de_chuc_danh1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de_nguoi_ky1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+</Fields></Report></Reports>'),
+('DanhSachDangKyXetTNTongHop', '<Reports><Report><Name>DanhSachDangKyXetTNTongHop</Name><Fields>
+<Field><Name>Tieu_de_Ten_truong</Name><Section>1</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de1</Name><Section>1</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de2</Name><Section>1</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+<Field><Name>Tieu_de3</Name><Section>1</Section><Text></Text><Left>0</Left><Top>900</Top></Field>
+<Field><Name>Tieu_de4</Name><Section>1</Section><Text></Text><Left>0</Left><Top>1200</Top></Field>
+<Field><Name>Tieu_de_noi_ky</Name><Section>2</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de_chuc_danh1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de_nguoi_ky1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+</Fields></Report></Reports>'),
+('DanhSachDiemDanhLopTinChi', '<Reports><Report><Name>DanhSachDiemDanhLopTinChi</Name><Fields>
+<Field><Name>Tieu_de_Ten_truong</Name><Section>1</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de1</Name><Section>1</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de2</Name><Section>1</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+<Field><Name>Tieu_de3</Name><Section>1</Section><Text></Text><Left>0</Left><Top>900</Top></Field>
+<Field><Name>Tieu_de4</Name><Section>1</Section><Text></Text><Left>0</Left><Top>1200</Top></Field>
+<Field><Name>Tieu_de_noi_ky</Name><Section>2</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de_chuc_danh1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de_nguoi_ky1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+</Fields></Report></Reports>'),
+('DanhSachDuThiTotNghiep', '<Reports><Report><Name>DanhSachDuThiTotNghiep</Name><Fields>
+<Field><Name>Tieu_de_Ten_truong</Name><Section>1</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de1</Name><Section>1</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de2</Name><Section>1</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+<Field><Name>Tieu_de3</Name><Section>1</Section><Text></Text><Left>0</Left><Top>900</Top></Field>
+<Field><Name>Tieu_de4</Name><Section>1</Section><Text></Text><Left>0</Left><Top>1200</Top></Field>
+<Field><Name>Tieu_de_noi_ky</Name><Section>2</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de_chuc_danh1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de_nguoi_ky1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+</Fields></Report></Reports>'),
+('DanhSachDuocCapChiTietCanBo', '<Reports><Report><Name>DanhSachDuocCapChiTietCanBo</Name><Fields>
+<Field><Name>Tieu_de_Ten_truong</Name><Section>1</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de1</Name><Section>1</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de2</Name><Section>1</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+<Field><Name>Tieu_de3</Name><Section>1</Section><Text></Text><Left>0</Left><Top>900</Top></Field>
+<Field><Name>Tieu_de4</Name><Section>1</Section><Text></Text><Left>0</Left><Top>1200</Top></Field>
+<Field><Name>Tieu_de_noi_ky</Name><Section>2</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de_chuc_danh1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de_nguoi_ky1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+</Fields></Report></Reports>'),
+('DanhSachDuocCapTongHopCanBo', '<Reports><Report><Name>DanhSachDuocCapTongHopCanBo</Name><Fields>
+<Field><Name>Tieu_de_Ten_truong</Name><Section>1</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de1</Name><Section>1</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de2</Name><Section>1</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+<Field><Name>Tieu_de3</Name><Section>1</Section><Text></Text><Left>0</Left><Top>900</Top></Field>
+<Field><Name>Tieu_de4</Name><Section>1</Section><Text></Text><Left>0</Left><Top>1200</Top></Field>
+<Field><Name>Tieu_de_noi_ky</Name><Section>2</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de_chuc_danh1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de_nguoi_ky1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+</Fields></Report></Reports>'),
+('DanhSachHocLaiDangKyTongHop', '<Reports><Report><Name>DanhSachHocLaiDangKyTongHop</Name><Fields>
+<Field><Name>Tieu_de_Ten_truong</Name><Section>1</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de1</Name><Section>1</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de2</Name><Section>1</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+<Field><Name>Tieu_de3</Name><Section>1</Section><Text></Text><Left>0</Left><Top>900</Top></Field>
+<Field><Name>Tieu_de4</Name><Section>1</Section><Text></Text><Left>0</Left><Top>1200</Top></Field>
+<Field><Name>Tieu_de_noi_ky</Name><Section>2</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de_chuc_danh1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de_nguoi_ky1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+</Fields></Report></Reports>'),
+('DanhSachHocLaiNhieuHocPhan', '<Reports><Report><Name>DanhSachHocLaiNhieuHocPhan</Name><Fields>
+<Field><Name>Tieu_de_Ten_truong</Name><Section>1</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de1</Name><Section>1</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de2</Name><Section>1</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+<Field><Name>Tieu_de3</Name><Section>1</Section><Text></Text><Left>0</Left><Top>900</Top></Field>
+<Field><Name>Tieu_de4</Name><Section>1</Section><Text></Text><Left>0</Left><Top>1200</Top></Field>
+<Field><Name>Tieu_de_noi_ky</Name><Section>2</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de_chuc_danh1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de_nguoi_ky1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+</Fields></Report></Reports>'),
+('DanhSachHocLaiTungHocPhan', '<Reports><Report><Name>DanhSachHocLaiTungHocPhan</Name><Fields>
+<Field><Name>Tieu_de_Ten_truong</Name><Section>1</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de1</Name><Section>1</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de2</Name><Section>1</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+<Field><Name>Tieu_de3</Name><Section>1</Section><Text></Text><Left>0</Left><Top>900</Top></Field>
+<Field><Name>Tieu_de4</Name><Section>1</Section><Text></Text><Left>0</Left><Top>1200</Top></Field>
+<Field><Name>Tieu_de_noi_ky</Name><Section>2</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de_chuc_danh1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de_nguoi_ky1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+</Fields></Report></Reports>'),
+('DanhSachLamLuanVan', '<Reports><Report><Name>DanhSachLamLuanVan</Name><Fields>
+<Field><Name>Tieu_de_Ten_truong</Name><Section>1</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de1</Name><Section>1</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de2</Name><Section>1</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+<Field><Name>Tieu_de3</Name><Section>1</Section><Text></Text><Left>0</Left><Top>900</Top></Field>
+<Field><Name>Tieu_de4</Name><Section>1</Section><Text></Text><Left>0</Left><Top>1200</Top></Field>
+<Field><Name>Tieu_de_noi_ky</Name><Section>2</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de_chuc_danh1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de_nguoi_ky1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+</Fields></Report></Reports>'),
+('DanhSachLuanVanDeTaiCaoHoc', '<Reports><Report><Name>DanhSachLuanVanDeTaiCaoHoc</Name><Fields>
+<Field><Name>Tieu_de_Ten_truong</Name><Section>1</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de1</Name><Section>1</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de2</Name><Section>1</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+<Field><Name>Tieu_de3</Name><Section>1</Section><Text></Text><Left>0</Left><Top>900</Top></Field>
+<Field><Name>Tieu_de4</Name><Section>1</Section><Text></Text><Left>0</Left><Top>1200</Top></Field>
+<Field><Name>Tieu_de_noi_ky</Name><Section>2</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de_chuc_danh1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de_nguoi_ky1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+</Fields></Report></Reports>'),
+('DanhSachNoThiTotNghiep', '<Reports><Report><Name>DanhSachNoThiTotNghiep</Name><Fields>
+<Field><Name>Tieu_de_Ten_truong</Name><Section>1</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de1</Name><Section>1</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de2</Name><Section>1</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+<Field><Name>Tieu_de3</Name><Section>1</Section><Text></Text><Left>0</Left><Top>900</Top></Field>
+<Field><Name>Tieu_de4</Name><Section>1</Section><Text></Text><Left>0</Left><Top>1200</Top></Field>
+<Field><Name>Tieu_de_noi_ky</Name><Section>2</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de_chuc_danh1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de_nguoi_ky1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+</Fields></Report></Reports>'),
+('DanhSachPhanCongThucTapTotNghiep', '<Reports><Report><Name>DanhSachPhanCongThucTapTotNghiep</Name><Fields>
+<Field><Name>Tieu_de_Ten_truong</Name><Section>1</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de1</Name><Section>1</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de2</Name><Section>1</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+<Field><Name>Tieu_de3</Name><Section>1</Section><Text></Text><Left>0</Left><Top>900</Top></Field>
+<Field><Name>Tieu_de4</Name><Section>1</Section><Text></Text><Left>0</Left><Top>1200</Top></Field>
+<Field><Name>Tieu_de_noi_ky</Name><Section>2</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de_chuc_danh1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de_nguoi_ky1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+</Fields></Report></Reports>'),
+('DanhSachPhongThi', '<Reports><Report><Name>DanhSachPhongThi</Name><Fields>
+<Field><Name>Tieu_de_Ten_truong</Name><Section>1</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de1</Name><Section>1</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de2</Name><Section>1</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+<Field><Name>Tieu_de3</Name><Section>1</Section><Text></Text><Left>0</Left><Top>900</Top></Field>
+<Field><Name>Tieu_de4</Name><Section>1</Section><Text></Text><Left>0</Left><Top>1200</Top></Field>
+<Field><Name>Tieu_de_noi_ky</Name><Section>2</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de_chuc_danh1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de_nguoi_ky1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+</Fields></Report></Reports>'),
+('DanhSachPhongThiCaDot', '<Reports><Report><Name>DanhSachPhongThiCaDot</Name><Fields>
+<Field><Name>Tieu_de_Ten_truong</Name><Section>1</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de1</Name><Section>1</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de2</Name><Section>1</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+<Field><Name>Tieu_de3</Name><Section>1</Section><Text></Text><Left>0</Left><Top>900</Top></Field>
+<Field><Name>Tieu_de4</Name><Section>1</Section><Text></Text><Left>0</Left><Top>1200</Top></Field>
+<Field><Name>Tieu_de_noi_ky</Name><Section>2</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de_chuc_danh1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de_nguoi_ky1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+</Fields></Report></Reports>'),
+('DanhSachPhongThiLan2', '<Reports><Report><Name>DanhSachPhongThiLan2</Name><Fields>
+<Field><Name>Tieu_de_Ten_truong</Name><Section>1</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de1</Name><Section>1</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de2</Name><Section>1</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+<Field><Name>Tieu_de3</Name><Section>1</Section><Text></Text><Left>0</Left><Top>900</Top></Field>
+<Field><Name>Tieu_de4</Name><Section>1</Section><Text></Text><Left>0</Left><Top>1200</Top></Field>
+<Field><Name>Tieu_de_noi_ky</Name><Section>2</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de_chuc_danh1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de_nguoi_ky1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+</Fields></Report></Reports>'),
+('DanhSachPhongThiTotNghiep', '<Reports><Report><Name>DanhSachPhongThiTotNghiep</Name><Fields>
+<Field><Name>Tieu_de_Ten_truong</Name><Section>1</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de1</Name><Section>1</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de2</Name><Section>1</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+<Field><Name>Tieu_de3</Name><Section>1</Section><Text></Text><Left>0</Left><Top>900</Top></Field>
+<Field><Name>Tieu_de4</Name><Section>1</Section><Text></Text><Left>0</Left><Top>1200</Top></Field>
+<Field><Name>Tieu_de_noi_ky</Name><Section>2</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de_chuc_danh1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de_nguoi_ky1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+</Fields></Report></Reports>'),
+('DanhSachPhongThi_MonLyThuyet_ChuyenNghiep', '<Reports><Report><Name>DanhSachPhongThi_MonLyThuyet_ChuyenNghiep</Name><Fields>
+<Field><Name>Tieu_de_Ten_truong</Name><Section>1</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de1</Name><Section>1</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de2</Name><Section>1</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+<Field><Name>Tieu_de3</Name><Section>1</Section><Text></Text><Left>0</Left><Top>900</Top></Field>
+<Field><Name>Tieu_de4</Name><Section>1</Section><Text></Text><Left>0</Left><Top>1200</Top></Field>
+<Field><Name>Tieu_de_noi_ky</Name><Section>2</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de_chuc_danh1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de_nguoi_ky1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+</Fields></Report></Reports>'),
+('DanhSachPhongThi_MonThucHanh', '<Reports><Report><Name>DanhSachPhongThi_MonThucHanh</Name><Fields>
+<Field><Name>Tieu_de_Ten_truong</Name><Section>1</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de1</Name><Section>1</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de2</Name><Section>1</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+<Field><Name>Tieu_de3</Name><Section>1</Section><Text></Text><Left>0</Left><Top>900</Top></Field>
+<Field><Name>Tieu_de4</Name><Section>1</Section><Text></Text><Left>0</Left><Top>1200</Top></Field>
+<Field><Name>Tieu_de_noi_ky</Name><Section>2</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de_chuc_danh1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de_nguoi_ky1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+</Fields></Report></Reports>'),
+('DanhSachSinhVien', '<Reports><Report><Name>DanhSachSinhVien</Name><Fields>
+<Field><Name>Tieu_de_Ten_truong</Name><Section>1</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de1</Name><Section>1</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de2</Name><Section>1</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+<Field><Name>Tieu_de3</Name><Section>1</Section><Text></Text><Left>0</Left><Top>900</Top></Field>
+<Field><Name>Tieu_de4</Name><Section>1</Section><Text></Text><Left>0</Left><Top>1200</Top></Field>
+<Field><Name>Tieu_de_noi_ky</Name><Section>2</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de_chuc_danh1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de_nguoi_ky1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+</Fields></Report></Reports>'),
+('DanhSachSinhVienChuaCapChungChi', '<Reports><Report><Name>DanhSachSinhVienChuaCapChungChi</Name><Fields>
+<Field><Name>Tieu_de_Ten_truong</Name><Section>1</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de1</Name><Section>1</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de2</Name><Section>1</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+<Field><Name>Tieu_de3</Name><Section>1</Section><Text></Text><Left>0</Left><Top>900</Top></Field>
+<Field><Name>Tieu_de4</Name><Section>1</Section><Text></Text><Left>0</Left><Top>1200</Top></Field>
+<Field><Name>Tieu_de_noi_ky</Name><Section>2</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de_chuc_danh1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de_nguoi_ky1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+</Fields></Report></Reports>'),
+('DanhSachSinhVienDaCapChungChi', '<Reports><Report><Name>DanhSachSinhVienDaCapChungChi</Name><Fields>
+<Field><Name>Tieu_de_Ten_truong</Name><Section>1</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de1</Name><Section>1</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de2</Name><Section>1</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+<Field><Name>Tieu_de3</Name><Section>1</Section><Text></Text><Left>0</Left><Top>900</Top></Field>
+<Field><Name>Tieu_de4</Name><Section>1</Section><Text></Text><Left>0</Left><Top>1200</Top></Field>
+<Field><Name>Tieu_de_noi_ky</Name><Section>2</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de_chuc_danh1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de_nguoi_ky1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+</Fields></Report></Reports>'),
+('DanhSachSinhVienKhongDuDieuKienDuThi', '<Reports><Report><Name>DanhSachSinhVienKhongDuDieuKienDuThi</Name><Fields>
+<Field><Name>Tieu_de_Ten_truong</Name><Section>1</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de1</Name><Section>1</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de2</Name><Section>1</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+<Field><Name>Tieu_de3</Name><Section>1</Section><Text></Text><Left>0</Left><Top>900</Top></Field>
+<Field><Name>Tieu_de4</Name><Section>1</Section><Text></Text><Left>0</Left><Top>1200</Top></Field>
+<Field><Name>Tieu_de_noi_ky</Name><Section>2</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de_chuc_danh1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de_nguoi_ky1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+</Fields></Report></Reports>'),
+('DanhSachSinhVienNhieuLop', '<Reports><Report><Name>DanhSachSinhVienNhieuLop</Name><Fields>
+<Field><Name>Tieu_de_Ten_truong</Name><Section>1</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de1</Name><Section>1</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de2</Name><Section>1</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+<Field><Name>Tieu_de3</Name><Section>1</Section><Text></Text><Left>0</Left><Top>900</Top></Field>
+<Field><Name>Tieu_de4</Name><Section>1</Section><Text></Text><Left>0</Left><Top>1200</Top></Field>
+<Field><Name>Tieu_de_noi_ky</Name><Section>2</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de_chuc_danh1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de_nguoi_ky1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+</Fields></Report></Reports>'),
+('DanhSachSinhvienDangkyNganh2', '<Reports><Report><Name>DanhSachSinhvienDangkyNganh2</Name><Fields>
+<Field><Name>Tieu_de_Ten_truong</Name><Section>1</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de1</Name><Section>1</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de2</Name><Section>1</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+<Field><Name>Tieu_de3</Name><Section>1</Section><Text></Text><Left>0</Left><Top>900</Top></Field>
+<Field><Name>Tieu_de4</Name><Section>1</Section><Text></Text><Left>0</Left><Top>1200</Top></Field>
+<Field><Name>Tieu_de_noi_ky</Name><Section>2</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de_chuc_danh1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de_nguoi_ky1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+</Fields></Report></Reports>'),
+('DanhSachThiCaiThienDangKyTongHop', '<Reports><Report><Name>DanhSachThiCaiThienDangKyTongHop</Name><Fields>
+<Field><Name>Tieu_de_Ten_truong</Name><Section>1</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de1</Name><Section>1</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de2</Name><Section>1</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+<Field><Name>Tieu_de3</Name><Section>1</Section><Text></Text><Left>0</Left><Top>900</Top></Field>
+<Field><Name>Tieu_de4</Name><Section>1</Section><Text></Text><Left>0</Left><Top>1200</Top></Field>
+<Field><Name>Tieu_de_noi_ky</Name><Section>2</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de_chuc_danh1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de_nguoi_ky1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+</Fields></Report></Reports>'),
+('DanhSachThiCaiThienDiem', '<Reports><Report><Name>DanhSachThiCaiThienDiem</Name><Fields>
+<Field><Name>Tieu_de_Ten_truong</Name><Section>1</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de1</Name><Section>1</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de2</Name><Section>1</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+<Field><Name>Tieu_de3</Name><Section>1</Section><Text></Text><Left>0</Left><Top>900</Top></Field>
+<Field><Name>Tieu_de4</Name><Section>1</Section><Text></Text><Left>0</Left><Top>1200</Top></Field>
+<Field><Name>Tieu_de_noi_ky</Name><Section>2</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de_chuc_danh1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de_nguoi_ky1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+</Fields></Report></Reports>'),
+('DanhSachThiLaiNhieuHocPhan', '<Reports><Report><Name>DanhSachThiLaiNhieuHocPhan</Name><Fields>
+<Field><Name>Tieu_de_Ten_truong</Name><Section>1</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de1</Name><Section>1</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de2</Name><Section>1</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+<Field><Name>Tieu_de3</Name><Section>1</Section><Text></Text><Left>0</Left><Top>900</Top></Field>
+<Field><Name>Tieu_de4</Name><Section>1</Section><Text></Text><Left>0</Left><Top>1200</Top></Field>
+<Field><Name>Tieu_de_noi_ky</Name><Section>2</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de_chuc_danh1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de_nguoi_ky1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+</Fields></Report></Reports>'),
+('DanhSachThiLaiTungHocPhan', '<Reports><Report><Name>DanhSachThiLaiTungHocPhan</Name><Fields>
+<Field><Name>Tieu_de_Ten_truong</Name><Section>1</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de1</Name><Section>1</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de2</Name><Section>1</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+<Field><Name>Tieu_de3</Name><Section>1</Section><Text></Text><Left>0</Left><Top>900</Top></Field>
+<Field><Name>Tieu_de4</Name><Section>1</Section><Text></Text><Left>0</Left><Top>1200</Top></Field>
+<Field><Name>Tieu_de_noi_ky</Name><Section>2</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de_chuc_danh1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de_nguoi_ky1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+</Fields></Report></Reports>'),
+('DanhSachThiTheoLopHanhChinh', '<Reports><Report><Name>DanhSachThiTheoLopHanhChinh</Name><Fields>
+<Field><Name>Tieu_de_Ten_truong</Name><Section>1</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de1</Name><Section>1</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de2</Name><Section>1</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+<Field><Name>Tieu_de3</Name><Section>1</Section><Text></Text><Left>0</Left><Top>900</Top></Field>
+<Field><Name>Tieu_de4</Name><Section>1</Section><Text></Text><Left>0</Left><Top>1200</Top></Field>
+<Field><Name>Tieu_de_noi_ky</Name><Section>2</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de_chuc_danh1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de_nguoi_ky1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+</Fields></Report></Reports>'),
+('DanhSachThiTotNghiep', '<Reports><Report><Name>DanhSachThiTotNghiep</Name><Fields>
+<Field><Name>Tieu_de_Ten_truong</Name><Section>1</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de1</Name><Section>1</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de2</Name><Section>1</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+<Field><Name>Tieu_de3</Name><Section>1</Section><Text></Text><Left>0</Left><Top>900</Top></Field>
+<Field><Name>Tieu_de4</Name><Section>1</Section><Text></Text><Left>0</Left><Top>1200</Top></Field>
+<Field><Name>Tieu_de_noi_ky</Name><Section>2</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de_chuc_danh1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de_nguoi_ky1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+</Fields></Report></Reports>'),
+('DanhSachThoiHoc', '<Reports><Report><Name>DanhSachThoiHoc</Name><Fields>
+<Field><Name>Tieu_de_Ten_truong</Name><Section>1</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de1</Name><Section>1</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de2</Name><Section>1</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+<Field><Name>Tieu_de3</Name><Section>1</Section><Text></Text><Left>0</Left><Top>900</Top></Field>
+<Field><Name>Tieu_de4</Name><Section>1</Section><Text></Text><Left>0</Left><Top>1200</Top></Field>
+<Field><Name>Tieu_de_noi_ky</Name><Section>2</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de_chuc_danh1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de_nguoi_ky1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+</Fields></Report></Reports>'),
+('DanhSachThoiHocCanhBaoChiTiet', '<Reports><Report><Name>DanhSachThoiHocCanhBaoChiTiet</Name><Fields>
+<Field><Name>Tieu_de_Ten_truong</Name><Section>1</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de1</Name><Section>1</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de2</Name><Section>1</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+<Field><Name>Tieu_de3</Name><Section>1</Section><Text></Text><Left>0</Left><Top>900</Top></Field>
+<Field><Name>Tieu_de4</Name><Section>1</Section><Text></Text><Left>0</Left><Top>1200</Top></Field>
+<Field><Name>Tieu_de_noi_ky</Name><Section>2</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de_chuc_danh1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de_nguoi_ky1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+</Fields></Report></Reports>'),
+('DanhSachThoiHocCanhBaoChiTietA4Ngang', '<Reports><Report><Name>DanhSachThoiHocCanhBaoChiTietA4Ngang</Name><Fields>
+<Field><Name>Tieu_de_Ten_truong</Name><Section>1</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de1</Name><Section>1</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de2</Name><Section>1</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+<Field><Name>Tieu_de3</Name><Section>1</Section><Text></Text><Left>0</Left><Top>900</Top></Field>
+<Field><Name>Tieu_de4</Name><Section>1</Section><Text></Text><Left>0</Left><Top>1200</Top></Field>
+<Field><Name>Tieu_de_noi_ky</Name><Section>2</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de_chuc_danh1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de_nguoi_ky1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+</Fields></Report></Reports>'),
+('DanhSachThoiHocCanhBaoTongHop', '<Reports><Report><Name>DanhSachThoiHocCanhBaoTongHop</Name><Fields>
+<Field><Name>Tieu_de_Ten_truong</Name><Section>1</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de1</Name><Section>1</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de2</Name><Section>1</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+<Field><Name>Tieu_de3</Name><Section>1</Section><Text></Text><Left>0</Left><Top>900</Top></Field>
+<Field><Name>Tieu_de4</Name><Section>1</Section><Text></Text><Left>0</Left><Top>1200</Top></Field>
+<Field><Name>Tieu_de_noi_ky</Name><Section>2</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de_chuc_danh1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de_nguoi_ky1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+</Fields></Report></Reports>'),
+('DanhSachThoiHocChiTiet', '<Reports><Report><Name>DanhSachThoiHocChiTiet</Name><Fields>
+<Field><Name>Tieu_de_Ten_truong</Name><Section>1</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de1</Name><Section>1</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de2</Name><Section>1</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+<Field><Name>Tieu_de3</Name><Section>1</Section><Text></Text><Left>0</Left><Top>900</Top></Field>
+<Field><Name>Tieu_de4</Name><Section>1</Section><Text></Text><Left>0</Left><Top>1200</Top></Field>
+<Field><Name>Tieu_de_noi_ky</Name><Section>2</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de_chuc_danh1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de_nguoi_ky1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+</Fields></Report></Reports>'),
+('DanhSachThoiHocChiTietA4Ngang', '<Reports><Report><Name>DanhSachThoiHocChiTietA4Ngang</Name><Fields>
+<Field><Name>Tieu_de_Ten_truong</Name><Section>1</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de1</Name><Section>1</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de2</Name><Section>1</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+<Field><Name>Tieu_de3</Name><Section>1</Section><Text></Text><Left>0</Left><Top>900</Top></Field>
+<Field><Name>Tieu_de4</Name><Section>1</Section><Text></Text><Left>0</Left><Top>1200</Top></Field>
+<Field><Name>Tieu_de_noi_ky</Name><Section>2</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de_chuc_danh1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de_nguoi_ky1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+</Fields></Report></Reports>'),
+('DanhSachThoiHocTongHop', '<Reports><Report><Name>DanhSachThoiHocTongHop</Name><Fields>
+<Field><Name>Tieu_de_Ten_truong</Name><Section>1</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de1</Name><Section>1</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de2</Name><Section>1</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+<Field><Name>Tieu_de3</Name><Section>1</Section><Text></Text><Left>0</Left><Top>900</Top></Field>
+<Field><Name>Tieu_de4</Name><Section>1</Section><Text></Text><Left>0</Left><Top>1200</Top></Field>
+<Field><Name>Tieu_de_noi_ky</Name><Section>2</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de_chuc_danh1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de_nguoi_ky1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+</Fields></Report></Reports>'),
+('DanhSachTongHopTotNghiep', '<Reports><Report><Name>DanhSachTongHopTotNghiep</Name><Fields>
+<Field><Name>Tieu_de_Ten_truong</Name><Section>1</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de1</Name><Section>1</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de2</Name><Section>1</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+<Field><Name>Tieu_de3</Name><Section>1</Section><Text></Text><Left>0</Left><Top>900</Top></Field>
+<Field><Name>Tieu_de4</Name><Section>1</Section><Text></Text><Left>0</Left><Top>1200</Top></Field>
+<Field><Name>Tieu_de_noi_ky</Name><Section>2</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de_chuc_danh1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de_nguoi_ky1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+</Fields></Report></Reports>'),
+('DanhSachTongHopXetLenLop', '<Reports><Report><Name>DanhSachTongHopXetLenLop</Name><Fields>
+<Field><Name>Tieu_de_Ten_truong</Name><Section>1</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de1</Name><Section>1</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de2</Name><Section>1</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+<Field><Name>Tieu_de3</Name><Section>1</Section><Text></Text><Left>0</Left><Top>900</Top></Field>
+<Field><Name>Tieu_de4</Name><Section>1</Section><Text></Text><Left>0</Left><Top>1200</Top></Field>
+<Field><Name>Tieu_de_noi_ky</Name><Section>2</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de_chuc_danh1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de_nguoi_ky1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+</Fields></Report></Reports>'),
+('DanhSachTotNghiep', '<Reports><Report><Name>DanhSachTotNghiep</Name><Fields>
+<Field><Name>Tieu_de_Ten_truong</Name><Section>1</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de1</Name><Section>1</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de2</Name><Section>1</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+<Field><Name>Tieu_de3</Name><Section>1</Section><Text></Text><Left>0</Left><Top>900</Top></Field>
+<Field><Name>Tieu_de4</Name><Section>1</Section><Text></Text><Left>0</Left><Top>1200</Top></Field>
+<Field><Name>Tieu_de_noi_ky</Name><Section>2</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de_chuc_danh1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de_nguoi_ky1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+</Fields></Report></Reports>'),
+('DanhSachTotNghiep25', '<Reports><Report><Name>DanhSachTotNghiep25</Name><Fields>
+<Field><Name>Tieu_de_Ten_truong</Name><Section>1</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de1</Name><Section>1</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de2</Name><Section>1</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+<Field><Name>Tieu_de3</Name><Section>1</Section><Text></Text><Left>0</Left><Top>900</Top></Field>
+<Field><Name>Tieu_de4</Name><Section>1</Section><Text></Text><Left>0</Left><Top>1200</Top></Field>
+<Field><Name>Tieu_de_noi_ky</Name><Section>2</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de_chuc_danh1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de_nguoi_ky1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+</Fields></Report></Reports>'),
+('DanhSachTotNghiep40', '<Reports><Report><Name>DanhSachTotNghiep40</Name><Fields>
+<Field><Name>Tieu_de_Ten_truong</Name><Section>1</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de1</Name><Section>1</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de2</Name><Section>1</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+<Field><Name>Tieu_de3</Name><Section>1</Section><Text></Text><Left>0</Left><Top>900</Top></Field>
+<Field><Name>Tieu_de4</Name><Section>1</Section><Text></Text><Left>0</Left><Top>1200</Top></Field>
+<Field><Name>Tieu_de_noi_ky</Name><Section>2</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de_chuc_danh1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de_nguoi_ky1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+</Fields></Report></Reports>'),
+('DanhSachTotNghiepKhenThuong', '<Reports><Report><Name>DanhSachTotNghiepKhenThuong</Name><Fields>
+<Field><Name>Tieu_de_Ten_truong</Name><Section>1</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de1</Name><Section>1</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de2</Name><Section>1</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+<Field><Name>Tieu_de3</Name><Section>1</Section><Text></Text><Left>0</Left><Top>900</Top></Field>
+<Field><Name>Tieu_de4</Name><Section>1</Section><Text></Text><Left>0</Left><Top>1200</Top></Field>
+<Field><Name>Tieu_de_noi_ky</Name><Section>2</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de_chuc_danh1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de_nguoi_ky1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+</Fields></Report></Reports>'),
+('DanhSachTotNghiepMau2', '<Reports><Report><Name>DanhSachTotNghiepMau2</Name><Fields>
+<Field><Name>Tieu_de_Ten_truong</Name><Section>1</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de1</Name><Section>1</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de2</Name><Section>1</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+<Field><Name>Tieu_de3</Name><Section>1</Section><Text></Text><Left>0</Left><Top>900</Top></Field>
+<Field><Name>Tieu_de4</Name><Section>1</Section><Text></Text><Left>0</Left><Top>1200</Top></Field>
+<Field><Name>Tieu_de_noi_ky</Name><Section>2</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de_chuc_danh1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de_nguoi_ky1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+</Fields></Report></Reports>'),
+('DanhSachTotNghiepMau3', '<Reports><Report><Name>DanhSachTotNghiepMau3</Name><Fields>
+<Field><Name>Tieu_de_Ten_truong</Name><Section>1</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de1</Name><Section>1</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de2</Name><Section>1</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+<Field><Name>Tieu_de3</Name><Section>1</Section><Text></Text><Left>0</Left><Top>900</Top></Field>
+<Field><Name>Tieu_de4</Name><Section>1</Section><Text></Text><Left>0</Left><Top>1200</Top></Field>
+<Field><Name>Tieu_de_noi_ky</Name><Section>2</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de_chuc_danh1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de_nguoi_ky1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+</Fields></Report></Reports>'),
+('DanhSachTotNghiepMau4', '<Reports><Report><Name>DanhSachTotNghiepMau4</Name><Fields>
+<Field><Name>Tieu_de_Ten_truong</Name><Section>1</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de1</Name><Section>1</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de2</Name><Section>1</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+<Field><Name>Tieu_de3</Name><Section>1</Section><Text></Text><Left>0</Left><Top>900</Top></Field>
+<Field><Name>Tieu_de4</Name><Section>1</Section><Text></Text><Left>0</Left><Top>1200</Top></Field>
+<Field><Name>Tieu_de_noi_ky</Name><Section>2</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de_chuc_danh1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de_nguoi_ky1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+</Fields></Report></Reports>'),
+('DanhSachTotNghiepMau5', '<Reports><Report><Name>DanhSachTotNghiepMau5</Name><Fields>
+<Field><Name>Tieu_de_Ten_truong</Name><Section>1</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de1</Name><Section>1</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de2</Name><Section>1</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+<Field><Name>Tieu_de3</Name><Section>1</Section><Text></Text><Left>0</Left><Top>900</Top></Field>
+<Field><Name>Tieu_de4</Name><Section>1</Section><Text></Text><Left>0</Left><Top>1200</Top></Field>
+<Field><Name>Tieu_de_noi_ky</Name><Section>2</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de_chuc_danh1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de_nguoi_ky1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+</Fields></Report></Reports>'),
+('DanhSachTotNghiepMau6', '<Reports><Report><Name>DanhSachTotNghiepMau6</Name><Fields>
+<Field><Name>Tieu_de_Ten_truong</Name><Section>1</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de1</Name><Section>1</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de2</Name><Section>1</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+<Field><Name>Tieu_de3</Name><Section>1</Section><Text></Text><Left>0</Left><Top>900</Top></Field>
+<Field><Name>Tieu_de4</Name><Section>1</Section><Text></Text><Left>0</Left><Top>1200</Top></Field>
+<Field><Name>Tieu_de_noi_ky</Name><Section>2</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de_chuc_danh1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de_nguoi_ky1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+</Fields></Report></Reports>'),
+('DanhSachTotNghiep_LT', '<Reports><Report><Name>DanhSachTotNghiep_LT</Name><Fields>
+<Field><Name>Tieu_de_Ten_truong</Name><Section>1</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de1</Name><Section>1</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de2</Name><Section>1</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+<Field><Name>Tieu_de3</Name><Section>1</Section><Text></Text><Left>0</Left><Top>900</Top></Field>
+<Field><Name>Tieu_de4</Name><Section>1</Section><Text></Text><Left>0</Left><Top>1200</Top></Field>
+<Field><Name>Tieu_de_noi_ky</Name><Section>2</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de_chuc_danh1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de_nguoi_ky1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+</Fields></Report></Reports>'),
+('DanhSachTotNghiep_LT_TC', '<Reports><Report><Name>DanhSachTotNghiep_LT_TC</Name><Fields>
+<Field><Name>Tieu_de_Ten_truong</Name><Section>1</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de1</Name><Section>1</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de2</Name><Section>1</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+<Field><Name>Tieu_de3</Name><Section>1</Section><Text></Text><Left>0</Left><Top>900</Top></Field>
+<Field><Name>Tieu_de4</Name><Section>1</Section><Text></Text><Left>0</Left><Top>1200</Top></Field>
+<Field><Name>Tieu_de_noi_ky</Name><Section>2</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de_chuc_danh1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de_nguoi_ky1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+</Fields></Report></Reports>'),
+('DanhsachNganh2TongHop', '<Reports><Report><Name>DanhsachNganh2TongHop</Name><Fields>
+<Field><Name>Tieu_de_Ten_truong</Name><Section>1</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de1</Name><Section>1</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de2</Name><Section>1</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+<Field><Name>Tieu_de3</Name><Section>1</Section><Text></Text><Left>0</Left><Top>900</Top></Field>
+<Field><Name>Tieu_de4</Name><Section>1</Section><Text></Text><Left>0</Left><Top>1200</Top></Field>
+<Field><Name>Tieu_de_noi_ky</Name><Section>2</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de_chuc_danh1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de_nguoi_ky1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+</Fields></Report></Reports>'),
+('DanhsachghepsophachSBDvadiem', '<Reports><Report><Name>DanhsachghepsophachSBDvadiem</Name><Fields>
+<Field><Name>Tieu_de_Ten_truong</Name><Section>1</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de1</Name><Section>1</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de2</Name><Section>1</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+<Field><Name>Tieu_de3</Name><Section>1</Section><Text></Text><Left>0</Left><Top>900</Top></Field>
+<Field><Name>Tieu_de4</Name><Section>1</Section><Text></Text><Left>0</Left><Top>1200</Top></Field>
+<Field><Name>Tieu_de_noi_ky</Name><Section>2</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de_chuc_danh1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de_nguoi_ky1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+</Fields></Report></Reports>'),
+('DanhsachghepsophachvaSBD', '<Reports><Report><Name>DanhsachghepsophachvaSBD</Name><Fields>
+<Field><Name>Tieu_de_Ten_truong</Name><Section>1</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de1</Name><Section>1</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de2</Name><Section>1</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+<Field><Name>Tieu_de3</Name><Section>1</Section><Text></Text><Left>0</Left><Top>900</Top></Field>
+<Field><Name>Tieu_de4</Name><Section>1</Section><Text></Text><Left>0</Left><Top>1200</Top></Field>
+<Field><Name>Tieu_de_noi_ky</Name><Section>2</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de_chuc_danh1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de_nguoi_ky1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+</Fields></Report></Reports>'),
+('Danhsachgoisinhvienphongthi', '<Reports><Report><Name>Danhsachgoisinhvienphongthi</Name><Fields>
+<Field><Name>Tieu_de_Ten_truong</Name><Section>1</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de1</Name><Section>1</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de2</Name><Section>1</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+<Field><Name>Tieu_de3</Name><Section>1</Section><Text></Text><Left>0</Left><Top>900</Top></Field>
+<Field><Name>Tieu_de4</Name><Section>1</Section><Text></Text><Left>0</Left><Top>1200</Top></Field>
+<Field><Name>Tieu_de_noi_ky</Name><Section>2</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de_chuc_danh1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de_nguoi_ky1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+</Fields></Report></Reports>'),
+('Danhsachphongthi', '<Reports><Report><Name>Danhsachphongthi</Name><Fields>
+<Field><Name>Tieu_de_Ten_truong</Name><Section>1</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de1</Name><Section>1</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de2</Name><Section>1</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+<Field><Name>Tieu_de3</Name><Section>1</Section><Text></Text><Left>0</Left><Top>900</Top></Field>
+<Field><Name>Tieu_de4</Name><Section>1</Section><Text></Text><Left>0</Left><Top>1200</Top></Field>
+<Field><Name>Tieu_de_noi_ky</Name><Section>2</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de_chuc_danh1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de_nguoi_ky1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+</Fields></Report></Reports>'),
+('Danhsachsinhviennhieulop', '<Reports><Report><Name>Danhsachsinhviennhieulop</Name><Fields>
+<Field><Name>Tieu_de_Ten_truong</Name><Section>1</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de1</Name><Section>1</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de2</Name><Section>1</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+<Field><Name>Tieu_de3</Name><Section>1</Section><Text></Text><Left>0</Left><Top>900</Top></Field>
+<Field><Name>Tieu_de4</Name><Section>1</Section><Text></Text><Left>0</Left><Top>1200</Top></Field>
+<Field><Name>Tieu_de_noi_ky</Name><Section>2</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de_chuc_danh1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de_nguoi_ky1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+</Fields></Report></Reports>'),
+('DanhsachvaodiemtheoSBD', '<Reports><Report><Name>DanhsachvaodiemtheoSBD</Name><Fields>
+<Field><Name>Tieu_de_Ten_truong</Name><Section>1</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de1</Name><Section>1</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de2</Name><Section>1</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+<Field><Name>Tieu_de3</Name><Section>1</Section><Text></Text><Left>0</Left><Top>900</Top></Field>
+<Field><Name>Tieu_de4</Name><Section>1</Section><Text></Text><Left>0</Left><Top>1200</Top></Field>
+<Field><Name>Tieu_de_noi_ky</Name><Section>2</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de_chuc_danh1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de_nguoi_ky1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+</Fields></Report></Reports>'),
+('Danhsachvaodiemtheosophach', '<Reports><Report><Name>Danhsachvaodiemtheosophach</Name><Fields>
+<Field><Name>Tieu_de_Ten_truong</Name><Section>1</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de1</Name><Section>1</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de2</Name><Section>1</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+<Field><Name>Tieu_de3</Name><Section>1</Section><Text></Text><Left>0</Left><Top>900</Top></Field>
+<Field><Name>Tieu_de4</Name><Section>1</Section><Text></Text><Left>0</Left><Top>1200</Top></Field>
+<Field><Name>Tieu_de_noi_ky</Name><Section>2</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de_chuc_danh1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de_nguoi_ky1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+</Fields></Report></Reports>'),
+('GiayChungNhanHoanThanhChuongTrinhDaoTao', '<Reports><Report><Name>GiayChungNhanHoanThanhChuongTrinhDaoTao</Name><Fields>
+<Field><Name>Tieu_de_Ten_truong</Name><Section>1</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de1</Name><Section>1</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de2</Name><Section>1</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+<Field><Name>Tieu_de3</Name><Section>1</Section><Text></Text><Left>0</Left><Top>900</Top></Field>
+<Field><Name>Tieu_de4</Name><Section>1</Section><Text></Text><Left>0</Left><Top>1200</Top></Field>
+<Field><Name>Tieu_de_noi_ky</Name><Section>2</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de_chuc_danh1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de_nguoi_ky1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+</Fields></Report></Reports>'),
+('GiayChungNhanTotNghiep', '<Reports><Report><Name>GiayChungNhanTotNghiep</Name><Fields>
+<Field><Name>Tieu_de_Ten_truong</Name><Section>1</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de1</Name><Section>1</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de2</Name><Section>1</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+<Field><Name>Tieu_de3</Name><Section>1</Section><Text></Text><Left>0</Left><Top>900</Top></Field>
+<Field><Name>Tieu_de4</Name><Section>1</Section><Text></Text><Left>0</Left><Top>1200</Top></Field>
+<Field><Name>Tieu_de_noi_ky</Name><Section>2</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de_chuc_danh1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de_nguoi_ky1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+</Fields></Report></Reports>'),
+('GiayXacNhanBangDiem10', '<Reports><Report><Name>GiayXacNhanBangDiem10</Name><Fields>
+<Field><Name>Tieu_de_Ten_truong</Name><Section>1</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de1</Name><Section>1</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de2</Name><Section>1</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+<Field><Name>Tieu_de3</Name><Section>1</Section><Text></Text><Left>0</Left><Top>900</Top></Field>
+<Field><Name>Tieu_de4</Name><Section>1</Section><Text></Text><Left>0</Left><Top>1200</Top></Field>
+<Field><Name>Tieu_de_noi_ky</Name><Section>2</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de_chuc_danh1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de_nguoi_ky1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+</Fields></Report></Reports>'),
+('GiayXacNhanBangDiem10Mau2', '<Reports><Report><Name>GiayXacNhanBangDiem10Mau2</Name><Fields>
+<Field><Name>Tieu_de_Ten_truong</Name><Section>1</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de1</Name><Section>1</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de2</Name><Section>1</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+<Field><Name>Tieu_de3</Name><Section>1</Section><Text></Text><Left>0</Left><Top>900</Top></Field>
+<Field><Name>Tieu_de4</Name><Section>1</Section><Text></Text><Left>0</Left><Top>1200</Top></Field>
+<Field><Name>Tieu_de_noi_ky</Name><Section>2</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de_chuc_danh1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de_nguoi_ky1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+</Fields></Report></Reports>'),
+('KetQuaHocTapTinChi_3DauDiem_TotNghiep', '<Reports><Report><Name>KetQuaHocTapTinChi_3DauDiem_TotNghiep</Name><Fields>
+<Field><Name>Tieu_de_Ten_truong</Name><Section>1</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de1</Name><Section>1</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de2</Name><Section>1</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+<Field><Name>Tieu_de3</Name><Section>1</Section><Text></Text><Left>0</Left><Top>900</Top></Field>
+<Field><Name>Tieu_de4</Name><Section>1</Section><Text></Text><Left>0</Left><Top>1200</Top></Field>
+<Field><Name>Tieu_de_noi_ky</Name><Section>2</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de_chuc_danh1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de_nguoi_ky1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+</Fields></Report></Reports>'),
+('KhongDuKieuKienDuThiNhieuHocPhan', '<Reports><Report><Name>KhongDuKieuKienDuThiNhieuHocPhan</Name><Fields>
+<Field><Name>Tieu_de_Ten_truong</Name><Section>1</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de1</Name><Section>1</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de2</Name><Section>1</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+<Field><Name>Tieu_de3</Name><Section>1</Section><Text></Text><Left>0</Left><Top>900</Top></Field>
+<Field><Name>Tieu_de4</Name><Section>1</Section><Text></Text><Left>0</Left><Top>1200</Top></Field>
+<Field><Name>Tieu_de_noi_ky</Name><Section>2</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de_chuc_danh1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de_nguoi_ky1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+</Fields></Report></Reports>'),
+('KhongDuKieuKienDuThiTungHocPhan', '<Reports><Report><Name>KhongDuKieuKienDuThiTungHocPhan</Name><Fields>
+<Field><Name>Tieu_de_Ten_truong</Name><Section>1</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de1</Name><Section>1</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de2</Name><Section>1</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+<Field><Name>Tieu_de3</Name><Section>1</Section><Text></Text><Left>0</Left><Top>900</Top></Field>
+<Field><Name>Tieu_de4</Name><Section>1</Section><Text></Text><Left>0</Left><Top>1200</Top></Field>
+<Field><Name>Tieu_de_noi_ky</Name><Section>2</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de_chuc_danh1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de_nguoi_ky1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+</Fields></Report></Reports>'),
+('KhongDuKieuKienDuThiTungHocPhan1', '<Reports><Report><Name>KhongDuKieuKienDuThiTungHocPhan1</Name><Fields>
+<Field><Name>Tieu_de_Ten_truong</Name><Section>1</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de1</Name><Section>1</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de2</Name><Section>1</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+<Field><Name>Tieu_de3</Name><Section>1</Section><Text></Text><Left>0</Left><Top>900</Top></Field>
+<Field><Name>Tieu_de4</Name><Section>1</Section><Text></Text><Left>0</Left><Top>1200</Top></Field>
+<Field><Name>Tieu_de_noi_ky</Name><Section>2</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de_chuc_danh1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de_nguoi_ky1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+</Fields></Report></Reports>'),
+('MauChungChi', '<Reports><Report><Name>MauChungChi</Name><Fields>
+<Field><Name>Tieu_de_Ten_truong</Name><Section>1</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de1</Name><Section>1</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de2</Name><Section>1</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+<Field><Name>Tieu_de3</Name><Section>1</Section><Text></Text><Left>0</Left><Top>900</Top></Field>
+<Field><Name>Tieu_de4</Name><Section>1</Section><Text></Text><Left>0</Left><Top>1200</Top></Field>
+<Field><Name>Tieu_de_noi_ky</Name><Section>2</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de_chuc_danh1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de_nguoi_ky1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+</Fields></Report></Reports>'),
+('QuyetDinhThoiHoc', '<Reports><Report><Name>QuyetDinhThoiHoc</Name><Fields>
+<Field><Name>Tieu_de_Ten_truong</Name><Section>1</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de1</Name><Section>1</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de2</Name><Section>1</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+<Field><Name>Tieu_de3</Name><Section>1</Section><Text></Text><Left>0</Left><Top>900</Top></Field>
+<Field><Name>Tieu_de4</Name><Section>1</Section><Text></Text><Left>0</Left><Top>1200</Top></Field>
+<Field><Name>Tieu_de_noi_ky</Name><Section>2</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de_chuc_danh1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de_nguoi_ky1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+</Fields></Report></Reports>'),
+('RpDanhSachSinhVien1', '<Reports><Report><Name>RpDanhSachSinhVien1</Name><Fields>
+<Field><Name>Tieu_de_Ten_truong</Name><Section>1</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de1</Name><Section>1</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de2</Name><Section>1</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+<Field><Name>Tieu_de3</Name><Section>1</Section><Text></Text><Left>0</Left><Top>900</Top></Field>
+<Field><Name>Tieu_de4</Name><Section>1</Section><Text></Text><Left>0</Left><Top>1200</Top></Field>
+<Field><Name>Tieu_de_noi_ky</Name><Section>2</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de_chuc_danh1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de_nguoi_ky1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+</Fields></Report></Reports>'),
+('RpDanhSachSinhVien2', '<Reports><Report><Name>RpDanhSachSinhVien2</Name><Fields>
+<Field><Name>Tieu_de_Ten_truong</Name><Section>1</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de1</Name><Section>1</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de2</Name><Section>1</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+<Field><Name>Tieu_de3</Name><Section>1</Section><Text></Text><Left>0</Left><Top>900</Top></Field>
+<Field><Name>Tieu_de4</Name><Section>1</Section><Text></Text><Left>0</Left><Top>1200</Top></Field>
+<Field><Name>Tieu_de_noi_ky</Name><Section>2</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de_chuc_danh1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de_nguoi_ky1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+</Fields></Report></Reports>'),
+('RpDanhSachSinhVien_HocTap', '<Reports><Report><Name>RpDanhSachSinhVien_HocTap</Name><Fields>
+<Field><Name>Tieu_de_Ten_truong</Name><Section>1</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de1</Name><Section>1</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de2</Name><Section>1</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+<Field><Name>Tieu_de3</Name><Section>1</Section><Text></Text><Left>0</Left><Top>900</Top></Field>
+<Field><Name>Tieu_de4</Name><Section>1</Section><Text></Text><Left>0</Left><Top>1200</Top></Field>
+<Field><Name>Tieu_de_noi_ky</Name><Section>2</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de_chuc_danh1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de_nguoi_ky1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+</Fields></Report></Reports>'),
+('ThiVanDap', '<Reports><Report><Name>ThiVanDap</Name><Fields>
+<Field><Name>Tieu_de_Ten_truong</Name><Section>1</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de1</Name><Section>1</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de2</Name><Section>1</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+<Field><Name>Tieu_de3</Name><Section>1</Section><Text></Text><Left>0</Left><Top>900</Top></Field>
+<Field><Name>Tieu_de4</Name><Section>1</Section><Text></Text><Left>0</Left><Top>1200</Top></Field>
+<Field><Name>Tieu_de_noi_ky</Name><Section>2</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de_chuc_danh1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de_nguoi_ky1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+</Fields></Report></Reports>'),
+('ToChucThiTongHopTheoMonThi', '<Reports><Report><Name>ToChucThiTongHopTheoMonThi</Name><Fields>
+<Field><Name>Tieu_de_Ten_truong</Name><Section>1</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de1</Name><Section>1</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de2</Name><Section>1</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+<Field><Name>Tieu_de3</Name><Section>1</Section><Text></Text><Left>0</Left><Top>900</Top></Field>
+<Field><Name>Tieu_de4</Name><Section>1</Section><Text></Text><Left>0</Left><Top>1200</Top></Field>
+<Field><Name>Tieu_de_noi_ky</Name><Section>2</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de_chuc_danh1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de_nguoi_ky1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+</Fields></Report></Reports>'),
+('ToChucThiTongHopTheopGiamThi', '<Reports><Report><Name>ToChucThiTongHopTheopGiamThi</Name><Fields>
+<Field><Name>Tieu_de_Ten_truong</Name><Section>1</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de1</Name><Section>1</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de2</Name><Section>1</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+<Field><Name>Tieu_de3</Name><Section>1</Section><Text></Text><Left>0</Left><Top>900</Top></Field>
+<Field><Name>Tieu_de4</Name><Section>1</Section><Text></Text><Left>0</Left><Top>1200</Top></Field>
+<Field><Name>Tieu_de_noi_ky</Name><Section>2</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de_chuc_danh1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de_nguoi_ky1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+</Fields></Report></Reports>'),
+('ToChucThiTongHopTheopPhongThi', '<Reports><Report><Name>ToChucThiTongHopTheopPhongThi</Name><Fields>
+<Field><Name>Tieu_de_Ten_truong</Name><Section>1</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de1</Name><Section>1</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de2</Name><Section>1</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+<Field><Name>Tieu_de3</Name><Section>1</Section><Text></Text><Left>0</Left><Top>900</Top></Field>
+<Field><Name>Tieu_de4</Name><Section>1</Section><Text></Text><Left>0</Left><Top>1200</Top></Field>
+<Field><Name>Tieu_de_noi_ky</Name><Section>2</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de_chuc_danh1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de_nguoi_ky1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+</Fields></Report></Reports>'),
+('TocChucThiThuCongHoiPhach', '<Reports><Report><Name>TocChucThiThuCongHoiPhach</Name><Fields>
+<Field><Name>Tieu_de_Ten_truong</Name><Section>1</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de1</Name><Section>1</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de2</Name><Section>1</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+<Field><Name>Tieu_de3</Name><Section>1</Section><Text></Text><Left>0</Left><Top>900</Top></Field>
+<Field><Name>Tieu_de4</Name><Section>1</Section><Text></Text><Left>0</Left><Top>1200</Top></Field>
+<Field><Name>Tieu_de_noi_ky</Name><Section>2</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de_chuc_danh1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de_nguoi_ky1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+</Fields></Report></Reports>'),
+('TocChucThiThuCongHoiPhachDayDu', '<Reports><Report><Name>TocChucThiThuCongHoiPhachDayDu</Name><Fields>
+<Field><Name>Tieu_de_Ten_truong</Name><Section>1</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de1</Name><Section>1</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de2</Name><Section>1</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+<Field><Name>Tieu_de3</Name><Section>1</Section><Text></Text><Left>0</Left><Top>900</Top></Field>
+<Field><Name>Tieu_de4</Name><Section>1</Section><Text></Text><Left>0</Left><Top>1200</Top></Field>
+<Field><Name>Tieu_de_noi_ky</Name><Section>2</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de_chuc_danh1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de_nguoi_ky1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+</Fields></Report></Reports>'),
+('TongHopKetQuaTongHopTheoHocKy', '<Reports><Report><Name>TongHopKetQuaTongHopTheoHocKy</Name><Fields>
+<Field><Name>Tieu_de_Ten_truong</Name><Section>1</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de1</Name><Section>1</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de2</Name><Section>1</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+<Field><Name>Tieu_de3</Name><Section>1</Section><Text></Text><Left>0</Left><Top>900</Top></Field>
+<Field><Name>Tieu_de4</Name><Section>1</Section><Text></Text><Left>0</Left><Top>1200</Top></Field>
+<Field><Name>Tieu_de_noi_ky</Name><Section>2</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de_chuc_danh1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de_nguoi_ky1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+</Fields></Report></Reports>'),
+('TongHopSinhVienHocLaiCacHocPhan', '<Reports><Report><Name>TongHopSinhVienHocLaiCacHocPhan</Name><Fields>
+<Field><Name>Tieu_de_Ten_truong</Name><Section>1</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de1</Name><Section>1</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de2</Name><Section>1</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+<Field><Name>Tieu_de3</Name><Section>1</Section><Text></Text><Left>0</Left><Top>900</Top></Field>
+<Field><Name>Tieu_de4</Name><Section>1</Section><Text></Text><Left>0</Left><Top>1200</Top></Field>
+<Field><Name>Tieu_de_noi_ky</Name><Section>2</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de_chuc_danh1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de_nguoi_ky1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+</Fields></Report></Reports>'),
+('TongHopSinhVienThiLaiCacHocPhan', '<Reports><Report><Name>TongHopSinhVienThiLaiCacHocPhan</Name><Fields>
+<Field><Name>Tieu_de_Ten_truong</Name><Section>1</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de1</Name><Section>1</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de2</Name><Section>1</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+<Field><Name>Tieu_de3</Name><Section>1</Section><Text></Text><Left>0</Left><Top>900</Top></Field>
+<Field><Name>Tieu_de4</Name><Section>1</Section><Text></Text><Left>0</Left><Top>1200</Top></Field>
+<Field><Name>Tieu_de_noi_ky</Name><Section>2</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de_chuc_danh1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de_nguoi_ky1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+</Fields></Report></Reports>'),
+('rpBienBanThi', '<Reports><Report><Name>rpBienBanThi</Name><Fields>
+<Field><Name>Tieu_de_Ten_truong</Name><Section>1</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de1</Name><Section>1</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de2</Name><Section>1</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+<Field><Name>Tieu_de3</Name><Section>1</Section><Text></Text><Left>0</Left><Top>900</Top></Field>
+<Field><Name>Tieu_de4</Name><Section>1</Section><Text></Text><Left>0</Left><Top>1200</Top></Field>
+<Field><Name>Tieu_de_noi_ky</Name><Section>2</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de_chuc_danh1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de_nguoi_ky1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+</Fields></Report></Reports>')
+ON CONFLICT DO NOTHING;

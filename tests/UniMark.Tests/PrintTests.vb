@@ -122,4 +122,34 @@ Public Class PrintTests
         Assert.True(CBool(kq(1)))
         Assert.NotEqual("", CStr(kq(2)))
     End Sub
+
+    <Fact>
+    Public Sub WholeCourseSummaryIsPrintedOnA4()
+        MarkEntryTests.DangNhap()
+        Dim d As New MarkData("ITK", 2, 3)
+        For Each sv As Integer In d.ID_sv
+            d.Nhap_diem(d.ID_mon(0), sv, 8, 8, 8)
+        Next
+        Dim kq() As String = Ui.Run(Function()
+                                        Dim ten As String = ""
+                                        Using dc As New DialogCloser()
+                                            dc.OnForm = Function(x As Form)
+                                                            Dim rv As frmReportView = TryCast(x, frmReportView)
+                                                            If rv Is Nothing Then Return False
+                                                            ten = rv.mReportName
+                                                            rv.Close()
+                                                            Return True
+                                                        End Function
+                                            Dim f As New frmTongHopHocToanKhoa
+                                            f.Show()
+                                            f.AutoTest(d.ID_he, d.ID_khoa, d.Khoa_hoc, d.dsID_lop)
+                                            f.cmdPrintA4To1.PerformClick()
+                                            Dim pl As String = If(f.C1Report1.Fields.Contains("PhanLoaiKetQuaHocTap"), f.C1Report1.Fields("PhanLoaiKetQuaHocTap").Text, "")
+                                            f.Close()
+                                            Return {ten, pl, String.Join("; ", dc.Messages)}
+                                        End Using
+                                    End Function)
+        Assert.True(kq(0) = "TongHopKetQuaDiemTheoToanKhoaA42ToSo1", kq(2))
+        Assert.StartsWith("Phân loại kết quả học tập:", kq(1))
+    End Sub
 End Class
