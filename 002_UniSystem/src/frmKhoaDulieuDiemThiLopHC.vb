@@ -516,7 +516,7 @@ Public Class frmKhoaDulieuDiemThiLopHC
                     icell = New DataGridViewImageCell
                     icell.Value = My.Resources.Locked
                     icell.ImageLayout = DataGridViewImageCellLayout.Normal
-                    grdViewDiem.Rows(i).Cells("imgLock") = icell
+                    grdViewDiem.Rows(i).Cells("imgLock").Value = icell.Value
                 Else
                     If Not clsDiemCore.Mon_ly_thuyet_thuc_hanh And dvDiem(i)("Locked_diem_thi") = True Then
                         mCountMon += 1
@@ -528,7 +528,7 @@ Public Class frmKhoaDulieuDiemThiLopHC
                         icell = New DataGridViewImageCell
                         icell.Value = My.Resources.Locked
                         icell.ImageLayout = DataGridViewImageCellLayout.Normal
-                        grdViewDiem.Rows(i).Cells("imgLock") = icell
+                        grdViewDiem.Rows(i).Cells("imgLock").Value = icell.Value
                     Else
                         If clsDiemCore.Mon_ly_thuyet_thuc_hanh And dvDiem(i)("Locked_diem_thi") = True And dvDiem(i)("Locked_diem_thuc_hanh") = True Then
                             mCountMon += 1
@@ -540,7 +540,7 @@ Public Class frmKhoaDulieuDiemThiLopHC
                             icell = New DataGridViewImageCell
                             icell.Value = My.Resources.Locked
                             icell.ImageLayout = DataGridViewImageCellLayout.Normal
-                            grdViewDiem.Rows(i).Cells("imgLock") = icell
+                            grdViewDiem.Rows(i).Cells("imgLock").Value = icell.Value
                         Else
                             ' CBool throws on DBNull. The loop stops there and later rows keep
                             ' their old icons.
@@ -548,12 +548,12 @@ Public Class frmKhoaDulieuDiemThiLopHC
                                 icell = New DataGridViewImageCell
                                 icell.Value = My.Resources.Edit
                                 icell.ImageLayout = DataGridViewImageCellLayout.Normal
-                                grdViewDiem.Rows(i).Cells("imgLock") = icell
+                                grdViewDiem.Rows(i).Cells("imgLock").Value = icell.Value
                             Else
                                 icell = New DataGridViewImageCell
                                 icell.Value = My.Resources.Add
                                 icell.ImageLayout = DataGridViewImageCellLayout.Normal
-                                grdViewDiem.Rows(i).Cells("imgLock") = icell
+                                grdViewDiem.Rows(i).Cells("imgLock").Value = icell.Value
                             End If
                         End If
                     End If

@@ -154,9 +154,9 @@ Public Class frmDiemThuongToanKhoa
                     myRead = New DataGridViewImageCell
                     myRead.Value = My.Resources.Locked
                     myRead.ImageLayout = DataGridViewImageCellLayout.Normal
-                    ' Swaps in a new image cell so each row can show its own icon in the image
-                    ' column.
-                    grdDanhSachSinhVien.Rows(i).Cells("imgLock") = myRead
+                    ' Puts the image into the row's own cell so each row can show its own icon in the
+                    ' image column.
+                    grdDanhSachSinhVien.Rows(i).Cells("imgLock").Value = myRead.Value
                 Else
                     ' DBNull.ToString() gives "", so a row with no points shows the Add icon and a
                     ' row with points shows the Edit icon.
@@ -164,12 +164,12 @@ Public Class frmDiemThuongToanKhoa
                         myEdit = New DataGridViewImageCell
                         myEdit.Value = My.Resources.Edit
                         myEdit.ImageLayout = DataGridViewImageCellLayout.Normal
-                        grdDanhSachSinhVien.Rows(i).Cells("imgLock") = myEdit
+                        grdDanhSachSinhVien.Rows(i).Cells("imgLock").Value = myEdit.Value
                     Else
                         myAdd = New DataGridViewImageCell
                         myAdd.Value = My.Resources.Add
                         myAdd.ImageLayout = DataGridViewImageCellLayout.Normal
-                        grdDanhSachSinhVien.Rows(i).Cells("imgLock") = myAdd
+                        grdDanhSachSinhVien.Rows(i).Cells("imgLock").Value = myAdd.Value
                     End If
                 End If
             Next

@@ -432,7 +432,7 @@ Public Class frmKhoaDiemHocPhanDotThi
                     Dim Lock As New DataGridViewImageCell
                     Lock.Value = My.Resources.Locked
                     Lock.ImageLayout = DataGridViewImageCellLayout.Normal
-                    grdViewDiem.Rows(i).Cells("imgLock") = Lock
+                    grdViewDiem.Rows(i).Cells("imgLock").Value = Lock.Value
                 Else
                     ' widgets(i) is read by grid row index. This relies on grid row i being view
                     ' row i, which holds because the grid is bound to this same DataView and
@@ -445,7 +445,7 @@ Public Class frmKhoaDiemHocPhanDotThi
                         Dim Lock As New DataGridViewImageCell
                         Lock.Value = My.Resources.Locked
                         Lock.ImageLayout = DataGridViewImageCellLayout.Normal
-                        grdViewDiem.Rows(i).Cells("imgLock") = Lock
+                        grdViewDiem.Rows(i).Cells("imgLock").Value = Lock.Value
                     ElseIf clsDiemCore.Mon_ly_thuyet_thuc_hanh = True And widgets(i)("Locked_diem_thi") = True And widgets(i)("Locked_diem_thuc_hanh") = True Then
                         SoKhoa += 1
                         grdViewDiem.Rows(i).Cells("Diem_thi").ReadOnly = True
@@ -454,7 +454,7 @@ Public Class frmKhoaDiemHocPhanDotThi
                         Dim Lock As New DataGridViewImageCell
                         Lock.Value = My.Resources.Locked
                         Lock.ImageLayout = DataGridViewImageCellLayout.Normal
-                        grdViewDiem.Rows(i).Cells("imgLock") = Lock
+                        grdViewDiem.Rows(i).Cells("imgLock").Value = Lock.Value
                     Else
                         If widgets(i)("Locked_diem_thi") = True Then
                             grdViewDiem.Rows(i).Cells("Diem_thi").ReadOnly = True
@@ -467,12 +467,12 @@ Public Class frmKhoaDiemHocPhanDotThi
                             Dim Lock As New DataGridViewImageCell
                             Lock.Value = My.Resources.Edit
                             Lock.ImageLayout = DataGridViewImageCellLayout.Normal
-                            grdViewDiem.Rows(i).Cells("imgLock") = Lock
+                            grdViewDiem.Rows(i).Cells("imgLock").Value = Lock.Value
                         Else
                             Dim Lock As New DataGridViewImageCell
                             Lock.Value = My.Resources.Add
                             Lock.ImageLayout = DataGridViewImageCellLayout.Normal
-                            grdViewDiem.Rows(i).Cells("imgLock") = Lock
+                            grdViewDiem.Rows(i).Cells("imgLock").Value = Lock.Value
                         End If
                     End If
                 End If

@@ -327,19 +327,19 @@ Public Class frmKhoaDiemThanhPhanNganh2
                     Dim ColImageLock As New DataGridViewImageCell
                     ColImageLock.Value = My.Resources.Locked
                     ColImageLock.ImageLayout = DataGridViewImageCellLayout.Normal
-                    grdViewDiem.Rows(i).Cells.Item("imgLock") = ColImageLock
+                    grdViewDiem.Rows(i).Cells.Item("imgLock").Value = ColImageLock.Value
                 ElseIf grdViewDiem.Rows(i).Cells.Item("status_edit").Value Then
                     '' Lay hinh ảnh sửa
                     Dim ColImageEdit As New DataGridViewImageCell
                     ColImageEdit.Value = My.Resources.Edit
                     ColImageEdit.ImageLayout = DataGridViewImageCellLayout.Normal
-                    grdViewDiem.Rows(i).Cells.Item("imgLock") = ColImageEdit
+                    grdViewDiem.Rows(i).Cells.Item("imgLock").Value = ColImageEdit.Value
                 Else
                     '' Lay hinh ảnh add
                     Dim ColImageAdd As New DataGridViewImageCell
                     ColImageAdd.Value = My.Resources.Add
                     ColImageAdd.ImageLayout = DataGridViewImageCellLayout.Normal
-                    grdViewDiem.Rows(i).Cells.Item("imgLock") = ColImageAdd
+                    grdViewDiem.Rows(i).Cells.Item("imgLock").Value = ColImageAdd.Value
 
                 End If
             Next

@@ -464,7 +464,7 @@ Public Class frmKhoaDiemThiNganh2
                     Dim image1 As New DataGridViewImageCell
                     image1.Value = My.Resources.Locked
                     image1.ImageLayout = DataGridViewImageCellLayout.Normal
-                    grdViewDiem.Rows(i).Cells("imgLock") = image1
+                    grdViewDiem.Rows(i).Cells("imgLock").Value = image1.Value
                 Else
                     ' A row counts as locked when Locked is set. Otherwise, a subject without a
                     ' theory and practice split needs only Locked_diem_thi. A theory plus practice
@@ -478,7 +478,7 @@ Public Class frmKhoaDiemThiNganh2
                         Dim image1 As New DataGridViewImageCell
                         image1.Value = My.Resources.Locked
                         image1.ImageLayout = DataGridViewImageCellLayout.Normal
-                        grdViewDiem.Rows(i).Cells("imgLock") = image1
+                        grdViewDiem.Rows(i).Cells("imgLock").Value = image1.Value
                     ElseIf clsDiemCore.Mon_ly_thuyet_thuc_hanh And tblSvMon(i)("Locked_diem_thi") = True And tblSvMon(i)("Locked_diem_thuc_hanh") = True Then
                         'Neu la lt + th
                         i_d_Lock = i_d_Lock + 1
@@ -489,7 +489,7 @@ Public Class frmKhoaDiemThiNganh2
                         Dim image1 As New DataGridViewImageCell
                         image1.Value = My.Resources.Locked
                         image1.ImageLayout = DataGridViewImageCellLayout.Normal
-                        grdViewDiem.Rows(i).Cells("imgLock") = image1
+                        grdViewDiem.Rows(i).Cells("imgLock").Value = image1.Value
                     Else
                         If tblSvMon(i)("Locked_diem_thi") = True Then grdViewDiem.Rows(i).Cells("Diem_thi").ReadOnly = True
                         If tblSvMon(i)("Locked_diem_thuc_hanh") = True Then grdViewDiem.Rows(i).Cells("Diem_thuc_hanh").ReadOnly = True
@@ -498,12 +498,12 @@ Public Class frmKhoaDiemThiNganh2
                             Dim image1 As New DataGridViewImageCell
                             image1.Value = My.Resources.Edit
                             image1.ImageLayout = DataGridViewImageCellLayout.Normal
-                            grdViewDiem.Rows(i).Cells("imgLock") = image1
+                            grdViewDiem.Rows(i).Cells("imgLock").Value = image1.Value
                         Else
                             Dim image1 As New DataGridViewImageCell
                             image1.Value = My.Resources.Add
                             image1.ImageLayout = DataGridViewImageCellLayout.Normal
-                            grdViewDiem.Rows(i).Cells("imgLock") = image1
+                            grdViewDiem.Rows(i).Cells("imgLock").Value = image1.Value
                         End If
                     End If
                 End If

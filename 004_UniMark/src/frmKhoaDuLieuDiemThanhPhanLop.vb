@@ -365,18 +365,18 @@ Public Class frmKhoaDuLieuDiemThanhPhanLop
                     iCell.ImageLayout = DataGridViewImageCellLayout.Normal
                     ' The imgLock and TP columns must already exist, so this runs only after
                     ' FormatDataView.
-                    grdViewDiem.Rows(i).Cells("imgLock") = iCell
+                    grdViewDiem.Rows(i).Cells("imgLock").Value = iCell.Value
                 Else
                     If grdViewDiem.Rows(i).Cells("status_edit").Value = True Then
                         Dim iCell1 As New DataGridViewImageCell
                         iCell1.Value = My.Resources.Edit
                         iCell1.ImageLayout = DataGridViewImageCellLayout.Normal
-                        grdViewDiem.Rows(i).Cells("imgLock") = iCell1
+                        grdViewDiem.Rows(i).Cells("imgLock").Value = iCell1.Value
                     Else
                         Dim iCell2 As New DataGridViewImageCell
                         iCell2.Value = My.Resources.Add
                         iCell2.ImageLayout = DataGridViewImageCellLayout.Normal
-                        grdViewDiem.Rows(i).Cells("imgLock") = iCell2
+                        grdViewDiem.Rows(i).Cells("imgLock").Value = iCell2.Value
                     End If
 
                 End If

@@ -283,9 +283,9 @@ Public Class frmKhoaDulieuDiemThanhPhanLopTinChi
                     Dim Img As DataGridViewImageCell = New DataGridViewImageCell
                     Img.Value = My.Resources.Locked
                     Img.ImageLayout = DataGridViewImageCellLayout.Normal
-                    ' The image is set by replacing the whole cell, so each row can show its own
-                    ' image.
-                    Me.grdViewDiem.Rows(Row).Cells("imgLock") = Img
+                    ' The image is set as the value of the row's own cell, so each row can show its
+                    ' own image.
+                    Me.grdViewDiem.Rows(Row).Cells("imgLock").Value = Img.Value
                 Else
 
                     ' Unlocked rows show the Edit image when status_edit is true and the Add image
@@ -294,13 +294,13 @@ Public Class frmKhoaDulieuDiemThanhPhanLopTinChi
                         Dim Img As DataGridViewImageCell = New DataGridViewImageCell
                         Img.Value = My.Resources.Edit
                         Img.ImageLayout = DataGridViewImageCellLayout.Normal
-                        Me.grdViewDiem.Rows(Row).Cells("imgLock") = Img
+                        Me.grdViewDiem.Rows(Row).Cells("imgLock").Value = Img.Value
                     Else
 
                         Dim Img As DataGridViewImageCell = New DataGridViewImageCell
                         Img.Value = My.Resources.Add
                         Img.ImageLayout = DataGridViewImageCellLayout.Normal
-                        Me.grdViewDiem.Rows(Row).Cells("imgLock") = Img
+                        Me.grdViewDiem.Rows(Row).Cells("imgLock").Value = Img.Value
                     End If
                 End If
             Next

@@ -479,7 +479,7 @@ Public Class frmKhoaDulieuDiemThiLopTinChi
     ''' Sets the lock icon and the read-only cells for each visible row. Grid row i is paired with
     ''' dta(i). That holds only because the grid is bound straight to the DataView and users cannot
     ''' add rows. Run it again after any change to RowFilter, Sort or DataSource, because the grid
-    ''' then rebuilds its rows and drops the replaced image cells and ReadOnly flags.
+    ''' then rebuilds its rows and drops the image values and ReadOnly flags.
     ''' </summary>
     Private Sub KhoaDuLieu()
         Try
@@ -499,7 +499,7 @@ Public Class frmKhoaDulieuDiemThiLopTinChi
                     lock.Value = My.Resources.Locked
                     lock.ImageLayout = DataGridViewImageCellLayout.Normal
 
-                    grdViewDiem.Rows(i).Cells("imgLock") = lock
+                    grdViewDiem.Rows(i).Cells("imgLock").Value = lock.Value
 
                 ElseIf Not clsDiemCore.Mon_ly_thuyet_thuc_hanh And dta(i)("Locked_diem_thi") = True Then
                     ndem += 1
@@ -512,7 +512,7 @@ Public Class frmKhoaDulieuDiemThiLopTinChi
                     lock.Value = My.Resources.Locked
                     lock.ImageLayout = DataGridViewImageCellLayout.Normal
 
-                    grdViewDiem.Rows(i).Cells("imgLock") = lock
+                    grdViewDiem.Rows(i).Cells("imgLock").Value = lock.Value
 
                 ElseIf clsDiemCore.Mon_ly_thuyet_thuc_hanh And (dta(i)("Locked_diem_thi") = True Or dta(i)("Locked_diem_thuc_hanh") = True) Then
                     ndem += 1
@@ -524,7 +524,7 @@ Public Class frmKhoaDulieuDiemThiLopTinChi
                     lock.Value = My.Resources.Locked
                     lock.ImageLayout = DataGridViewImageCellLayout.Normal
 
-                    grdViewDiem.Rows(i).Cells("imgLock") = lock
+                    grdViewDiem.Rows(i).Cells("imgLock").Value = lock.Value
 
                 Else
                     If dta(i)("Locked_diem_thi") = True Then
@@ -541,13 +541,13 @@ Public Class frmKhoaDulieuDiemThiLopTinChi
                         taoaf.Value = My.Resources.Edit
                         taoaf.ImageLayout = DataGridViewImageCellLayout.Normal
 
-                        grdViewDiem.Rows(i).Cells("imgLock") = taoaf
+                        grdViewDiem.Rows(i).Cells("imgLock").Value = taoaf.Value
 
                     Else
                         taoaf = New DataGridViewImageCell()
                         taoaf.Value = My.Resources.Add
                         taoaf.ImageLayout = DataGridViewImageCellLayout.Normal
-                        grdViewDiem.Rows(i).Cells("imgLock") = taoaf
+                        grdViewDiem.Rows(i).Cells("imgLock").Value = taoaf.Value
                     End If
                 End If
             Next

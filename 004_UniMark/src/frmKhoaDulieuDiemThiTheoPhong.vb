@@ -412,7 +412,7 @@ Public Class frmKhoaDulieuDiemThiTheoPhong
                     Dim imgcell As New DataGridViewImageCell()
                     imgcell.Value = My.Resources.Locked
                     imgcell.ImageLayout = DataGridViewImageCellLayout.Normal
-                    grdViewDiem.Rows(i).Cells("imgLock") = imgcell
+                    grdViewDiem.Rows(i).Cells("imgLock").Value = imgcell.Value
                 ElseIf Not clsDiemCore.Mon_ly_thuyet_thuc_hanh And dtView(i)("Locked_diem_thi") = True Then
                     intCount = intCount + 1
                     grdViewDiem.Rows(i).Cells("Diem_thi").ReadOnly = True
@@ -421,7 +421,7 @@ Public Class frmKhoaDulieuDiemThiTheoPhong
                     Dim imgcell As New DataGridViewImageCell()
                     imgcell.Value = My.Resources.Locked
                     imgcell.ImageLayout = DataGridViewImageCellLayout.Normal
-                    grdViewDiem.Rows(i).Cells("imgLock") = imgcell
+                    grdViewDiem.Rows(i).Cells("imgLock").Value = imgcell.Value
                 ElseIf clsDiemCore.Mon_ly_thuyet_thuc_hanh And dtView(i)("Locked_diem_thi") = True And dtView(i)("Locked_diem_thuc_hanh") = True Then
                     intCount = intCount + 1
                     grdViewDiem.Rows(i).Cells("Diem_thi").ReadOnly = True
@@ -430,7 +430,7 @@ Public Class frmKhoaDulieuDiemThiTheoPhong
                     Dim imgcell As New DataGridViewImageCell()
                     imgcell.Value = My.Resources.Locked
                     imgcell.ImageLayout = DataGridViewImageCellLayout.Normal
-                    grdViewDiem.Rows(i).Cells("imgLock") = imgcell
+                    grdViewDiem.Rows(i).Cells("imgLock").Value = imgcell.Value
                 Else
                     ' Partly locked row: only the locked score cell becomes read-only, and the
                     ' icon shows Edit or Add depending on status_edit.
@@ -445,12 +445,12 @@ Public Class frmKhoaDulieuDiemThiTheoPhong
                         Dim imgcell As New DataGridViewImageCell()
                         imgcell.Value = My.Resources.Edit
                         imgcell.ImageLayout = DataGridViewImageCellLayout.Normal
-                        grdViewDiem.Rows(i).Cells("imgLock") = imgcell
+                        grdViewDiem.Rows(i).Cells("imgLock").Value = imgcell.Value
                     Else
                         Dim imgcell As New DataGridViewImageCell()
                         imgcell.Value = My.Resources.Add
                         imgcell.ImageLayout = DataGridViewImageCellLayout.Normal
-                        grdViewDiem.Rows(i).Cells("imgLock") = imgcell
+                        grdViewDiem.Rows(i).Cells("imgLock").Value = imgcell.Value
                     End If
                 End If
 

@@ -427,7 +427,7 @@ Public Class frmNhapDiemExcel
                     Dim cell As New DataGridViewImageCell
                     cell.Value = My.Resources.Locked
                     cell.ImageLayout = DataGridViewImageCellLayout.Normal
-                    grdViewDiem.Rows(i).Cells("imgLock") = cell
+                    grdViewDiem.Rows(i).Cells("imgLock").Value = cell.Value
                 Else
                     If (Not clsDiemCore.Mon_ly_thuyet_thuc_hanh) And dv(i)("Locked_diem_thi") = True Then
                         _abc += 1
@@ -437,7 +437,7 @@ Public Class frmNhapDiemExcel
                         Dim cell As New DataGridViewImageCell
                         cell.Value = My.Resources.Locked
                         cell.ImageLayout = DataGridViewImageCellLayout.Normal
-                        grdViewDiem.Rows(i).Cells("imgLock") = cell
+                        grdViewDiem.Rows(i).Cells("imgLock").Value = cell.Value
                     Else
                         If clsDiemCore.Mon_ly_thuyet_thuc_hanh And dv(i)("Locked_diem_thi") = True And dv(i)("Locked_diem_thuc_hanh") = True Then
                             _abc += 1
@@ -447,7 +447,7 @@ Public Class frmNhapDiemExcel
                             Dim cell As New DataGridViewImageCell
                             cell.Value = My.Resources.Locked
                             cell.ImageLayout = DataGridViewImageCellLayout.Normal
-                            grdViewDiem.Rows(i).Cells("imgLock") = cell
+                            grdViewDiem.Rows(i).Cells("imgLock").Value = cell.Value
                         Else
                             If dv(i)("Locked_diem_thi") = True Then
                                 grdViewDiem.Rows(i).Cells("Diem_thi").ReadOnly = True
@@ -461,12 +461,12 @@ Public Class frmNhapDiemExcel
                                 Dim cell As New DataGridViewImageCell
                                 cell.Value = My.Resources.Edit
                                 cell.ImageLayout = DataGridViewImageCellLayout.Normal
-                                grdViewDiem.Rows(i).Cells("imgLock") = cell
+                                grdViewDiem.Rows(i).Cells("imgLock").Value = cell.Value
                             Else
                                 Dim cell As New DataGridViewImageCell
                                 cell.Value = My.Resources.Add
                                 cell.ImageLayout = DataGridViewImageCellLayout.Normal
-                                grdViewDiem.Rows(i).Cells("imgLock") = cell
+                                grdViewDiem.Rows(i).Cells("imgLock").Value = cell.Value
                             End If
                         End If
                     End If
@@ -497,18 +497,18 @@ Public Class frmNhapDiemExcel
                     Dim cell As New DataGridViewImageCell
                     cell.Value = My.Resources.Locked
                     cell.ImageLayout = DataGridViewImageCellLayout.Normal
-                    grdViewDiem.Rows(i).Cells("imgLock") = cell
+                    grdViewDiem.Rows(i).Cells("imgLock").Value = cell.Value
                 Else
                     If grdViewDiem.Rows(i).Cells("status_edit").Value Then
                         Dim cell As New DataGridViewImageCell
                         cell.Value = My.Resources.Edit
                         cell.ImageLayout = DataGridViewImageCellLayout.Normal
-                        grdViewDiem.Rows(i).Cells("imgLock") = cell
+                        grdViewDiem.Rows(i).Cells("imgLock").Value = cell.Value
                     Else
                         Dim cell As New DataGridViewImageCell
                         cell.Value = My.Resources.Add
                         cell.ImageLayout = DataGridViewImageCellLayout.Normal
-                        grdViewDiem.Rows(i).Cells("imgLock") = cell
+                        grdViewDiem.Rows(i).Cells("imgLock").Value = cell.Value
                     End If
 
                 End If

@@ -419,7 +419,7 @@ Public Class frmNhapDiemThanhPhanLop
                     Dim dvc As DataGridViewImageCell = New DataGridViewImageCell()
                     dvc.Value = My.Resources.Resources.Locked
                     dvc.ImageLayout = DataGridViewImageCellLayout.Normal
-                    grdViewDiem.Rows(row).Cells("imgLock") = dvc
+                    grdViewDiem.Rows(row).Cells("imgLock").Value = dvc.Value
                 Else
                     ' Unlocked rows need a boolean in status_edit. CBool of DBNull throws, and the
                     ' Catch then leaves the remaining rows without icons.
@@ -427,12 +427,12 @@ Public Class frmNhapDiemThanhPhanLop
                         Dim dvc As DataGridViewImageCell = New DataGridViewImageCell()
                         dvc.Value = My.Resources.Resources.Edit
                         dvc.ImageLayout = DataGridViewImageCellLayout.Normal
-                        grdViewDiem.Rows(row).Cells("imgLock") = dvc
+                        grdViewDiem.Rows(row).Cells("imgLock").Value = dvc.Value
                     Else
                         Dim dvc As DataGridViewImageCell = New DataGridViewImageCell()
                         dvc.Value = My.Resources.Resources.Add
                         dvc.ImageLayout = DataGridViewImageCellLayout.Normal
-                        grdViewDiem.Rows(row).Cells("imgLock") = dvc
+                        grdViewDiem.Rows(row).Cells("imgLock").Value = dvc.Value
 
                     End If
                 End If

@@ -313,7 +313,7 @@ Public Class frmNhapDiemThanhPhanLopKeHoach
                     Dim cell As New DataGridViewImageCell
                     cell.Value = My.Resources.Locked
                     cell.ImageLayout = DataGridViewImageCellLayout.Normal
-                    grdViewDiem.Rows(i).Cells("imgLock") = cell
+                    grdViewDiem.Rows(i).Cells("imgLock").Value = cell.Value
                 Else
                     ' Unlocked rows get the Edit icon when status_edit is True, and the Add icon
                     ' otherwise.
@@ -321,12 +321,12 @@ Public Class frmNhapDiemThanhPhanLopKeHoach
                         Dim cell As New DataGridViewImageCell
                         cell.Value = My.Resources.Edit
                         cell.ImageLayout = DataGridViewImageCellLayout.Normal
-                        grdViewDiem.Rows(i).Cells("imgLock") = cell
+                        grdViewDiem.Rows(i).Cells("imgLock").Value = cell.Value
                     Else
                         Dim cell As New DataGridViewImageCell
                         cell.Value = My.Resources.Add
                         cell.ImageLayout = DataGridViewImageCellLayout.Normal
-                        grdViewDiem.Rows(i).Cells("imgLock") = cell
+                        grdViewDiem.Rows(i).Cells("imgLock").Value = cell.Value
                     End If
                 End If
             Next

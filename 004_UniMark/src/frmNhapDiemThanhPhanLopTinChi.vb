@@ -337,7 +337,7 @@ Public Class frmNhapDiemThanhPhanLopTinChi
                     icl.Value = My.Resources.Locked
                     icl.ImageLayout = DataGridViewImageCellLayout.Normal
 
-                    grdViewDiem.Rows(idx_row).Cells("imgLock") = icl
+                    grdViewDiem.Rows(idx_row).Cells("imgLock").Value = icl.Value
 
                 Else
                     ' status_edit is used directly as a Boolean, so every unlocked row needs a
@@ -349,7 +349,7 @@ Public Class frmNhapDiemThanhPhanLopTinChi
                         icl2.Value = My.Resources.Edit
                         icl2.ImageLayout = DataGridViewImageCellLayout.Normal
 
-                        grdViewDiem.Rows(idx_row).Cells("imgLock") = icl2
+                        grdViewDiem.Rows(idx_row).Cells("imgLock").Value = icl2.Value
 
                     Else
                         Dim icl3 As New DataGridViewImageCell
@@ -357,7 +357,7 @@ Public Class frmNhapDiemThanhPhanLopTinChi
                         icl3.Value = My.Resources.Add
                         icl3.ImageLayout = DataGridViewImageCellLayout.Normal
 
-                        grdViewDiem.Rows(idx_row).Cells("imgLock") = icl3
+                        grdViewDiem.Rows(idx_row).Cells("imgLock").Value = icl3.Value
 
                     End If
 

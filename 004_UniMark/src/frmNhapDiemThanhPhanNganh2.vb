@@ -296,20 +296,20 @@ Public Class frmNhapDiemThanhPhanNganh2
                     Dim myImgCell As DataGridViewImageCell = New DataGridViewImageCell()
                     myImgCell.Value = My.Resources.Locked
                     myImgCell.ImageLayout = DataGridViewImageCellLayout.Normal
-                    grdViewDiem.Rows(i).Cells("imgLock") = myImgCell
+                    grdViewDiem.Rows(i).Cells("imgLock").Value = myImgCell.Value
                 Else
                     If grdViewDiem.Rows(i).Cells("status_edit").Value Then 'TH update 
                         'Cho phép sửa
                         Dim myImgCell1 As DataGridViewImageCell = New DataGridViewImageCell()
                         myImgCell1.Value = My.Resources.Edit
                         myImgCell1.ImageLayout = DataGridViewImageCellLayout.Normal
-                        grdViewDiem.Rows(i).Cells("imgLock") = myImgCell1
+                        grdViewDiem.Rows(i).Cells("imgLock").Value = myImgCell1.Value
                     Else
                         'Cho phép thêm
                         Dim myImgCell2 As DataGridViewImageCell = New DataGridViewImageCell()
                         myImgCell2.Value = My.Resources.Add
                         myImgCell2.ImageLayout = DataGridViewImageCellLayout.Normal
-                        grdViewDiem.Rows(i).Cells("imgLock") = myImgCell2
+                        grdViewDiem.Rows(i).Cells("imgLock").Value = myImgCell2.Value
                     End If
                 End If
             Next

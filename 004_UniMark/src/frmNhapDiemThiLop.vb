@@ -538,7 +538,7 @@ Public Class frmNhapDiemThiLop
                     Dim cellLock As New DataGridViewImageCell()
                     cellLock.Value = My.Resources.Locked
                     cellLock.ImageLayout = DataGridViewImageCellLayout.Normal
-                    grdViewDiem.Rows(i).Cells("imgLock") = cellLock
+                    grdViewDiem.Rows(i).Cells("imgLock").Value = cellLock.Value
                 ElseIf Not clsDiemCore.Mon_ly_thuyet_thuc_hanh And dv(i).Item("Locked_diem_thi") = True Then
                     count += 1
                     grdViewDiem.Rows(i).Cells("Diem_thi").ReadOnly = True
@@ -547,7 +547,7 @@ Public Class frmNhapDiemThiLop
                     Dim cellLock As New DataGridViewImageCell()
                     cellLock.Value = My.Resources.Locked
                     cellLock.ImageLayout = DataGridViewImageCellLayout.Normal
-                    grdViewDiem.Rows(i).Cells("imgLock") = cellLock
+                    grdViewDiem.Rows(i).Cells("imgLock").Value = cellLock.Value
                 ElseIf clsDiemCore.Mon_ly_thuyet_thuc_hanh And (dv(i).Item("Locked_diem_thi") = True Or dv(i).Item("Locked_diem_thuc_hanh") = True) Then
                     count += 1
                     grdViewDiem.Rows(i).Cells("Diem_thi").ReadOnly = True
@@ -556,7 +556,7 @@ Public Class frmNhapDiemThiLop
                     Dim cellLock As New DataGridViewImageCell()
                     cellLock.Value = My.Resources.Locked
                     cellLock.ImageLayout = DataGridViewImageCellLayout.Normal
-                    grdViewDiem.Rows(i).Cells("imgLock") = cellLock
+                    grdViewDiem.Rows(i).Cells("imgLock").Value = cellLock.Value
                 Else
                     If dv(i).Item("Locked_diem_thi") = True Then grdViewDiem.Rows(i).Cells("Diem_thi").ReadOnly = True
                     If dv(i).Item("Locked_diem_thuc_hanh") = True Then grdViewDiem.Rows(i).Cells("Diem_thuc_hanh").ReadOnly = True
@@ -564,12 +564,12 @@ Public Class frmNhapDiemThiLop
                         Dim cellLock As New DataGridViewImageCell()
                         cellLock.Value = My.Resources.Edit
                         cellLock.ImageLayout = DataGridViewImageCellLayout.Normal
-                        grdViewDiem.Rows(i).Cells("imgLock") = cellLock
+                        grdViewDiem.Rows(i).Cells("imgLock").Value = cellLock.Value
                     Else
                         Dim cellLock As New DataGridViewImageCell()
                         cellLock.Value = My.Resources.Add
                         cellLock.ImageLayout = DataGridViewImageCellLayout.Normal
-                        grdViewDiem.Rows(i).Cells("imgLock") = cellLock
+                        grdViewDiem.Rows(i).Cells("imgLock").Value = cellLock.Value
                     End If
                 End If
             Next

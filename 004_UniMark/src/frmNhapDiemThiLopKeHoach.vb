@@ -549,8 +549,8 @@ Public Class frmNhapDiemThiLopKeHoach
                     cmdKhoaImage = New DataGridViewImageCell()
                     cmdKhoaImage.Value = My.Resources.Locked
                     cmdKhoaImage.ImageLayout = DataGridViewImageCellLayout.Normal
-                    ' The lock column is unbound, so its icon is set by replacing the cell object.
-                    grdViewDiem.Rows(i).Cells("imgLock") = cmdKhoaImage
+                    ' The lock column is unbound, so its icon is set as the value of the row's cell.
+                    grdViewDiem.Rows(i).Cells("imgLock").Value = cmdKhoaImage.Value
                 ElseIf Not clsDiemCore.Mon_ly_thuyet_thuc_hanh And dtDanhSachDiemThi.Item(i).Item("Locked_diem_thi") = True Then
                     SoLuongDaKhoa += 1
                     grdViewDiem.Rows(i).Cells("Diem_thi").ReadOnly = True
@@ -560,7 +560,7 @@ Public Class frmNhapDiemThiLopKeHoach
                     cmdKhoaDiemThi = New DataGridViewImageCell()
                     cmdKhoaDiemThi.Value = My.Resources.Locked
                     cmdKhoaDiemThi.ImageLayout = DataGridViewImageCellLayout.Normal
-                    grdViewDiem.Rows(i).Cells("imgLock") = cmdKhoaDiemThi
+                    grdViewDiem.Rows(i).Cells("imgLock").Value = cmdKhoaDiemThi.Value
                 ElseIf clsDiemCore.Mon_ly_thuyet_thuc_hanh And (dtDanhSachDiemThi.Item(i).Item("Locked_diem_thi") = True Or dtDanhSachDiemThi.Item(i).Item("Locked_diem_thuc_hanh") = True) Then
                     SoLuongDaKhoa += 1
                     grdViewDiem.Rows(i).Cells("Diem_thi").ReadOnly = True
@@ -570,7 +570,7 @@ Public Class frmNhapDiemThiLopKeHoach
                     cmdKhoaDiemThucHanh = New DataGridViewImageCell()
                     cmdKhoaDiemThucHanh.Value = My.Resources.Locked
                     cmdKhoaDiemThucHanh.ImageLayout = DataGridViewImageCellLayout.Normal
-                    grdViewDiem.Rows(i).Cells("imgLock") = cmdKhoaDiemThucHanh
+                    grdViewDiem.Rows(i).Cells("imgLock").Value = cmdKhoaDiemThucHanh.Value
                 Else
                     If dtDanhSachDiemThi.Item(i).Item("Locked_diem_thi") = True Then
                         grdViewDiem.Rows(i).Cells("Diem_thi").ReadOnly = True
@@ -583,13 +583,13 @@ Public Class frmNhapDiemThiLopKeHoach
                         cmdEdit = New DataGridViewImageCell()
                         cmdEdit.Value = My.Resources.Edit
                         cmdEdit.ImageLayout = DataGridViewImageCellLayout.Normal
-                        grdViewDiem.Rows(i).Cells("imgLock") = cmdEdit
+                        grdViewDiem.Rows(i).Cells("imgLock").Value = cmdEdit.Value
                     Else
                         'New
                         NewDiem = New DataGridViewImageCell()
                         NewDiem.Value = My.Resources.Add
                         NewDiem.ImageLayout = DataGridViewImageCellLayout.Normal
-                        grdViewDiem.Rows(i).Cells("imgLock") = NewDiem
+                        grdViewDiem.Rows(i).Cells("imgLock").Value = NewDiem.Value
                     End If
 
                 End If

@@ -405,7 +405,7 @@ Public Class frmNhapDiemThiLopTinChi
     End Sub
     ''' <summary>
     ''' Re-applies the lock state row by row after every reload, filter or sort. A DataView reset
-    ''' rebuilds the grid rows, which drops any per-cell ReadOnly flag and any swapped-in image
+    ''' rebuilds the grid rows, which drops any per-cell ReadOnly flag and any image put in a
     ''' cell, so callers must run this after changing the view, not before.
     ''' </summary>
     Private Sub KhoaDuLieu()
@@ -432,7 +432,7 @@ Public Class frmNhapDiemThiLopTinChi
                     Dim image As New DataGridViewImageCell
                     image.Value = My.Resources.Locked
                     image.ImageLayout = DataGridViewImageCellLayout.Normal
-                    grdViewDiem.Rows(i).Cells("imgLock") = image
+                    grdViewDiem.Rows(i).Cells("imgLock").Value = image.Value
                 ElseIf (Not clsDiemCore.Mon_ly_thuyet_thuc_hanh) And (dtvAllow(i).Item("Locked_diem_thi") = True) Then
                     countLockTotal += 1
                     grdViewDiem.Rows(i).Cells("Diem_thi").ReadOnly = True
@@ -442,7 +442,7 @@ Public Class frmNhapDiemThiLopTinChi
                     Dim image As New DataGridViewImageCell
                     image.Value = My.Resources.Locked
                     image.ImageLayout = DataGridViewImageCellLayout.Normal
-                    grdViewDiem.Rows(i).Cells("imgLock") = image
+                    grdViewDiem.Rows(i).Cells("imgLock").Value = image.Value
                 ElseIf (clsDiemCore.Mon_ly_thuyet_thuc_hanh) And (dtvAllow(i).Item("Locked_diem_thi") = True Or dtvAllow(i).Item("Locked_diem_thuc_hanh") = True) Then
                     countLockTotal += 1
                     grdViewDiem.Rows(i).Cells("Diem_thi").ReadOnly = True
@@ -452,7 +452,7 @@ Public Class frmNhapDiemThiLopTinChi
                     Dim image As New DataGridViewImageCell
                     image.Value = My.Resources.Locked
                     image.ImageLayout = DataGridViewImageCellLayout.Normal
-                    grdViewDiem.Rows(i).Cells("imgLock") = image
+                    grdViewDiem.Rows(i).Cells("imgLock").Value = image.Value
                 Else
                     If dtvAllow(i).Item("Locked_diem_thi") = True Then
 
@@ -469,12 +469,12 @@ Public Class frmNhapDiemThiLopTinChi
                         Dim image As New DataGridViewImageCell
                         image.Value = My.Resources.Edit
                         image.ImageLayout = DataGridViewImageCellLayout.Normal
-                        grdViewDiem.Rows(i).Cells("imgLock") = image
+                        grdViewDiem.Rows(i).Cells("imgLock").Value = image.Value
                     Else
                         Dim image As New DataGridViewImageCell
                         image.Value = My.Resources.Add
                         image.ImageLayout = DataGridViewImageCellLayout.Normal
-                        grdViewDiem.Rows(i).Cells("imgLock") = image
+                        grdViewDiem.Rows(i).Cells("imgLock").Value = image.Value
                     End If
                 End If
             Next

@@ -510,7 +510,7 @@ Public Class FrmNhapDiemThiLopTinChiImportExcel
                     Img_Locked = New DataGridViewImageCell
                     Img_Locked.Value = My.Resources.Locked
                     Img_Locked.ImageLayout = DataGridViewImageCellLayout.Normal
-                    grdViewDiem.Rows(i).Cells("imgLock") = Img_Locked
+                    grdViewDiem.Rows(i).Cells("imgLock").Value = Img_Locked.Value
                 ElseIf Not clsDiemCore.Mon_ly_thuyet_thuc_hanh And dt(i)("Locked_diem_thi") = True Then
                     nCount_imgLock = nCount_imgLock + 1
                     grdViewDiem.Rows(i).Cells("Diem_thi").ReadOnly = True
@@ -519,7 +519,7 @@ Public Class FrmNhapDiemThiLopTinChiImportExcel
                     Img_Locked = New DataGridViewImageCell
                     Img_Locked.Value = My.Resources.Locked
                     Img_Locked.ImageLayout = DataGridViewImageCellLayout.Normal
-                    grdViewDiem.Rows(i).Cells("imgLock") = Img_Locked
+                    grdViewDiem.Rows(i).Cells("imgLock").Value = Img_Locked.Value
                 ElseIf clsDiemCore.Mon_ly_thuyet_thuc_hanh And dt(i)("Locked_diem_thi") = True And dt(i)("Locked_diem_thuc_hanh") = True Then
                     nCount_imgLock = nCount_imgLock + 1
                     grdViewDiem.Rows(i).Cells("Diem_thi").ReadOnly = True
@@ -528,7 +528,7 @@ Public Class FrmNhapDiemThiLopTinChiImportExcel
                     Img_Locked = New DataGridViewImageCell
                     Img_Locked.Value = My.Resources.Locked
                     Img_Locked.ImageLayout = DataGridViewImageCellLayout.Normal
-                    grdViewDiem.Rows(i).Cells("imgLock") = Img_Locked
+                    grdViewDiem.Rows(i).Cells("imgLock").Value = Img_Locked.Value
                 Else
                     If dt(i)("Locked_diem_thi") = True Then
                         grdViewDiem.Rows(i).Cells("Diem_thi").ReadOnly = True
@@ -540,12 +540,12 @@ Public Class FrmNhapDiemThiLopTinChiImportExcel
                         Img_Edit = New DataGridViewImageCell
                         Img_Edit.Value = My.Resources.Edit
                         Img_Edit.ImageLayout = DataGridViewImageCellLayout.Normal
-                        grdViewDiem.Rows(i).Cells("imgLock") = Img_Edit
+                        grdViewDiem.Rows(i).Cells("imgLock").Value = Img_Edit.Value
                     Else
                         Img_Add = New DataGridViewImageCell
                         Img_Add.Value = My.Resources.Add
                         Img_Add.ImageLayout = DataGridViewImageCellLayout.Normal
-                        grdViewDiem.Rows(i).Cells("imgLock") = Img_Add
+                        grdViewDiem.Rows(i).Cells("imgLock").Value = Img_Add.Value
                     End If
                 End If
             Next

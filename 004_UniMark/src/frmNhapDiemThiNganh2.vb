@@ -513,7 +513,7 @@ Public Class frmNhapDiemThiNganh2
                     Dim lockedCell As New DataGridViewImageCell
                     lockedCell.Value = My.Resources.Locked
                     lockedCell.ImageLayout = DataGridViewImageCellLayout.Normal
-                    grdViewDiem.Rows(idx).Cells("imgLock") = lockedCell
+                    grdViewDiem.Rows(idx).Cells("imgLock").Value = lockedCell.Value
 
                 ElseIf (clsDiemCore.Mon_ly_thuyet_thuc_hanh = False) And (dv(idx).Item("Locked_diem_thi") = True) Then
                     Lock_count += 1
@@ -523,7 +523,7 @@ Public Class frmNhapDiemThiNganh2
                     Dim lockedCell As New DataGridViewImageCell
                     lockedCell.Value = My.Resources.Locked
                     lockedCell.ImageLayout = DataGridViewImageCellLayout.Normal
-                    grdViewDiem.Rows(idx).Cells("imgLock") = lockedCell
+                    grdViewDiem.Rows(idx).Cells("imgLock").Value = lockedCell.Value
 
                 ElseIf (clsDiemCore.Mon_ly_thuyet_thuc_hanh = True) And (dv(idx).Item("Locked_diem_thi") = True) And (dv(idx).Item("Locked_diem_thuc_hanh") = True) Then
                     Lock_count += 1
@@ -533,7 +533,7 @@ Public Class frmNhapDiemThiNganh2
                     Dim lockedCell As New DataGridViewImageCell
                     lockedCell.Value = My.Resources.Locked
                     lockedCell.ImageLayout = DataGridViewImageCellLayout.Normal
-                    grdViewDiem.Rows(idx).Cells("imgLock") = lockedCell
+                    grdViewDiem.Rows(idx).Cells("imgLock").Value = lockedCell.Value
 
                 Else
                     If dv(idx).Item("Locked_diem_thi") = True Then
@@ -547,13 +547,13 @@ Public Class frmNhapDiemThiNganh2
                         Dim editCell As New DataGridViewImageCell
                         editCell.Value = My.Resources.Edit
                         editCell.ImageLayout = DataGridViewImageCellLayout.Normal
-                        grdViewDiem.Rows(idx).Cells("imgLock") = editCell
+                        grdViewDiem.Rows(idx).Cells("imgLock").Value = editCell.Value
                     Else
                         ' Add moi
                         Dim addCell As New DataGridViewImageCell
                         addCell.Value = My.Resources.Add
                         addCell.ImageLayout = DataGridViewImageCellLayout.Normal
-                        grdViewDiem.Rows(idx).Cells("imgLock") = addCell
+                        grdViewDiem.Rows(idx).Cells("imgLock").Value = addCell.Value
                     End If
                 End If
             Next

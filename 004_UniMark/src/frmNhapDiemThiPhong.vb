@@ -448,7 +448,7 @@ Public Class frmNhapDiemThiPhong
                     Dim img As New DataGridViewImageCell()
                     img.Value = My.Resources.Locked
                     img.ImageLayout = DataGridViewImageCellLayout.Normal
-                    grdViewDiem.Rows(i).Cells("imgLock") = img
+                    grdViewDiem.Rows(i).Cells("imgLock").Value = img.Value
                 Else
                     If Not clsDiemCore.Mon_ly_thuyet_thuc_hanh And dtv(i)("Locked_diem_thi") = True Then
                         so_sinh_vien_da_nhap_diem_thi += 1
@@ -458,7 +458,7 @@ Public Class frmNhapDiemThiPhong
                         Dim img As New DataGridViewImageCell()
                         img.Value = My.Resources.Locked
                         img.ImageLayout = DataGridViewImageCellLayout.Normal
-                        grdViewDiem.Rows(i).Cells("imgLock") = img
+                        grdViewDiem.Rows(i).Cells("imgLock").Value = img.Value
                     ElseIf clsDiemCore.Mon_ly_thuyet_thuc_hanh And dtv(i)("Locked_diem_thi") = True And dtv(i)("Locked_diem_thuc_hanh") = True Then
                         so_sinh_vien_da_nhap_diem_thi += 1
                         grdViewDiem.Rows(i).Cells("Diem_thi").ReadOnly = True
@@ -467,7 +467,7 @@ Public Class frmNhapDiemThiPhong
                         Dim img As New DataGridViewImageCell()
                         img.Value = My.Resources.Locked
                         img.ImageLayout = DataGridViewImageCellLayout.Normal
-                        grdViewDiem.Rows(i).Cells("imgLock") = img
+                        grdViewDiem.Rows(i).Cells("imgLock").Value = img.Value
                     Else
                         ' For a partly locked row, only the locked mark cell becomes read-only.
                         ' The icon then shows Edit when status_edit is set and Add otherwise.
@@ -478,12 +478,12 @@ Public Class frmNhapDiemThiPhong
                             Dim imgT As New DataGridViewImageCell()
                             imgT.Value = My.Resources.Edit
                             imgT.ImageLayout = DataGridViewImageCellLayout.Normal
-                            grdViewDiem.Rows(i).Cells("imgLock") = imgT
+                            grdViewDiem.Rows(i).Cells("imgLock").Value = imgT.Value
                         Else
                             Dim imgT As New DataGridViewImageCell()
                             imgT.Value = My.Resources.Add
                             imgT.ImageLayout = DataGridViewImageCellLayout.Normal
-                            grdViewDiem.Rows(i).Cells("imgLock") = imgT
+                            grdViewDiem.Rows(i).Cells("imgLock").Value = imgT.Value
                         End If
 
                     End If

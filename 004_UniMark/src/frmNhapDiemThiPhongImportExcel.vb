@@ -420,7 +420,7 @@ Public Class frmNhapDiemThiPhongImportExcel
                     Dim imgCell As New DataGridViewImageCell
                     imgCell.Value = My.Resources.Locked
                     imgCell.ImageLayout = DataGridViewImageCellLayout.Normal
-                    grdViewDiem.Rows(i).Cells("imgLock") = imgCell
+                    grdViewDiem.Rows(i).Cells("imgLock").Value = imgCell.Value
                 Else
                     ' For a subject without a separate practical part, the theory lock alone locks
                     ' the whole row.
@@ -433,7 +433,7 @@ Public Class frmNhapDiemThiPhongImportExcel
                         Dim imgCell As New DataGridViewImageCell
                         imgCell.Value = My.Resources.Locked
                         imgCell.ImageLayout = DataGridViewImageCellLayout.Normal
-                        grdViewDiem.Rows(i).Cells("imgLock") = imgCell
+                        grdViewDiem.Rows(i).Cells("imgLock").Value = imgCell.Value
                     Else
                         ' For a theory-plus-practical subject, both locks are needed before the
                         ' row counts as fully locked.
@@ -446,7 +446,7 @@ Public Class frmNhapDiemThiPhongImportExcel
                             Dim imgCell As New DataGridViewImageCell
                             imgCell.Value = My.Resources.Locked
                             imgCell.ImageLayout = DataGridViewImageCellLayout.Normal
-                            grdViewDiem.Rows(i).Cells("imgLock") = imgCell
+                            grdViewDiem.Rows(i).Cells("imgLock").Value = imgCell.Value
                         Else
                             ' A partly locked row keeps only its locked score cell read-only. Its
                             ' icon shows edit when status_edit is set and add otherwise.
@@ -463,13 +463,13 @@ Public Class frmNhapDiemThiPhongImportExcel
                                 imgCell.Value = My.Resources.Edit
                                 imgCell.ImageLayout = DataGridViewImageCellLayout.Normal
 
-                                grdViewDiem.Rows(i).Cells("imgLock") = imgCell
+                                grdViewDiem.Rows(i).Cells("imgLock").Value = imgCell.Value
                             Else
                                 Dim imgCell As New DataGridViewImageCell
                                 imgCell.Value = My.Resources.Add
                                 imgCell.ImageLayout = DataGridViewImageCellLayout.Normal
 
-                                grdViewDiem.Rows(i).Cells("imgLock") = imgCell
+                                grdViewDiem.Rows(i).Cells("imgLock").Value = imgCell.Value
                             End If
                         End If
 

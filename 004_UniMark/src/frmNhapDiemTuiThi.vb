@@ -453,7 +453,7 @@ Public Class frmNhapDiemTuiThi
                     Dim imgLocked As New DataGridViewImageCell
                     imgLocked.Value = My.Resources.Locked
                     imgLocked.ImageLayout = DataGridViewImageCellLayout.Normal
-                    grdViewDiem.Rows(i).Cells("imgLock") = imgLocked
+                    grdViewDiem.Rows(i).Cells("imgLock").Value = imgLocked.Value
                 Else
                     If (Not clsDiemCore.Mon_ly_thuyet_thuc_hanh) And (view(i).Item("Locked_diem_thi") = True) Then
                         locked = locked + 1
@@ -463,7 +463,7 @@ Public Class frmNhapDiemTuiThi
                         Dim imgLocked As New DataGridViewImageCell
                         imgLocked.Value = My.Resources.Locked
                         imgLocked.ImageLayout = DataGridViewImageCellLayout.Normal
-                        grdViewDiem.Rows(i).Cells("imgLock") = imgLocked
+                        grdViewDiem.Rows(i).Cells("imgLock").Value = imgLocked.Value
                     Else
                         If (clsDiemCore.Mon_ly_thuyet_thuc_hanh) And view(i).Item("Locked_diem_thi") = True And view(i).Item("Locked_diem_thuc_hanh") = True Then
                             locked = locked + 1
@@ -473,7 +473,7 @@ Public Class frmNhapDiemTuiThi
                             Dim imgLocked As New DataGridViewImageCell
                             imgLocked.Value = My.Resources.Locked
                             imgLocked.ImageLayout = DataGridViewImageCellLayout.Normal
-                            grdViewDiem.Rows(i).Cells("imgLock") = imgLocked
+                            grdViewDiem.Rows(i).Cells("imgLock").Value = imgLocked.Value
                         Else
                             If view(i).Item("Locked_diem_thi") = True Then
                                 grdViewDiem.Rows(i).Cells("Diem_thi").ReadOnly = True
@@ -485,12 +485,12 @@ Public Class frmNhapDiemTuiThi
                                 Dim imgEdit As New DataGridViewImageCell
                                 imgEdit.Value = My.Resources.Edit
                                 imgEdit.ImageLayout = DataGridViewImageCellLayout.Normal
-                                grdViewDiem.Rows(i).Cells("imgLock") = imgEdit
+                                grdViewDiem.Rows(i).Cells("imgLock").Value = imgEdit.Value
                             Else
                                 Dim imgPoint As New DataGridViewImageCell
                                 imgPoint.Value = My.Resources.Add
                                 imgPoint.ImageLayout = DataGridViewImageCellLayout.Normal
-                                grdViewDiem.Rows(i).Cells("imgLock") = imgPoint
+                                grdViewDiem.Rows(i).Cells("imgLock").Value = imgPoint.Value
                             End If
                         End If
                     End If

@@ -474,7 +474,7 @@ Public Class frmNhapDiemTungSinhVien
                     Dim cell As New DataGridViewImageCell
                     cell.Value = My.Resources.Locked
                     cell.ImageLayout = DataGridViewImageCellLayout.Normal
-                    grdViewDiem.Rows(i).Cells("imgLock") = cell
+                    grdViewDiem.Rows(i).Cells("imgLock").Value = cell.Value
                 ElseIf Not clsDiemCore.Mon_ly_thuyet_thuc_hanh And dv.Item(i).Item("Locked_diem_thi") = True Then
                     ' ===== Truong hop diem thi khong phai mon ly thuyet thuc hanh==========
                     count = count + 1
@@ -488,7 +488,7 @@ Public Class frmNhapDiemTungSinhVien
                     Dim cell As New DataGridViewImageCell
                     cell.Value = My.Resources.Locked
                     cell.ImageLayout = DataGridViewImageCellLayout.Normal
-                    grdViewDiem.Rows(i).Cells("imgLock") = cell
+                    grdViewDiem.Rows(i).Cells("imgLock").Value = cell.Value
                     '------------------------------
                 ElseIf clsDiemCore.Mon_ly_thuyet_thuc_hanh And (dv.Item(i).Item("Locked_diem_thi") = True Or dv.Item(i).Item("Locked_diem_thuc_hanh") = True) Then
                     ' ===== Truong hop mon ly thuyet thuc hanh thi lock diem thi ly thuyet hoac diem thi thuc hanh. Neu khoa cot diem thi ly thuyet thi cung khoa luon cot diem thuc hanh
@@ -503,7 +503,7 @@ Public Class frmNhapDiemTungSinhVien
                     Dim cell As New DataGridViewImageCell
                     cell.Value = My.Resources.Locked
                     cell.ImageLayout = DataGridViewImageCellLayout.Normal
-                    grdViewDiem.Rows(i).Cells("imgLock") = cell
+                    grdViewDiem.Rows(i).Cells("imgLock").Value = cell.Value
                 Else
                     If dv.Item(i).Item("Locked_diem_thi") = True Then
                         grdViewDiem.Rows(i).Cells("Diem_thi").ReadOnly = True
@@ -518,12 +518,12 @@ Public Class frmNhapDiemTungSinhVien
                         Dim cell As New DataGridViewImageCell
                         cell.Value = My.Resources.Edit
                         cell.ImageLayout = DataGridViewImageCellLayout.Normal
-                        grdViewDiem.Rows(i).Cells("imgLock") = cell
+                        grdViewDiem.Rows(i).Cells("imgLock").Value = cell.Value
                     Else
                         Dim cell As New DataGridViewImageCell
                         cell.Value = My.Resources.Add
                         cell.ImageLayout = DataGridViewImageCellLayout.Normal
-                        grdViewDiem.Rows(i).Cells("imgLock") = cell
+                        grdViewDiem.Rows(i).Cells("imgLock").Value = cell.Value
                     End If
 
                 End If
