@@ -80,4 +80,53 @@ Public Class RetakeTests
         Dim ok As String = "Đã đăng ký học lại thành công, bạn kiểm tra trong danh sách đăng ký học lại !"
         Assert.Equal({"2", "HLA01 HL-A", "HLA02 HL-A", ok, ok}, kq.ToArray())
     End Sub
+
+    <Fact>
+    Public Sub RegisteredStudentsAreAddedToAnExamFromTheRetakeList()
+        MarkEntryTests.DangNhap()
+        Dim d As New MarkData("HLE", 2, 3)
+        For Each sv As Integer In d.ID_sv
+            Db.Exec("INSERT INTO svDanhSachHocLai (ID_sv, ID_mon, Hoc_ky, Nam_hoc, So_hoc_trinh, Ten_lop_hoc_lai) VALUES (@S, @M, 1, '2024-2025', 3, 'HL-E')", Db.P("@S", sv), Db.P("@M", d.ID_mon(0)))
+        Next
+        Dim f As frmToChucThiList = UniMarkApp.Mo(Of frmToChucThiList)("322")
+        Dim so_sv As String = Ui.Run(Function()
+                                         Dim kq As String = ""
+                                         Using dc As New DialogCloser()
+                                             dc.OnForm = Function(x As Form)
+                                                             Dim a As frmToChucThiAdd = TryCast(x, frmToChucThiAdd)
+                                                             Dim l As frmDanhSachDangKyHocLai = TryCast(x, frmDanhSachDangKyHocLai)
+                                                             If a IsNot Nothing Then
+                                                                 ' Lập danh sách thi: the subject, then Thêm SV học lại.
+                                                                 a.BeginInvoke(New MethodInvoker(Sub()
+                                                                                                     TranscriptTests.Chon_lop(a.HeKhoaKhoaLop1, d)
+                                                                                                     a.cmbID_mon.SelectedValue = d.ID_mon(0)
+                                                                                                     a.cmdAdd_SVHL.PerformClick()
+                                                                                                     kq = a.txtSo_sv.Text
+                                                                                                     a.Close()
+                                                                                                 End Sub))
+                                                             ElseIf l IsNot Nothing Then
+                                                                 ' The registered list: a click on the subject lists its students, both ticked.
+                                                                 l.BeginInvoke(New MethodInvoker(Sub()
+                                                                                                     Dong(l.grdDanhSachMon, 0)
+                                                                                                     l.GetType().GetMethod("grdDanhSachMon_CellClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(l, {l.grdDanhSachMon, EventArgs.Empty})
+                                                                                                     For Each r As DataRowView In CType(l.grdDanhSachSinhVienHocLai.DataSource, DataView)
+                                                                                                         r("Chon") = 1 : r.EndEdit()
+                                                                                                     Next
+                                                                                                     l.cmdAdd_TCT.PerformClick()
+                                                                                                 End Sub))
+                                                             End If
+                                                             Return a IsNot Nothing OrElse l IsNot Nothing
+                                                         End Function
+                                             f.cmbHoc_ky.SelectedValue = 1
+                                             f.cmbNam_hoc.SelectedValue = 2024
+                                             TranscriptTests.Chon_lop(f.HeKhoaKhoaLop1, d)
+                                             f.cmbLan_thi.SelectedIndex = 0
+                                             f.cmbDot_thi.SelectedIndex = 0
+                                             f.cmdLapDanhSachThi.PerformClick()
+                                             Return kq & String.Join("; ", dc.Messages)
+                                         End Using
+                                     End Function)
+        UniMarkApp.Dong(f)
+        Assert.Equal("2", so_sv)
+    End Sub
 End Class
