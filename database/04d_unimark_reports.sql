@@ -1531,3 +1531,545 @@ INSERT INTO svBaoCaoNoiDung (Ten_bao_cao, Noi_dung) VALUES
 <Field><Name>Tieu_de_nguoi_ky1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
 </Fields></Report></Reports>')
 ON CONFLICT DO NOTHING;
+
+-- The other summaries (with component marks, A3 sheets of the whole course and the accumulated ones):
+-- as the summaries above.
+INSERT INTO svBaoCaoNoiDung (Ten_bao_cao, Noi_dung) VALUES
+('TongHopKetQuaDiemTheoHocKyA3_Ngang_HienThiDiem_QuaTrinh', '<Reports><Report><Name>TongHopKetQuaDiemTheoHocKyA3_Ngang_HienThiDiem_QuaTrinh</Name><Fields>
+<Field><Name>Tieu_de_Ten_truong</Name><Section>1</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de1</Name><Section>1</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de2</Name><Section>1</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+<Field><Name>Tieu_de3</Name><Section>1</Section><Text></Text><Left>0</Left><Top>900</Top></Field>
+<Field><Name>lblMa_sv</Name><Section>3</Section><Text>Mã SV</Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>lblHo_ten</Name><Section>3</Section><Text>Họ tên</Text><Left>1000</Left><Top>0</Top></Field>
+<Field><Name>lblTBCHT</Name><Section>3</Section><Text>TBC</Text><Left>20000</Left><Top>0</Top></Field>
+<Field><Name>lblXep_loai</Name><Section>3</Section><Text>Xếp loại</Text><Left>21000</Left><Top>0</Top></Field>
+<Field><Name>Le_trai</Name><Section>3</Section><Text></Text><Left>6034</Left><Top>0</Top><Height>1335</Height><Visible>0</Visible></Field>
+<Field><Name>Do_rong</Name><Section>3</Section><Text></Text><Left>6034</Left><Top>885</Top><Width>7800</Width><Visible>0</Visible></Field>
+<Field><Name>Ma_sv</Name><Section>0</Section><Text>Ma_sv</Text><Calculated>-1</Calculated><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Ho_ten</Name><Section>0</Section><Text>Ho_ten</Text><Calculated>-1</Calculated><Left>1000</Left><Top>0</Top></Field>
+<Field><Name>TBCHT</Name><Section>0</Section><Text>TBCHT10</Text><Calculated>-1</Calculated><Left>20000</Left><Top>0</Top></Field>
+<Field><Name>Xep_loai</Name><Section>0</Section><Text>Xep_loai10</Text><Calculated>-1</Calculated><Left>21000</Left><Top>0</Top></Field>
+<Field><Name>PhanLoaiKetQuaHocTap</Name><Section>2</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>GhiChuTenHocPhan</Name><Section>2</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de_noi_ky</Name><Section>2</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+<Field><Name>Tieu_de_chuc_danh1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>900</Top></Field>
+<Field><Name>Tieu_de_nguoi_ky1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>1200</Top></Field>
+</Fields></Report></Reports>'),
+('TongHopKetQuaDiemTheoHocKyA4Ngang_HienThiDiem_QuaTrinh', '<Reports><Report><Name>TongHopKetQuaDiemTheoHocKyA4Ngang_HienThiDiem_QuaTrinh</Name><Fields>
+<Field><Name>Tieu_de_Ten_truong</Name><Section>1</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de1</Name><Section>1</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de2</Name><Section>1</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+<Field><Name>Tieu_de3</Name><Section>1</Section><Text></Text><Left>0</Left><Top>900</Top></Field>
+<Field><Name>lblMa_sv</Name><Section>3</Section><Text>Mã SV</Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>lblHo_ten</Name><Section>3</Section><Text>Họ tên</Text><Left>1000</Left><Top>0</Top></Field>
+<Field><Name>lblTBCHT</Name><Section>3</Section><Text>TBC</Text><Left>20000</Left><Top>0</Top></Field>
+<Field><Name>lblXep_loai</Name><Section>3</Section><Text>Xếp loại</Text><Left>21000</Left><Top>0</Top></Field>
+<Field><Name>Le_trai</Name><Section>3</Section><Text></Text><Left>6034</Left><Top>0</Top><Height>1335</Height><Visible>0</Visible></Field>
+<Field><Name>Do_rong</Name><Section>3</Section><Text></Text><Left>6034</Left><Top>885</Top><Width>7800</Width><Visible>0</Visible></Field>
+<Field><Name>Ma_sv</Name><Section>0</Section><Text>Ma_sv</Text><Calculated>-1</Calculated><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Ho_ten</Name><Section>0</Section><Text>Ho_ten</Text><Calculated>-1</Calculated><Left>1000</Left><Top>0</Top></Field>
+<Field><Name>TBCHT</Name><Section>0</Section><Text>TBCHT10</Text><Calculated>-1</Calculated><Left>20000</Left><Top>0</Top></Field>
+<Field><Name>Xep_loai</Name><Section>0</Section><Text>Xep_loai10</Text><Calculated>-1</Calculated><Left>21000</Left><Top>0</Top></Field>
+<Field><Name>PhanLoaiKetQuaHocTap</Name><Section>2</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>GhiChuTenHocPhan</Name><Section>2</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de_noi_ky</Name><Section>2</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+<Field><Name>Tieu_de_chuc_danh1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>900</Top></Field>
+<Field><Name>Tieu_de_nguoi_ky1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>1200</Top></Field>
+</Fields></Report></Reports>'),
+('TongHopKetQuaDiemTheoHocKyA4Ngang_HienThiDiem_QuaTrinh_NoiVu', '<Reports><Report><Name>TongHopKetQuaDiemTheoHocKyA4Ngang_HienThiDiem_QuaTrinh_NoiVu</Name><Fields>
+<Field><Name>Tieu_de_Ten_truong</Name><Section>1</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de1</Name><Section>1</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de2</Name><Section>1</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+<Field><Name>Tieu_de3</Name><Section>1</Section><Text></Text><Left>0</Left><Top>900</Top></Field>
+<Field><Name>lblMa_sv</Name><Section>3</Section><Text>Mã SV</Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>lblHo_ten</Name><Section>3</Section><Text>Họ tên</Text><Left>1000</Left><Top>0</Top></Field>
+<Field><Name>lblTBCHT</Name><Section>3</Section><Text>TBC</Text><Left>20000</Left><Top>0</Top></Field>
+<Field><Name>lblXep_loai</Name><Section>3</Section><Text>Xếp loại</Text><Left>21000</Left><Top>0</Top></Field>
+<Field><Name>Le_trai</Name><Section>3</Section><Text></Text><Left>6034</Left><Top>0</Top><Height>1335</Height><Visible>0</Visible></Field>
+<Field><Name>Do_rong</Name><Section>3</Section><Text></Text><Left>6034</Left><Top>885</Top><Width>7800</Width><Visible>0</Visible></Field>
+<Field><Name>Ma_sv</Name><Section>0</Section><Text>Ma_sv</Text><Calculated>-1</Calculated><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Ho_ten</Name><Section>0</Section><Text>Ho_ten</Text><Calculated>-1</Calculated><Left>1000</Left><Top>0</Top></Field>
+<Field><Name>TBCHT</Name><Section>0</Section><Text>TBCHT10</Text><Calculated>-1</Calculated><Left>20000</Left><Top>0</Top></Field>
+<Field><Name>Xep_loai</Name><Section>0</Section><Text>Xep_loai10</Text><Calculated>-1</Calculated><Left>21000</Left><Top>0</Top></Field>
+<Field><Name>PhanLoaiKetQuaHocTap</Name><Section>2</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>GhiChuTenHocPhan</Name><Section>2</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de_noi_ky</Name><Section>2</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+<Field><Name>Tieu_de_chuc_danh1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>900</Top></Field>
+<Field><Name>Tieu_de_nguoi_ky1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>1200</Top></Field>
+</Fields></Report></Reports>'),
+('TongHopKetQuaDiemTheoToanKhoaA3_CacDauDiem', '<Reports><Report><Name>TongHopKetQuaDiemTheoToanKhoaA3_CacDauDiem</Name><Fields>
+<Field><Name>Tieu_de_Ten_truong</Name><Section>1</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de1</Name><Section>1</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de2</Name><Section>1</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+<Field><Name>Tieu_de3</Name><Section>1</Section><Text></Text><Left>0</Left><Top>900</Top></Field>
+<Field><Name>lblMa_sv</Name><Section>3</Section><Text>Mã SV</Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>lblHo_ten</Name><Section>3</Section><Text>Họ tên</Text><Left>1000</Left><Top>0</Top></Field>
+<Field><Name>lblTBCHT</Name><Section>3</Section><Text>TBC</Text><Left>20000</Left><Top>0</Top></Field>
+<Field><Name>lblXep_loai</Name><Section>3</Section><Text>Xếp loại</Text><Left>21000</Left><Top>0</Top></Field>
+<Field><Name>Le_trai</Name><Section>3</Section><Text></Text><Left>6034</Left><Top>0</Top><Height>1335</Height><Visible>0</Visible></Field>
+<Field><Name>Do_rong</Name><Section>3</Section><Text></Text><Left>6034</Left><Top>885</Top><Width>7800</Width><Visible>0</Visible></Field>
+<Field><Name>Ma_sv</Name><Section>0</Section><Text>Ma_sv</Text><Calculated>-1</Calculated><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Ho_ten</Name><Section>0</Section><Text>Ho_ten</Text><Calculated>-1</Calculated><Left>1000</Left><Top>0</Top></Field>
+<Field><Name>TBCHT</Name><Section>0</Section><Text>TBCHT10</Text><Calculated>-1</Calculated><Left>20000</Left><Top>0</Top></Field>
+<Field><Name>Xep_loai</Name><Section>0</Section><Text>Xep_loai10</Text><Calculated>-1</Calculated><Left>21000</Left><Top>0</Top></Field>
+<Field><Name>PhanLoaiKetQuaHocTap</Name><Section>2</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>GhiChuTenHocPhan</Name><Section>2</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de_noi_ky</Name><Section>2</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+<Field><Name>Tieu_de_chuc_danh1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>900</Top></Field>
+<Field><Name>Tieu_de_nguoi_ky1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>1200</Top></Field>
+</Fields></Report></Reports>'),
+('TongHopKetQuaDiemTheoToanKhoaA42ToSo2', '<Reports><Report><Name>TongHopKetQuaDiemTheoToanKhoaA42ToSo2</Name><Fields>
+<Field><Name>Tieu_de_Ten_truong</Name><Section>1</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de1</Name><Section>1</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de2</Name><Section>1</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+<Field><Name>Tieu_de3</Name><Section>1</Section><Text></Text><Left>0</Left><Top>900</Top></Field>
+<Field><Name>lblMa_sv</Name><Section>3</Section><Text>Mã SV</Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>lblHo_ten</Name><Section>3</Section><Text>Họ tên</Text><Left>1000</Left><Top>0</Top></Field>
+<Field><Name>lblTBCHT</Name><Section>3</Section><Text>TBC</Text><Left>20000</Left><Top>0</Top></Field>
+<Field><Name>lblXep_loai</Name><Section>3</Section><Text>Xếp loại</Text><Left>21000</Left><Top>0</Top></Field>
+<Field><Name>Le_trai</Name><Section>3</Section><Text></Text><Left>6034</Left><Top>0</Top><Height>1335</Height><Visible>0</Visible></Field>
+<Field><Name>Do_rong</Name><Section>3</Section><Text></Text><Left>6034</Left><Top>885</Top><Width>7800</Width><Visible>0</Visible></Field>
+<Field><Name>Ma_sv</Name><Section>0</Section><Text>Ma_sv</Text><Calculated>-1</Calculated><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Ho_ten</Name><Section>0</Section><Text>Ho_ten</Text><Calculated>-1</Calculated><Left>1000</Left><Top>0</Top></Field>
+<Field><Name>TBCHT</Name><Section>0</Section><Text>TBCHT10</Text><Calculated>-1</Calculated><Left>20000</Left><Top>0</Top></Field>
+<Field><Name>Xep_loai</Name><Section>0</Section><Text>Xep_loai10</Text><Calculated>-1</Calculated><Left>21000</Left><Top>0</Top></Field>
+<Field><Name>PhanLoaiKetQuaHocTap</Name><Section>2</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>GhiChuTenHocPhan</Name><Section>2</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de_noi_ky</Name><Section>2</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+<Field><Name>Tieu_de_chuc_danh1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>900</Top></Field>
+<Field><Name>Tieu_de_nguoi_ky1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>1200</Top></Field>
+</Fields></Report></Reports>'),
+('TongHopKetQuaDiemTheoToanKhoaTichLuyA3', '<Reports><Report><Name>TongHopKetQuaDiemTheoToanKhoaTichLuyA3</Name><Fields>
+<Field><Name>Tieu_de_Ten_truong</Name><Section>1</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de1</Name><Section>1</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de2</Name><Section>1</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+<Field><Name>Tieu_de3</Name><Section>1</Section><Text></Text><Left>0</Left><Top>900</Top></Field>
+<Field><Name>lblMa_sv</Name><Section>3</Section><Text>Mã SV</Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>lblHo_ten</Name><Section>3</Section><Text>Họ tên</Text><Left>1000</Left><Top>0</Top></Field>
+<Field><Name>lblTBCHT</Name><Section>3</Section><Text>TBC</Text><Left>20000</Left><Top>0</Top></Field>
+<Field><Name>lblXep_loai</Name><Section>3</Section><Text>Xếp loại</Text><Left>21000</Left><Top>0</Top></Field>
+<Field><Name>Le_trai</Name><Section>3</Section><Text></Text><Left>6034</Left><Top>0</Top><Height>1335</Height><Visible>0</Visible></Field>
+<Field><Name>Do_rong</Name><Section>3</Section><Text></Text><Left>6034</Left><Top>885</Top><Width>7800</Width><Visible>0</Visible></Field>
+<Field><Name>Ma_sv</Name><Section>0</Section><Text>Ma_sv</Text><Calculated>-1</Calculated><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Ho_ten</Name><Section>0</Section><Text>Ho_ten</Text><Calculated>-1</Calculated><Left>1000</Left><Top>0</Top></Field>
+<Field><Name>TBCHT</Name><Section>0</Section><Text>TBCHT10</Text><Calculated>-1</Calculated><Left>20000</Left><Top>0</Top></Field>
+<Field><Name>Xep_loai</Name><Section>0</Section><Text>Xep_loai10</Text><Calculated>-1</Calculated><Left>21000</Left><Top>0</Top></Field>
+<Field><Name>PhanLoaiKetQuaHocTap</Name><Section>2</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>GhiChuTenHocPhan</Name><Section>2</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de_noi_ky</Name><Section>2</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+<Field><Name>Tieu_de_chuc_danh1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>900</Top></Field>
+<Field><Name>Tieu_de_nguoi_ky1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>1200</Top></Field>
+</Fields></Report></Reports>'),
+('TongHopKetQuaDiemTheoToanKhoaA34ToSo1', '<Reports><Report><Name>TongHopKetQuaDiemTheoToanKhoaA34ToSo1</Name><Fields>
+<Field><Name>Tieu_de_Ten_truong</Name><Section>1</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de1</Name><Section>1</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de2</Name><Section>1</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+<Field><Name>Tieu_de3</Name><Section>1</Section><Text></Text><Left>0</Left><Top>900</Top></Field>
+<Field><Name>lblMa_sv</Name><Section>3</Section><Text>Mã SV</Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>lblHo_ten</Name><Section>3</Section><Text>Họ tên</Text><Left>1000</Left><Top>0</Top></Field>
+<Field><Name>lblTBCHT</Name><Section>3</Section><Text>TBC</Text><Left>20000</Left><Top>0</Top></Field>
+<Field><Name>lblXep_loai</Name><Section>3</Section><Text>Xếp loại</Text><Left>21000</Left><Top>0</Top></Field>
+<Field><Name>Le_trai</Name><Section>3</Section><Text></Text><Left>6034</Left><Top>0</Top><Height>1335</Height><Visible>0</Visible></Field>
+<Field><Name>Do_rong</Name><Section>3</Section><Text></Text><Left>6034</Left><Top>885</Top><Width>7800</Width><Visible>0</Visible></Field>
+<Field><Name>Ma_sv</Name><Section>0</Section><Text>Ma_sv</Text><Calculated>-1</Calculated><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Ho_ten</Name><Section>0</Section><Text>Ho_ten</Text><Calculated>-1</Calculated><Left>1000</Left><Top>0</Top></Field>
+<Field><Name>TBCHT</Name><Section>0</Section><Text>TBCHT10</Text><Calculated>-1</Calculated><Left>20000</Left><Top>0</Top></Field>
+<Field><Name>Xep_loai</Name><Section>0</Section><Text>Xep_loai10</Text><Calculated>-1</Calculated><Left>21000</Left><Top>0</Top></Field>
+<Field><Name>PhanLoaiKetQuaHocTap</Name><Section>2</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>GhiChuTenHocPhan</Name><Section>2</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de_noi_ky</Name><Section>2</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+<Field><Name>Tieu_de_chuc_danh1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>900</Top></Field>
+<Field><Name>Tieu_de_nguoi_ky1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>1200</Top></Field>
+</Fields></Report></Reports>'),
+('TongHopKetQuaDiemTheoToanKhoaA34ToSo2', '<Reports><Report><Name>TongHopKetQuaDiemTheoToanKhoaA34ToSo2</Name><Fields>
+<Field><Name>Tieu_de_Ten_truong</Name><Section>1</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de1</Name><Section>1</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de2</Name><Section>1</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+<Field><Name>Tieu_de3</Name><Section>1</Section><Text></Text><Left>0</Left><Top>900</Top></Field>
+<Field><Name>lblMa_sv</Name><Section>3</Section><Text>Mã SV</Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>lblHo_ten</Name><Section>3</Section><Text>Họ tên</Text><Left>1000</Left><Top>0</Top></Field>
+<Field><Name>lblTBCHT</Name><Section>3</Section><Text>TBC</Text><Left>20000</Left><Top>0</Top></Field>
+<Field><Name>lblXep_loai</Name><Section>3</Section><Text>Xếp loại</Text><Left>21000</Left><Top>0</Top></Field>
+<Field><Name>Le_trai</Name><Section>3</Section><Text></Text><Left>6034</Left><Top>0</Top><Height>1335</Height><Visible>0</Visible></Field>
+<Field><Name>Do_rong</Name><Section>3</Section><Text></Text><Left>6034</Left><Top>885</Top><Width>7800</Width><Visible>0</Visible></Field>
+<Field><Name>Ma_sv</Name><Section>0</Section><Text>Ma_sv</Text><Calculated>-1</Calculated><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Ho_ten</Name><Section>0</Section><Text>Ho_ten</Text><Calculated>-1</Calculated><Left>1000</Left><Top>0</Top></Field>
+<Field><Name>TBCHT</Name><Section>0</Section><Text>TBCHT10</Text><Calculated>-1</Calculated><Left>20000</Left><Top>0</Top></Field>
+<Field><Name>Xep_loai</Name><Section>0</Section><Text>Xep_loai10</Text><Calculated>-1</Calculated><Left>21000</Left><Top>0</Top></Field>
+<Field><Name>PhanLoaiKetQuaHocTap</Name><Section>2</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>GhiChuTenHocPhan</Name><Section>2</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de_noi_ky</Name><Section>2</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+<Field><Name>Tieu_de_chuc_danh1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>900</Top></Field>
+<Field><Name>Tieu_de_nguoi_ky1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>1200</Top></Field>
+</Fields></Report></Reports>'),
+('TongHopKetQuaDiemTheoToanKhoaA34ToSo3', '<Reports><Report><Name>TongHopKetQuaDiemTheoToanKhoaA34ToSo3</Name><Fields>
+<Field><Name>Tieu_de_Ten_truong</Name><Section>1</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de1</Name><Section>1</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de2</Name><Section>1</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+<Field><Name>Tieu_de3</Name><Section>1</Section><Text></Text><Left>0</Left><Top>900</Top></Field>
+<Field><Name>lblMa_sv</Name><Section>3</Section><Text>Mã SV</Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>lblHo_ten</Name><Section>3</Section><Text>Họ tên</Text><Left>1000</Left><Top>0</Top></Field>
+<Field><Name>lblTBCHT</Name><Section>3</Section><Text>TBC</Text><Left>20000</Left><Top>0</Top></Field>
+<Field><Name>lblXep_loai</Name><Section>3</Section><Text>Xếp loại</Text><Left>21000</Left><Top>0</Top></Field>
+<Field><Name>Le_trai</Name><Section>3</Section><Text></Text><Left>6034</Left><Top>0</Top><Height>1335</Height><Visible>0</Visible></Field>
+<Field><Name>Do_rong</Name><Section>3</Section><Text></Text><Left>6034</Left><Top>885</Top><Width>7800</Width><Visible>0</Visible></Field>
+<Field><Name>Ma_sv</Name><Section>0</Section><Text>Ma_sv</Text><Calculated>-1</Calculated><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Ho_ten</Name><Section>0</Section><Text>Ho_ten</Text><Calculated>-1</Calculated><Left>1000</Left><Top>0</Top></Field>
+<Field><Name>TBCHT</Name><Section>0</Section><Text>TBCHT10</Text><Calculated>-1</Calculated><Left>20000</Left><Top>0</Top></Field>
+<Field><Name>Xep_loai</Name><Section>0</Section><Text>Xep_loai10</Text><Calculated>-1</Calculated><Left>21000</Left><Top>0</Top></Field>
+<Field><Name>PhanLoaiKetQuaHocTap</Name><Section>2</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>GhiChuTenHocPhan</Name><Section>2</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de_noi_ky</Name><Section>2</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+<Field><Name>Tieu_de_chuc_danh1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>900</Top></Field>
+<Field><Name>Tieu_de_nguoi_ky1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>1200</Top></Field>
+</Fields></Report></Reports>'),
+('TongHopKetQuaDiemTheoToanKhoaA34ToSo4', '<Reports><Report><Name>TongHopKetQuaDiemTheoToanKhoaA34ToSo4</Name><Fields>
+<Field><Name>Tieu_de_Ten_truong</Name><Section>1</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de1</Name><Section>1</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de2</Name><Section>1</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+<Field><Name>Tieu_de3</Name><Section>1</Section><Text></Text><Left>0</Left><Top>900</Top></Field>
+<Field><Name>lblMa_sv</Name><Section>3</Section><Text>Mã SV</Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>lblHo_ten</Name><Section>3</Section><Text>Họ tên</Text><Left>1000</Left><Top>0</Top></Field>
+<Field><Name>lblTBCHT</Name><Section>3</Section><Text>TBC</Text><Left>20000</Left><Top>0</Top></Field>
+<Field><Name>lblXep_loai</Name><Section>3</Section><Text>Xếp loại</Text><Left>21000</Left><Top>0</Top></Field>
+<Field><Name>Le_trai</Name><Section>3</Section><Text></Text><Left>6034</Left><Top>0</Top><Height>1335</Height><Visible>0</Visible></Field>
+<Field><Name>Do_rong</Name><Section>3</Section><Text></Text><Left>6034</Left><Top>885</Top><Width>7800</Width><Visible>0</Visible></Field>
+<Field><Name>Ma_sv</Name><Section>0</Section><Text>Ma_sv</Text><Calculated>-1</Calculated><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Ho_ten</Name><Section>0</Section><Text>Ho_ten</Text><Calculated>-1</Calculated><Left>1000</Left><Top>0</Top></Field>
+<Field><Name>TBCHT</Name><Section>0</Section><Text>TBCHT10</Text><Calculated>-1</Calculated><Left>20000</Left><Top>0</Top></Field>
+<Field><Name>Xep_loai</Name><Section>0</Section><Text>Xep_loai10</Text><Calculated>-1</Calculated><Left>21000</Left><Top>0</Top></Field>
+<Field><Name>PhanLoaiKetQuaHocTap</Name><Section>2</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>GhiChuTenHocPhan</Name><Section>2</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de_noi_ky</Name><Section>2</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+<Field><Name>Tieu_de_chuc_danh1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>900</Top></Field>
+<Field><Name>Tieu_de_nguoi_ky1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>1200</Top></Field>
+</Fields></Report></Reports>'),
+('TongHopKetQuaDiemTheoToanKhoaA34ToSo5', '<Reports><Report><Name>TongHopKetQuaDiemTheoToanKhoaA34ToSo5</Name><Fields>
+<Field><Name>Tieu_de_Ten_truong</Name><Section>1</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de1</Name><Section>1</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de2</Name><Section>1</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+<Field><Name>Tieu_de3</Name><Section>1</Section><Text></Text><Left>0</Left><Top>900</Top></Field>
+<Field><Name>lblMa_sv</Name><Section>3</Section><Text>Mã SV</Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>lblHo_ten</Name><Section>3</Section><Text>Họ tên</Text><Left>1000</Left><Top>0</Top></Field>
+<Field><Name>lblTBCHT</Name><Section>3</Section><Text>TBC</Text><Left>20000</Left><Top>0</Top></Field>
+<Field><Name>lblXep_loai</Name><Section>3</Section><Text>Xếp loại</Text><Left>21000</Left><Top>0</Top></Field>
+<Field><Name>Le_trai</Name><Section>3</Section><Text></Text><Left>6034</Left><Top>0</Top><Height>1335</Height><Visible>0</Visible></Field>
+<Field><Name>Do_rong</Name><Section>3</Section><Text></Text><Left>6034</Left><Top>885</Top><Width>7800</Width><Visible>0</Visible></Field>
+<Field><Name>Ma_sv</Name><Section>0</Section><Text>Ma_sv</Text><Calculated>-1</Calculated><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Ho_ten</Name><Section>0</Section><Text>Ho_ten</Text><Calculated>-1</Calculated><Left>1000</Left><Top>0</Top></Field>
+<Field><Name>TBCHT</Name><Section>0</Section><Text>TBCHT10</Text><Calculated>-1</Calculated><Left>20000</Left><Top>0</Top></Field>
+<Field><Name>Xep_loai</Name><Section>0</Section><Text>Xep_loai10</Text><Calculated>-1</Calculated><Left>21000</Left><Top>0</Top></Field>
+<Field><Name>PhanLoaiKetQuaHocTap</Name><Section>2</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>GhiChuTenHocPhan</Name><Section>2</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de_noi_ky</Name><Section>2</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+<Field><Name>Tieu_de_chuc_danh1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>900</Top></Field>
+<Field><Name>Tieu_de_nguoi_ky1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>1200</Top></Field>
+</Fields></Report></Reports>'),
+('TongHopKetQuaDiemTheoToanKhoaA34ToSo6', '<Reports><Report><Name>TongHopKetQuaDiemTheoToanKhoaA34ToSo6</Name><Fields>
+<Field><Name>Tieu_de_Ten_truong</Name><Section>1</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de1</Name><Section>1</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de2</Name><Section>1</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+<Field><Name>Tieu_de3</Name><Section>1</Section><Text></Text><Left>0</Left><Top>900</Top></Field>
+<Field><Name>lblMa_sv</Name><Section>3</Section><Text>Mã SV</Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>lblHo_ten</Name><Section>3</Section><Text>Họ tên</Text><Left>1000</Left><Top>0</Top></Field>
+<Field><Name>lblTBCHT</Name><Section>3</Section><Text>TBC</Text><Left>20000</Left><Top>0</Top></Field>
+<Field><Name>lblXep_loai</Name><Section>3</Section><Text>Xếp loại</Text><Left>21000</Left><Top>0</Top></Field>
+<Field><Name>Le_trai</Name><Section>3</Section><Text></Text><Left>6034</Left><Top>0</Top><Height>1335</Height><Visible>0</Visible></Field>
+<Field><Name>Do_rong</Name><Section>3</Section><Text></Text><Left>6034</Left><Top>885</Top><Width>7800</Width><Visible>0</Visible></Field>
+<Field><Name>Ma_sv</Name><Section>0</Section><Text>Ma_sv</Text><Calculated>-1</Calculated><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Ho_ten</Name><Section>0</Section><Text>Ho_ten</Text><Calculated>-1</Calculated><Left>1000</Left><Top>0</Top></Field>
+<Field><Name>TBCHT</Name><Section>0</Section><Text>TBCHT10</Text><Calculated>-1</Calculated><Left>20000</Left><Top>0</Top></Field>
+<Field><Name>Xep_loai</Name><Section>0</Section><Text>Xep_loai10</Text><Calculated>-1</Calculated><Left>21000</Left><Top>0</Top></Field>
+<Field><Name>PhanLoaiKetQuaHocTap</Name><Section>2</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>GhiChuTenHocPhan</Name><Section>2</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de_noi_ky</Name><Section>2</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+<Field><Name>Tieu_de_chuc_danh1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>900</Top></Field>
+<Field><Name>Tieu_de_nguoi_ky1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>1200</Top></Field>
+</Fields></Report></Reports>')
+ON CONFLICT DO NOTHING;
+
+-- Component-mark and exam-mark sheets of a class (the mark entry and lock windows' prints): titles, a
+-- line a student (the code adds a column a component), the signatures; the classification statistics.
+INSERT INTO svBaoCaoNoiDung (Ten_bao_cao, Noi_dung) VALUES
+('BangChamDiemHocPhanThucHanh', '<Reports><Report><Name>BangChamDiemHocPhanThucHanh</Name><Fields>
+<Field><Name>Tieu_de_Ten_truong</Name><Section>1</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de1</Name><Section>1</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de2</Name><Section>1</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+<Field><Name>Tieu_de3</Name><Section>1</Section><Text></Text><Left>0</Left><Top>900</Top></Field>
+<Field><Name>lblMa_sv</Name><Section>3</Section><Text>Mã SV</Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>lblHo_ten</Name><Section>3</Section><Text>Họ tên</Text><Left>1000</Left><Top>0</Top></Field>
+<Field><Name>Le_trai</Name><Section>3</Section><Text></Text><Left>6034</Left><Top>0</Top><Height>1335</Height><Visible>0</Visible></Field>
+<Field><Name>Do_rong</Name><Section>3</Section><Text></Text><Left>6034</Left><Top>885</Top><Width>7800</Width><Visible>0</Visible></Field>
+<Field><Name>Ma_sv</Name><Section>0</Section><Text>Ma_sv</Text><Calculated>-1</Calculated><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Ho_ten</Name><Section>0</Section><Text>Ho_ten</Text><Calculated>-1</Calculated><Left>1000</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de_noi_ky</Name><Section>2</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de_chuc_danh1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de_nguoi_ky1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+</Fields></Report></Reports>'),
+('BangDiemQuaTrinhBienDong', '<Reports><Report><Name>BangDiemQuaTrinhBienDong</Name><Fields>
+<Field><Name>Tieu_de_Ten_truong</Name><Section>1</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de1</Name><Section>1</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de2</Name><Section>1</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+<Field><Name>Tieu_de3</Name><Section>1</Section><Text></Text><Left>0</Left><Top>900</Top></Field>
+<Field><Name>lblMa_sv</Name><Section>3</Section><Text>Mã SV</Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>lblHo_ten</Name><Section>3</Section><Text>Họ tên</Text><Left>1000</Left><Top>0</Top></Field>
+<Field><Name>Le_trai</Name><Section>3</Section><Text></Text><Left>6034</Left><Top>0</Top><Height>1335</Height><Visible>0</Visible></Field>
+<Field><Name>Do_rong</Name><Section>3</Section><Text></Text><Left>6034</Left><Top>885</Top><Width>7800</Width><Visible>0</Visible></Field>
+<Field><Name>Ma_sv</Name><Section>0</Section><Text>Ma_sv</Text><Calculated>-1</Calculated><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Ho_ten</Name><Section>0</Section><Text>Ho_ten</Text><Calculated>-1</Calculated><Left>1000</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de_noi_ky</Name><Section>2</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de_chuc_danh1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de_nguoi_ky1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+</Fields></Report></Reports>'),
+('BangDiemQuaTrinhBienDongA4Ngang', '<Reports><Report><Name>BangDiemQuaTrinhBienDongA4Ngang</Name><Fields>
+<Field><Name>Tieu_de_Ten_truong</Name><Section>1</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de1</Name><Section>1</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de2</Name><Section>1</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+<Field><Name>Tieu_de3</Name><Section>1</Section><Text></Text><Left>0</Left><Top>900</Top></Field>
+<Field><Name>lblMa_sv</Name><Section>3</Section><Text>Mã SV</Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>lblHo_ten</Name><Section>3</Section><Text>Họ tên</Text><Left>1000</Left><Top>0</Top></Field>
+<Field><Name>Le_trai</Name><Section>3</Section><Text></Text><Left>6034</Left><Top>0</Top><Height>1335</Height><Visible>0</Visible></Field>
+<Field><Name>Do_rong</Name><Section>3</Section><Text></Text><Left>6034</Left><Top>885</Top><Width>7800</Width><Visible>0</Visible></Field>
+<Field><Name>Ma_sv</Name><Section>0</Section><Text>Ma_sv</Text><Calculated>-1</Calculated><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Ho_ten</Name><Section>0</Section><Text>Ho_ten</Text><Calculated>-1</Calculated><Left>1000</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de_noi_ky</Name><Section>2</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de_chuc_danh1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de_nguoi_ky1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+</Fields></Report></Reports>'),
+('BangDiemQuaTrinhNhomThanhPhan', '<Reports><Report><Name>BangDiemQuaTrinhNhomThanhPhan</Name><Fields>
+<Field><Name>Tieu_de_Ten_truong</Name><Section>1</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de1</Name><Section>1</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de2</Name><Section>1</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+<Field><Name>Tieu_de3</Name><Section>1</Section><Text></Text><Left>0</Left><Top>900</Top></Field>
+<Field><Name>lblMa_sv</Name><Section>3</Section><Text>Mã SV</Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>lblHo_ten</Name><Section>3</Section><Text>Họ tên</Text><Left>1000</Left><Top>0</Top></Field>
+<Field><Name>Le_trai</Name><Section>3</Section><Text></Text><Left>6034</Left><Top>0</Top><Height>1335</Height><Visible>0</Visible></Field>
+<Field><Name>Do_rong</Name><Section>3</Section><Text></Text><Left>6034</Left><Top>885</Top><Width>7800</Width><Visible>0</Visible></Field>
+<Field><Name>Ma_sv</Name><Section>0</Section><Text>Ma_sv</Text><Calculated>-1</Calculated><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Ho_ten</Name><Section>0</Section><Text>Ho_ten</Text><Calculated>-1</Calculated><Left>1000</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de_noi_ky</Name><Section>2</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de_chuc_danh1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de_nguoi_ky1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+</Fields></Report></Reports>'),
+('BangDiemQuaTrinhNhomThanhPhanThi', '<Reports><Report><Name>BangDiemQuaTrinhNhomThanhPhanThi</Name><Fields>
+<Field><Name>Tieu_de_Ten_truong</Name><Section>1</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de1</Name><Section>1</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de2</Name><Section>1</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+<Field><Name>Tieu_de3</Name><Section>1</Section><Text></Text><Left>0</Left><Top>900</Top></Field>
+<Field><Name>lblMa_sv</Name><Section>3</Section><Text>Mã SV</Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>lblHo_ten</Name><Section>3</Section><Text>Họ tên</Text><Left>1000</Left><Top>0</Top></Field>
+<Field><Name>Le_trai</Name><Section>3</Section><Text></Text><Left>6034</Left><Top>0</Top><Height>1335</Height><Visible>0</Visible></Field>
+<Field><Name>Do_rong</Name><Section>3</Section><Text></Text><Left>6034</Left><Top>885</Top><Width>7800</Width><Visible>0</Visible></Field>
+<Field><Name>Ma_sv</Name><Section>0</Section><Text>Ma_sv</Text><Calculated>-1</Calculated><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Ho_ten</Name><Section>0</Section><Text>Ho_ten</Text><Calculated>-1</Calculated><Left>1000</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de_noi_ky</Name><Section>2</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de_chuc_danh1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de_nguoi_ky1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+</Fields></Report></Reports>'),
+('BangDiemQuaTrinhNhomThanhPhanThi_MonLT_ThucHanh', '<Reports><Report><Name>BangDiemQuaTrinhNhomThanhPhanThi_MonLT_ThucHanh</Name><Fields>
+<Field><Name>Tieu_de_Ten_truong</Name><Section>1</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de1</Name><Section>1</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de2</Name><Section>1</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+<Field><Name>Tieu_de3</Name><Section>1</Section><Text></Text><Left>0</Left><Top>900</Top></Field>
+<Field><Name>lblMa_sv</Name><Section>3</Section><Text>Mã SV</Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>lblHo_ten</Name><Section>3</Section><Text>Họ tên</Text><Left>1000</Left><Top>0</Top></Field>
+<Field><Name>Le_trai</Name><Section>3</Section><Text></Text><Left>6034</Left><Top>0</Top><Height>1335</Height><Visible>0</Visible></Field>
+<Field><Name>Do_rong</Name><Section>3</Section><Text></Text><Left>6034</Left><Top>885</Top><Width>7800</Width><Visible>0</Visible></Field>
+<Field><Name>Ma_sv</Name><Section>0</Section><Text>Ma_sv</Text><Calculated>-1</Calculated><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Ho_ten</Name><Section>0</Section><Text>Ho_ten</Text><Calculated>-1</Calculated><Left>1000</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de_noi_ky</Name><Section>2</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de_chuc_danh1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de_nguoi_ky1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+</Fields></Report></Reports>'),
+('BangKetQuaDiemQuaTrinhHocPhanLyThuyetNienCheTrungCap', '<Reports><Report><Name>BangKetQuaDiemQuaTrinhHocPhanLyThuyetNienCheTrungCap</Name><Fields>
+<Field><Name>Tieu_de_Ten_truong</Name><Section>1</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de1</Name><Section>1</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de2</Name><Section>1</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+<Field><Name>Tieu_de3</Name><Section>1</Section><Text></Text><Left>0</Left><Top>900</Top></Field>
+<Field><Name>lblMa_sv</Name><Section>3</Section><Text>Mã SV</Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>lblHo_ten</Name><Section>3</Section><Text>Họ tên</Text><Left>1000</Left><Top>0</Top></Field>
+<Field><Name>Le_trai</Name><Section>3</Section><Text></Text><Left>6034</Left><Top>0</Top><Height>1335</Height><Visible>0</Visible></Field>
+<Field><Name>Do_rong</Name><Section>3</Section><Text></Text><Left>6034</Left><Top>885</Top><Width>7800</Width><Visible>0</Visible></Field>
+<Field><Name>Ma_sv</Name><Section>0</Section><Text>Ma_sv</Text><Calculated>-1</Calculated><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Ho_ten</Name><Section>0</Section><Text>Ho_ten</Text><Calculated>-1</Calculated><Left>1000</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de_noi_ky</Name><Section>2</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de_chuc_danh1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de_nguoi_ky1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+</Fields></Report></Reports>'),
+('BangKetQuaDiemQuaTrinhHocPhanLyThuyetThucHanh', '<Reports><Report><Name>BangKetQuaDiemQuaTrinhHocPhanLyThuyetThucHanh</Name><Fields>
+<Field><Name>Tieu_de_Ten_truong</Name><Section>1</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de1</Name><Section>1</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de2</Name><Section>1</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+<Field><Name>Tieu_de3</Name><Section>1</Section><Text></Text><Left>0</Left><Top>900</Top></Field>
+<Field><Name>lblMa_sv</Name><Section>3</Section><Text>Mã SV</Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>lblHo_ten</Name><Section>3</Section><Text>Họ tên</Text><Left>1000</Left><Top>0</Top></Field>
+<Field><Name>Le_trai</Name><Section>3</Section><Text></Text><Left>6034</Left><Top>0</Top><Height>1335</Height><Visible>0</Visible></Field>
+<Field><Name>Do_rong</Name><Section>3</Section><Text></Text><Left>6034</Left><Top>885</Top><Width>7800</Width><Visible>0</Visible></Field>
+<Field><Name>Ma_sv</Name><Section>0</Section><Text>Ma_sv</Text><Calculated>-1</Calculated><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Ho_ten</Name><Section>0</Section><Text>Ho_ten</Text><Calculated>-1</Calculated><Left>1000</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de_noi_ky</Name><Section>2</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de_chuc_danh1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de_nguoi_ky1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+</Fields></Report></Reports>'),
+('BangKetQuaDiemQuaTrinhHocPhanLyThuyetTinChiMotLop', '<Reports><Report><Name>BangKetQuaDiemQuaTrinhHocPhanLyThuyetTinChiMotLop</Name><Fields>
+<Field><Name>Tieu_de_Ten_truong</Name><Section>1</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de1</Name><Section>1</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de2</Name><Section>1</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+<Field><Name>Tieu_de3</Name><Section>1</Section><Text></Text><Left>0</Left><Top>900</Top></Field>
+<Field><Name>lblMa_sv</Name><Section>3</Section><Text>Mã SV</Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>lblHo_ten</Name><Section>3</Section><Text>Họ tên</Text><Left>1000</Left><Top>0</Top></Field>
+<Field><Name>Le_trai</Name><Section>3</Section><Text></Text><Left>6034</Left><Top>0</Top><Height>1335</Height><Visible>0</Visible></Field>
+<Field><Name>Do_rong</Name><Section>3</Section><Text></Text><Left>6034</Left><Top>885</Top><Width>7800</Width><Visible>0</Visible></Field>
+<Field><Name>Ma_sv</Name><Section>0</Section><Text>Ma_sv</Text><Calculated>-1</Calculated><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Ho_ten</Name><Section>0</Section><Text>Ho_ten</Text><Calculated>-1</Calculated><Left>1000</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de_noi_ky</Name><Section>2</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de_chuc_danh1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de_nguoi_ky1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+</Fields></Report></Reports>'),
+('BangKetQuaDiemQuaTrinhHocPhanLyThuyetTinChiMotLopA4Ngang', '<Reports><Report><Name>BangKetQuaDiemQuaTrinhHocPhanLyThuyetTinChiMotLopA4Ngang</Name><Fields>
+<Field><Name>Tieu_de_Ten_truong</Name><Section>1</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de1</Name><Section>1</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de2</Name><Section>1</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+<Field><Name>Tieu_de3</Name><Section>1</Section><Text></Text><Left>0</Left><Top>900</Top></Field>
+<Field><Name>lblMa_sv</Name><Section>3</Section><Text>Mã SV</Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>lblHo_ten</Name><Section>3</Section><Text>Họ tên</Text><Left>1000</Left><Top>0</Top></Field>
+<Field><Name>Le_trai</Name><Section>3</Section><Text></Text><Left>6034</Left><Top>0</Top><Height>1335</Height><Visible>0</Visible></Field>
+<Field><Name>Do_rong</Name><Section>3</Section><Text></Text><Left>6034</Left><Top>885</Top><Width>7800</Width><Visible>0</Visible></Field>
+<Field><Name>Ma_sv</Name><Section>0</Section><Text>Ma_sv</Text><Calculated>-1</Calculated><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Ho_ten</Name><Section>0</Section><Text>Ho_ten</Text><Calculated>-1</Calculated><Left>1000</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de_noi_ky</Name><Section>2</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de_chuc_danh1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de_nguoi_ky1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+</Fields></Report></Reports>'),
+('BangKetQuaDiemQuaTrinhHocPhanLyThuyetTinChiMotLop_chamdiem', '<Reports><Report><Name>BangKetQuaDiemQuaTrinhHocPhanLyThuyetTinChiMotLop_chamdiem</Name><Fields>
+<Field><Name>Tieu_de_Ten_truong</Name><Section>1</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de1</Name><Section>1</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de2</Name><Section>1</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+<Field><Name>Tieu_de3</Name><Section>1</Section><Text></Text><Left>0</Left><Top>900</Top></Field>
+<Field><Name>lblMa_sv</Name><Section>3</Section><Text>Mã SV</Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>lblHo_ten</Name><Section>3</Section><Text>Họ tên</Text><Left>1000</Left><Top>0</Top></Field>
+<Field><Name>Le_trai</Name><Section>3</Section><Text></Text><Left>6034</Left><Top>0</Top><Height>1335</Height><Visible>0</Visible></Field>
+<Field><Name>Do_rong</Name><Section>3</Section><Text></Text><Left>6034</Left><Top>885</Top><Width>7800</Width><Visible>0</Visible></Field>
+<Field><Name>Ma_sv</Name><Section>0</Section><Text>Ma_sv</Text><Calculated>-1</Calculated><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Ho_ten</Name><Section>0</Section><Text>Ho_ten</Text><Calculated>-1</Calculated><Left>1000</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de_noi_ky</Name><Section>2</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de_chuc_danh1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de_nguoi_ky1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+</Fields></Report></Reports>'),
+('BangKetQuaDiemQuaTrinhHocPhanLyThuyetTinChiNhieuLop', '<Reports><Report><Name>BangKetQuaDiemQuaTrinhHocPhanLyThuyetTinChiNhieuLop</Name><Fields>
+<Field><Name>Tieu_de_Ten_truong</Name><Section>1</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de1</Name><Section>1</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de2</Name><Section>1</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+<Field><Name>Tieu_de3</Name><Section>1</Section><Text></Text><Left>0</Left><Top>900</Top></Field>
+<Field><Name>lblMa_sv</Name><Section>3</Section><Text>Mã SV</Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>lblHo_ten</Name><Section>3</Section><Text>Họ tên</Text><Left>1000</Left><Top>0</Top></Field>
+<Field><Name>Le_trai</Name><Section>3</Section><Text></Text><Left>6034</Left><Top>0</Top><Height>1335</Height><Visible>0</Visible></Field>
+<Field><Name>Do_rong</Name><Section>3</Section><Text></Text><Left>6034</Left><Top>885</Top><Width>7800</Width><Visible>0</Visible></Field>
+<Field><Name>Ma_sv</Name><Section>0</Section><Text>Ma_sv</Text><Calculated>-1</Calculated><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Ho_ten</Name><Section>0</Section><Text>Ho_ten</Text><Calculated>-1</Calculated><Left>1000</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de_noi_ky</Name><Section>2</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de_chuc_danh1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de_nguoi_ky1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+</Fields></Report></Reports>'),
+('BangKetQuaDiemQuaTrinhHocPhanLyThuyetTinChiNhieuLop_chamdiem', '<Reports><Report><Name>BangKetQuaDiemQuaTrinhHocPhanLyThuyetTinChiNhieuLop_chamdiem</Name><Fields>
+<Field><Name>Tieu_de_Ten_truong</Name><Section>1</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de1</Name><Section>1</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de2</Name><Section>1</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+<Field><Name>Tieu_de3</Name><Section>1</Section><Text></Text><Left>0</Left><Top>900</Top></Field>
+<Field><Name>lblMa_sv</Name><Section>3</Section><Text>Mã SV</Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>lblHo_ten</Name><Section>3</Section><Text>Họ tên</Text><Left>1000</Left><Top>0</Top></Field>
+<Field><Name>Le_trai</Name><Section>3</Section><Text></Text><Left>6034</Left><Top>0</Top><Height>1335</Height><Visible>0</Visible></Field>
+<Field><Name>Do_rong</Name><Section>3</Section><Text></Text><Left>6034</Left><Top>885</Top><Width>7800</Width><Visible>0</Visible></Field>
+<Field><Name>Ma_sv</Name><Section>0</Section><Text>Ma_sv</Text><Calculated>-1</Calculated><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Ho_ten</Name><Section>0</Section><Text>Ho_ten</Text><Calculated>-1</Calculated><Left>1000</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de_noi_ky</Name><Section>2</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de_chuc_danh1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de_nguoi_ky1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+</Fields></Report></Reports>'),
+('BangKetQuaDiemQuaTrinhHocPhanThucHanhNienChe', '<Reports><Report><Name>BangKetQuaDiemQuaTrinhHocPhanThucHanhNienChe</Name><Fields>
+<Field><Name>Tieu_de_Ten_truong</Name><Section>1</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de1</Name><Section>1</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de2</Name><Section>1</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+<Field><Name>Tieu_de3</Name><Section>1</Section><Text></Text><Left>0</Left><Top>900</Top></Field>
+<Field><Name>lblMa_sv</Name><Section>3</Section><Text>Mã SV</Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>lblHo_ten</Name><Section>3</Section><Text>Họ tên</Text><Left>1000</Left><Top>0</Top></Field>
+<Field><Name>Le_trai</Name><Section>3</Section><Text></Text><Left>6034</Left><Top>0</Top><Height>1335</Height><Visible>0</Visible></Field>
+<Field><Name>Do_rong</Name><Section>3</Section><Text></Text><Left>6034</Left><Top>885</Top><Width>7800</Width><Visible>0</Visible></Field>
+<Field><Name>Ma_sv</Name><Section>0</Section><Text>Ma_sv</Text><Calculated>-1</Calculated><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Ho_ten</Name><Section>0</Section><Text>Ho_ten</Text><Calculated>-1</Calculated><Left>1000</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de_noi_ky</Name><Section>2</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de_chuc_danh1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de_nguoi_ky1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+</Fields></Report></Reports>'),
+('BangKetQuaDiemQuaTrinhHocPhanThucHanhTinChiMotLop', '<Reports><Report><Name>BangKetQuaDiemQuaTrinhHocPhanThucHanhTinChiMotLop</Name><Fields>
+<Field><Name>Tieu_de_Ten_truong</Name><Section>1</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de1</Name><Section>1</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de2</Name><Section>1</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+<Field><Name>Tieu_de3</Name><Section>1</Section><Text></Text><Left>0</Left><Top>900</Top></Field>
+<Field><Name>lblMa_sv</Name><Section>3</Section><Text>Mã SV</Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>lblHo_ten</Name><Section>3</Section><Text>Họ tên</Text><Left>1000</Left><Top>0</Top></Field>
+<Field><Name>Le_trai</Name><Section>3</Section><Text></Text><Left>6034</Left><Top>0</Top><Height>1335</Height><Visible>0</Visible></Field>
+<Field><Name>Do_rong</Name><Section>3</Section><Text></Text><Left>6034</Left><Top>885</Top><Width>7800</Width><Visible>0</Visible></Field>
+<Field><Name>Ma_sv</Name><Section>0</Section><Text>Ma_sv</Text><Calculated>-1</Calculated><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Ho_ten</Name><Section>0</Section><Text>Ho_ten</Text><Calculated>-1</Calculated><Left>1000</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de_noi_ky</Name><Section>2</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de_chuc_danh1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de_nguoi_ky1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+</Fields></Report></Reports>'),
+('BangKetQuaDiemQuaTrinhHocPhanThucHanhTinChiNhieuLop', '<Reports><Report><Name>BangKetQuaDiemQuaTrinhHocPhanThucHanhTinChiNhieuLop</Name><Fields>
+<Field><Name>Tieu_de_Ten_truong</Name><Section>1</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de1</Name><Section>1</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de2</Name><Section>1</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+<Field><Name>Tieu_de3</Name><Section>1</Section><Text></Text><Left>0</Left><Top>900</Top></Field>
+<Field><Name>lblMa_sv</Name><Section>3</Section><Text>Mã SV</Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>lblHo_ten</Name><Section>3</Section><Text>Họ tên</Text><Left>1000</Left><Top>0</Top></Field>
+<Field><Name>Le_trai</Name><Section>3</Section><Text></Text><Left>6034</Left><Top>0</Top><Height>1335</Height><Visible>0</Visible></Field>
+<Field><Name>Do_rong</Name><Section>3</Section><Text></Text><Left>6034</Left><Top>885</Top><Width>7800</Width><Visible>0</Visible></Field>
+<Field><Name>Ma_sv</Name><Section>0</Section><Text>Ma_sv</Text><Calculated>-1</Calculated><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Ho_ten</Name><Section>0</Section><Text>Ho_ten</Text><Calculated>-1</Calculated><Left>1000</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de_noi_ky</Name><Section>2</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de_chuc_danh1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de_nguoi_ky1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+</Fields></Report></Reports>'),
+('ThongKeKetQuaHocTapTheoLop', '<Reports><Report><Name>ThongKeKetQuaHocTapTheoLop</Name><Fields>
+<Field><Name>Tieu_de_Ten_truong</Name><Section>1</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de1</Name><Section>1</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de2</Name><Section>1</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+<Field><Name>Tieu_de3</Name><Section>1</Section><Text></Text><Left>0</Left><Top>900</Top></Field>
+<Field><Name>Tieu_de4</Name><Section>1</Section><Text></Text><Left>0</Left><Top>1200</Top></Field>
+<Field><Name>Tieu_de_noi_ky</Name><Section>2</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de_chuc_danh1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de_nguoi_ky1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+</Fields></Report></Reports>'),
+('ThongKeKetQuaHocTapTheoLopMau2', '<Reports><Report><Name>ThongKeKetQuaHocTapTheoLopMau2</Name><Fields>
+<Field><Name>Tieu_de_Ten_truong</Name><Section>1</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de1</Name><Section>1</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de2</Name><Section>1</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+<Field><Name>Tieu_de3</Name><Section>1</Section><Text></Text><Left>0</Left><Top>900</Top></Field>
+<Field><Name>Tieu_de4</Name><Section>1</Section><Text></Text><Left>0</Left><Top>1200</Top></Field>
+<Field><Name>Tieu_de_noi_ky</Name><Section>2</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de_chuc_danh1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de_nguoi_ky1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+</Fields></Report></Reports>'),
+('ThongKeKetQuaHocTapTheoLopMau3', '<Reports><Report><Name>ThongKeKetQuaHocTapTheoLopMau3</Name><Fields>
+<Field><Name>Tieu_de_Ten_truong</Name><Section>1</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de1</Name><Section>1</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de2</Name><Section>1</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+<Field><Name>Tieu_de3</Name><Section>1</Section><Text></Text><Left>0</Left><Top>900</Top></Field>
+<Field><Name>Tieu_de4</Name><Section>1</Section><Text></Text><Left>0</Left><Top>1200</Top></Field>
+<Field><Name>Tieu_de_noi_ky</Name><Section>2</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de_chuc_danh1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de_nguoi_ky1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+</Fields></Report></Reports>'),
+('ThongKeKetQuaHocTapTheoLopMau4', '<Reports><Report><Name>ThongKeKetQuaHocTapTheoLopMau4</Name><Fields>
+<Field><Name>Tieu_de_Ten_truong</Name><Section>1</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de1</Name><Section>1</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de2</Name><Section>1</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+<Field><Name>Tieu_de3</Name><Section>1</Section><Text></Text><Left>0</Left><Top>900</Top></Field>
+<Field><Name>Tieu_de4</Name><Section>1</Section><Text></Text><Left>0</Left><Top>1200</Top></Field>
+<Field><Name>Tieu_de_noi_ky</Name><Section>2</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de_chuc_danh1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de_nguoi_ky1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+</Fields></Report></Reports>')
+ON CONFLICT DO NOTHING;
