@@ -23,19 +23,17 @@ Public Class MarksTests
                 frm.TreeViewLop.Load_TreeView()
                 AccountTests.SelectClass(frm.TreeViewLop, lop)
                 frm.cmbMonHoc.SelectedIndex = 0
-                StandIns.SetCell(frm.grdViewDiem, "Ma_sv", "SV950", "Chon", True)
+                StandIns.ClickCell(frm.grdViewDiem, "Ma_sv", "SV950", "Chon")
                 StandIns.Click(frm.cmdLock)
                 states.Add(CBool(Db.Scalar("SELECT Locked FROM svDiemThi WHERE ID_diem = @d", Db.P("@d", diem))))
-                StandIns.SetCell(frm.grdViewDiem, "Ma_sv", "SV950", "Chon", True)
+                StandIns.ClickCell(frm.grdViewDiem, "Ma_sv", "SV950", "Chon")
                 StandIns.Click(frm.cmdUnLock)
                 states.Add(CBool(Db.Scalar("SELECT Locked FROM svDiemThi WHERE ID_diem = @d", Db.P("@d", diem))))
                 frm.Close()
                 Return d.Messages
             End Using
         End Function)
-        ' (Mono's grid fails to paint the icon column while the lock's message is up, which may end that
-        ' message early; the stored state is what counts.)
-        Assert.Contains("Đã mở khóa điểm thành công !", msgs)
+        Assert.Equal({"Đã khoá điểm thành công !", "Đã mở khóa điểm thành công !"}, msgs)
         Assert.Equal({True, False}, states)
     End Sub
 End Class

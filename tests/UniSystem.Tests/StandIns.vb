@@ -112,33 +112,6 @@ Public NotInheritable Class StandIns
         Throw New Exception("no row with " & Field & " = " & Value.ToString)
     End Sub
 
-    ''' <summary>Sets column Field of the row whose KeyField holds Key, with the grid's current
-    ''' cell on another column (the grids edit on enter, so a current cell keeps its own value).</summary>
-    Public Shared Sub SetCell(ByVal grd As DataGridView, ByVal KeyField As String, ByVal Key As Object, ByVal Field As String, ByVal Value As Object)
-        Dim dv As DataView = CType(grd.DataSource, DataView)
-        Dim other As DataGridViewColumn = grd.Columns.Cast(Of DataGridViewColumn).FirstOrDefault(Function(c) c.Visible AndAlso TypeOf c Is DataGridViewTextBoxColumn AndAlso Not String.Equals(c.DataPropertyName, Field, StringComparison.OrdinalIgnoreCase))
-        For i As Integer = 0 To dv.Count - 1
-            If dv(i)(KeyField).ToString = Key.ToString Then
-                Try
-                    grd.CurrentCell = If(other Is Nothing, Nothing, grd.Rows(i).Cells(other.Index))
-                Catch ex As ArgumentOutOfRangeException
-                    ' Mono's grid keeps a current cell of the rows it showed before its columns were rebuilt.
-                End Try
-                grd.EndEdit()
-                dv(i)(Field) = Value
-                dv(i).EndEdit()
-                Return
-            End If
-        Next
-        Throw New Exception("no row with " & KeyField & " = " & Key.ToString)
-    End Sub
-
-    ''' <summary>Ends the edit of the grid's current row, as moving off it does.</summary>
-    Public Shared Sub Commit(ByVal grd As DataGridView)
-        grd.EndEdit()
-        grd.BindingContext(grd.DataSource).EndCurrentEdit()
-    End Sub
-
     ''' <summary>The messages the last mail to Email holds (subject and body decoded).</summary>
     Public Shared Function LastMailTo(ByVal Email As String) As String
         For Each f As String In Directory.GetFiles(MailFolder, "*.eml").OrderByDescending(Function(x) File.GetLastWriteTime(x))
