@@ -60,4 +60,5 @@ ini "$RUN" ""
 export MONO_PATH
 [ -z "${DISPLAY:-}" ] && start_xvfb
 export MONO_IOMAP=all LD_LIBRARY_PATH=$ROOT/stubs/kernel32:${LD_LIBRARY_PATH:-}
-cd "$APP" && mono EvreNiaMain.exe
+# The programs run under the users' regional settings, vi-VN (day-first dates, decimal comma).
+cd "$APP" && LANG=vi_VN.UTF-8 mono EvreNiaMain.exe

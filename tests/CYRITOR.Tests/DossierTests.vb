@@ -30,11 +30,10 @@ Public Class DossierTests
         Return CInt(Db.Scalar("SELECT ID_can_bo FROM hrHoSoChinh WHERE Ma_can_bo = @Ma", Db.P("@Ma", Ma_can_bo)))
     End Function
 
-    ''' <summary>Runs fn on the UI thread under the day-first culture of the program's users, answering the dialogs it opens.</summary>
+    ''' <summary>Runs fn on the UI thread (under the users' day-first culture, which tests/run gives the process), answering the dialogs it opens.</summary>
     Friend Shared Function Run(ByVal fn As Action(Of DialogCloser)) As List(Of String)
         Return Ui.Run(Function()
                           Dim old As CultureInfo = Thread.CurrentThread.CurrentCulture
-                          Thread.CurrentThread.CurrentCulture = New CultureInfo("vi-VN")
                           Try
                               Using d As New DialogCloser()
                                   fn(d)

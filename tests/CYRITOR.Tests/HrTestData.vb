@@ -23,11 +23,10 @@ Public NotInheritable Class HrTestData
         Ui.Run(Sub() mdlCommon.AutoLogin("admin"))
     End Sub
 
-    ''' <summary>Ui.Run under the day-first culture the program has on its users' machines.</summary>
+    ''' <summary>Ui.Run (under the day-first culture of the users' machines, which tests/run gives the process).</summary>
     Public Shared Function Run(Of T)(ByVal fn As Func(Of T)) As T
         Return Ui.Run(Function()
                           Dim old As CultureInfo = Thread.CurrentThread.CurrentCulture
-                          Thread.CurrentThread.CurrentCulture = New CultureInfo("vi-VN")
                           Try
                               Return fn()
                           Finally

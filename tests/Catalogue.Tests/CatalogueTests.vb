@@ -115,7 +115,7 @@ Public Class CatalogueTests
                                   Ctl(Of TextBox)(frm, "txtTen_chuc_vu").Text = "Phó khoa"
                                   Ctl(Of TextBox)(frm, "txtHe_so_phu_cap_chuc_vu").Text = "x"
                                   Click(frm, "cmdSave")
-                                  Ctl(Of TextBox)(frm, "txtHe_so_phu_cap_chuc_vu").Text = "0.4"
+                                  Ctl(Of TextBox)(frm, "txtHe_so_phu_cap_chuc_vu").Text = "0,4"
                                   Click(frm, "cmdSave")
                                   frm.Dispose()
                                   Return d.Messages

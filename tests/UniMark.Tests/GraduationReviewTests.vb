@@ -207,7 +207,7 @@ Public Class ThesisReviewTests
                                                      f.cmbNam_hoc_xet.Text = "2027-2028"
                                                      ' A thesis from 8 (3.2 on the 4 scale), the exam from 5 (2.0), no failed subject for either.
                                                      f.txtTBCHT10_do_an_khoa_luan.Text = "8"
-                                                     f.txtTBCHT4_do_an_khoa_luan.Text = "3.2"
+                                                     f.txtTBCHT4_do_an_khoa_luan.Text = "3,2"
                                                      f.txtTBCHT10_thi_tot_nghiep.Text = "5"
                                                      f.txtTBCHT4_thi_tot_nghiep.Text = "2"
                                                      f.chkKhong_no_hoc_phan_do_an_khoa_luan.Checked = True

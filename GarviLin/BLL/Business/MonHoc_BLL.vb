@@ -52,7 +52,7 @@ Namespace GarviLin.BLL.Business
                 With dt.Rows(0)
                     o.ID_mon = CInt(.Item("ID_mon")) : o.Ky_hieu = .Item("Ky_hieu").ToString() : o.Ten_mon = .Item("Ten_mon").ToString()
                     o.Ten_tieng_anh = .Item("Ten_tieng_anh").ToString() : o.ID_bm = CInt(.Item("ID_bm")) : o.ID_he = CInt(.Item("ID_he"))
-                    o.So_hoc_trinh = Val(.Item("So_hoc_trinh").ToString())
+                    o.So_hoc_trinh = Val(Convert.ToString(.Item("So_hoc_trinh"), Globalization.CultureInfo.InvariantCulture))
                     o.Chat_luong_cao = CInt(.Item("Chat_luong_cao")) <> 0 : o.HP_thuc_hanh = CInt(.Item("HP_thuc_hanh")) <> 0 : o.Mon_chung_chi = CInt(.Item("Mon_chung_chi")) <> 0
                 End With
             End If

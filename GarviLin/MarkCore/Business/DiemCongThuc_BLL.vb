@@ -64,7 +64,7 @@ Namespace GarviLin.MarkCore.Business
             Dim b As New Dictionary(Of String, Double)(StringComparer.OrdinalIgnoreCase)
             If dvThanhPhan IsNot Nothing Then
                 For i As Integer = 0 To dvThanhPhan.Count - 1
-                    b(dvThanhPhan(i)("Ky_hieu").ToString()) = Val(dvThanhPhan(i)("Du_lieu_test").ToString())
+                    b(dvThanhPhan(i)("Ky_hieu").ToString()) = Val(Convert.ToString(dvThanhPhan(i)("Du_lieu_test"), Globalization.CultureInfo.InvariantCulture))
                 Next
             End If
             For Each n As String In New String() {"THI", "TH", "TBCBP"}

@@ -122,7 +122,7 @@ Namespace GarviLin.MarkCore.Business
                     Dim hp As Double = CDbl(d(0)("TBCHP"))
                     If Tung_hoc_phan AndAlso hp < Diem_hoc_phan Then ly_do.Add(d(0)("Ky_hieu").ToString() & " < " & Diem_hoc_phan.ToString(CultureInfo.InvariantCulture))
                     tong += hp * CDbl(d(0)("So_hoc_trinh"))
-                    tong4 += Val(d(0)("Diem_so").ToString()) * CDbl(d(0)("So_hoc_trinh"))
+                    tong4 += Val(Convert.ToString(d(0)("Diem_so"), CultureInfo.InvariantCulture)) * CDbl(d(0)("So_hoc_trinh"))
                     tc += CDbl(d(0)("So_hoc_trinh"))
                 Next
                 Dim tb As Double = If(tc > 0, QuyCheDiem.Lam_tron(tong / tc, mQuyChe.TBCHT_tot_nghiep_lam_tron), 0)
@@ -161,7 +161,7 @@ Namespace GarviLin.MarkCore.Business
                 Dim ID_dt As Integer = CInt(Val(sv("ID_dt").ToString()))
                 Dim diem() As DataRow = dtDiem.Select("ID_sv=" & sv("ID_sv").ToString())
                 Dim kq As Dictionary(Of String, Object) = mTongHop.Tinh_trung_binh(diem)
-                Dim tb As Double = Val(kq(If(thang = 10, "TBCHT10", "TBCHT4")).ToString())
+                Dim tb As Double = Val(Convert.ToString(kq(If(thang = 10, "TBCHT10", "TBCHT4")), CultureInfo.InvariantCulture))
                 If CDbl(kq("So_tin_chi_no")) > 0 Then ly_do.Add("Nợ " & kq("So_mon_no").ToString() & " học phần")
                 Dim dtThieu As DataTable = UDB.SelectTable("SELECT m.Ky_hieu FROM svChuongTrinhDaoTaoChiTiet c INNER JOIN svMonHoc m ON m.ID_mon=c.ID_mon WHERE c.ID_dt=@ID_dt AND c.Tu_chon=0 " & _
                     "AND NOT EXISTS (SELECT 1 FROM svDiem d WHERE d.ID_sv=@ID_sv AND d.ID_mon=c.ID_mon AND d.Dat=1)", P("@ID_dt", ID_dt), P("@ID_sv", sv("ID_sv")))

@@ -140,11 +140,11 @@ Namespace GarviLin.MarkCore.Business
                 nr("ID_lop") = If(IsDBNull(sv("ID_lop")), 0, sv("ID_lop")) : nr("Ten_lop") = sv("Ten_lop")
                 nr("Hoc_ky") = Hoc_ky : nr("Nam_hoc") = Nam_hoc
                 If Nganh2 Then nr("ID_dt2") = sv("ID_dt")
-                nr("TBC_ky_xet") = Val(kqKy("TBCHT4").ToString())
-                nr("TBCHT10") = Val(kqKy("TBCHT10").ToString())
-                nr("TBCTK") = Val(kqTK("TBCHT4").ToString())
-                nr("TBCTL") = Val(kqTL("TBCHT4").ToString())
-                nr("TBCTL10") = Val(kqTL("TBCHT10").ToString())
+                nr("TBC_ky_xet") = Val(Convert.ToString(kqKy("TBCHT4"), CultureInfo.InvariantCulture))
+                nr("TBCHT10") = Val(Convert.ToString(kqKy("TBCHT10"), CultureInfo.InvariantCulture))
+                nr("TBCTK") = Val(Convert.ToString(kqTK("TBCHT4"), CultureInfo.InvariantCulture))
+                nr("TBCTL") = Val(Convert.ToString(kqTL("TBCHT4"), CultureInfo.InvariantCulture))
+                nr("TBCTL10") = Val(Convert.ToString(kqTL("TBCHT10"), CultureInfo.InvariantCulture))
                 ' Failed credits: subjects not passed in any attempt.
                 nr("Tong_so_tin_chi_no") = CDbl(kqTK("So_tin_chi_no"))
                 Dim nk As String = ""

@@ -172,7 +172,7 @@ Namespace GarviLin.MarkCore.Business
                 P("@ID_diem", ID_diem), P("@Lan_hoc", mLan_hoc), P("@Hoc_ky", mHoc_ky), P("@Nam_hoc", mNam_hoc))
             Dim so_tiet As Double = mSo_hoc_trinh * mQuyChe.ThamSo("So_tiet_tin_chi")
             If dd.Rows.Count > 0 Then
-                Dim nghi As Double = Val(dd.Rows(0)("So_tiet_nghi").ToString()) + Val(dd.Rows(0)("So_tiet_nghi_TH").ToString())
+                Dim nghi As Double = Val(Convert.ToString(dd.Rows(0)("So_tiet_nghi"), CultureInfo.InvariantCulture)) + Val(Convert.ToString(dd.Rows(0)("So_tiet_nghi_TH"), CultureInfo.InvariantCulture))
                 If so_tiet > 0 AndAlso mQuyChe.ThamSo("Phan_tram_nghi_toi_da") > 0 AndAlso nghi * 100 / so_tiet > mQuyChe.ThamSo("Phan_tram_nghi_toi_da") Then ly_do.Add("Nghỉ quá số tiết quy định")
                 If CInt(dd.Rows(0)("Thieu_bai_thuc_hanh")) <> 0 Then ly_do.Add("Thiếu bài thực hành")
                 If CInt(dd.Rows(0)("Khong_thi_lan")) <> 0 Then ly_do.Add("Không được thi")

@@ -235,13 +235,13 @@ Namespace GarviLin.MarkCore.Business
             If dt.Rows.Count = 0 Then
                 dt = Query("SELECT So_hoc_trinh, COALESCE(HP_thuc_hanh,0) AS Mon_thuc_hanh FROM svMonHoc WHERE ID_mon=@ID_mon", P("@ID_mon", mID_mon))
                 If dt.Rows.Count > 0 Then
-                    mSo_hoc_trinh = Val(dt.Rows(0)("So_hoc_trinh").ToString())
+                    mSo_hoc_trinh = Val(Convert.ToString(dt.Rows(0)("So_hoc_trinh"), Globalization.CultureInfo.InvariantCulture))
                     mMon_thuc_hanh = CInt(dt.Rows(0)("Mon_thuc_hanh")) <> 0
                 End If
                 Exit Sub
             End If
             With dt.Rows(0)
-                mSo_hoc_trinh = Val(.Item("So_hoc_trinh").ToString())
+                mSo_hoc_trinh = Val(Convert.ToString(.Item("So_hoc_trinh"), Globalization.CultureInfo.InvariantCulture))
                 mMon_thuc_hanh = CInt(.Item("Mon_thuc_hanh")) <> 0
                 mMon_ly_thuyet_thuc_hanh = CInt(.Item("Mon_ly_thuyet_thuc_hanh")) <> 0
                 mMon_tot_nghiep = CInt(.Item("Mon_tot_nghiep")) <> 0
@@ -269,7 +269,7 @@ Namespace GarviLin.MarkCore.Business
                 o.ID_thanh_phan = CInt(r("ID_thanh_phan"))
                 o.Ky_hieu = r("Ky_hieu").ToString()
                 o.Ten_thanh_phan = r("Ten_thanh_phan").ToString()
-                o.Ty_le = Val(r("Ty_le").ToString())
+                o.Ty_le = Val(Convert.ToString(r("Ty_le"), Globalization.CultureInfo.InvariantCulture))
                 o.Nhom_thanh_phan = CInt(Val(Cot(r, "Nhom_thanh_phan")))
                 o.Ty_le_nhom = Val(Cot(r, "Ty_le_nhom"))
                 o.Chuyen_can = Val(Cot(r, "Chuyen_can")) <> 0
@@ -280,9 +280,9 @@ Namespace GarviLin.MarkCore.Business
                 If dtLuu.Rows.Count > 0 Then
                     o.Checked = luu.Length > 0
                     If luu.Length > 0 Then
-                        o.Ty_le = Val(luu(0)("Ty_le").ToString())
+                        o.Ty_le = Val(Convert.ToString(luu(0)("Ty_le"), Globalization.CultureInfo.InvariantCulture))
                         o.Nhom_thanh_phan = CInt(Val(luu(0)("Nhom_thanh_phan").ToString()))
-                        o.Ty_le_nhom = Val(luu(0)("Ty_le_nhom").ToString())
+                        o.Ty_le_nhom = Val(Convert.ToString(luu(0)("Ty_le_nhom"), Globalization.CultureInfo.InvariantCulture))
                     End If
                 End If
                 mThanhPhan.Add(o)

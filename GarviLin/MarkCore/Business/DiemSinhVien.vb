@@ -79,8 +79,8 @@ Namespace GarviLin.MarkCore.Business
             Dim th As New DiemTongHop(mID_he, "")
             Dim kq As Dictionary(Of String, Object) = th.Tinh_trung_binh(dt.Select())
             mTongKet = New DiemTongKet
-            mTongKet.TBCHT10 = Val(kq("TBCHT10").ToString())
-            mTongKet.TBCHT4 = Val(kq("TBCHT4").ToString())
+            mTongKet.TBCHT10 = Val(Convert.ToString(kq("TBCHT10"), Globalization.CultureInfo.InvariantCulture))
+            mTongKet.TBCHT4 = Val(Convert.ToString(kq("TBCHT4"), Globalization.CultureInfo.InvariantCulture))
             mTongKet.Xep_loai10 = kq("Xep_loai10").ToString()
             mTongKet.Xep_loai4 = kq("Xep_loai4").ToString()
             mTongKet.Tong_so_hoc_trinh = CDbl(kq("Tong_so_tin_chi_dang_ky"))
@@ -92,8 +92,8 @@ Namespace GarviLin.MarkCore.Business
                 If CInt(r("So_lan_hoc")) > 1 Then mTongKet.Tong_so_mon_hoc_lai += 1
             Next
             Dim tl As Dictionary(Of String, Object) = th.Tinh_trung_binh(dat.ToArray())
-            mTongKet.TBCHT4_tich_luy = Val(tl("TBCHT4").ToString())
-            mTongKet.TBCHT10_tich_luy = Val(tl("TBCHT10").ToString())
+            mTongKet.TBCHT4_tich_luy = Val(Convert.ToString(tl("TBCHT4"), Globalization.CultureInfo.InvariantCulture))
+            mTongKet.TBCHT10_tich_luy = Val(Convert.ToString(tl("TBCHT10"), Globalization.CultureInfo.InvariantCulture))
             mTongKet.Tong_so_hoc_trinh_tich_luy = CDbl(tl("Tong_so_tin_chi_tich_luy"))
             mTongKet.Xep_hang = If(mQuyChe.Xep_loai_tot_nghiep_theo_thang_diem = 10, mQuyChe.Xep_loai(mTongKet.TBCHT10_tich_luy, 10), mQuyChe.Xep_loai(mTongKet.TBCHT4_tich_luy, 4))
             dt.DefaultView.Sort = "Ky_thu, Nam_hoc, Hoc_ky, Ten_mon"

@@ -35,7 +35,7 @@ Namespace GarviLin.MarkCore.Business
                 o.ID_thanh_phan = CInt(r("ID_thanh_phan"))
                 o.Ky_hieu = r("Ky_hieu").ToString()
                 o.Ten_thanh_phan = r("Ten_thanh_phan").ToString()
-                o.Ty_le = Val(r("Ty_le").ToString())
+                o.Ty_le = Val(Convert.ToString(r("Ty_le"), CultureInfo.InvariantCulture))
                 o.Checked = True
                 mThanhPhan.Add(o)
             Next
@@ -157,7 +157,7 @@ Namespace GarviLin.MarkCore.Business
                 Dim d As Double = CDbl(r("TBCHP"))
                 tc += so_tc
                 tong10 += d * so_tc
-                tong4 += Val(r("Diem_so").ToString()) * so_tc
+                tong4 += Val(Convert.ToString(r("Diem_so"), CultureInfo.InvariantCulture)) * so_tc
                 If mQuyChe.Dat(d) Then
                     tc_dat += so_tc
                 Else
@@ -259,9 +259,9 @@ Namespace GarviLin.MarkCore.Business
                     If Not dt.Columns.Contains(ma) Then Continue For
                     Dim d10 As String = CDbl(r("TBCHP")).ToString("0.0", CultureInfo.InvariantCulture)
                     Select Case Thang_diem
-                        Case 1 : sv(ma) = Val(r("Diem_so").ToString()).ToString("0.0", CultureInfo.InvariantCulture)
+                        Case 1 : sv(ma) = Val(Convert.ToString(r("Diem_so"), CultureInfo.InvariantCulture)).ToString("0.0", CultureInfo.InvariantCulture)
                         Case 2 : sv(ma) = r("Diem_chu").ToString()
-                        Case 3 : sv(ma) = d10 & " | " & Val(r("Diem_so").ToString()).ToString("0.0", CultureInfo.InvariantCulture) & " | " & r("Diem_chu").ToString()
+                        Case 3 : sv(ma) = d10 & " | " & Val(Convert.ToString(r("Diem_so"), CultureInfo.InvariantCulture)).ToString("0.0", CultureInfo.InvariantCulture) & " | " & r("Diem_chu").ToString()
                         Case Else : sv(ma) = d10
                     End Select
                 Next
@@ -291,7 +291,7 @@ Namespace GarviLin.MarkCore.Business
                 Dim bt() As DataRow = dtThuong.Select("ID_sv=" & sv("ID_sv").ToString())
                 If bt.Length > 0 Then sv("Diem_thuong") = bt(0)("Diem") : sv("Diem_thuong_toan_khoa") = bt(0)("Diem") : sv("Ly_do_thuong") = bt(0)("Ly_do") : sv("Noi_dung_diem_thuong") = bt(0)("Ly_do")
                 For Each x As DataRow In dtXH.Rows
-                    If dtXH.Columns.Contains("Tu_tin_chi") AndAlso CDbl(tl("Tong_so_tin_chi_tich_luy")) >= Val(x("Tu_tin_chi").ToString()) AndAlso CDbl(tl("Tong_so_tin_chi_tich_luy")) < Val(x("Den_tin_chi").ToString()) Then
+                    If dtXH.Columns.Contains("Tu_tin_chi") AndAlso CDbl(tl("Tong_so_tin_chi_tich_luy")) >= Val(Convert.ToString(x("Tu_tin_chi"), CultureInfo.InvariantCulture)) AndAlso CDbl(tl("Tong_so_tin_chi_tich_luy")) < Val(x("Den_tin_chi").ToString()) Then
                         sv("Xep_hang") = x("Xep_hang") : sv("Nam_dao_tao") = x("Nam_thu")
                     End If
                 Next

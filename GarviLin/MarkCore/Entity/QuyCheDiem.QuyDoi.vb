@@ -22,7 +22,7 @@ Namespace GarviLin.MarkCore.Entity
             Dim co_qc As Boolean = dt.Columns.Contains("Quy_che")
             Dim rieng As Boolean = co_qc AndAlso dt.Select("Quy_che=" & Quy_che).Length > 0 AndAlso Quy_che <> 0
             For Each r As DataRow In dt.Select("Tu_diem IS NOT NULL", "Tu_diem DESC")
-                If Thang_diem > 0 AndAlso dt.Columns.Contains("Thang_diem") AndAlso Val(r("Thang_diem").ToString()) <> Thang_diem Then Continue For
+                If Thang_diem > 0 AndAlso dt.Columns.Contains("Thang_diem") AndAlso Val(Convert.ToString(r("Thang_diem"), Globalization.CultureInfo.InvariantCulture)) <> Thang_diem Then Continue For
                 If co_qc Then
                     Dim qc As Integer = CInt(Val(r("Quy_che").ToString()))
                     If rieng AndAlso qc <> Quy_che Then Continue For
