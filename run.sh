@@ -34,20 +34,17 @@ ini() {
         "$DATA_PORT" "$UPDATE_PORT" "$2" > "$1/EvreniaSetup.ini"
     ln -sf EvreniaSetup.ini "$1/EvreNiaSetup.ini"
 }
-# The launcher starts the programs as <its folder>\UniMark\UniMark.exe: under Mono such a child
-# finds its folder from ExecutablePath, but takes the launcher's parent folder as its base
-# directory, where it looks for its settings and UUpdater.exe, and finds no assembly by probing.
-# So the launcher runs from run/evrenia, the children's base directory run/ gets the settings and
-# the updater, and MONO_PATH names every program folder.
+# The launcher runs from run/evrenia and starts each program from its folder there (a link under the
+# mixed-case name it starts, to the lower-case folder the program looks its settings up under); each
+# program folder holds its settings (RunFile: the program, which the updater restarts) and UUpdater.exe.
 APP=$RUN/evrenia
-MONO_PATH=$APP
 # program folder (lower case), the name the launcher starts it under, its build output, its exe
 place() {
     local dir=$APP/$1 out
     out=$(dirname "$(find "$ROOT/$3" -name "$4" -path "*$BIN/*" 2>/dev/null | head -1)")
     [ -f "$out/$4" ] || return 0
     mkdir -p "$dir"; cp -r "$out"/. "$dir"/
-    [ -n "$2" ] && ln -sfn "$1" "$APP/$2" && MONO_PATH=$MONO_PATH:$dir
+    [ -n "$2" ] && ln -sfn "$1" "$APP/$2"
     [ -f "$ROOT/003_UnionUpdate/src/$BIN/Debug/UUpdater.exe" ] && cp "$ROOT"/003_UnionUpdate/src/$BIN/Debug/UUpdater.exe "$dir"/
     ini "$dir" "$4"
 }
@@ -55,9 +52,6 @@ place . "" 001_EvreNiaMain/src EvreNiaMain.exe
 place unisystem UniSystem 002_UniSystem/src UniSystem.exe
 place unimark UniMark 004_UniMark/src UniMark.exe
 place cyritor CyriTor 006_CYRITOR/src CYRITOR.exe
-ini "$RUN" ""
-[ -f "$ROOT/003_UnionUpdate/src/$BIN/Debug/UUpdater.exe" ] && cp "$ROOT"/003_UnionUpdate/src/$BIN/Debug/UUpdater.exe "$RUN"/
-export MONO_PATH
 [ -z "${DISPLAY:-}" ] && start_xvfb
 export MONO_IOMAP=all LD_LIBRARY_PATH=$ROOT/stubs/kernel32:${LD_LIBRARY_PATH:-}
 # The programs run under the users' regional settings, vi-VN (day-first dates, decimal comma).

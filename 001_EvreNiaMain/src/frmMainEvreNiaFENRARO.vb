@@ -64,7 +64,7 @@ Public Class frmMainEvreNiaFENRARO
                 Case 4
                     Process.Start(StartupPath + "\UniFees\UniFees.exe", mdlCommon.gobjUser.UserName)
                 Case 5
-                    Process.Start(StartupPath + "\UniMark\UniMark.exe", mdlCommon.gobjUser.UserName)
+                    Process.Start((StartupPath + "\UniMark\UniMark.exe").Replace("\"c, IO.Path.DirectorySeparatorChar), mdlCommon.gobjUser.UserName)
                 Case 6
                     Process.Start(StartupPath + "\UniSchedule\UniSchedule.exe", mdlCommon.gobjUser.UserName)
                 Case 7
@@ -80,7 +80,7 @@ Public Class frmMainEvreNiaFENRARO
                     End If
                     Process.Start(strUrl)
                 Case 9
-                    Process.Start(StartupPath + "\CyriTor\CYRITOR.exe", mdlCommon.gobjUser.UserName)
+                    Process.Start((StartupPath + "\CyriTor\CYRITOR.exe").Replace("\"c, IO.Path.DirectorySeparatorChar), mdlCommon.gobjUser.UserName)
 
                 Case 10
                     Dim strUrl As String = obj.Load_PhanHe_URL("UniQA")
@@ -89,7 +89,7 @@ Public Class frmMainEvreNiaFENRARO
                     End If
                     Process.Start(strUrl)
                 Case 11
-                    Process.Start(StartupPath + "\UniSystem\UniSystem.exe", mdlCommon.gobjUser.UserName)
+                    Process.Start((StartupPath + "\UniSystem\UniSystem.exe").Replace("\"c, IO.Path.DirectorySeparatorChar), mdlCommon.gobjUser.UserName)
             End Select
 
         Catch ex As Exception

@@ -146,4 +146,75 @@ Public Class LauncherTests
         Assert.Single(msgs)
         Assert.True(rows >= 4)
     End Sub
+
+    ''' <summary>
+    ''' The UniSystem tile starts the program from its folder (laid out as the start script does); it finds
+    ''' a newer version and starts the updater beside it. Cập nhật fetches the files into that folder, writes
+    ''' the version where the program reads it and starts the program again, which goes to its login.
+    ''' </summary>
+    <Fact>
+    Public Sub TileProgramIsUpdatedAndRestartedOnTheNewVersion()
+        Dim here As String = Directory.GetCurrentDirectory(), prog As String = Path.Combine(here, "unisystem"), srv As String = Path.Combine(here, "capnhat")
+        Directory.CreateDirectory(prog) : Directory.CreateDirectory(srv)
+        For Each f As String In Directory.GetFiles(AppDomain.CurrentDomain.BaseDirectory).Where(Function(x) Not x.EndsWith(".ini"))
+            File.Copy(f, Path.Combine(prog, Path.GetFileName(f)), True)
+        Next
+        Process.Start("ln", "-sfn unisystem """ & Path.Combine(here, "UniSystem") & """").WaitForExit()
+        Process.Start("ln", "-sf EvreniaSetup.ini """ & Path.Combine(prog, "EvreNiaSetup.ini") & """").WaitForExit()
+        For Each n As String In {"EvreniaServerUpdate.txt", "EvreNiaServerUpdate.txt"}
+            File.WriteAllText(Path.Combine(srv, n), "[EVRENIA_UPDATE]" & vbLf & "VersionID=2" & vbLf & "file0=uu_moi.txt" & vbLf)
+        Next
+        File.WriteAllText(Path.Combine(srv, "uu_moi.txt"), "phien ban 2")
+        Dim port As Integer = New Random().Next(30000, 40000)
+        Dim server As Process = Process.Start(New ProcessStartInfo("python3", "-m http.server " & port & " --bind 127.0.0.1 --directory """ & srv & """") With {.UseShellExecute = False, .RedirectStandardError = True})
+        Dim ini As String = Path.Combine(prog, "EvreniaSetup.ini")
+        TestEnv.WriteIni(ini)
+        Dim setup As New IniFile(ini)
+        setup.WriteValue("EVRENIA_UPDATE", "URL", "http://127.0.0.1:" & port)
+        setup.WriteValue("EVRENIA_UPDATE", "RunFile", "UniSystem.exe")
+        Dim windows = Function(name As String) X("search", "--name", "^" & name & "$").Split({vbLf}, StringSplitOptions.RemoveEmptyEntries)
+        Try
+            Threading.Thread.Sleep(1000)
+            Ui.Run(Sub()
+                       Using d As New DialogCloser()
+                           Dim frm = OpenMain(d)
+                           frm.ListView1.Items(11).Selected = True
+                           GetType(frmMainEvreNiaFENRARO).GetMethod("trvChuc_nang_DoubleClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(frm, {frm.ListView1, EventArgs.Empty})
+                           frm.Dispose()
+                       End Using
+                   End Sub)
+            ' xdotool matches names byte by byte: accented letters stand as ".+".
+            For Each caption As String In {"&C.+p nh.+t", "OK"}
+                Dim w() As String = {}
+                For i As Integer = 1 To 300
+                    w = windows(caption)
+                    If w.Length > 0 Then Exit For
+                    Threading.Thread.Sleep(200)
+                Next
+                Assert.True(w.Length > 0, caption)
+                Threading.Thread.Sleep(1000)
+                X("mousemove", "--window", w(0), "5", "5", "click", "1")
+            Next
+            Dim login() As String = {}
+            For i As Integer = 1 To 300
+                login = windows(".+ng nh.+p UniSystem")
+                If login.Length > 0 Then Exit For
+                Threading.Thread.Sleep(200)
+            Next
+            Threading.Thread.Sleep(3000)
+            Assert.Equal({"phien ban 2", "2", "1", "0"}, {File.ReadAllText(Path.Combine(prog, "uu_moi.txt")), setup.ReadValue("EVRENIA_UPDATE", "VersionID"),
+                                                         login.Length.ToString, windows("Cap nhat phien ban chuong trinh tu dong").Length.ToString})
+            ' The restarted program is closed from its login (Thoát).
+            X("mousemove", "--window", windows("Tho.+t")(0), "5", "5", "click", "1")
+        Finally
+            server.Kill()
+        End Try
+    End Sub
+
+    Private Shared Function X(ParamArray args() As String) As String
+        Dim p As Process = Process.Start(New ProcessStartInfo("xdotool", String.Join(" ", args.Select(Function(a) """" & a & """"))) With {.UseShellExecute = False, .RedirectStandardOutput = True})
+        Dim out As String = p.StandardOutput.ReadToEnd()
+        p.WaitForExit()
+        Return out.Trim()
+    End Function
 End Class
