@@ -256,6 +256,19 @@ Public Class GraduationTests
                                 Chon(ds, 0) : Chon(ds, 1)
                                 x.txtSo_tin_chi_tich_luy.Text = "3"
                                 x.btnThem.PerformClick()
+                                ' The list of the fit, printed.
+                                Dim ban_in As String = ""
+                                dc.OnForm = Function(v As Form)
+                                                Dim rv As frmReportView = TryCast(v, frmReportView)
+                                                If rv Is Nothing Then Return False
+                                                Dim rs As Object = rv.C1Report1.DataSource.Recordset
+                                                Dim dong As DataView = If(TypeOf rs Is DataTable, CType(rs, DataTable).DefaultView, TryCast(rs, DataView))
+                                                ban_in = rv.mReportName & ": " & String.Join(",", dong.Cast(Of DataRowView).Select(Function(h) h("Ma_sv").ToString()))
+                                                rv.Close()
+                                                Return True
+                                            End Function
+                                x.cmdPrint.PerformClick()
+                                dc.OnForm = Nothing
                                 x.Close()
                                 Dim f As frmPhanCongThucTap = Mo(Of frmPhanCongThucTap)(355)
                                 Chon_lop(f.HeKhoaKhoaLop1, d)
@@ -271,11 +284,12 @@ Public Class GraduationTests
                                 Bam(f.btnThem)
                                 Dim n2 As Integer = CType(f.grdViewNoiThucTap.DataSource, DataView).Count
                                 f.Close()
-                                Return New Object() {n, n2, dc.Messages}
+                                Return New Object() {n, n2, dc.Messages, ban_in}
                             End Using
                         End Function)
         Assert.Equal(1, CInt(kq(0)))
         Assert.Empty(CType(kq(2), List(Of String)))
+        Assert.Equal("DanhSachPhanCongThucTapTotNghiep: TTA01", CStr(kq(3)))
         Assert.Equal(1, CInt(kq(1)))
         Dim r As DataRow = Db.Table("SELECT * FROM svDanhSachThucTap WHERE ID_sv=@S", Db.P("@S", d.ID_sv(0))).Rows(0)
         Assert.Equal(ID_noi, CInt(r("ID_noi_thuc_tap")))

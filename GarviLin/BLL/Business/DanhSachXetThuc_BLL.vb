@@ -8,7 +8,9 @@ Namespace GarviLin.BLL.Business
         ''' <summary>The fit students of the classes for the subject (subject 0: for any).</summary>
         Public Function Load_DanhSachXetThucTap(ByVal dsID_lop As String, ByVal ID_mon As Integer) As DataTable
             Return UDB.SelectTable("SELECT 0 AS Chon, x.ID_thuc_tap, x.ID_sv, s.Ma_sv, s.Ho_ten, s.Ngay_sinh, l.Ten_lop, x.ID_mon, x.Hoc_ky, x.Nam_hoc," &
-                " x.So_tin_chi_tich_luy, (x.Du_dieu_kien_thuc_tap = 1) AS Du_dieu_kien_thuc_tap, x.Ly_do, x.Ghi_chu FROM svDanhSachXetThucTap x INNER JOIN svSinhVien s ON s.ID_sv = x.ID_sv LEFT JOIN svLop l ON l.ID_lop = s.ID_lop" &
+                " x.So_tin_chi_tich_luy, (x.Du_dieu_kien_thuc_tap = 1) AS Du_dieu_kien_thuc_tap, x.Ly_do, x.Ghi_chu," &
+                " COALESCE((SELECT n.Noi_thuc_tap FROM svDanhSachThucTap t INNER JOIN svNoiThucTap n ON n.ID_noi_thuc_tap = t.ID_noi_thuc_tap WHERE t.ID_sv = x.ID_sv ORDER BY t.Dot_thuc_tap DESC LIMIT 1), '') AS Noi_thuc_tap" &
+                " FROM svDanhSachXetThucTap x INNER JOIN svSinhVien s ON s.ID_sv = x.ID_sv LEFT JOIN svLop l ON l.ID_lop = s.ID_lop" &
                 " WHERE x.Du_dieu_kien_thuc_tap = 1 AND (@ID_mon = 0 OR x.ID_mon = @ID_mon) AND s.ID_lop = ANY (string_to_array(@dsID_lop, ',')::int[]) ORDER BY l.Ten_lop, s.Ma_sv",
                 New SqlParameter("@dsID_lop", dsID_lop), New SqlParameter("@ID_mon", ID_mon))
         End Function
