@@ -14,7 +14,7 @@ Public Class ReportTests
                                            Dim f As New frmThongKeXepLoaiHocTapTheoLop
                                            f.Show()
                                            StandingTests.Chon(f.HeKhoaKhoaLop1, d)
-                                           f.cmbKyThongKe.SelectedIndex = 0
+                                           f.cmbKyThongKe.SelectedIndex = 1
                                            f.cmbHoc_ky.SelectedIndex = 0
                                            f.cmbNam_hoc.Text = d.Nam_hoc
                                            f.cmbNhomTheo.SelectedIndex = 0
@@ -36,30 +36,30 @@ Public Class ReportTests
 
     <Fact>
     Public Sub ScholarshipStatisticsCountTheScholarshipSummary()
-        MarkEntryTests.DangNhap()
+        Dim m As frmMain = UniMarkApp.Main
         Dim d As New MarkData("TKHB", 2, 3)
         d.Nhap_diem(d.ID_mon(0), d.ID_sv(0), 9, 9, 9)
         d.Nhap_diem(d.ID_mon(0), d.ID_sv(1), 6, 6, 6)
-        Call New GarviLin.MarkCore.Business.DiemTongHop(d.ID_he, "admin").TongHopDiemHocKy_XetHocBong(1, d.Nam_hoc, d.Lop())
         Dim r() As Object = Ui.Run(Function()
                                        Using dc As New DialogCloser()
-                                           Dim f As New frmThongKeXepLoaiHocTapTheoLop
+                                           ' The term summary for scholarships, then its "Thống kê xếp loại" on the class.
+                                           Dim f As New frmTongHopHocKy
                                            f.Show()
-                                           StandingTests.Chon(f.HeKhoaKhoaLop1, d)
-                                           f.cmbKyThongKe.SelectedIndex = 3
-                                           f.cmbHoc_ky.SelectedIndex = 0
-                                           f.cmbNam_hoc.Text = d.Nam_hoc
-                                           f.cmbNhomTheo.SelectedIndex = 0
-                                           f.cmbThangDiem.SelectedIndex = 0
-                                           f.cmdThongKe.PerformClick()
-                                           Dim dv As DataView = CType(f.fgKetQuaThongKe.DataSource, DataView)
-                                           Dim kq() As Object = {dv.Count, If(dv.Count > 0, dv(0)("Tong_so_sv"), 0), String.Join("; ", dc.Messages)}
+                                           f.AutoTest(d.ID_he, d.ID_khoa, d.Khoa_hoc, d.dsID_lop, 1, d.Nam_hoc, 0)
+                                           f.cmdThongKeXepLoai.PerformClick()
+                                           Dim t As frmThongKeXepLoaiHocTapTheoLop = Application.OpenForms.OfType(Of frmThongKeXepLoaiHocTapTheoLop)().Last()
+                                           StandingTests.Chon(t.HeKhoaKhoaLop1, d)
+                                           t.cmdThongKe.PerformClick()
+                                           Dim dv As DataView = CType(t.fgKetQuaThongKe.DataSource, DataView)
+                                           Dim kq() As Object = {t.cmbKyThongKe.Text, dv.Count, If(dv.Count > 0, dv(0)("Tong_so_sv"), 0), String.Join("; ", dc.Messages)}
+                                           t.Close()
                                            f.Close()
                                            Return kq
                                        End Using
                                    End Function)
-        Assert.True(CInt(r(0)) = 1, CStr(r(2)))
-        Assert.Equal(2, CInt(r(1)))
+        Assert.True(CStr(r(0)) = "Học kỳ (xét học bổng)", CStr(r(3)))
+        Assert.Equal(1, CInt(r(1)))
+        Assert.Equal(2, CInt(r(2)))
     End Sub
 
     <Fact>

@@ -78,12 +78,12 @@ Namespace GarviLin.MarkCore.Business
         End Property
 
         ''' <summary>
-        ''' Ky_thong_ke 0: term summary, 1: year, 2: whole course, 3 and 4: term and year for scholarships, 5 and 6: accumulated; Nhom_theo 0: class, 1: faculty,
+        ''' Ky_thong_ke (as the summary windows pass it) 0: term for scholarships, 1: term, 2: year for scholarships, 3: year, 4: whole course, 5 and 6: accumulated; Nhom_theo 0: class, 1: faculty,
         ''' 2: cohort; Thang_diem 0: 4 scale, 1: 10 scale. One row per group: Ten_lop, Tong_so_sv,
         ''' Tong_so_sv_XLn and Tong_pt_sv_XLn for each class n of the scale.
         ''' </summary>
         Public Function ThongKeXepLoaiHocTap(ByVal Ky_thong_ke As Integer, ByVal Hoc_ky As Integer, ByVal Nam_hoc As String, ByVal objLop As Lop, ByVal Nhom_theo As Integer, ByVal Thang_diem As Integer) As DataView
-            Dim Loai As String = Choose(Ky_thong_ke + 1, "HK", "NH", "TK", "HK_HB", "NH_HB", "TK", "TK")
+            Dim Loai As String = Choose(Ky_thong_ke + 1, "HK_HB", "HK", "NH_HB", "NH", "TK", "TK", "TK")
             Dim nhom As String = If(Nhom_theo = 1, "k.Ten_khoa", If(Nhom_theo = 2, "CAST(l.Khoa_hoc AS varchar)", "l.Ten_lop"))
             Dim t As DateTime = DateTime.Now
             Dim dtTH As DataTable = UDB.SelectTable("SELECT " & nhom & " AS Ten_lop, x.TBCHT4, x.TBCHT10, x.Ngay_tong_hop FROM (" & DiemMonHoc.SQL_SinhVienLop & ") sv " & _
