@@ -223,15 +223,25 @@ Public Class ExamTests
                                                                                             For Each r As DataRowView In CType(l.grdDanhSachSinhVienThiCaiThien.DataSource, DataView)
                                                                                                 ma.Add(r("Ma_sv").ToString() & " " & r("Ky_hieu").ToString())
                                                                                             Next
+                                                                                            ' In › Chi tiết: the registrations printed.
+                                                                                            l.cmdPrintChiTiet.PerformClick()
                                                                                             l.Close()
                                                                                         End Sub)
+                                Dim moi As Func(Of Form, Boolean) = dc.OnForm
+                                dc.OnForm = Function(x As Form)
+                                                Dim rv As frmReportView = TryCast(x, frmReportView)
+                                                If rv Is Nothing Then Return moi(x)
+                                                ma.Add(rv.mReportName & ": " & CType(rv.C1Report1.DataSource.Recordset, DataTable).Rows.Count)
+                                                rv.Close()
+                                                Return True
+                                            End Function
                                 th.cmdDSDaDangKyThiCaiThien.PerformClick()
                                 ma.AddRange(dc.Messages)
                             End Using
                             Return ma
                         End Function)
         UniMarkApp.Dong(th)
-        Assert.Equal({"ETCT01 ETCTM1"}, ds.ToArray())
+        Assert.Equal({"ETCT01 ETCTM1", "DanhSachThiCaiThienDangKyChiTiet: 1"}, ds.ToArray())
     End Sub
 
     <Fact>

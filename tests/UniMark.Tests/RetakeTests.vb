@@ -58,6 +58,13 @@ Public Class RetakeTests
                                 Lop_hoc_lai(dc, "")
                                 f.cmdDangKyHocLai.PerformClick()
                                 dc.OnForm = Function(x As Form)
+                                                Dim rv As frmReportView = TryCast(x, frmReportView)
+                                                If rv IsNot Nothing Then
+                                                    ' In › Chi tiết: the registered students printed.
+                                                    o.Add(rv.mReportName & ": " & CType(rv.C1Report1.DataSource.Recordset, DataTable).Rows.Count)
+                                                    rv.Close()
+                                                    Return True
+                                                End If
                                                 Dim l As frmDanhSachDangKyHocLai = TryCast(x, frmDanhSachDangKyHocLai)
                                                 If l Is Nothing Then Return False
                                                 l.BeginInvoke(New MethodInvoker(Sub()
@@ -67,6 +74,7 @@ Public Class RetakeTests
                                                                                     For Each r As DataRowView In CType(l.grdDanhSachSinhVienHocLai.DataSource, DataView)
                                                                                         o.Add(r("Ma_sv").ToString() & " " & r("Ten_lop_hoc_lai").ToString())
                                                                                     Next
+                                                                                    l.cmdPrintChiTiet.PerformClick()
                                                                                     l.Close()
                                                                                 End Sub))
                                                 Return True
@@ -78,7 +86,7 @@ Public Class RetakeTests
                         End Function)
         UniMarkApp.Dong(f)
         Dim ok As String = "Đã đăng ký học lại thành công, bạn kiểm tra trong danh sách đăng ký học lại !"
-        Assert.Equal({"2", "HLA01 HL-A", "HLA02 HL-A", ok, ok}, kq.ToArray())
+        Assert.Equal({"2", "HLA01 HL-A", "HLA02 HL-A", "DanhSachHocLaiDangKyChiTiet: 2", ok, ok}, kq.ToArray())
     End Sub
 
     <Fact>
