@@ -12,10 +12,10 @@ CREATE TABLE IF NOT EXISTS svhe (
     ten_he varchar(200),
     quy_che numeric
 );
-ALTER TABLE svhe ADD COLUMN IF NOT EXISTS id_he serial;
-ALTER TABLE svhe ADD COLUMN IF NOT EXISTS ma_he varchar(50);
-ALTER TABLE svhe ADD COLUMN IF NOT EXISTS ten_he varchar(200);
-ALTER TABLE svhe ADD COLUMN IF NOT EXISTS quy_che numeric;
+ALTER TABLE svhe ADD COLUMN IF NOT EXISTS ID_he serial;
+ALTER TABLE svhe ADD COLUMN IF NOT EXISTS Ma_he varchar(50);
+ALTER TABLE svhe ADD COLUMN IF NOT EXISTS Ten_he varchar(200);
+ALTER TABLE svhe ADD COLUMN IF NOT EXISTS Quy_che numeric;
 INSERT INTO svhe (id_he, ma_he, ten_he, quy_che) VALUES
     (1, 'CQ', 'Chính quy', 1),
     (2, 'VLVH', 'Vừa làm vừa học', 1)
@@ -28,9 +28,9 @@ CREATE TABLE IF NOT EXISTS svkhoa (
     ma_khoa varchar(50),
     ten_khoa varchar(200)
 );
-ALTER TABLE svkhoa ADD COLUMN IF NOT EXISTS id_khoa serial;
-ALTER TABLE svkhoa ADD COLUMN IF NOT EXISTS ma_khoa varchar(50);
-ALTER TABLE svkhoa ADD COLUMN IF NOT EXISTS ten_khoa varchar(200);
+ALTER TABLE svkhoa ADD COLUMN IF NOT EXISTS ID_khoa serial;
+ALTER TABLE svkhoa ADD COLUMN IF NOT EXISTS Ma_khoa varchar(50);
+ALTER TABLE svkhoa ADD COLUMN IF NOT EXISTS Ten_khoa varchar(200);
 INSERT INTO svkhoa (id_khoa, ma_khoa, ten_khoa) VALUES
     (1, 'CNTT', 'Công nghệ thông tin'),
     (2, 'KT', 'Kinh tế')
@@ -43,9 +43,9 @@ CREATE TABLE IF NOT EXISTS svnganh (
     ma_nganh varchar(50),
     ten_nganh varchar(200)
 );
-ALTER TABLE svnganh ADD COLUMN IF NOT EXISTS id_nganh serial;
-ALTER TABLE svnganh ADD COLUMN IF NOT EXISTS ma_nganh varchar(50);
-ALTER TABLE svnganh ADD COLUMN IF NOT EXISTS ten_nganh varchar(200);
+ALTER TABLE svnganh ADD COLUMN IF NOT EXISTS ID_nganh serial;
+ALTER TABLE svnganh ADD COLUMN IF NOT EXISTS Ma_nganh varchar(50);
+ALTER TABLE svnganh ADD COLUMN IF NOT EXISTS Ten_nganh varchar(200);
 INSERT INTO svnganh (id_nganh, ma_nganh, ten_nganh) VALUES
     (1, '7480201', 'Công nghệ thông tin'),
     (2, '7340101', 'Quản trị kinh doanh')
@@ -59,10 +59,10 @@ CREATE TABLE IF NOT EXISTS svchuyennganh (
     chuyen_nganh varchar(200),
     id_nganh integer
 );
-ALTER TABLE svchuyennganh ADD COLUMN IF NOT EXISTS id_chuyen_nganh serial;
-ALTER TABLE svchuyennganh ADD COLUMN IF NOT EXISTS ma_chuyen_nganh varchar(50);
-ALTER TABLE svchuyennganh ADD COLUMN IF NOT EXISTS chuyen_nganh varchar(200);
-ALTER TABLE svchuyennganh ADD COLUMN IF NOT EXISTS id_nganh integer;
+ALTER TABLE svchuyennganh ADD COLUMN IF NOT EXISTS ID_chuyen_nganh serial;
+ALTER TABLE svchuyennganh ADD COLUMN IF NOT EXISTS Ma_chuyen_nganh varchar(50);
+ALTER TABLE svchuyennganh ADD COLUMN IF NOT EXISTS Chuyen_nganh varchar(200);
+ALTER TABLE svchuyennganh ADD COLUMN IF NOT EXISTS ID_nganh integer;
 INSERT INTO svchuyennganh (id_chuyen_nganh, ma_chuyen_nganh, chuyen_nganh, id_nganh) VALUES
     (1, 'KTPM', 'Kỹ thuật phần mềm', 1),
     (2, 'QTDN', 'Quản trị doanh nghiệp', 2)
@@ -78,12 +78,12 @@ CREATE TABLE IF NOT EXISTS svthanhphanmon (
     ty_le numeric,
     id_he integer
 );
-ALTER TABLE svthanhphanmon ADD COLUMN IF NOT EXISTS id_thanh_phan serial;
-ALTER TABLE svthanhphanmon ADD COLUMN IF NOT EXISTS ky_hieu varchar(50);
-ALTER TABLE svthanhphanmon ADD COLUMN IF NOT EXISTS ten_thanh_phan varchar(200);
-ALTER TABLE svthanhphanmon ADD COLUMN IF NOT EXISTS stt numeric;
-ALTER TABLE svthanhphanmon ADD COLUMN IF NOT EXISTS ty_le numeric;
-ALTER TABLE svthanhphanmon ADD COLUMN IF NOT EXISTS id_he integer;
+ALTER TABLE svthanhphanmon ADD COLUMN IF NOT EXISTS ID_thanh_phan serial;
+ALTER TABLE svthanhphanmon ADD COLUMN IF NOT EXISTS Ky_hieu varchar(50);
+ALTER TABLE svthanhphanmon ADD COLUMN IF NOT EXISTS Ten_thanh_phan varchar(200);
+ALTER TABLE svthanhphanmon ADD COLUMN IF NOT EXISTS STT numeric;
+ALTER TABLE svthanhphanmon ADD COLUMN IF NOT EXISTS Ty_le numeric;
+ALTER TABLE svthanhphanmon ADD COLUMN IF NOT EXISTS ID_he integer;
 INSERT INTO svthanhphanmon (id_thanh_phan, ky_hieu, ten_thanh_phan, stt, ty_le, id_he) VALUES
     (1, 'CC', 'Chuyên cần', 1, 10, 0),
     (2, 'GK', 'Giữa kỳ', 2, 30, 0),
@@ -99,11 +99,11 @@ CREATE TABLE IF NOT EXISTS svxeploaihoctap (
     quy_che numeric,
     thang_diem integer
 );
-ALTER TABLE svxeploaihoctap ADD COLUMN IF NOT EXISTS id_xep_loai serial;
-ALTER TABLE svxeploaihoctap ADD COLUMN IF NOT EXISTS xep_loai varchar(200);
-ALTER TABLE svxeploaihoctap ADD COLUMN IF NOT EXISTS tu_diem numeric;
-ALTER TABLE svxeploaihoctap ADD COLUMN IF NOT EXISTS quy_che numeric;
-ALTER TABLE svxeploaihoctap ADD COLUMN IF NOT EXISTS thang_diem integer;
+ALTER TABLE svxeploaihoctap ADD COLUMN IF NOT EXISTS ID_xep_loai serial;
+ALTER TABLE svxeploaihoctap ADD COLUMN IF NOT EXISTS Xep_loai varchar(200);
+ALTER TABLE svxeploaihoctap ADD COLUMN IF NOT EXISTS Tu_diem numeric;
+ALTER TABLE svxeploaihoctap ADD COLUMN IF NOT EXISTS Quy_che numeric;
+ALTER TABLE svxeploaihoctap ADD COLUMN IF NOT EXISTS Thang_diem integer;
 INSERT INTO svxeploaihoctap (id_xep_loai, xep_loai, tu_diem, quy_che, thang_diem) VALUES
     (11, 'Xuất sắc', 9, 0, 10),
     (12, 'Giỏi', 8, 0, 10),
@@ -125,11 +125,11 @@ CREATE TABLE IF NOT EXISTS svxephanghocluc (
     tu_diem numeric,
     den_diem numeric
 );
-ALTER TABLE svxephanghocluc ADD COLUMN IF NOT EXISTS id_xep_hang serial;
-ALTER TABLE svxephanghocluc ADD COLUMN IF NOT EXISTS ma_xep_hang varchar(50);
-ALTER TABLE svxephanghocluc ADD COLUMN IF NOT EXISTS xep_hang varchar(200);
-ALTER TABLE svxephanghocluc ADD COLUMN IF NOT EXISTS tu_diem numeric;
-ALTER TABLE svxephanghocluc ADD COLUMN IF NOT EXISTS den_diem numeric;
+ALTER TABLE svxephanghocluc ADD COLUMN IF NOT EXISTS ID_xep_hang serial;
+ALTER TABLE svxephanghocluc ADD COLUMN IF NOT EXISTS Ma_xep_hang varchar(50);
+ALTER TABLE svxephanghocluc ADD COLUMN IF NOT EXISTS Xep_hang varchar(200);
+ALTER TABLE svxephanghocluc ADD COLUMN IF NOT EXISTS Tu_diem numeric;
+ALTER TABLE svxephanghocluc ADD COLUMN IF NOT EXISTS Den_diem numeric;
 INSERT INTO svxephanghocluc (id_xep_hang, ma_xep_hang, xep_hang, tu_diem, den_diem) VALUES
     (1, 'XS', 'Xuất sắc', 3.6, 4),
     (2, 'G', 'Giỏi', 3.2, 3.6)
@@ -144,11 +144,11 @@ CREATE TABLE IF NOT EXISTS svxephangnamdaotao (
     tu_tin_chi numeric,
     den_tin_chi numeric
 );
-ALTER TABLE svxephangnamdaotao ADD COLUMN IF NOT EXISTS id_xep_hang serial;
-ALTER TABLE svxephangnamdaotao ADD COLUMN IF NOT EXISTS nam_thu varchar(50);
-ALTER TABLE svxephangnamdaotao ADD COLUMN IF NOT EXISTS xep_hang varchar(200);
-ALTER TABLE svxephangnamdaotao ADD COLUMN IF NOT EXISTS tu_tin_chi numeric;
-ALTER TABLE svxephangnamdaotao ADD COLUMN IF NOT EXISTS den_tin_chi numeric;
+ALTER TABLE svxephangnamdaotao ADD COLUMN IF NOT EXISTS ID_xep_hang serial;
+ALTER TABLE svxephangnamdaotao ADD COLUMN IF NOT EXISTS Nam_thu varchar(50);
+ALTER TABLE svxephangnamdaotao ADD COLUMN IF NOT EXISTS Xep_hang varchar(200);
+ALTER TABLE svxephangnamdaotao ADD COLUMN IF NOT EXISTS Tu_tin_chi numeric;
+ALTER TABLE svxephangnamdaotao ADD COLUMN IF NOT EXISTS Den_tin_chi numeric;
 INSERT INTO svxephangnamdaotao (id_xep_hang, nam_thu, xep_hang, tu_tin_chi, den_tin_chi) VALUES
     (1, '1', 'Năm thứ nhất', 0, 30),
     (2, '2', 'Năm thứ hai', 30, 60)
@@ -163,11 +163,11 @@ CREATE TABLE IF NOT EXISTS svxephangtotnghiep (
     tu_diem numeric,
     den_diem numeric
 );
-ALTER TABLE svxephangtotnghiep ADD COLUMN IF NOT EXISTS id_xep_hang serial;
-ALTER TABLE svxephangtotnghiep ADD COLUMN IF NOT EXISTS ma_xep_hang varchar(50);
-ALTER TABLE svxephangtotnghiep ADD COLUMN IF NOT EXISTS xep_hang varchar(200);
-ALTER TABLE svxephangtotnghiep ADD COLUMN IF NOT EXISTS tu_diem numeric;
-ALTER TABLE svxephangtotnghiep ADD COLUMN IF NOT EXISTS den_diem numeric;
+ALTER TABLE svxephangtotnghiep ADD COLUMN IF NOT EXISTS ID_xep_hang serial;
+ALTER TABLE svxephangtotnghiep ADD COLUMN IF NOT EXISTS Ma_xep_hang varchar(50);
+ALTER TABLE svxephangtotnghiep ADD COLUMN IF NOT EXISTS Xep_hang varchar(200);
+ALTER TABLE svxephangtotnghiep ADD COLUMN IF NOT EXISTS Tu_diem numeric;
+ALTER TABLE svxephangtotnghiep ADD COLUMN IF NOT EXISTS Den_diem numeric;
 INSERT INTO svxephangtotnghiep (id_xep_hang, ma_xep_hang, xep_hang, tu_diem, den_diem) VALUES
     (1, 'XS', 'Xuất sắc', 3.6, 4),
     (2, 'G', 'Giỏi', 3.2, 3.6)
@@ -180,9 +180,9 @@ CREATE TABLE IF NOT EXISTS svloaichungchi (
     ky_hieu varchar(50),
     loai_chung_chi varchar(200)
 );
-ALTER TABLE svloaichungchi ADD COLUMN IF NOT EXISTS id_chung_chi serial;
-ALTER TABLE svloaichungchi ADD COLUMN IF NOT EXISTS ky_hieu varchar(50);
-ALTER TABLE svloaichungchi ADD COLUMN IF NOT EXISTS loai_chung_chi varchar(200);
+ALTER TABLE svloaichungchi ADD COLUMN IF NOT EXISTS ID_chung_chi serial;
+ALTER TABLE svloaichungchi ADD COLUMN IF NOT EXISTS Ky_hieu varchar(50);
+ALTER TABLE svloaichungchi ADD COLUMN IF NOT EXISTS Loai_chung_chi varchar(200);
 INSERT INTO svloaichungchi (id_chung_chi, ky_hieu, loai_chung_chi) VALUES
     (1, 'GDTC', 'Giáo dục thể chất'),
     (2, 'GDQP', 'Giáo dục quốc phòng')
@@ -197,11 +197,11 @@ CREATE TABLE IF NOT EXISTS svxeploaichungchi (
     tu_diem numeric,
     den_diem numeric
 );
-ALTER TABLE svxeploaichungchi ADD COLUMN IF NOT EXISTS id_xep_loai_chung_chi serial;
-ALTER TABLE svxeploaichungchi ADD COLUMN IF NOT EXISTS ma_xep_loai varchar(50);
-ALTER TABLE svxeploaichungchi ADD COLUMN IF NOT EXISTS xep_loai varchar(200);
-ALTER TABLE svxeploaichungchi ADD COLUMN IF NOT EXISTS tu_diem numeric;
-ALTER TABLE svxeploaichungchi ADD COLUMN IF NOT EXISTS den_diem numeric;
+ALTER TABLE svxeploaichungchi ADD COLUMN IF NOT EXISTS ID_xep_loai_chung_chi serial;
+ALTER TABLE svxeploaichungchi ADD COLUMN IF NOT EXISTS Ma_xep_loai varchar(50);
+ALTER TABLE svxeploaichungchi ADD COLUMN IF NOT EXISTS Xep_loai varchar(200);
+ALTER TABLE svxeploaichungchi ADD COLUMN IF NOT EXISTS Tu_diem numeric;
+ALTER TABLE svxeploaichungchi ADD COLUMN IF NOT EXISTS Den_diem numeric;
 INSERT INTO svxeploaichungchi (id_xep_loai_chung_chi, ma_xep_loai, xep_loai, tu_diem, den_diem) VALUES
     (1, 'D', 'Đạt', 5, 10),
     (2, 'KD', 'Không đạt', 0, 5)
@@ -214,9 +214,9 @@ CREATE TABLE IF NOT EXISTS svchuongtrinhdaotaokienthuc (
     ma_kien_thuc varchar(50),
     ten_kien_thuc varchar(200)
 );
-ALTER TABLE svchuongtrinhdaotaokienthuc ADD COLUMN IF NOT EXISTS id_kien_thuc serial;
-ALTER TABLE svchuongtrinhdaotaokienthuc ADD COLUMN IF NOT EXISTS ma_kien_thuc varchar(50);
-ALTER TABLE svchuongtrinhdaotaokienthuc ADD COLUMN IF NOT EXISTS ten_kien_thuc varchar(200);
+ALTER TABLE svchuongtrinhdaotaokienthuc ADD COLUMN IF NOT EXISTS ID_kien_thuc serial;
+ALTER TABLE svchuongtrinhdaotaokienthuc ADD COLUMN IF NOT EXISTS Ma_kien_thuc varchar(50);
+ALTER TABLE svchuongtrinhdaotaokienthuc ADD COLUMN IF NOT EXISTS Ten_kien_thuc varchar(200);
 INSERT INTO svchuongtrinhdaotaokienthuc (id_kien_thuc, ma_kien_thuc, ten_kien_thuc) VALUES
     (1, 'DC', 'Kiến thức đại cương'),
     (2, 'CN', 'Kiến thức chuyên ngành')
@@ -230,10 +230,10 @@ CREATE TABLE IF NOT EXISTS svcosodaotao (
     ten_co_so varchar(200),
     dia_chi varchar(500)
 );
-ALTER TABLE svcosodaotao ADD COLUMN IF NOT EXISTS id_co_so serial;
-ALTER TABLE svcosodaotao ADD COLUMN IF NOT EXISTS ma_co_so varchar(50);
-ALTER TABLE svcosodaotao ADD COLUMN IF NOT EXISTS ten_co_so varchar(200);
-ALTER TABLE svcosodaotao ADD COLUMN IF NOT EXISTS dia_chi varchar(500);
+ALTER TABLE svcosodaotao ADD COLUMN IF NOT EXISTS ID_co_so serial;
+ALTER TABLE svcosodaotao ADD COLUMN IF NOT EXISTS Ma_co_so varchar(50);
+ALTER TABLE svcosodaotao ADD COLUMN IF NOT EXISTS Ten_co_so varchar(200);
+ALTER TABLE svcosodaotao ADD COLUMN IF NOT EXISTS Dia_chi varchar(500);
 INSERT INTO svcosodaotao (id_co_so, ma_co_so, ten_co_so, dia_chi) VALUES
     (1, 'CS1', 'Cơ sở 1', NULL)
 ON CONFLICT DO NOTHING;
@@ -246,10 +246,10 @@ CREATE TABLE IF NOT EXISTS svtoanha (
     ten_nha varchar(200),
     id_co_so integer
 );
-ALTER TABLE svtoanha ADD COLUMN IF NOT EXISTS id_nha serial;
-ALTER TABLE svtoanha ADD COLUMN IF NOT EXISTS ma_nha varchar(50);
-ALTER TABLE svtoanha ADD COLUMN IF NOT EXISTS ten_nha varchar(200);
-ALTER TABLE svtoanha ADD COLUMN IF NOT EXISTS id_co_so integer;
+ALTER TABLE svtoanha ADD COLUMN IF NOT EXISTS ID_nha serial;
+ALTER TABLE svtoanha ADD COLUMN IF NOT EXISTS Ma_nha varchar(50);
+ALTER TABLE svtoanha ADD COLUMN IF NOT EXISTS Ten_nha varchar(200);
+ALTER TABLE svtoanha ADD COLUMN IF NOT EXISTS ID_co_so integer;
 INSERT INTO svtoanha (id_nha, ma_nha, ten_nha, id_co_so) VALUES
     (1, 'A', 'Nhà A', 1),
     (2, 'B', 'Nhà B', 1)
@@ -263,10 +263,10 @@ CREATE TABLE IF NOT EXISTS svtang (
     ten_tang varchar(200),
     id_nha integer
 );
-ALTER TABLE svtang ADD COLUMN IF NOT EXISTS id_tang serial;
-ALTER TABLE svtang ADD COLUMN IF NOT EXISTS ma_tang varchar(50);
-ALTER TABLE svtang ADD COLUMN IF NOT EXISTS ten_tang varchar(200);
-ALTER TABLE svtang ADD COLUMN IF NOT EXISTS id_nha integer;
+ALTER TABLE svtang ADD COLUMN IF NOT EXISTS ID_tang serial;
+ALTER TABLE svtang ADD COLUMN IF NOT EXISTS Ma_tang varchar(50);
+ALTER TABLE svtang ADD COLUMN IF NOT EXISTS Ten_tang varchar(200);
+ALTER TABLE svtang ADD COLUMN IF NOT EXISTS ID_nha integer;
 INSERT INTO svtang (id_tang, ma_tang, ten_tang, id_nha) VALUES
     (1, 'A1', 'Tầng 1 nhà A', 1)
 ON CONFLICT DO NOTHING;
@@ -281,12 +281,12 @@ CREATE TABLE IF NOT EXISTS svdiemquydoi (
     diem_so numeric,
     quy_che numeric
 );
-ALTER TABLE svdiemquydoi ADD COLUMN IF NOT EXISTS id_quy_doi serial;
-ALTER TABLE svdiemquydoi ADD COLUMN IF NOT EXISTS diem_chu varchar(200);
-ALTER TABLE svdiemquydoi ADD COLUMN IF NOT EXISTS tu_diem numeric;
-ALTER TABLE svdiemquydoi ADD COLUMN IF NOT EXISTS den_diem numeric;
-ALTER TABLE svdiemquydoi ADD COLUMN IF NOT EXISTS diem_so numeric;
-ALTER TABLE svdiemquydoi ADD COLUMN IF NOT EXISTS quy_che numeric;
+ALTER TABLE svdiemquydoi ADD COLUMN IF NOT EXISTS ID_quy_doi serial;
+ALTER TABLE svdiemquydoi ADD COLUMN IF NOT EXISTS Diem_chu varchar(200);
+ALTER TABLE svdiemquydoi ADD COLUMN IF NOT EXISTS Tu_diem numeric;
+ALTER TABLE svdiemquydoi ADD COLUMN IF NOT EXISTS Den_diem numeric;
+ALTER TABLE svdiemquydoi ADD COLUMN IF NOT EXISTS Diem_so numeric;
+ALTER TABLE svdiemquydoi ADD COLUMN IF NOT EXISTS Quy_che numeric;
 INSERT INTO svdiemquydoi (id_quy_doi, diem_chu, tu_diem, den_diem, diem_so, quy_che) VALUES
     (1, 'A', 8.5, 10, 4, 0),
     (2, 'B', 7, 8.4, 3, 0),
@@ -302,11 +302,11 @@ CREATE TABLE IF NOT EXISTS svxephangtotnghiepthang10 (
     tu_diem numeric,
     den_diem numeric
 );
-ALTER TABLE svxephangtotnghiepthang10 ADD COLUMN IF NOT EXISTS id_xep_hang serial;
-ALTER TABLE svxephangtotnghiepthang10 ADD COLUMN IF NOT EXISTS ma_xep_hang varchar(50);
-ALTER TABLE svxephangtotnghiepthang10 ADD COLUMN IF NOT EXISTS xep_hang varchar(200);
-ALTER TABLE svxephangtotnghiepthang10 ADD COLUMN IF NOT EXISTS tu_diem numeric;
-ALTER TABLE svxephangtotnghiepthang10 ADD COLUMN IF NOT EXISTS den_diem numeric;
+ALTER TABLE svxephangtotnghiepthang10 ADD COLUMN IF NOT EXISTS ID_xep_hang serial;
+ALTER TABLE svxephangtotnghiepthang10 ADD COLUMN IF NOT EXISTS Ma_xep_hang varchar(50);
+ALTER TABLE svxephangtotnghiepthang10 ADD COLUMN IF NOT EXISTS Xep_hang varchar(200);
+ALTER TABLE svxephangtotnghiepthang10 ADD COLUMN IF NOT EXISTS Tu_diem numeric;
+ALTER TABLE svxephangtotnghiepthang10 ADD COLUMN IF NOT EXISTS Den_diem numeric;
 INSERT INTO svxephangtotnghiepthang10 (id_xep_hang, ma_xep_hang, xep_hang, tu_diem, den_diem) VALUES
     (1, 'XS', 'Xuất sắc', 9, 10),
     (2, 'G', 'Giỏi', 8, 9)
@@ -319,9 +319,9 @@ CREATE TABLE IF NOT EXISTS svnoithuctap (
     noi_thuc_tap varchar(200),
     dia_chi varchar(500)
 );
-ALTER TABLE svnoithuctap ADD COLUMN IF NOT EXISTS id_noi_thuc_tap serial;
-ALTER TABLE svnoithuctap ADD COLUMN IF NOT EXISTS noi_thuc_tap varchar(200);
-ALTER TABLE svnoithuctap ADD COLUMN IF NOT EXISTS dia_chi varchar(500);
+ALTER TABLE svnoithuctap ADD COLUMN IF NOT EXISTS ID_noi_thuc_tap serial;
+ALTER TABLE svnoithuctap ADD COLUMN IF NOT EXISTS Noi_thuc_tap varchar(200);
+ALTER TABLE svnoithuctap ADD COLUMN IF NOT EXISTS Dia_chi varchar(500);
 INSERT INTO svnoithuctap (id_noi_thuc_tap, noi_thuc_tap, dia_chi) VALUES
     (1, 'Công ty phần mềm A', 'Hà Nội')
 ON CONFLICT DO NOTHING;
@@ -333,9 +333,9 @@ CREATE TABLE IF NOT EXISTS svloaiphong (
     ma_loai_phong varchar(50),
     loai_phong varchar(200)
 );
-ALTER TABLE svloaiphong ADD COLUMN IF NOT EXISTS id_loai_phong serial;
-ALTER TABLE svloaiphong ADD COLUMN IF NOT EXISTS ma_loai_phong varchar(50);
-ALTER TABLE svloaiphong ADD COLUMN IF NOT EXISTS loai_phong varchar(200);
+ALTER TABLE svloaiphong ADD COLUMN IF NOT EXISTS ID_loai_phong serial;
+ALTER TABLE svloaiphong ADD COLUMN IF NOT EXISTS Ma_loai_phong varchar(50);
+ALTER TABLE svloaiphong ADD COLUMN IF NOT EXISTS Loai_phong varchar(200);
 INSERT INTO svloaiphong (id_loai_phong, ma_loai_phong, loai_phong) VALUES
     (1, 'LT', 'Phòng lý thuyết'),
     (2, 'TH', 'Phòng thực hành')
@@ -349,10 +349,10 @@ CREATE TABLE IF NOT EXISTS svdiemkyhieu (
     ten_ky_hieu varchar(200),
     diem numeric
 );
-ALTER TABLE svdiemkyhieu ADD COLUMN IF NOT EXISTS id_ky_hieu serial;
-ALTER TABLE svdiemkyhieu ADD COLUMN IF NOT EXISTS ky_hieu varchar(50);
-ALTER TABLE svdiemkyhieu ADD COLUMN IF NOT EXISTS ten_ky_hieu varchar(200);
-ALTER TABLE svdiemkyhieu ADD COLUMN IF NOT EXISTS diem numeric;
+ALTER TABLE svdiemkyhieu ADD COLUMN IF NOT EXISTS ID_ky_hieu serial;
+ALTER TABLE svdiemkyhieu ADD COLUMN IF NOT EXISTS Ky_hieu varchar(50);
+ALTER TABLE svdiemkyhieu ADD COLUMN IF NOT EXISTS Ten_ky_hieu varchar(200);
+ALTER TABLE svdiemkyhieu ADD COLUMN IF NOT EXISTS DIEM numeric;
 INSERT INTO svdiemkyhieu (id_ky_hieu, ky_hieu, ten_ky_hieu, diem) VALUES
     (1, 'V', 'Vắng thi', 0),
     (2, 'HT', 'Hoãn thi', 0)
@@ -365,9 +365,9 @@ CREATE TABLE IF NOT EXISTS svxuly (
     muc_xu_ly varchar(50),
     ten_xu_ly varchar(200)
 );
-ALTER TABLE svxuly ADD COLUMN IF NOT EXISTS id_xu_ly serial;
-ALTER TABLE svxuly ADD COLUMN IF NOT EXISTS muc_xu_ly varchar(50);
-ALTER TABLE svxuly ADD COLUMN IF NOT EXISTS ten_xu_ly varchar(200);
+ALTER TABLE svxuly ADD COLUMN IF NOT EXISTS ID_xu_ly serial;
+ALTER TABLE svxuly ADD COLUMN IF NOT EXISTS Muc_xu_ly varchar(50);
+ALTER TABLE svxuly ADD COLUMN IF NOT EXISTS Ten_xu_ly varchar(200);
 INSERT INTO svxuly (id_xu_ly, muc_xu_ly, ten_xu_ly) VALUES
     (1, '1', 'Khiển trách'),
     (2, '2', 'Cảnh cáo')
@@ -380,9 +380,9 @@ CREATE TABLE IF NOT EXISTS hrdantoc (
     ma_dan_toc varchar(50),
     ten_dan_toc varchar(200)
 );
-ALTER TABLE hrdantoc ADD COLUMN IF NOT EXISTS id_dan_toc serial;
-ALTER TABLE hrdantoc ADD COLUMN IF NOT EXISTS ma_dan_toc varchar(50);
-ALTER TABLE hrdantoc ADD COLUMN IF NOT EXISTS ten_dan_toc varchar(200);
+ALTER TABLE hrdantoc ADD COLUMN IF NOT EXISTS ID_dan_toc serial;
+ALTER TABLE hrdantoc ADD COLUMN IF NOT EXISTS Ma_dan_toc varchar(50);
+ALTER TABLE hrdantoc ADD COLUMN IF NOT EXISTS Ten_dan_toc varchar(200);
 INSERT INTO hrdantoc (id_dan_toc, ma_dan_toc, ten_dan_toc) VALUES
     (1, '01', 'Kinh'),
     (2, '02', 'Tày')
@@ -395,9 +395,9 @@ CREATE TABLE IF NOT EXISTS hrtongiao (
     ma_ton_giao varchar(50),
     ton_giao varchar(200)
 );
-ALTER TABLE hrtongiao ADD COLUMN IF NOT EXISTS id_ton_giao serial;
-ALTER TABLE hrtongiao ADD COLUMN IF NOT EXISTS ma_ton_giao varchar(50);
-ALTER TABLE hrtongiao ADD COLUMN IF NOT EXISTS ton_giao varchar(200);
+ALTER TABLE hrtongiao ADD COLUMN IF NOT EXISTS ID_ton_giao serial;
+ALTER TABLE hrtongiao ADD COLUMN IF NOT EXISTS Ma_ton_giao varchar(50);
+ALTER TABLE hrtongiao ADD COLUMN IF NOT EXISTS Ton_giao varchar(200);
 INSERT INTO hrtongiao (id_ton_giao, ma_ton_giao, ton_giao) VALUES
     (1, '00', 'Không'),
     (2, '01', 'Phật giáo')
@@ -410,9 +410,9 @@ CREATE TABLE IF NOT EXISTS hrquocgia (
     ma_quoc_gia varchar(50),
     ten_quoc_gia varchar(200)
 );
-ALTER TABLE hrquocgia ADD COLUMN IF NOT EXISTS id_quoc_gia serial;
-ALTER TABLE hrquocgia ADD COLUMN IF NOT EXISTS ma_quoc_gia varchar(50);
-ALTER TABLE hrquocgia ADD COLUMN IF NOT EXISTS ten_quoc_gia varchar(200);
+ALTER TABLE hrquocgia ADD COLUMN IF NOT EXISTS ID_quoc_gia serial;
+ALTER TABLE hrquocgia ADD COLUMN IF NOT EXISTS Ma_quoc_gia varchar(50);
+ALTER TABLE hrquocgia ADD COLUMN IF NOT EXISTS Ten_quoc_gia varchar(200);
 INSERT INTO hrquocgia (id_quoc_gia, ma_quoc_gia, ten_quoc_gia) VALUES
     (1, 'VN', 'Việt Nam'),
     (2, 'LA', 'Lào')
@@ -425,9 +425,9 @@ CREATE TABLE IF NOT EXISTS hrtinh (
     ma_tinh varchar(50),
     ten_tinh varchar(200)
 );
-ALTER TABLE hrtinh ADD COLUMN IF NOT EXISTS id_tinh serial;
-ALTER TABLE hrtinh ADD COLUMN IF NOT EXISTS ma_tinh varchar(50);
-ALTER TABLE hrtinh ADD COLUMN IF NOT EXISTS ten_tinh varchar(200);
+ALTER TABLE hrtinh ADD COLUMN IF NOT EXISTS ID_tinh serial;
+ALTER TABLE hrtinh ADD COLUMN IF NOT EXISTS Ma_tinh varchar(50);
+ALTER TABLE hrtinh ADD COLUMN IF NOT EXISTS Ten_tinh varchar(200);
 INSERT INTO hrtinh (id_tinh, ma_tinh, ten_tinh) VALUES
     (1, '01', 'Hà Nội'),
     (2, '79', 'TP Hồ Chí Minh')
@@ -441,10 +441,10 @@ CREATE TABLE IF NOT EXISTS hrhuyen (
     ten_huyen varchar(200),
     id_tinh integer
 );
-ALTER TABLE hrhuyen ADD COLUMN IF NOT EXISTS id_huyen serial;
-ALTER TABLE hrhuyen ADD COLUMN IF NOT EXISTS ma_huyen varchar(50);
-ALTER TABLE hrhuyen ADD COLUMN IF NOT EXISTS ten_huyen varchar(200);
-ALTER TABLE hrhuyen ADD COLUMN IF NOT EXISTS id_tinh integer;
+ALTER TABLE hrhuyen ADD COLUMN IF NOT EXISTS ID_huyen serial;
+ALTER TABLE hrhuyen ADD COLUMN IF NOT EXISTS Ma_huyen varchar(50);
+ALTER TABLE hrhuyen ADD COLUMN IF NOT EXISTS Ten_huyen varchar(200);
+ALTER TABLE hrhuyen ADD COLUMN IF NOT EXISTS ID_tinh integer;
 INSERT INTO hrhuyen (id_huyen, ma_huyen, ten_huyen, id_tinh) VALUES
     (1, '001', 'Ba Đình', 1),
     (2, '760', 'Quận 1', 2)
@@ -457,9 +457,9 @@ CREATE TABLE IF NOT EXISTS hrhocham (
     ma_hoc_ham varchar(50),
     ten_hoc_ham varchar(200)
 );
-ALTER TABLE hrhocham ADD COLUMN IF NOT EXISTS id_hoc_ham serial;
-ALTER TABLE hrhocham ADD COLUMN IF NOT EXISTS ma_hoc_ham varchar(50);
-ALTER TABLE hrhocham ADD COLUMN IF NOT EXISTS ten_hoc_ham varchar(200);
+ALTER TABLE hrhocham ADD COLUMN IF NOT EXISTS ID_hoc_ham serial;
+ALTER TABLE hrhocham ADD COLUMN IF NOT EXISTS Ma_hoc_ham varchar(50);
+ALTER TABLE hrhocham ADD COLUMN IF NOT EXISTS Ten_hoc_ham varchar(200);
 INSERT INTO hrhocham (id_hoc_ham, ma_hoc_ham, ten_hoc_ham) VALUES
     (1, 'GS', 'Giáo sư'),
     (2, 'PGS', 'Phó giáo sư')
@@ -472,9 +472,9 @@ CREATE TABLE IF NOT EXISTS hrhocvi (
     ma_hoc_vi varchar(50),
     ten_hoc_vi varchar(200)
 );
-ALTER TABLE hrhocvi ADD COLUMN IF NOT EXISTS id_hoc_vi serial;
-ALTER TABLE hrhocvi ADD COLUMN IF NOT EXISTS ma_hoc_vi varchar(50);
-ALTER TABLE hrhocvi ADD COLUMN IF NOT EXISTS ten_hoc_vi varchar(200);
+ALTER TABLE hrhocvi ADD COLUMN IF NOT EXISTS ID_hoc_vi serial;
+ALTER TABLE hrhocvi ADD COLUMN IF NOT EXISTS Ma_hoc_vi varchar(50);
+ALTER TABLE hrhocvi ADD COLUMN IF NOT EXISTS Ten_hoc_vi varchar(200);
 INSERT INTO hrhocvi (id_hoc_vi, ma_hoc_vi, ten_hoc_vi) VALUES
     (1, 'TS', 'Tiến sĩ'),
     (2, 'ThS', 'Thạc sĩ')
@@ -487,9 +487,9 @@ CREATE TABLE IF NOT EXISTS hrtrinhdodaotao (
     trinh_do_dao_tao varchar(200),
     thu_tu_trinh_do_dao_tao numeric
 );
-ALTER TABLE hrtrinhdodaotao ADD COLUMN IF NOT EXISTS id_trinh_do_dao_tao serial;
-ALTER TABLE hrtrinhdodaotao ADD COLUMN IF NOT EXISTS trinh_do_dao_tao varchar(200);
-ALTER TABLE hrtrinhdodaotao ADD COLUMN IF NOT EXISTS thu_tu_trinh_do_dao_tao numeric;
+ALTER TABLE hrtrinhdodaotao ADD COLUMN IF NOT EXISTS ID_trinh_do_dao_tao serial;
+ALTER TABLE hrtrinhdodaotao ADD COLUMN IF NOT EXISTS Trinh_do_dao_tao varchar(200);
+ALTER TABLE hrtrinhdodaotao ADD COLUMN IF NOT EXISTS Thu_tu_trinh_do_dao_tao numeric;
 INSERT INTO hrtrinhdodaotao (id_trinh_do_dao_tao, trinh_do_dao_tao, thu_tu_trinh_do_dao_tao) VALUES
     (1, 'Đại học', 1),
     (2, 'Thạc sĩ', 2)
@@ -502,9 +502,9 @@ CREATE TABLE IF NOT EXISTS hrchucdanh (
     ma_chuc_danh varchar(50),
     ten_chuc_danh varchar(200)
 );
-ALTER TABLE hrchucdanh ADD COLUMN IF NOT EXISTS id_chuc_danh serial;
-ALTER TABLE hrchucdanh ADD COLUMN IF NOT EXISTS ma_chuc_danh varchar(50);
-ALTER TABLE hrchucdanh ADD COLUMN IF NOT EXISTS ten_chuc_danh varchar(200);
+ALTER TABLE hrchucdanh ADD COLUMN IF NOT EXISTS ID_chuc_danh serial;
+ALTER TABLE hrchucdanh ADD COLUMN IF NOT EXISTS Ma_chuc_danh varchar(50);
+ALTER TABLE hrchucdanh ADD COLUMN IF NOT EXISTS Ten_chuc_danh varchar(200);
 INSERT INTO hrchucdanh (id_chuc_danh, ma_chuc_danh, ten_chuc_danh) VALUES
     (1, 'GV', 'Giảng viên'),
     (2, 'CV', 'Chuyên viên')
@@ -518,10 +518,10 @@ CREATE TABLE IF NOT EXISTS hrchucvu (
     ten_chuc_vu varchar(200),
     he_so_phu_cap_chuc_vu numeric
 );
-ALTER TABLE hrchucvu ADD COLUMN IF NOT EXISTS id_chuc_vu serial;
-ALTER TABLE hrchucvu ADD COLUMN IF NOT EXISTS ma_chuc_vu varchar(50);
-ALTER TABLE hrchucvu ADD COLUMN IF NOT EXISTS ten_chuc_vu varchar(200);
-ALTER TABLE hrchucvu ADD COLUMN IF NOT EXISTS he_so_phu_cap_chuc_vu numeric;
+ALTER TABLE hrchucvu ADD COLUMN IF NOT EXISTS ID_chuc_vu serial;
+ALTER TABLE hrchucvu ADD COLUMN IF NOT EXISTS Ma_chuc_vu varchar(50);
+ALTER TABLE hrchucvu ADD COLUMN IF NOT EXISTS Ten_chuc_vu varchar(200);
+ALTER TABLE hrchucvu ADD COLUMN IF NOT EXISTS He_so_phu_cap_chuc_vu numeric;
 INSERT INTO hrchucvu (id_chuc_vu, ma_chuc_vu, ten_chuc_vu, he_so_phu_cap_chuc_vu) VALUES
     (1, 'HT', 'Hiệu trưởng', 1),
     (2, 'TK', 'Trưởng khoa', 0.5)
@@ -533,8 +533,8 @@ CREATE TABLE IF NOT EXISTS hrchucvudang (
     id_chuc_vu_dang serial PRIMARY KEY,
     ten_chuc_vu_dang varchar(200)
 );
-ALTER TABLE hrchucvudang ADD COLUMN IF NOT EXISTS id_chuc_vu_dang serial;
-ALTER TABLE hrchucvudang ADD COLUMN IF NOT EXISTS ten_chuc_vu_dang varchar(200);
+ALTER TABLE hrchucvudang ADD COLUMN IF NOT EXISTS ID_chuc_vu_dang serial;
+ALTER TABLE hrchucvudang ADD COLUMN IF NOT EXISTS Ten_chuc_vu_dang varchar(200);
 INSERT INTO hrchucvudang (id_chuc_vu_dang, ten_chuc_vu_dang) VALUES
     (1, 'Bí thư'),
     (2, 'Đảng viên')
@@ -546,8 +546,8 @@ CREATE TABLE IF NOT EXISTS hrthanhphanbanthan (
     id_thanh_phan_ban_than serial PRIMARY KEY,
     thanh_phan_ban_than varchar(200)
 );
-ALTER TABLE hrthanhphanbanthan ADD COLUMN IF NOT EXISTS id_thanh_phan_ban_than serial;
-ALTER TABLE hrthanhphanbanthan ADD COLUMN IF NOT EXISTS thanh_phan_ban_than varchar(200);
+ALTER TABLE hrthanhphanbanthan ADD COLUMN IF NOT EXISTS ID_thanh_phan_ban_than serial;
+ALTER TABLE hrthanhphanbanthan ADD COLUMN IF NOT EXISTS Thanh_phan_ban_than varchar(200);
 INSERT INTO hrthanhphanbanthan (id_thanh_phan_ban_than, thanh_phan_ban_than) VALUES
     (1, 'Công chức'),
     (2, 'Công nhân')
@@ -559,8 +559,8 @@ CREATE TABLE IF NOT EXISTS hrthanhphangiadinh (
     id_thanh_phan_gia_dinh serial PRIMARY KEY,
     thanh_phan_gia_dinh varchar(200)
 );
-ALTER TABLE hrthanhphangiadinh ADD COLUMN IF NOT EXISTS id_thanh_phan_gia_dinh serial;
-ALTER TABLE hrthanhphangiadinh ADD COLUMN IF NOT EXISTS thanh_phan_gia_dinh varchar(200);
+ALTER TABLE hrthanhphangiadinh ADD COLUMN IF NOT EXISTS ID_thanh_phan_gia_dinh serial;
+ALTER TABLE hrthanhphangiadinh ADD COLUMN IF NOT EXISTS Thanh_phan_gia_dinh varchar(200);
 INSERT INTO hrthanhphangiadinh (id_thanh_phan_gia_dinh, thanh_phan_gia_dinh) VALUES
     (1, 'Công chức'),
     (2, 'Nông dân')
@@ -572,8 +572,8 @@ CREATE TABLE IF NOT EXISTS hrtinhtranghonnhan (
     id_tinh_trang_hon_nhan serial PRIMARY KEY,
     tinh_trang_hon_nhan varchar(200)
 );
-ALTER TABLE hrtinhtranghonnhan ADD COLUMN IF NOT EXISTS id_tinh_trang_hon_nhan serial;
-ALTER TABLE hrtinhtranghonnhan ADD COLUMN IF NOT EXISTS tinh_trang_hon_nhan varchar(200);
+ALTER TABLE hrtinhtranghonnhan ADD COLUMN IF NOT EXISTS ID_tinh_trang_hon_nhan serial;
+ALTER TABLE hrtinhtranghonnhan ADD COLUMN IF NOT EXISTS Tinh_trang_hon_nhan varchar(200);
 INSERT INTO hrtinhtranghonnhan (id_tinh_trang_hon_nhan, tinh_trang_hon_nhan) VALUES
     (1, 'Độc thân'),
     (2, 'Đã kết hôn')
@@ -585,8 +585,8 @@ CREATE TABLE IF NOT EXISTS hrcapkhenthuongkyluat (
     id_cap_khen_thuong_ky_luat serial PRIMARY KEY,
     ten_cap_khen_thuong_ky_luat varchar(200)
 );
-ALTER TABLE hrcapkhenthuongkyluat ADD COLUMN IF NOT EXISTS id_cap_khen_thuong_ky_luat serial;
-ALTER TABLE hrcapkhenthuongkyluat ADD COLUMN IF NOT EXISTS ten_cap_khen_thuong_ky_luat varchar(200);
+ALTER TABLE hrcapkhenthuongkyluat ADD COLUMN IF NOT EXISTS ID_cap_khen_thuong_ky_luat serial;
+ALTER TABLE hrcapkhenthuongkyluat ADD COLUMN IF NOT EXISTS Ten_cap_khen_thuong_ky_luat varchar(200);
 INSERT INTO hrcapkhenthuongkyluat (id_cap_khen_thuong_ky_luat, ten_cap_khen_thuong_ky_luat) VALUES
     (1, 'Cấp trường'),
     (2, 'Cấp bộ')
@@ -598,8 +598,8 @@ CREATE TABLE IF NOT EXISTS hrhinhthuckhenthuong (
     id_hinh_thuc_khen_thuong serial PRIMARY KEY,
     hinh_thuc_khen_thuong varchar(200)
 );
-ALTER TABLE hrhinhthuckhenthuong ADD COLUMN IF NOT EXISTS id_hinh_thuc_khen_thuong serial;
-ALTER TABLE hrhinhthuckhenthuong ADD COLUMN IF NOT EXISTS hinh_thuc_khen_thuong varchar(200);
+ALTER TABLE hrhinhthuckhenthuong ADD COLUMN IF NOT EXISTS ID_hinh_thuc_khen_thuong serial;
+ALTER TABLE hrhinhthuckhenthuong ADD COLUMN IF NOT EXISTS Hinh_thuc_khen_thuong varchar(200);
 INSERT INTO hrhinhthuckhenthuong (id_hinh_thuc_khen_thuong, hinh_thuc_khen_thuong) VALUES
     (1, 'Giấy khen'),
     (2, 'Bằng khen')
@@ -611,8 +611,8 @@ CREATE TABLE IF NOT EXISTS hrhinhthuckyluat (
     id_hinh_thuc_ky_luat serial PRIMARY KEY,
     hinh_thuc_ky_luat varchar(200)
 );
-ALTER TABLE hrhinhthuckyluat ADD COLUMN IF NOT EXISTS id_hinh_thuc_ky_luat serial;
-ALTER TABLE hrhinhthuckyluat ADD COLUMN IF NOT EXISTS hinh_thuc_ky_luat varchar(200);
+ALTER TABLE hrhinhthuckyluat ADD COLUMN IF NOT EXISTS ID_hinh_thuc_ky_luat serial;
+ALTER TABLE hrhinhthuckyluat ADD COLUMN IF NOT EXISTS Hinh_thuc_ky_luat varchar(200);
 INSERT INTO hrhinhthuckyluat (id_hinh_thuc_ky_luat, hinh_thuc_ky_luat) VALUES
     (1, 'Khiển trách'),
     (2, 'Cảnh cáo')
@@ -624,8 +624,8 @@ CREATE TABLE IF NOT EXISTS hrhinhthucbonhiem (
     id_hinh_thuc_bo_nhiem serial PRIMARY KEY,
     hinh_thuc_bo_nhiem varchar(200)
 );
-ALTER TABLE hrhinhthucbonhiem ADD COLUMN IF NOT EXISTS id_hinh_thuc_bo_nhiem serial;
-ALTER TABLE hrhinhthucbonhiem ADD COLUMN IF NOT EXISTS hinh_thuc_bo_nhiem varchar(200);
+ALTER TABLE hrhinhthucbonhiem ADD COLUMN IF NOT EXISTS ID_hinh_thuc_bo_nhiem serial;
+ALTER TABLE hrhinhthucbonhiem ADD COLUMN IF NOT EXISTS Hinh_thuc_bo_nhiem varchar(200);
 INSERT INTO hrhinhthucbonhiem (id_hinh_thuc_bo_nhiem, hinh_thuc_bo_nhiem) VALUES
     (1, 'Bổ nhiệm mới'),
     (2, 'Bổ nhiệm lại')
@@ -637,8 +637,8 @@ CREATE TABLE IF NOT EXISTS hrhinhthuctuyendung (
     id_hinh_thuc_tuyen_dung serial PRIMARY KEY,
     hinh_thuc_tuyen_dung varchar(200)
 );
-ALTER TABLE hrhinhthuctuyendung ADD COLUMN IF NOT EXISTS id_hinh_thuc_tuyen_dung serial;
-ALTER TABLE hrhinhthuctuyendung ADD COLUMN IF NOT EXISTS hinh_thuc_tuyen_dung varchar(200);
+ALTER TABLE hrhinhthuctuyendung ADD COLUMN IF NOT EXISTS ID_hinh_thuc_tuyen_dung serial;
+ALTER TABLE hrhinhthuctuyendung ADD COLUMN IF NOT EXISTS Hinh_thuc_tuyen_dung varchar(200);
 INSERT INTO hrhinhthuctuyendung (id_hinh_thuc_tuyen_dung, hinh_thuc_tuyen_dung) VALUES
     (1, 'Thi tuyển'),
     (2, 'Xét tuyển')
@@ -650,8 +650,8 @@ CREATE TABLE IF NOT EXISTS hrloaiboiduong (
     id_loai_boi_duong serial PRIMARY KEY,
     loai_boi_duong varchar(200)
 );
-ALTER TABLE hrloaiboiduong ADD COLUMN IF NOT EXISTS id_loai_boi_duong serial;
-ALTER TABLE hrloaiboiduong ADD COLUMN IF NOT EXISTS loai_boi_duong varchar(200);
+ALTER TABLE hrloaiboiduong ADD COLUMN IF NOT EXISTS ID_loai_boi_duong serial;
+ALTER TABLE hrloaiboiduong ADD COLUMN IF NOT EXISTS Loai_boi_duong varchar(200);
 INSERT INTO hrloaiboiduong (id_loai_boi_duong, loai_boi_duong) VALUES
     (1, 'Ngoại ngữ'),
     (2, 'Tin học')
@@ -665,10 +665,10 @@ CREATE TABLE IF NOT EXISTS hrloaivanbang (
     id_loai_boi_duong integer,
     thu_tu_loai_van_bang numeric
 );
-ALTER TABLE hrloaivanbang ADD COLUMN IF NOT EXISTS id_loai_van_bang serial;
-ALTER TABLE hrloaivanbang ADD COLUMN IF NOT EXISTS ten_loai_van_bang varchar(200);
-ALTER TABLE hrloaivanbang ADD COLUMN IF NOT EXISTS id_loai_boi_duong integer;
-ALTER TABLE hrloaivanbang ADD COLUMN IF NOT EXISTS thu_tu_loai_van_bang numeric;
+ALTER TABLE hrloaivanbang ADD COLUMN IF NOT EXISTS ID_loai_van_bang serial;
+ALTER TABLE hrloaivanbang ADD COLUMN IF NOT EXISTS Ten_loai_van_bang varchar(200);
+ALTER TABLE hrloaivanbang ADD COLUMN IF NOT EXISTS ID_loai_boi_duong integer;
+ALTER TABLE hrloaivanbang ADD COLUMN IF NOT EXISTS Thu_tu_loai_van_bang numeric;
 INSERT INTO hrloaivanbang (id_loai_van_bang, ten_loai_van_bang, id_loai_boi_duong, thu_tu_loai_van_bang) VALUES
     (1, 'Chứng chỉ B1', 1, 1),
     (2, 'Chứng chỉ tin học cơ bản', 2, 1)
@@ -681,9 +681,9 @@ CREATE TABLE IF NOT EXISTS hrloaiphucap (
     ma_phu_cap varchar(50),
     ten_phu_cap varchar(200)
 );
-ALTER TABLE hrloaiphucap ADD COLUMN IF NOT EXISTS id_loai_phu_cap serial;
-ALTER TABLE hrloaiphucap ADD COLUMN IF NOT EXISTS ma_phu_cap varchar(50);
-ALTER TABLE hrloaiphucap ADD COLUMN IF NOT EXISTS ten_phu_cap varchar(200);
+ALTER TABLE hrloaiphucap ADD COLUMN IF NOT EXISTS ID_loai_phu_cap serial;
+ALTER TABLE hrloaiphucap ADD COLUMN IF NOT EXISTS Ma_phu_cap varchar(50);
+ALTER TABLE hrloaiphucap ADD COLUMN IF NOT EXISTS Ten_phu_cap varchar(200);
 INSERT INTO hrloaiphucap (id_loai_phu_cap, ma_phu_cap, ten_phu_cap) VALUES
     (1, 'PCCV', 'Phụ cấp chức vụ'),
     (2, 'PCTN', 'Phụ cấp thâm niên')
@@ -695,8 +695,8 @@ CREATE TABLE IF NOT EXISTS hrquanhe (
     id_quan_he serial PRIMARY KEY,
     quan_he varchar(200)
 );
-ALTER TABLE hrquanhe ADD COLUMN IF NOT EXISTS id_quan_he serial;
-ALTER TABLE hrquanhe ADD COLUMN IF NOT EXISTS quan_he varchar(200);
+ALTER TABLE hrquanhe ADD COLUMN IF NOT EXISTS ID_quan_he serial;
+ALTER TABLE hrquanhe ADD COLUMN IF NOT EXISTS Quan_he varchar(200);
 INSERT INTO hrquanhe (id_quan_he, quan_he) VALUES
     (1, 'Bố'),
     (2, 'Mẹ')
@@ -708,8 +708,8 @@ CREATE TABLE IF NOT EXISTS hrtrangthailamviec (
     id_trang_thai_lam_viec serial PRIMARY KEY,
     trang_thai_lam_viec varchar(200)
 );
-ALTER TABLE hrtrangthailamviec ADD COLUMN IF NOT EXISTS id_trang_thai_lam_viec serial;
-ALTER TABLE hrtrangthailamviec ADD COLUMN IF NOT EXISTS trang_thai_lam_viec varchar(200);
+ALTER TABLE hrtrangthailamviec ADD COLUMN IF NOT EXISTS ID_trang_thai_lam_viec serial;
+ALTER TABLE hrtrangthailamviec ADD COLUMN IF NOT EXISTS Trang_thai_lam_viec varchar(200);
 INSERT INTO hrtrangthailamviec (id_trang_thai_lam_viec, trang_thai_lam_viec) VALUES
     (1, 'Đang làm việc'),
     (2, 'Nghỉ hưu')
@@ -721,8 +721,8 @@ CREATE TABLE IF NOT EXISTS hrloaihopdong (
     id_loai_hop_dong serial PRIMARY KEY,
     loai_hop_dong varchar(200)
 );
-ALTER TABLE hrloaihopdong ADD COLUMN IF NOT EXISTS id_loai_hop_dong serial;
-ALTER TABLE hrloaihopdong ADD COLUMN IF NOT EXISTS loai_hop_dong varchar(200);
+ALTER TABLE hrloaihopdong ADD COLUMN IF NOT EXISTS ID_loai_hop_dong serial;
+ALTER TABLE hrloaihopdong ADD COLUMN IF NOT EXISTS Loai_hop_dong varchar(200);
 INSERT INTO hrloaihopdong (id_loai_hop_dong, loai_hop_dong) VALUES
     (1, 'Biên chế'),
     (2, 'Hợp đồng có thời hạn')
@@ -734,8 +734,8 @@ CREATE TABLE IF NOT EXISTS hrloaingachluong (
     id_loai_ngach_luong serial PRIMARY KEY,
     loai_ngach_luong varchar(200)
 );
-ALTER TABLE hrloaingachluong ADD COLUMN IF NOT EXISTS id_loai_ngach_luong serial;
-ALTER TABLE hrloaingachluong ADD COLUMN IF NOT EXISTS loai_ngach_luong varchar(200);
+ALTER TABLE hrloaingachluong ADD COLUMN IF NOT EXISTS ID_loai_ngach_luong serial;
+ALTER TABLE hrloaingachluong ADD COLUMN IF NOT EXISTS Loai_ngach_luong varchar(200);
 INSERT INTO hrloaingachluong (id_loai_ngach_luong, loai_ngach_luong) VALUES
     (1, 'Công chức loại A1'),
     (2, 'Công chức loại A2')
@@ -747,8 +747,8 @@ CREATE TABLE IF NOT EXISTS hrbaohiemloaiphatsinh (
     id_bao_hiem_loai_phat_sinh serial PRIMARY KEY,
     ten_bao_hiem_loai_phat_sinh varchar(200)
 );
-ALTER TABLE hrbaohiemloaiphatsinh ADD COLUMN IF NOT EXISTS id_bao_hiem_loai_phat_sinh serial;
-ALTER TABLE hrbaohiemloaiphatsinh ADD COLUMN IF NOT EXISTS ten_bao_hiem_loai_phat_sinh varchar(200);
+ALTER TABLE hrbaohiemloaiphatsinh ADD COLUMN IF NOT EXISTS ID_bao_hiem_loai_phat_sinh serial;
+ALTER TABLE hrbaohiemloaiphatsinh ADD COLUMN IF NOT EXISTS Ten_bao_hiem_loai_phat_sinh varchar(200);
 INSERT INTO hrbaohiemloaiphatsinh (id_bao_hiem_loai_phat_sinh, ten_bao_hiem_loai_phat_sinh) VALUES
     (1, 'Tăng mới'),
     (2, 'Giảm')
@@ -762,10 +762,10 @@ CREATE TABLE IF NOT EXISTS hrketquadanhgia (
     tu_diem_danh_gia numeric,
     den_diem_danh_gia numeric
 );
-ALTER TABLE hrketquadanhgia ADD COLUMN IF NOT EXISTS id_ket_qua_danh_gia serial;
-ALTER TABLE hrketquadanhgia ADD COLUMN IF NOT EXISTS ket_qua_danh_gia varchar(200);
-ALTER TABLE hrketquadanhgia ADD COLUMN IF NOT EXISTS tu_diem_danh_gia numeric;
-ALTER TABLE hrketquadanhgia ADD COLUMN IF NOT EXISTS den_diem_danh_gia numeric;
+ALTER TABLE hrketquadanhgia ADD COLUMN IF NOT EXISTS ID_ket_qua_danh_gia serial;
+ALTER TABLE hrketquadanhgia ADD COLUMN IF NOT EXISTS Ket_qua_danh_gia varchar(200);
+ALTER TABLE hrketquadanhgia ADD COLUMN IF NOT EXISTS Tu_diem_danh_gia numeric;
+ALTER TABLE hrketquadanhgia ADD COLUMN IF NOT EXISTS Den_diem_danh_gia numeric;
 INSERT INTO hrketquadanhgia (id_ket_qua_danh_gia, ket_qua_danh_gia, tu_diem_danh_gia, den_diem_danh_gia) VALUES
     (1, 'Hoàn thành xuất sắc', 90, 101),
     (2, 'Hoàn thành tốt', 70, 90)
@@ -792,22 +792,22 @@ CREATE TABLE IF NOT EXISTS htfileupload (
     username varchar(50),
     createdate timestamp
 );
-ALTER TABLE htfileupload ADD COLUMN IF NOT EXISTS id_file serial;
-ALTER TABLE htfileupload ADD COLUMN IF NOT EXISTS tablename varchar(100);
-ALTER TABLE htfileupload ADD COLUMN IF NOT EXISTS rowid integer;
-ALTER TABLE htfileupload ADD COLUMN IF NOT EXISTS id_can_bo integer;
-ALTER TABLE htfileupload ADD COLUMN IF NOT EXISTS filename varchar(260);
-ALTER TABLE htfileupload ADD COLUMN IF NOT EXISTS filetype varchar(50);
-ALTER TABLE htfileupload ADD COLUMN IF NOT EXISTS filedata bytea;
-ALTER TABLE htfileupload ADD COLUMN IF NOT EXISTS username varchar(50);
-ALTER TABLE htfileupload ADD COLUMN IF NOT EXISTS createdate timestamp;
+ALTER TABLE htfileupload ADD COLUMN IF NOT EXISTS ID_file serial;
+ALTER TABLE htfileupload ADD COLUMN IF NOT EXISTS TableName varchar(100);
+ALTER TABLE htfileupload ADD COLUMN IF NOT EXISTS RowID integer;
+ALTER TABLE htfileupload ADD COLUMN IF NOT EXISTS ID_can_bo integer;
+ALTER TABLE htfileupload ADD COLUMN IF NOT EXISTS FileName varchar(260);
+ALTER TABLE htfileupload ADD COLUMN IF NOT EXISTS FileType varchar(50);
+ALTER TABLE htfileupload ADD COLUMN IF NOT EXISTS FileData bytea;
+ALTER TABLE htfileupload ADD COLUMN IF NOT EXISTS UserName varchar(50);
+ALTER TABLE htfileupload ADD COLUMN IF NOT EXISTS CreateDate timestamp;
 
 -- Field groups and the Word report templates filed under them (frmReportWordList)
 CREATE TABLE IF NOT EXISTS htnhomtruong (
     fieldgroup serial PRIMARY KEY,
     groupname varchar(200)
 );
-ALTER TABLE htnhomtruong ADD COLUMN IF NOT EXISTS groupname varchar(200);
+ALTER TABLE htnhomtruong ADD COLUMN IF NOT EXISTS GroupName varchar(200);
 INSERT INTO htnhomtruong (fieldgroup, groupname) VALUES (1, 'Hồ sơ cán bộ') ON CONFLICT DO NOTHING;
 SELECT setval(pg_get_serial_sequence('htnhomtruong', 'fieldgroup'), (SELECT max(fieldgroup) FROM htnhomtruong));
 
@@ -818,10 +818,10 @@ CREATE TABLE IF NOT EXISTS htbaocaofileword (
     filename varchar(260),
     filedata bytea
 );
-ALTER TABLE htbaocaofileword ADD COLUMN IF NOT EXISTS reportname varchar(200);
-ALTER TABLE htbaocaofileword ADD COLUMN IF NOT EXISTS reportgroup integer;
-ALTER TABLE htbaocaofileword ADD COLUMN IF NOT EXISTS filename varchar(260);
-ALTER TABLE htbaocaofileword ADD COLUMN IF NOT EXISTS filedata bytea;
+ALTER TABLE htbaocaofileword ADD COLUMN IF NOT EXISTS ReportName varchar(200);
+ALTER TABLE htbaocaofileword ADD COLUMN IF NOT EXISTS ReportGroup integer;
+ALTER TABLE htbaocaofileword ADD COLUMN IF NOT EXISTS FileName varchar(260);
+ALTER TABLE htbaocaofileword ADD COLUMN IF NOT EXISTS FileData bytea;
 
 -- Statistical report templates (ThongKeBieuMau_BLL)
 CREATE TABLE IF NOT EXISTS hrthongkebieumau (

@@ -22,6 +22,9 @@ Public Class frmQuanLyThoiGianGianDoan
     Private Sub DonViPhongBan_Select() Handles DonViPhongBan.TreeNodeDonViPhongBanSelected_
         Try
             grdViewGianDoan.DataSource = New ThoiGianGianDoan_BLL().Load_ThoiGianGianDoan_List(DonViPhongBan.ID_phong_ban_list).DefaultView
+            For Each c As DataGridViewColumn In grdViewGianDoan.Columns
+                c.Visible = Not c.Name.StartsWith("ID_")
+            Next
         Catch ex As Exception
             Thongbao(ex.Message, MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
         End Try

@@ -102,10 +102,12 @@ Public Class JobTests
                                         Dim trv As TreeView = CType(frm.DonViPhongBan.Controls.Find("trvDonViPhongBan", True)(0), TreeView)
                                         trv.SelectedNode = trv.Nodes.Cast(Of TreeNode).First(Function(n) n.Text = "Đơn vị hồ sơ 6a")
                                         shownRows.AddRange(Shown(frm.grdViewGianDoan, "Noi_dung_gian_doan"))
+                                        shownRows.Add(String.Join(",", frm.grdViewGianDoan.Columns.Cast(Of DataGridViewColumn).Where(Function(c) c.Visible).Select(Function(c) c.Name)))
                                         frm.Close()
                                     End Sub)
         Assert.Equal("", String.Join("|", msgs))
         Assert.Contains("Nghỉ không lương 6d", shownRows)
+        Assert.Contains("Ma_can_bo,Ho_ten,Tu_ngay,Den_ngay,Noi_dung_gian_doan,Khong_xet_len_luong", shownRows)
     End Sub
 
     ''' <summary>Advanced search: a name searched in the unit picked, shown in the columns of the fields the user shows.</summary>

@@ -5,7 +5,7 @@ Namespace GarviLin.BLL.Business
     Partial Public Class ThoiGianGianDoan_BLL
         ''' <summary>The breaks of the people of the departments in the comma-separated list.</summary>
         Public Function Load_ThoiGianGianDoan_List(ByVal ID_phong_ban_list As String) As DataTable
-            Return UDB.SelectTable("SELECT g.* FROM hrThoiGianGianDoan g JOIN hrHoSoChinh hs ON hs.ID_can_bo = g.ID_can_bo " & _
+            Return UDB.SelectTable("SELECT hs.Ma_can_bo, hs.Ho_ten, g.* FROM hrThoiGianGianDoan g JOIN hrHoSoChinh hs ON hs.ID_can_bo = g.ID_can_bo " & _
                 "WHERE hs.ID_phong_ban = ANY(hr_id_list(@ID_phong_ban_list)) ORDER BY g.ID_can_bo, g.Tu_ngay", hrPar("@ID_phong_ban_list", ID_phong_ban_list))
         End Function
     End Class
