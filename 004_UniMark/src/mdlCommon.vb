@@ -177,17 +177,31 @@ Module mdlCommon
             .GridColor = Color.SandyBrown
             .SelectionMode = DataGridViewSelectionMode.RowHeaderSelect
             .MultiSelect = False
-            AddHandler .CellBeginEdit, Sub(s As Object, e As DataGridViewCellCancelEventArgs) e.Cancel = Not CType(s, DataGridView).ContainsFocus
-            AddHandler .CellContentClick, Sub(s As Object, e As DataGridViewCellEventArgs) If TypeOf CType(s, DataGridView).CurrentCell Is DataGridViewCheckBoxCell Then CType(s, DataGridView).CommitEdit(DataGridViewDataErrorContexts.Commit)
-            ' A combo column bound to a table shows the name of its value (Mono's combo cell shows the value).
-            AddHandler .CellFormatting, Sub(s As Object, e As DataGridViewCellFormattingEventArgs)
-                                            Dim c As DataGridViewComboBoxColumn = TryCast(CType(s, DataGridView).Columns(e.ColumnIndex), DataGridViewComboBoxColumn)
-                                            If c Is Nothing OrElse Not TypeOf c.DataSource Is DataTable OrElse e.Value Is Nothing OrElse IsDBNull(e.Value) Then Exit Sub
-                                            For Each r As DataRow In CType(c.DataSource, DataTable).Select(c.ValueMember & " = '" & e.Value.ToString().Replace("'", "''") & "'")
-                                                e.Value = r(c.DisplayMember) : e.FormattingApplied = True
-                                            Next
-                                        End Sub
+            ' A grid set up again (a new list, new fields) keeps one handler of each.
+            RemoveHandler .CellBeginEdit, AddressOf EditWhenFocused
+            AddHandler .CellBeginEdit, AddressOf EditWhenFocused
+            RemoveHandler .CellContentClick, AddressOf CommitTick
+            AddHandler .CellContentClick, AddressOf CommitTick
+            RemoveHandler .CellFormatting, AddressOf ShowComboName
+            AddHandler .CellFormatting, AddressOf ShowComboName
         End With
+    End Sub
+
+    Private Sub EditWhenFocused(ByVal s As Object, ByVal e As DataGridViewCellCancelEventArgs)
+        e.Cancel = Not CType(s, DataGridView).ContainsFocus
+    End Sub
+
+    Private Sub CommitTick(ByVal s As Object, ByVal e As DataGridViewCellEventArgs)
+        If TypeOf CType(s, DataGridView).CurrentCell Is DataGridViewCheckBoxCell Then CType(s, DataGridView).CommitEdit(DataGridViewDataErrorContexts.Commit)
+    End Sub
+
+    ' A combo column bound to a table shows the name of its value (Mono's combo cell shows the value).
+    Private Sub ShowComboName(ByVal s As Object, ByVal e As DataGridViewCellFormattingEventArgs)
+        Dim c As DataGridViewComboBoxColumn = TryCast(CType(s, DataGridView).Columns(e.ColumnIndex), DataGridViewComboBoxColumn)
+        If c Is Nothing OrElse Not TypeOf c.DataSource Is DataTable OrElse e.Value Is Nothing OrElse IsDBNull(e.Value) Then Exit Sub
+        For Each r As DataRow In CType(c.DataSource, DataTable).Select(c.ValueMember & " = '" & e.Value.ToString().Replace("'", "''") & "'")
+            e.Value = r(c.DisplayMember) : e.FormattingApplied = True
+        Next
     End Sub
 
     Public Sub FormatGridView(ByVal clsSearch As TimKiemNangCao_BLL, ByVal FieldGroup As String, _
