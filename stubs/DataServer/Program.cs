@@ -12,7 +12,7 @@ using NpgsqlTypes;
 
 var port = args.Length > 0 ? int.Parse(args[0]) : 5080;
 var connString = args.Length > 1 ? args[1] : "Host=127.0.0.1;Username=postgres;Database=evrenia";
-var schema = new Schema(args.Length > 2 ? args[2] : null);
+var schema = new Schema(args.Length > 2 ? args[2] : null, connString);
 var listener = new HttpListener();
 listener.Prefixes.Add($"http://127.0.0.1:{port}/");
 listener.Start();
@@ -113,7 +113,7 @@ static string TableXml(NpgsqlCommand cmd, Schema schema, Dictionary<string, stri
             var cols = rd.GetColumnSchema();
             for (int i = 0; i < rd.FieldCount; i++)
             {
-                var (name, bit) = schema.Column(rd.GetName(i), cols[i].BaseTableName, cols[i].BaseColumnName, written, function);
+                var (name, bit) = schema.Column(rd.GetName(i), cols[i].TableOID, cols[i].ColumnAttributeNumber, written, function);
                 bits[i] = bit && rd.GetFieldType(i) == typeof(int);
                 var unique = name;
                 for (int n = 1; dt.Columns.Contains(unique); n++) unique = name + n;

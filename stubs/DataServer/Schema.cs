@@ -5,7 +5,9 @@
 // and the RETURNS TABLE / RETURNS SETOF of the functions that stand for stored procedures).
 // bit: the columns database/ declares with the domain bit_ (an integer there, so that the given SQL's
 // = 1 and SET x = 0 run) come back as Boolean, as SQL Server's bit does.
+using System.Collections.Concurrent;
 using System.Text.RegularExpressions;
+using Npgsql;
 
 class Schema
 {
@@ -13,9 +15,13 @@ class Schema
     readonly Dictionary<string, Dictionary<string, (string Name, bool Bit)>> objects = new();
     // column (lower case) -> name as declared somewhere, for columns of no known table
     readonly Dictionary<string, string> anyTable = new();
+    // (table OID, column number), as a result column gives them -> table and column names (lower case)
+    readonly ConcurrentDictionary<(uint, short), (string Table, string Column)> sources = new();
+    readonly string connString;
 
-    public Schema(string dir)
+    public Schema(string dir, string connString)
     {
+        this.connString = connString;
         if (dir == null || !Directory.Exists(dir)) return;
         foreach (var f in Directory.GetFiles(dir, "*.sql").OrderBy(f => f, StringComparer.Ordinal))
         {
@@ -94,16 +100,27 @@ class Schema
     }
 
     // The name and the Boolean-ness of a result column: from the query's text, else from the
-    // table the column comes from (the table column Npgsql's column schema names, also under an alias) or the procedure declaring it.
-    public (string Name, bool Bit) Column(string name, string table, string column, Dictionary<string, string> written, string function)
+    // table the column comes from (by the OID the result gives) or the procedure declaring it.
+    public (string Name, bool Bit) Column(string name, uint tableOid, short? attnum, Dictionary<string, string> written, string function)
     {
         var c = name.ToLowerInvariant();
         (string Name, bool Bit) decl = (null, false);
-        var (owner, source) = !string.IsNullOrEmpty(table) && !string.IsNullOrEmpty(column) ? (table.ToLowerInvariant(), column.ToLowerInvariant()) : (function, c);
+        var (owner, source) = tableOid != 0 && attnum > 0 ? Source(tableOid, attnum.Value) : (function, c);
         if (owner != null && objects.TryGetValue(owner, out var cols) && cols.TryGetValue(source, out var d))
             decl = source == c ? d : (null, d.Bit);
         var shown = written.TryGetValue(c, out var w) ? w : decl.Name ?? (anyTable.TryGetValue(c, out var any) ? any : name);
         return (shown, decl.Bit);
     }
 
+    // Looked up on a connection of its own: the one running the query is still reading.
+    (string, string) Source(uint oid, short attnum) => sources.GetOrAdd((oid, attnum), k =>
+    {
+        using var cn = new NpgsqlConnection(connString);
+        cn.Open();
+        using var cmd = new NpgsqlCommand("SELECT c.relname, a.attname FROM pg_attribute a JOIN pg_class c ON c.oid = a.attrelid WHERE a.attrelid = @o AND a.attnum = @n", cn);
+        cmd.Parameters.AddWithValue("o", NpgsqlTypes.NpgsqlDbType.Oid, k.Item1);
+        cmd.Parameters.AddWithValue("n", k.Item2);
+        using var rd = cmd.ExecuteReader();
+        return rd.Read() ? (rd.GetString(0).ToLowerInvariant(), rd.GetString(1).ToLowerInvariant()) : (null, null);
+    });
 }
