@@ -12,3 +12,17 @@ DO $$ BEGIN
     CREATE DOMAIN bit_ AS integer;
 EXCEPTION WHEN duplicate_object THEN NULL;
 END $$;
+-- A bit stores 1 for any value but 0 (VB's True is -1): each table with a bit_ column stores it so.
+CREATE OR REPLACE FUNCTION bit_store() RETURNS trigger LANGUAGE plpgsql AS $$ BEGIN
+    RETURN jsonb_populate_record(NEW, (SELECT jsonb_object_agg(c, ((to_jsonb(NEW) ->> c)::integer <> 0)::integer) FROM unnest(TG_ARGV) c));
+END $$;
+CREATE OR REPLACE FUNCTION bit_tables() RETURNS event_trigger LANGUAGE plpgsql AS $$ DECLARE t regclass; cols text; BEGIN
+    FOR t IN SELECT DISTINCT objid::regclass FROM pg_event_trigger_ddl_commands() WHERE object_type = 'table' LOOP
+        SELECT string_agg(quote_literal(attname), ', ') INTO cols FROM pg_attribute WHERE attrelid = t AND atttypid = 'bit_'::regtype AND NOT attisdropped;
+        IF cols IS NOT NULL THEN
+            EXECUTE format('CREATE OR REPLACE TRIGGER bit_ BEFORE INSERT OR UPDATE ON %s FOR EACH ROW EXECUTE FUNCTION bit_store(%s)', t, cols);
+        END IF;
+    END LOOP;
+END $$;
+DROP EVENT TRIGGER IF EXISTS bit_tables;
+CREATE EVENT TRIGGER bit_tables ON ddl_command_end WHEN TAG IN ('CREATE TABLE', 'ALTER TABLE') EXECUTE FUNCTION bit_tables();

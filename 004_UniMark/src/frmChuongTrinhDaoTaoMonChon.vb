@@ -26,6 +26,7 @@ Public Class frmChuongTrinhDaoTaoMonChon
         grdViewMonHoc.Anchor = AnchorStyles.Top Or AnchorStyles.Bottom Or AnchorStyles.Left Or AnchorStyles.Right
         grdViewMonHoc.AutoGenerateColumns = False
         grdViewMonHoc.AllowUserToAddRows = False
+        SetUpDataGridView(grdViewMonHoc)
         grdViewMonHoc.Columns.Add(New DataGridViewTextBoxColumn With {.Name = "Ky_hieu", .DataPropertyName = "Ky_hieu", .HeaderText = My.Resources.Ky_hieu, .ReadOnly = True})
         grdViewMonHoc.Columns.Add(New DataGridViewTextBoxColumn With {.Name = "Ten_mon", .DataPropertyName = "Ten_mon", .HeaderText = My.Resources.Ten_mon, .ReadOnly = True, .Width = 250})
         grdViewMonHoc.Columns.Add(New DataGridViewTextBoxColumn With {.Name = "Ky_thu", .DataPropertyName = "Ky_thu", .HeaderText = My.Resources.Ky_thu, .ReadOnly = True, .Width = 60})
@@ -48,6 +49,8 @@ Public Class frmChuongTrinhDaoTaoMonChon
     Private Sub cmdSave_Click(ByVal sender As Object, ByVal e As EventArgs) Handles cmdSave.Click
         Try
             grdViewMonHoc.EndEdit()
+            ' Mono's list manager keeps the current row in edit (its change proposed, the row Unchanged).
+            BindingContext(grdViewMonHoc.DataSource).EndCurrentEdit()
             Dim dv As DataView = grdViewMonHoc.DataSource
             For i As Integer = 0 To dv.Count - 1
                 If dv(i).Row.RowState = DataRowState.Modified Then

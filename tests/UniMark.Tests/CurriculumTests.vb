@@ -106,6 +106,30 @@ Public Class CurriculumTests
     End Sub
 
     <Fact>
+    Public Sub ElectiveIsTicked()
+        Dim d As New CurriculumData("CTTC", 1)
+        Dim ID_dt As Integer = d.ChuongTrinh(1, d.ID_mon(0))
+        Dim f As frmChuongTrinhDaoTaoList = UniMarkApp.Mo(Of frmChuongTrinhDaoTaoList)("312")
+        Dim msgs = Ui.Run(Function()
+                              Using dc = UniMarkApp.Khi(Of frmChuongTrinhDaoTaoMonChon)(Sub(x)
+                                                                                            Bam(x.grdViewMonHoc, 0, "Tu_chon")
+                                                                                            Nhan(x.cmdSave, 5, 5)
+                                                                                            x.Close()
+                                                                                        End Sub)
+                                  Dim dv As DataView = f.grdViewCTDT.DataSource
+                                  Dim i As Integer = Enumerable.Range(0, dv.Count).First(Function(k) CInt(dv(k)("ID_dt")) = ID_dt)
+                                  f.grdViewCTDT.CurrentCell = f.grdViewCTDT.Rows(i).Cells(f.grdViewCTDT.Columns.Cast(Of DataGridViewColumn).First(Function(c) c.Visible).Index)
+                                  f.cmdNhomTuChon.PerformClick()
+                                  Return dc.Messages
+                              End Using
+                          End Function)
+        UniMarkApp.Dong(f)
+        Assert.Contains("Đã cập nhật thành công !", msgs)
+        ' Stored as SQL Server's bit stores a tick, so the statistics' Tu_chon = 1 finds it.
+        Assert.Equal(1, UniMarkApp.Dem("SELECT COUNT(*) FROM svChuongTrinhDaoTaoChiTiet WHERE ID_dt = @D AND Tu_chon = 1", Db.P("@D", ID_dt)))
+    End Sub
+
+    <Fact>
     Public Sub DuplicateSubjectIsMergedIntoTheOther()
         Dim d As New CurriculumData("CTDB", 2)
         Dim ID_dt As Integer = d.ChuongTrinh(1, d.ID_mon(1))
@@ -137,8 +161,8 @@ Public Class CurriculumTests
                               Using dc = UniMarkApp.Khi(Of frmGiaoVien)(Sub(g)
                                                                             g.txtMaCanBo.Text = "CTGV01"
                                                                             g.txtHoTen.Text = "Nguyễn Văn Giảng"
-                                                                            g.dtpNgaySinh.Checked = True
-                                                                            g.dtpNgaySinh.Value = New Date(1980, 5, 1)
+                                                                            GoNgay(g.dtpNgaySinh, New Date(1980, 5, 1))
+                                                                            Nhan(g.chkThinh_giang, 5, g.chkThinh_giang.Height \ 2)
                                                                             g.cmbKhoa.SelectedValue = d.ID_khoa
                                                                             g.cmdAdd.PerformClick()
                                                                         End Sub)
@@ -148,7 +172,8 @@ Public Class CurriculumTests
                           End Function)
         UniMarkApp.Dong(f)
         Assert.Contains("Đã cập nhật thành công !", msgs)
-        Assert.Equal(1, UniMarkApp.Dem("SELECT COUNT(*) FROM tkbGiaoVien WHERE Ma_cb = 'CTGV01' AND Ho_ten = 'Nguyễn Văn Giảng' AND ID_khoa = @K", Db.P("@K", d.ID_khoa)))
+        ' The birth date typed (day › month › year) and the Thỉnh giảng ticked are stored as typed and ticked.
+        Assert.Equal(1, UniMarkApp.Dem("SELECT COUNT(*) FROM tkbGiaoVien WHERE Ma_cb = 'CTGV01' AND Ho_ten = 'Nguyễn Văn Giảng' AND ID_khoa = @K AND Ngay_sinh = '1980-05-01' AND Thinh_giang = 1 AND Co_huu = 0", Db.P("@K", d.ID_khoa)))
     End Sub
 
     <Fact>

@@ -58,22 +58,23 @@ Namespace GarviLin.BLL.Business
         End Function
 
         Public Function Insert_GiangVien(ByVal obj As GiangVien) As Integer
-            Return CInt(UDB.ExecuteScalar("INSERT INTO tkbGiaoVien (Ma_cb, Ho_ten, Ngay_sinh, ID_gioi_tinh, So_dien_thoai, Email, ID_khoa) " & _
-                "VALUES (@Ma_cb, @Ho_ten, @Ngay_sinh, @ID_gioi_tinh, @So_dien_thoai, @Email, @ID_khoa) RETURNING ID_cb", Params(obj)))
+            Return CInt(UDB.ExecuteScalar("INSERT INTO tkbGiaoVien (Ma_cb, Ho_ten, Ngay_sinh, ID_gioi_tinh, So_dien_thoai, Email, ID_khoa, Co_huu, Thinh_giang, Kiem_giang, Not_active) " & _
+                "VALUES (@Ma_cb, @Ho_ten, @Ngay_sinh, @ID_gioi_tinh, @So_dien_thoai, @Email, @ID_khoa, @Co_huu, @Thinh_giang, @Kiem_giang, @Not_active) RETURNING ID_cb", Params(obj)))
         End Function
 
         Public Function Update_GiangVien(ByVal obj As GiangVien) As Integer
             Dim p As New List(Of SqlParameter)(Params(obj))
             p.Add(New SqlParameter("@ID_cb", obj.ID_cb))
             Return UDB.Execute("UPDATE tkbGiaoVien SET Ma_cb = @Ma_cb, Ho_ten = @Ho_ten, Ngay_sinh = @Ngay_sinh, ID_gioi_tinh = @ID_gioi_tinh, " & _
-                "So_dien_thoai = @So_dien_thoai, Email = @Email, ID_khoa = @ID_khoa WHERE ID_cb = @ID_cb", p.ToArray)
+                "So_dien_thoai = @So_dien_thoai, Email = @Email, ID_khoa = @ID_khoa, Co_huu = @Co_huu, Thinh_giang = @Thinh_giang, Kiem_giang = @Kiem_giang, Not_active = @Not_active WHERE ID_cb = @ID_cb", p.ToArray)
         End Function
 
         Private Shared Function Params(ByVal obj As GiangVien) As SqlParameter()
             Return New SqlParameter() {New SqlParameter("@Ma_cb", obj.Ma_cb), New SqlParameter("@Ho_ten", obj.Ho_ten), _
                 New SqlParameter("@Ngay_sinh", If(obj.Ngay_sinh.ToString() = "", CObj(DBNull.Value), obj.Ngay_sinh)), _
                 New SqlParameter("@ID_gioi_tinh", obj.ID_gioi_tinh), New SqlParameter("@So_dien_thoai", obj.So_dien_thoai), _
-                New SqlParameter("@Email", obj.Email), New SqlParameter("@ID_khoa", obj.ID_khoa)}
+                New SqlParameter("@Email", obj.Email), New SqlParameter("@ID_khoa", obj.ID_khoa), New SqlParameter("@Co_huu", obj.Co_huu), _
+                New SqlParameter("@Thinh_giang", obj.Thinh_giang), New SqlParameter("@Kiem_giang", obj.Kiem_giang), New SqlParameter("@Not_active", obj.Not_active)}
         End Function
     End Class
 End Namespace
