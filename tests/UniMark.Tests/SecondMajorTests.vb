@@ -65,6 +65,40 @@ Public Class SecondMajorTests
     End Sub
 
     <Fact>
+    Public Sub MainProgrammeReviewsLeaveSecondMajorMarksOut()
+        Dim x() As MarkData = Nganh2("XNC")
+        Dim d As MarkData = x(0)
+        ' The first student's own programme: one subject of 3 credits with 6 (his second major: two of 3 credits with 9).
+        d.Nhap_diem(d.ID_mon(0), d.ID_sv(0), 6, 6, 6)
+        Dim g As frmXetTotNghiep = UniMarkApp.Mo(Of frmXetTotNghiep)("357")
+        Dim t As frmXetDienKienThucTap = UniMarkApp.Mo(Of frmXetDienKienThucTap)("358")
+        Dim kq = Ui.Run(Function()
+                            Using dc As New DialogCloser()
+                                TranscriptTests.Chon_lop(g.HeKhoaKhoaLop1, d)
+                                g.cmbNam_hoc.SelectedIndex = g.cmbNam_hoc.FindStringExact(d.Nam_hoc)
+                                g.cmbLan_thu.SelectedIndex = 0
+                                g.cmdXet_tot_nghiep.PerformClick()
+                                TranscriptTests.Chon_lop(t.HeKhoaKhoaLop1, d)
+                                t.btnSeach.PerformClick()
+                                Dim dv As DataView = t.grdViewDanhSach.DataSource
+                                Dim i As Integer = Enumerable.Range(0, dv.Count).First(Function(k) CInt(dv(k)("ID_sv")) = d.ID_sv(0))
+                                Dim tc As Object = t.grdViewDanhSach.Rows(i).Cells("So_tin_chi_tich_luy1").Value
+                                Bam(t.grdViewDanhSach, i, "Chon")
+                                t.txtSo_tin_chi_tich_luy.Text = "5"
+                                t.btnThem.PerformClick()
+                                Return New Object() {tc, String.Join("; ", dc.Messages)}
+                            End Using
+                        End Function)
+        UniMarkApp.Dong(t)
+        UniMarkApp.Dong(g)
+        ' The graduation review's average: his own subject's 6, not (6*3 + 9*6) / 9 = 8.
+        Assert.Equal(6.0, CDbl(Db.Scalar("SELECT TBCHT10 FROM svDanhSachTotNghiep WHERE ID_sv=@S UNION ALL SELECT TBCHT10 FROM svDanhSachChuaTotNghiep WHERE ID_sv=@S", Db.P("@S", d.ID_sv(0)))), 2)
+        ' The internship review: 3 credits accumulated, not 9, under the 5 asked, so he is not listed as fit.
+        Assert.True(CDbl(kq(0)) = 3, kq(0).ToString() & " | " & kq(1).ToString())
+        Assert.Equal(0, UniMarkApp.Dem("SELECT COUNT(*) FROM svDanhSachXetThucTap WHERE ID_sv=@S", Db.P("@S", d.ID_sv(0))))
+    End Sub
+
+    <Fact>
     Public Sub SecondMajorCertificateIsGrantedAndListed()
         Dim x() As MarkData = Nganh2("CCN")
         Dim ID_cc As Integer = CInt(Db.Scalar("INSERT INTO svLoaiChungChi (Ky_hieu, Loai_chung_chi) VALUES ('CCN', 'Chứng chỉ CCN') RETURNING ID_chung_chi"))

@@ -159,7 +159,8 @@ Namespace GarviLin.MarkCore.Business
             For Each sv As DataRow In dtSV.Rows
                 Dim ly_do As New List(Of String)
                 Dim ID_dt As Integer = CInt(Val(sv("ID_dt").ToString()))
-                Dim diem() As DataRow = dtDiem.Select("ID_sv=" & sv("ID_sv").ToString())
+                ' The main programme's review counts its own marks only, not a second major's.
+                Dim diem() As DataRow = dtDiem.Select("ID_sv=" & sv("ID_sv").ToString() & If(nganh2, "", " AND ID_dt=" & ID_dt))
                 Dim kq As Dictionary(Of String, Object) = mTongHop.Tinh_trung_binh(diem)
                 Dim tb As Double = Val(Convert.ToString(kq(If(thang = 10, "TBCHT10", "TBCHT4")), CultureInfo.InvariantCulture))
                 If CDbl(kq("So_tin_chi_no")) > 0 Then ly_do.Add("Nợ " & kq("So_mon_no").ToString() & " học phần")

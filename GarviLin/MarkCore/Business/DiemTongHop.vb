@@ -207,6 +207,15 @@ Namespace GarviLin.MarkCore.Business
         Protected Function Bang_tong_hop(ByVal Loai As String, ByVal Hoc_ky As Integer, ByVal Nam_hoc As String, ByVal objLop As Lop, ByVal Thang_diem As Integer, ByVal Lan_dau As Boolean, ByVal Hoc_lai As Boolean, ByVal Hien_thi_khong_tinh As Boolean, ByVal Nganh2 As Boolean) As DataTable
             Dim dtSV As DataTable = SinhVien(objLop, Nganh2)
             Dim dtDiem As DataTable = DiemHocPhan(dtSV, Hoc_ky, Nam_hoc, Lan_dau, Hoc_lai, If(Nganh2, objLop.dsID_dt, ""))
+            ' A main programme's figures count its own marks only, not a second major's.
+            If Not Nganh2 Then
+                For Each sv As DataRow In dtSV.Rows
+                    For Each r As DataRow In dtDiem.Select("ID_sv=" & sv("ID_sv").ToString() & " AND ID_dt<>" & Val(sv("ID_dt").ToString()))
+                        r.Delete()
+                    Next
+                Next
+                dtDiem.AcceptChanges()
+            End If
             mMonHoc = New ChuongTrinhDaoTaoChiTietList
             mdtMonHoc = New DataTable
             For Each c As String In New String() {"ID_mon", "Ky_hieu", "Ten_mon", "So_hoc_trinh", "Ky_thu", "Ma_cot"}
