@@ -317,9 +317,9 @@ Public Class BaoHiem
                     ' box again.
                     Call Load_BaoHiemQuaTrinh(mID_can_bo)
                     Visible_Control(False)
+                    Add = False
+                    Edit = False
                 End If
-                Add = False
-                Edit = False
             Else
                 Thongbao("Bạn phải chọn cán bộ!", MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
             End If

@@ -17,8 +17,8 @@ Public Class QuaTrinhBoiDuongNghiepVu
     Friend WithEvents txtDen_thang_nam_boi_duong As New TextBox With {.Location = New Point(340, 76), .Width = 90}
     Friend WithEvents txtNguon_kinh_phi_boi_duong As New TextBox With {.Location = New Point(560, 20), .Width = 200}
     Friend WithEvents txtGhi_chu_boi_duong As New TextBox With {.Location = New Point(560, 48), .Width = 200}
-    Friend WithEvents cmdAdd As New Button With {.Text = "Thêm", .Location = New Point(560, 110)}
-    Friend WithEvents cmdSave As New Button With {.Text = "Ghi", .Location = New Point(650, 110)}
+    Friend WithEvents cmdAdd As New Button With {.Text = "Thêm", .Location = New Point(560, 110), .Height = 30}
+    Friend WithEvents cmdSave As New Button With {.Text = "Ghi", .Location = New Point(650, 110), .Height = 30}
     Friend WithEvents ErrorProvider1 As New ErrorProvider
 
     Dim mID_can_bo As Integer = 0
@@ -43,8 +43,11 @@ Public Class QuaTrinhBoiDuongNghiepVu
             grdViewBoiDuong.AutoGenerateColumns = True
             Dim dt As DataTable = New DaoTaoBoiDuong_BLL().Load_DaoTaoBoiDuong_List(ID_can_bo)
             grdViewBoiDuong.DataSource = dt.DefaultView
+            Dim tieu_de As New Dictionary(Of String, String) From {{"Den_thang_nam_boi_duong", "Đến tháng/năm"}, {"Ghi_chu_boi_duong", "Ghi chú"}, {"Nguon_kinh_phi_boi_duong", "Kinh phí"}, _
+                {"Ten_don_vi_boi_duong", "Đơn vị bồi dưỡng"}, {"Tu_thang_nam_boi_duong", "Từ tháng/năm"}, {"Ten_loai_boi_duong", "Loại bồi dưỡng"}}
             For Each c As DataGridViewColumn In grdViewBoiDuong.Columns
                 c.Visible = c.Name.EndsWith("_boi_duong") AndAlso Not c.Name.StartsWith("ID_")
+                If tieu_de.ContainsKey(c.Name) Then c.HeaderText = tieu_de(c.Name)
             Next
             lblThong_tin_nhan_su.Text = gThong_tin_nhan_su
             Enable_control(GroupBox1, False)

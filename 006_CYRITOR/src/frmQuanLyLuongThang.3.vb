@@ -249,7 +249,7 @@ Partial Public Class frmQuanLyLuongThang
     Private Sub cmdPrintLuongDaXet_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdPrintLuongDaXet.Click
         Try
             Dim frm As New frmReportView
-            Dim dvDanhSachChuaXet As DataView = CType(grdDanhSachChuaXet.DataSource, DataView)
+            Dim dvDanhSachChuaXet As DataView = CType(grdDanhSachLuongDaXet.DataSource, DataView)
 
             Dim tu_ngay As String
             tu_ngay = "DANH SÁCH LƯƠNG THÁNG " & Me.cmbThang.Text & " - NĂM " & Me.cmbNam.Text

@@ -243,4 +243,94 @@ Public Class JobTests
         Assert.Equal(3.33D, CDec(dr("He_so_luong")))
         Assert.Equal(New Date(2024, 7, 1), CDate(dr("Ngay_huong_luong")))
     End Sub
+
+    ''' <summary>Quản lý lương tháng: the payroll computed and saved, then In › Danh sách lương đã tính lists each person's line.</summary>
+    <Fact>
+    Public Sub ComputedPayrollPrintsItsLines()
+        HrTestData.Prepare()
+        Db.Exec("INSERT INTO hrNgachLuong (ID_ngach_luong, Ma_ngach_luong, Ten_ngach_luong, So_nam_nang_bac, So_bac_luong) VALUES (9681, 'V.07.6E', 'Giảng viên 6e', 3, 8) ON CONFLICT DO NOTHING")
+        Dim id As Integer = HrTestData.CanBo("LDX1", "Người lương đã tính", New Date(1984, 4, 4), 1)
+        Db.Exec("INSERT INTO hrLuong (ID_can_bo, ID_ngach_luong, Bac_luong, He_so_luong, Phan_tram_huong_luong, So_tien_luong, Ngay_huong_luong, Ngay_xet_luong_lan_sau) VALUES (@ID, 9681, 3, 3.0, 100, 7020000, '2024-01-01', '2027-01-01')", Db.P("@ID", id))
+        Dim shown As New List(Of String)
+        Dim msgs = HrTestData.Run(Function()
+                                      Using d As New DialogCloser()
+                                          d.OnForm = Function(f As Form)
+                                                         If TypeOf f IsNot frmReportView Then Return False
+                                                         shown.AddRange(CvPrintTests.Lines(CType(f, frmReportView).C1Report1))
+                                                         f.Close()
+                                                         Return True
+                                                     End Function
+                                          Dim frm As New frmQuanLyLuongThang
+                                          frm.Show()
+                                          HrTestData.ChonDonVi(frm.DonViPhongBan)
+                                          HrTestData.Chon(frm.cmbThang, 6)
+                                          frm.cmdSearch.PerformClick()
+                                          frm.cmdSave.PerformClick()
+                                          frm.cmdSearch.PerformClick()
+                                          frm.cmdPrintLuongDaXet.PerformClick()
+                                          frm.Close()
+                                          Return d.Messages
+                                      End Using
+                                  End Function)
+        Assert.Equal({"Thêm mới thành công danh sách tính lương tháng 6 năm " & Today.Year & "!"}, msgs.ToArray())
+        Assert.Contains(shown, Function(l) l.StartsWith("LDX1 | Người lương đã tính | V.07.6E | 3"))
+    End Sub
+
+    ''' <summary>Bảo hiểm: a period saved without its kind is refused; once the kind is chosen, Lưu saves it.</summary>
+    <Fact>
+    Public Sub InsurancePeriodIsSavedOnceTheMissingFieldIsFilled()
+        Dim id As Integer = DossierTests.Prepare()
+        Db.Exec("DELETE FROM hrBaoHiemQuanTrinh WHERE ID_can_bo = @ID", Db.P("@ID", id))
+        Dim msgs = DossierTests.Run(Sub(d)
+                                        Dim ctl As New BaoHiem
+                                        Dim f As New Form
+                                        f.Controls.Add(ctl)
+                                        f.Show()
+                                        ctl.Load_BaoHiemQuaTrinh(id)
+                                        ctl.cmdAdd.PerformClick()
+                                        ctl.dtpTu_thang_nam_bh.Value = New Date(2020, 1, 1)
+                                        ctl.dtpTu_thang_nam_bh.Checked = True
+                                        ctl.cmdSave.PerformClick()
+                                        ctl.cmbLoai_phat_sinh_bao_hiem.SelectedValue = 1
+                                        ctl.cmdSave.PerformClick()
+                                        f.Close()
+                                    End Sub)
+        Assert.Equal({"Hãy nhập lại các thông tin trong hộp có dấu đỏ bên cạnh", "Bạn đã thêm mới thành công!"}, msgs.ToArray())
+        Assert.Equal(New Date(2020, 1, 1), CDate(Db.Scalar("SELECT Tu_ngay_bao_hiem FROM hrBaoHiemQuanTrinh WHERE ID_can_bo = @ID", Db.P("@ID", id))))
+    End Sub
+
+    ''' <summary>Nghỉ hưu's three lists and the dossier's Bồi dưỡng tab show Vietnamese headers, not the database's names; the tab's buttons show their captions.</summary>
+    <Fact>
+    Public Sub RetirementListsAndTrainingTabShowCaptions()
+        Dim id As Integer = DossierTests.Prepare()
+        Dim heads As New List(Of String), inked As New List(Of Integer)
+        Dim msgs = DossierTests.Run(Sub(d)
+                                        Dim nh As New frmQuanlyNghiHuu
+                                        nh.Show()
+                                        For Each g As DataGridView In {nh.grdViewDanhSachDuKienXet, nh.grdDanhSachDaXet, nh.grdDanhSachNghiHuu}
+                                            heads.AddRange(g.Columns.Cast(Of DataGridViewColumn).Where(Function(c) c.Visible).Select(Function(c) c.HeaderText))
+                                        Next
+                                        nh.Close()
+                                        Dim frm As New frmHoSoNhanSu(Nothing, id)
+                                        frm.Show()
+                                        Dim tab As TabPage = frm.QuaTrinhBoiDuongNghiepVu.Parent
+                                        UserInput.ClickTab(frm.TabNhanSu, CType(tab.Parent.Parent, TabPage))
+                                        UserInput.ClickTab(CType(tab.Parent, TabControl), tab)
+                                        Dim bd As QuaTrinhBoiDuongNghiepVu = frm.QuaTrinhBoiDuongNghiepVu
+                                        heads.AddRange(bd.grdViewBoiDuong.Columns.Cast(Of DataGridViewColumn).Where(Function(c) c.Visible).Select(Function(c) c.HeaderText))
+                                        ' The caption's dark pixels, as the button draws itself.
+                                        For Each b As Button In {bd.cmdAdd, bd.cmdSave}
+                                            Using bmp As New Bitmap(b.Width, b.Height)
+                                                b.DrawToBitmap(bmp, New Rectangle(0, 0, b.Width, b.Height))
+                                                inked.Add(Enumerable.Range(4, b.Width - 8).Sum(Function(x) Enumerable.Range(4, b.Height - 8).Count(Function(y) bmp.GetPixel(x, y).GetBrightness() < 0.4)))
+                                            End Using
+                                        Next
+                                        frm.Close()
+                                    End Sub)
+        Assert.Equal("", String.Join("|", msgs))
+        Assert.Contains("Họ tên", heads)
+        Assert.Contains("Đơn vị bồi dưỡng", heads)
+        Assert.DoesNotContain(heads, Function(h) h.Contains("_"))
+        Assert.All(inked, Sub(n) Assert.True(n > 0))
+    End Sub
 End Class
