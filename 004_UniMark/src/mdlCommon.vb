@@ -184,15 +184,33 @@ Module mdlCommon
             AddHandler .CellContentClick, AddressOf CommitTick
             RemoveHandler .CellFormatting, AddressOf ShowComboName
             AddHandler .CellFormatting, AddressOf ShowComboName
+            RemoveHandler .CellPainting, AddressOf DrawTick
+            AddHandler .CellPainting, AddressOf DrawTick
         End With
     End Sub
 
+    ' A tick box never enters an edit (Mono's box would write its own stale state back when the edit ends).
     Private Sub EditWhenFocused(ByVal s As Object, ByVal e As DataGridViewCellCancelEventArgs)
-        e.Cancel = Not CType(s, DataGridView).ContainsFocus
+        e.Cancel = Not CType(s, DataGridView).ContainsFocus OrElse TypeOf CType(s, DataGridView).CurrentCell Is DataGridViewCheckBoxCell
     End Sub
 
+    ' A click on a tick box (or Space) turns the row's stored tick over, in the type the list gives it (Boolean, or 1/0).
     Private Sub CommitTick(ByVal s As Object, ByVal e As DataGridViewCellEventArgs)
-        If TypeOf CType(s, DataGridView).CurrentCell Is DataGridViewCheckBoxCell Then CType(s, DataGridView).CommitEdit(DataGridViewDataErrorContexts.Commit)
+        Dim c As DataGridViewCheckBoxCell = TryCast(CType(s, DataGridView).CurrentCell, DataGridViewCheckBoxCell)
+        If c Is Nothing OrElse c.ReadOnly Then Exit Sub
+        c.Value = If(TypeOf c.Value Is Boolean, CObj(Not Ticked(c.Value)), CObj(If(Ticked(c.Value), 0, 1)))
+    End Sub
+
+    Private Function Ticked(ByVal v As Object) As Boolean
+        Return v IsNot Nothing AndAlso Not IsDBNull(v) AndAlso CBool(v)
+    End Function
+
+    ' Mono's tick box draws only a Boolean value: each box is drawn from its row's stored tick, whatever its type.
+    Private Sub DrawTick(ByVal s As Object, ByVal e As DataGridViewCellPaintingEventArgs)
+        If e.RowIndex < 0 OrElse e.ColumnIndex < 0 OrElse Not TypeOf CType(s, DataGridView).Columns(e.ColumnIndex) Is DataGridViewCheckBoxColumn Then Exit Sub
+        e.Paint(e.ClipBounds, e.PaintParts And Not DataGridViewPaintParts.ContentForeground)
+        CheckBoxRenderer.DrawCheckBox(e.Graphics, New Point(e.CellBounds.X + (e.CellBounds.Width - 13) \ 2, e.CellBounds.Y + (e.CellBounds.Height - 13) \ 2), If(Ticked(e.Value), VisualStyles.CheckBoxState.CheckedNormal, VisualStyles.CheckBoxState.UncheckedNormal))
+        e.Handled = True
     End Sub
 
     ' A combo column bound to a table shows the name of its value (Mono's combo cell shows the value).
