@@ -29,6 +29,10 @@ Public Class frmHuyKetQuaDiemList
         grdViewDiem.DataSource = New DanhMuc_BLL().LoadDanhMuc("SELECT s.Ma_sv, s.Ho_ten, l.Ten_lop, m.Ky_hieu, m.Ten_mon, h.Lan_hoc, h.Lan_thi, h.Hoc_ky, h.Nam_hoc, h.TBCHP, h.Diem_chu, d.UserName" &
             " FROM svDiemHocPhan h INNER JOIN svDiem d ON d.ID_diem = h.ID_diem INNER JOIN svSinhVien s ON s.ID_sv = d.ID_sv LEFT JOIN svLop l ON l.ID_lop = s.ID_lop INNER JOIN svMonHoc m ON m.ID_mon = d.ID_mon" &
             " WHERE h.Huy = 1 ORDER BY s.Ma_sv, m.Ten_mon, h.Lan_hoc, h.Lan_thi").DefaultView
+    End Sub
+
+    ''' <summary>The list's columns (made again at each binding) captioned in Vietnamese.</summary>
+    Private Sub grdViewDiem_DataBindingComplete(ByVal sender As Object, ByVal e As DataGridViewBindingCompleteEventArgs) Handles grdViewDiem.DataBindingComplete
         For Each c As DataGridViewColumn In grdViewDiem.Columns
             c.HeaderText = Split("Mã SV|Họ tên|Lớp|Ký hiệu|Tên môn|Lần học|Lần thi|Học kỳ|Năm học|Điểm HP|Điểm chữ|Người cập nhật", "|")(c.Index)
         Next

@@ -42,14 +42,17 @@ Public Class frmSearchSinhVien
             Dim dt As DataTable = cls.TimKiem_SinhVien(txtTu_khoa.Text, "", "", -1)
             If dt.Rows.Count = 0 Then dt = cls.TimKiem_SinhVien("", txtTu_khoa.Text, "", -1)
             grdViewSinhVien.DataSource = dt.DefaultView
-            ' The list's columns captioned in Vietnamese, its IDs hidden.
-            For Each c As DataGridViewColumn In grdViewSinhVien.Columns
-                c.HeaderText = Split("|Mã SV|Họ tên|Ngày sinh|Giới tính||Lớp|Khoa|Khoá học", "|")(c.Index)
-                c.Visible = Not c.Name.StartsWith("ID_")
-            Next
         Catch ex As Exception
             Thongbao(ex.Message, MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
         End Try
+    End Sub
+
+    ''' <summary>The list's columns (made again at each binding) captioned in Vietnamese, its IDs hidden.</summary>
+    Private Sub grdViewSinhVien_DataBindingComplete(ByVal sender As Object, ByVal e As DataGridViewBindingCompleteEventArgs) Handles grdViewSinhVien.DataBindingComplete
+        For Each c As DataGridViewColumn In grdViewSinhVien.Columns
+            c.HeaderText = Split("|Mã SV|Họ tên|Ngày sinh|Giới tính||Lớp|Khoa|Khoá học", "|")(c.Index)
+            c.Visible = Not c.Name.StartsWith("ID_")
+        Next
     End Sub
 
     Private Sub cmdChon_Click(ByVal sender As Object, ByVal e As EventArgs) Handles cmdChon.Click, grdViewSinhVien.DoubleClick
