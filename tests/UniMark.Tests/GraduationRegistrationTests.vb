@@ -20,9 +20,10 @@ Public Class GraduationRegistrationTests
                                                          End Function
                                              Dim dv As DataView = f.grdViewDangKyXetTotNghiep.DataSource
                                              Dim n As Integer = dv.Count
-                                             dv(0)("Chon") = True
-                                             dv(0).EndEdit()
+                                             Bam(f.grdViewDangKyXetTotNghiep, 0, "Chon")
                                              f.cmdAddDangKy.PerformClick()
+                                             ' In › the detailed list.
+                                             f.cmdPrintDanhSachDangKyXetTNChiTiet.PerformClick()
                                              msgs = dc.Messages
                                              f.Close()
                                              Return n
@@ -30,6 +31,7 @@ Public Class GraduationRegistrationTests
                                      End Function)
         Assert.Equal(2, chua)
         Assert.Contains("Đã đăng ký 1 sinh viên xét tốt nghiệp thành công !", msgs)
+        Assert.False(msgs.Any(Function(x) x.Contains("Column")), String.Join("; ", msgs))
         Assert.Equal(1, UniMarkApp.Dem("SELECT COUNT(*) FROM svDanhSachTotNghiepDangKy WHERE ID_sv = @S AND Dot_xet = 1 AND Nam_hoc = '2024-2025'", Db.P("@S", d.ID_sv(0))))
         ' Listed again: one registered, one not.
         For Each tt As Integer In {0, 1}

@@ -23,9 +23,8 @@ Public Class GraduationReviewTests
                                                      ' Then the diplomas of the ticked graduates are numbered: "TN" and 4 digits from 7, "/2028".
                                                      Dim dsTN As DataView = TryCast(f.grdViewTotNghiep.DataSource, DataView)
                                                      If dsTN IsNot Nothing Then
-                                                         For Each r As DataRowView In dsTN
-                                                             r("Chon") = True
-                                                             r.EndEdit()
+                                                         For i As Integer = 0 To dsTN.Count - 1
+                                                             Bam(f.grdViewTotNghiep, i, "Chon")
                                                          Next
                                                      End If
                                                      f.txtTu_so.Text = "7"
@@ -34,6 +33,8 @@ Public Class GraduationReviewTests
                                                      f.txtSo_ky_tu.Text = "4"
                                                      f.txtSo_quyet_dinh.Text = "125/QĐ-ĐT"
                                                      Goi(f, "btnLap_so_vb_Click")
+                                                     ' In danh sách › Danh sách tốt nghiệp mẫu 1 counts the graduates by class of degree.
+                                                     f.cmdPrintDSTN_Mau1.PerformClick()
                                                      f.Close()
                                                      Return dc.Messages
                                                  End Using
@@ -41,7 +42,7 @@ Public Class GraduationReviewTests
         ' Student 1 passed every subject: graduates with 8 (3.5 on the 4 scale, the regulation's
         ' scale for the class of degree): "Giỏi" from 3.2.
         Dim tn As DataTable = Db.Table("SELECT ID_sv, TBCHT10, TBCHT4, Xep_loai, Lan_xet, Nam_hoc FROM svDanhSachTotNghiep WHERE ID_dt=@DT", Db.P("@DT", d.ID_dt))
-        Assert.True(tn.Rows.Count = 1, String.Join("; ", msgs))
+        Assert.True(tn.Rows.Count = 1 AndAlso Not msgs.Any(Function(x) x.Contains("column")), String.Join("; ", msgs))
         Assert.Equal(d.ID_sv(0), CInt(tn.Rows(0)("ID_sv")))
         Assert.Equal(3.5, CDbl(tn.Rows(0)("TBCHT4")), 2)
         Assert.Equal("Giỏi", tn.Rows(0)("Xep_loai").ToString())
@@ -76,10 +77,8 @@ Public Class InternshipTests
                                                      f.btnSeach.PerformClick()
                                                      Dim dv As DataView = CType(f.grdViewDanhSach.DataSource, DataView)
                                                      If dv Is Nothing Then Throw New Exception("no candidates: " & String.Join("; ", dc.Messages))
-                                                     f.grdViewDanhSach.CurrentCell = f.grdViewDanhSach.Rows(0).Cells(f.grdViewDanhSach.Columns.Cast(Of DataGridViewColumn)().First(Function(c) c.Visible AndAlso c.DataPropertyName <> "Chon").Index)
-                                                     For Each r As DataRowView In dv
-                                                         r("Chon") = True
-                                                         r.EndEdit()
+                                                     For i As Integer = 0 To dv.Count - 1
+                                                         Bam(f.grdViewDanhSach, i, "Chon")
                                                      Next
                                                      ' At least 5 credits accumulated and an average of 5.
                                                      f.txtSo_tin_chi_tich_luy.Text = "5"

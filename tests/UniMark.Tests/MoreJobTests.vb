@@ -461,8 +461,7 @@ Public Class MoreJobTests
         Dim n As Integer = Ui.Run(Function()
                                       Using dc As DialogCloser = UniMarkApp.Khi(Of frmHuyKetQuaDiem)(Sub(h)
                                                                                                          h.txtMa_sv.Text = "HKL01"
-                                                                                                         Luoi(h.grdViewDiem)(0)("Chon") = True
-                                                                                                         Luoi(h.grdViewDiem)(0).EndEdit()
+                                                                                                         Bam(h.grdViewDiem, 0, "Chon")
                                                                                                          h.btnHuyDiem.PerformClick()
                                                                                                          h.Close()
                                                                                                      End Sub)
@@ -493,8 +492,7 @@ Public Class MoreJobTests
                                           f.txtHo_ten.Text = "DN101"
                                           Dim dv As DataView = Luoi(f.grdViewSinhVienNganh2)
                                           Dim c As Integer = dv.Count
-                                          dv(0)("Chon") = True
-                                          dv(0).EndEdit()
+                                          Bam(f.grdViewSinhVienNganh2, 0, "Chon")
                                           f.cmdNgungNganh2.PerformClick()
                                           f.Close()
                                           Return c & ": " & String.Join("; ", dc.Messages)

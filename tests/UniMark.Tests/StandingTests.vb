@@ -26,7 +26,7 @@ Public Class StandingTests
                                           Dim dv As DataView = CType(f.grdViewXetCanhBao.DataSource, DataView)
                                           Dim c As Integer = dv.Count
                                           For i As Integer = 0 To dv.Count - 1
-                                              dv(i)("Chon") = True
+                                              Bam(f.grdViewXetCanhBao, i, "Chon")
                                           Next
                                           f.btnAddCanhBao.PerformClick()
                                           f.Close()

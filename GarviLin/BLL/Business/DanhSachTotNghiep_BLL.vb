@@ -18,7 +18,7 @@ Namespace GarviLin.BLL.Business
 
 #Region "Registrations"
         Public Function DanhSachSinhVienDangKyXetTotNghiep(ByVal Nam_hoc As String, ByVal objLop As Lop) As DataTable
-            Return UDB.SelectTable("SELECT 0 AS Chon, s.ID_sv, CASE WHEN d.ID_sv IS NULL THEN 2 ELSE 1 END AS Trang_thai, d.Dot_xet, d.Nam_hoc, d.Ngay_dang_ky, d.Ly_do," &
+            Return UDB.SelectTable("SELECT CAST(0 AS bit) AS Chon, s.ID_sv, CASE WHEN d.ID_sv IS NULL THEN 2 ELSE 1 END AS Trang_thai, '' AS Ten_mon, 0 AS So_hoc_trinh, d.Dot_xet, d.Nam_hoc, d.Ngay_dang_ky, d.Ly_do," &
                 " t.TBCHT4, t.TBCHT10, t.Xep_loai AS Xep_loai_hoc_tap, t.Tong_so_tin_chi_no, s.Ma_sv, s.Ho_ten, s.Ngay_sinh, CASE s.ID_gioi_tinh WHEN 1 THEN 'Nữ' ELSE 'Nam' END AS Gioi_tinh," &
                 " l.Ten_lop, c.Chuyen_nganh, reverse(split_part(reverse(s.Ho_ten), ' ', 1)) AS Ten FROM svSinhVien s LEFT JOIN svLop l ON l.ID_lop = s.ID_lop" &
                 " LEFT JOIN svChuyenNganh c ON c.ID_chuyen_nganh = l.ID_chuyen_nganh LEFT JOIN svDanhSachTotNghiepDangKy d ON d.ID_sv = s.ID_sv AND d.Nam_hoc = @Nam_hoc" &
@@ -45,13 +45,14 @@ Namespace GarviLin.BLL.Business
 #Region "Lists"
         ''' <summary>The graduates of the round and year among the classes, of the major; Thang_diem (4 or 10) says which average ranks them.</summary>
         Public Function DanhSachTotNghiep(ByVal Lan_xet As Integer, ByVal Nam_hoc As String, ByVal objLop As Lop, ByVal Nganh As Integer, ByVal Thang_diem As Integer) As DataTable
-            Return UDB.SelectTable("SELECT 0 AS Chon, d.*, CASE WHEN @Thang_diem = 10 THEN d.TBCHT10 ELSE d.TBCHT4 END AS TBCHT_Tot_nghiep," & String.Format(SinhVien, "svDanhSachTotNghiep") &
+            Return UDB.SelectTable("SELECT CAST(0 AS bit) AS Chon, d.*, CASE WHEN @Thang_diem = 10 THEN d.TBCHT10 ELSE d.TBCHT4 END AS TBCHT_Tot_nghiep," &
+                " CASE d.Xep_loai WHEN 'Xuất sắc' THEN 'XS' WHEN 'Giỏi' THEN 'GI' WHEN 'Khá' THEN 'K' WHEN 'Trung bình khá' THEN 'TBK' WHEN 'Trung bình' THEN 'TB' END AS Ma_xep_loai," & String.Format(SinhVien, "svDanhSachTotNghiep") &
                 "WHERE d.Lan_xet = @Lan_xet AND d.Nam_hoc = @Nam_hoc AND d.Nganh = @Nganh AND" & TrongLopNganh & "ORDER BY l.Ten_lop, s.Ma_sv",
                 P("@Thang_diem", Thang_diem), P("@Lan_xet", Lan_xet), P("@Nam_hoc", Nam_hoc), P("@Nganh", Nganh), P("@dsID_lop", If(objLop.dsID_lop, "")), P("@dsID_dt", If(objLop.dsID_dt, "")))
         End Function
 
         Public Function DanhSachSinhVienChuaTotNghiep(ByVal Nam_hoc As String, ByVal objLop As Lop, ByVal Nganh As Integer) As DataTable
-            Return UDB.SelectTable("SELECT 0 AS Chon, d.*," & String.Format(SinhVien, "svDanhSachChuaTotNghiep") &
+            Return UDB.SelectTable("SELECT CAST(0 AS bit) AS Chon, d.*," & String.Format(SinhVien, "svDanhSachChuaTotNghiep") &
                 "WHERE d.Nam_hoc = @Nam_hoc AND d.Nganh = @Nganh AND" & TrongLopNganh & "ORDER BY l.Ten_lop, s.Ma_sv",
                 P("@Nam_hoc", Nam_hoc), P("@Nganh", Nganh), P("@dsID_lop", If(objLop.dsID_lop, "")), P("@dsID_dt", If(objLop.dsID_dt, "")))
         End Function

@@ -42,7 +42,7 @@ Namespace GarviLin.BLL.Business
 
         ''' <summary>The subjects as "code - name" for choosing.</summary>
         Public Function DanhSachHocPhan() As DataTable
-            Return UDB.SelectTable("SELECT ID_mon, Ky_hieu, Ten_mon, Ky_hieu || ' - ' || Ten_mon AS Ten_hoc_phan FROM svMonHoc ORDER BY Ten_mon")
+            Return UDB.SelectTable("SELECT CAST(0 AS bit) AS Chon, ID_mon, Ky_hieu, Ten_mon, Ky_hieu || ' - ' || Ten_mon AS Ten_hoc_phan FROM svMonHoc ORDER BY Ten_mon")
         End Function
 
         Public Function GetMonHoc(ByVal ID_mon As Integer) As MonHoc

@@ -10,9 +10,10 @@ Namespace GarviLin.BLL.Business
         End Function
 
         Public Function Load_DanhsachDangKyCaiThienDiem(ByVal Hoc_ky As Integer, ByVal Nam_hoc As String, ByVal dsID_lop As String) As DataTable
-            Return UDB.SelectTable("SELECT 0 AS Chon, r.*, s.Ma_sv, s.Ho_ten, s.Ngay_sinh, s.ID_lop, l.Ten_lop, l.ID_khoa, k.Ten_khoa, m.Ky_hieu, m.Ten_mon, d.TBCHP, d.Diem_chu " & _
+            Return UDB.SelectTable("SELECT CAST(0 AS bit) AS Chon, r.*, s.Ma_sv, s.Ho_ten, s.Ngay_sinh, s.ID_lop, l.Ten_lop, l.ID_khoa, k.Ten_khoa, m.Ky_hieu, m.Ten_mon, d.TBCHP, d.Diem_chu " & _
                 "FROM svDanhSachThiCaiThien r INNER JOIN svSinhVien s ON s.ID_sv=r.ID_sv INNER JOIN svLop l ON l.ID_lop=s.ID_lop LEFT JOIN svKhoa k ON k.ID_khoa=l.ID_khoa " & _
-                "INNER JOIN svMonHoc m ON m.ID_mon=r.ID_mon LEFT JOIN svDiem d ON d.ID_sv=r.ID_sv AND d.ID_mon=r.ID_mon " & _
+                "INNER JOIN svMonHoc m ON m.ID_mon=r.ID_mon " & _
+                "LEFT JOIN LATERAL (SELECT x.TBCHP, x.Diem_chu FROM svDiem x WHERE x.ID_sv=r.ID_sv AND x.ID_mon=r.ID_mon ORDER BY x.TBCHP DESC NULLS LAST LIMIT 1) d ON TRUE " & _
                 "WHERE r.Hoc_ky=@Hoc_ky AND r.Nam_hoc=@Nam_hoc AND (s.ID_lop = ANY(string_to_array(@dsID_lop, ',')::int[]) OR @dsID_lop IN ('', '0')) ORDER BY m.Ten_mon, s.Ma_sv", _
                 P("@Hoc_ky", Hoc_ky), P("@Nam_hoc", Nam_hoc), P("@dsID_lop", If(dsID_lop, "")))
         End Function
