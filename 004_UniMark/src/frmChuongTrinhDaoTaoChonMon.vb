@@ -33,6 +33,7 @@ Public Class frmChuongTrinhDaoTaoChonMon
         cmdClose.Anchor = AnchorStyles.Bottom Or AnchorStyles.Right
         Me.Controls.AddRange(New Control() {grdViewMonHoc, cmdSave, cmdClose})
         Me.CancelButton = cmdClose
+        SetUpDataGridView(grdViewMonHoc)
     End Sub
 
     Public Overloads Sub ShowDialog(ByVal clsCTDT As ChuongTrinhDaoTao_BLL, ByVal ID_he As Integer, ByVal ID_dt As Integer, ByVal dtMonHoc As DataTable)

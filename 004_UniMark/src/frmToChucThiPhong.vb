@@ -34,6 +34,7 @@ Public Class frmToChucThiPhong
         cmdClose.Anchor = AnchorStyles.Bottom Or AnchorStyles.Right
         Me.Controls.AddRange(New Control() {lblSo_sv, grdViewPhong, cmdChon, cmdClose})
         Me.CancelButton = cmdClose
+        SetUpDataGridView(grdViewPhong)
     End Sub
 
     Public Overloads Sub ShowDialog(ByVal dtPhong As DataTable, ByVal So_sv As Integer, ByVal So_sv_da_xep As Integer)

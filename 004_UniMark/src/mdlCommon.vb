@@ -194,11 +194,12 @@ Module mdlCommon
         e.Cancel = Not CType(s, DataGridView).ContainsFocus OrElse TypeOf CType(s, DataGridView).CurrentCell Is DataGridViewCheckBoxCell
     End Sub
 
-    ' A click on a tick box (or Space) turns the row's stored tick over, in the type the list gives it (Boolean, or 1/0).
+    ' A click on a tick box (or Space) turns the row's stored tick over, in the type the list gives it (Boolean, "True"/"False" or 1/0).
     Private Sub CommitTick(ByVal s As Object, ByVal e As DataGridViewCellEventArgs)
         Dim c As DataGridViewCheckBoxCell = TryCast(CType(s, DataGridView).CurrentCell, DataGridViewCheckBoxCell)
         If c Is Nothing OrElse c.ReadOnly Then Exit Sub
-        c.Value = If(TypeOf c.Value Is Boolean, CObj(Not Ticked(c.Value)), CObj(If(Ticked(c.Value), 0, 1)))
+        Dim v As Boolean = Not Ticked(c.Value)
+        c.Value = If(TypeOf c.Value Is Boolean, CObj(v), If(TypeOf c.Value Is String, CObj(v.ToString()), CObj(If(v, 1, 0))))
     End Sub
 
     Private Function Ticked(ByVal v As Object) As Boolean

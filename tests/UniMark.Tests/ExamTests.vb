@@ -273,9 +273,10 @@ Public Class ExamTests
                                                   ElseIf TypeOf x Is frmToChucThiPhong Then
                                                       Dim p As frmToChucThiPhong = x
                                                       p.BeginInvoke(New MethodInvoker(Sub()
-                                                                                          For Each r As DataRow In p.dtPhongHoc.Rows
-                                                                                              If r("Ten_phong").ToString = "ETKH-P1" Then r("Chon") = "True"
-                                                                                          Next
+                                                                                          ' The room ticked by a click, its seats counted.
+                                                                                          Dim dv As DataView = p.grdViewPhong.DataSource
+                                                                                          Bam(p.grdViewPhong, Enumerable.Range(0, dv.Count).First(Function(i) dv(i)("Ten_phong").ToString = "ETKH-P1"), "Chon")
+                                                                                          dc.Messages.Add(p.lblSo_sv.Text)
                                                                                           p.cmdChon.PerformClick()
                                                                                       End Sub))
                                                       Return True
@@ -292,6 +293,7 @@ Public Class ExamTests
                           End Function)
         UniMarkApp.Dong(f)
         Assert.Contains("Đã tổ chức thi thành công !", msgs)
+        Assert.True(msgs.Any(Function(m) m.EndsWith("Số chỗ đã chọn: 30")), String.Join("; ", msgs))
         Assert.Equal(1, UniMarkApp.Dem("SELECT COUNT(*) FROM svToChucThi WHERE ID_mon = @M AND Hoc_ky = 1 AND Nam_hoc = '2024-2025' AND Lan_thi = 1 AND Dot_thi = 1 AND Ca_thi = 1 AND Gio_thi = '7h30' AND Ngay_thi::date = '2024-12-23'",
             Db.P("@M", d.ID_mon(0))))
         ' The room ticked is the planned exam's.

@@ -21,7 +21,7 @@ Public Class MergeTests
                                                                                g.txtKy_hieu.Text = "CTXDM1"
                                                                                g.txtKy_hieu1.Text = "CTXDM2"
                                                                                Dim dv As DataView = g.grdMonDongBo.DataSource
-                                                                               dv(0)("Chon") = 1
+                                                                               Bam(g.grdMonDongBo, 0, "Chon")
                                                                                g.cmdXemDiem.PerformClick()
                                                                                g.Close()
                                                                            End Sub))

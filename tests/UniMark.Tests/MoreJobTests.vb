@@ -372,11 +372,7 @@ Public Class MoreJobTests
                                              Dim dv As DataView = Luoi(f.grdDanhSachSinhVien)
                                              Dim sau_them As Integer = dv.Count
                                              ' The first student leaves the class.
-                                             f.grdDanhSachSinhVien.CurrentCell = f.grdDanhSachSinhVien.Rows(0).Cells("Ma_sv")
-                                             For i As Integer = 0 To dv.Count - 1
-                                                 dv(i)("Chon") = (dv(i)("Ma_sv").ToString() = "DSA01")
-                                                 dv(i).EndEdit()
-                                             Next
+                                             Bam(f.grdDanhSachSinhVien, Enumerable.Range(0, dv.Count).First(Function(i) dv(i)("Ma_sv").ToString() = "DSA01"), "Chon")
                                              f.cmdDelete.PerformClick()
                                              Dim sau_xoa As Integer = Luoi(f.grdDanhSachSinhVien).Count
                                              f.Close()

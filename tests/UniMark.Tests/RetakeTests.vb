@@ -51,10 +51,10 @@ Public Class RetakeTests
                                 Dim dv As DataView = CType(f.grdViewDanhsachChitiet.DataSource, DataView)
                                 o.Add(dv.Count.ToString())
                                 ' The first goes to a new retake class, the second to the class now listed.
-                                dv(0)("Chon") = 1 : dv(0).EndEdit()
+                                Bam(f.grdViewDanhsachChitiet, 0, "Chon")
                                 Lop_hoc_lai(dc, "HL-A")
                                 f.cmdDangKyHocLai.PerformClick()
-                                dv(0)("Chon") = 0 : dv(1)("Chon") = 1 : dv(1).EndEdit()
+                                Bam(f.grdViewDanhsachChitiet, 0, "Chon") : Bam(f.grdViewDanhsachChitiet, 1, "Chon")
                                 Lop_hoc_lai(dc, "")
                                 f.cmdDangKyHocLai.PerformClick()
                                 dc.OnForm = Function(x As Form)

@@ -77,6 +77,16 @@ Public Class StandingTests
                                                              ds(i).Add(CInt(r("ID_sv")))
                                                          Next
                                                      Next
+                                                     ' Thôi học: the student ticked by a click goes to the decision.
+                                                     dc.OnForm = Function(x)
+                                                                     If Not TypeOf x Is frmQuyetDinhThoiHoc Then Return False
+                                                                     dc.Messages.Add("qd=" & CType(CType(x, frmQuyetDinhThoiHoc).grdViewSinhVien.DataSource, DataView).Count)
+                                                                     x.Close()
+                                                                     Return True
+                                                                 End Function
+                                                     f.TabControl1.SelectedIndex = 2
+                                                     Bam(f.grdViewThoiHoc, 0, "Chon")
+                                                     f.cmdNhapQuyetDinh.PerformClick()
                                                      f.Close()
                                                      Return dc.Messages
                                                  End Using
@@ -85,5 +95,6 @@ Public Class StandingTests
         Assert.True(ds(0).SequenceEqual({d.ID_sv(0)}), String.Join("; ", msgs))
         Assert.Equal({d.ID_sv(1)}, ds(1).ToArray())
         Assert.Equal({d.ID_sv(2)}, ds(2).ToArray())
+        Assert.Contains("qd=1", msgs)
     End Sub
 End Class

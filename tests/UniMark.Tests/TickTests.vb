@@ -78,4 +78,30 @@ Public Class TickTests
         Assert.Contains("Duyệt đăng ký thi cải thiện thành công", msgs)
         Assert.Equal(1, UniMarkApp.Dem("SELECT COUNT(*) FROM svDanhSachThiCaiThien WHERE ID_sv=@S AND Duyet=1", Db.P("@S", d.ID_sv(0))))
     End Sub
+
+    <Fact>
+    Public Sub GraduateTickedByAClickMovesToNotYetGraduated()
+        MarkEntryTests.DangNhap()
+        Dim d As New MarkData("TKTN", 2, 3)
+        For Each sv As Integer In d.ID_sv
+            d.Nhap_diem(d.ID_mon(0), sv, 8, 8, 8)
+        Next
+        Dim msgs As List(Of String) = Ui.Run(Function()
+                                                 Using dc As New DialogCloser()
+                                                     gNganh_xet_tot_nghiep = 1
+                                                     Dim f As New frmXetTotNghiep
+                                                     f.Show()
+                                                     TranscriptTests.Chon_lop(f.HeKhoaKhoaLop1, d)
+                                                     f.cmbNam_hoc.Text = "2027-2028"
+                                                     f.cmbLan_thu.SelectedIndex = 0
+                                                     f.cmdXet_tot_nghiep.PerformClick()
+                                                     Bam(f.grdViewTotNghiep, 1, "Chon")
+                                                     f.cmdChuyenChuaTotNghiep.PerformClick()
+                                                     f.Close()
+                                                     Return dc.Messages
+                                                 End Using
+                                             End Function)
+        Assert.Contains("Đã chuyển 1 sinh viên thành công !", msgs)
+        Assert.Equal(1, UniMarkApp.Dem("SELECT COUNT(*) FROM svDanhSachTotNghiep WHERE ID_dt=@DT", Db.P("@DT", d.ID_dt)))
+    End Sub
 End Class

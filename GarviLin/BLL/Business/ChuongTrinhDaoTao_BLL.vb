@@ -239,7 +239,7 @@ Namespace GarviLin.BLL.Business
 
         ''' <summary>Subjects of the programme (or of none) not yet in the curriculum, to be chosen with a term and credits.</summary>
         Public Function DanhSachMonHocChuaChon(ByVal ID_dt As Integer, ByVal ID_he As Integer) As DataTable
-            Return UDB.SelectTable("SELECT 0 AS Chon, m.ID_mon, m.Ky_hieu, m.Ten_mon, 1 AS Ky_thu, m.So_hoc_trinh FROM svMonHoc m" &
+            Return UDB.SelectTable("SELECT CAST(0 AS bit) AS Chon, m.ID_mon, m.Ky_hieu, m.Ten_mon, 1 AS Ky_thu, m.So_hoc_trinh FROM svMonHoc m" &
                 " WHERE (m.ID_he = @ID_he OR m.ID_he = 0) AND NOT EXISTS (SELECT 1 FROM svChuongTrinhDaoTaoChiTiet c WHERE c.ID_dt = @ID_dt AND c.ID_mon = m.ID_mon)" &
                 " ORDER BY m.Ten_mon", P("@ID_dt", ID_dt), P("@ID_he", ID_he))
         End Function

@@ -11,7 +11,7 @@ Namespace GarviLin.BLL.Business
         End Function
 
         Public Function DanhSachThucTap(ByVal dsID_lop As String, ByVal Dot_thuc_tap As Integer, ByVal Nam_hoc As String) As DataTable
-            Return UDB.SelectTable("SELECT 0 AS Chon, t.ID_sv, s.Ma_sv, s.Ho_ten, s.Ngay_sinh, l.Ten_lop, t.ID_noi_thuc_tap, COALESCE(n.Noi_thuc_tap, '') AS Noi_thuc_tap," &
+            Return UDB.SelectTable("SELECT CAST(0 AS bit) AS Chon, t.ID_sv, s.Ma_sv, s.Ho_ten, s.Ngay_sinh, l.Ten_lop, t.ID_noi_thuc_tap, COALESCE(n.Noi_thuc_tap, '') AS Noi_thuc_tap," &
                 " t.To_thuc_tap, t.ID_giao_vien, COALESCE(g.Ho_ten, '') AS Giao_vien, t.Tu_ngay_thuc_tap, t.Den_ngay_thuc_tap, t.Ghi_chu" &
                 " FROM svDanhSachThucTap t INNER JOIN svSinhVien s ON s.ID_sv = t.ID_sv LEFT JOIN svLop l ON l.ID_lop = s.ID_lop" &
                 " LEFT JOIN svNoiThucTap n ON n.ID_noi_thuc_tap = t.ID_noi_thuc_tap LEFT JOIN tkbGiaoVien g ON g.ID_cb = t.ID_giao_vien" &

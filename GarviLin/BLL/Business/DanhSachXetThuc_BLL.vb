@@ -7,7 +7,7 @@ Namespace GarviLin.BLL.Business
     Partial Public Class DanhSachXetThuc_BLL
         ''' <summary>The fit students of the classes for the subject (subject 0: for any).</summary>
         Public Function Load_DanhSachXetThucTap(ByVal dsID_lop As String, ByVal ID_mon As Integer) As DataTable
-            Return UDB.SelectTable("SELECT 0 AS Chon, x.ID_thuc_tap, x.ID_sv, s.Ma_sv, s.Ho_ten, s.Ngay_sinh, l.Ten_lop, x.ID_mon, x.Hoc_ky, x.Nam_hoc," &
+            Return UDB.SelectTable("SELECT CAST(0 AS bit) AS Chon, x.ID_thuc_tap, x.ID_sv, s.Ma_sv, s.Ho_ten, s.Ngay_sinh, l.Ten_lop, x.ID_mon, x.Hoc_ky, x.Nam_hoc," &
                 " x.So_tin_chi_tich_luy, (x.Du_dieu_kien_thuc_tap = 1) AS Du_dieu_kien_thuc_tap, x.Ly_do, x.Ghi_chu," &
                 " COALESCE((SELECT n.Noi_thuc_tap FROM svDanhSachThucTap t INNER JOIN svNoiThucTap n ON n.ID_noi_thuc_tap = t.ID_noi_thuc_tap WHERE t.ID_sv = x.ID_sv ORDER BY t.Dot_thuc_tap DESC LIMIT 1), '') AS Noi_thuc_tap" &
                 " FROM svDanhSachXetThucTap x INNER JOIN svSinhVien s ON s.ID_sv = x.ID_sv LEFT JOIN svLop l ON l.ID_lop = s.ID_lop" &

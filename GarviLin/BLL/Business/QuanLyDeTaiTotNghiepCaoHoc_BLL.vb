@@ -37,7 +37,7 @@ Namespace GarviLin.BLL.Business
         End Function
 
         Protected Function Luan_van(ByVal Dieu_kien As String, ByVal ParamArray Ps() As SqlParameter) As DataTable
-            Return UDB.SelectTable("SELECT 0 AS Chon, x.*, s.Ma_sv, s.Ho_ten, s.Ngay_sinh, l.Ten_lop, h.Ten_hoi_dong FROM svDanhSachLuanVan x INNER JOIN svSinhVien s ON s.ID_sv=x.ID_sv " & _
+            Return UDB.SelectTable("SELECT CAST(0 AS bit) AS Chon, x.*, s.Ma_sv, s.Ho_ten, s.Ngay_sinh, l.Ten_lop, h.Ten_hoi_dong FROM svDanhSachLuanVan x INNER JOIN svSinhVien s ON s.ID_sv=x.ID_sv " & _
                 "LEFT JOIN svLop l ON l.ID_lop=s.ID_lop LEFT JOIN svHoiDongBaoVeLuanVanTotNghiep h ON h.ID_hoi_dong=x.ID_hoi_dong WHERE " & Dieu_kien & " ORDER BY s.Ma_sv", Ps)
         End Function
 
@@ -60,7 +60,7 @@ Namespace GarviLin.BLL.Business
 
 #Region "Committees"
         Public Function DanhSachLuanVan_HoiDong_Load_List(ByVal Nam_hoc As String) As DataTable
-            Return UDB.SelectTable("SELECT 0 AS Chon, h.*, (SELECT COUNT(*) FROM svDanhSachLuanVan x WHERE x.ID_hoi_dong=h.ID_hoi_dong) AS So_hoc_vien FROM svHoiDongBaoVeLuanVanTotNghiep h WHERE h.Nam_hoc=@Nam_hoc ORDER BY h.Ten_hoi_dong", P("@Nam_hoc", Nam_hoc))
+            Return UDB.SelectTable("SELECT CAST(0 AS bit) AS Chon, h.*, (SELECT COUNT(*) FROM svDanhSachLuanVan x WHERE x.ID_hoi_dong=h.ID_hoi_dong) AS So_hoc_vien FROM svHoiDongBaoVeLuanVanTotNghiep h WHERE h.Nam_hoc=@Nam_hoc ORDER BY h.Ten_hoi_dong", P("@Nam_hoc", Nam_hoc))
         End Function
 
         Public Function Load_HoiDongBaoVeLuanVanTotNghiep(ByVal ID_hoi_dong As Integer) As DataTable

@@ -322,7 +322,7 @@ Namespace GarviLin.BLL.Business
         End Function
 
         Protected Const SQL_SV As String = "SELECT c.*, s.Ma_sv, s.Ho_ten, s.Ngay_sinh, s.ID_lop, l.Ten_lop, p.Ten_phong, " & _
-            "regexp_replace(s.Ho_ten, '^.* ', '') AS Ten, regexp_replace(s.Ho_ten, ' ?[^ ]*$', '') AS Ho_dem, regexp_replace(s.Ho_ten, '^.* ', '') || ' ' || s.Ho_ten AS OrderBy, 0 AS Chon, CASE WHEN c.So_bao_danh ~ '^[0-9]{1,9}$' THEN c.So_bao_danh::int ELSE 0 END AS So_bao_danh_excel " & _
+            "regexp_replace(s.Ho_ten, '^.* ', '') AS Ten, regexp_replace(s.Ho_ten, ' ?[^ ]*$', '') AS Ho_dem, regexp_replace(s.Ho_ten, '^.* ', '') || ' ' || s.Ho_ten AS OrderBy, CAST(0 AS bit) AS Chon, CASE WHEN c.So_bao_danh ~ '^[0-9]{1,9}$' THEN c.So_bao_danh::int ELSE 0 END AS So_bao_danh_excel " & _
             "FROM svToChucThiChiTiet c INNER JOIN svSinhVien s ON s.ID_sv=c.ID_sv LEFT JOIN svLop l ON l.ID_lop=s.ID_lop LEFT JOIN svToChucThiPhong p ON p.ID_phong_thi=c.ID_phong_thi "
 
         ''' <summary>The candidates of the exam; of an exam in hand not stored yet (ID_thi 0), those picked for it.</summary>
@@ -335,7 +335,7 @@ Namespace GarviLin.BLL.Business
                 Dim r As DataRow = dt.NewRow()
                 r("ID_thi") = ID_thi : r("ID_sv") = c.ID_sv : r("ID_lop") = c.ID_lop : r("ID_phong_thi") = 0 : r("STT_ds_thi") = i + 1
                 r("Ma_sv") = c.Ma_sv : r("Ho_ten") = c.Ho_ten : r("Ten_lop") = c.Ten_lop : r("OrderBy") = Ten(c.Ho_ten)
-                r("So_bao_danh") = c.So_bao_danh : r("Ky_hieu_thi") = c.Ky_hieu_thi : r("Ghi_chu_thi") = c.Ghi_chu_thi : r("Hoc_ky_thi") = c.Hoc_ky_thi : r("Nam_hoc_thi") = c.Nam_hoc_thi : r("Chon") = 0
+                r("So_bao_danh") = c.So_bao_danh : r("Ky_hieu_thi") = c.Ky_hieu_thi : r("Ghi_chu_thi") = c.Ghi_chu_thi : r("Hoc_ky_thi") = c.Hoc_ky_thi : r("Nam_hoc_thi") = c.Nam_hoc_thi : r("Chon") = False
                 If c.Ngay_sinh <> Date.MinValue Then r("Ngay_sinh") = c.Ngay_sinh
                 dt.Rows.Add(r)
             Next
@@ -526,11 +526,11 @@ Namespace GarviLin.BLL.Business
         End Function
 
         Public Function Load_ToChucThiPhucKhao_List(ByVal ID_thi As Integer) As DataTable
-            Return UDB.SelectTable("SELECT 0 AS Chon, k.*, s.Ma_sv, s.Ho_ten FROM svToChucThiPhucKhao k INNER JOIN svSinhVien s ON s.ID_sv=k.ID_sv WHERE k.ID_thi=@ID_thi ORDER BY s.Ma_sv", P("@ID_thi", ID_thi))
+            Return UDB.SelectTable("SELECT CAST(0 AS bit) AS Chon, k.*, s.Ma_sv, s.Ho_ten FROM svToChucThiPhucKhao k INNER JOIN svSinhVien s ON s.ID_sv=k.ID_sv WHERE k.ID_thi=@ID_thi ORDER BY s.Ma_sv", P("@ID_thi", ID_thi))
         End Function
 
         Public Function Load_ToChucThiPhucKhao_List_All(ByVal Hoc_ky As Integer, ByVal Nam_hoc As String) As DataTable
-            Return UDB.SelectTable("SELECT 0 AS Chon, k.*, s.Ma_sv, s.Ho_ten, m.Ten_mon FROM svToChucThiPhucKhao k INNER JOIN svToChucThi t ON t.ID_thi=k.ID_thi INNER JOIN svSinhVien s ON s.ID_sv=k.ID_sv " & _
+            Return UDB.SelectTable("SELECT CAST(0 AS bit) AS Chon, k.*, s.Ma_sv, s.Ho_ten, m.Ten_mon FROM svToChucThiPhucKhao k INNER JOIN svToChucThi t ON t.ID_thi=k.ID_thi INNER JOIN svSinhVien s ON s.ID_sv=k.ID_sv " & _
                 "INNER JOIN svMonHoc m ON m.ID_mon=t.ID_mon WHERE t.Hoc_ky=@Hoc_ky AND t.Nam_hoc=@Nam_hoc ORDER BY m.Ten_mon, s.Ma_sv", P("@Hoc_ky", Hoc_ky), P("@Nam_hoc", Nam_hoc))
         End Function
 #End Region

@@ -8,7 +8,7 @@ Namespace GarviLin.BLL.Business
         Protected Function Danh_sach(ByVal Bang As String, ByVal Dieu_kien As String, ByVal Nam_hoc As String, ByVal objLop As Object) As DataView
             Dim l As New List(Of SqlParameter)(DiemMonHoc.P_Lop(DiemMonHoc.Lop_chon(objLop)))
             l.Add(New SqlParameter("@Nam_hoc", Nam_hoc))
-            Return UDB.SelectTable("SELECT 0 AS Chon, sv.ID_sv, sv.Ma_sv, sv.Ho_ten, sv.Ngay_sinh, sv.Ten_lop, x.Nam_hoc, x.Lan_xet, x.TBCHT10, x.TBCHT4, x.Xep_loai4, x.Xep_hang, " & _
+            Return UDB.SelectTable("SELECT CAST(0 AS bit) AS Chon, sv.ID_sv, sv.Ma_sv, sv.Ho_ten, sv.Ngay_sinh, sv.Ten_lop, x.Nam_hoc, x.Lan_xet, x.TBCHT10, x.TBCHT4, x.Xep_loai4, x.Xep_hang, " & _
                 "x.So_tin_chi_no, x.So_lan_thi, x.Ly_do, x.Ghi_chu, x.Locked<>0 AS Locked, x.CreateUserName, x.CreateDate FROM (" & DiemMonHoc.SQL_SinhVienLop & ") sv " & _
                 "INNER JOIN " & Bang & " x ON x.ID_sv=sv.ID_sv WHERE x.Nam_hoc=@Nam_hoc" & Dieu_kien & " ORDER BY sv.Ma_sv", l.ToArray()).DefaultView
         End Function

@@ -44,7 +44,7 @@ Namespace GarviLin.MarkCore.Business
 
         ''' <summary>The subjects of the system's programmes with the formula each uses.</summary>
         Public Function Load_HocPhan_CTDT_CongThuc() As DataView
-            Return UDB.SelectTable("SELECT 0 AS Chon, c.ID_dt, c.ID_mon, m.Ky_hieu, m.Ten_mon, c.So_hoc_trinh, d.ID_he, d.ID_khoa, d.Khoa_hoc, d.ID_chuyen_nganh, d.So, " & _
+            Return UDB.SelectTable("SELECT CAST(0 AS bit) AS Chon, c.ID_dt, c.ID_mon, m.Ky_hieu, m.Ten_mon, c.So_hoc_trinh, d.ID_he, d.ID_khoa, d.Khoa_hoc, d.ID_chuyen_nganh, d.So, " & _
                 "c.ID_cong_thuc, f.Ten_cong_thuc, f.Cong_thuc_tinh_diem_TBCHP, f.Cong_thuc_tinh_diem_TBCBP " & _
                 "FROM svChuongTrinhDaoTaoChiTiet c INNER JOIN svChuongTrinhDaoTao d ON d.ID_dt=c.ID_dt INNER JOIN svMonHoc m ON m.ID_mon=c.ID_mon " & _
                 "LEFT JOIN svDiemCongThuc f ON f.ID_cong_thuc=c.ID_cong_thuc WHERE d.ID_he=@ID_he OR @ID_he=0 ORDER BY d.Khoa_hoc, c.Ky_thu, m.Ten_mon", New SqlParameter("@ID_he", mID_he)).DefaultView

@@ -239,7 +239,7 @@ Namespace GarviLin.MarkCore.Business
         End Function
 
         Protected Function Da_luu(ByVal Bang As String, ByVal objLop As Lop) As DataView
-            Return UDB.SelectTable("SELECT 0 AS Chon, sv.Ma_sv, sv.Ho_ten, sv.Ngay_sinh, sv.Ten_lop, x.* FROM (" & DiemMonHoc.SQL_SinhVienLop & ") sv INNER JOIN " & Bang & " x ON x.ID_sv=sv.ID_sv ORDER BY x.Nam_hoc, x.Hoc_ky, sv.Ma_sv", _
+            Return UDB.SelectTable("SELECT CAST(0 AS bit) AS Chon, sv.Ma_sv, sv.Ho_ten, sv.Ngay_sinh, sv.Ten_lop, x.* FROM (" & DiemMonHoc.SQL_SinhVienLop & ") sv INNER JOIN " & Bang & " x ON x.ID_sv=sv.ID_sv ORDER BY x.Nam_hoc, x.Hoc_ky, sv.Ma_sv", _
                 DiemMonHoc.P_Lop(objLop)).DefaultView
         End Function
 
@@ -269,7 +269,7 @@ Namespace GarviLin.MarkCore.Business
         End Sub
 
         Protected Function Nien_che(ByVal Nam_hoc As String, ByVal objLop As Lop, ByVal Ket_qua As String) As DataView
-            Return UDB.SelectTable("SELECT 0 AS Chon, sv.ID_sv, sv.Ma_sv, sv.Ho_ten, sv.Ngay_sinh, sv.ID_lop, sv.Ten_lop, x.Nam_hoc, x.TBC_nam, x.So_tin_chi_no, x.Ket_qua, " & _
+            Return UDB.SelectTable("SELECT CAST(0 AS bit) AS Chon, sv.ID_sv, sv.Ma_sv, sv.Ho_ten, sv.Ngay_sinh, sv.ID_lop, sv.Ten_lop, x.Nam_hoc, x.TBC_nam, x.So_tin_chi_no, x.Ket_qua, " & _
                 "CASE x.Ket_qua WHEN 'HT' THEN 'Học tiếp' WHEN 'NH' THEN 'Ngừng học' ELSE 'Thôi học' END AS Ket_qua_xet " & _
                 "FROM (" & DiemMonHoc.SQL_SinhVienLop & ") sv INNER JOIN svXetNienChe x ON x.ID_sv=sv.ID_sv WHERE x.Nam_hoc=@Nam_hoc AND (x.Ket_qua=@Ket_qua OR @Ket_qua='') ORDER BY sv.Ma_sv", _
                 DiemMonHoc_Noi(DiemMonHoc.P_Lop(objLop), P("@Nam_hoc", Nam_hoc), P("@Ket_qua", Ket_qua))).DefaultView

@@ -37,7 +37,7 @@ Namespace GarviLin.MarkCore.Business
         ''' that failed. ID_mon 0 is every subject.
         ''' </summary>
         Public Function Load_DanhSachHocPhan_ThiLai_HocLai_ChiTietNhieuMon(ByVal objLop As Lop, ByVal Thi_lai As Boolean, ByVal ID_mon As Integer, ByVal Khong_du_dieu_kien As Boolean, ByVal Vang_thi As Boolean, ByVal Tat_ca As Boolean) As DataView
-            Dim dt As DataTable = UDB.SelectTable("SELECT 0 AS Chon, sv.ID_sv, sv.Ma_sv, sv.Ho_ten, sv.Ngay_sinh, sv.ID_lop, sv.Ten_lop, d.ID_dt, d.ID_diem, d.ID_mon, m.Ky_hieu, m.Ten_mon, m.So_hoc_trinh, " & _
+            Dim dt As DataTable = UDB.SelectTable("SELECT CAST(0 AS bit) AS Chon, sv.ID_sv, sv.Ma_sv, sv.Ho_ten, sv.Ngay_sinh, sv.ID_lop, sv.Ten_lop, d.ID_dt, d.ID_diem, d.ID_mon, m.Ky_hieu, m.Ten_mon, m.So_hoc_trinh, " & _
                 "h.Lan_hoc, h.Hoc_ky, h.Nam_hoc, h.Lan_hoc AS Lan_hoc_hp, h.Hoc_ky AS Hoc_ky_hp, h.Nam_hoc AS Nam_hoc_hp, h.TBCBP, h.Diem_thi, h.TBCHP, h.Diem_chu, " & _
                 "COALESCE((SELECT MAX(lt.Ten_lop_tc) FROM svDanhSachLopTinChi x INNER JOIN svLopTinChi lt ON lt.ID_lop_tc=x.ID_lop_tc INNER JOIN svMonTinChi mt ON mt.ID_mon_tc=lt.ID_mon_tc " & _
                 "WHERE x.ID_sv=d.ID_sv AND mt.ID_mon=d.ID_mon AND mt.Hoc_ky=h.Hoc_ky AND mt.Nam_hoc=h.Nam_hoc), '') AS Ten_lop_tc, " & _
@@ -89,7 +89,7 @@ Namespace GarviLin.MarkCore.Business
         ''' (attempts used), below the top of the conversion table.
         ''' </summary>
         Protected Function Load_CaiThien(ByVal objLop As Lop, ByVal Diem_hoc_phan_dat As Double, ByVal So_lan_thi_lai As Integer, ByVal Thi As Boolean) As DataView
-            Dim dt As DataTable = UDB.SelectTable("SELECT 0 AS Chon, sv.ID_sv, sv.Ma_sv, sv.Ho_ten, sv.Ngay_sinh, sv.ID_lop, sv.Ten_lop, d.ID_dt, d.ID_diem, d.ID_mon, m.Ky_hieu, m.Ten_mon, m.So_hoc_trinh, " & _
+            Dim dt As DataTable = UDB.SelectTable("SELECT CAST(0 AS bit) AS Chon, sv.ID_sv, sv.Ma_sv, sv.Ho_ten, sv.Ngay_sinh, sv.ID_lop, sv.Ten_lop, d.ID_dt, d.ID_diem, d.ID_mon, m.Ky_hieu, m.Ten_mon, m.So_hoc_trinh, " & _
                 "d.Hoc_ky, d.Nam_hoc, d.TBCHP, d.Diem_chu, (SELECT COUNT(*) FROM svDiemHocPhan x WHERE x.ID_diem=d.ID_diem) AS So_lan_thi " & _
                 "FROM (" & SQL_SinhVienLop & ") sv INNER JOIN svDiem d ON d.ID_sv=sv.ID_sv INNER JOIN svMonHoc m ON m.ID_mon=d.ID_mon " & _
                 "WHERE d.TBCHP >= @Diem_dat AND d.Diem_so < (SELECT COALESCE(MAX(Diem_so),4) FROM svDiemQuyDoi) ORDER BY m.Ten_mon, sv.Ma_sv", _
@@ -116,7 +116,7 @@ Namespace GarviLin.MarkCore.Business
 
         ''' <summary>The barred students of the classes in a term, one subject or all (ID_mon 0).</summary>
         Protected Function Load_KhongThi(ByVal Hoc_ky As Integer, ByVal Nam_hoc As String, ByVal ID_mon As Integer, ByVal objLop As Lop) As DataView
-            Dim dt As DataTable = UDB.SelectTable("SELECT 0 AS Chon, sv.ID_sv, sv.Ma_sv, sv.Ho_ten, sv.Ngay_sinh, sv.ID_lop, sv.Ten_lop, d.ID_dt, d.ID_diem, d.ID_mon, m.Ky_hieu, m.Ten_mon, m.So_hoc_trinh, " & _
+            Dim dt As DataTable = UDB.SelectTable("SELECT CAST(0 AS bit) AS Chon, sv.ID_sv, sv.Ma_sv, sv.Ho_ten, sv.Ngay_sinh, sv.ID_lop, sv.Ten_lop, d.ID_dt, d.ID_diem, d.ID_mon, m.Ky_hieu, m.Ten_mon, m.So_hoc_trinh, " & _
                 "k.Lan_hoc AS Lan_hoc_kt, k.Hoc_ky, k.Nam_hoc, k.Ly_do, k.Ky_hieu_khong_thi, k.Duyet, dd.So_tiet_nghi, dd.So_tiet_nghi_TH " & _
                 "FROM (" & SQL_SinhVienLop & ") sv INNER JOIN svDiem d ON d.ID_sv=sv.ID_sv INNER JOIN svMonHoc m ON m.ID_mon=d.ID_mon " & _
                 "INNER JOIN svDanhSachKhongThi k ON k.ID_sv=d.ID_sv AND k.ID_mon=d.ID_mon LEFT JOIN svDiemDanh dd ON dd.ID_diem=d.ID_diem AND dd.Lan_hoc=k.Lan_hoc AND dd.Hoc_ky=k.Hoc_ky AND dd.Nam_hoc=k.Nam_hoc " & _
