@@ -62,7 +62,7 @@ Public Class DossierTests
     <Fact>
     Public Sub EveryTabOfTheDossierLoads()
         Dim id As Integer = Prepare()
-        Dim shown As New List(Of String)
+        Dim shown As New List(Of String), blank As New List(Of String)
         Dim msgs = Run(Sub(d)
                            Dim frm As New frmHoSoNhanSu(Nothing, id)
                            frm.Show()
@@ -72,6 +72,12 @@ Public Class DossierTests
                                    For Each p2 As TabPage In tc.TabPages
                                        UserInput.ClickTab(tc, p2)
                                        shown.Add(p2.Name)
+                                       ' Each column of the tab's list shows a field its list gives.
+                                       For Each g As DataGridView In Controls(p2).OfType(Of DataGridView)()
+                                           Dim dv As DataView = TryCast(g.DataSource, DataView)
+                                           If dv Is Nothing Then Continue For
+                                           blank.AddRange(g.Columns.Cast(Of DataGridViewColumn).Where(Function(c) c.Visible AndAlso c.DataPropertyName <> "" AndAlso Not dv.Table.Columns.Contains(c.DataPropertyName)).Select(Function(c) p2.Name & "." & c.DataPropertyName))
+                                       Next
                                    Next
                                Next
                            Next
@@ -80,7 +86,12 @@ Public Class DossierTests
         Assert.Equal("", String.Join("|", msgs))
         Assert.Contains("Tab2BoiDuongNghiepVu", shown)
         Assert.Equal(25, shown.Count)
+        Assert.True(blank.Count = 0, String.Join("|", blank))
     End Sub
+
+    Private Shared Function Controls(ByVal c As Control) As IEnumerable(Of Control)
+        Return c.Controls.Cast(Of Control).SelectMany(Function(x) {x}.Concat(Controls(x)))
+    End Function
 
     <Fact>
     Public Sub NavigationMovesThroughTheList()

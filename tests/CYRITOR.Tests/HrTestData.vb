@@ -75,4 +75,12 @@ Public NotInheritable Class HrTestData
         If dv Is Nothing Then Return New List(Of DataRowView)
         Return dv.Cast(Of DataRowView)().Where(Function(r) r("Ma_can_bo").ToString.StartsWith(Prefix)).OrderBy(Function(r) r("Ma_can_bo").ToString).ToList()
     End Function
+
+    ''' <summary>Clicks the tick of the person Ma_can_bo in a grid, as a user does.</summary>
+    Public Shared Sub Tick(ByVal grd As DataGridView, ByVal Ma_can_bo As String)
+        Dim chon As DataGridViewColumn = grd.Columns.Cast(Of DataGridViewColumn).First(Function(c) c.Visible AndAlso c.DataPropertyName = "Chon")
+        Dim i As Integer = grd.Rows.Cast(Of DataGridViewRow).First(Function(r) CType(r.DataBoundItem, DataRowView)("Ma_can_bo").ToString = Ma_can_bo).Index
+        grd.FirstDisplayedScrollingRowIndex = i
+        UserInput.ClickCell(grd, chon.Name, i)
+    End Sub
 End Class

@@ -230,7 +230,7 @@ Public Class PayTests
                                   ' The next review comes So_nam_nang_bac (3) years after the new pay starts.
                                   Assert.Equal(New Date(2025, 7, 1), CDate(rows(0)("Ngay_huong_luong_moi")))
                                   Assert.Equal(New Date(2028, 7, 1), CDate(rows(0)("Ngay_xet_luong_moi")))
-                                  rows(0)("Chon") = True
+                                  HrTestData.Tick(frm.grdQuanlyLuongHienTai, "LLA1")
                                   HrTestData.Chon(frm.cmbNamXet, 2025)
                                   HrTestData.Chon(frm.cmbThangXet, 6)
                                   HrTestData.Chon(frm.cmbDotXet, 1)
@@ -329,7 +329,7 @@ Public Class PayTests
                                   frm.cmdSearch.PerformClick()
                                   HrTestData.Chon(frm.cmbNamXet, 2025)
                                   d.Messages.Add(Shown(frm.grdQuanlyLuongSapLen, "Ho_ten", "LLC"))
-                                  HrTestData.Rows(frm.grdQuanlyLuongSapLen, "LLC")(0)("Chon") = True
+                                  HrTestData.Tick(frm.grdQuanlyLuongSapLen, "LLC1")
                                   frm.btnDelete.PerformClick()
                                   d.Messages.Add(Shown(frm.grdQuanlyLuongSapLen, "Ho_ten", "LLC"))
                                   frm.Close()

@@ -87,32 +87,37 @@ Public Class RetirementTests
                        Dim frm As New frmQuanlyNghiHuu
                        frm.Show()
                        HrTestData.ChonDonVi(frm.DonViToChuc)
-                       For Each r In Search(frm, "60", "55", "20").Where(Function(x) x("Ma_can_bo").ToString.StartsWith("NHC"))
-                           r("Chon") = True
-                       Next
+                       Search(frm, "60", "55", "20")
                        HrTestData.Chon(frm.cmbNam_xet, 2025)
                        HrTestData.Chon(frm.cmbThang_xet, 12)
                        HrTestData.Chon(frm.cmbDot_xet, 1)
                        frm.txtLy_do.Text = "Đủ tuổi nghỉ hưu"
-                       frm.btnAdd.PerformClick()
+                       ' Each person ticked and added in turn, in the same list.
+                       For Each ma As String In {"NHC1", "NHC2"}
+                           HrTestData.Tick(frm.grdViewDanhSachDuKienXet, ma)
+                           frm.btnAdd.PerformClick()
+                       Next
                        Assert.Contains("Bạn đã thêm thành công danh sách xét nghỉ hưu !", d.Messages)
-                       Dim daXet = HrTestData.Rows(frm.grdDanhSachDaXet, "NHC")
-                       Assert.Equal(2, daXet.Count)
+                       Assert.Equal(2, HrTestData.Rows(frm.grdDanhSachDaXet, "NHC").Count)
 
                        ' The decision for the people ticked in the review list.
-                       For Each r In daXet
-                           r("Chon") = True
-                       Next
-                       Dim qd As New frmQuyetDinhNghiHuu
-                       qd.dvDanhSachDaXet = CType(frm.grdDanhSachDaXet.DataSource, DataView)
-                       qd.Show()
-                       qd.txtSo_quyet_dinh_nghi_huu.Text = "NHC/QĐ-NH"
-                       qd.dtpNgay_quyet_dinh.Checked = True
-                       qd.dtpNgay_quyet_dinh.Value = New Date(2025, 11, 20)
-                       qd.txtNoi_dung_quyet_dinh.Text = "Nghỉ hưu theo chế độ"
-                       qd.cmdSave.PerformClick()
+                       d.OnForm = Function(f As Form)
+                                      Dim qd As frmQuyetDinhNghiHuu = TryCast(f, frmQuyetDinhNghiHuu)
+                                      If qd Is Nothing Then Return False
+                                      qd.txtSo_quyet_dinh_nghi_huu.Text = "NHC/QĐ-NH"
+                                      qd.dtpNgay_quyet_dinh.Checked = True
+                                      qd.dtpNgay_quyet_dinh.Value = New Date(2025, 11, 20)
+                                      qd.txtNoi_dung_quyet_dinh.Text = "Nghỉ hưu theo chế độ"
+                                      qd.BeginInvoke(New MethodInvoker(Sub()
+                                                                           qd.cmdSave.PerformClick()
+                                                                           qd.Close()
+                                                                       End Sub))
+                                      Return True
+                                  End Function
+                       HrTestData.Tick(frm.grdDanhSachDaXet, "NHC1")
+                       HrTestData.Tick(frm.grdDanhSachDaXet, "NHC2")
+                       frm.cmdAddQDNghiHuu.PerformClick()
                        Assert.Equal("Bạn đã nhập quyết định nghỉ hưu thành công !", d.Last)
-                       qd.Close()
                        frm.Close()
                    End Using
                End Sub)

@@ -6,7 +6,7 @@ Namespace GarviLin.BLL.Business
     ''' <summary>An insurance period of a staff member (contributions, months, rates)s (hrBaoHiemQuanTrinh): list, add, change, remove.</summary>
     Partial Public Class BaoHiemQuanTrinh_BLL
         Public Function Load_BaoHiemQuanTrinh_List(ByVal ID_can_bo As Integer) As DataTable
-            Return UDB.SelectTable("SELECT 0 AS Chon, t.*, ps.Ten_bao_hiem_loai_phat_sinh FROM hrBaoHiemQuanTrinh t LEFT JOIN hrBaoHiemLoaiPhatSinh ps ON ps.ID_bao_hiem_loai_phat_sinh = t.ID_loai_phat_sinh WHERE t.ID_can_bo = @ID_can_bo ORDER BY t.Tu_ngay_bao_hiem", hrPar("@ID_can_bo", ID_can_bo))
+            Return UDB.SelectTable("SELECT false AS Chon, t.*, ps.Ten_bao_hiem_loai_phat_sinh FROM hrBaoHiemQuanTrinh t LEFT JOIN hrBaoHiemLoaiPhatSinh ps ON ps.ID_bao_hiem_loai_phat_sinh = t.ID_loai_phat_sinh WHERE t.ID_can_bo = @ID_can_bo ORDER BY t.Tu_ngay_bao_hiem", hrPar("@ID_can_bo", ID_can_bo))
         End Function
 
         Public Function Insert_BaoHiemQuanTrinh(ByVal obj As BaoHiemQuanTrinh) As Integer

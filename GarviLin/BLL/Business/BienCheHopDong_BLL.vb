@@ -6,7 +6,7 @@ Namespace GarviLin.BLL.Business
     ''' <summary>A staff member's contract or permanent post decisions (hrBienCheHopDong): list, add, change, remove.</summary>
     Partial Public Class BienCheHopDong_BLL
         Public Function Load_BienCheHopDong(ByVal ID_can_bo As Integer) As DataTable
-            Return UDB.SelectTable("SELECT 0 AS Chon, t.*, l.Loai_hop_dong FROM hrBienCheHopDong t LEFT JOIN hrLoaiHopDong l ON l.ID_loai_hop_dong = t.ID_loai_hop_dong WHERE t.ID_can_bo = @ID_can_bo ORDER BY t.Ngay_bat_dau_hop_dong", hrPar("@ID_can_bo", ID_can_bo))
+            Return UDB.SelectTable("SELECT false AS Chon, t.*, l.Loai_hop_dong FROM hrBienCheHopDong t LEFT JOIN hrLoaiHopDong l ON l.ID_loai_hop_dong = t.ID_loai_hop_dong WHERE t.ID_can_bo = @ID_can_bo ORDER BY t.Ngay_bat_dau_hop_dong", hrPar("@ID_can_bo", ID_can_bo))
         End Function
 
         Public Function Insert_BienCheHopDong(ByVal obj As BienCheHopDong) As Integer

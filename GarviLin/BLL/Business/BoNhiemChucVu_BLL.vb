@@ -7,7 +7,7 @@ Namespace GarviLin.BLL.Business
     Partial Public Class BoNhiemChucVu_BLL
         ''' <summary>A person's appointments to posts, the key and the post's name first (the removal tab lists them by their first two columns).</summary>
         Public Function Load_BoNhiemChucVu_List(ByVal ID_can_bo As Integer) As DataTable
-            Return UDB.SelectTable("SELECT t.ID_bo_nhiem_chuc_vu, cv.Ten_chuc_vu, 0 AS Chon, t.* FROM hrBoNhiemChucVu t LEFT JOIN hrChucVu cv ON cv.ID_chuc_vu = t.ID_chuc_vu WHERE t.ID_can_bo = @ID_can_bo ORDER BY t.Tu_ngay_bo_nhiem", hrPar("@ID_can_bo", ID_can_bo))
+            Return UDB.SelectTable("SELECT t.ID_bo_nhiem_chuc_vu, cv.Ten_chuc_vu, false AS Chon, t.*, ht.Hinh_thuc_bo_nhiem AS Ten_hinh_thuc_bo_nhiem, pb.Ten_phong_ban AS Ten_phong_ban_chuc_vu FROM hrBoNhiemChucVu t LEFT JOIN hrChucVu cv ON cv.ID_chuc_vu = t.ID_chuc_vu LEFT JOIN hrHinhThucBoNhiem ht ON ht.ID_hinh_thuc_bo_nhiem = t.ID_hinh_thuc_bo_nhiem LEFT JOIN hrPhongBan pb ON pb.ID_phong_ban = t.ID_phong_ban_chuc_vu WHERE t.ID_can_bo = @ID_can_bo ORDER BY t.Tu_ngay_bo_nhiem", hrPar("@ID_can_bo", ID_can_bo))
         End Function
 
         Public Function Insert_BoNhiemChucVu(ByVal obj As BoNhiemChucVu) As Integer

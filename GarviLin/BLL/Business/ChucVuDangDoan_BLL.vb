@@ -6,7 +6,7 @@ Namespace GarviLin.BLL.Business
     ''' <summary>A post held in the Party or a unions (hrChucVuDangDoan): list, add, change, remove.</summary>
     Partial Public Class ChucVuDangDoan_BLL
         Public Function Load_ChucVuDangDoan_List(ByVal ID_can_bo As Integer) As DataTable
-            Return UDB.SelectTable("SELECT 0 AS Chon, t.*, cv.Ten_chuc_vu_dang FROM hrChucVuDangDoan t LEFT JOIN hrChucVuDang cv ON cv.ID_chuc_vu_dang = t.ID_chuc_vu_dang WHERE t.ID_can_bo = @ID_can_bo ORDER BY t.Tu_ngay_dang_doan", hrPar("@ID_can_bo", ID_can_bo))
+            Return UDB.SelectTable("SELECT false AS Chon, t.*, cv.Ten_chuc_vu_dang, cv.Ten_chuc_vu_dang AS Chuc_vu_dang_doan FROM hrChucVuDangDoan t LEFT JOIN hrChucVuDang cv ON cv.ID_chuc_vu_dang = t.ID_chuc_vu_dang WHERE t.ID_can_bo = @ID_can_bo ORDER BY t.Tu_ngay_dang_doan", hrPar("@ID_can_bo", ID_can_bo))
         End Function
 
         Public Function Insert_ChucVuDangDoan(ByVal obj As ChucVuDangDoan) As Integer

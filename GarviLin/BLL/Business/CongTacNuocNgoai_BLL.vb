@@ -6,7 +6,7 @@ Namespace GarviLin.BLL.Business
     ''' <summary>A working stay abroads (hrCongTacNuocNgoai): list, add, change, remove.</summary>
     Partial Public Class CongTacNuocNgoai_BLL
         Public Function Load_CongTacNuocNgoai_List(ByVal ID_can_bo As Integer) As DataTable
-            Return UDB.SelectTable("SELECT 0 AS Chon, t.*, q.Ten_quoc_gia FROM hrCongTacNuocNgoai t LEFT JOIN hrQuocGia q ON q.ID_quoc_gia = t.ID_quoc_gia_cong_tac_NN WHERE t.ID_can_bo = @ID_can_bo ORDER BY t.Tu_ngay_cong_tac_NN", hrPar("@ID_can_bo", ID_can_bo))
+            Return UDB.SelectTable("SELECT false AS Chon, t.*, q.Ten_quoc_gia, q.Ten_quoc_gia AS Ten_quoc_gia_cong_tac_NN FROM hrCongTacNuocNgoai t LEFT JOIN hrQuocGia q ON q.ID_quoc_gia = t.ID_quoc_gia_cong_tac_NN WHERE t.ID_can_bo = @ID_can_bo ORDER BY t.Tu_ngay_cong_tac_NN", hrPar("@ID_can_bo", ID_can_bo))
         End Function
 
         Public Function Insert_CongTacNuocNgoai(ByVal obj As CongTacNuocNgoai) As Integer

@@ -6,7 +6,7 @@ Namespace GarviLin.BLL.Business
     ''' <summary>A postgraduate student supervised by the staff members (hrCongTacSauDaiHoc): list, add, change, remove.</summary>
     Partial Public Class CongTacSauDaiHoc_BLL
         Public Function Load_CongTacSauDaiHoc_List(ByVal ID_can_bo As Integer) As DataTable
-            Return UDB.SelectTable("SELECT 0 AS Chon, t.* FROM hrCongTacSauDaiHoc t WHERE t.ID_can_bo = @ID_can_bo ORDER BY t.Tu_ngay_cong_tac_SDH", hrPar("@ID_can_bo", ID_can_bo))
+            Return UDB.SelectTable("SELECT false AS Chon, t.* FROM hrCongTacSauDaiHoc t WHERE t.ID_can_bo = @ID_can_bo ORDER BY t.Tu_ngay_cong_tac_SDH", hrPar("@ID_can_bo", ID_can_bo))
         End Function
 
         Public Function Insert_CongTacSauDaiHoc(ByVal obj As CongTacSauDaiHoc) As Integer

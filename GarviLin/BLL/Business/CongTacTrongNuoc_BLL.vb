@@ -6,7 +6,7 @@ Namespace GarviLin.BLL.Business
     ''' <summary>A period of work at home (career history)s (hrCongTacTrongNuoc): list, add, change, remove.</summary>
     Partial Public Class CongTacTrongNuoc_BLL
         Public Function Load_CongTacTrongNuoc_List(ByVal ID_can_bo As Integer) As DataTable
-            Return UDB.SelectTable("SELECT 0 AS Chon, t.* FROM hrCongTacTrongNuoc t WHERE t.ID_can_bo = @ID_can_bo ORDER BY t.Tu_ngay_cong_tac", hrPar("@ID_can_bo", ID_can_bo))
+            Return UDB.SelectTable("SELECT false AS Chon, t.* FROM hrCongTacTrongNuoc t WHERE t.ID_can_bo = @ID_can_bo ORDER BY t.Tu_ngay_cong_tac", hrPar("@ID_can_bo", ID_can_bo))
         End Function
 
         Public Function Insert_CongTacTrongNuoc(ByVal obj As CongTacTrongNuoc) As Integer

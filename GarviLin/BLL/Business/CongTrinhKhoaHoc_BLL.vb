@@ -6,7 +6,7 @@ Namespace GarviLin.BLL.Business
     ''' <summary>A published scientific works (hrCongTrinhKhoaHoc): list, add, change, remove.</summary>
     Partial Public Class CongTrinhKhoaHoc_BLL
         Public Function Load_CongTrinhKhoaHoc_List(ByVal ID_can_bo As Integer) As DataTable
-            Return UDB.SelectTable("SELECT 0 AS Chon, t.*, t.Ghi_chu_ct_khoa_hoc AS Ghi_chu FROM hrCongTrinhKhoaHoc t WHERE t.ID_can_bo = @ID_can_bo ORDER BY t.Nam_thuc_hien", hrPar("@ID_can_bo", ID_can_bo))
+            Return UDB.SelectTable("SELECT false AS Chon, t.*, t.Ghi_chu_ct_khoa_hoc AS Ghi_chu FROM hrCongTrinhKhoaHoc t WHERE t.ID_can_bo = @ID_can_bo ORDER BY t.Nam_thuc_hien", hrPar("@ID_can_bo", ID_can_bo))
         End Function
 
         Public Function Insert_CongTrinhKhoaHoc(ByVal obj As CongTrinhKhoaHoc) As Integer

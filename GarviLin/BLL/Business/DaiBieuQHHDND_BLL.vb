@@ -6,7 +6,7 @@ Namespace GarviLin.BLL.Business
     ''' <summary>A term as deputy of the National Assembly or a People's Councils (hrDaiBieuQHHDND): list, add, change, remove.</summary>
     Partial Public Class DaiBieuQHHDND_BLL
         Public Function Load_DaiBieuQHHDND_List(ByVal ID_can_bo As Integer) As DataTable
-            Return UDB.SelectTable("SELECT 0 AS Chon, t.* FROM hrDaiBieuQHHDND t WHERE t.ID_can_bo = @ID_can_bo ORDER BY t.Tu_ngay_dai_bieu_QH", hrPar("@ID_can_bo", ID_can_bo))
+            Return UDB.SelectTable("SELECT false AS Chon, t.* FROM hrDaiBieuQHHDND t WHERE t.ID_can_bo = @ID_can_bo ORDER BY t.Tu_ngay_dai_bieu_QH", hrPar("@ID_can_bo", ID_can_bo))
         End Function
 
         Public Function Insert_DaiBieuQHHDND(ByVal obj As DaiBieuQHHDND) As Integer

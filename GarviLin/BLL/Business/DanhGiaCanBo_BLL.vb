@@ -6,11 +6,11 @@ Namespace GarviLin.BLL.Business
     ''' <summary>A yearly evaluation of a staff members (hrDanhGiaCanBo): list, add, change, remove.</summary>
     Partial Public Class DanhGiaCanBo_BLL
         Public Function Load_DanhGiaCanBo_Load(ByVal ID_can_bo As Integer) As DataTable
-            Return UDB.SelectTable("SELECT 0 AS Chon, t.*, k.Ket_qua_danh_gia FROM hrDanhGiaCanBo t LEFT JOIN hrKetQuaDanhGia k ON k.ID_ket_qua_danh_gia = t.ID_ket_qua_danh_gia WHERE t.ID_can_bo = @ID_can_bo ORDER BY t.Nam_danh_gia", hrPar("@ID_can_bo", ID_can_bo))
+            Return UDB.SelectTable("SELECT false AS Chon, t.*, k.Ket_qua_danh_gia FROM hrDanhGiaCanBo t LEFT JOIN hrKetQuaDanhGia k ON k.ID_ket_qua_danh_gia = t.ID_ket_qua_danh_gia WHERE t.ID_can_bo = @ID_can_bo ORDER BY t.Nam_danh_gia", hrPar("@ID_can_bo", ID_can_bo))
         End Function
 
         Public Function Load_DanhGiaCanBo_List(ByVal ID_phong_ban_list As String) As DataTable
-            Return UDB.SelectTable("SELECT t.*, k.Ket_qua_danh_gia FROM hrDanhGiaCanBo t JOIN hrHoSoChinh h ON h.ID_can_bo = t.ID_can_bo LEFT JOIN hrKetQuaDanhGia k ON k.ID_ket_qua_danh_gia = t.ID_ket_qua_danh_gia WHERE (@ID_phong_ban_list = '' OR h.ID_phong_ban = ANY (string_to_array(@ID_phong_ban_list, ',')::int[])) ORDER BY t.ID_can_bo, t.Nam_danh_gia", hrPar("@ID_phong_ban_list", ID_phong_ban_list))
+            Return UDB.SelectTable("SELECT t.*, k.Ket_qua_danh_gia FROM hrDanhGiaCanBo t JOIN hrHoSoChinh h ON h.ID_can_bo = t.ID_can_bo LEFT JOIN hrKetQuaDanhGia k ON k.ID_ket_qua_danh_gia = t.ID_ket_qua_danh_gia WHERE (@ID_phong_ban_list = '' OR h.ID_phong_ban = ANY (hr_id_list(@ID_phong_ban_list))) ORDER BY t.ID_can_bo, t.Nam_danh_gia", hrPar("@ID_phong_ban_list", ID_phong_ban_list))
         End Function
 
         Public Function Insert_DanhGiaCanBo(ByVal obj As DanhGiaCanBo) As Integer

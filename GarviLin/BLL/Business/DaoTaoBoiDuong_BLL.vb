@@ -6,7 +6,7 @@ Namespace GarviLin.BLL.Business
     ''' <summary>A further training courses (hrDaoTaoBoiDuong): list, add, change, remove.</summary>
     Partial Public Class DaoTaoBoiDuong_BLL
         Public Function Load_DaoTaoBoiDuong_List(ByVal ID_can_bo As Integer) As DataTable
-            Return UDB.SelectTable("SELECT 0 AS Chon, t.*, l.Loai_boi_duong AS Ten_loai_boi_duong, vb.Ten_loai_van_bang, COALESCE(vb.Thu_tu_loai_van_bang, 0) AS Thu_tu_loai_van_bang FROM hrDaoTaoBoiDuong t LEFT JOIN hrLoaiBoiDuong l ON l.ID_loai_boi_duong = t.ID_loai_boi_duong LEFT JOIN hrLoaiVanBang vb ON vb.ID_loai_van_bang = t.ID_loai_van_bang_boi_duong WHERE t.ID_can_bo = @ID_can_bo ORDER BY t.Tu_thang_nam_boi_duong", hrPar("@ID_can_bo", ID_can_bo))
+            Return UDB.SelectTable("SELECT false AS Chon, t.*, l.Loai_boi_duong AS Ten_loai_boi_duong, vb.Ten_loai_van_bang, COALESCE(vb.Thu_tu_loai_van_bang, 0) AS Thu_tu_loai_van_bang FROM hrDaoTaoBoiDuong t LEFT JOIN hrLoaiBoiDuong l ON l.ID_loai_boi_duong = t.ID_loai_boi_duong LEFT JOIN hrLoaiVanBang vb ON vb.ID_loai_van_bang = t.ID_loai_van_bang_boi_duong WHERE t.ID_can_bo = @ID_can_bo ORDER BY t.Tu_thang_nam_boi_duong", hrPar("@ID_can_bo", ID_can_bo))
         End Function
 
         Public Function Insert_DaoTaoBoiDuong(ByVal obj As DaoTaoBoiDuong) As Integer

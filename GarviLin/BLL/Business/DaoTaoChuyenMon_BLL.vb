@@ -6,7 +6,7 @@ Namespace GarviLin.BLL.Business
     ''' <summary>A professional degree courses (hrDaoTaoChuyenMon): list, add, change, remove.</summary>
     Partial Public Class DaoTaoChuyenMon_BLL
         Public Function Load_DaoTaoChuyenMon_List(ByVal ID_can_bo As Integer) As DataTable
-            Return UDB.SelectTable("SELECT 0 AS Chon, t.*, td.Trinh_do_dao_tao, td.Trinh_do_dao_tao AS Ten_trinh_do_dao_tao FROM hrDaoTaoChuyenMon t LEFT JOIN hrTrinhDoDaoTao td ON td.ID_trinh_do_dao_tao = t.ID_trinh_do_dao_tao WHERE t.ID_can_bo = @ID_can_bo ORDER BY t.Tu_thang_nam_dao_tao", hrPar("@ID_can_bo", ID_can_bo))
+            Return UDB.SelectTable("SELECT false AS Chon, t.*, td.Trinh_do_dao_tao, td.Trinh_do_dao_tao AS Ten_trinh_do_dao_tao, qg.Ten_quoc_gia AS Ten_quoc_gia_dao_tao FROM hrDaoTaoChuyenMon t LEFT JOIN hrTrinhDoDaoTao td ON td.ID_trinh_do_dao_tao = t.ID_trinh_do_dao_tao LEFT JOIN hrQuocGia qg ON qg.ID_quoc_gia = t.ID_quoc_gia_dao_tao WHERE t.ID_can_bo = @ID_can_bo ORDER BY t.Tu_thang_nam_dao_tao", hrPar("@ID_can_bo", ID_can_bo))
         End Function
 
         Public Function Insert_DaoTaoChuyenMon(ByVal obj As DaoTaoChuyenMon) As Integer

@@ -6,7 +6,7 @@ Namespace GarviLin.BLL.Business
     ''' <summary>A research projects (hrDeTaiNghienCuuKhoaHoc): list, add, change, remove.</summary>
     Partial Public Class DeTaiNghienCuuKhoaHoc_BLL
         Public Function Load_DeTaiNghienCuuKhoaHoc_List(ByVal ID_can_bo As Integer) As DataTable
-            Return UDB.SelectTable("SELECT 0 AS Chon, t.* FROM hrDeTaiNghienCuuKhoaHoc t WHERE t.ID_can_bo = @ID_can_bo ORDER BY t.Tu_ngay_thuc_hien", hrPar("@ID_can_bo", ID_can_bo))
+            Return UDB.SelectTable("SELECT false AS Chon, t.*, t.Can_bo_tham_gia AS Nam_thuc_hien FROM hrDeTaiNghienCuuKhoaHoc t WHERE t.ID_can_bo = @ID_can_bo ORDER BY t.Tu_ngay_thuc_hien", hrPar("@ID_can_bo", ID_can_bo))
         End Function
 
         Public Function Insert_DeTaiNghienCuuKhoaHoc(ByVal obj As DeTaiNghienCuuKhoaHoc) As Integer

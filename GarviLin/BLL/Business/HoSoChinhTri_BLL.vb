@@ -6,7 +6,7 @@ Namespace GarviLin.BLL.Business
     ''' <summary>The political data of a staff members (hrHoSoChinhTri): list, add, change, remove.</summary>
     Partial Public Class HoSoChinhTri_BLL
         Public Function Load_HoSoChinhTri(ByVal ID_can_bo As Integer) As DataTable
-            Return UDB.SelectTable("SELECT 0 AS Chon, t.* FROM hrHoSoChinhTri t WHERE t.ID_can_bo = @ID_can_bo ORDER BY t.ID_can_bo", hrPar("@ID_can_bo", ID_can_bo))
+            Return UDB.SelectTable("SELECT false AS Chon, t.* FROM hrHoSoChinhTri t WHERE t.ID_can_bo = @ID_can_bo ORDER BY t.ID_can_bo", hrPar("@ID_can_bo", ID_can_bo))
         End Function
 
         Public Function Insert_HoSoChinhTri(ByVal obj As HoSoChinhTri) As Integer

@@ -6,19 +6,19 @@ Namespace GarviLin.BLL.Business
     ''' <summary>A rewards (hrKhenThuong): list, add, change, remove.</summary>
     Partial Public Class KhenThuong_BLL
         Public Function Load_KhenThuong_List(ByVal ID_can_bo As Integer) As DataTable
-            Return UDB.SelectTable("SELECT 0 AS Chon, t.*, c.Ten_cap_khen_thuong_ky_luat AS Ten_cap_khen_thuong, h.Hinh_thuc_khen_thuong FROM hrKhenThuong t LEFT JOIN hrCapKhenThuongKyLuat c ON c.ID_cap_khen_thuong_ky_luat = t.ID_cap_khen_thuong LEFT JOIN hrHinhThucKhenThuong h ON h.ID_hinh_thuc_khen_thuong = t.ID_hinh_thuc_khen_thuong WHERE t.ID_can_bo = @ID_can_bo ORDER BY t.Ngay_QD_khen_thuong", hrPar("@ID_can_bo", ID_can_bo))
+            Return UDB.SelectTable("SELECT false AS Chon, t.*, c.Ten_cap_khen_thuong_ky_luat AS Ten_cap_khen_thuong, h.Hinh_thuc_khen_thuong, h.Hinh_thuc_khen_thuong AS Ten_hinh_thuc_khen_thuong FROM hrKhenThuong t LEFT JOIN hrCapKhenThuongKyLuat c ON c.ID_cap_khen_thuong_ky_luat = t.ID_cap_khen_thuong LEFT JOIN hrHinhThucKhenThuong h ON h.ID_hinh_thuc_khen_thuong = t.ID_hinh_thuc_khen_thuong WHERE t.ID_can_bo = @ID_can_bo ORDER BY t.Ngay_QD_khen_thuong", hrPar("@ID_can_bo", ID_can_bo))
         End Function
 
         Public Function Load_KhenThuong_List_All() As DataTable
-            Return UDB.SelectTable("SELECT 0 AS Chon, t.* FROM hrKhenThuong t ORDER BY t.ID_can_bo, t.Ngay_QD_khen_thuong")
+            Return UDB.SelectTable("SELECT false AS Chon, t.* FROM hrKhenThuong t ORDER BY t.ID_can_bo, t.Ngay_QD_khen_thuong")
         End Function
 
         Public Function Load_KhenThuong_SoQD_List(ByVal So_QD_khen_thuong As String) As DataTable
-            Return UDB.SelectTable("SELECT 0 AS Chon, t.*, h.Ma_can_bo, h.Ho_ten, h.Ngay_sinh, gt.Gioi_tinh, pb.Ten_phong_ban FROM hrKhenThuong t JOIN hrHoSoChinh h ON h.ID_can_bo = t.ID_can_bo LEFT JOIN hrGioiTinh gt ON gt.ID_gioi_tinh = h.ID_gioi_tinh LEFT JOIN hrPhongBan pb ON pb.ID_phong_ban = h.ID_phong_ban WHERE t.So_QD_khen_thuong = @So_QD_khen_thuong ORDER BY t.ID_khen_thuong", hrPar("@So_QD_khen_thuong", So_QD_khen_thuong))
+            Return UDB.SelectTable("SELECT false AS Chon, t.*, h.Ma_can_bo, h.Ho_ten, h.Ngay_sinh, gt.Gioi_tinh, pb.Ten_phong_ban FROM hrKhenThuong t JOIN hrHoSoChinh h ON h.ID_can_bo = t.ID_can_bo LEFT JOIN hrGioiTinh gt ON gt.ID_gioi_tinh = h.ID_gioi_tinh LEFT JOIN hrPhongBan pb ON pb.ID_phong_ban = h.ID_phong_ban WHERE t.So_QD_khen_thuong = @So_QD_khen_thuong ORDER BY t.ID_khen_thuong", hrPar("@So_QD_khen_thuong", So_QD_khen_thuong))
         End Function
 
         Public Function Load_KhenThuong_CaoNhat(ByVal ID_can_bo As Integer) As DataTable
-            Return UDB.SelectTable("SELECT 0 AS Chon, t.*, h.Hinh_thuc_khen_thuong AS Ten_hinh_thuc_khen_thuong FROM hrKhenThuong t LEFT JOIN hrHinhThucKhenThuong h ON h.ID_hinh_thuc_khen_thuong = t.ID_hinh_thuc_khen_thuong WHERE t.ID_can_bo = @ID_can_bo ORDER BY t.ID_cap_khen_thuong DESC, t.Ngay_QD_khen_thuong DESC LIMIT 1", hrPar("@ID_can_bo", ID_can_bo))
+            Return UDB.SelectTable("SELECT false AS Chon, t.*, h.Hinh_thuc_khen_thuong AS Ten_hinh_thuc_khen_thuong FROM hrKhenThuong t LEFT JOIN hrHinhThucKhenThuong h ON h.ID_hinh_thuc_khen_thuong = t.ID_hinh_thuc_khen_thuong WHERE t.ID_can_bo = @ID_can_bo ORDER BY t.ID_cap_khen_thuong DESC, t.Ngay_QD_khen_thuong DESC LIMIT 1", hrPar("@ID_can_bo", ID_can_bo))
         End Function
 
         Public Function Insert_KhenThuong(ByVal obj As KhenThuong) As Integer

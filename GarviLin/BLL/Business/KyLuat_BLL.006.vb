@@ -9,19 +9,19 @@ Namespace GarviLin.BLL.Business
         End Sub
 
         Public Function Load_KyLuat_List(ByVal ID_can_bo As Integer) As DataTable
-            Return UDB.SelectTable("SELECT 0 AS Chon, t.*, c.Ten_cap_khen_thuong_ky_luat AS Ten_cap_ky_luat, h.Hinh_thuc_ky_luat AS Ten_hinh_thuc_ky_luat FROM hrKyLuat t LEFT JOIN hrCapKhenThuongKyLuat c ON c.ID_cap_khen_thuong_ky_luat = t.ID_cap_ky_luat LEFT JOIN hrHinhThucKyLuat h ON h.ID_hinh_thuc_ky_luat = t.ID_hinh_thuc_ky_luat WHERE t.ID_can_bo = @ID_can_bo ORDER BY t.Ngay_QD_ky_luat", hrPar("@ID_can_bo", ID_can_bo))
+            Return UDB.SelectTable("SELECT false AS Chon, t.*, c.Ten_cap_khen_thuong_ky_luat AS Ten_cap_ky_luat, h.Hinh_thuc_ky_luat AS Ten_hinh_thuc_ky_luat FROM hrKyLuat t LEFT JOIN hrCapKhenThuongKyLuat c ON c.ID_cap_khen_thuong_ky_luat = t.ID_cap_ky_luat LEFT JOIN hrHinhThucKyLuat h ON h.ID_hinh_thuc_ky_luat = t.ID_hinh_thuc_ky_luat WHERE t.ID_can_bo = @ID_can_bo ORDER BY t.Ngay_QD_ky_luat", hrPar("@ID_can_bo", ID_can_bo))
         End Function
 
         Public Function Load_KyLuat_List_All() As DataTable
-            Return UDB.SelectTable("SELECT 0 AS Chon, t.* FROM hrKyLuat t ORDER BY t.ID_can_bo, t.Ngay_QD_ky_luat")
+            Return UDB.SelectTable("SELECT false AS Chon, t.* FROM hrKyLuat t ORDER BY t.ID_can_bo, t.Ngay_QD_ky_luat")
         End Function
 
         Public Function Load_KyLuat_SoQD_List(ByVal So_QD_ky_luat As String) As DataTable
-            Return UDB.SelectTable("SELECT 0 AS Chon, t.*, h.Ma_can_bo, h.Ho_ten, h.Ngay_sinh, gt.Gioi_tinh, pb.Ten_phong_ban, c.Ten_cap_khen_thuong_ky_luat AS Ten_cap_ky_luat, hk.Hinh_thuc_ky_luat AS Ten_hinh_thuc_ky_luat FROM hrKyLuat t JOIN hrHoSoChinh h ON h.ID_can_bo = t.ID_can_bo LEFT JOIN hrCapKhenThuongKyLuat c ON c.ID_cap_khen_thuong_ky_luat = t.ID_cap_ky_luat LEFT JOIN hrHinhThucKyLuat hk ON hk.ID_hinh_thuc_ky_luat = t.ID_hinh_thuc_ky_luat LEFT JOIN hrGioiTinh gt ON gt.ID_gioi_tinh = h.ID_gioi_tinh LEFT JOIN hrPhongBan pb ON pb.ID_phong_ban = h.ID_phong_ban WHERE t.So_QD_ky_luat = @So_QD_ky_luat ORDER BY t.ID_ky_luat", hrPar("@So_QD_ky_luat", So_QD_ky_luat))
+            Return UDB.SelectTable("SELECT false AS Chon, t.*, h.Ma_can_bo, h.Ho_ten, h.Ngay_sinh, gt.Gioi_tinh, pb.Ten_phong_ban, c.Ten_cap_khen_thuong_ky_luat AS Ten_cap_ky_luat, hk.Hinh_thuc_ky_luat AS Ten_hinh_thuc_ky_luat FROM hrKyLuat t JOIN hrHoSoChinh h ON h.ID_can_bo = t.ID_can_bo LEFT JOIN hrCapKhenThuongKyLuat c ON c.ID_cap_khen_thuong_ky_luat = t.ID_cap_ky_luat LEFT JOIN hrHinhThucKyLuat hk ON hk.ID_hinh_thuc_ky_luat = t.ID_hinh_thuc_ky_luat LEFT JOIN hrGioiTinh gt ON gt.ID_gioi_tinh = h.ID_gioi_tinh LEFT JOIN hrPhongBan pb ON pb.ID_phong_ban = h.ID_phong_ban WHERE t.So_QD_ky_luat = @So_QD_ky_luat ORDER BY t.ID_ky_luat", hrPar("@So_QD_ky_luat", So_QD_ky_luat))
         End Function
 
         Public Function Load_KyLuat_CaoNhat(ByVal ID_can_bo As Integer) As DataTable
-            Return UDB.SelectTable("SELECT 0 AS Chon, t.*, h.Hinh_thuc_ky_luat AS Ten_hinh_thuc_ky_luat FROM hrKyLuat t LEFT JOIN hrHinhThucKyLuat h ON h.ID_hinh_thuc_ky_luat = t.ID_hinh_thuc_ky_luat WHERE t.ID_can_bo = @ID_can_bo ORDER BY t.ID_cap_ky_luat DESC, t.Ngay_QD_ky_luat DESC LIMIT 1", hrPar("@ID_can_bo", ID_can_bo))
+            Return UDB.SelectTable("SELECT false AS Chon, t.*, h.Hinh_thuc_ky_luat AS Ten_hinh_thuc_ky_luat FROM hrKyLuat t LEFT JOIN hrHinhThucKyLuat h ON h.ID_hinh_thuc_ky_luat = t.ID_hinh_thuc_ky_luat WHERE t.ID_can_bo = @ID_can_bo ORDER BY t.ID_cap_ky_luat DESC, t.Ngay_QD_ky_luat DESC LIMIT 1", hrPar("@ID_can_bo", ID_can_bo))
         End Function
 
         Public Function Insert_KyLuat(ByVal obj As KyLuat) As Integer

@@ -6,7 +6,7 @@ Namespace GarviLin.BLL.Business
     ''' <summary>Periods of a staff member's own historys (hrLichSuBanThan): list, add, change, remove.</summary>
     Partial Public Class LichSuBanThan_BLL
         Public Function Load_LichSuBanThan_List(ByVal ID_can_bo As Integer) As DataTable
-            Return UDB.SelectTable("SELECT 0 AS Chon, t.*, t.Lich_su_ban_than1 AS LichSuBanThan1, t.Lich_su_ban_than2 AS LichSuBanThan2, t.Lich_su_ban_than3 AS LichSuBanThan3 FROM hrLichSuBanThan t WHERE t.ID_can_bo = @ID_can_bo ORDER BY t.ID_lich_su_ban_than", hrPar("@ID_can_bo", ID_can_bo))
+            Return UDB.SelectTable("SELECT false AS Chon, t.*, t.Lich_su_ban_than1 AS LichSuBanThan1, t.Lich_su_ban_than2 AS LichSuBanThan2, t.Lich_su_ban_than3 AS LichSuBanThan3 FROM hrLichSuBanThan t WHERE t.ID_can_bo = @ID_can_bo ORDER BY t.ID_lich_su_ban_than", hrPar("@ID_can_bo", ID_can_bo))
         End Function
 
         ''' <summary>

@@ -6,7 +6,7 @@ Namespace GarviLin.BLL.Business
     ''' <summary>A past salary periods (hrLuongQuaTrinh): list, add, change, remove.</summary>
     Partial Public Class LuongQuaTrinh_BLL
         Public Function Load_LuongQuaTrinh(ByVal ID_can_bo As Integer) As DataTable
-            Return UDB.SelectTable("SELECT 0 AS Chon, t.*, n.Ma_ngach_luong, n.Ten_ngach_luong, n.Ten_ngach_luong AS Ten_ngach_luong_qua_trinh FROM hrLuongQuaTrinh t LEFT JOIN hrNgachLuong n ON n.ID_ngach_luong = t.ID_ngach_luong_qua_trinh WHERE t.ID_can_bo = @ID_can_bo ORDER BY t.Tu_ngay_luong_qua_trinh", hrPar("@ID_can_bo", ID_can_bo))
+            Return UDB.SelectTable("SELECT false AS Chon, t.*, n.Ma_ngach_luong, n.Ten_ngach_luong, n.Ten_ngach_luong AS Ten_ngach_luong_qua_trinh FROM hrLuongQuaTrinh t LEFT JOIN hrNgachLuong n ON n.ID_ngach_luong = t.ID_ngach_luong_qua_trinh WHERE t.ID_can_bo = @ID_can_bo ORDER BY t.Tu_ngay_luong_qua_trinh", hrPar("@ID_can_bo", ID_can_bo))
         End Function
 
         Public Function Insert_LuongQuaTrinh(ByVal obj As LuongQuaTrinh) As Integer

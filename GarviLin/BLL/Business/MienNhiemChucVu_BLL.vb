@@ -6,7 +6,7 @@ Namespace GarviLin.BLL.Business
     Partial Public Class MienNhiemChucVu_BLL
         ''' <summary>The removals of one person, with the post and the form of removal as text.</summary>
         Public Function Load_MienNhiemChucVu(ByVal ID_can_bo As Integer) As DataTable
-            Return UDB.SelectTable("SELECT 0 AS Chon, m.*, cv.Ten_chuc_vu, " & _
+            Return UDB.SelectTable("SELECT false AS Chon, m.*, cv.Ten_chuc_vu, " & _
                 "CASE m.Hinh_thuc_mien_nhiem WHEN '0' THEN 'Từ chức' WHEN '1' THEN 'Miễn nhiệm' ELSE '' END AS HinhThuc_MienNhiem " & _
                 "FROM hrMienNhiemChucVu m LEFT JOIN hrBoNhiemChucVu bn ON bn.ID_bo_nhiem_chuc_vu = m.ID_bo_nhiem_chuc_vu " & _
                 "LEFT JOIN hrChucVu cv ON cv.ID_chuc_vu = bn.ID_chuc_vu WHERE m.ID_can_bo = @ID_can_bo ORDER BY m.Ngay_quyet_dinh_mien_nhiem", _

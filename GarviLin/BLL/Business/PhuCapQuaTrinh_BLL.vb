@@ -9,7 +9,7 @@ Namespace GarviLin.BLL.Business
             "Tu_ngay_phu_cap_qua_trinh = @Tu_ngay_phu_cap_qua_trinh, Den_ngay_phu_cap_qua_trinh = @Den_ngay_phu_cap_qua_trinh, ModifyUserName = @ModifyUserName, ModifyDate = LOCALTIMESTAMP"
 
         Public Function Load_PhuCapQuaTrinh(ByVal ID_can_bo As Integer) As DataTable
-            Return UDB.SelectTable("SELECT 0 AS Chon, q.*, l.Ten_phu_cap AS Ten_loai_phu_cap_qua_trinh FROM hrPhuCapQuaTrinh q " & _
+            Return UDB.SelectTable("SELECT false AS Chon, q.*, l.Ten_phu_cap AS Ten_loai_phu_cap_qua_trinh FROM hrPhuCapQuaTrinh q " & _
                 "LEFT JOIN hrLoaiPhuCap l ON l.ID_loai_phu_cap = q.ID_loai_phu_cap WHERE q.ID_can_bo = @ID_can_bo", hrPar("@ID_can_bo", ID_can_bo))
         End Function
 

@@ -5,7 +5,7 @@ Namespace GarviLin.BLL.Business
     ''' <summary>Periods of the seniority allowance of each person (hrPhuCapThamNienQuaTrinh).</summary>
     Partial Public Class PhuCapThamNienHienTai_BLL
         Public Function Load_PhuCapThamNienQuaTrinh(ByVal ID_can_bo As Integer) As DataTable
-            Return UDB.SelectTable("SELECT 0 AS Chon, q.*, cd.Ten_chuc_danh FROM hrPhuCapThamNienQuaTrinh q LEFT JOIN hrChucDanh cd ON cd.ID_chuc_danh = q.ID_chuc_danh " & _
+            Return UDB.SelectTable("SELECT false AS Chon, q.*, cd.Ten_chuc_danh FROM hrPhuCapThamNienQuaTrinh q LEFT JOIN hrChucDanh cd ON cd.ID_chuc_danh = q.ID_chuc_danh " & _
                 "WHERE q.ID_can_bo = @ID_can_bo", hrPar("@ID_can_bo", ID_can_bo))
         End Function
 

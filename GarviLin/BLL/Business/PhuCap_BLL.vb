@@ -5,7 +5,7 @@ Namespace GarviLin.BLL.Business
     ''' <summary>Current allowances (hrPhuCap): one of each type (hrLoaiPhuCap) a person.</summary>
     Partial Public Class PhuCap_BLL
         Public Function Load_PhuCap(ByVal ID_can_bo As Integer) As DataTable
-            Return UDB.SelectTable("SELECT 0 AS Chon, p.*, l.Ten_phu_cap, l.Ma_phu_cap FROM hrPhuCap p LEFT JOIN hrLoaiPhuCap l ON l.ID_loai_phu_cap = p.ID_loai_phu_cap " & _
+            Return UDB.SelectTable("SELECT false AS Chon, p.*, l.Ten_phu_cap, l.Ma_phu_cap FROM hrPhuCap p LEFT JOIN hrLoaiPhuCap l ON l.ID_loai_phu_cap = p.ID_loai_phu_cap " & _
                 "WHERE p.ID_can_bo = @ID_can_bo ORDER BY p.Ngay_huong_phu_cap", hrPar("@ID_can_bo", ID_can_bo))
         End Function
 

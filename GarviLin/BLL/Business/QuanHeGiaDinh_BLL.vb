@@ -7,7 +7,7 @@ Namespace GarviLin.BLL.Business
     ''' family, or of the spouse's side where its Ben_vo_chong is 1.
     ''' </summary>
     Partial Public Class QuanHeGiaDinh_BLL
-        Private Const ListSQL As String = "SELECT 0 AS Chon, g.*, qh.Quan_he, gt.Gioi_tinh AS Gioi_tinh_gia_dinh FROM hrQuanHeGiaDinh g " & _
+        Private Const ListSQL As String = "SELECT false AS Chon, g.*, qh.Quan_he, gt.Gioi_tinh AS Gioi_tinh_gia_dinh FROM hrQuanHeGiaDinh g " & _
             "LEFT JOIN hrQuanHe qh ON qh.ID_quan_he = g.ID_quan_he LEFT JOIN hrGioiTinh gt ON gt.ID_gioi_tinh = g.ID_gioi_tinh_gia_dinh WHERE g.ID_can_bo = @ID_can_bo"
 
         Public Function Load_QuanHeGiaDinh(ByVal ID_can_bo As Integer) As DataTable

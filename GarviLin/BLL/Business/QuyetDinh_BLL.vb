@@ -11,7 +11,7 @@ Namespace GarviLin.BLL.Business
 
         ''' <summary>The decisions of one person, with the kind, departments and work statuses as text.</summary>
         Public Function Load_QuyetDinh(ByVal ID_can_bo As Integer) As DataTable
-            Return UDB.SelectTable("SELECT 0 AS Chon, q.*, " & TenLoai & ", pc.Ten_phong_ban AS Ten_phong_ban_cu, pm.Ten_phong_ban AS Ten_phong_ban_moi, " & _
+            Return UDB.SelectTable("SELECT false AS Chon, q.*, " & TenLoai & ", pc.Ten_phong_ban AS Ten_phong_ban_cu, pm.Ten_phong_ban AS Ten_phong_ban_moi, " & _
                 "tc.Trang_thai_lam_viec AS Trang_thai_lam_viec_cu, tm.Trang_thai_lam_viec AS Trang_thai_lam_viec_moi FROM hrQuyetDinh q " & _
                 "LEFT JOIN hrPhongBan pc ON pc.ID_phong_ban = q.ID_phong_ban_cu LEFT JOIN hrPhongBan pm ON pm.ID_phong_ban = q.ID_phong_ban_moi " & _
                 "LEFT JOIN hrTrangThaiLamViec tc ON tc.ID_trang_thai_lam_viec = q.ID_trang_thai_lam_viec_cu " & _

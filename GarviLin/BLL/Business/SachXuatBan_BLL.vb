@@ -5,7 +5,7 @@ Namespace GarviLin.BLL.Business
     ''' <summary>Books published by each person (hrSachXuatBan).</summary>
     Partial Public Class SachXuatBan_BLL
         Public Function Load_SachXuatBan_List(ByVal ID_can_bo As Integer) As DataTable
-            Return UDB.SelectTable("SELECT 0 AS Chon, s.* FROM hrSachXuatBan s WHERE s.ID_can_bo = @ID_can_bo ORDER BY s.Nam_xuat_ban, s.ID_sach_xuat_ban", hrPar("@ID_can_bo", ID_can_bo))
+            Return UDB.SelectTable("SELECT false AS Chon, s.* FROM hrSachXuatBan s WHERE s.ID_can_bo = @ID_can_bo ORDER BY s.Nam_xuat_ban, s.ID_sach_xuat_ban", hrPar("@ID_can_bo", ID_can_bo))
         End Function
 
         Public Function Insert_SachXuatBan(ByVal obj As SachXuatBan) As Integer

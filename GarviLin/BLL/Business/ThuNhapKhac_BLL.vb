@@ -5,7 +5,7 @@ Namespace GarviLin.BLL.Business
     ''' <summary>Other income, houses and land of each person (hrThuNhapKhac), one entry a person.</summary>
     Partial Public Class ThuNhapKhac_BLL
         Public Function Load_ThuNhapKhac(ByVal ID_can_bo As Integer) As DataTable
-            Return UDB.SelectTable("SELECT 0 AS Chon, t.* FROM hrThuNhapKhac t WHERE t.ID_can_bo = @ID_can_bo", hrPar("@ID_can_bo", ID_can_bo))
+            Return UDB.SelectTable("SELECT false AS Chon, t.* FROM hrThuNhapKhac t WHERE t.ID_can_bo = @ID_can_bo", hrPar("@ID_can_bo", ID_can_bo))
         End Function
 
         Public Function Insert_ThuNhapKhac(ByVal obj As ThuNhapKhac) As Integer
