@@ -299,34 +299,44 @@ Public Class JobTests
         Assert.Equal(New Date(2020, 1, 1), CDate(Db.Scalar("SELECT Tu_ngay_bao_hiem FROM hrBaoHiemQuanTrinh WHERE ID_can_bo = @ID", Db.P("@ID", id))))
     End Sub
 
-    ''' <summary>Nghỉ hưu's three lists and the dossier's Bồi dưỡng tab show Vietnamese headers, not the database's names; the tab's buttons show their captions.</summary>
+    ''' <summary>Opened from the main window's tree: Nghỉ hưu's three lists and the dossier's Bồi dưỡng tab show Vietnamese headers, not the database's names; the tab's buttons show their captions on screen.</summary>
     <Fact>
     Public Sub RetirementListsAndTrainingTabShowCaptions()
-        Dim id As Integer = DossierTests.Prepare()
-        Dim heads As New List(Of String), inked As New List(Of Integer)
-        Dim msgs = DossierTests.Run(Sub(d)
-                                        Dim nh As New frmQuanlyNghiHuu
-                                        nh.Show()
-                                        For Each g As DataGridView In {nh.grdViewDanhSachDuKienXet, nh.grdDanhSachDaXet, nh.grdDanhSachNghiHuu}
-                                            heads.AddRange(g.Columns.Cast(Of DataGridViewColumn).Where(Function(c) c.Visible).Select(Function(c) c.HeaderText))
-                                        Next
-                                        nh.Close()
-                                        Dim frm As New frmHoSoNhanSu(Nothing, id)
-                                        frm.Show()
-                                        Dim tab As TabPage = frm.QuaTrinhBoiDuongNghiepVu.Parent
-                                        UserInput.ClickTab(frm.TabNhanSu, CType(tab.Parent.Parent, TabPage))
-                                        UserInput.ClickTab(CType(tab.Parent, TabControl), tab)
-                                        Dim bd As QuaTrinhBoiDuongNghiepVu = frm.QuaTrinhBoiDuongNghiepVu
-                                        heads.AddRange(bd.grdViewBoiDuong.Columns.Cast(Of DataGridViewColumn).Where(Function(c) c.Visible).Select(Function(c) c.HeaderText))
-                                        ' The caption's dark pixels, as the button draws itself.
-                                        For Each b As Button In {bd.cmdAdd, bd.cmdSave}
-                                            Using bmp As New Bitmap(b.Width, b.Height)
-                                                b.DrawToBitmap(bmp, New Rectangle(0, 0, b.Width, b.Height))
-                                                inked.Add(Enumerable.Range(4, b.Width - 8).Sum(Function(x) Enumerable.Range(4, b.Height - 8).Count(Function(y) bmp.GetPixel(x, y).GetBrightness() < 0.4)))
-                                            End Using
-                                        Next
-                                        frm.Close()
-                                    End Sub)
+        DossierTests.Prepare()
+        Dim heads As New List(Of String), inked As New List(Of Integer), msgs As New List(Of String)
+        Ui.Run(Sub()
+                   Dim main As frmMain = StartTests.OpenMain(msgs)
+                   main.Size = New Size(1580, 980)
+                   Dim open As Func(Of String, Form) = Function(id As String)
+                                                           Dim tv As TreeView = main.tvHoSoNhanSu
+                                                           tv.SelectedNode = tv.Nodes.Cast(Of TreeNode).First(Function(n) n.Tag.ToString = id)
+                                                           main.GetType().GetMethod("trvChuc_nang_DoubleClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(main, New Object() {tv, EventArgs.Empty})
+                                                           Return main.ActiveMdiChild
+                                                       End Function
+                   Try
+                       Dim nh As frmQuanlyNghiHuu = CType(open("4213"), frmQuanlyNghiHuu)
+                       For Each g As DataGridView In {nh.grdViewDanhSachDuKienXet, nh.grdDanhSachDaXet, nh.grdDanhSachNghiHuu}
+                           heads.AddRange(g.Columns.Cast(Of DataGridViewColumn).Where(Function(c) c.Visible).Select(Function(c) c.HeaderText))
+                       Next
+                       nh.Close()
+                       Dim frm As frmHoSoNhanSu = CType(open("4204"), frmHoSoNhanSu)
+                       Dim tab As TabPage = frm.QuaTrinhBoiDuongNghiepVu.Parent
+                       UserInput.ClickTab(frm.TabNhanSu, CType(tab.Parent.Parent, TabPage))
+                       UserInput.ClickTab(CType(tab.Parent, TabControl), tab)
+                       Dim bd As QuaTrinhBoiDuongNghiepVu = frm.QuaTrinhBoiDuongNghiepVu
+                       heads.AddRange(bd.grdViewBoiDuong.Columns.Cast(Of DataGridViewColumn).Where(Function(c) c.Visible).Select(Function(c) c.HeaderText))
+                       ' The caption's dark pixels, as the screen shows the button.
+                       main.Refresh()
+                       For Each b As Button In {bd.cmdAdd, bd.cmdSave}
+                           Using bmp As New Bitmap(b.Width, b.Height), g As Graphics = Graphics.FromImage(bmp)
+                               g.CopyFromScreen(b.PointToScreen(Point.Empty), Point.Empty, b.Size)
+                               inked.Add(Enumerable.Range(4, b.Width - 8).Sum(Function(x) Enumerable.Range(4, b.Height - 8).Count(Function(y) bmp.GetPixel(x, y).GetBrightness() < 0.4)))
+                           End Using
+                       Next
+                   Finally
+                       main.Close()
+                   End Try
+               End Sub)
         Assert.Equal("", String.Join("|", msgs))
         Assert.Contains("Họ tên", heads)
         Assert.Contains("Đơn vị bồi dưỡng", heads)
