@@ -148,4 +148,44 @@ Public Class DossierTests
         Next
         Db.Exec("UPDATE htThamSoHeThong SET Gia_tri = '0' WHERE ID_tham_so = 'In_mau_ho_so_2c_Bo_noi_vu'")
     End Sub
+
+    ''' <summary>A row ticked with the mouse in the history and contract tabs is deleted (Xoá, Yes); the other stays.</summary>
+    <Fact>
+    Public Sub TickedRowsAreDeletedFromTheTabs()
+        Prepare()
+        Dim id As Integer = IdOf("HS6A02")
+        For Each t As String In {"Lịch sử A", "Lịch sử B"}
+            Db.Exec("INSERT INTO hrLichSuBanThan (ID_can_bo, Lich_su_ban_than1) VALUES (@ID, @T)", Db.P("@ID", id), Db.P("@T", t))
+        Next
+        For Each d As String In {"2010-01-01", "2015-01-01"}
+            Db.Exec("INSERT INTO hrBienCheHopDong (ID_can_bo, ID_loai_hop_dong, Ngay_bat_dau_hop_dong, Ngay_ket_thuc_hop_dong, Ngay_quyet_dinh_hop_dong, Thoi_han_hop_dong, So_quyet_dinh_hop_dong, Co_quan_quyet_dinh_hop_dong, Ghi_chu_hop_dong, CreateUserName, ModifyUserName) " & _
+                    "VALUES (@ID, 1, CAST(@D AS timestamp), CAST(@D AS timestamp) + interval '1 year', CAST(@D AS timestamp), 12, 'HĐ', 'Trường', '', 'admin', 'admin')", Db.P("@ID", id), Db.P("@D", d))
+        Next
+        Dim msgs = Ui.Run(Function()
+                              Using d As New DialogCloser(MsgBoxResult.Yes)
+                                  Dim frm As New frmHoSoNhanSu(Nothing, id)
+                                  frm.Show()
+                                  For Each p1 As TabPage In frm.TabNhanSu.TabPages
+                                      UserInput.ClickTab(frm.TabNhanSu, p1)
+                                      For Each tc As TabControl In p1.Controls.OfType(Of TabControl)()
+                                          For Each p2 As TabPage In tc.TabPages
+                                              UserInput.ClickTab(tc, p2)
+                                              If p2.Name = "Tab2LichSuBanThan" Then
+                                                  UserInput.ClickCell(frm.LichSuBanThan.grdViewLichSuBanThan, "Chon", 1)
+                                                  frm.LichSuBanThan.cmdDelete.PerformClick()
+                                              ElseIf p2.Name = "Tab2HopDong" Then
+                                                  UserInput.ClickCell(frm.HopDongBienChe1.grdViewHopDong, "Chon", 0)
+                                                  frm.HopDongBienChe1.cmdDelete.PerformClick()
+                                              End If
+                                          Next
+                                      Next
+                                  Next
+                                  frm.Close()
+                                  Return d.Messages
+                              End Using
+                          End Function)
+        Assert.Equal(2, msgs.Where(Function(m) m = "Bạn đã xóa thành công !").Count)
+        Assert.Equal("Lịch sử A", Db.Scalar("SELECT string_agg(Lich_su_ban_than1, ',') FROM hrLichSuBanThan WHERE ID_can_bo = @ID", Db.P("@ID", id)).ToString)
+        Assert.Equal(1L, CLng(Db.Scalar("SELECT COUNT(*) FROM hrBienCheHopDong WHERE ID_can_bo = @ID", Db.P("@ID", id))))
+    End Sub
 End Class

@@ -261,19 +261,28 @@ Public Class PayTests
                 "VALUES (@ID, 9631, 2025, 6, 1, 3, 3.0, 100, 7020000, '2022-07-01', 4, 3.33, 100, 7792200, '2025-07-01', '2028-07-01', 0)", Db.P("@ID", id))
         Dim msgs = HrTestData.Run(Function()
                               Using d As New DialogCloser()
-                                  Dim dv As DataView = New GarviLin.BLL.Business.XetLenLuong_BLL().Load_XetLenLuong_List(HrTestData.ID_phong_ban.ToString).DefaultView
-                                  For Each r As DataRowView In dv
-                                      r("Chon") = (r("Ma_can_bo").ToString = "LLB1")
-                                  Next
-                                  Dim frm As New frmQuyetDinhXetLenLuong
-                                  frm.dvLuongDaXet = dv
+                                  ' The decision dialog, opened from the window for the person ticked in the list of raises to come.
+                                  d.OnForm = Function(f As Form)
+                                                 Dim qd As frmQuyetDinhXetLenLuong = TryCast(f, frmQuyetDinhXetLenLuong)
+                                                 If qd Is Nothing Then Return False
+                                                 qd.txtSo_quyet_dinh_len_luong.Text = "LLB/QĐ-LL"
+                                                 qd.dtpNgay_quyet_dinh_len_luong.Checked = True
+                                                 qd.dtpNgay_quyet_dinh_len_luong.Value = New Date(2025, 6, 20)
+                                                 qd.txtNguoi_ky_quyet_dinh_len_luong.Text = "Hiệu trưởng"
+                                                 qd.txtLy_do_len_luong.Text = "Đủ thời gian nâng bậc"
+                                                 qd.BeginInvoke(New MethodInvoker(Sub()
+                                                                                      qd.cmdSave.PerformClick()
+                                                                                      qd.Close()
+                                                                                  End Sub))
+                                                 Return True
+                                             End Function
+                                  Dim frm As New frmQuanlyXetLenLuong
                                   frm.Show()
-                                  frm.txtSo_quyet_dinh_len_luong.Text = "LLB/QĐ-LL"
-                                  frm.dtpNgay_quyet_dinh_len_luong.Checked = True
-                                  frm.dtpNgay_quyet_dinh_len_luong.Value = New Date(2025, 6, 20)
-                                  frm.txtNguoi_ky_quyet_dinh_len_luong.Text = "Hiệu trưởng"
-                                  frm.txtLy_do_len_luong.Text = "Đủ thời gian nâng bậc"
-                                  frm.cmdSave.PerformClick()
+                                  HrTestData.ChonDonVi(frm.DonViToChuc)
+                                  frm.cmdSearch.PerformClick()
+                                  HrTestData.Chon(frm.cmbNamXet, 2025)
+                                  HrTestData.Tick(frm.grdQuanlyLuongSapLen, "LLB1")
+                                  frm.cmdAddQDXetLenLuong.PerformClick()
                                   frm.Close()
                                   Return d.Messages
                               End Using
