@@ -188,4 +188,33 @@ Public Class DossierTests
         Assert.Equal("Lịch sử A", Db.Scalar("SELECT string_agg(Lich_su_ban_than1, ',') FROM hrLichSuBanThan WHERE ID_can_bo = @ID", Db.P("@ID", id)).ToString)
         Assert.Equal(1L, CLng(Db.Scalar("SELECT COUNT(*) FROM hrBienCheHopDong WHERE ID_can_bo = @ID", Db.P("@ID", id))))
     End Sub
+
+    ''' <summary>A post's appointment form shows in the post tab's list and, when the row is clicked, in its box.</summary>
+    <Fact>
+    Public Sub PostTabShowsItsAppointmentForm()
+        Prepare()
+        Dim id As Integer = IdOf("HS6A01")
+        Db.Exec("INSERT INTO hrBoNhiemChucVu (ID_can_bo, ID_chuc_vu, ID_hinh_thuc_bo_nhiem, ID_phong_ban_chuc_vu, Tu_ngay_bo_nhiem, So_quyet_dinh_bo_nhiem) VALUES (@ID, 1, 2, @PB, '2020-01-01', 'BN-6A')", Db.P("@ID", id), Db.P("@PB", ID_phong_ban))
+        Dim shown As New List(Of String)
+        Dim msgs = Run(Sub(d)
+                           Dim frm As New frmHoSoNhanSu(Nothing, id)
+                           frm.Show()
+                           For Each p1 As TabPage In frm.TabNhanSu.TabPages
+                               UserInput.ClickTab(frm.TabNhanSu, p1)
+                               For Each tc As TabControl In p1.Controls.OfType(Of TabControl)()
+                                   For Each p2 As TabPage In tc.TabPages.Cast(Of TabPage).Where(Function(p) p.Name = "Tab2ChuVuHanhChinh")
+                                       UserInput.ClickTab(tc, p2)
+                                       Dim grd As DataGridView = frm.QuaTrinhChucVu.grdViewQuaTrinhChucVu
+                                       UserInput.ClickCell(grd, "Ten_hinh_thuc_bo_nhiem", 0)
+                                       shown.Add(grd.Rows(0).Cells("Ten_hinh_thuc_bo_nhiem").FormattedValue.ToString)
+                                       shown.Add(grd.Rows(0).Cells("Ten_phong_ban_chuc_vu").FormattedValue.ToString)
+                                       shown.Add(frm.QuaTrinhChucVu.cmbHinh_thuc_bo_nhiem.Text)
+                                   Next
+                               Next
+                           Next
+                           frm.Close()
+                       End Sub)
+        Assert.Equal("", String.Join("|", msgs))
+        Assert.Equal({"Bổ nhiệm lại", "Phòng hồ sơ 6a", "Bổ nhiệm lại"}, shown.ToArray())
+    End Sub
 End Class
