@@ -39,6 +39,37 @@ Module mdlCommon
                                             If myDataGridView.DataSource IsNot Nothing Then myDataGridView.BindingContext(myDataGridView.DataSource, myDataGridView.DataMember).EndCurrentEdit()
                                         End Sub
         Next
+        ' Mono draws and toggles a tick box from its value only when that is a Boolean: a 0/1 tick (0 AS Chon) is given
+        ' to it as the Boolean it stands for while it is edited and painted. Joined once per grid.
+        RemoveHandler myDataGridView.CellBeginEdit, AddressOf TickBeginEdit
+        AddHandler myDataGridView.CellBeginEdit, AddressOf TickBeginEdit
+        RemoveHandler myDataGridView.CellEndEdit, AddressOf TickEndEdit
+        AddHandler myDataGridView.CellEndEdit, AddressOf TickEndEdit
+        RemoveHandler myDataGridView.CellPainting, AddressOf TickPainting
+        AddHandler myDataGridView.CellPainting, AddressOf TickPainting
+    End Sub
+    Private Function TickCell(ByVal grd As DataGridView, ByVal col As Integer, ByVal row As Integer) As DataGridViewCheckBoxCell
+        If col < 0 OrElse row < 0 OrElse row >= grd.RowCount Then Return Nothing
+        Dim c As DataGridViewCheckBoxCell = TryCast(grd.Rows(row).Cells(col), DataGridViewCheckBoxCell)
+        If c Is Nothing OrElse c.ThreeState OrElse c.Value Is Nothing OrElse TypeOf c.Value Is Boolean OrElse c.EditingCellValueChanged Then Return Nothing
+        c.EditingCellFormattedValue = Not IsDBNull(c.Value) AndAlso (c.Value.ToString = "True" OrElse Val(c.Value.ToString) <> 0)
+        c.EditingCellValueChanged = True
+        Return c
+    End Function
+    Private Sub TickBeginEdit(ByVal s As Object, ByVal e As DataGridViewCellCancelEventArgs)
+        TickCell(s, e.ColumnIndex, e.RowIndex)
+    End Sub
+    Private Sub TickEndEdit(ByVal s As Object, ByVal e As DataGridViewCellEventArgs)
+        If e.ColumnIndex < 0 OrElse e.RowIndex < 0 OrElse e.RowIndex >= CType(s, DataGridView).RowCount Then Exit Sub
+        Dim c As DataGridViewCheckBoxCell = TryCast(CType(s, DataGridView).Rows(e.RowIndex).Cells(e.ColumnIndex), DataGridViewCheckBoxCell)
+        If c IsNot Nothing Then c.EditingCellValueChanged = False
+    End Sub
+    Private Sub TickPainting(ByVal s As Object, ByVal e As DataGridViewCellPaintingEventArgs)
+        Dim c As DataGridViewCheckBoxCell = TickCell(s, e.ColumnIndex, e.RowIndex)
+        If c Is Nothing OrElse c.IsInEditMode Then Exit Sub
+        e.Paint(e.ClipBounds, e.PaintParts)
+        c.EditingCellValueChanged = False
+        e.Handled = True
     End Sub
     Public Sub Danh_muc(ByVal [combobox] As ComboBox, ByVal TableName As String, ByVal FieldID As String, ByVal FiledName As String)
         Dim DanhMucbll As New DanhMuc_BLL

@@ -84,14 +84,32 @@ Public NotInheritable Class StandIns
     ''' <summary>A user's click on the cell of column Field in the shown row whose KeyField holds Key (in any case)
     ''' (the grid's own mouse handlers: down, click, up).</summary>
     Public Shared Sub ClickCell(ByVal grd As DataGridView, ByVal KeyField As String, ByVal Key As Object, ByVal Field As String)
-        Dim col As DataGridViewColumn = grd.Columns.Cast(Of DataGridViewColumn).First(Function(c) c.Visible AndAlso String.Equals(c.DataPropertyName, Field, StringComparison.OrdinalIgnoreCase))
-        Dim row As DataGridViewRow = grd.Rows.Cast(Of DataGridViewRow).First(Function(r) String.Equals(CType(r.DataBoundItem, DataRowView)(KeyField).ToString, Key.ToString, StringComparison.OrdinalIgnoreCase))
-        Dim rc As Rectangle = grd.GetCellDisplayRectangle(col.Index, row.Index, False)
+        Dim rc As Rectangle = CellRect(grd, KeyField, Key, Field)
         Dim e As New MouseEventArgs(MouseButtons.Left, 1, rc.X + rc.Width \ 2, rc.Y + rc.Height \ 2, 0)
         For Each m As String In {"OnMouseDown", "OnMouseClick", "OnMouseUp"}
             GetType(DataGridView).GetMethod(m, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(grd, {e})
         Next
     End Sub
+
+    Private Shared Function CellRect(ByVal grd As DataGridView, ByVal KeyField As String, ByVal Key As Object, ByVal Field As String) As Rectangle
+        Dim col As DataGridViewColumn = grd.Columns.Cast(Of DataGridViewColumn).First(Function(c) c.Visible AndAlso String.Equals(c.DataPropertyName, Field, StringComparison.OrdinalIgnoreCase))
+        Dim row As DataGridViewRow = grd.Rows.Cast(Of DataGridViewRow).First(Function(r) String.Equals(CType(r.DataBoundItem, DataRowView)(KeyField).ToString, Key.ToString, StringComparison.OrdinalIgnoreCase))
+        Return grd.GetCellDisplayRectangle(col.Index, row.Index, False)
+    End Function
+
+    ''' <summary>Whether the grid, painted as it paints itself, shows a tick (a dark mark) in the middle of the cell's box.</summary>
+    Public Shared Function Ticked(ByVal grd As DataGridView, ByVal KeyField As String, ByVal Key As Object, ByVal Field As String) As Boolean
+        Dim rc As Rectangle = CellRect(grd, KeyField, Key, Field)
+        Using bmp As New Bitmap(grd.Width, grd.Height)
+            grd.DrawToBitmap(bmp, New Rectangle(0, 0, grd.Width, grd.Height))
+            For x As Integer = rc.X + rc.Width \ 2 - 3 To rc.X + rc.Width \ 2 + 3
+                For y As Integer = rc.Y + rc.Height \ 2 - 3 To rc.Y + rc.Height \ 2 + 3
+                    If bmp.GetPixel(x, y).GetBrightness() < 0.4 Then Return True
+                Next
+            Next
+        End Using
+        Return False
+    End Function
 
     ''' <summary>Clicks the cell, then types Text into it (its editing box).</summary>
     Public Shared Sub TypeIn(ByVal grd As DataGridView, ByVal KeyField As String, ByVal Key As Object, ByVal Field As String, ByVal Text As String)

@@ -9,6 +9,7 @@ Public Class UsersTests
     <Fact>
     Public Sub UsersAddEditRolesAndDeleteRefusedWhileHoldingARole()
         StandIns.Admin()
+        Dim shown As New List(Of String)
         Dim msgs As List(Of String) = Ui.Run(Function()
             Using d As New DialogCloser()
                 d.OnForm = Function(f)
@@ -23,8 +24,12 @@ Public Class UsersTests
                                    u.BeginInvoke(Sub() StandIns.Click(u.cmdSave))
                                    Return True
                                ElseIf TypeOf f Is frmUsersGanVaiTro Then
+                                   ' The roles held show ticked (admin's too); a click ticks gv01's first, the next takes it away.
                                    Dim g = CType(f, frmUsersGanVaiTro)
+                                   Dim drawn As String = If(StandIns.Ticked(g.grdVaiTro, "ID_vai_tro", 1, "Chon"), "x", "-")
                                    StandIns.ClickCell(g.grdVaiTro, "ID_vai_tro", 1, "Chon")
+                                   shown.Add(f.Text.Split(" "c).Last & drawn & If(StandIns.Ticked(g.grdVaiTro, "ID_vai_tro", 1, "Chon"), "x", "-"))
+                                   If f.Text.EndsWith("admin") Then Return False
                                    g.BeginInvoke(Sub()
                                                      StandIns.Click(g.cmdSave)
                                                      g.Close()
@@ -45,13 +50,18 @@ Public Class UsersTests
                 StandIns.Click(frm.cmdGan_quyen)
                 StandIns.SelectRow(frm.grdViewVaiTro, "UserName", "gv01")
                 StandIns.Click(frm.cmdDelete)
-                Db.Exec("DELETE FROM htUsersVaiTro WHERE UserID = (SELECT UserID FROM htUsers WHERE UserName = 'gv01')")
+                StandIns.SelectRow(frm.grdViewVaiTro, "UserName", "gv01")
+                StandIns.Click(frm.cmdGan_quyen)
+                StandIns.SelectRow(frm.grdViewVaiTro, "UserName", "admin")
+                StandIns.Click(frm.cmdGan_quyen)
                 StandIns.SelectRow(frm.grdViewVaiTro, "UserName", "gv01")
                 StandIns.Click(frm.cmdDelete)
                 frm.Close()
                 Return d.Messages
             End Using
         End Function)
+        Assert.Equal({"gv01-x", "gv01x-", "adminx-"}, shown)
+        Assert.Equal(1, CInt(Db.Scalar("SELECT COUNT(*) FROM htUsersVaiTro WHERE ID_vai_tro = 1 AND UserID = (SELECT UserID FROM htUsers WHERE UserName = 'admin')")))
         Assert.Contains("User này đã được gán vai trò rồi không xóa được", msgs)
         Assert.Equal(0, CInt(Db.Scalar("SELECT COUNT(*) FROM htUsers WHERE UserName = 'gv01'")))
         Assert.Equal(1, CInt(Db.Scalar("SELECT COUNT(*) FROM htSuKienNguoiDung WHERE Noi_dung = 'Sửa tài khoản người dùng gv01'")))
@@ -64,10 +74,12 @@ Public Class UsersTests
         StandIns.Admin()
         Dim id As Integer = CInt(Db.Scalar("INSERT INTO htUsers (UserName, FullName) VALUES ('cv01', 'Trần Thị B') RETURNING UserID"))
         Dim vt As Integer = CInt(Db.Scalar("INSERT INTO htVaiTro (Ten_vai_tro) VALUES ('Quản lý đơn vị') RETURNING ID_vai_tro"))
-        Db.Exec("INSERT INTO htVaiTroQuyen (ID_vai_tro, ID_quyen) VALUES (@v, 921), (@v, 922)", Db.P("@v", vt))
+        Db.Exec("INSERT INTO htVaiTroQuyen (ID_vai_tro, ID_quyen, Sua) VALUES (@v, 921, 0), (@v, 922, 1)", Db.P("@v", vt))
         Db.Exec("INSERT INTO htUsersVaiTro (UserID, ID_vai_tro) VALUES (@u, @v)", Db.P("@u", id), Db.P("@v", vt))
-        Dim lop As Integer = NewClass("CNTT-K24A")
+        Dim lops() As Integer = {NewClass("CNTT-K24A"), NewClass("CNTT-K24B"), NewClass("CNTT-K24C")}
+        Dim lop As Integer = lops(0)
         Dim rights As New List(Of String)
+        Dim classTicks As String = ""
         Dim msgs As List(Of String) = Ui.Run(Function()
             Using d As New DialogCloser()
                 d.OnForm = Function(f)
@@ -75,12 +87,18 @@ Public Class UsersTests
                                    ' The rights shown once the user's subsystem is chosen.
                                    Dim u = CType(f, frmUsersFunction)
                                    u.cmbPhan_he.SelectedIndex = u.cmbPhan_he.FindStringExact("Quản trị hệ thống")
-                                   rights.AddRange(u.grdViewChucNang.Rows.Cast(Of DataGridViewRow).Select(Function(r) CType(r.DataBoundItem, DataRowView)("Ten_quyen").ToString))
+                                   ' Each with the Thêm/Sửa/Xóa its role gives, as drawn.
+                                   rights.AddRange(u.grdViewChucNang.Rows.Cast(Of DataGridViewRow).Select(Function(r) CType(r.DataBoundItem, DataRowView)("Ten_quyen").ToString & "|" & _
+                                       String.Join("", {"Them", "Sua", "Xoa"}.Select(Function(c) If(StandIns.Ticked(u.grdViewChucNang, "ID_quyen", CType(r.DataBoundItem, DataRowView)("ID_quyen"), c), "x", "-")))))
                                    Return False
                                ElseIf TypeOf f Is frmVaiTroGanLop Then
+                                   ' Three classes ticked by a click each, the second unticked again: the ticks stay drawn as the next row is clicked.
                                    Dim g = CType(f, frmVaiTroGanLop)
                                    g.cmbID_he.SelectedValue = 1
-                                   StandIns.ClickCell(g.dgLop, "ID_lop", lop, "Chon")
+                                   For Each l As Integer In {lops(0), lops(1), lops(2), lops(1)}
+                                       StandIns.ClickCell(g.dgLop, "ID_lop", l, "Chon")
+                                   Next
+                                   classTicks = String.Join("", lops.Select(Function(l) If(StandIns.Ticked(g.dgLop, "ID_lop", l, "Chon"), "x", "-")))
                                    g.BeginInvoke(Sub()
                                                      StandIns.Click(g.cmdAdd)
                                                      StandIns.Click(g.cmdSave)
@@ -112,8 +130,9 @@ Public Class UsersTests
                 Return d.Messages
             End Using
         End Function)
-        Assert.Equal({"Đơn vị", "Phòng ban"}, rights)
-        Assert.Equal("0," & lop, CStr(Db.Scalar("SELECT ID_lops FROM htUsersHeAccess WHERE UserID = @id", Db.P("@id", id))))
+        Assert.Equal({"Đơn vị|x-x", "Phòng ban|xxx"}, rights)
+        Assert.Equal("x-x", classTicks)
+        Assert.Equal({"0", CStr(lops(0)), CStr(lops(2))}, CStr(Db.Scalar("SELECT ID_lops FROM htUsersHeAccess WHERE UserID = @id", Db.P("@id", id))).Split(","c).OrderBy(Function(x) CInt(x)))
         Assert.Equal(1, CInt(Db.Scalar("SELECT COUNT(*) FROM svCoVanHocTap WHERE UserName = 'cv01' AND ID_lop = @l", Db.P("@l", lop))))
         Assert.Contains("User này đã được gán lớp rồi không xóa được", msgs)
     End Sub

@@ -72,7 +72,7 @@ Namespace GarviLin.BLL.Business
         ''' <summary>Every right the user's roles give, in every subsystem, the widest of each.</summary>
         Public Function Load_UsersFunction_List(ByVal UserID As Integer) As DataTable
             Return UDB.SelectTable("SELECT q.ID_ph, p.Ten_phan_he AS Phan_he, q.ID_quyen, q.Ten_quyen, " & _
-                "MAX(vq.Them) AS Them, MAX(vq.Sua) AS Sua, MAX(vq.Xoa) AS Xoa " & _
+                "MAX(vq.Them) = 1 AS Them, MAX(vq.Sua) = 1 AS Sua, MAX(vq.Xoa) = 1 AS Xoa " & _
                 "FROM htUsersVaiTro uv JOIN htVaiTroQuyen vq ON vq.ID_vai_tro = uv.ID_vai_tro " & _
                 "JOIN htQuyen q ON q.ID_quyen = vq.ID_quyen JOIN htPhanHe p ON p.ID_ph = q.ID_ph " & _
                 "WHERE uv.UserID = @UserID GROUP BY q.ID_ph, p.Ten_phan_he, q.ID_quyen, q.Ten_quyen, q.ID_nhom_quyen, q.STT " & _

@@ -73,19 +73,19 @@ Namespace GarviLin.BLL.Business
             Return n
         End Function
 
-        ''' <summary>Every role; Chon = 1 where the user holds it.</summary>
+        ''' <summary>Every role; Chon is True where the user holds it (a Boolean, as Mono's tick boxes need).</summary>
         Public Function Load_UsersVaiTro_List(ByVal UserID As Integer) As DataTable
-            Return UDB.SelectTable("SELECT CASE WHEN uv.UserID IS NULL THEN 0 ELSE 1 END AS Chon, v.ID_vai_tro, v.Ten_vai_tro, v.Mo_ta " & _
+            Return UDB.SelectTable("SELECT uv.UserID IS NOT NULL AS Chon, v.ID_vai_tro, v.Ten_vai_tro, v.Mo_ta " & _
                 "FROM htVaiTro v LEFT JOIN htUsersVaiTro uv ON uv.ID_vai_tro = v.ID_vai_tro AND uv.UserID = @UserID ORDER BY v.ID_vai_tro", _
                 New SqlParameter("@UserID", UserID))
         End Function
 
-        ''' <summary>The user's roles become the rows of dt with Chon = 1.</summary>
+        ''' <summary>The user's roles become the rows of dt ticked in Chon.</summary>
         Public Function Update_UsersVaiTro(ByVal UserID As Integer, ByVal dt As DataTable) As Integer
             Dim n As Integer = 0
             UDB.Execute("DELETE FROM htUsersVaiTro WHERE UserID = @UserID", New SqlParameter("@UserID", UserID))
             For Each dr As DataRow In dt.Rows
-                If CInt(dr("Chon")) = 1 Then
+                If CBool(dr("Chon")) Then
                     UDB.Execute("INSERT INTO htUsersVaiTro (UserID, ID_vai_tro) VALUES (@UserID, @ID_vai_tro)", _
                         New SqlParameter("@UserID", UserID), New SqlParameter("@ID_vai_tro", dr("ID_vai_tro")))
                     n += 1
