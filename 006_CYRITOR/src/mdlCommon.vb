@@ -63,7 +63,8 @@ Module mdlCommon
             .MultiSelect = False
             ' Mono: a grid begins an edit on entry even when it has no focus, and ending that edit
             ' (a new filter or list) takes the keyboard; a tick stays in its cell until the cell is
-            ' left. Edit only in the grid the user is in, and commit a tick as it is clicked.
+            ' left. Edit only in the grid the user is in, and commit a tick as it is clicked, also
+            ' when the click began no edit (X gives a grid the focus only after its first click).
             RemoveHandler .CellBeginEdit, AddressOf EditWhenFocused
             AddHandler .CellBeginEdit, AddressOf EditWhenFocused
             RemoveHandler .CellContentClick, AddressOf CommitTick
@@ -77,7 +78,13 @@ Module mdlCommon
 
     Private Sub CommitTick(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs)
         Dim grd As DataGridView = CType(sender, DataGridView)
-        If grd.IsCurrentCellInEditMode AndAlso TypeOf grd.CurrentCell Is DataGridViewCheckBoxCell Then grd.CommitEdit(DataGridViewDataErrorContexts.Commit)
+        Dim cell As DataGridViewCheckBoxCell = TryCast(grd.CurrentCell, DataGridViewCheckBoxCell)
+        If cell Is Nothing Then Exit Sub
+        If grd.IsCurrentCellInEditMode Then
+            grd.CommitEdit(DataGridViewDataErrorContexts.Commit)
+        ElseIf cell.EditingCellValueChanged Then
+            cell.Value = cell.EditingCellFormattedValue
+        End If
     End Sub
 
     ''' <summary>
