@@ -74,9 +74,9 @@ Public Class DossierTests
                                        shown.Add(p2.Name)
                                        ' Each column of the tab's list shows a field its list gives.
                                        For Each g As DataGridView In Controls(p2).OfType(Of DataGridView)()
-                                           Dim dv As DataView = TryCast(g.DataSource, DataView)
-                                           If dv Is Nothing Then Continue For
-                                           blank.AddRange(g.Columns.Cast(Of DataGridViewColumn).Where(Function(c) c.Visible AndAlso c.DataPropertyName <> "" AndAlso Not dv.Table.Columns.Contains(c.DataPropertyName)).Select(Function(c) p2.Name & "." & c.DataPropertyName))
+                                           Dim dt As DataTable = If(TryCast(g.DataSource, DataTable), TryCast(g.DataSource, DataView)?.Table)
+                                           If dt Is Nothing Then Continue For
+                                           blank.AddRange(g.Columns.Cast(Of DataGridViewColumn).Where(Function(c) c.Visible AndAlso c.DataPropertyName <> "" AndAlso Not dt.Columns.Contains(c.DataPropertyName)).Select(Function(c) p2.Name & "." & c.DataPropertyName))
                                        Next
                                    Next
                                Next
