@@ -68,13 +68,13 @@ ALTER TABLE svThamSoQuyChe ADD COLUMN IF NOT EXISTS Quy_che integer NOT NULL DEF
 ALTER TABLE svThamSoQuyChe ADD COLUMN IF NOT EXISTS Nhom_quy_che varchar(100) NOT NULL DEFAULT '';
 ALTER TABLE svThamSoQuyChe ADD COLUMN IF NOT EXISTS Ma_tham_so varchar(100) NOT NULL DEFAULT '';
 ALTER TABLE svThamSoQuyChe ADD COLUMN IF NOT EXISTS Ten_tham_so varchar(300) NOT NULL DEFAULT '';
-ALTER TABLE svThamSoQuyChe ADD COLUMN IF NOT EXISTS Gia_tri varchar(100) NOT NULL DEFAULT '';
+ALTER TABLE svThamSoQuyChe ADD COLUMN IF NOT EXISTS Gia_tri float NOT NULL DEFAULT 0;
 ALTER TABLE svThamSoQuyChe ADD COLUMN IF NOT EXISTS Active bit_ NOT NULL DEFAULT 1;
 ALTER TABLE svThamSoQuyChe ADD COLUMN IF NOT EXISTS DateModify timestamp;
 ALTER TABLE svThamSoQuyChe ADD COLUMN IF NOT EXISTS UserName varchar(50) NOT NULL DEFAULT '';
 
 INSERT INTO svThamSoQuyChe (Quy_che, Nhom_quy_che, Ma_tham_so, Ten_tham_so, Gia_tri)
-SELECT 0, v.nhom, v.ma, v.ten, v.gt FROM (VALUES
+SELECT 0, v.nhom, v.ma, v.ten, CAST(v.gt AS float) FROM (VALUES
     ('Điểm học phần', 'Tinh_theo_ty_le_thanh_phan', 'Tính điểm quá trình theo tỷ lệ từng thành phần (1) hay theo tỷ lệ nhóm trên điểm học phần (0)', '1'),
     ('Điểm học phần', 'Thi_he_so', 'Tỷ lệ điểm thi trong điểm học phần (%)', '60'),
     ('Điểm học phần', 'Tinh_TBC_diem_thi_LT_TH', 'Môn lý thuyết và thực hành: điểm thi là trung bình thi lý thuyết và thực hành (1)', '1'),

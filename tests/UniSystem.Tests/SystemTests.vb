@@ -31,7 +31,15 @@ Public Class SystemTests
                 Dim frm As New frmThamSoQuyChe
                 frm.Show()
                 shown = frm.grdThamSoQC.Rows.Count
-                StandIns.TypeIn(frm.grdThamSoQC, "Ma_tham_so", "Thi_he_so", "Gia_tri", "70")
+                ' A decimal typed (2,75) and saved, and Active of another row clicked off; then the decimal and a stored one (1.0)
+                ' saved again as the user retypes what each cell shows.
+                StandIns.TypeIn(frm.grdThamSoQC, "Ma_tham_so", "TBC_lam_do_an", "Gia_tri", "2,75")
+                StandIns.ClickCell(frm.grdThamSoQC, "Ma_tham_so", "Thi_he_so", "Active")
+                StandIns.Click(frm.cmdSave)
+                For Each ma As String In {"TBC_lam_do_an", "TBC_ky_canh_bao"}
+                    Dim cell As DataGridViewCell = frm.grdThamSoQC.Rows.Cast(Of DataGridViewRow).First(Function(r) r.Cells("Ma_tham_so").Value.ToString = ma).Cells("Gia_tri")
+                    StandIns.TypeIn(frm.grdThamSoQC, "Ma_tham_so", ma, "Gia_tri", cell.FormattedValue.ToString)
+                Next
                 StandIns.Click(frm.cmdSave)
                 frm.Close()
                 Return d.Messages
@@ -39,8 +47,9 @@ Public Class SystemTests
         End Function)
         ' The seeded parameters of the programmes' regulation (1), the one the window offers first.
         Assert.Equal(CInt(Db.Scalar("SELECT COUNT(*) FROM svThamSoQuyChe WHERE Quy_che = 1")), shown)
-        Assert.Contains("Đã thay đổi 1 tham số quy chế thành công ", msgs)
-        Assert.Equal(70, CInt(New GarviLin.MarkCore.Entity.QuyCheDiem(1).ThamSo("Thi_he_so")))
+        Assert.Equal(2, msgs.Where(Function(m) m = "Đã thay đổi 2 tham số quy chế thành công ").Count)
+        Dim qc As New GarviLin.MarkCore.Entity.QuyCheDiem(1)
+        Assert.Equal({2.75, 1.0, 0}, {qc.ThamSo("TBC_lam_do_an"), qc.ThamSo("TBC_ky_canh_bao"), CDbl(Db.Scalar("SELECT Gia_tri FROM svThamSoQuyChe WHERE Quy_che = 1 AND Ma_tham_so = 'Thi_he_so'"))})
     End Sub
 
     <Fact>
