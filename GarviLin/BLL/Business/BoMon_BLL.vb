@@ -20,20 +20,20 @@ Namespace GarviLin.BLL.Business
         End Function
 
         Public Function DanhSachMonHoc(ByVal ID_bm As Integer) As DataTable
-            Return UDB.SelectTable("SELECT 0 AS Chon, ID_mon, Ky_hieu, Ten_mon FROM svMonHoc WHERE ID_bm = @ID_bm ORDER BY Ten_mon", New SqlParameter("@ID_bm", ID_bm))
+            Return UDB.SelectTable("SELECT CAST(0 AS bit) AS Chon, ID_mon, Ky_hieu, Ten_mon FROM svMonHoc WHERE ID_bm = @ID_bm ORDER BY Ten_mon", New SqlParameter("@ID_bm", ID_bm))
         End Function
 
         Public Function DanhSachMonHoc_ChuaGanBoMon() As DataTable
-            Return UDB.SelectTable("SELECT 0 AS Chon, ID_mon, Ky_hieu, Ten_mon FROM svMonHoc WHERE ID_bm = 0 OR ID_bm IS NULL ORDER BY Ten_mon")
+            Return UDB.SelectTable("SELECT CAST(0 AS bit) AS Chon, ID_mon, Ky_hieu, Ten_mon FROM svMonHoc WHERE ID_bm = 0 OR ID_bm IS NULL ORDER BY Ten_mon")
         End Function
 
         Public Function DanhSachGiangVien(ByVal ID_bm As Integer) As DataTable
-            Return UDB.SelectTable("SELECT 0 AS Chon, g.ID_cb, g.Ma_cb, g.Ho_ten FROM tkbGiaoVien g INNER JOIN tkbBoMonGiangVien b ON b.ID_cb = g.ID_cb" &
+            Return UDB.SelectTable("SELECT CAST(0 AS bit) AS Chon, g.ID_cb, g.Ma_cb, g.Ho_ten FROM tkbGiaoVien g INNER JOIN tkbBoMonGiangVien b ON b.ID_cb = g.ID_cb" &
                 " WHERE b.ID_bm = @ID_bm ORDER BY g.Ho_ten", New SqlParameter("@ID_bm", ID_bm))
         End Function
 
         Public Function DanhSachGiangVienChuaGanBoMon(ByVal ID_bm As Integer) As DataTable
-            Return UDB.SelectTable("SELECT 0 AS Chon, g.ID_cb, g.Ma_cb, g.Ho_ten FROM tkbGiaoVien g" &
+            Return UDB.SelectTable("SELECT CAST(0 AS bit) AS Chon, g.ID_cb, g.Ma_cb, g.Ho_ten FROM tkbGiaoVien g" &
                 " WHERE NOT EXISTS (SELECT 1 FROM tkbBoMonGiangVien b WHERE b.ID_cb = g.ID_cb AND b.ID_bm = @ID_bm) ORDER BY g.Ho_ten", New SqlParameter("@ID_bm", ID_bm))
         End Function
 

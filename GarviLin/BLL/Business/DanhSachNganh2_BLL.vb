@@ -9,7 +9,7 @@ Namespace GarviLin.BLL.Business
             Return New SqlParameter(Name, If(Value, DBNull.Value))
         End Function
 
-        Private Const SinhVien As String = "SELECT 0 AS Chon, n.ID_sv, s.Ma_sv, s.Ho_ten, s.Ngay_sinh, s.ID_lop, l.Ten_lop, n.ID_dt2, n.ID_dt2 AS ID_dt, n.Khoa_hoc2, n.Hoc_ky, n.Nam_hoc," &
+        Private Const SinhVien As String = "SELECT CAST(0 AS bit) AS Chon, n.ID_sv, s.Ma_sv, s.Ho_ten, s.Ngay_sinh, s.ID_lop, l.Ten_lop, n.ID_dt2, n.ID_dt2 AS ID_dt, n.Khoa_hoc2, n.Hoc_ky, n.Nam_hoc," &
             " n.So_qd, n.Ngay_qd, n.Noi_dung AS Ghi_chu, n.Ngung_hoc, n.Thoi_hoc, CASE WHEN n.Thoi_hoc = 1 THEN 'Thôi học' WHEN n.Ngung_hoc = 1 THEN 'Ngừng học' ELSE 'Đang học' END AS Trang_thai," &
             " c1.Chuyen_nganh AS Chuyen_nganh1, c2.Chuyen_nganh AS Chuyen_nganh2, k.Ten_khoa, d.ID_khoa, d.ID_he, d.Khoa_hoc, d.ID_chuyen_nganh, c2.ID_nganh," &
             " g1.Ten_nganh AS Ten_nganh1, g2.Ten_nganh AS Ten_nganh2, n.Ra_truong_nganh2, n.ID_xep_hang" &
@@ -72,7 +72,7 @@ Namespace GarviLin.BLL.Business
 
         ''' <summary>The students of the classes who applied for a second major, with the major they asked for.</summary>
         Public Function Load_DanhSachSinhVienDangKyXetNganh2_List(ByVal dsID_lop As String) As DataTable
-            Return UDB.SelectTable("SELECT 0 AS Chon, r.ID_sv, s.Ma_sv, s.Ho_ten, s.Ngay_sinh, s.ID_lop, l.Ten_lop, l.Khoa_hoc, r.ID_chuyen_nganh2, c.Chuyen_nganh AS Chuyen_nganh2," &
+            Return UDB.SelectTable("SELECT CAST(0 AS bit) AS Chon, r.ID_sv, s.Ma_sv, s.Ho_ten, s.Ngay_sinh, s.ID_lop, l.Ten_lop, l.Khoa_hoc, r.ID_chuyen_nganh2, c.Chuyen_nganh AS Chuyen_nganh2," &
                 " n.Ten_nganh AS Ten_nganh2, c.Chuyen_nganh, n.Ten_nganh, l.Nien_khoa, l.ID_dt, r.Ngay_dang_ky, r.Ghi_chu, t.TBCHT4 AS TBCHT4_tich_luy, t.TBCHT10 AS TBCHT10_tich_luy" &
                 " FROM svDanhSachNganh2DangKy r INNER JOIN svSinhVien s ON s.ID_sv = r.ID_sv LEFT JOIN svLop l ON l.ID_lop = s.ID_lop" &
                 " LEFT JOIN svChuyenNganh c ON c.ID_chuyen_nganh = r.ID_chuyen_nganh2 LEFT JOIN svNganh n ON n.ID_nganh = c.ID_nganh" &

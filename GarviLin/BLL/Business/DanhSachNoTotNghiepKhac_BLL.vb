@@ -5,7 +5,7 @@ Imports GarviLin.Entity.Entity
 Namespace GarviLin.BLL.Business
     ''' <summary>Other debts that keep students from graduating (svDanhSachNoTotNghiepKhac). A class list is comma separated.</summary>
     Partial Public Class DanhSachNoTotNghiepKhac_BLL
-        Private Const SinhVien As String = "SELECT 0 AS Chon, s.ID_sv, s.Ma_sv, s.Ho_ten, s.Ngay_sinh, l.Ten_lop, COALESCE(n.ID_loai_no_khac, 0) AS ID_loai_no_khac," &
+        Private Const SinhVien As String = "SELECT CAST(0 AS bit) AS Chon, s.ID_sv, s.Ma_sv, s.Ho_ten, s.Ngay_sinh, l.Ten_lop, COALESCE(n.ID_loai_no_khac, 0) AS ID_loai_no_khac," &
             " COALESCE(n.Noi_dung, '') AS Noi_dung, COALESCE(n.Ly_do, '') AS Ly_do FROM svSinhVien s INNER JOIN svLop l ON l.ID_lop = s.ID_lop "
 
         ''' <summary>Every student of the classes, with his debt of kind 1 when he has one.</summary>

@@ -5,7 +5,7 @@ Namespace GarviLin.BLL.Business
     ''' <summary>The class lists of the marks part: students with sex, faculty and cohort; counts by
     ''' sex; and the students who left (Active 0) for their transcripts.</summary>
     Partial Public Class DanhSachSinhVien_BLL
-        Private Const SinhVien As String = "SELECT 0 AS Chon, s.ID_sv, s.ID_lop, s.Ma_sv, s.Ho_ten, s.Ngay_sinh, CASE s.ID_gioi_tinh WHEN 1 THEN 'Nữ' ELSE 'Nam' END AS Gioi_tinh," &
+        Private Const SinhVien As String = "SELECT CAST(0 AS bit) AS Chon, s.ID_sv, s.ID_lop, s.Ma_sv, s.Ho_ten, s.Ngay_sinh, CASE s.ID_gioi_tinh WHEN 1 THEN 'Nữ' ELSE 'Nam' END AS Gioi_tinh," &
             " l.Ten_lop, l.Khoa_hoc, l.ID_dt, k.Ten_khoa, cn.Chuyen_nganh AS Nganh_hoc, reverse(split_part(reverse(s.Ho_ten), ' ', 1)) AS Ten," &
             " reverse(split_part(reverse(s.Ho_ten), ' ', 1)) || ' ' || s.Ho_ten AS Hoten_order" &
             " FROM svSinhVien s JOIN svLop l ON l.ID_lop = s.ID_lop LEFT JOIN svKhoa k ON k.ID_khoa = l.ID_khoa LEFT JOIN svChuyenNganh cn ON cn.ID_chuyen_nganh = l.ID_chuyen_nganh" &

@@ -30,7 +30,7 @@ Namespace GarviLin.BLL.Business
 
         ''' <summary>The decisions on the students of the classes, newest first.</summary>
         Public Function Load_QuyetDinhThoiHoc_List(ByVal dsID_lop As String) As DataTable
-            Return UDB.SelectTable("SELECT 0 AS Chon, q.*, CASE q.Loai_qd WHEN 1 THEN 'Ngừng học' ELSE 'Thôi học' END AS Ten_loai, s.Ma_sv, s.Ho_ten, s.Ngay_sinh, l.Ten_lop" &
+            Return UDB.SelectTable("SELECT CAST(0 AS bit) AS Chon, q.*, CASE q.Loai_qd WHEN 1 THEN 'Ngừng học' ELSE 'Thôi học' END AS Ten_loai, s.Ma_sv, s.Ho_ten, s.Ngay_sinh, l.Ten_lop" &
                 " FROM svQuyetDinhThoiHoc q INNER JOIN svSinhVien s ON s.ID_sv = q.ID_sv LEFT JOIN svLop l ON l.ID_lop = s.ID_lop" &
                 " WHERE (@dsID_lop = '' OR s.ID_lop = ANY (string_to_array(@dsID_lop, ',')::int[])) ORDER BY q.Ngay_qd DESC, s.Ma_sv", New SqlParameter("@dsID_lop", If(dsID_lop, "")))
         End Function
