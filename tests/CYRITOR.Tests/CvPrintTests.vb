@@ -8,11 +8,12 @@ Public Class CvPrintTests
         Return CType(m.Invoke(rpt, Nothing), List(Of C1.C1Report.ReportLine)).Select(Function(l) l.Text).ToList()
     End Function
 
-    ''' <summary>In each template (the parameter In_mau_ho_so_2c_Bo_noi_vu picks it): the person's data, then the lists.</summary>
+    ''' <summary>In each template (the parameter In_mau_ho_so_2c_Bo_noi_vu picks it): the person's data (his home town and identity card number too), then the lists.</summary>
     <Fact>
     Public Sub CvPreviewShowsThePersonAndHisWorkHistory()
         Dim id As Integer = HrTestData.CanBo("CV6R01", "Trần Thị Lý Lịch", New Date(1982, 3, 15), 1)
         Db.Exec("INSERT INTO hrHoSoChinhTri (ID_can_bo) VALUES (@ID)", Db.P("@ID", id))
+        Db.Exec("UPDATE hrHoSoChinh SET So_CMND = '001082000123', Dia_chi_que_quan = 'Xã Thử, Nam Định' WHERE ID_can_bo = @ID", Db.P("@ID", id))
         Db.Exec("INSERT INTO hrCongTacTrongNuoc (ID_can_bo, Tu_ngay_cong_tac, Don_vi_cong_tac, Chuc_vu_cong_tac) VALUES (@ID, '2006-09-01', 'Trường Đại học Thử', 'Giảng viên')", _
                 Db.P("@ID", id))
         ' The template, then how it prints the name and the birth date.
@@ -35,6 +36,8 @@ Public Class CvPrintTests
             Assert.Contains("Họ và tên khai sinh: " & mau(1), shown)
             Assert.Contains("Sinh ngày: " & mau(2) & "   Giới tính: Nữ", shown)
             Assert.Contains(shown, Function(l) l.Contains("Trường Đại học Thử | Giảng viên"))
+            Assert.Contains(shown, Function(l) l.Contains("Số CMND: 001082000123"))
+            Assert.Contains("Quê quán: Xã Thử, Nam Định", shown)
         Next
     End Sub
 End Class
