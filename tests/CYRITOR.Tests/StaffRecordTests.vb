@@ -118,13 +118,18 @@ Public Class StaffRecordTests
     Public Sub RewardOfThePersonPickedIsGivenToMorePeople()
         Dim id As Integer = HrTestData.CanBo("KN6S01", "Mai Văn Thưởng", New Date(1980, 4, 4), 0)
         HrTestData.CanBo("KN6S02", "Mai Thị Thưởng", New Date(1981, 4, 4), 1)
+        HrTestData.CanBo("KN6S03", "Lê Văn Thưởng", New Date(1982, 4, 4), 0)
         Db.Exec("INSERT INTO hrKhenThuong (ID_can_bo, ID_cap_khen_thuong, ID_hinh_thuc_khen_thuong, So_QD_khen_thuong, Ngay_QD_khen_thuong, Ly_do_khen_thuong) VALUES (@ID, 1, 1, 'KN6/QĐ', '2025-03-01', 'Giỏi')", Db.P("@ID", id))
         Dim msgs = DossierTests.Run(Sub(d)
                                         d.OnForm = Function(f)
                                                        Dim s As frmSearchNhanSu = TryCast(f, frmSearchNhanSu)
                                                        If s Is Nothing Then Return False
                                                        Dim dv As DataView = CType(s.grdViewNhanSu.DataSource, DataView)
-                                                       UserInput.ClickCell(s.grdViewNhanSu, "Chon", dv.Cast(Of DataRowView).ToList().FindIndex(Function(r) r("Ma_can_bo").ToString = "KN6S02"))
+                                                       Dim at = Function(ma As String) dv.Cast(Of DataRowView).ToList().FindIndex(Function(r) r("Ma_can_bo").ToString = ma)
+                                                       UserInput.ClickCell(s.grdViewNhanSu, "Chon", at("KN6S02"))
+                                                       UserInput.ClickCell(s.grdViewNhanSu, "Chon", at("KN6S03"))
+                                                       ' The first tick still shows once the next row is ticked.
+                                                       d.Messages.Add(s.grdViewNhanSu.Rows(at("KN6S02")).Cells("Chon").FormattedValue.ToString)
                                                        s.cmdChon.PerformClick()
                                                        Return True
                                                    End Function
@@ -138,8 +143,8 @@ Public Class StaffRecordTests
                                         c.cmdSave.PerformClick()
                                         frm.Close()
                                     End Sub)
-        Assert.Equal("KN6/QĐ|Đã thêm 1 nhân sự thành công !|Đã cập nhật quyết định thành công cho 2 nhân sự !", String.Join("|", msgs))
-        Assert.Equal(2L, CLng(Db.Scalar("SELECT COUNT(*) FROM hrKhenThuong WHERE So_QD_khen_thuong = 'KN6/QĐ' AND Ly_do_khen_thuong = 'Giỏi'")))
+        Assert.Equal("KN6/QĐ|True|Đã thêm 2 nhân sự thành công !|Đã cập nhật quyết định thành công cho 3 nhân sự !", String.Join("|", msgs))
+        Assert.Equal(3L, CLng(Db.Scalar("SELECT COUNT(*) FROM hrKhenThuong WHERE So_QD_khen_thuong = 'KN6/QĐ' AND Ly_do_khen_thuong = 'Giỏi'")))
     End Sub
 
     ''' <summary>Item 7: the decision picked in the decisions window (4215) is edited for everyone it names.</summary>

@@ -6,15 +6,15 @@ Namespace GarviLin.BLL.Business
     ''' <summary>The main dossier of a staff members (hrHoSoChinh): list, add, change, remove.</summary>
     Partial Public Class HoSoChinh_BLL
         Public Function Load_HoSoChinh(ByVal ID_can_bo As Integer) As DataTable
-            Return UDB.SelectTable("SELECT 0 AS Chon, h.*, pb.Ten_phong_ban, gt.Gioi_tinh FROM hrHoSoChinh h LEFT JOIN hrPhongBan pb ON pb.ID_phong_ban = h.ID_phong_ban LEFT JOIN hrGioiTinh gt ON gt.ID_gioi_tinh = h.ID_gioi_tinh WHERE h.ID_can_bo = @ID_can_bo ORDER BY h.ID_can_bo", hrPar("@ID_can_bo", ID_can_bo))
+            Return UDB.SelectTable("SELECT false AS Chon, h.*, pb.Ten_phong_ban, gt.Gioi_tinh FROM hrHoSoChinh h LEFT JOIN hrPhongBan pb ON pb.ID_phong_ban = h.ID_phong_ban LEFT JOIN hrGioiTinh gt ON gt.ID_gioi_tinh = h.ID_gioi_tinh WHERE h.ID_can_bo = @ID_can_bo ORDER BY h.ID_can_bo", hrPar("@ID_can_bo", ID_can_bo))
         End Function
 
         Public Function Load_HoSoChinh_List(ByVal ID_phong_ban_list As String) As DataTable
-            Return UDB.SelectTable("SELECT 0 AS Chon, h.*, pb.Ten_phong_ban, gt.Gioi_tinh FROM hrHoSoChinh h LEFT JOIN hrPhongBan pb ON pb.ID_phong_ban = h.ID_phong_ban LEFT JOIN hrGioiTinh gt ON gt.ID_gioi_tinh = h.ID_gioi_tinh WHERE (@ID_phong_ban_list IN ('', '0') OR h.ID_phong_ban = ANY (hr_id_list(@ID_phong_ban_list))) ORDER BY h.Ho_ten", hrPar("@ID_phong_ban_list", ID_phong_ban_list))
+            Return UDB.SelectTable("SELECT false AS Chon, h.*, pb.Ten_phong_ban, gt.Gioi_tinh FROM hrHoSoChinh h LEFT JOIN hrPhongBan pb ON pb.ID_phong_ban = h.ID_phong_ban LEFT JOIN hrGioiTinh gt ON gt.ID_gioi_tinh = h.ID_gioi_tinh WHERE (@ID_phong_ban_list IN ('', '0') OR h.ID_phong_ban = ANY (hr_id_list(@ID_phong_ban_list))) ORDER BY h.Ho_ten", hrPar("@ID_phong_ban_list", ID_phong_ban_list))
         End Function
 
         Public Function Load_HoSoChinh_TheoMa(ByVal Ma_can_bo As String) As DataTable
-            Return UDB.SelectTable("SELECT 0 AS Chon, h.*, pb.Ten_phong_ban, gt.Gioi_tinh FROM hrHoSoChinh h LEFT JOIN hrPhongBan pb ON pb.ID_phong_ban = h.ID_phong_ban LEFT JOIN hrGioiTinh gt ON gt.ID_gioi_tinh = h.ID_gioi_tinh WHERE h.Ma_can_bo = @Ma_can_bo ORDER BY h.ID_can_bo", hrPar("@Ma_can_bo", Ma_can_bo))
+            Return UDB.SelectTable("SELECT false AS Chon, h.*, pb.Ten_phong_ban, gt.Gioi_tinh FROM hrHoSoChinh h LEFT JOIN hrPhongBan pb ON pb.ID_phong_ban = h.ID_phong_ban LEFT JOIN hrGioiTinh gt ON gt.ID_gioi_tinh = h.ID_gioi_tinh WHERE h.Ma_can_bo = @Ma_can_bo ORDER BY h.ID_can_bo", hrPar("@Ma_can_bo", Ma_can_bo))
         End Function
 
         Public Function Load_HoSoChinh_Print_Mau2C(ByVal ID_can_bo As Integer) As DataTable
@@ -22,7 +22,7 @@ Namespace GarviLin.BLL.Business
         End Function
 
         Public Function Load_HoSoChinh_BoNhiemChucVu_List(ByVal ID_phong_ban_list As String) As DataTable
-            Return UDB.SelectTable("SELECT 0 AS Chon, h.*, pb.Ten_phong_ban, gt.Gioi_tinh, bn.ID_chuc_vu, cv.Ten_chuc_vu, hd.ID_loai_hop_dong, hd.Ngay_bat_dau_hop_dong, hd.Hieu_luc_hop_dong FROM hrHoSoChinh h LEFT JOIN hrPhongBan pb ON pb.ID_phong_ban = h.ID_phong_ban LEFT JOIN hrGioiTinh gt ON gt.ID_gioi_tinh = h.ID_gioi_tinh LEFT JOIN LATERAL (SELECT b.ID_loai_hop_dong, b.Ngay_bat_dau_hop_dong, b.Hieu_luc_hop_dong FROM hrBienCheHopDong b WHERE b.ID_can_bo = h.ID_can_bo AND b.Hieu_luc_hop_dong = 1 ORDER BY b.Ngay_bat_dau_hop_dong DESC LIMIT 1) hd ON true LEFT JOIN LATERAL (SELECT b.ID_chuc_vu FROM hrBoNhiemChucVu b WHERE b.ID_can_bo = h.ID_can_bo AND b.Trang_thai_hieu_luc = 1 ORDER BY b.Tu_ngay_bo_nhiem DESC LIMIT 1) bn ON true LEFT JOIN hrChucVu cv ON cv.ID_chuc_vu = bn.ID_chuc_vu WHERE (@ID_phong_ban_list IN ('', '0') OR h.ID_phong_ban = ANY (string_to_array(@ID_phong_ban_list, ',')::int[])) ORDER BY h.Ho_ten", hrPar("@ID_phong_ban_list", ID_phong_ban_list))
+            Return UDB.SelectTable("SELECT false AS Chon, h.*, pb.Ten_phong_ban, gt.Gioi_tinh, bn.ID_chuc_vu, cv.Ten_chuc_vu, hd.ID_loai_hop_dong, hd.Ngay_bat_dau_hop_dong, hd.Hieu_luc_hop_dong FROM hrHoSoChinh h LEFT JOIN hrPhongBan pb ON pb.ID_phong_ban = h.ID_phong_ban LEFT JOIN hrGioiTinh gt ON gt.ID_gioi_tinh = h.ID_gioi_tinh LEFT JOIN LATERAL (SELECT b.ID_loai_hop_dong, b.Ngay_bat_dau_hop_dong, b.Hieu_luc_hop_dong FROM hrBienCheHopDong b WHERE b.ID_can_bo = h.ID_can_bo AND b.Hieu_luc_hop_dong = 1 ORDER BY b.Ngay_bat_dau_hop_dong DESC LIMIT 1) hd ON true LEFT JOIN LATERAL (SELECT b.ID_chuc_vu FROM hrBoNhiemChucVu b WHERE b.ID_can_bo = h.ID_can_bo AND b.Trang_thai_hieu_luc = 1 ORDER BY b.Tu_ngay_bo_nhiem DESC LIMIT 1) bn ON true LEFT JOIN hrChucVu cv ON cv.ID_chuc_vu = bn.ID_chuc_vu WHERE (@ID_phong_ban_list IN ('', '0') OR h.ID_phong_ban = ANY (hr_id_list(@ID_phong_ban_list))) ORDER BY h.Ho_ten", hrPar("@ID_phong_ban_list", ID_phong_ban_list))
         End Function
 
         Public Function CheckExist_MaCanBo(ByVal Ma_can_bo As String, ByVal ID_can_bo As Integer) As Boolean
