@@ -223,7 +223,7 @@ Public Class HopDong
                     view = grdViewHopDong.DataSource()
                     i = 0
                     i = grdViewHopDong.CurrentRow.Index
-                    If i >= 0 Then
+                    If i >= 0 And i < view.Count Then
                         objBienCheHopDong_ET = New BienCheHopDong()
                         objBienCheHopDong_ET = Converting(view(i).Row)
 
@@ -506,7 +506,7 @@ Public Class HopDong
                     view = grdViewHopDong.DataSource()
                     i = 0
                     i = grdViewHopDong.CurrentRow.Index
-                    If i >= 0 Then
+                    If i >= 0 And i < view.Count Then
                         objBienCheHopDong_ET = New BienCheHopDong()
                         objBienCheHopDong_ET = Converting(view(i).Row)
 

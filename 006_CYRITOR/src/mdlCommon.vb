@@ -69,7 +69,22 @@ Module mdlCommon
             AddHandler .CellBeginEdit, AddressOf EditWhenFocused
             RemoveHandler .CellContentClick, AddressOf CommitTick
             AddHandler .CellContentClick, AddressOf CommitTick
+            ' Mono scrolls a grid a whole column at a time, and the end of its scroll bar can stop
+            ' short of the last columns: there, it shows the last columns.
+            For Each hs As HScrollBar In .Controls.OfType(Of HScrollBar)()
+                RemoveHandler hs.Scroll, AddressOf ScrollToLastColumn
+                AddHandler hs.Scroll, AddressOf ScrollToLastColumn
+            Next
         End With
+    End Sub
+
+    Private Sub ScrollToLastColumn(ByVal sender As Object, ByVal e As ScrollEventArgs)
+        Dim hs As HScrollBar = CType(sender, HScrollBar)
+        Dim m As Reflection.MethodInfo = GetType(DataGridView).GetMethod("OnHScrollBarScroll", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        If m Is Nothing OrElse e.NewValue <= hs.Maximum - hs.LargeChange Then Exit Sub
+        For i As Integer = 1 To CType(hs.Parent, DataGridView).ColumnCount
+            m.Invoke(hs.Parent, New Object() {hs, New ScrollEventArgs(e.Type, hs.Maximum)})
+        Next
     End Sub
 
     Private Sub EditWhenFocused(ByVal sender As Object, ByVal e As DataGridViewCellCancelEventArgs)

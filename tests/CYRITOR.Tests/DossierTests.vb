@@ -185,6 +185,7 @@ Public Class DossierTests
                               End Using
                           End Function)
         Assert.Equal(2, msgs.Where(Function(m) m = "Bạn đã xóa thành công !").Count)
+        Assert.DoesNotContain(msgs, Function(m) m.Contains("Index"))
         Assert.Equal("Lịch sử A", Db.Scalar("SELECT string_agg(Lich_su_ban_than1, ',') FROM hrLichSuBanThan WHERE ID_can_bo = @ID", Db.P("@ID", id)).ToString)
         Assert.Equal(1L, CLng(Db.Scalar("SELECT COUNT(*) FROM hrBienCheHopDong WHERE ID_can_bo = @ID", Db.P("@ID", id))))
     End Sub
