@@ -85,7 +85,7 @@ Public Class CurriculumTests
                                                       c.BeginInvoke(New MethodInvoker(Sub()
                                                       Dim dv As DataView = c.grdViewMonHoc.DataSource
                                                       For i As Integer = 0 To dv.Count - 1
-                                                          dv(i)("Chon") = 1
+                                                          Bam(c.grdViewMonHoc, i, "Chon")
                                                           dv(i)("Ky_thu") = 2
                                                       Next
                                                       c.cmdSave.PerformClick()
