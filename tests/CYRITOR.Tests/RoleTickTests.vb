@@ -1,19 +1,5 @@
 ''' <summary>Roles of a login (Gán vai trò): a held role shows ticked, a click takes it away or gives another, Ghi stores the ticks.</summary>
 Public Class RoleTickTests
-    ''' <summary>Whether the grid, painted as it paints itself, shows a tick (a dark mark) in the middle of the cell's box.</summary>
-    Private Shared Function Ticked(ByVal grd As DataGridView, ByVal Row As Integer) As Boolean
-        Dim rc As Rectangle = grd.GetCellDisplayRectangle(grd.Columns("Chon").Index, Row, False)
-        Using bmp As New Bitmap(grd.Width, grd.Height)
-            grd.DrawToBitmap(bmp, New Rectangle(0, 0, grd.Width, grd.Height))
-            For x As Integer = rc.X + rc.Width \ 2 - 3 To rc.X + rc.Width \ 2 + 3
-                For y As Integer = rc.Y + rc.Height \ 2 - 3 To rc.Y + rc.Height \ 2 + 3
-                    If bmp.GetPixel(x, y).GetBrightness() < 0.4 Then Return True
-                Next
-            Next
-        End Using
-        Return False
-    End Function
-
     <Fact>
     Public Sub HeldRoleShowsTickedAndClicksChangeTheRoles()
         DossierTests.Prepare()
@@ -26,11 +12,11 @@ Public Class RoleTickTests
                                         frm.Show()
                                         Dim dv As DataView = frm.grdViewVaiTro.DataSource
                                         Dim rows() As Integer = {1, role}.Select(Function(id) dv.Cast(Of DataRowView).ToList().FindIndex(Function(r) CInt(r("ID_vai_tro")) = id)).ToArray()
-                                        drawn = String.Join("", rows.Select(Function(i) If(Ticked(frm.grdViewVaiTro, i), "x", "-")))
+                                        drawn = String.Join("", rows.Select(Function(i) If(Ui.Ticked(frm.grdViewVaiTro, frm.grdViewVaiTro.GetCellDisplayRectangle(frm.grdViewVaiTro.Columns("Chon").Index, i, False)), "x", "-")))
                                         For Each i As Integer In rows
                                             UserInput.ClickCell(frm.grdViewVaiTro, "Chon", i)
                                         Next
-                                        drawn &= "|" & String.Join("", rows.Select(Function(i) If(Ticked(frm.grdViewVaiTro, i), "x", "-")))
+                                        drawn &= "|" & String.Join("", rows.Select(Function(i) If(Ui.Ticked(frm.grdViewVaiTro, frm.grdViewVaiTro.GetCellDisplayRectangle(frm.grdViewVaiTro.Columns("Chon").Index, i, False)), "x", "-")))
                                         UserInput.Click(frm.cmdSave, New Point(5, 5))
                                     End Sub)
         Assert.Equal("x-|-x", drawn)

@@ -78,4 +78,17 @@ Public NotInheritable Class Ui
             mReady.WaitOne()
         End SyncLock
     End Sub
+
+    ''' <summary>Whether the grid, painted as it paints itself, shows a tick (a dark mark) in the middle of the box of the cell shown at rc.</summary>
+    Public Shared Function Ticked(ByVal grd As DataGridView, ByVal rc As Rectangle) As Boolean
+        Using bmp As New Bitmap(grd.Width, grd.Height)
+            grd.DrawToBitmap(bmp, New Rectangle(0, 0, grd.Width, grd.Height))
+            For x As Integer = rc.X + rc.Width \ 2 - 3 To rc.X + rc.Width \ 2 + 3
+                For y As Integer = rc.Y + rc.Height \ 2 - 3 To rc.Y + rc.Height \ 2 + 3
+                    If bmp.GetPixel(x, y).GetBrightness() < 0.4 Then Return True
+                Next
+            Next
+        End Using
+        Return False
+    End Function
 End Class

@@ -99,16 +99,7 @@ Public NotInheritable Class StandIns
 
     ''' <summary>Whether the grid, painted as it paints itself, shows a tick (a dark mark) in the middle of the cell's box.</summary>
     Public Shared Function Ticked(ByVal grd As DataGridView, ByVal KeyField As String, ByVal Key As Object, ByVal Field As String) As Boolean
-        Dim rc As Rectangle = CellRect(grd, KeyField, Key, Field)
-        Using bmp As New Bitmap(grd.Width, grd.Height)
-            grd.DrawToBitmap(bmp, New Rectangle(0, 0, grd.Width, grd.Height))
-            For x As Integer = rc.X + rc.Width \ 2 - 3 To rc.X + rc.Width \ 2 + 3
-                For y As Integer = rc.Y + rc.Height \ 2 - 3 To rc.Y + rc.Height \ 2 + 3
-                    If bmp.GetPixel(x, y).GetBrightness() < 0.4 Then Return True
-                Next
-            Next
-        End Using
-        Return False
+        Return Ui.Ticked(grd, CellRect(grd, KeyField, Key, Field))
     End Function
 
     ''' <summary>Clicks the cell, then types Text into it (its editing box).</summary>
