@@ -189,7 +189,7 @@ Namespace GarviLin.MarkCore.Business
             Dim dtSV As DataTable = SinhVien(objLop, Nganh2)
             Dim dtDiem As DataTable = DiemHocPhan(dtSV, Hoc_ky, Nam_hoc, Lan_dau, Hoc_lai, If(Nganh2, objLop.dsID_dt, ""))
             For Each sv As DataRow In dtSV.Rows
-                Dim kq As Dictionary(Of String, Object) = Tinh_trung_binh(dtDiem.Select("ID_sv=" & sv("ID_sv").ToString()))
+                Dim kq As Dictionary(Of String, Object) = Tinh_trung_binh(dtDiem.Select("ID_sv=" & sv("ID_sv").ToString() & If(Nganh2, "", " AND ID_dt=" & Val(sv("ID_dt").ToString()))))
                 UDB.Execute("DELETE FROM svTongHopDiem WHERE ID_sv=@ID_sv AND Loai=@Loai AND Hoc_ky=@Hoc_ky AND Nam_hoc=@Nam_hoc", _
                     P("@ID_sv", sv("ID_sv")), P("@Loai", Loai), P("@Hoc_ky", Hoc_ky), P("@Nam_hoc", If(Nam_hoc, "")))
                 UDB.Execute("INSERT INTO svTongHopDiem (ID_sv, Loai, Hoc_ky, Nam_hoc, TBCHT10, TBCHT4, Xep_loai10, Xep_loai4, So_mon_no, So_tin_chi_no, Tong_so_tin_chi_dang_ky, Tong_so_tin_chi_tich_luy, Ngay_tong_hop, Nguoi_tong_hop) " & _
