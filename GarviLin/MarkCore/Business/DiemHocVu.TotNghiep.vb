@@ -171,7 +171,7 @@ Namespace GarviLin.MarkCore.Business
                 If tc_ct > 0 AndAlso CDbl(kq("Tong_so_tin_chi_tich_luy")) < tc_ct Then ly_do.Add("Tích luỹ " & kq("Tong_so_tin_chi_tich_luy").ToString() & "/" & tc_ct & " tín chỉ")
                 If CInt(UDB.ExecuteScalar("SELECT COUNT(*) FROM svDanhSachNoTotNghiepKhac WHERE ID_sv=@ID_sv", P("@ID_sv", sv("ID_sv")))) > 0 Then ly_do.Add("Còn nợ khác")
                 If tb < mQuyChe.ThamSo("TBC_tot_nghiep") Then ly_do.Add("TBC " & tb.ToString(CultureInfo.InvariantCulture) & " < " & mQuyChe.ThamSo("TBC_tot_nghiep").ToString(CultureInfo.InvariantCulture))
-                UDB.Execute("DELETE FROM svDanhSachChuaTotNghiep WHERE ID_sv=@ID_sv AND Nam_hoc=@Nam_hoc AND Lan_xet=@Lan_xet", P("@ID_sv", sv("ID_sv")), P("@Nam_hoc", Nam_hoc), P("@Lan_xet", Lan_xet))
+                UDB.Execute("DELETE FROM svDanhSachChuaTotNghiep WHERE ID_sv=@ID_sv AND ID_dt=@ID_dt AND Nam_hoc=@Nam_hoc AND Lan_xet=@Lan_xet", P("@ID_sv", sv("ID_sv")), P("@ID_dt", ID_dt), P("@Nam_hoc", Nam_hoc), P("@Lan_xet", Lan_xet))
                 UDB.Execute("DELETE FROM svDanhSachTotNghiep WHERE ID_sv=@ID_sv AND ID_dt=@ID_dt AND Locked=0", P("@ID_sv", sv("ID_sv")), P("@ID_dt", ID_dt))
                 If ly_do.Count = 0 Then
                     UDB.Execute("INSERT INTO svDanhSachTotNghiep (ID_sv, ID_dt, Nganh, Lan_xet, Nam_hoc, TBCHT10, TBCHT4, Xep_loai, Tong_so_tin_chi, UserName, Ngay_xet) " & _
