@@ -7,7 +7,7 @@ Namespace GarviLin.BLL.Business
     Partial Public Class DanhSachThiCaiThien_BLL
         ''' <summary>The subjects of the term with their number of listed students.</summary>
         Public Function Load_danh_sach_mon_thi_cai_thien(ByVal Hoc_ky As Integer, ByVal Nam_hoc As String, ByVal dsID_lop As String) As DataTable
-            Return UDB.SelectTable("SELECT d.ID_mon, m.Ky_hieu, m.Ten_mon, MAX(d.So_hoc_trinh) AS So_hoc_trinh, COUNT(*) AS So_sv" &
+            Return UDB.SelectTable("SELECT d.ID_mon, m.Ky_hieu, m.Ten_mon, MAX(m.So_hoc_trinh) AS So_hoc_trinh, COUNT(*) AS So_sv" &
                 " FROM svDanhSachThiCaiThien d INNER JOIN svMonHoc m ON m.ID_mon = d.ID_mon INNER JOIN svSinhVien s ON s.ID_sv = d.ID_sv" &
                 " WHERE d.Hoc_ky = @Hoc_ky AND d.Nam_hoc = @Nam_hoc AND (@dsID_lop = '' OR s.ID_lop = ANY (string_to_array(@dsID_lop, ',')::int[]))" &
                 " GROUP BY d.ID_mon, m.Ky_hieu, m.Ten_mon ORDER BY m.Ten_mon",
@@ -16,7 +16,7 @@ Namespace GarviLin.BLL.Business
 
         Public Function Load_danh_sach_sinh_vien_mon_thi_cai_thien(ByVal Hoc_ky As Integer, ByVal Nam_hoc As String, ByVal dsID_lop As String, ByVal ID_mon As Integer) As DataTable
             Return UDB.SelectTable("SELECT 0 AS Chon, d.ID_sv, d.ID_mon, s.Ma_sv, s.Ho_ten, s.Ngay_sinh, CASE s.ID_gioi_tinh WHEN 1 THEN 'Nữ' ELSE 'Nam' END AS Gioi_tinh," &
-                " s.ID_lop, l.Ten_lop, m.Ky_hieu, m.Ten_mon, d.So_hoc_trinh, d.Ngay_cap_nhat" &
+                " s.ID_lop, l.Ten_lop, m.Ky_hieu, m.Ten_mon, m.So_hoc_trinh, d.Ngay_cap_nhat" &
                 " FROM svDanhSachThiCaiThien d INNER JOIN svSinhVien s ON s.ID_sv = d.ID_sv LEFT JOIN svLop l ON l.ID_lop = s.ID_lop INNER JOIN svMonHoc m ON m.ID_mon = d.ID_mon" &
                 " WHERE d.Hoc_ky = @Hoc_ky AND d.Nam_hoc = @Nam_hoc AND d.ID_mon = @ID_mon AND (@dsID_lop = '' OR s.ID_lop = ANY (string_to_array(@dsID_lop, ',')::int[]))" &
                 " ORDER BY l.Ten_lop, s.Ma_sv", New SqlParameter("@Hoc_ky", Hoc_ky), New SqlParameter("@Nam_hoc", Nam_hoc),

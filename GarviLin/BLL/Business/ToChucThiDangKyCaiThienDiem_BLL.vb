@@ -24,7 +24,7 @@ Namespace GarviLin.BLL.Business
         End Function
 
         Public Function Insert_ToChucThiDangKyCaiThienDiem(ByVal o As ToChucThiDangKyCaiThienDiem) As Integer
-            Return UDB.Execute("INSERT INTO svDanhSachThiCaiThien (ID_sv, ID_mon, Hoc_ky, Nam_hoc, Hoc_ky_thi, Nam_hoc_thi, Duyet, So_hoc_trinh) VALUES (@ID_sv, @ID_mon, @Hoc_ky, @Nam_hoc, @Hoc_ky_thi, @Nam_hoc_thi, @Duyet, (SELECT So_hoc_trinh FROM svMonHoc WHERE ID_mon=@ID_mon))", _
+            Return UDB.Execute("INSERT INTO svDanhSachThiCaiThien (ID_sv, ID_mon, Hoc_ky, Nam_hoc, Hoc_ky_thi, Nam_hoc_thi, Duyet) VALUES (@ID_sv, @ID_mon, @Hoc_ky, @Nam_hoc, @Hoc_ky_thi, @Nam_hoc_thi, @Duyet)", _
                 P("@ID_sv", o.ID_sv), P("@ID_mon", o.ID_mon), P("@Hoc_ky", o.Hoc_ky), P("@Nam_hoc", o.Nam_hoc), P("@Hoc_ky_thi", o.Hoc_ky_thi), P("@Nam_hoc_thi", If(o.Nam_hoc_thi, "")), P("@Duyet", If(o.Duyet, 1, 0)))
         End Function
 
