@@ -109,6 +109,13 @@ Module mdlCommon
                               ByVal grdView As DataGridView)
         clsSearch.AddFieldShow(CInt(FieldGroup), gobjUser.UserID, gID_ph, gTruong_he_thong, gobjUser.UserID)
         SetUpDataGridView(grdView)
+        ' Mono paints a bound grid as its first new column is added, still from the column it was
+        ' scrolled to (past that one at the last columns): the grid goes back to its first column.
+        Dim m As Reflection.MethodInfo = GetType(DataGridView).GetMethod("OnHScrollBarScroll", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        For Each hs As HScrollBar In grdView.Controls.OfType(Of HScrollBar)()
+            hs.Value = 0
+            If m IsNot Nothing Then m.Invoke(grdView, New Object() {hs, New ScrollEventArgs(ScrollEventType.ThumbPosition, 0)})
+        Next
         grdView.Columns.Clear()
         For i As Integer = 0 To clsSearch.FieldShow.Count - 1
             Dim clnSearch As DataGridViewColumn
