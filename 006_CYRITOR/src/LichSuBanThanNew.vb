@@ -104,7 +104,7 @@ Public Class LichSuBanThanNew
             ' The grid row index is used as the DataView index. These match because the grid is
             ' bound to this view and sorts through it.
             iRow = grdViewLichSuBanThan.CurrentRow.Index
-            If iRow < 0 Then Return
+            If iRow < 0 Or iRow >= dt.Count Then Return
             txtThoi_gian1.Text = dt(iRow)("Thoi_gian1").ToString
             txtThoi_gian2.Text = dt(iRow)("Thoi_gian2").ToString
             txtThoi_gian3.Text = dt(iRow)("Thoi_gian3").ToString
