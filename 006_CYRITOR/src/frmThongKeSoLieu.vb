@@ -31,7 +31,7 @@ Public Class frmThongKeSoLieu
             dt.Columns("ID_phong_ban").ColumnMapping = MappingType.Hidden
             grdViewThongKe.DataSource = dt.DefaultView
             Dim tieu_de As New Dictionary(Of String, String) From {{"Ten_phong_ban", "Phòng ban"}, {"Tong_so", "Tổng số"}, {"So_luong_nu", "Nữ"}, {"So_luong_dang_vien", "Đảng viên"}, _
-                {"So_luong_tuoi_duoi_30", "Dưới 30 tuổi"}, {"So_luong_tuoi_31_40", "31 - 40 tuổi"}, {"So_luong_tuoi_41_50", "41 - 50 tuổi"}, {"So_luong_tuoi_51_60", "51 - 60 tuổi"}, _
+                {"So_luong_tuoi_duoi_30", "Đến 30 tuổi"}, {"So_luong_tuoi_31_40", "31 - 40 tuổi"}, {"So_luong_tuoi_41_50", "41 - 50 tuổi"}, {"So_luong_tuoi_51_60", "51 - 60 tuổi"}, _
                 {"So_luong_tuoi_nu_51_55", "Nữ 51 - 55 tuổi"}, {"So_luong_tuoi_nam_56_60", "Nam 56 - 60 tuổi"}, {"Do_tuoi_tren_nghi_huu", "Trên tuổi nghỉ hưu"}}
             For Each c As DataGridViewColumn In grdViewThongKe.Columns
                 If tieu_de.ContainsKey(c.Name) Then c.HeaderText = tieu_de(c.Name)
