@@ -47,6 +47,7 @@ Public Class PhuCapThamNienNghe
                 txtHe_so_phu_cap_tham_nien.Text = drSelect.Rows(0).Item("He_so_phu_cap_tham_nien")
                 txtSo_tien_phu_cap_tham_nien.Text = IIf(drSelect.Rows(0).Item("So_tien_phu_cap_tham_nien").ToString = "", 0, Format(drSelect.Rows(0).Item("So_tien_phu_cap_tham_nien"), "###,###"))
                 dtpNgay_huong_phu_cap_tham_nien.Value = drSelect.Rows(0).Item("Ngay_huong_phu_cap_tham_nien")
+                dtpNgay_huong_phu_cap_tham_nien.Checked = True
             Else
                 txtHe_so_phu_cap_tham_nien.Text = ""
                 txtSo_tien_phu_cap_tham_nien.Text = ""
@@ -494,9 +495,11 @@ Public Class PhuCapThamNienNghe
                     ' Blank dates come back from the conversion as Nothing. The pickers then keep
                     ' their previous value rather than being set.
                     If objPhuCapThamNien.Tu_ngay_phu_cap_tham_nien_qua_trinh <> Nothing Then
+                        dtpTu_ngay_phu_cap_qua_trinh.Checked = True
                         dtpTu_ngay_phu_cap_qua_trinh.Value = objPhuCapThamNien.Tu_ngay_phu_cap_tham_nien_qua_trinh
                     End If
                     If objPhuCapThamNien.Den_ngay_phu_cap_tham_nien_qua_trinh <> Nothing Then
+                        dtpDen_ngay_phu_cap_qua_trinh.Checked = True
                         dtpDen_ngay_phu_cap_qua_trinh.Value = objPhuCapThamNien.Den_ngay_phu_cap_tham_nien_qua_trinh
                     End If
                     cmbChucDanhQuaTrinh.SelectedValue = objPhuCapThamNien.ID_chuc_danh
@@ -556,7 +559,9 @@ Public Class PhuCapThamNienNghe
                     mID_phu_cap_tham_nien_qua_trinh = objPhuCapThamNien.ID_phu_cap_tham_nien_qua_trinh
                     mID_can_bo = objPhuCapThamNien.ID_can_bo
                     dtpTu_ngay_phu_cap_qua_trinh.Value = objPhuCapThamNien.Tu_ngay_phu_cap_tham_nien_qua_trinh
+                    dtpTu_ngay_phu_cap_qua_trinh.Checked = True
                     dtpDen_ngay_phu_cap_qua_trinh.Value = objPhuCapThamNien.Den_ngay_phu_cap_tham_nien_qua_trinh
+                    dtpDen_ngay_phu_cap_qua_trinh.Checked = True
                     cmbChucDanhQuaTrinh.SelectedValue = objPhuCapThamNien.ID_chuc_danh
                     txtHe_so_phu_cap_qua_trinh.Text = objPhuCapThamNien.He_so_phu_cap_tham_nien_qua_trinh
                     txtSo_tien_phu_cap_tham_nien_qua_trinh.Text = objPhuCapThamNien.So_tien_phu_cap_tham_nien_qua_trinh

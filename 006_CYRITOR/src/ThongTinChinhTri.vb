@@ -51,12 +51,14 @@ Public Class ThongTinChinhTri
         ' #12:00:00 AM# is the default Date value, which Converting leaves in place when the
         ' column is empty. The picker is then unchecked so a later save writes no date for it.
         If oHoSoChinhTri.Ngay_vao_dang <> #12:00:00 AM# Then
+          dtpNgay_vao_dang.Checked = True
           dtpNgay_vao_dang.Value = oHoSoChinhTri.Ngay_vao_dang
         Else
           dtpNgay_vao_dang.Checked = False
         End If
         If oHoSoChinhTri.Ngay_vao_dang_chinh_thuc <> #12:00:00 AM# Then
 
+          dtpNgay_vao_dang_chinh_thuc.Checked = True
           dtpNgay_vao_dang_chinh_thuc.Value = oHoSoChinhTri.Ngay_vao_dang_chinh_thuc
         Else
           dtpNgay_vao_dang_chinh_thuc.Checked = False
@@ -75,6 +77,7 @@ Public Class ThongTinChinhTri
 
         txtNoi_vao_doan.Text = oHoSoChinhTri.Noi_vao_doan
         If oHoSoChinhTri.Ngay_vao_doan <> #12:00:00 AM# Then
+          dtpNgay_vao_doan.Checked = True
           dtpNgay_vao_doan.Value = oHoSoChinhTri.Ngay_vao_doan
         Else
           dtpNgay_vao_doan.Checked = False
@@ -104,16 +107,19 @@ Public Class ThongTinChinhTri
         txtChuc_vu_quan_doi.text = oHoSoChinhTri.Chuc_vu_quan_doi
         txtLy_do_xuat_ngu.text = oHoSoChinhTri.Ly_do_xuat_ngu
         If oHoSoChinhTri.Ngay_nhap_ngu <> #12:00:00 AM# Then
+          dtpNgay_nhap_ngu.Checked = True
           dtpNgay_nhap_ngu.Value = oHoSoChinhTri.Ngay_nhap_ngu
         Else
           dtpNgay_nhap_ngu.Checked = False
         End If
         If oHoSoChinhTri.Ngay_tham_gia_CM <> #12:00:00 AM# Then
+          dtpNgay_tham_gia_CM.Checked = True
           dtpNgay_tham_gia_CM.Value = oHoSoChinhTri.Ngay_tham_gia_CM
         Else
           dtpNgay_tham_gia_CM.Checked = False
         End If
         If oHoSoChinhTri.Ngay_xuat_ngu <> #12:00:00 AM# Then
+          dtpNgay_xuat_ngu.Checked = True
           dtpNgay_xuat_ngu.Value = oHoSoChinhTri.Ngay_xuat_ngu
         Else
           dtpNgay_xuat_ngu.Checked = False
@@ -159,7 +165,6 @@ Public Class ThongTinChinhTri
         dtpNgay_bo_nhiem_chuc_danh.Value = oHoSoChinhTri.Ngay_bo_nhiem_chuc_danh
 
 
-        ' Unlike the other pickers, this one is checked explicitly after its value is set.
         dtpNgay_bo_nhiem_chuc_danh.Checked = True
       Else
         dtpNgay_bo_nhiem_chuc_danh.Checked = False

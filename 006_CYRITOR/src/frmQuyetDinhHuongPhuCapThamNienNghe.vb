@@ -201,6 +201,7 @@ Public Class frmQuyetDinhHuongPhuCapThamNienNghe
                 txtHe_so_phu_cap_tham_nien.Text = dtPhuCapThamNien.Rows(0)("He_so_phu_cap_tham_nien")
                 txtSo_tien_phu_cap_tham_nien.Text = Format(dtPhuCapThamNien.Rows(0)("So_tien_phu_cap_tham_nien"), "###,###")
                 dtpNgay_huong_phu_cap.Value = dtPhuCapThamNien.Rows(0)("Ngay_huong_phu_cap_tham_nien")
+                dtpNgay_huong_phu_cap.Checked = True
                 ' The title name comes from the saved allowance row and replaces the text of the
                 ' title chosen from the profile.
                 cmbChucDanhHienTai.Text = dtPhuCapThamNien.Rows(0)("Ten_chuc_danh").ToString
