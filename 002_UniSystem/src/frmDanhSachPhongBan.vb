@@ -156,7 +156,7 @@ Public Class frmDanhSachPhongBan
                 If objPhongBan.Ma_phong_ban <> "" Or Not blThaoTac.CheckExist_MaPhongBan(objPhongBan.Ma_phong_ban, mID_phong_ban) Then
                     Dim result As Integer = 0
                     result = blThaoTac.Insert_PhongBan(objPhongBan)
-                    If result > 0 Then
+                    If result > 0 AndAlso mdlCommon.gobjUser.ID_phong_ban_access_list <> "" Then
                         ' The new ID is appended to the in-memory user's list, so a list of "3,7"
                         ' with a result of 12 becomes "3,7,12".
                         mdlCommon.gobjUser.ID_phong_ban_access_list &= "," & CStr(result)

@@ -216,7 +216,7 @@ Public Class StaffRecordTests
                                         frm.Close()
                                     End Sub)
         Assert.Equal("Bạn đã cập nhật thành công phòng ban !", String.Join("|", msgs))
-        Assert.StartsWith(",", mdlCommon.gobjUser.ID_phong_ban_access_list)
+        Assert.Equal("", mdlCommon.gobjUser.ID_phong_ban_access_list)
         Assert.Equal(HrTestData.Ten_don_vi, units)
         Assert.Contains("PB6S01", ma)
     End Sub
