@@ -30,7 +30,7 @@ Public Class ThongTinTuyenDung
             ' Kept so that a later save can update the same row.
             mID_tuyen_dung = dtuyendung.ID_tuyen_dung
             txtCong_viec_duoc_giao.Text = dtuyendung.Cong_viec_duoc_giao
-            gobjUser.UserName = dtuyendung.CreateUserName
+            dtuyendung.CreateUserName = gobjUser.UserName
             txtDon_vi_tuyen_dung.Text = dtuyendung.Don_vi_tuyen_dung
             ' Only a positive ID selects a combo item; otherwise the combo keeps the selection it
             ' already had.
