@@ -45,6 +45,8 @@ Public Class SessionAndDateTests
     <Fact>
     Public Sub AdminSeesEveryDepartmentAfterAddingOne()
         HrTestData.CanBo("PB6T01", "Ngô Văn Tài", New Date(1983, 3, 3), 0)
+        ' The new department goes to another unit than the person's.
+        Db.Exec("INSERT INTO hrDonVi (ID_don_vi, Ma_don_vi, Ten_don_vi) VALUES (9621, 'ZZ6T', 'Đơn vị mới 6t') ON CONFLICT DO NOTHING")
         Dim list As String = Nothing, ma As New List(Of String)
         Dim msgs As New List(Of String)
         Ui.Run(Sub()
@@ -60,7 +62,7 @@ Public Class SessionAndDateTests
                        UserInput.Type(pb, "PB6T")
                        CType(c("txtTen_phong_ban"), TextBox).Focus()
                        UserInput.Type(pb, "Phong moi 6t")
-                       CType(c("cmbDon_vi"), ComboBox).SelectedValue = HrTestData.ID_don_vi
+                       CType(c("cmbDon_vi"), ComboBox).SelectedValue = 9621
                        CType(c("cmdSave"), ToolStripButton).PerformClick()
                        pb.Close()
                        list = mdlCommon.gobjUser.ID_phong_ban_access_list
