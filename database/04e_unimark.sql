@@ -21,8 +21,9 @@ ALTER TABLE svDanhSachThiCaiThien ADD COLUMN IF NOT EXISTS Ngay_duyet timestamp;
 -- "Nhập điểm thành phần/thi lớp theo nhóm ngành 2" when it is 1, the credit-class ones otherwise).
 INSERT INTO htThamSoHeThong (ID_tham_so, Gia_tri, Mo_ta, ID_ph) VALUES ('Nhap_diem_lop_ke_hoach', '0', 'Nhập điểm theo lớp kế hoạch', 3) ON CONFLICT DO NOTHING;
 
--- Layouts of the registered lists' detailed prints (frmDanhSachDangKyHocLai, frmDanhSachDangKyThiCaiThien:
--- In › Chi tiết), which name their report through a variable; plain, as the other lists' layouts.
+-- Layouts of the registered lists' detailed prints (frmDanhSachDangKyHocLai, frmDanhSachDangKyThiCaiThien,
+-- frmDanhSachDangKyXetTotNghiep: In › Chi tiết), which name their report through a variable; plain, as the
+-- other lists' layouts.
 INSERT INTO svBaoCaoNoiDung (Ten_bao_cao, Noi_dung) VALUES
 ('DanhSachHocLaiDangKyChiTiet', '<Reports><Report><Name>DanhSachHocLaiDangKyChiTiet</Name><Fields>
 <Field><Name>Tieu_de_Ten_truong</Name><Section>1</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
@@ -32,6 +33,13 @@ INSERT INTO svBaoCaoNoiDung (Ten_bao_cao, Noi_dung) VALUES
 <Field><Name>Tieu_de_nguoi_ky1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
 </Fields></Report></Reports>'),
 ('DanhSachThiCaiThienDangKyChiTiet', '<Reports><Report><Name>DanhSachThiCaiThienDangKyChiTiet</Name><Fields>
+<Field><Name>Tieu_de_Ten_truong</Name><Section>1</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de1</Name><Section>1</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+<Field><Name>Tieu_de2</Name><Section>1</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
+<Field><Name>Tieu_de_noi_ky</Name><Section>2</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
+<Field><Name>Tieu_de_nguoi_ky1</Name><Section>2</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
+</Fields></Report></Reports>'),
+('cmdPrintDanhSachDangKyXetTNChiTiet', '<Reports><Report><Name>cmdPrintDanhSachDangKyXetTNChiTiet</Name><Fields>
 <Field><Name>Tieu_de_Ten_truong</Name><Section>1</Section><Text></Text><Left>0</Left><Top>0</Top></Field>
 <Field><Name>Tieu_de1</Name><Section>1</Section><Text></Text><Left>0</Left><Top>300</Top></Field>
 <Field><Name>Tieu_de2</Name><Section>1</Section><Text></Text><Left>0</Left><Top>600</Top></Field>
