@@ -550,7 +550,7 @@ Public Class frmToChucThiAdd
                         ' The session at index 0 of clsTCThi is saved with the chosen rooms (or
                         ' the room count), the student count text and the room-arrangement choice.
                         ' Afterwards its ID_thi holds the saved record's ID.
-                        clsTCThi.TocChucThi(to_chuc_thi_mon, dtpNgay_thi.Value, cmbCa.SelectedIndex, cmbTu_tiet.SelectedIndex + 1, txtGio_thi.Text, mSo_phong_to_chuc, txtSo_sv.Text, cmbOrder.SelectedIndex, to_chuc_thi, As_update, dt_phong_chon, cmdXep_phong.SelectedIndex, chkLoai_sv_khong_dudk_thi.Checked)
+                        clsTCThi.TocChucThi(to_chuc_thi_mon, dtpNgay_thi.Value.Date, cmbCa.SelectedIndex, cmbTu_tiet.SelectedIndex + 1, txtGio_thi.Text, mSo_phong_to_chuc, txtSo_sv.Text, cmbOrder.SelectedIndex, to_chuc_thi, As_update, dt_phong_chon, cmdXep_phong.SelectedIndex, chkLoai_sv_khong_dudk_thi.Checked)
                         mID_thi = clsTCThi.ToChucThi(to_chuc_thi_mon).ID_thi
 
                         dv = clsTCThi.DanhSachSinhVienTheoDotThi(mID_thi).DefaultView
@@ -608,7 +608,7 @@ Public Class frmToChucThiAdd
                                 clsTCThi.Fill_GhiChu(dvChon, to_chuc_thi_mon)
                                 ' Unlike the single-subject path, the start period is passed here
                                 ' as the raw combo index.
-                                clsTCThi.TocChucThi(to_chuc_thi, dtpNgay_thi.Value, cmbCa.SelectedIndex, cmbTu_tiet.SelectedIndex, txtGio_thi.Text, mSo_phong_to_chuc, txtSo_sv.Text, cmbOrder.SelectedIndex, to_chuc_thi_mon, As_update, dt_phong_chon, cmdXep_phong.SelectedIndex, chkLoai_sv_khong_dudk_thi.Checked)
+                                clsTCThi.TocChucThi(to_chuc_thi, dtpNgay_thi.Value.Date, cmbCa.SelectedIndex, cmbTu_tiet.SelectedIndex, txtGio_thi.Text, mSo_phong_to_chuc, txtSo_sv.Text, cmbOrder.SelectedIndex, to_chuc_thi_mon, As_update, dt_phong_chon, cmdXep_phong.SelectedIndex, chkLoai_sv_khong_dudk_thi.Checked)
                                 mID_thi = clsTCThi.ToChucThi(to_chuc_thi).ID_thi
 
                                 dvChon = clsTCThi.DanhSachSinhVienTheoDotThi(mID_thi).DefaultView
