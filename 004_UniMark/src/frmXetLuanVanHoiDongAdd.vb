@@ -45,8 +45,10 @@ Public Class frmXetLuanVanHoiDongAdd
                 ' untouched, so it stays unchecked and a save sends no decision date.
                 If objHoiDongBaoVeLuanVanTotNghiep.NgayQD_hoi_dong.Date.ToString("dd/MM/yyyy") <> "01/01/0001" Then
                     dtmNgayQD_hoi_dong.Value = objHoiDongBaoVeLuanVanTotNghiep.NgayQD_hoi_dong
+                    dtmNgayQD_hoi_dong.Checked = True
                 End If
                 dtmNgay_bao_ve.Value = objHoiDongBaoVeLuanVanTotNghiep.Ngay_bao_ve
+                dtmNgay_bao_ve.Checked = True
                 txtDia_diem_bao_ve.Text = objHoiDongBaoVeLuanVanTotNghiep.Dia_diem_bao_ve
                 Ho_ten_thanh_vien1.Text = objHoiDongBaoVeLuanVanTotNghiep.Ho_ten_thanh_vien1
                 Ho_ten_thanh_vien2.Text = objHoiDongBaoVeLuanVanTotNghiep.Ho_ten_thanh_vien2
