@@ -633,6 +633,8 @@ Public Class frmNhapDiemTuiThi
                 ' lưu điểm của sinh viên
                 Dim t_index As Integer = 0
                 Dim view As DataView = CType(grdViewDiem.DataSource, DataView)
+                ' The row in edit is committed first, as the room window does, or its typed marks are not Modified.
+                BindingContext(view.Table).EndCurrentEdit()
 
                 Dim msg As String = "Nhập điểm thi học kỳ " & Me.trvPhongThi.Hoc_ky.ToString & " năm học " & Me.trvPhongThi.Nam_hoc & " lần học " & Me.cmbLan_hoc.Text & " lần thi " & Me.trvPhongThi.Lan_thi.ToString
                 msg += " hoc phần " & Me.trvPhongThi.Ten_mon & " gồm những sinh viên sau: "

@@ -186,7 +186,14 @@ Module mdlCommon
             AddHandler .CellFormatting, AddressOf ShowComboName
             RemoveHandler .CellPainting, AddressOf DrawTick
             AddHandler .CellPainting, AddressOf DrawTick
+            RemoveHandler .MouseDown, AddressOf FocusOnClick
+            AddHandler .MouseDown, AddressOf FocusOnClick
         End With
+    End Sub
+
+    ' A click gives the grid the keyboard, as on Windows (Mono gives it none after a message box has closed).
+    Private Sub FocusOnClick(ByVal s As Object, ByVal e As MouseEventArgs)
+        If Not CType(s, DataGridView).ContainsFocus Then CType(s, DataGridView).Focus()
     End Sub
 
     ' A tick box never enters an edit (Mono's box would write its own stale state back when the edit ends).
