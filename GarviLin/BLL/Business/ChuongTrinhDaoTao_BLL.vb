@@ -227,13 +227,13 @@ Namespace GarviLin.BLL.Business
             Return Load_MonHocTrongCTDT(dsID_dt, ID_bm, Ky_thu)
         End Function
 
-        ''' <summary>The mark formula (svChuongTrinhDaoTaoChiTiet.ID_cong_thuc) of the subject in the curriculum of the cohort and major, "0" when none.</summary>
+        ''' <summary>The text of the subject's mark formulas (TBCBP, TBCHP) in the curriculum of the cohort and major, which name the components it uses; "" when it has none.</summary>
         Public Function Load_ChuongTrinhDaoTaoChiTiet_MonCongThuc(ByVal ID_he As Integer, ByVal ID_khoa As Integer, ByVal Khoa_hoc As Integer, ByVal ID_chuyen_nganh As Integer, ByVal ID_mon As Integer) As String
-            Dim o As Object = UDB.ExecuteScalar("SELECT MAX(c.ID_cong_thuc) FROM svChuongTrinhDaoTaoChiTiet c INNER JOIN svChuongTrinhDaoTao d ON d.ID_dt = c.ID_dt" &
-                " WHERE d.ID_he = @ID_he AND d.ID_khoa = @ID_khoa AND d.Khoa_hoc = @Khoa_hoc AND d.ID_chuyen_nganh = @ID_chuyen_nganh AND c.ID_mon = @ID_mon",
+            Dim o As Object = UDB.ExecuteScalar("SELECT MAX(f.Cong_thuc_tinh_diem_TBCBP + ' ' + f.Cong_thuc_tinh_diem_TBCHP) FROM svChuongTrinhDaoTaoChiTiet c INNER JOIN svChuongTrinhDaoTao d ON d.ID_dt = c.ID_dt" &
+                " INNER JOIN svDiemCongThuc f ON f.ID_cong_thuc = c.ID_cong_thuc WHERE d.ID_he = @ID_he AND d.ID_khoa = @ID_khoa AND d.Khoa_hoc = @Khoa_hoc AND d.ID_chuyen_nganh = @ID_chuyen_nganh AND c.ID_mon = @ID_mon",
                 P("@ID_he", ID_he), P("@ID_khoa", ID_khoa), P("@Khoa_hoc", Khoa_hoc), P("@ID_chuyen_nganh", ID_chuyen_nganh), P("@ID_mon", ID_mon))
-            If o Is Nothing OrElse IsDBNull(o) Then Return "0"
-            Return o.ToString
+            If o Is Nothing OrElse IsDBNull(o) Then Return ""
+            Return o.ToString.Trim
         End Function
 #End Region
 

@@ -447,6 +447,7 @@ Namespace GarviLin.MarkCore.Business
             dt.Columns.Add("Thieu_bai_thuc_hanh", GetType(Boolean))
             dt.Columns.Add("Khong_thi_lan", GetType(Boolean))
             dt.Columns.Add("Khong_du_dieu_kien_thi", GetType(String))
+            dt.Columns.Add("Locked_diem_TP", GetType(Boolean))
             dt.Columns.Add("Ghi_chu", GetType(String))
             For i As Integer = 0 To mThanhPhan.Count - 1
                 dt.Columns.Add("TP" & mThanhPhan(i).ID_thanh_phan, GetType(Double))
@@ -472,7 +473,7 @@ Namespace GarviLin.MarkCore.Business
                 For Each t As DataRow In dtTP.Select("ID_diem=" & ID_diem)
                     If dt.Columns.Contains("TP" & t("ID_thanh_phan").ToString()) Then r("TP" & t("ID_thanh_phan").ToString()) = t("Diem")
                     diem(CInt(t("ID_thanh_phan"))) = New Double() {CDbl(t("Diem")), CDbl(t("Ty_le")), CDbl(t("Ty_le_nhom"))}
-                    If CInt(t("Locked")) <> 0 Then r("Locked") = True
+                    If CInt(t("Locked")) <> 0 Then r("Locked") = True : r("Locked_diem_TP") = True
                 Next
                 Dim dd() As DataRow = dtDD.Select("ID_diem=" & ID_diem)
                 If dd.Length > 0 Then
@@ -513,6 +514,7 @@ Namespace GarviLin.MarkCore.Business
             Next
             dt.Columns.Add("Locked_diem_thi", GetType(Boolean))
             dt.Columns.Add("Locked_diem_thuc_hanh", GetType(Boolean))
+            dt.Columns.Add("Locked_diem_TP", GetType(Boolean))
             dt.Columns.Add("KhongDuDKThi", GetType(String))
             ' 1 for a student sitting the exam again: an earlier attempt of this study round failed.
             dt.Columns.Add("Thi_lai", GetType(Integer))
@@ -545,6 +547,7 @@ Namespace GarviLin.MarkCore.Business
                 If ID_diem = 0 Then Continue For
                 For Each t As DataRow In dtTP.Select("ID_diem=" & ID_diem, "Lan_kiem_tra")
                     If dt.Columns.Contains("TP" & t("ID_thanh_phan").ToString()) Then r("TP" & t("ID_thanh_phan").ToString()) = t("Diem")
+                    If CInt(t("Locked")) <> 0 Then r("Locked_diem_TP") = True
                 Next
                 Dim th() As DataRow = dtThi.Select("ID_diem=" & ID_diem)
                 If th.Length > 0 Then
