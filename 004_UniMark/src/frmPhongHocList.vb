@@ -29,12 +29,12 @@ Public Class frmPhongHocList
 
     Private Sub frmPhongHocList_Load(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Load
         SetQuyenTruyCap(cmdSave, Nothing, Nothing, cmdDelete)
+        SetUpDataGridView(grdViewPhongHoc)
         Reload()
     End Sub
 
     Private Sub Reload()
-        Dim dt As DataTable = mBLL.DanhMuc_Load("svPhongHoc")
-        dt.DefaultView.Sort = "Ten_phong"
+        Dim dt As DataTable = mBLL.DanhMuc_Load_Sort("svPhongHoc", "Ten_phong")
         grdViewPhongHoc.DataSource = dt.DefaultView
     End Sub
 

@@ -186,6 +186,8 @@ Module mdlCommon
             AddHandler .CellFormatting, AddressOf ShowComboName
             RemoveHandler .CellPainting, AddressOf DrawTick
             AddHandler .CellPainting, AddressOf DrawTick
+            RemoveHandler .MouseDown, AddressOf AddNewRow
+            AddHandler .MouseDown, AddressOf AddNewRow
         End With
     End Sub
 
@@ -212,6 +214,12 @@ Module mdlCommon
         e.Paint(e.ClipBounds, e.PaintParts And Not DataGridViewPaintParts.ContentForeground)
         CheckBoxRenderer.DrawCheckBox(e.Graphics, New Point(e.CellBounds.X + (e.CellBounds.Width - 13) \ 2, e.CellBounds.Y + (e.CellBounds.Height - 13) \ 2), If(Ticked(e.Value), VisualStyles.CheckBoxState.CheckedNormal, VisualStyles.CheckBoxState.UncheckedNormal))
         e.Handled = True
+    End Sub
+
+    ' Mono's grid adds the row of a click in its new row badly (in place of the last row, twice, or, after one added row, never): the row is added to the grid's table first.
+    Private Sub AddNewRow(ByVal s As Object, ByVal e As MouseEventArgs)
+        Dim g As DataGridView = CType(s, DataGridView)
+        If g.NewRowIndex >= 0 AndAlso g.DataSource IsNot Nothing AndAlso g.HitTest(e.X, e.Y).RowIndex = g.NewRowIndex Then CType(CType(g.BindingContext(g.DataSource, g.DataMember), CurrencyManager).List, DataView).Table.Rows.Add()
     End Sub
 
     ' A combo column bound to a table shows the name of its value (Mono's combo cell shows the value).
