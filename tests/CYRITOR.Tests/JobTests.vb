@@ -343,35 +343,4 @@ Public Class JobTests
         Assert.DoesNotContain(heads, Function(h) h.Contains("_"))
         Assert.All(inked, Sub(n) Assert.True(n > 0))
     End Sub
-
-    ''' <summary>Quản lý lương tháng: the list's scroll bar, clicked right of its thumb until it stops, shows the last column (Thực lĩnh).</summary>
-    <Fact>
-    Public Sub PayrollListScrollsToItsLastColumn()
-        HrTestData.Prepare()
-        Db.Exec("INSERT INTO hrNgachLuong (ID_ngach_luong, Ma_ngach_luong, Ten_ngach_luong, So_nam_nang_bac, So_bac_luong) VALUES (9681, 'V.07.6E', 'Giảng viên 6e', 3, 8) ON CONFLICT DO NOTHING")
-        Dim id As Integer = HrTestData.CanBo("LSC1", "Người cuộn lương", New Date(1984, 4, 4), 1)
-        Db.Exec("INSERT INTO hrLuong (ID_can_bo, ID_ngach_luong, Bac_luong, He_so_luong, Phan_tram_huong_luong, So_tien_luong, Ngay_huong_luong, Ngay_xet_luong_lan_sau) VALUES (@ID, 9681, 3, 3.0, 100, 7020000, '2024-01-01', '2027-01-01')", Db.P("@ID", id))
-        Dim seen As String = ""
-        Dim msgs = HrTestData.Run(Function()
-                                      Using d As New DialogCloser()
-                                          Dim frm As New frmQuanLyLuongThang With {.Size = New Size(1400, 700)}
-                                          frm.Show()
-                                          HrTestData.ChonDonVi(frm.DonViPhongBan)
-                                          frm.cmdSearch.PerformClick()
-                                          Dim grd As DataGridView = frm.grdDanhSachChuaXet
-                                          grd.Refresh()
-                                          Dim hs As HScrollBar = grd.Controls.OfType(Of HScrollBar)().First()
-                                          For i As Integer = 1 To 10
-                                              UserInput.Click(hs, New Point(hs.Width - 20, hs.Height \ 2))
-                                          Next
-                                          grd.Refresh()
-                                          Dim r As Rectangle = grd.GetColumnDisplayRectangle(grd.Columns.Count - 1, False)
-                                          seen = grd.Columns(grd.Columns.Count - 1).HeaderText & "|" & (hs.Visible AndAlso r.Width > 0 AndAlso r.Right <= grd.ClientSize.Width).ToString
-                                          frm.Close()
-                                          Return d.Messages
-                                      End Using
-                                  End Function)
-        Assert.Empty(msgs)
-        Assert.Equal("Thực lĩnh|True", seen)
-    End Sub
 End Class

@@ -1,7 +1,7 @@
 ''' <summary>Monthly payroll scrolled to its end, the history tab's Xoá, the figures' headers and the Party/union tab's tick.</summary>
 Public Class PayrollAndTabsTests
 
-    ''' <summary>Quản lý lương tháng scrolled to its last columns: a field ticked in Trường hiển thị rebuilds the list, which paints, and its last columns stay reachable.</summary>
+    ''' <summary>Quản lý lương tháng: the scroll bar, clicked right of its thumb until it stops, shows the last column (Thực lĩnh); scrolled so, a field ticked in Trường hiển thị rebuilds the list, which paints, and its last columns stay reachable.</summary>
     <Fact>
     Public Sub PayrollFieldChangedWhileScrolledToTheEnd()
         HrTestData.Prepare()
@@ -22,6 +22,8 @@ Public Class PayrollAndTabsTests
                                               UserInput.Click(hs, New Point(hs.Width - 20, hs.Height \ 2))
                                           Next
                                           grd.Refresh()
+                                          Dim r0 As Rectangle = grd.GetColumnDisplayRectangle(grd.Columns.Count - 1, False)
+                                          seen = grd.Columns(grd.Columns.Count - 1).HeaderText & "|" & (hs.Visible AndAlso r0.Width > 0 AndAlso r0.Right <= grd.ClientSize.Width).ToString & " "
                                           Dim trv As TreeView = frm.TruongHienThi.trvFields
                                           Dim node As TreeNode = trv.Nodes.Cast(Of TreeNode).SelectMany(Function(g) g.Nodes.Cast(Of TreeNode)).First(Function(n) CStr(n.Tag).Contains("$#Bhxh_thang$#"))
                                           UserInput.Click(trv, New Point(node.Bounds.X - 28, node.Bounds.Y + node.Bounds.Height \ 2))
@@ -31,13 +33,13 @@ Public Class PayrollAndTabsTests
                                           Next
                                           grd.Refresh()
                                           Dim r As Rectangle = grd.GetColumnDisplayRectangle(grd.Columns.Count - 1, False)
-                                          seen = grd.Columns(grd.Columns.Count - 1).HeaderText & "|" & (r.Width > 0 AndAlso r.Right <= grd.ClientSize.Width).ToString
+                                          seen &= grd.Columns(grd.Columns.Count - 1).HeaderText & "|" & (r.Width > 0 AndAlso r.Right <= grd.ClientSize.Width).ToString
                                           frm.Close()
                                           Return d.Messages
                                       End Using
                                   End Function)
         Assert.Empty(msgs)
-        Assert.Equal("BHXH|True", seen)
+        Assert.Equal("Thực lĩnh|True BHXH|True", seen)
     End Sub
 
     ''' <summary>Lịch sử bản thân: two rows ticked with the mouse and Xoá (Yes) delete them, with no index error and no empty row left.</summary>
