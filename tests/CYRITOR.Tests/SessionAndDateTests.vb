@@ -3,16 +3,6 @@
 ''' the session (who is logged in, which departments he sees) kept while windows are used.
 ''' </summary>
 Public Class SessionAndDateTests
-    ''' <summary>Opens the dossier of person ID on an inner tab, its outer tab and then itself clicked as a user does.</summary>
-    Private Shared Function Dossier(ByVal ID As Integer, ByVal Page As Func(Of frmHoSoNhanSu, TabPage)) As frmHoSoNhanSu
-        Dim frm As New frmHoSoNhanSu(Nothing, ID)
-        frm.Show()
-        Dim pg As TabPage = Page(frm)
-        UserInput.ClickTab(frm.TabNhanSu, CType(pg.Parent.Parent, TabPage))
-        UserInput.ClickTab(CType(pg.Parent, TabControl), pg)
-        Return frm
-    End Function
-
     ''' <summary>A click on a date box's tick, as a user ticks it.</summary>
     Private Shared Sub Tick(ByVal dtp As DateTimePicker)
         UserInput.Click(dtp, New Point(10, dtp.Height \ 2))
@@ -23,7 +13,7 @@ Public Class SessionAndDateTests
     Public Sub PartyDateStaysWhenThePoliticalTabIsSavedAgain()
         Dim id As Integer = HrTestData.CanBo("DV6T01", "Lê Văn Đảng", New Date(1978, 3, 3), 0)
         Dim msgs = DossierTests.Run(Sub(d)
-                                        Dim frm = Dossier(id, Function(f) f.Tab2ThongChinhTri)
+                                        Dim frm = StaffRecordTests.Dossier(id, Function(f) f.Tab2ThongChinhTri)
                                         With frm.HoSoChinhTri
                                             UserInput.Click(.chkDang_vien, New Point(6, .chkDang_vien.Height \ 2))
                                             Tick(.dtpNgay_vao_dang)
@@ -31,7 +21,7 @@ Public Class SessionAndDateTests
                                             .cmdSave.PerformClick()
                                         End With
                                         frm.Close()
-                                        frm = Dossier(id, Function(f) f.Tab2ThongChinhTri)
+                                        frm = StaffRecordTests.Dossier(id, Function(f) f.Tab2ThongChinhTri)
                                         d.Messages.Add(frm.HoSoChinhTri.dtpNgay_vao_dang.Checked.ToString)
                                         frm.HoSoChinhTri.cmdSave.PerformClick()
                                         frm.Close()
@@ -85,7 +75,7 @@ Public Class SessionAndDateTests
         Dim id As Integer = HrTestData.CanBo("TD6T01", "Phan Văn Mới", New Date(1990, 9, 9), 0)
         Dim user As String = Nothing
         Dim msgs = DossierTests.Run(Sub(d)
-                                        Dim frm = Dossier(id, Function(f) f.Tab2TuyenDung)
+                                        Dim frm = StaffRecordTests.Dossier(id, Function(f) f.Tab2TuyenDung)
                                         frm.Close()
                                         user = mdlCommon.gobjUser.UserName
                                         Dim qd As New frmQuanlyQuyetDinh

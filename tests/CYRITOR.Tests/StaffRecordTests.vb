@@ -1,7 +1,7 @@
 ''' <summary>Staff records kept through the dossier and the record windows of the staff menu.</summary>
 Public Class StaffRecordTests
     ''' <summary>Opens the dossier of person ID on an inner tab, its outer tab and then itself clicked as a user does.</summary>
-    Private Shared Function Dossier(ByVal ID As Integer, ByVal Page As Func(Of frmHoSoNhanSu, TabPage)) As frmHoSoNhanSu
+    Friend Shared Function Dossier(ByVal ID As Integer, ByVal Page As Func(Of frmHoSoNhanSu, TabPage)) As frmHoSoNhanSu
         Dim frm As New frmHoSoNhanSu(Nothing, ID)
         frm.Show()
         Dim pg As TabPage = Page(frm)

@@ -249,6 +249,7 @@ Public Class ExamTests
         Dim d As New MarkData("ETKH", 1, 3)
         Db.Exec("INSERT INTO svPhongHoc (Ten_phong, So_cho_thi) VALUES ('ETKH-P1', 30)")
         Dim f As frmToChucThiList = UniMarkApp.Mo(Of frmToChucThiList)("322")
+        Dim so_phong As New List(Of String)
         Dim msgs = Ui.Run(Function()
                               Using dc As New DialogCloser()
                                   dc.OnForm = Function(x)
@@ -258,8 +259,10 @@ Public Class ExamTests
                                                                                           TranscriptTests.Chon_lop(a.HeKhoaKhoaLop1, d)
                                                                                           a.cmbID_mon.SelectedIndex = -1
                                                                                           a.cmbID_mon.SelectedValue = d.ID_mon(0)
-                                                                                          a.dtpNgay_thi.Checked = True
-                                                                                          a.dtpNgay_thi.Value = New Date(2024, 12, 23)
+                                                                                          ' The day typed into the picker as a user does: a click into it, one on its day (no tick box: at the left), the keys.
+                                                                                          Nhan(a.dtpNgay_thi, 8, a.dtpNgay_thi.Height \ 2)
+                                                                                          Nhan(a.dtpNgay_thi, 8, a.dtpNgay_thi.Height \ 2)
+                                                                                          Danh(a.dtpNgay_thi, "23›12›2024")
                                                                                           a.cmbCa.SelectedIndex = 1
                                                                                           a.cmbTu_tiet.SelectedIndex = 0
                                                                                           a.cmbDen_tiet.SelectedIndex = 1
@@ -288,11 +291,21 @@ Public Class ExamTests
                                   TranscriptTests.Chon_lop(f.HeKhoaKhoaLop1, d)
                                   f.cmbLan_thi.SelectedIndex = 0
                                   f.cmdLapKeHoachThi.PerformClick()
+                                  ' The exam is found by its day: Tìm kiếm, then Ngày thi; then Đến ngày alone and Tìm kiếm.
+                                  f.cmdSearch.PerformClick()
+                                  so_phong.Add(f.lblSo_phong.Text)
+                                  GoNgay(f.dtpNgay_thi, New Date(2024, 12, 23))
+                                  so_phong.Add(f.lblSo_phong.Text)
+                                  Nhan(f.dtpNgay_thi, 8, f.dtpNgay_thi.Height \ 2)
+                                  GoNgay(f.dtpDen_ngay, New Date(2024, 12, 23))
+                                  f.cmdSearch.PerformClick()
+                                  so_phong.Add(f.lblSo_phong.Text)
                                   Return dc.Messages
                               End Using
                           End Function)
         UniMarkApp.Dong(f)
         Assert.Contains("Đã tổ chức thi thành công !", msgs)
+        Assert.Equal({"1", "1", "1"}, so_phong.ToArray())
         Assert.True(msgs.Any(Function(m) m.EndsWith("Số chỗ đã chọn: 30")), String.Join("; ", msgs))
         Assert.Equal(1, UniMarkApp.Dem("SELECT COUNT(*) FROM svToChucThi WHERE ID_mon = @M AND Hoc_ky = 1 AND Nam_hoc = '2024-2025' AND Lan_thi = 1 AND Dot_thi = 1 AND Ca_thi = 1 AND Gio_thi = '7h30' AND Ngay_thi::date = '2024-12-23'",
             Db.P("@M", d.ID_mon(0))))

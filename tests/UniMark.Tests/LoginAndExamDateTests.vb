@@ -1,7 +1,7 @@
 Imports UniMark
 
-''' <summary>The login hides the password; the detailed registration print has its layout; an exam added
-''' on a day is found by that day; the thesis committee's dates re-open ticked.</summary>
+''' <summary>The login hides the password; the detailed registration print has its layout; the thesis
+''' committee's dates re-open ticked.</summary>
 Public Class LoginAndExamDateTests
     <Fact>
     Public Sub LoginHidesThePasswordTyped()
@@ -45,68 +45,6 @@ Public Class LoginAndExamDateTests
                                                  End Using
                                              End Function)
         Assert.Equal({"Xem: 2"}, msgs.ToArray())
-    End Sub
-
-    <Fact>
-    Public Sub ExamAddedOnADayIsFoundByThatDay()
-        Dim d As New MarkData("LDNT", 1, 3)
-        Db.Exec("INSERT INTO svPhongHoc (Ten_phong, So_cho_thi) VALUES ('LDNT-P1', 30)")
-        Dim ngay As New Date(2025, 4, 3)
-        Dim f As frmToChucThiList = UniMarkApp.Mo(Of frmToChucThiList)("322")
-        Dim so_phong As List(Of String) = Ui.Run(Function()
-                                                     Using dc As New DialogCloser()
-                                                         dc.OnForm = Function(x)
-                                                                         If TypeOf x Is frmToChucThiAdd Then
-                                                                             Dim a As frmToChucThiAdd = x
-                                                                             a.BeginInvoke(New MethodInvoker(Sub()
-                                                                                                                 TranscriptTests.Chon_lop(a.HeKhoaKhoaLop1, d)
-                                                                                                                 a.cmbID_mon.SelectedIndex = -1
-                                                                                                                 a.cmbID_mon.SelectedValue = d.ID_mon(0)
-                                                                                                                 ' The day typed into the picker as a user does: a click into it, one on its day (no tick box: at the left), the keys.
-                                                                                                                 Nhan(a.dtpNgay_thi, 8, a.dtpNgay_thi.Height \ 2)
-                                                                                                                 Nhan(a.dtpNgay_thi, 8, a.dtpNgay_thi.Height \ 2)
-                                                                                                                 Danh(a.dtpNgay_thi, "03›04›2025")
-                                                                                                                 a.cmbCa.SelectedIndex = 1
-                                                                                                                 a.cmbTu_tiet.SelectedIndex = 0
-                                                                                                                 a.cmbDen_tiet.SelectedIndex = 1
-                                                                                                                 a.txtGio_thi.Text = "7h30"
-                                                                                                                 a.txtSo_sv_ke_hoach_thi.Text = "20"
-                                                                                                                 a.cmdChon_phongthi.PerformClick()
-                                                                                                                 a.cmdToChucThi.PerformClick()
-                                                                                                                 a.Close()
-                                                                                                             End Sub))
-                                                                             Return True
-                                                                         ElseIf TypeOf x Is frmToChucThiPhong Then
-                                                                             Dim p As frmToChucThiPhong = x
-                                                                             p.BeginInvoke(New MethodInvoker(Sub()
-                                                                                                                 Dim dv As DataView = p.grdViewPhong.DataSource
-                                                                                                                 Bam(p.grdViewPhong, Enumerable.Range(0, dv.Count).First(Function(i) dv(i)("Ten_phong").ToString = "LDNT-P1"), "Chon")
-                                                                                                                 p.cmdChon.PerformClick()
-                                                                                                             End Sub))
-                                                                             Return True
-                                                                         End If
-                                                                         Return False
-                                                                     End Function
-                                                         f.cmbHoc_ky.SelectedValue = 1
-                                                         f.cmbNam_hoc.SelectedValue = 2024
-                                                         TranscriptTests.Chon_lop(f.HeKhoaKhoaLop1, d)
-                                                         f.cmbLan_thi.SelectedIndex = 0
-                                                         f.cmdLapKeHoachThi.PerformClick()
-                                                         ' Tìm kiếm, then Ngày thi; then Đến ngày alone and Tìm kiếm.
-                                                         f.cmdSearch.PerformClick()
-                                                         Dim kq As New List(Of String) From {f.lblSo_phong.Text}
-                                                         GoNgay(f.dtpNgay_thi, ngay)
-                                                         kq.Add(f.lblSo_phong.Text)
-                                                         Nhan(f.dtpNgay_thi, 8, f.dtpNgay_thi.Height \ 2)
-                                                         GoNgay(f.dtpDen_ngay, ngay)
-                                                         f.cmdSearch.PerformClick()
-                                                         kq.Add(f.lblSo_phong.Text)
-                                                         kq.AddRange(dc.Messages.Where(Function(s) s <> "Đã tổ chức thi thành công !"))
-                                                         Return kq
-                                                     End Using
-                                                 End Function)
-        UniMarkApp.Dong(f)
-        Assert.Equal({"1", "1", "1"}, so_phong.ToArray())
     End Sub
 
     <Fact>
