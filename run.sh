@@ -41,7 +41,7 @@ APP=$RUN/evrenia
 # program folder (lower case), the name the launcher starts it under, its build output, its exe
 place() {
     local dir=$APP/$1 out
-    out=$(dirname "$(find "$ROOT/$3" -name "$4" -path "*$BIN/*" 2>/dev/null | head -1)")
+    out=$(dirname "$(find "$ROOT/$3" -name "$4" -path "*$BIN/Debug/*" 2>/dev/null | head -1)")
     [ -f "$out/$4" ] || return 0
     mkdir -p "$dir"; cp -r "$out"/. "$dir"/
     [ -n "$2" ] && ln -sfn "$1" "$APP/$2"
