@@ -196,8 +196,8 @@ Public Class frmDanhSachPhongBan
             txtSo_dien_thoai.Text = dgView(CurRow)("So_dien_thoai_phong_ban").ToString()
             txtSo_fax.Text = dgView(CurRow)("Fax_phong_ban").ToString()
             txtTen_phong_ban.Text = dgView(CurRow)("Ten_phong_ban").ToString()
-            cmbDon_vi.SelectedValue = dgView(CurRow)("ID_don_vi").ToString()
-            cmbPhong_ban_cha.SelectedValue = dgView(CurRow)("ID_phong_ban_cha").ToString()
+            cmbDon_vi.SelectedValue = dgView(CurRow)("ID_don_vi")
+            cmbPhong_ban_cha.SelectedValue = dgView(CurRow)("ID_phong_ban_cha")
             ' CBool on a null Hien_thi throws, and the error is shown by the catch block.
             chkHien_thi.Checked = CBool(dgView(CurRow)("Hien_thi"))
         Catch ex As Exception

@@ -52,7 +52,7 @@ Public Class NhanSuHienThiNhanh
             ' DBNull gives "" from ToString, and AndAlso skips the comparison for it. A negative
             ' id clears the selection.
             If Not dv.Item(idx)("ID_gioi_tinh").ToString = "" AndAlso dv.Item(idx)("ID_gioi_tinh") >= 0 Then
-                cmbGioi_tinh.SelectedValue = dv.Item(idx)("ID_gioi_tinh").ToString
+                cmbGioi_tinh.SelectedValue = dv.Item(idx)("ID_gioi_tinh")
             Else
                 cmbGioi_tinh.SelectedIndex = -1
             End If
@@ -63,7 +63,7 @@ Public Class NhanSuHienThiNhanh
 
 
             If Not dv.Item(idx)("ID_loai_hop_dong").ToString = "" AndAlso dv.Item(idx)("ID_loai_hop_dong") >= 0 Then
-                cmbLoai_hop_dong.SelectedValue = dv.Item(idx)("ID_loai_hop_dong").ToString
+                cmbLoai_hop_dong.SelectedValue = dv.Item(idx)("ID_loai_hop_dong")
             Else
                 cmbLoai_hop_dong.SelectedIndex = -1
             End If

@@ -220,4 +220,23 @@ Public Class StaffRecordTests
         Assert.Equal(HrTestData.Ten_don_vi, units)
         Assert.Contains("PB6S01", ma)
     End Sub
+
+    ''' <summary>Issue 27 item 2: the person clicked in the asset declarations list (4217) shows with the sex and contract type.</summary>
+    <Fact>
+    Public Sub AssetListShowsTheSexAndContractOfThePersonClicked()
+        Dim id As Integer = HrTestData.CanBo("KK6S01", "Lý Thị Kê", New Date(1983, 3, 3), 1)
+        Db.Exec("INSERT INTO hrBienCheHopDong (ID_can_bo, ID_loai_hop_dong, Ngay_bat_dau_hop_dong, Hieu_luc_hop_dong) VALUES (@ID, 2, '2020-01-01', 1)", Db.P("@ID", id))
+        Dim shown As String = ""
+        Dim msgs = DossierTests.Run(Sub(d)
+                                        Dim frm As New frmDanhSachKeKhaiTaiSan
+                                        frm.Show()
+                                        HrTestData.ChonDonVi(frm.DonViPhongBan)
+                                        Dim dv As DataView = CType(frm.grdViewDanhSachCanBo.DataSource, DataView)
+                                        UserInput.ClickCell(frm.grdViewDanhSachCanBo, "Ho_ten", dv.Cast(Of DataRowView).ToList().FindIndex(Function(r) r("Ma_can_bo").ToString = "KK6S01"))
+                                        shown = frm.NhanSuHienThiNhanh.cmbGioi_tinh.Text & "|" & frm.NhanSuHienThiNhanh.cmbLoai_hop_dong.Text
+                                        frm.Close()
+                                    End Sub)
+        Assert.Equal("", String.Join("|", msgs))
+        Assert.Equal("Nữ|Hợp đồng có thời hạn", shown)
+    End Sub
 End Class
