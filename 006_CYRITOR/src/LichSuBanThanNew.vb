@@ -144,6 +144,7 @@ Public Class LichSuBanThanNew
     End Sub
     Private Sub cmdSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdSave.Click
         Try
+            If ValidForm() = False Then Exit Sub
             Dim oLichSuBanthan As New LichSuBanThan_BLL()
             Dim oLichSuBanthanEntity As New LichSuBanThan_New()
             oLichSuBanthanEntity.ID_can_bo = mID_can_bo

@@ -49,6 +49,20 @@ Public Class StaffRecordTests
         Assert.Equal("Sinh viên Trường Đại học Thử", shown)
     End Sub
 
+    ''' <summary>Issue 27 item 5: Ghi on a history row left empty stores nothing.</summary>
+    <Fact>
+    Public Sub HistoryRowLeftEmptyIsNotSaved()
+        Dim id As Integer = HrTestData.CanBo("LS6S02", "Đỗ Văn Trống", New Date(1985, 3, 3), 0)
+        Dim msgs = DossierTests.Run(Sub(d)
+                                        Dim frm = Dossier(id, Function(f) f.Tab2LichSuBanThan)
+                                        frm.LichSuBanThan.cmdAdd.PerformClick()
+                                        frm.LichSuBanThan.cmdSave.PerformClick()
+                                        frm.Close()
+                                    End Sub)
+        Assert.Equal("Hãy nhập lại các thông tin trong hộp có dấu đỏ bên cạnh", String.Join("|", msgs))
+        Assert.Equal(0L, CLng(Db.Scalar("SELECT COUNT(*) FROM hrLichSuBanThan WHERE ID_can_bo = @ID", Db.P("@ID", id))))
+    End Sub
+
     ''' <summary>Item 3: the main data of a person saved as loaded keeps the birth date and the ID card's date.</summary>
     <Fact>
     Public Sub MainDataSavedAsLoadedKeepsItsDates()
