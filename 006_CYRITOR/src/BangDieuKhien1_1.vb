@@ -13,10 +13,10 @@ Public Class BangDieuKhien1_1
     Private Sub BangDieuKhien1_1_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         Try
             Dim dt As DataTable = New BaoCaoThongKe_BLL().BaoCao_DanhSach_PhongBan_SoLuong_ChatLuong_CongChuc_Load_list()
-            dt.Columns("Ten_phong_ban").Caption = "Phòng ban"
-            dt.Columns("Tong_so").Caption = "Số cán bộ"
             dt.Columns("ID_phong_ban").ColumnMapping = MappingType.Hidden
             grdViewDanhSach.DataSource = dt.DefaultView
+            grdViewDanhSach.Columns("Ten_phong_ban").HeaderText = "Phòng ban"
+            grdViewDanhSach.Columns("Tong_so").HeaderText = "Số cán bộ"
         Catch ex As Exception
         End Try
     End Sub

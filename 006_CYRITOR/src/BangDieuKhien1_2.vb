@@ -24,6 +24,10 @@ Public Class BangDieuKhien1_2
             Next
             dt.Columns("ID_phong_ban").ColumnMapping = MappingType.Hidden
             grdViewDanhSach.DataSource = dt.DefaultView
+            grdViewDanhSach.Columns("Ten_phong_ban").HeaderText = "Phòng ban"
+            grdViewDanhSach.Columns("Tong_so").HeaderText = "Tổng số"
+            grdViewDanhSach.Columns("So_luong_nu").HeaderText = "Nữ"
+            grdViewDanhSach.Columns("So_luong_dang_vien").HeaderText = "Đảng viên"
         Catch ex As Exception
         End Try
     End Sub

@@ -21,6 +21,8 @@ Public Class BangDieuKhien1_3
                 tk.Rows.Add(s(1), If(dt.Rows.Count = 0, 0, dt.Compute("SUM(" & s(0) & ")", "")))
             Next
             grdViewDanhSach.DataSource = tk.DefaultView
+            grdViewDanhSach.Columns("Do_tuoi").HeaderText = "Độ tuổi"
+            grdViewDanhSach.Columns("So_luong").HeaderText = "Số lượng"
         Catch ex As Exception
         End Try
     End Sub

@@ -203,7 +203,7 @@ Public Class ReportImportTests
         Dept(603, "Phòng Bảng điều khiển C")
         Staff(6031, "C6D1", "Ngô Thị Sinh Nhật", 603, 1, Today.AddDays(10).AddYears(-30))
         Staff(6032, "C6D2", "Phan Văn Xa", 603, 0, Today.AddDays(100).AddYears(-30))
-        Dim names As New List(Of String)
+        Dim names As New List(Of String), headers As New List(Of String)
         Dim count As String = ""
         Ui.Run(Sub()
                    mdlCommon.AutoLogin("admin")
@@ -217,6 +217,11 @@ Public Class ReportImportTests
                        For Each r As DataGridViewRow In frm.BangDieuKhienMain.BangDieuKhien1_1.grdViewDanhSach.Rows
                            If r.Cells("Ten_phong_ban").Value.ToString = "Phòng Bảng điều khiển C" Then count = r.Cells("Tong_so").Value.ToString
                        Next
+                       With frm.BangDieuKhienMain
+                           For Each g As DataGridView In {.BangDieuKhien1_1.grdViewDanhSach, .BangDieuKhien1_2.grdViewDanhSach, .BangDieuKhien1_3.grdViewDanhSach}
+                               headers.Add(String.Join(",", g.Columns.Cast(Of DataGridViewColumn).Where(Function(c) c.Visible).Select(Function(c) c.HeaderText)))
+                           Next
+                       End With
                    Finally
                        frm.Close()
                    End Try
@@ -224,6 +229,7 @@ Public Class ReportImportTests
         Assert.Contains("Ngô Thị Sinh Nhật", names)
         Assert.DoesNotContain("Phan Văn Xa", names)
         Assert.Equal("2", count)
+        Assert.Equal({"Phòng ban,Số cán bộ", "Phòng ban,Tổng số,Nữ,Đảng viên", "Độ tuổi,Số lượng"}, headers.ToArray())
     End Sub
 
     <Fact>
