@@ -1,4 +1,4 @@
-Imports Garvilin.BLL.Business
+﻿Imports Garvilin.BLL.Business
 Imports Garvilin.Entity.entity
 Imports C1.Win.C1FlexGrid
 Imports System.IO
@@ -224,9 +224,14 @@ Module mdlCommon
     End Sub
 
     ' Mono's grid adds the row of a click in its new row badly (in place of the last row, twice, or, after one added row, never): the row is added to the grid's table first.
+    ' Mono's grid shows the list's rows by position: a header click's sort is dropped first, so the added row is the last, the clicked one, not sorted to the top.
     Private Sub AddNewRow(ByVal s As Object, ByVal e As MouseEventArgs)
         Dim g As DataGridView = CType(s, DataGridView)
-        If g.NewRowIndex >= 0 AndAlso g.DataSource IsNot Nothing AndAlso g.HitTest(e.X, e.Y).RowIndex = g.NewRowIndex Then CType(CType(g.BindingContext(g.DataSource, g.DataMember), CurrencyManager).List, DataView).Table.Rows.Add()
+        If g.NewRowIndex >= 0 AndAlso g.DataSource IsNot Nothing AndAlso g.HitTest(e.X, e.Y).RowIndex = g.NewRowIndex Then
+            With CType(CType(g.BindingContext(g.DataSource, g.DataMember), CurrencyManager).List, DataView)
+                .Sort = "" : .Table.Rows.Add()
+            End With
+        End If
     End Sub
 
     ' A combo column bound to a table shows the name of its value (Mono's combo cell shows the value).

@@ -31,6 +31,27 @@ Public Class RoomListTests
                           End Function)
         UniMarkApp.Dong(f)
         Assert.Contains("Bạn có muốn xóa phòng RLB không ?", msgs)
-        Assert.Equal("RLC:20 RLD:40", Db.Scalar("SELECT string_agg(Ten_phong || ':' || So_cho_thi, ' ' ORDER BY Ten_phong) FROM svPhongHoc").ToString)
+        Assert.Equal("RLC:20 RLD:40", Db.Scalar("SELECT string_agg(Ten_phong || ':' || So_cho_thi, ' ' ORDER BY Ten_phong) FROM svPhongHoc WHERE Ten_phong LIKE 'RL%'").ToString)
+    End Sub
+
+    <Fact>
+    Public Sub RoomIsAddedAfterSortByName()
+        Db.Exec("INSERT INTO svPhongHoc (Ten_phong, So_cho_thi) VALUES ('S101', 40), ('S102', 50)")
+        Dim f As frmPhongHocList = UniMarkApp.Mo(Of frmPhongHocList)("3798")
+        Dim g As DataGridView = f.grdViewPhongHoc
+        Dim msgs = Ui.Run(Function()
+                              Using dc As New DialogCloser()
+                                  ' A click on the Tên phòng header sorts the list; then a room is typed into the new row, and Ghi.
+                                  Dim h As Rectangle = g.GetCellDisplayRectangle(g.Columns("Ten_phong").Index, -1, False)
+                                  Nhan(g, h.X + h.Width \ 2, h.Y + h.Height \ 2)
+                                  Bam(g, g.NewRowIndex, "Ten_phong") : Danh(g, "S301")
+                                  Bam(g, g.CurrentCell.RowIndex, "So_cho_thi") : Danh(g, "6")
+                                  f.cmdSave.PerformClick()
+                                  Return dc.Messages
+                              End Using
+                          End Function)
+        UniMarkApp.Dong(f)
+        Assert.Equal({"Đã cập nhật thành công !"}, msgs)
+        Assert.Equal("S101:40 S102:50 S301:6", Db.Scalar("SELECT string_agg(Ten_phong || ':' || So_cho_thi, ' ' ORDER BY Ten_phong) FROM svPhongHoc WHERE Ten_phong LIKE 'S%'").ToString)
     End Sub
 End Class
