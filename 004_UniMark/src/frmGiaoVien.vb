@@ -19,7 +19,7 @@ Public Class frmGiaoVien
         End Set
     End Property
     Private Sub cmdAdd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdAdd.Click
-
+        If ValidForm() = False Then Exit Sub
         lblBoMon.Focus()
         Thoat = False
         Me.Close()

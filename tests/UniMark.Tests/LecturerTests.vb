@@ -28,4 +28,28 @@ Public Class LecturerTests
         Assert.Contains("Đã cập nhật thành công !", msgs)
         Assert.Equal(1, UniMarkApp.Dem("SELECT COUNT(*) FROM tkbGiaoVien WHERE Ma_cb = 'LTGV01' AND So_dien_thoai = '0912345678' AND ID_gioi_tinh = 1 AND ID_khoa = @K", Db.P("@K", d.ID_khoa)))
     End Sub
+
+    <Fact>
+    Public Sub EmptyLecturerIsNotSaved()
+        Dim f As frmGiaoVienList = UniMarkApp.Mo(Of frmGiaoVienList)("3793")
+        Dim loi As String = ""
+        Dim msgs = Ui.Run(Function()
+                              ' Thêm, then Ghi on the empty dialog; it stays open with its mark, and Đóng leaves it.
+                              Using dc = UniMarkApp.Khi(Of frmGiaoVien)(Sub(g)
+                                                                            g.cmdAdd.PerformClick()
+                                                                            g.BeginInvoke(New MethodInvoker(Sub()
+                                                                                                                If Not g.Visible Then Exit Sub
+                                                                                                                loi = g.ErrorProvider1.GetError(g.txtMaCanBo)
+                                                                                                                g.cmdClose.PerformClick()
+                                                                                                            End Sub))
+                                                                        End Sub)
+                                  f.cmdAdd.PerformClick()
+                                  Return dc.Messages
+                              End Using
+                          End Function)
+        UniMarkApp.Dong(f)
+        Assert.Empty(msgs)
+        Assert.Equal("Bạn phải mã cán bộ !", loi)
+        Assert.Equal(0, UniMarkApp.Dem("SELECT COUNT(*) FROM tkbGiaoVien WHERE COALESCE(Ma_cb, '') = ''"))
+    End Sub
 End Class
