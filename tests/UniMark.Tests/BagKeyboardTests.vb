@@ -52,17 +52,16 @@ Public Class BagKeyboardTests
         Dim f As frmNhapDiemExcel = UniMarkApp.Mo(Of frmNhapDiemExcel)("339")
         Dim msgs As List(Of String) = Ui.Run(Function()
                                                  Using dc As New DialogCloser()
-                                                     ' The workbook, as chosen in the open dialog, and its sheet.
-                                                     Dat(f, "xlsFileName", tep)
-                                                     FillCombo(f.cmbChonSheet, New GarviLin.UniLibrary.ExportToExcel().GetSheetNameTable(tep).DefaultView, "SheetName", "SheetName1")
-                                                     Dat(f, "Loader", True)
-                                                     f.cmbChonSheet.SelectedIndex = 0
-                                                     Goi(f, "cmbChonSheet_SelectedIndexChanged")
                                                      ' The class, the term and the subject, in the default mode (component marks).
                                                      TranscriptTests.Chon_lop(f.HeKhoaKhoaLop1, d)
                                                      f.cmbHoc_ky.SelectedIndex = 0
                                                      f.cmbNam_hoc.SelectedIndex = f.cmbNam_hoc.FindStringExact(d.Nam_hoc)
                                                      f.cmbID_mon.SelectedValue = d.ID_mon(0)
+                                                     ' Then the workbook, as the open dialog gives it, and its sheet: the components are listed.
+                                                     Dat(f, "xlsFileName", tep)
+                                                     FillCombo(f.cmbChonSheet, New GarviLin.UniLibrary.ExportToExcel().GetSheetNameTable(tep).DefaultView, "SheetName", "SheetName1")
+                                                     f.cmbChonSheet.SelectedIndex = 0
+                                                     dc.Messages.Add(String.Join(" ", f.grdViewThanhPhan.Rows.Cast(Of DataGridViewRow)().Select(Function(r) r.Cells("Ky_hieu").Value)))
                                                      ' Each component's column of the workbook, chosen in its row.
                                                      For Each r As DataGridViewRow In f.grdViewThanhPhan.Rows
                                                          If {"CC", "GK"}.Contains(r.Cells("Ky_hieu").Value.ToString()) Then r.Cells("Cot_du_lieu_diem").Value = r.Cells("Ky_hieu").Value
@@ -76,7 +75,7 @@ Public Class BagKeyboardTests
         IO.File.Delete(tep)
         Dim dt As DataTable = Db.Table("SELECT s.Ma_sv, k.Ky_hieu, t.Diem FROM svDiemThanhPhan t JOIN svDiem d ON d.ID_diem=t.ID_diem JOIN svSinhVien s ON s.ID_sv=d.ID_sv " &
             "JOIN svThanhPhanMon k ON k.ID_thanh_phan=t.ID_thanh_phan WHERE d.ID_mon=@M ORDER BY s.Ma_sv, k.Ky_hieu", Db.P("@M", d.ID_mon(0)))
-        Assert.StartsWith("XTP01 CC 8; XTP01 GK 6; XTP02 CC 7; XTP02 GK 5 | ", String.Join("; ", dt.Rows.Cast(Of DataRow)().Select(Function(r) r(0).ToString() & " " & r(1).ToString() & " " & CDbl(r(2)).ToString())) & " | " & String.Join("; ", msgs))
+        Assert.StartsWith("XTP01 CC 8; XTP01 GK 6; XTP02 CC 7; XTP02 GK 5 | CC CK GK", String.Join("; ", dt.Rows.Cast(Of DataRow)().Select(Function(r) r(0).ToString() & " " & r(1).ToString() & " " & CDbl(r(2)).ToString())) & " | " & String.Join("; ", msgs))
     End Sub
 
     ''' <summary>A left click in the middle of the rectangle, as X hands it over: the control gets the button messages, no focus first.</summary>

@@ -299,8 +299,9 @@ Namespace GarviLin.MarkCore.Business
             End If
         End Sub
 
-        ''' <summary>All components with Chon = 1 for those in use (the component dialog edits it).</summary>
+        ''' <summary>All components with Chon = 1 for those in use (the component dialog edits it); made for a system alone (no subject), the catalogue's components.</summary>
         Public Function DanhSachThanhPhan() As DataTable
+            If mID_mon = 0 AndAlso mThanhPhan.Count = 0 Then Load_ThanhPhanDiem()
             Dim dt As New DataTable
             dt.Columns.Add("Chon", GetType(Boolean))
             dt.Columns.Add("ID_thanh_phan", GetType(Integer))
