@@ -1,4 +1,4 @@
-﻿Imports Garvilin.BLL.Business
+Imports Garvilin.BLL.Business
 Imports Garvilin.Entity.entity
 Imports C1.Win.C1FlexGrid
 Imports System.IO
