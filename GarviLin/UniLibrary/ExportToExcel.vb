@@ -35,8 +35,11 @@ Namespace GarviLin.UniLibrary
                     Dim r As Integer = Row + 1
                     For Each gr As DataGridViewRow In grd.Rows
                         If gr.IsNewRow Then Continue For
-                        Dim v As Object = gr.Cells(gc.Index).FormattedValue
-                        ws.Cell(r, c).Value = If(v Is Nothing, "", v.ToString)
+                        ' What the grid shows goes in typed, not as text for ClosedXML to guess from ("3,4" is a date to it under
+                        ' vi-VN): a text column's number or date as itself, a tick as a tick, any other shown text as text.
+                        Dim v As Object = If(TypeOf gc Is DataGridViewTextBoxColumn, gr.Cells(gc.Index).Value, gr.Cells(gc.Index).FormattedValue)
+                        Dim t As TypeCode = Type.GetTypeCode(v?.GetType())
+                        ws.Cell(r, c).SetValue(If(t >= TypeCode.Boolean AndAlso t <= TypeCode.DateTime, v, CObj(If(gr.Cells(gc.Index).FormattedValue, "").ToString)))
                         r += 1
                     Next
                     c += 1

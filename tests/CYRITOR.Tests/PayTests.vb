@@ -416,6 +416,35 @@ Public Class PayTests
                                   End Function)
         Assert.Equal({"Mã cán bộ|Họ và tên|Mã ngạch|Bậc|Hệ số lương tháng|Ngày công|Tổng hệ số|Lương tháng|Khấu trừ|Thực lĩnh", "V.07.6B|3,0", "True|True"}, msgs.ToArray())
     End Sub
+    ''' <summary>The payroll exported by its Excel button: the total coefficient 3,4 as the number 3.4, the scale code 15.111 as its text.</summary>
+    <Fact>
+    Public Sub PayrollExportedAsShown()
+        Db.Exec("INSERT INTO hrNgachLuong (ID_ngach_luong, Ma_ngach_luong, Ten_ngach_luong, So_nam_nang_bac, So_bac_luong) VALUES (9632, '15.111', 'Giảng viên', 3, 9)")
+        Dim id As Integer = HrTestData.CanBo("BLX1", "Người xuất lương", New Date(1984, 4, 4), 1)
+        Db.Exec("INSERT INTO hrLuong (ID_can_bo, ID_ngach_luong, Bac_luong, He_so_luong, Phan_tram_huong_luong, So_tien_luong, Ngay_huong_luong, Ngay_xet_luong_lan_sau) VALUES (@ID, 9632, 4, 3.4, 100, 7956000, '2024-01-01', '2027-01-01')", Db.P("@ID", id))
+        Dim file As String = HrTestData.Run(Function()
+                                                Using d As New DialogCloser()
+                                                    Dim frm As New frmQuanLyLuongThang
+                                                    frm.Show()
+                                                    HrTestData.ChonDonVi(frm.DonViPhongBan)
+                                                    HrTestData.Chon(frm.cmbThang, 5)
+                                                    frm.cmdSearch.PerformClick()
+                                                    frm.cmdExcel.PerformClick()
+                                                    frm.Close()
+                                                    Assert.Empty(d.Messages)
+                                                    Return GarviLin.UniLibrary.ExportToExcel.LastFile
+                                                End Using
+                                            End Function)
+        Using wb As New XLWorkbook(file)
+            Dim ws As IXLWorksheet = wb.Worksheet(1)
+            Dim row As IXLRow = ws.RowsUsed().First(Function(r) r.Cell(1).GetString() = "BLX1")
+            Dim cell = Function(header As String) row.Cell(ws.Row(1).CellsUsed().First(Function(h) h.GetString() = header).Address.ColumnNumber)
+            Assert.Equal(XLDataType.Number, cell("Tổng hệ số").DataType)
+            Assert.Equal(3.4, cell("Tổng hệ số").GetDouble(), 6)
+            Assert.Equal(XLDataType.Text, cell("Mã ngạch").DataType)
+            Assert.Equal("15.111", cell("Mã ngạch").GetString())
+        End Using
+    End Sub
     ''' <summary>The payroll computed and the raises to come printed from their windows: the preview lists each person's line.</summary>
     <Fact>
     Public Sub PayListsPrint()
