@@ -48,6 +48,7 @@ static void Handle(HttpListenerContext ctx, string connString, Schema schema)
     var bytes = Encoding.UTF8.GetBytes(answer);
     ctx.Response.StatusCode = status;
     ctx.Response.ContentType = "application/xml; charset=utf-8";
+    ctx.Response.KeepAlive = false;
     ctx.Response.ContentLength64 = bytes.Length;
     ctx.Response.OutputStream.Write(bytes);
     ctx.Response.Close();
