@@ -224,12 +224,12 @@ Module mdlCommon
     End Sub
 
     ' Mono's grid adds the row of a click in its new row badly (in place of the last row, twice, or, after one added row, never): the row is added to the grid's table first.
-    ' Mono's grid shows the list's rows by position: a header click's sort is dropped first, so the added row is the last, the clicked one, not sorted to the top.
+    ' Mono's grid shows the list's rows by position: a header click's sort is dropped first (the cell in edit is ended before, else its text went to the row now at its place), so the added row is the last, the clicked one, not sorted to the top.
     Private Sub AddNewRow(ByVal s As Object, ByVal e As MouseEventArgs)
         Dim g As DataGridView = CType(s, DataGridView)
         If g.NewRowIndex >= 0 AndAlso g.DataSource IsNot Nothing AndAlso g.HitTest(e.X, e.Y).RowIndex = g.NewRowIndex Then
             With CType(CType(g.BindingContext(g.DataSource, g.DataMember), CurrencyManager).List, DataView)
-                .Sort = "" : .Table.Rows.Add()
+                g.EndEdit() : .Sort = "" : .Table.Rows.Add()
             End With
         End If
     End Sub

@@ -41,9 +41,9 @@ Public Class RoomListTests
         Dim g As DataGridView = f.grdViewPhongHoc
         Dim msgs = Ui.Run(Function()
                               Using dc As New DialogCloser()
-                                  ' A click on the Tên phòng header sorts the list; then a room is typed into the new row, and Ghi.
+                                  ' Two clicks on the Tên phòng header sort the list down (S102 first, in edit); then a room is typed into the new row, and Ghi.
                                   Dim h As Rectangle = g.GetCellDisplayRectangle(g.Columns("Ten_phong").Index, -1, False)
-                                  Nhan(g, h.X + h.Width \ 2, h.Y + h.Height \ 2)
+                                  Nhan(g, h.X + h.Width \ 2, h.Y + h.Height \ 2) : Nhan(g, h.X + h.Width \ 2, h.Y + h.Height \ 2)
                                   Bam(g, g.NewRowIndex, "Ten_phong") : Danh(g, "S301")
                                   Bam(g, g.CurrentCell.RowIndex, "So_cho_thi") : Danh(g, "6")
                                   f.cmdSave.PerformClick()
