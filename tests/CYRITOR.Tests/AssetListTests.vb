@@ -1,5 +1,3 @@
-Imports System.Reflection
-
 ''' <summary>Kê khai tài sản (frmDanhSachKeKhaiTaiSan), opened from the main window.</summary>
 Public Class AssetListTests
     ''' <summary>A user's click at point p of c: it reaches whatever control of the window lies on top there.</summary>
@@ -25,9 +23,7 @@ Public Class AssetListTests
         Ui.Run(Sub()
                    Dim main As frmMain = StartTests.OpenMain(msgs)
                    Using d As New DialogCloser()
-                       main.tvHoSoNhanSu.SelectedNode = main.tvHoSoNhanSu.Nodes.Cast(Of TreeNode).First(Function(n) CStr(n.Tag) = "4217")
-                       main.GetType().GetMethod("trvChuc_nang_DoubleClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(main, New Object() {main.tvHoSoNhanSu, EventArgs.Empty})
-                       Dim frm As frmDanhSachKeKhaiTaiSan = main.MdiChildren.OfType(Of frmDanhSachKeKhaiTaiSan).Single()
+                       Dim frm As frmDanhSachKeKhaiTaiSan = CType(ReportImportTests.OpenFunction(main, 4217), frmDanhSachKeKhaiTaiSan)
                        Application.DoEvents()
                        before = frm.ThongKeNamNu.txtSo_sv.Text
                        ' The strip on the left edge that names the unit tree, then the unit in the tree it opens.

@@ -59,6 +59,16 @@ Public NotInheritable Class HrTestData
         Next
     End Sub
 
+    ''' <summary>Lương tháng opened on the test unit and the month Thang, its list searched, as the user does it.</summary>
+    Public Shared Function LuongThang(ByVal Thang As Integer) As frmQuanLyLuongThang
+        Dim frm As New frmQuanLyLuongThang
+        frm.Show()
+        ChonDonVi(frm.DonViPhongBan)
+        Chon(frm.cmbThang, Thang)
+        frm.cmdSearch.PerformClick()
+        Return frm
+    End Function
+
     ''' <summary>Picks Value in a combo, adding it where the combo holds plain items without it.</summary>
     Public Shared Sub Chon(ByVal cmb As ComboBox, ByVal Value As Object)
         If cmb.DataSource IsNot Nothing Then

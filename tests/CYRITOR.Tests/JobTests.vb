@@ -260,11 +260,7 @@ Public Class JobTests
                                                          f.Close()
                                                          Return True
                                                      End Function
-                                          Dim frm As New frmQuanLyLuongThang
-                                          frm.Show()
-                                          HrTestData.ChonDonVi(frm.DonViPhongBan)
-                                          HrTestData.Chon(frm.cmbThang, 6)
-                                          frm.cmdSearch.PerformClick()
+                                          Dim frm As frmQuanLyLuongThang = HrTestData.LuongThang(6)
                                           frm.cmdSave.PerformClick()
                                           frm.cmdSearch.PerformClick()
                                           frm.cmdPrintLuongDaXet.PerformClick()

@@ -394,11 +394,7 @@ Public Class PayTests
         Db.Exec("INSERT INTO hrLuong (ID_can_bo, ID_ngach_luong, Bac_luong, He_so_luong, Phan_tram_huong_luong, So_tien_luong, Ngay_huong_luong, Ngay_xet_luong_lan_sau) VALUES (@ID, 9631, 3, 3.0, 100, 7020000, '2024-01-01', '2027-01-01')", Db.P("@ID", id))
         Dim msgs = HrTestData.Run(Function()
                                       Using d As New DialogCloser()
-                                          Dim frm As New frmQuanLyLuongThang
-                                          frm.Show()
-                                          HrTestData.ChonDonVi(frm.DonViPhongBan)
-                                          HrTestData.Chon(frm.cmbThang, 5)
-                                          frm.cmdSearch.PerformClick()
+                                          Dim frm As frmQuanLyLuongThang = HrTestData.LuongThang(5)
                                           Dim heads = Function(g As DataGridView) String.Join("|", g.Columns.Cast(Of DataGridViewColumn).Where(Function(c) c.Visible).Select(Function(c) c.HeaderText))
                                           d.Messages.Add(heads(frm.grdDanhSachChuaXet))
                                           d.Messages.Add(Shown(frm.grdDanhSachChuaXet, "Ma_ngach_luong_thang", "BLB") & "|" & Shown(frm.grdDanhSachChuaXet, "He_so_luong_thang", "BLB"))
@@ -424,11 +420,7 @@ Public Class PayTests
         Db.Exec("INSERT INTO hrLuong (ID_can_bo, ID_ngach_luong, Bac_luong, He_so_luong, Phan_tram_huong_luong, So_tien_luong, Ngay_huong_luong, Ngay_xet_luong_lan_sau) VALUES (@ID, 9632, 4, 3.4, 100, 7956000, '2024-01-01', '2027-01-01')", Db.P("@ID", id))
         Dim file As String = HrTestData.Run(Function()
                                                 Using d As New DialogCloser()
-                                                    Dim frm As New frmQuanLyLuongThang
-                                                    frm.Show()
-                                                    HrTestData.ChonDonVi(frm.DonViPhongBan)
-                                                    HrTestData.Chon(frm.cmbThang, 5)
-                                                    frm.cmdSearch.PerformClick()
+                                                    Dim frm As frmQuanLyLuongThang = HrTestData.LuongThang(5)
                                                     frm.cmdExcel.PerformClick()
                                                     frm.Close()
                                                     Assert.Empty(d.Messages)
@@ -461,11 +453,7 @@ Public Class PayTests
                                                          f.Close()
                                                          Return True
                                                      End Function
-                                          Dim frm As New frmQuanLyLuongThang
-                                          frm.Show()
-                                          HrTestData.ChonDonVi(frm.DonViPhongBan)
-                                          HrTestData.Chon(frm.cmbThang, 5)
-                                          frm.cmdSearch.PerformClick()
+                                          Dim frm As frmQuanLyLuongThang = HrTestData.LuongThang(5)
                                           frm.cmdPrintDanhSachLuongMoi.PerformClick()
                                           frm.Close()
                                           Dim xet As New frmQuanlyXetLenLuong

@@ -10,7 +10,7 @@ Public Class ReportImportTests
     Private Const Flags As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Instance
 
     ''' <summary>Opens a function as a double-click on its node in the main window's trees does.</summary>
-    Private Shared Function OpenFunction(ByVal main As frmMain, ByVal ID As Integer) As Form
+    Friend Shared Function OpenFunction(ByVal main As frmMain, ByVal ID As Integer) As Form
         For Each tv As TreeView In {main.tvHoSoNhanSu, main.tvLuongPhuCap, main.tvTimKiemBaoCao, main.tvHeThong}
             For Each n As TreeNode In tv.Nodes
                 If CStr(n.Tag) <> CStr(ID) Then Continue For
