@@ -145,8 +145,10 @@ Public Class SystemTests
         Dim dv As Integer = CInt(Db.Scalar("INSERT INTO hrDonVi (Ma_don_vi, Ten_don_vi) VALUES ('DVT', 'Đơn vị Thử') RETURNING ID_don_vi"))
         Dim cha As Integer = CInt(Db.Scalar("INSERT INTO hrPhongBan (Ma_phong_ban, Ten_phong_ban, ID_don_vi) VALUES ('PTC', 'Phòng Tổ chức', @DV) RETURNING ID_phong_ban", Db.P("@DV", dv)))
         Db.Exec("INSERT INTO hrPhongBan (Ma_phong_ban, Ten_phong_ban, ID_don_vi, ID_phong_ban_cha) VALUES ('BTS', 'Ban Tuyển sinh', @DV, @Cha)", Db.P("@DV", dv), Db.P("@Cha", cha))
+        ' BGH, without a parent, heads the list; PKT, to be deleted, has a parent that is not the parent box's first item.
+        Db.Exec("INSERT INTO hrPhongBan (Ma_phong_ban, Ten_phong_ban, ID_don_vi, ID_phong_ban_cha) VALUES ('BGH', 'Ban Giám hiệu', @DV, 0), ('PKT', 'Phòng Kế toán', @DV, @Cha)", Db.P("@DV", dv), Db.P("@Cha", cha))
         Dim shown As String = Ui.Run(Function()
-            Using d As New DialogCloser()
+            Using d As New DialogCloser(MsgBoxResult.Yes)
                 Dim pb As New frmDanhSachPhongBan
                 pb.Show()
                 StandIns.ClickCell(pb.grdViewPhongban, "Ma_phong_ban", "BTS", "Ten_phong_ban")
@@ -154,11 +156,19 @@ Public Class SystemTests
                 StandIns.Click(pb.cmdEdit)
                 pb.txtSo_dien_thoai.Text = "024 3869 2008"
                 StandIns.Click(pb.cmdSave)
+                ' PKT deleted, the list comes back with BGH current; its phone edited.
+                StandIns.ClickCell(pb.grdViewPhongban, "Ma_phong_ban", "PKT", "Ten_phong_ban")
+                StandIns.Click(pb.cmdDelete)
+                s &= "|" & pb.txtMa_phong_ban.Text & ":" & pb.cmbPhong_ban_cha.Text
+                StandIns.Click(pb.cmdEdit)
+                pb.txtSo_dien_thoai.Text = "024 3869 2000"
+                StandIns.Click(pb.cmdSave)
                 pb.Close()
                 Return s & "|" & String.Join("|", d.Messages)
             End Using
         End Function)
-        Assert.Equal("Đơn vị Thử|Phòng Tổ chức|Bạn đã cập nhật thành công phòng ban !", shown)
+        Assert.Equal("Đơn vị Thử|Phòng Tổ chức|BGH:|Bạn đã cập nhật thành công phòng ban !|Bạn có muốn xóa phòng ban không ?|Bạn đã xóa thành công phòng ban !|Bạn đã cập nhật thành công phòng ban !", shown)
+        Assert.Equal("0|024 3869 2000", Db.Scalar("SELECT ID_phong_ban_cha || '|' || So_dien_thoai_phong_ban FROM hrPhongBan WHERE Ma_phong_ban = 'BGH'").ToString)
         Dim r As DataRow = Db.Table("SELECT ID_don_vi, ID_phong_ban_cha, So_dien_thoai_phong_ban FROM hrPhongBan WHERE Ma_phong_ban = 'BTS'").Rows(0)
         Assert.Equal({dv, cha}, {CInt(r("ID_don_vi")), CInt(r("ID_phong_ban_cha"))})
         Assert.Equal("024 3869 2008", r("So_dien_thoai_phong_ban").ToString)
