@@ -94,6 +94,7 @@ $$;
 -- Backs the database's tables up to a file on the database server, one JSON object holding each
 -- table's rows (the data folder and the database's name and the time when physical_device_name is
 -- empty; the server's account must be allowed to write files), and records the backup; returns 1.
+-- COPY's csv format, with a quote and a delimiter that JSON text never holds raw, writes the document as it is.
 CREATE OR REPLACE FUNCTION sp_htSaoLuuDuLieu(database_name varchar, physical_device_name varchar, backup_name varchar)
 RETURNS integer LANGUAGE plpgsql AS $$
 DECLARE
@@ -108,7 +109,7 @@ BEGIN
         EXECUTE format('SELECT COALESCE(json_agg(x), ''[]'') FROM %I x', t) INTO rows;
         doc := doc || jsonb_build_object(t, rows);
     END LOOP;
-    EXECUTE format('COPY (SELECT %L) TO %L', doc::text, device);
+    EXECUTE format('COPY (SELECT %L) TO %L (FORMAT csv, QUOTE E''\x01'', DELIMITER E''\x02'')', doc::text, device);
     INSERT INTO htSaoLuuDuLieu (database_name, physical_device_name, user_name, backup_start_date, backup_finish_date, backup_name)
     VALUES (db, device, current_user, started, clock_timestamp(), COALESCE(NULLIF($3, ''), db || ' - Full Database Backup'));
     RETURN 1;

@@ -55,6 +55,8 @@ Public Class SystemTests
     <Fact>
     Public Sub BackupIsRecordedAndListed()
         StandIns.Admin()
+        Dim text As String = "Tên ""trích dẫn"" \ một" & vbLf & "dòng hai"
+        Db.Exec("INSERT INTO htThamSoHeThong (ID_tham_so, Gia_tri) VALUES ('Sao_luu_thu', @v)", Db.P("@v", text))
         Dim rows As Integer = Ui.Run(Function()
             Using d As New DialogCloser()
                 Dim frm As New frmSaoLuuDuLieu
@@ -70,7 +72,8 @@ Public Class SystemTests
         Assert.Equal(1, rows)
         Dim b As DataTable = Db.Table("SELECT database_name, physical_device_name FROM htSaoLuuDuLieu")
         Assert.Equal("evrenia", b.Rows(0)("database_name").ToString)
-        Assert.Contains("""admin""", IO.File.ReadAllText(b.Rows(0)("physical_device_name").ToString))
+        Dim doc As Newtonsoft.Json.Linq.JObject = Newtonsoft.Json.Linq.JObject.Parse(IO.File.ReadAllText(b.Rows(0)("physical_device_name").ToString))
+        Assert.Contains(text, doc("htthamsohethong").Select(Function(r) r("gia_tri").ToString))
     End Sub
 
     <Fact>
