@@ -166,11 +166,16 @@ Public Class SystemTests
                 StandIns.Click(pb.cmdEdit)
                 pb.txtSo_dien_thoai.Text = "024 3869 2000"
                 StandIns.Click(pb.cmdSave)
+                ' Thêm after BTS, whose parent is not the box's first item: an empty parent box.
+                StandIns.ClickCell(pb.grdViewPhongban, "Ma_phong_ban", "BTS", "Ten_phong_ban")
+                StandIns.Click(pb.cmdAdd)
+                s &= "|" & pb.cmbPhong_ban_cha.Text
+                StandIns.Click(pb.cmdCancel)
                 pb.Close()
                 Return s & "|" & String.Join("|", d.Messages)
             End Using
         End Function)
-        Assert.Equal("Đơn vị Thử|Phòng Tổ chức|BGH:|Bạn đã cập nhật thành công phòng ban !|Bạn có muốn xóa phòng ban không ?|Bạn đã xóa thành công phòng ban !|Bạn đã cập nhật thành công phòng ban !", shown)
+        Assert.Equal("Đơn vị Thử|Phòng Tổ chức|BGH:||Bạn đã cập nhật thành công phòng ban !|Bạn có muốn xóa phòng ban không ?|Bạn đã xóa thành công phòng ban !|Bạn đã cập nhật thành công phòng ban !", shown)
         Assert.Equal("0|024 3869 2000", Db.Scalar("SELECT ID_phong_ban_cha || '|' || So_dien_thoai_phong_ban FROM hrPhongBan WHERE Ma_phong_ban = 'BGH'").ToString)
         Dim r As DataRow = Db.Table("SELECT ID_don_vi, ID_phong_ban_cha, So_dien_thoai_phong_ban FROM hrPhongBan WHERE Ma_phong_ban = 'BTS'").Rows(0)
         Assert.Equal({dv, cha}, {CInt(r("ID_don_vi")), CInt(r("ID_phong_ban_cha"))})
