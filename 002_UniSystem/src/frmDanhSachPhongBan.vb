@@ -196,9 +196,10 @@ Public Class frmDanhSachPhongBan
             txtSo_dien_thoai.Text = dgView(CurRow)("So_dien_thoai_phong_ban").ToString()
             txtSo_fax.Text = dgView(CurRow)("Fax_phong_ban").ToString()
             txtTen_phong_ban.Text = dgView(CurRow)("Ten_phong_ban").ToString()
-            cmbDon_vi.SelectedValue = dgView(CurRow)("ID_don_vi")
             ' Mono's combo cleared from an item other than its first shows its first item; cleared from there, it
-            ' stays empty when no item holds the parent (0 or NULL), as .NET's does.
+            ' stays empty when no item holds the unit or the parent (0 or NULL), as .NET's does.
+            cmbDon_vi.SelectedIndex = -1
+            cmbDon_vi.SelectedValue = dgView(CurRow)("ID_don_vi")
             cmbPhong_ban_cha.SelectedIndex = -1
             cmbPhong_ban_cha.SelectedValue = dgView(CurRow)("ID_phong_ban_cha")
             ' CBool on a null Hien_thi throws, and the error is shown by the catch block.

@@ -341,9 +341,9 @@ Public Class QuaTrinhDBQHHDND
                     ' handler does not refill the detail boxes.
                     Load_QuaTrinhDaiBieuQHHDND(mID_can_bo) 'Refresh lưới
                     Visible_Control(False)
+                    Add = False
+                    Edit = False
                 End If
-                Add = False
-                Edit = False
             Else
                 Thongbao("Bạn phải chọn cán bộ!", MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
                 Exit Sub

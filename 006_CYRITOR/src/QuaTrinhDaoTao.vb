@@ -305,9 +305,9 @@ Public Class QuaTrinhDaoTao
                     ' input group read-only again.
                     Load_QuaTrinhDapTaoChuyenMon(mID_can_bo)
                     Visible_Control(False)
+                    Add = False
+                    Edit = False
                 End If
-                Add = False
-                Edit = False
             Else
                 Thongbao("Bạn phải chọn cán bộ!", MsgBoxStyle.Information, "Thông báo", System.Drawing.ContentAlignment.MiddleCenter)
             End If

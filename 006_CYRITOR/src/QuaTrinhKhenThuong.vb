@@ -359,9 +359,9 @@ Public Class QuaTrinhKhenThuong
                     ' values therefore stay in the fields.
                     Load_QuaTrinhKhenThuong(mID_can_bo)
                     Visible_Control(False)
+                    Add = False
+                    Edit = False
                 End If
-                Add = False
-                Edit = False
             Else
                 Thongbao("Bạn phải chọn cán bộ!", MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
             End If

@@ -236,6 +236,8 @@ Module mdlCommon
                 CType(GroupBox1.Controls(i), CheckBox).Checked = False
             End If
             If GroupBox1.Controls(i).GetType.Name.ToString = "ComboBox" Then
+                ' Twice, as 002's copy: Mono's bound combo cleared from an item other than its first shows its first.
+                CType(GroupBox1.Controls(i), ComboBox).SelectedIndex = -1
                 CType(GroupBox1.Controls(i), ComboBox).SelectedIndex = -1
             End If
             If GroupBox1.Controls(i).GetType.Name.ToString = "RadioButton" Then
