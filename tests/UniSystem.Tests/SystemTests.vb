@@ -150,6 +150,9 @@ Public Class SystemTests
         Db.Exec("INSERT INTO hrPhongBan (Ma_phong_ban, Ten_phong_ban, ID_don_vi, ID_phong_ban_cha) VALUES ('BTS', 'Ban Tuyển sinh', @DV, @Cha)", Db.P("@DV", dv), Db.P("@Cha", cha))
         ' BGH, without a parent, heads the list; PKT, to be deleted, has a parent that is not the parent box's first item.
         Db.Exec("INSERT INTO hrPhongBan (Ma_phong_ban, Ten_phong_ban, ID_don_vi, ID_phong_ban_cha) VALUES ('BGH', 'Ban Giám hiệu', @DV, 0), ('PKT', 'Phòng Kế toán', @DV, @Cha)", Db.P("@DV", dv), Db.P("@Cha", cha))
+        ' BKH is saved without a unit; "Cơ sở chính" heads the unit box, so DVT is not its first item.
+        Db.Exec("INSERT INTO hrPhongBan (Ma_phong_ban, Ten_phong_ban) VALUES ('BKH', 'Ban Khoa học')")
+        Db.Exec("INSERT INTO hrDonVi (Ma_don_vi, Ten_don_vi) VALUES ('CSC', 'Cơ sở chính')")
         Dim shown As String = Ui.Run(Function()
             Using d As New DialogCloser(MsgBoxResult.Yes)
                 Dim pb As New frmDanhSachPhongBan
@@ -171,11 +174,19 @@ Public Class SystemTests
                 StandIns.Click(pb.cmdAdd)
                 s &= "|" & pb.cmbPhong_ban_cha.Text
                 StandIns.Click(pb.cmdCancel)
+                ' BKH clicked after BGH, whose unit is not the box's first item: an empty unit box; its phone edited.
+                StandIns.ClickCell(pb.grdViewPhongban, "Ma_phong_ban", "BGH", "Ten_phong_ban")
+                StandIns.ClickCell(pb.grdViewPhongban, "Ma_phong_ban", "BKH", "Ten_phong_ban")
+                s &= "|" & pb.cmbDon_vi.Text
+                StandIns.Click(pb.cmdEdit)
+                pb.txtSo_dien_thoai.Text = "024 3869 2010"
+                StandIns.Click(pb.cmdSave)
                 pb.Close()
                 Return s & "|" & String.Join("|", d.Messages)
             End Using
         End Function)
-        Assert.Equal("Đơn vị Thử|Phòng Tổ chức|BGH:||Bạn đã cập nhật thành công phòng ban !|Bạn có muốn xóa phòng ban không ?|Bạn đã xóa thành công phòng ban !|Bạn đã cập nhật thành công phòng ban !", shown)
+        Assert.Equal("Đơn vị Thử|Phòng Tổ chức|BGH:|||Bạn đã cập nhật thành công phòng ban !|Bạn có muốn xóa phòng ban không ?|Bạn đã xóa thành công phòng ban !|Bạn đã cập nhật thành công phòng ban !|Bạn đã cập nhật thành công phòng ban !", shown)
+        Assert.Equal("0|024 3869 2010", Db.Scalar("SELECT ID_don_vi || '|' || So_dien_thoai_phong_ban FROM hrPhongBan WHERE Ma_phong_ban = 'BKH'").ToString)
         Assert.Equal("0|024 3869 2000", Db.Scalar("SELECT ID_phong_ban_cha || '|' || So_dien_thoai_phong_ban FROM hrPhongBan WHERE Ma_phong_ban = 'BGH'").ToString)
         Dim r As DataRow = Db.Table("SELECT ID_don_vi, ID_phong_ban_cha, So_dien_thoai_phong_ban FROM hrPhongBan WHERE Ma_phong_ban = 'BTS'").Rows(0)
         Assert.Equal({dv, cha}, {CInt(r("ID_don_vi")), CInt(r("ID_phong_ban_cha"))})
