@@ -26,7 +26,19 @@ Public Class DecisionTests
         Dim id As Integer = HrTestData.CanBo("QDA1", "Người chuyển", New Date(1975, 2, 2), 0)
         Dim msgs = OnForm(Of Quyet_Dinh)(Sub(c) c.Load_data(id, 0),
                                          Sub(c)
+                                             ' A return to work (6) with the new status Đang làm việc, not the list's first item, clicked in the grid:
+                                             ' Thêm then leaves the new-status box empty.
                                              c.cmdAdd.PerformClick()
+                                             c.cmbLoai_quyet_dinh.SelectedIndex = 6
+                                             c.cmbTrang_thai_lam_viec_moi.SelectedValue = 1
+                                             c.txtSo_quyet_dinh.Text = "QDA/QĐ-TL"
+                                             c.dtpNgay_quyet_dinh.Checked = True
+                                             c.dtpNgay_quyet_dinh.Value = New Date(2025, 9, 1)
+                                             c.cmdSave.PerformClick()
+                                             UserInput.ClickCell(c.grdViewQuyetDinh, "So_quyet_dinh", 0)
+                                             Assert.True(c.cmbTrang_thai_lam_viec_moi.SelectedIndex > 0)
+                                             c.cmdAdd.PerformClick()
+                                             Assert.Equal("", c.cmbTrang_thai_lam_viec_moi.Text)
                                              c.cmbLoai_quyet_dinh.SelectedIndex = 4
                                              c.cmbPhong_ban_cu.SelectedValue = HrTestData.ID_phong_ban
                                              c.cmbPhong_ban_moi.SelectedValue = 9612
@@ -37,11 +49,13 @@ Public Class DecisionTests
                                              c.cmdSave.PerformClick()
                                          End Sub)
         Assert.Contains("Bạn đã thêm mới thành công!", msgs)
-        Dim q = Db.Table("SELECT Loai_quyet_dinh, ID_phong_ban_cu, ID_phong_ban_moi, Ngay_quyet_dinh FROM hrQuyetDinh WHERE ID_can_bo = @ID", Db.P("@ID", id))
+        Dim q = Db.Table("SELECT Loai_quyet_dinh, ID_phong_ban_cu, ID_phong_ban_moi, Ngay_quyet_dinh FROM hrQuyetDinh WHERE ID_can_bo = @ID AND Loai_quyet_dinh = 4", Db.P("@ID", id))
         Assert.Equal(1, q.Rows.Count)
         Assert.Equal(4, CInt(q.Rows(0)("Loai_quyet_dinh")))
         Assert.Equal(9612, CInt(q.Rows(0)("ID_phong_ban_moi")))
         Assert.Equal(9612, CInt(Db.Scalar("SELECT ID_phong_ban FROM hrHoSoChinh WHERE ID_can_bo = @ID", Db.P("@ID", id))))
+        ' The transfer, its new status left empty, leaves the person's status as it was.
+        Assert.Equal(1, CInt(Db.Scalar("SELECT ID_trang_thai_lam_viec FROM hrHoSoChinh WHERE ID_can_bo = @ID", Db.P("@ID", id))))
     End Sub
 
     <Fact>
@@ -51,16 +65,18 @@ Public Class DecisionTests
         Dim msgs = OnForm(Of QuaTrinhKhenThuong)(Sub(c) c.Load_QuaTrinhKhenThuong(id),
                                                  Sub(c)
                                                      c.cmdAdd.PerformClick()
-                                                     c.txtSo_QD_khen_thuong.Text = "KTA/QĐ-KT"
                                                      c.cmbCap_khen_thuong.SelectedValue = 1
                                                      c.cmbHinh_thuc_khen_thuong.SelectedValue = 1
                                                      c.dtpNgay_QD_khen_thuong.Checked = True
                                                      c.dtpNgay_QD_khen_thuong.Value = New Date(2025, 5, 19)
                                                      c.txtLy_do_khen_thuong.Text = "Hoàn thành xuất sắc nhiệm vụ"
+                                                     ' Lưu without the decision number is refused; the number filled in, Lưu stores the row.
+                                                     c.cmdSave.PerformClick()
+                                                     c.txtSo_QD_khen_thuong.Text = "KTA/QĐ-KT"
                                                      c.cmdSave.PerformClick()
                                                      Assert.Equal(1, CType(c.grdViewQuaTrinhKhenThuong.DataSource, DataView).Count)
                                                  End Sub)
-        Assert.Contains("Bạn đã thêm mới thành công!", msgs)
+        Assert.Equal({"Hãy nhập lại các thông tin trong hộp có dấu đỏ bên cạnh", "Bạn đã thêm mới thành công!"}, msgs)
         Assert.Equal("Hoàn thành xuất sắc nhiệm vụ", Db.Scalar("SELECT Ly_do_khen_thuong FROM hrKhenThuong WHERE ID_can_bo = @ID AND So_QD_khen_thuong = 'KTA/QĐ-KT'", Db.P("@ID", id)).ToString)
     End Sub
 
