@@ -90,12 +90,14 @@ Public Class PayrollAndTabsTests
         Assert.DoesNotContain(heads, Function(h) h.Contains("_"))
     End Sub
 
-    ''' <summary>Chức vụ Đảng - đoàn thể tab: a Party post (stored 1) shows its Đảng box ticked, a union post unticked.</summary>
+    ''' <summary>Chức vụ Đảng - đoàn thể tab: a Party post (stored 1) shows its Đảng box ticked, a union post unticked;
+    ''' Đại biểu QH - HĐND tab: a National Assembly term (stored 1) shows its Đại biểu quốc hội box ticked, a People's Council term unticked.</summary>
     <Fact>
-    Public Sub PartyPostShowsTicked()
+    Public Sub PartyPostAndNationalDeputyShowTicked()
         DossierTests.Prepare()
         Dim id As Integer = DossierTests.IdOf("HS6A01")
         Db.Exec("INSERT INTO hrChucVuDangDoan (ID_can_bo, Tu_ngay_dang_doan, Loai_dam_nhiem_dang_doan, Co_quan_don_vi_dang_doan) VALUES (@ID, '2010-01-01', 1, 'Chi bộ'), (@ID, '2012-01-01', 0, 'Công đoàn')", Db.P("@ID", id))
+        Db.Exec("INSERT INTO hrDaiBieuQHHDND (ID_can_bo, Tu_ngay_dai_bieu_QH, Loai_hinh_dai_bieu, Nhiem_ky) VALUES (@ID, '2011-01-01', 1, 'Khóa XIII'), (@ID, '2016-01-01', 0, 'Khóa X')", Db.P("@ID", id))
         Dim drawn As String = ""
         Dim msgs = DossierTests.Run(Sub(d)
                                         Dim frm As New frmHoSoNhanSu(Nothing, id)
@@ -107,9 +109,16 @@ Public Class PayrollAndTabsTests
                                         For i As Integer = 0 To 1
                                             drawn &= If(Ui.Ticked(grd, grd.GetCellDisplayRectangle(grd.Columns("Loai_dam_nhiem_dang_doan").Index, i, False)), "x", "-")
                                         Next
+                                        Dim dbTab As TabPage = frm.Tab2DaiBieuQH
+                                        UserInput.ClickTab(CType(dbTab.Parent, TabControl), dbTab)
+                                        Dim dbGrd As DataGridView = frm.QuaTrinhDBQHHDND.grdViewQuaTrinhDBQHHDND
+                                        drawn &= "|"
+                                        For i As Integer = 0 To 1
+                                            drawn &= If(Ui.Ticked(dbGrd, dbGrd.GetCellDisplayRectangle(dbGrd.Columns("Loai_hinh_dai_bieu").Index, i, False)), "x", "-")
+                                        Next
                                         frm.Close()
                                     End Sub)
         Assert.Equal("", String.Join("|", msgs))
-        Assert.Equal("x-", drawn)
+        Assert.Equal("x-|x-", drawn)
     End Sub
 End Class
