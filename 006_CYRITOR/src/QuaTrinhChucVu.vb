@@ -440,6 +440,8 @@ Public Class QuaTrinhChucVu
                     txtGhi_chu_chuc_vu.Text = objBoNhiemChucVu.Ghi_chu_chuc_vu
                     chkKiem_nhiem.Checked = objBoNhiemChucVu.Kiem_nhiem
                     chkTrang_thai_hieu_luc.Checked = objBoNhiemChucVu.Trang_thai_hieu_luc
+                    ' Mono's combo given a department no item holds, from an item other than its first, shows its first: cleared first, it stays empty.
+                    cmbPhongBanChucVu.SelectedIndex = -1
                     cmbPhongBanChucVu.SelectedValue = objBoNhiemChucVu.ID_phong_ban_chuc_vu
                 End If
 

@@ -251,6 +251,8 @@ Public Class QuaTrinhDaoTao
                         txtDen_thang_nam_dao_tao.Text = objDaoTaoChuyenMon.Den_thang_nam_dao_tao
                         txtTen_truong_dao_tao.Text = objDaoTaoChuyenMon.Ten_truong_dao_tao
                         txtChuyen_nganh_dao_tao.Text = objDaoTaoChuyenMon.Chuyen_nganh_dao_tao
+                        ' Mono's combo given a country no item holds, from an item other than its first, shows its first: cleared first, it stays empty.
+                        cmbQuoc_gia_dao_tao.SelectedIndex = -1
                         cmbQuoc_gia_dao_tao.SelectedValue = objDaoTaoChuyenMon.ID_quoc_gia_dao_tao
                         cmbTrinh_do_dao_tao.SelectedValue = objDaoTaoChuyenMon.ID_trinh_do_dao_tao
                         txtGhi_chu_dao_tao.Text = objDaoTaoChuyenMon.Ghi_chu_dao_tao

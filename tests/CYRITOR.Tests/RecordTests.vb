@@ -6,6 +6,11 @@ Public Class RecordTests
             .Invoke(target, New Object() {Nothing, If(e, EventArgs.Empty)})
     End Sub
 
+    ''' <summary>The index of the row of grd whose cell in Column shows Text.</summary>
+    Private Shared Function RowOf(ByVal grd As DataGridView, ByVal Column As String, ByVal Text As String) As Integer
+        Return grd.Rows.Cast(Of DataGridViewRow)().First(Function(r) r.Cells(Column).FormattedValue.ToString = Text).Index
+    End Function
+
     <Fact>
     Public Sub MainDataIsSavedFromTheDossier()
         DossierTests.Prepare()
@@ -161,6 +166,9 @@ Public Class RecordTests
     <Fact>
     Public Sub CareerPeriodAndAppointmentAreAdded()
         Dim id As Integer = DossierTests.Prepare()
+        ' A department after the list's first (Phòng hồ sơ 6a).
+        Db.Exec("INSERT INTO hrPhongBan (ID_phong_ban, Ma_phong_ban, Ten_phong_ban, ID_don_vi, ID_phong_ban_cha) VALUES (9712, 'ZZ6A2', 'Phòng tổ chức 6a', @DV, 0) ON CONFLICT DO NOTHING", _
+                Db.P("@DV", DossierTests.ID_don_vi))
         Dim msgs = DossierTests.Run(Sub(d)
                                         Dim f As New Form
                                         Dim ct As New QuaTrinhCongTac
@@ -184,11 +192,30 @@ Public Class RecordTests
                                         cv.txtSo_quyet_dinh_bo_nhiem.Text = "BN-6A/2020"
                                         cv.chkTrang_thai_hieu_luc.Checked = True
                                         Fire(cv, "cmdSave_Click")
+                                        ' A concurrent post in that department; its row clicked, then the first post's (no department):
+                                        ' the department box is empty, and Sửa, Lưu keeps no department.
+                                        Fire(cv, "cmdAdd_Click")
+                                        cv.cmbChuc_vu.SelectedIndex = 0
+                                        cv.cmbHinh_thuc_bo_nhiem.SelectedIndex = 0
+                                        cv.cmbPhongBanChucVu.SelectedValue = 9712
+                                        cv.dtpTu_ngay_bo_nhiem.Value = New Date(2021, 1, 1)
+                                        cv.dtpTu_ngay_bo_nhiem.Checked = True
+                                        cv.txtSo_quyet_dinh_bo_nhiem.Text = "BN-6A/2021"
+                                        cv.chkKiem_nhiem.Checked = True
+                                        Fire(cv, "cmdSave_Click")
+                                        UserInput.ClickCell(cv.grdViewQuaTrinhChucVu, "So_quyet_dinh_bo_nhiem", RowOf(cv.grdViewQuaTrinhChucVu, "So_quyet_dinh_bo_nhiem", "BN-6A/2021"))
+                                        d.Messages.Add("Phòng ban: " & cv.cmbPhongBanChucVu.Text)
+                                        UserInput.ClickCell(cv.grdViewQuaTrinhChucVu, "So_quyet_dinh_bo_nhiem", RowOf(cv.grdViewQuaTrinhChucVu, "So_quyet_dinh_bo_nhiem", "BN-6A/2020"))
+                                        d.Messages.Add("Phòng ban: " & cv.cmbPhongBanChucVu.Text)
+                                        cv.cmdEdit.PerformClick()
+                                        cv.cmdSave.PerformClick()
                                         f.Close()
                                     End Sub)
-        Assert.Equal({"Bạn đã thêm mới thành công!", "Bạn đã thêm mới thành công!"}, msgs.ToArray())
+        Assert.Equal({"Bạn đã thêm mới thành công!", "Bạn đã thêm mới thành công!", "Bạn đã thêm mới thành công!", "Phòng ban: Phòng tổ chức 6a",
+                      "Phòng ban: ", "Bạn đã chỉnh sửa thành công!"}, msgs.ToArray())
+        Assert.Equal(0, CInt(Db.Scalar("SELECT ID_phong_ban_chuc_vu FROM hrBoNhiemChucVu WHERE ID_can_bo = @ID AND So_quyet_dinh_bo_nhiem = 'BN-6A/2020'", Db.P("@ID", id))))
         Assert.Equal("Sở Giáo dục 6a", Db.Scalar("SELECT Don_vi_cong_tac FROM hrCongTacTrongNuoc WHERE ID_can_bo = @ID", Db.P("@ID", id)).ToString)
-        Dim bn As DataRow = Db.Table("SELECT So_quyet_dinh_bo_nhiem, Trang_thai_hieu_luc, Tu_ngay_bo_nhiem FROM hrBoNhiemChucVu WHERE ID_can_bo = @ID", Db.P("@ID", id)).Rows(0)
+        Dim bn As DataRow = Db.Table("SELECT So_quyet_dinh_bo_nhiem, Trang_thai_hieu_luc, Tu_ngay_bo_nhiem FROM hrBoNhiemChucVu WHERE ID_can_bo = @ID ORDER BY Tu_ngay_bo_nhiem", Db.P("@ID", id)).Rows(0)
         Assert.Equal("BN-6A/2020", bn("So_quyet_dinh_bo_nhiem").ToString)
         Assert.True(CBool(bn("Trang_thai_hieu_luc")))
         Assert.Equal(New Date(2020, 7, 1), CDate(bn("Tu_ngay_bo_nhiem")).Date)
@@ -242,6 +269,21 @@ Public Class RecordTests
                                         dt.txtTu_thang_nam_dao_tao.Text = "09/2000"
                                         dt.txtDen_thang_nam_dao_tao.Text = "06/2004"
                                         Fire(dt, "cmdSave_Click")
+                                        ' A course in Việt Nam, not the country list's first item (Lào); its row clicked, then the first
+                                        ' course's (no country): the country box is empty, and Sửa, Lưu keeps no country.
+                                        Fire(dt, "cmdAdd_Click")
+                                        dt.cmbTrinh_do_dao_tao.SelectedIndex = 0
+                                        dt.cmbQuoc_gia_dao_tao.SelectedValue = 1
+                                        dt.txtChuyen_nganh_dao_tao.Text = "Vật lý"
+                                        dt.txtTu_thang_nam_dao_tao.Text = "09/2004"
+                                        dt.txtDen_thang_nam_dao_tao.Text = "06/2006"
+                                        Fire(dt, "cmdSave_Click")
+                                        UserInput.ClickCell(dt.grdViewQuaTrinhDaoTaoChuyenMon, "Chuyen_nganh_dao_tao", RowOf(dt.grdViewQuaTrinhDaoTaoChuyenMon, "Chuyen_nganh_dao_tao", "Vật lý"))
+                                        d.Messages.Add("Quốc gia: " & dt.cmbQuoc_gia_dao_tao.Text)
+                                        UserInput.ClickCell(dt.grdViewQuaTrinhDaoTaoChuyenMon, "Chuyen_nganh_dao_tao", RowOf(dt.grdViewQuaTrinhDaoTaoChuyenMon, "Chuyen_nganh_dao_tao", "Toán học"))
+                                        d.Messages.Add("Quốc gia: " & dt.cmbQuoc_gia_dao_tao.Text)
+                                        dt.cmdEdit.PerformClick()
+                                        dt.cmdSave.PerformClick()
                                         Dim nn As New QuaTrinhCongTacNuocNgoai : f.Controls.Add(nn) : nn.Load_CongTacNuocNgoai(id)
                                         Fire(nn, "cmdAdd_Click")
                                         nn.cmbQuoc_gia_cong_tac_NN.SelectedIndex = 0
@@ -279,9 +321,11 @@ Public Class RecordTests
                                         Fire(sdh, "cmdSave_Click")
                                         f.Close()
                                     End Sub)
-        Assert.Equal({"Bạn đã thêm mới thành công!", "Bạn đã thêm mới thành công!", "Bạn đã cập nhật thông tin đề tài khoa học!",
+        Assert.Equal({"Bạn đã thêm mới thành công!", "Bạn đã thêm mới thành công!", "Quốc gia: Việt Nam", "Quốc gia: ", "Bạn đã chỉnh sửa thành công!",
+                      "Bạn đã thêm mới thành công!", "Bạn đã cập nhật thông tin đề tài khoa học!",
                       "Bạn đã cập nhật thành công thông tin công trình khoa học !", "Bạn đã thêm mới thành công!", "Bạn đã thêm mới thành công!",
                       "Bạn đã thêm mới thành công!"}, msgs.ToArray())
+        Assert.Equal(0, CInt(Db.Scalar("SELECT ID_quoc_gia_dao_tao FROM hrDaoTaoChuyenMon WHERE ID_can_bo = @ID AND Chuyen_nganh_dao_tao = 'Toán học'", Db.P("@ID", id))))
         For Each t As String In {"hrDaoTaoChuyenMon", "hrCongTacNuocNgoai", "hrDeTaiNghienCuuKhoaHoc", "hrCongTrinhKhoaHoc", "hrDaiBieuQHHDND", "hrChucVuDangDoan", "hrCongTacSauDaiHoc"}
             Assert.True(CLng(Db.Scalar("SELECT COUNT(*) FROM " & t & " WHERE ID_can_bo = @ID", Db.P("@ID", id))) >= 1, t)
         Next
