@@ -319,6 +319,9 @@ Public Class Quyet_Dinh
                         If objQuyetDinh.Den_ngay <> Nothing Then dtpDen_ngay.Checked = True : dtpDen_ngay.Value = objQuyetDinh.Den_ngay
                         txtDon_vi_quyet_dinh.Text = objQuyetDinh.Don_vi_quyet_dinh
                         txtGhi_chu.Text = objQuyetDinh.Ghi_chu
+                        ' Mono's combo given a value no item holds (0), from an item other than its first, shows its first: cleared first, it stays empty.
+                        cmbPhong_ban_cu.SelectedIndex = -1 : cmbPhong_ban_moi.SelectedIndex = -1
+                        cmbTrang_thai_lam_viec_cu.SelectedIndex = -1 : cmbTrang_thai_lam_viec_moi.SelectedIndex = -1
                         cmbPhong_ban_cu.SelectedValue = objQuyetDinh.ID_phong_ban_cu
                         cmbPhong_ban_moi.SelectedValue = objQuyetDinh.ID_phong_ban_moi
                         cmbTrang_thai_lam_viec_cu.SelectedValue = objQuyetDinh.ID_trang_thai_lam_viec_cu
@@ -383,6 +386,8 @@ Public Class Quyet_Dinh
                         If objQuyetDinh.Den_ngay <> Nothing Then dtpDen_ngay.Checked = True : dtpDen_ngay.Value = objQuyetDinh.Den_ngay
                         txtDon_vi_quyet_dinh.Text = objQuyetDinh.Don_vi_quyet_dinh
                         txtGhi_chu.Text = objQuyetDinh.Ghi_chu
+                        cmbPhong_ban_cu.SelectedIndex = -1 : cmbPhong_ban_moi.SelectedIndex = -1
+                        cmbTrang_thai_lam_viec_cu.SelectedIndex = -1 : cmbTrang_thai_lam_viec_moi.SelectedIndex = -1
                         cmbPhong_ban_cu.SelectedValue = objQuyetDinh.ID_phong_ban_cu
                         cmbPhong_ban_moi.SelectedValue = objQuyetDinh.ID_phong_ban_moi
                         cmbTrang_thai_lam_viec_cu.SelectedValue = objQuyetDinh.ID_trang_thai_lam_viec_cu

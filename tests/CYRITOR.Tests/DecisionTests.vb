@@ -47,6 +47,18 @@ Public Class DecisionTests
                                              c.dtpNgay_quyet_dinh.Value = New Date(2025, 10, 1)
                                              c.txtNoi_dung_quyet_dinh.Text = "Chuyển công tác"
                                              c.cmdSave.PerformClick()
+                                             ' The transfer clicked after the return shows no new status; Sửa, Lưu keeps the person's status.
+                                             UserInput.ClickCell(c.grdViewQuyetDinh, "So_quyet_dinh", RecordTests.RowOf(c.grdViewQuyetDinh, "So_quyet_dinh", "QDA/QĐ-TL"))
+                                             UserInput.ClickCell(c.grdViewQuyetDinh, "So_quyet_dinh", RecordTests.RowOf(c.grdViewQuyetDinh, "So_quyet_dinh", "QDA/QĐ-TC"))
+                                             Assert.Equal("", c.cmbTrang_thai_lam_viec_moi.Text)
+                                             c.cmdEdit.PerformClick()
+                                             c.cmdSave.PerformClick()
+                                             ' The return clicked after the transfer shows no new department; Sửa, Lưu keeps the person's department.
+                                             UserInput.ClickCell(c.grdViewQuyetDinh, "So_quyet_dinh", RecordTests.RowOf(c.grdViewQuyetDinh, "So_quyet_dinh", "QDA/QĐ-TC"))
+                                             UserInput.ClickCell(c.grdViewQuyetDinh, "So_quyet_dinh", RecordTests.RowOf(c.grdViewQuyetDinh, "So_quyet_dinh", "QDA/QĐ-TL"))
+                                             Assert.Equal("", c.cmbPhong_ban_moi.Text)
+                                             c.cmdEdit.PerformClick()
+                                             c.cmdSave.PerformClick()
                                          End Sub)
         Assert.Contains("Bạn đã thêm mới thành công!", msgs)
         Dim q = Db.Table("SELECT Loai_quyet_dinh, ID_phong_ban_cu, ID_phong_ban_moi, Ngay_quyet_dinh FROM hrQuyetDinh WHERE ID_can_bo = @ID AND Loai_quyet_dinh = 4", Db.P("@ID", id))
@@ -54,7 +66,7 @@ Public Class DecisionTests
         Assert.Equal(4, CInt(q.Rows(0)("Loai_quyet_dinh")))
         Assert.Equal(9612, CInt(q.Rows(0)("ID_phong_ban_moi")))
         Assert.Equal(9612, CInt(Db.Scalar("SELECT ID_phong_ban FROM hrHoSoChinh WHERE ID_can_bo = @ID", Db.P("@ID", id))))
-        ' The transfer, its new status left empty, leaves the person's status as it was.
+        ' The transfer, its new status left empty, and the two edits leave the person's status as it was.
         Assert.Equal(1, CInt(Db.Scalar("SELECT ID_trang_thai_lam_viec FROM hrHoSoChinh WHERE ID_can_bo = @ID", Db.P("@ID", id))))
     End Sub
 

@@ -7,7 +7,7 @@ Public Class RecordTests
     End Sub
 
     ''' <summary>The index of the row of grd whose cell in Column shows Text.</summary>
-    Private Shared Function RowOf(ByVal grd As DataGridView, ByVal Column As String, ByVal Text As String) As Integer
+    Friend Shared Function RowOf(ByVal grd As DataGridView, ByVal Column As String, ByVal Text As String) As Integer
         Return grd.Rows.Cast(Of DataGridViewRow)().First(Function(r) r.Cells(Column).FormattedValue.ToString = Text).Index
     End Function
 
