@@ -24,8 +24,8 @@ Public Class ThongTinChinh
     Dim mHoSoChinh As New ThienAn.Entity.Entity.HoSoChinh
     ''' <summary>
     ''' Stays False while the lists and stored values are being filled, so the province and district
-    ''' handlers ignore those programmatic changes. It is set True at the end of Load_ThongTinChinh,
-    ''' and nothing in this class sets it back.
+    ''' handlers ignore those programmatic changes. Load_ThongTinChinh sets it False when it starts and
+    ''' True at its end.
     ''' </summary>
     Dim Loader As Boolean = False
 
@@ -185,6 +185,7 @@ Public Class ThongTinChinh
     ''' </summary>
     Public Sub Load_ThongTinChinh(ByVal ID_can_bo As Integer)
         Try
+            Loader = False
             SetQuyenTruyCap(cmdSave, Nothing, Nothing, cmdDelete)
             Dim objHoSoChinh As New HoSoChinh_BLL
             Dim dtHoSoChinh As System.Data.DataTable = objHoSoChinh.Load_HoSoChinh(ID_can_bo)

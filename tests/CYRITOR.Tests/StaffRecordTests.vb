@@ -63,20 +63,30 @@ Public Class StaffRecordTests
         Assert.Equal(0L, CLng(Db.Scalar("SELECT COUNT(*) FROM hrLichSuBanThan WHERE ID_can_bo = @ID", Db.P("@ID", id))))
     End Sub
 
-    ''' <summary>Item 3: the main data of a person saved as loaded keeps the birth date and the ID card's date.</summary>
+    ''' <summary>Item 3: the main data of a person saved as loaded keeps the birth date and the ID card's date; picked in Danh sách nhân sự (4203) after another person, and saved, it keeps its birthplace district.</summary>
     <Fact>
     Public Sub MainDataSavedAsLoadedKeepsItsDates()
         Dim id As Integer = HrTestData.CanBo("TC6S01", "Vũ Văn Chính", New Date(1979, 11, 30), 0)
-        Db.Exec("UPDATE hrHoSoChinh SET So_CMND = '012345678', Ngay_cap_CMND = '2010-04-05' WHERE ID_can_bo = @ID", Db.P("@ID", id))
+        Db.Exec("UPDATE hrHoSoChinh SET So_CMND = '012345678', Ngay_cap_CMND = '2010-04-05', ID_tinh_noi_sinh = 2, ID_huyen_noi_sinh = 2 WHERE ID_can_bo = @ID", Db.P("@ID", id))
+        Db.Exec("UPDATE hrHoSoChinh SET ID_tinh_noi_sinh = 1, ID_huyen_noi_sinh = 1 WHERE ID_can_bo = @ID", Db.P("@ID", HrTestData.CanBo("TC6S02", "Vũ Thị Chính", New Date(1980, 1, 2), 1)))
         Dim msgs = DossierTests.Run(Sub(d)
                                         Dim frm = Dossier(id, Function(f) f.Tab2ThongTinChinh)
                                         frm.HoSoChinh.cmdSave.PerformClick()
                                         frm.Close()
+                                        Dim ds As New frmDanhSachNhanSu
+                                        ds.Show()
+                                        ChonNguoi(ds, "TC6S02")
+                                        ChonNguoi(ds, "TC6S01")
+                                        Dim c As ThongTinChinh = CType(ds.TabQuaTrinh.TabPages(0).Controls(0), ThongTinChinh)
+                                        d.Messages.Add(c.cmbHuyen_noi_sinh.Text)
+                                        c.cmdSave.PerformClick()
+                                        ds.Close()
                                     End Sub)
-        Assert.Equal("Bạn đã cập nhật thành công thông tin nhân sự !", String.Join("|", msgs))
-        Dim r As DataRow = Db.Table("SELECT Ngay_sinh, Ngay_cap_CMND FROM hrHoSoChinh WHERE ID_can_bo = @ID", Db.P("@ID", id)).Rows(0)
+        Assert.Equal("Bạn đã cập nhật thành công thông tin nhân sự !|Quận 1|Bạn đã cập nhật thành công thông tin nhân sự !", String.Join("|", msgs))
+        Dim r As DataRow = Db.Table("SELECT Ngay_sinh, Ngay_cap_CMND, ID_huyen_noi_sinh FROM hrHoSoChinh WHERE ID_can_bo = @ID", Db.P("@ID", id)).Rows(0)
         Assert.Equal(New Date(1979, 11, 30), CDate(r("Ngay_sinh")).Date)
         Assert.Equal(New Date(2010, 4, 5), CDate(r("Ngay_cap_CMND")).Date)
+        Assert.Equal(2, CInt(r("ID_huyen_noi_sinh")))
     End Sub
 
     ''' <summary>Item 4: recruitment data saved, changed and saved again on one visit.</summary>
