@@ -271,6 +271,8 @@ Public Class QuaTrinhMienNhiemChucVu
 
                     mID_mien_nhiem_chuc_vu = objID_MienNhiemChucVu_.ID_mien_nhiem_chuc_vu
                     mSo_quyet_dinh_mien_nhiem = objID_MienNhiemChucVu_.So_quyet_dinh_mien_nhiem
+                    ' Mono's combo given an appointment no item holds, from an item other than its first, shows its first: cleared first, it stays empty.
+                    cmbChuc_vu.SelectedIndex = -1
                     cmbChuc_vu.SelectedValue = objID_MienNhiemChucVu_.ID_bo_nhiem_chuc_vu
                     cmbHinh_thuc_mien_nhiem.SelectedIndex = objID_MienNhiemChucVu_.Hinh_thuc_mien_nhiem
                     txtSo_quyet_dinh_mien_nhiem.Text = objID_MienNhiemChucVu_.So_quyet_dinh_mien_nhiem

@@ -61,12 +61,19 @@ Public Class JobTests
         Assert.Equal("Kho hồ sơ A", Db.Scalar("SELECT Ten_kho FROM hrThongTinLuuTru WHERE ID_can_bo = @ID", Db.P("@ID", id)).ToString)
     End Sub
 
-    ''' <summary>The appointments window of the staff menu: the person picked in its list, a removal from his post in its second tab.</summary>
+    ''' <summary>The appointments window of the staff menu: the person picked in its list, a removal from his post in its second tab;
+    ''' a removal whose appointment was deleted in the first tab shows no post, and Sửa, Lưu rewrites no other removal.</summary>
     <Fact>
     Public Sub RemovalFromPostInTheAppointmentsWindow()
         Dim id As Integer = DossierTests.Prepare()
         Db.Exec("INSERT INTO hrChucVu (ID_chuc_vu, Ten_chuc_vu) VALUES (9692, 'Trưởng bộ môn 6d') ON CONFLICT DO NOTHING")
         Dim idBoNhiem As Integer = CInt(Db.Scalar("INSERT INTO hrBoNhiemChucVu (ID_can_bo, ID_chuc_vu, Tu_ngay_bo_nhiem, Trang_thai_hieu_luc) VALUES (@ID, 9692, '2020-01-01', 1) RETURNING ID_bo_nhiem_chuc_vu", Db.P("@ID", id)))
+        ' Two later appointments, each with a removal; the last appointment is deleted in the window's first tab.
+        Db.Exec("INSERT INTO hrChucVu (ID_chuc_vu, Ten_chuc_vu) VALUES (9693, 'Phó trưởng bộ môn 6d') ON CONFLICT DO NOTHING")
+        Dim idKhac As Integer = CInt(Db.Scalar("INSERT INTO hrBoNhiemChucVu (ID_can_bo, ID_chuc_vu, Tu_ngay_bo_nhiem, So_quyet_dinh_bo_nhiem) VALUES (@ID, 9693, '2022-01-01', 'BN/6d-2') RETURNING ID_bo_nhiem_chuc_vu", Db.P("@ID", id)))
+        Dim idXoa As Integer = CInt(Db.Scalar("INSERT INTO hrBoNhiemChucVu (ID_can_bo, ID_chuc_vu, Tu_ngay_bo_nhiem, So_quyet_dinh_bo_nhiem) VALUES (@ID, 9692, '2023-01-01', 'BN/6d-3') RETURNING ID_bo_nhiem_chuc_vu", Db.P("@ID", id)))
+        Db.Exec("INSERT INTO hrMienNhiemChucVu (ID_can_bo, ID_bo_nhiem_chuc_vu, Hinh_thuc_mien_nhiem, So_quyet_dinh_mien_nhiem, Ly_do_mien_nhiem) VALUES (@ID, @K, '0', 'MN/6d-2', 'Từ chức'), (@ID, @X, '1', 'MN/6d-3', 'Sáp nhập')", _
+                Db.P("@ID", id), Db.P("@K", idKhac), Db.P("@X", idXoa))
         Dim msgs = DossierTests.Run(Sub(d)
                                         Dim frm As New frmQuanlyBonhiemChucvu
                                         frm.Show()
@@ -74,6 +81,9 @@ Public Class JobTests
                                         Dim grd As DataGridView = frm.DonViCanBo1.grdViewDanhSachNhanSu
                                         grd.CurrentCell = grd.Rows(0).Cells.Cast(Of DataGridViewCell).First(Function(c) c.Visible)
                                         Fire(frm.DonViCanBo1, "grdViewDanhSachNhanSu_CurrentCellChanged")
+                                        Dim cv As QuaTrinhChucVu = CType(frm.TabQuaTrinh.SelectedTab.Controls(0), QuaTrinhChucVu)
+                                        UserInput.ClickCell(cv.grdViewQuaTrinhChucVu, "Chon", RecordTests.RowOf(cv.grdViewQuaTrinhChucVu, "So_quyet_dinh_bo_nhiem", "BN/6d-3"))
+                                        cv.cmdDelete.PerformClick()
                                         frm.TabQuaTrinh.SelectedIndex = 1
                                         Dim mn As QuaTrinhMienNhiemChucVu = CType(frm.TabQuaTrinh.SelectedTab.Controls(0), QuaTrinhMienNhiemChucVu)
                                         Fire(mn, "cmdAdd_Click")
@@ -82,13 +92,25 @@ Public Class JobTests
                                         mn.txtSo_quyet_dinh_mien_nhiem.Text = "MN/6d"
                                         mn.txtLy_do_mien_nhiem.Text = "Chuyển công tác"
                                         Fire(mn, "cmdSave_Click")
+                                        Dim grd2 As DataGridView = mn.grdViewQuaTrinhMienNhiemChucVu
+                                        UserInput.ClickCell(grd2, "So_quyet_dinh_mien_nhiem", RecordTests.RowOf(grd2, "So_quyet_dinh_mien_nhiem", "MN/6d-2"))
+                                        d.Messages.Add("Chức vụ: " & mn.cmbChuc_vu.Text)
+                                        UserInput.ClickCell(grd2, "So_quyet_dinh_mien_nhiem", RecordTests.RowOf(grd2, "So_quyet_dinh_mien_nhiem", "MN/6d-3"))
+                                        d.Messages.Add("Chức vụ: " & mn.cmbChuc_vu.Text)
+                                        mn.cmdEdit.PerformClick()
+                                        mn.cmdSave.PerformClick()
                                         frm.Close()
                                     End Sub)
-        Assert.Equal({"Bạn đã thêm thành công!"}, msgs.ToArray())
+        ' An empty post box: the given Lưu refuses the removal.
+        Assert.Equal({"Bạn xóa thành công!", "Bạn đã thêm thành công!", "Chức vụ: Phó trưởng bộ môn 6d", "Chức vụ: ",
+                      "Hãy nhập lại các thông tin trong hộp có dấu đỏ bên cạnh"}, msgs.ToArray())
         Dim dr As DataRow = Db.Table("SELECT ID_can_bo, Hinh_thuc_mien_nhiem, So_quyet_dinh_mien_nhiem FROM hrMienNhiemChucVu WHERE ID_bo_nhiem_chuc_vu = @B", Db.P("@B", idBoNhiem)).Rows(0)
         Assert.Equal(id, CInt(dr("ID_can_bo")))
         Assert.Equal(1, CInt(dr("Hinh_thuc_mien_nhiem")))
         Assert.Equal("MN/6d", dr("So_quyet_dinh_mien_nhiem").ToString)
+        Assert.Equal("MN/6d-2|MN/6d-3", Db.Scalar("SELECT string_agg(So_quyet_dinh_mien_nhiem, '|' ORDER BY So_quyet_dinh_mien_nhiem) FROM hrMienNhiemChucVu WHERE ID_bo_nhiem_chuc_vu IN (@K, @X)", _
+                     Db.P("@K", idKhac), Db.P("@X", idXoa)).ToString)
+        Assert.Equal(0L, CLng(Db.Scalar("SELECT COUNT(*) FROM hrBoNhiemChucVu WHERE ID_bo_nhiem_chuc_vu = @X", Db.P("@X", idXoa))))
     End Sub
 
     <Fact>
