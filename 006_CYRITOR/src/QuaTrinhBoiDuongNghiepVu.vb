@@ -61,6 +61,8 @@ Public Class QuaTrinhBoiDuongNghiepVu
         If e.RowIndex < 0 Then Exit Sub
         Dim dr As DataRowView = CType(grdViewBoiDuong.Rows(e.RowIndex).DataBoundItem, DataRowView)
         txtTen_don_vi_boi_duong.Text = dr("Ten_don_vi_boi_duong").ToString
+        ' Mono's combo given a value no item holds, from an item other than its first, shows its first: cleared first, it stays empty.
+        cmbLoai_boi_duong.SelectedIndex = -1
         cmbLoai_boi_duong.SelectedValue = dr("ID_loai_boi_duong")
         txtTu_thang_nam_boi_duong.Text = dr("Tu_thang_nam_boi_duong").ToString
         txtDen_thang_nam_boi_duong.Text = dr("Den_thang_nam_boi_duong").ToString

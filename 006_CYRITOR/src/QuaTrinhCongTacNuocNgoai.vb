@@ -312,6 +312,8 @@ Public Class QuaTrinhCongTacNuocNgoai
                             dtpDen_ngay_cong_tac_NN.Value = objCongTacNuocNgoai.Den_ngay_cong_tac_NN
                         End If
                         If objCongTacNuocNgoai.ID_quoc_gia_cong_tac_NN >= 0 Then
+                            ' Mono's combo given a value no item holds, from an item other than its first, shows its first: cleared first, it stays empty.
+                            cmbQuoc_gia_cong_tac_NN.SelectedIndex = -1
                             cmbQuoc_gia_cong_tac_NN.SelectedValue = objCongTacNuocNgoai.ID_quoc_gia_cong_tac_NN
                         End If
                         txtLy_do_cong_tac_NN.Text = objCongTacNuocNgoai.Ly_do_cong_tac_NN

@@ -296,6 +296,8 @@ Public Class QuaTrinhDangDoan
                 Else : Me.rdDang.Checked = False : Me.rdDoan.Checked = True
                 End If
                 Me.txtCo_quan_don_vi_dang_doan.Text = .Co_quan_don_vi_dang_doan
+                ' Mono's combo given a value no item holds, from an item other than its first, shows its first: cleared first, it stays empty.
+                Me.cmbChuc_vu_dang_doan.SelectedIndex = -1
                 Me.cmbChuc_vu_dang_doan.SelectedValue = .ID_chuc_vu_dang
                 Me.txtGhi_chu.Text = .Ghi_chu_dang_doan
             End With

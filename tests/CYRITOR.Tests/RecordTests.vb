@@ -330,4 +330,51 @@ Public Class RecordTests
             Assert.True(CLng(Db.Scalar("SELECT COUNT(*) FROM " & t & " WHERE ID_can_bo = @ID", Db.P("@ID", id))) >= 1, t)
         Next
     End Sub
+
+    ''' <summary>
+    ''' Rows the import stores with 0 for an item it could not read (work abroad's country, Party post, training course's
+    ''' type), each clicked after a row whose item is not its list's first: the box is empty, so Sửa, Lưu (Ghi on Bồi dưỡng)
+    ''' is refused, and no row is given the list's first item.
+    ''' </summary>
+    <Fact>
+    Public Sub ImportedRowsWithoutACatalogueItemShowNoneAndAreNotGivenOne()
+        DossierTests.Prepare()
+        Dim id As Integer = DossierTests.IdOf("HS6A02")
+        ' Việt Nam (the list's first is Lào), Đảng viên (Bí thư), Tin học (Ngoại ngữ); then 0.
+        Db.Exec("INSERT INTO hrCongTacNuocNgoai (ID_can_bo, ID_quoc_gia_cong_tac_NN, Tu_ngay_cong_tac_NN, Den_ngay_cong_tac_NN, Ly_do_cong_tac_NN) " & _
+                "VALUES (@ID, @A, '2015-01-01', '2015-02-01', 'có'), (@ID, @Z, '2016-01-01', '2016-02-01', 'không')", Db.P("@ID", id), Db.P("@A", 1), Db.P("@Z", 0))
+        Db.Exec("INSERT INTO hrChucVuDangDoan (ID_can_bo, ID_chuc_vu_dang, Tu_ngay_dang_doan, Co_quan_don_vi_dang_doan, Loai_dam_nhiem_dang_doan) " & _
+                "VALUES (@ID, @A, '2010-01-01', 'có', 1), (@ID, @Z, '2012-01-01', 'không', 1)", Db.P("@ID", id), Db.P("@A", 2), Db.P("@Z", 0))
+        Db.Exec("INSERT INTO hrDaoTaoBoiDuong (ID_can_bo, ID_loai_boi_duong, Ten_don_vi_boi_duong, Tu_thang_nam_boi_duong) " & _
+                "VALUES (@ID, @A, 'có', '01/2010'), (@ID, @Z, 'không', '01/2012')", Db.P("@ID", id), Db.P("@A", 2), Db.P("@Z", 0))
+        Dim msgs = DossierTests.Run(Sub(d)
+                                        Dim f As New Form
+                                        f.Show()
+                                        ' The row with an item clicked, then the one without: what each box shows.
+                                        Dim click = Sub(g As DataGridView, col As String, cmb As ComboBox)
+                                                        For Each t As String In {"có", "không"}
+                                                            UserInput.ClickCell(g, col, RowOf(g, col, t))
+                                                            d.Messages.Add(t & ": " & cmb.Text)
+                                                        Next
+                                                    End Sub
+                                        Dim nn As New QuaTrinhCongTacNuocNgoai : f.Controls.Add(nn) : nn.Load_CongTacNuocNgoai(id)
+                                        click(nn.grdViewQuaTrinhCongTacNuocNgoai, "Ly_do_cong_tac_NN", nn.cmbQuoc_gia_cong_tac_NN)
+                                        nn.cmdEdit.PerformClick()
+                                        nn.cmdSave.PerformClick()
+                                        Dim dd As New QuaTrinhDangDoan : f.Controls.Add(dd) : dd.Load_QuaTrinhDangDoan(id)
+                                        click(dd.grdViewQuaTrinhDangDoan, "Co_quan_don_vi_dang_doan", dd.cmbChuc_vu_dang_doan)
+                                        dd.cmdEdit.PerformClick()
+                                        dd.cmdSave.PerformClick()
+                                        Dim bd As New QuaTrinhBoiDuongNghiepVu : f.Controls.Add(bd) : bd.Load_QuaTrinhBoiDuongNghiepVu(id)
+                                        click(bd.grdViewBoiDuong, "Ten_don_vi_boi_duong", bd.cmbLoai_boi_duong)
+                                        bd.cmdSave.PerformClick()
+                                        f.Close()
+                                    End Sub)
+        Dim refused As String = "Hãy nhập lại các thông tin trong hộp có dấu đỏ bên cạnh"
+        Assert.Equal({"có: Việt Nam", "không: ", refused, "có: Đảng viên", "không: ", refused, "có: Tin học", "không: ", refused}, msgs.ToArray())
+        ' Each tab keeps its two rows, the second still without an item.
+        For Each t As String() In {({"hrCongTacNuocNgoai", "ID_quoc_gia_cong_tac_NN", "1"}), ({"hrChucVuDangDoan", "ID_chuc_vu_dang", "2"}), ({"hrDaoTaoBoiDuong", "ID_loai_boi_duong", "2"})}
+            Assert.Equal({t(2), "0"}, Db.Table("SELECT " & t(1) & " FROM " & t(0) & " WHERE ID_can_bo = @ID ORDER BY 1 DESC", Db.P("@ID", id)).Rows.Cast(Of DataRow).Select(Function(r) r(0).ToString).ToArray())
+        Next
+    End Sub
 End Class
