@@ -48,14 +48,14 @@ Public Class DecisionTests
                                              c.txtNoi_dung_quyet_dinh.Text = "Chuyển công tác"
                                              c.cmdSave.PerformClick()
                                              ' The transfer clicked after the return shows no new status; Sửa, Lưu keeps the person's status.
-                                             UserInput.ClickCell(c.grdViewQuyetDinh, "So_quyet_dinh", RecordTests.RowOf(c.grdViewQuyetDinh, "So_quyet_dinh", "QDA/QĐ-TL"))
-                                             UserInput.ClickCell(c.grdViewQuyetDinh, "So_quyet_dinh", RecordTests.RowOf(c.grdViewQuyetDinh, "So_quyet_dinh", "QDA/QĐ-TC"))
+                                             UserInput.ClickCell(c.grdViewQuyetDinh, "So_quyet_dinh", "QDA/QĐ-TL")
+                                             UserInput.ClickCell(c.grdViewQuyetDinh, "So_quyet_dinh", "QDA/QĐ-TC")
                                              Assert.Equal("", c.cmbTrang_thai_lam_viec_moi.Text)
                                              c.cmdEdit.PerformClick()
                                              c.cmdSave.PerformClick()
                                              ' The return clicked after the transfer shows no new department; Sửa, Lưu keeps the person's department.
-                                             UserInput.ClickCell(c.grdViewQuyetDinh, "So_quyet_dinh", RecordTests.RowOf(c.grdViewQuyetDinh, "So_quyet_dinh", "QDA/QĐ-TC"))
-                                             UserInput.ClickCell(c.grdViewQuyetDinh, "So_quyet_dinh", RecordTests.RowOf(c.grdViewQuyetDinh, "So_quyet_dinh", "QDA/QĐ-TL"))
+                                             UserInput.ClickCell(c.grdViewQuyetDinh, "So_quyet_dinh", "QDA/QĐ-TC")
+                                             UserInput.ClickCell(c.grdViewQuyetDinh, "So_quyet_dinh", "QDA/QĐ-TL")
                                              Assert.Equal("", c.cmbPhong_ban_moi.Text)
                                              c.cmdEdit.PerformClick()
                                              c.cmdSave.PerformClick()

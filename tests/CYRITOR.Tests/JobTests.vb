@@ -82,7 +82,7 @@ Public Class JobTests
                                         grd.CurrentCell = grd.Rows(0).Cells.Cast(Of DataGridViewCell).First(Function(c) c.Visible)
                                         Fire(frm.DonViCanBo1, "grdViewDanhSachNhanSu_CurrentCellChanged")
                                         Dim cv As QuaTrinhChucVu = CType(frm.TabQuaTrinh.SelectedTab.Controls(0), QuaTrinhChucVu)
-                                        UserInput.ClickCell(cv.grdViewQuaTrinhChucVu, "Chon", RecordTests.RowOf(cv.grdViewQuaTrinhChucVu, "So_quyet_dinh_bo_nhiem", "BN/6d-3"))
+                                        UserInput.ClickCell(cv.grdViewQuaTrinhChucVu, "Chon", UserInput.RowOf(cv.grdViewQuaTrinhChucVu, "So_quyet_dinh_bo_nhiem", "BN/6d-3"))
                                         cv.cmdDelete.PerformClick()
                                         frm.TabQuaTrinh.SelectedIndex = 1
                                         Dim mn As QuaTrinhMienNhiemChucVu = CType(frm.TabQuaTrinh.SelectedTab.Controls(0), QuaTrinhMienNhiemChucVu)
@@ -93,9 +93,9 @@ Public Class JobTests
                                         mn.txtLy_do_mien_nhiem.Text = "Chuyển công tác"
                                         Fire(mn, "cmdSave_Click")
                                         Dim grd2 As DataGridView = mn.grdViewQuaTrinhMienNhiemChucVu
-                                        UserInput.ClickCell(grd2, "So_quyet_dinh_mien_nhiem", RecordTests.RowOf(grd2, "So_quyet_dinh_mien_nhiem", "MN/6d-2"))
+                                        UserInput.ClickCell(grd2, "So_quyet_dinh_mien_nhiem", "MN/6d-2")
                                         d.Messages.Add("Chức vụ: " & mn.cmbChuc_vu.Text)
-                                        UserInput.ClickCell(grd2, "So_quyet_dinh_mien_nhiem", RecordTests.RowOf(grd2, "So_quyet_dinh_mien_nhiem", "MN/6d-3"))
+                                        UserInput.ClickCell(grd2, "So_quyet_dinh_mien_nhiem", "MN/6d-3")
                                         d.Messages.Add("Chức vụ: " & mn.cmbChuc_vu.Text)
                                         mn.cmdEdit.PerformClick()
                                         mn.cmdSave.PerformClick()

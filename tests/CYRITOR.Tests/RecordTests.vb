@@ -6,11 +6,6 @@ Public Class RecordTests
             .Invoke(target, New Object() {Nothing, If(e, EventArgs.Empty)})
     End Sub
 
-    ''' <summary>The index of the row of grd whose cell in Column shows Text.</summary>
-    Friend Shared Function RowOf(ByVal grd As DataGridView, ByVal Column As String, ByVal Text As String) As Integer
-        Return grd.Rows.Cast(Of DataGridViewRow)().First(Function(r) r.Cells(Column).FormattedValue.ToString = Text).Index
-    End Function
-
     <Fact>
     Public Sub MainDataIsSavedFromTheDossier()
         DossierTests.Prepare()
@@ -203,9 +198,9 @@ Public Class RecordTests
                                         cv.txtSo_quyet_dinh_bo_nhiem.Text = "BN-6A/2021"
                                         cv.chkKiem_nhiem.Checked = True
                                         Fire(cv, "cmdSave_Click")
-                                        UserInput.ClickCell(cv.grdViewQuaTrinhChucVu, "So_quyet_dinh_bo_nhiem", RowOf(cv.grdViewQuaTrinhChucVu, "So_quyet_dinh_bo_nhiem", "BN-6A/2021"))
+                                        UserInput.ClickCell(cv.grdViewQuaTrinhChucVu, "So_quyet_dinh_bo_nhiem", "BN-6A/2021")
                                         d.Messages.Add("Phòng ban: " & cv.cmbPhongBanChucVu.Text)
-                                        UserInput.ClickCell(cv.grdViewQuaTrinhChucVu, "So_quyet_dinh_bo_nhiem", RowOf(cv.grdViewQuaTrinhChucVu, "So_quyet_dinh_bo_nhiem", "BN-6A/2020"))
+                                        UserInput.ClickCell(cv.grdViewQuaTrinhChucVu, "So_quyet_dinh_bo_nhiem", "BN-6A/2020")
                                         d.Messages.Add("Phòng ban: " & cv.cmbPhongBanChucVu.Text)
                                         cv.cmdEdit.PerformClick()
                                         cv.cmdSave.PerformClick()
@@ -278,9 +273,9 @@ Public Class RecordTests
                                         dt.txtTu_thang_nam_dao_tao.Text = "09/2004"
                                         dt.txtDen_thang_nam_dao_tao.Text = "06/2006"
                                         Fire(dt, "cmdSave_Click")
-                                        UserInput.ClickCell(dt.grdViewQuaTrinhDaoTaoChuyenMon, "Chuyen_nganh_dao_tao", RowOf(dt.grdViewQuaTrinhDaoTaoChuyenMon, "Chuyen_nganh_dao_tao", "Vật lý"))
+                                        UserInput.ClickCell(dt.grdViewQuaTrinhDaoTaoChuyenMon, "Chuyen_nganh_dao_tao", "Vật lý")
                                         d.Messages.Add("Quốc gia: " & dt.cmbQuoc_gia_dao_tao.Text)
-                                        UserInput.ClickCell(dt.grdViewQuaTrinhDaoTaoChuyenMon, "Chuyen_nganh_dao_tao", RowOf(dt.grdViewQuaTrinhDaoTaoChuyenMon, "Chuyen_nganh_dao_tao", "Toán học"))
+                                        UserInput.ClickCell(dt.grdViewQuaTrinhDaoTaoChuyenMon, "Chuyen_nganh_dao_tao", "Toán học")
                                         d.Messages.Add("Quốc gia: " & dt.cmbQuoc_gia_dao_tao.Text)
                                         dt.cmdEdit.PerformClick()
                                         dt.cmdSave.PerformClick()
@@ -353,7 +348,7 @@ Public Class RecordTests
                                         ' The row with an item clicked, then the one without: what each box shows.
                                         Dim click = Sub(g As DataGridView, col As String, cmb As ComboBox)
                                                         For Each t As String In {"có", "không"}
-                                                            UserInput.ClickCell(g, col, RowOf(g, col, t))
+                                                            UserInput.ClickCell(g, col, t)
                                                             d.Messages.Add(t & ": " & cmb.Text)
                                                         Next
                                                     End Sub

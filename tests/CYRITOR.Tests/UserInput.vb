@@ -23,6 +23,16 @@ Public NotInheritable Class UserInput
         Click(grd, New Point(r.X + r.Width \ 2, r.Y + r.Height \ 2))
     End Sub
 
+    ''' <summary>Clicks the cell in Column of the row whose cell in that column shows Text.</summary>
+    Public Shared Sub ClickCell(ByVal grd As DataGridView, ByVal Column As String, ByVal Text As String)
+        ClickCell(grd, Column, RowOf(grd, Column, Text))
+    End Sub
+
+    ''' <summary>The index of the row of grd whose cell in Column shows Text.</summary>
+    Public Shared Function RowOf(ByVal grd As DataGridView, ByVal Column As String, ByVal Text As String) As Integer
+        Return grd.Rows.Cast(Of DataGridViewRow)().First(Function(r) r.Cells(Column).FormattedValue.ToString = Text).Index
+    End Function
+
     Public Shared Sub ClickTab(ByVal tc As TabControl, ByVal Page As TabPage)
         Dim r As Rectangle = tc.GetTabRect(tc.TabPages.IndexOf(Page))
         Click(tc, New Point(r.X + r.Width \ 2, r.Y + r.Height \ 2))
