@@ -62,7 +62,7 @@ Public Class HopDong
                 objBienCheHopDong_ET = Converting(view(0).Row)
                 cmbLoai_hop_dong.SelectedValue = objBienCheHopDong_ET.ID_loai_hop_dong
                 ' A date equal to Nothing (the type's default) means no date was stored. In that
-                ' case the picker is neither set nor unchecked here.
+                ' case the picker stays as the clear above left it, unticked.
                 If objBienCheHopDong_ET.Ngay_bat_dau_hop_dong <> Nothing Then
                     dtpNgay_bat_dau_hop_dong.Value = objBienCheHopDong_ET.Ngay_bat_dau_hop_dong
                     dtpNgay_bat_dau_hop_dong.Checked = True
@@ -231,10 +231,14 @@ Public Class HopDong
                         If objBienCheHopDong_ET.Ngay_bat_dau_hop_dong <> Nothing Then
                             dtpNgay_bat_dau_hop_dong.Value = objBienCheHopDong_ET.Ngay_bat_dau_hop_dong
                             dtpNgay_bat_dau_hop_dong.Checked = True
+                        Else
+                            dtpNgay_bat_dau_hop_dong.Checked = False
                         End If
                         If objBienCheHopDong_ET.Ngay_ket_thuc_hop_dong <> Nothing Then
                             dtpNgay_ket_thuc_hop_dong.Value = objBienCheHopDong_ET.Ngay_ket_thuc_hop_dong
                             dtpNgay_ket_thuc_hop_dong.Checked = True
+                        Else
+                            dtpNgay_ket_thuc_hop_dong.Checked = False
                         End If
                         If objBienCheHopDong_ET.Thoi_han_hop_dong = 0 Then
                             txtThoi_han_hop_dong.Text = ""
@@ -245,6 +249,8 @@ Public Class HopDong
                         If objBienCheHopDong_ET.Ngay_quyet_dinh_hop_dong <> Nothing Then
                             dtpNgay_quyet_dinh_hop_dong.Value = objBienCheHopDong_ET.Ngay_quyet_dinh_hop_dong
                             dtpNgay_quyet_dinh_hop_dong.Checked = True
+                        Else
+                            dtpNgay_quyet_dinh_hop_dong.Checked = False
                         End If
                         txtCo_quan_quyet_dinh_hop_dong.Text = objBienCheHopDong_ET.Co_quan_quyet_dinh_hop_dong
                         chkHieu_luc_hop_dong.Checked = objBienCheHopDong_ET.Hieu_luc_hop_dong
@@ -514,10 +520,14 @@ Public Class HopDong
                         If objBienCheHopDong_ET.Ngay_bat_dau_hop_dong <> Nothing Then
                             dtpNgay_bat_dau_hop_dong.Value = objBienCheHopDong_ET.Ngay_bat_dau_hop_dong
                             dtpNgay_bat_dau_hop_dong.Checked = True
+                        Else
+                            dtpNgay_bat_dau_hop_dong.Checked = False
                         End If
                         If objBienCheHopDong_ET.Ngay_ket_thuc_hop_dong <> Nothing Then
                             dtpNgay_ket_thuc_hop_dong.Value = objBienCheHopDong_ET.Ngay_ket_thuc_hop_dong
                             dtpNgay_ket_thuc_hop_dong.Checked = True
+                        Else
+                            dtpNgay_ket_thuc_hop_dong.Checked = False
                         End If
                         If objBienCheHopDong_ET.Thoi_han_hop_dong = 0 Then
                             txtThoi_han_hop_dong.Text = ""
@@ -528,6 +538,8 @@ Public Class HopDong
                         If objBienCheHopDong_ET.Ngay_quyet_dinh_hop_dong <> Nothing Then
                             dtpNgay_quyet_dinh_hop_dong.Value = objBienCheHopDong_ET.Ngay_quyet_dinh_hop_dong
                             dtpNgay_quyet_dinh_hop_dong.Checked = True
+                        Else
+                            dtpNgay_quyet_dinh_hop_dong.Checked = False
                         End If
                         txtCo_quan_quyet_dinh_hop_dong.Text = objBienCheHopDong_ET.Co_quan_quyet_dinh_hop_dong
                         chkHieu_luc_hop_dong.Checked = objBienCheHopDong_ET.Hieu_luc_hop_dong

@@ -206,15 +206,19 @@ Partial Public Class LuongVaPhuCap
             mBac_luong = Luong.Bac_luong
             txtHe_so_luong.Text = Luong.He_so_luong
             cmbNgach_luong.SelectedValue = Luong.ID_ngach_luong
-            ' A Date equal to Nothing is the minimum date. In that case the picker keeps its
-            ' earlier value and checked state.
+            ' A Date equal to Nothing is the minimum date. In that case the picker is
+            ' unticked.
             If Luong.Ngay_huong_luong <> Nothing Then
                 dtpNgay_huong_luong.Value = Luong.Ngay_huong_luong
                 dtpNgay_huong_luong.Checked = True
+            Else
+                dtpNgay_huong_luong.Checked = False
             End If
             If Luong.Ngay_xet_luong_lan_sau <> Nothing Then
                 dtpNgay_xet_luong_lan_sau.Value = Luong.Ngay_xet_luong_lan_sau
                 dtpNgay_xet_luong_lan_sau.Checked = True
+            Else
+                dtpNgay_xet_luong_lan_sau.Checked = False
             End If
             ' A zero percent leaves whatever text the field already held.
             If Luong.Phan_tram_huong_luong > 0 Then
@@ -285,6 +289,8 @@ Partial Public Class LuongVaPhuCap
             If Not dv.Item(index)("Ngay_huong_phu_cap").ToString = "" AndAlso dv.Item(index)("Ngay_huong_phu_cap") <> Nothing Then
                 dtpNgay_huong_phu_cap.Value = CDate(dv.Item(index)("Ngay_huong_phu_cap"))
                 dtpNgay_huong_phu_cap.Checked = True
+            Else
+                dtpNgay_huong_phu_cap.Checked = False
             End If
         Catch ex As Exception
             Thongbao(ex.Message, MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
@@ -306,10 +312,14 @@ Partial Public Class LuongVaPhuCap
             If dv.Item(index)("Tu_ngay_phu_cap_qua_trinh").ToString <> "" AndAlso dv.Item(index)("Tu_ngay_phu_cap_qua_trinh") <> Nothing Then
                 dtpTu_ngay_phu_cap_qua_trinh.Value = dv.Item(index)("Tu_ngay_phu_cap_qua_trinh")
                 dtpTu_ngay_phu_cap_qua_trinh.Checked = True
+            Else
+                dtpTu_ngay_phu_cap_qua_trinh.Checked = False
             End If
             If dv.Item(index)("Den_ngay_phu_cap_qua_trinh").ToString <> "" AndAlso dv.Item(index)("Den_ngay_phu_cap_qua_trinh") <> Nothing Then
                 dtpDen_ngay_phu_cap_qua_trinh.Value = dv.Item(index)("Den_ngay_phu_cap_qua_trinh")
                 dtpDen_ngay_phu_cap_qua_trinh.Checked = True
+            Else
+                dtpDen_ngay_phu_cap_qua_trinh.Checked = False
             End If
 
             cmbLoai_phu_cap_qua_trinh.SelectedValue = dv.Item(index)("ID_Loai_phu_cap")

@@ -28,15 +28,19 @@ Partial Public Class LuongVaPhuCap
             ' order.
             mID_luong_qua_trinh = CType(dtvLuongQuaTrinh(intRow)("ID_luong_qua_trinh"), Integer)
 
-            ' DBNull.ToString() is "", so empty dates are skipped. A skipped picker keeps the
-            ' value and Checked state it had for the previously shown row.
+            ' DBNull.ToString() is "", so empty dates are skipped. A skipped picker is
+            ' unticked.
             If dtvLuongQuaTrinh(intRow)("Tu_ngay_luong_qua_trinh").ToString() <> "" AndAlso dtvLuongQuaTrinh(intRow)("Tu_ngay_luong_qua_trinh") <> Nothing Then
                 dtpTu_ngay_luong_qua_trinh.Value = dtvLuongQuaTrinh(intRow)("Tu_ngay_luong_qua_trinh")
                 dtpTu_ngay_luong_qua_trinh.Checked = True
+            Else
+                dtpTu_ngay_luong_qua_trinh.Checked = False
             End If
             If dtvLuongQuaTrinh(intRow)("Den_ngay_luong_qua_trinh").ToString() <> "" AndAlso dtvLuongQuaTrinh(intRow)("Den_ngay_luong_qua_trinh") <> Nothing Then
                 dtpDen_ngay_luong_qua_trinh.Value = dtvLuongQuaTrinh(intRow)("Den_ngay_luong_qua_trinh")
                 dtpDen_ngay_luong_qua_trinh.Checked = True
+            Else
+                dtpDen_ngay_luong_qua_trinh.Checked = False
             End If
 
             cmbNgach_luong_qua_trinh.SelectedValue = dtvLuongQuaTrinh(intRow)("ID_ngach_luong_qua_trinh")

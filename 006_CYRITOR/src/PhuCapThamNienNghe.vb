@@ -492,15 +492,19 @@ Public Class PhuCapThamNienNghe
                     ' mID_can_bo is replaced by the employee of the clicked row. That row belongs
                     ' to the list loaded for the current employee.
                     mID_can_bo = objPhuCapThamNien.ID_can_bo
-                    ' Blank dates come back from the conversion as Nothing. The pickers then keep
-                    ' their previous value rather than being set.
+                    ' Blank dates come back from the conversion as Nothing. The pickers are then
+                    ' unticked.
                     If objPhuCapThamNien.Tu_ngay_phu_cap_tham_nien_qua_trinh <> Nothing Then
                         dtpTu_ngay_phu_cap_qua_trinh.Checked = True
                         dtpTu_ngay_phu_cap_qua_trinh.Value = objPhuCapThamNien.Tu_ngay_phu_cap_tham_nien_qua_trinh
+                    Else
+                        dtpTu_ngay_phu_cap_qua_trinh.Checked = False
                     End If
                     If objPhuCapThamNien.Den_ngay_phu_cap_tham_nien_qua_trinh <> Nothing Then
                         dtpDen_ngay_phu_cap_qua_trinh.Checked = True
                         dtpDen_ngay_phu_cap_qua_trinh.Value = objPhuCapThamNien.Den_ngay_phu_cap_tham_nien_qua_trinh
+                    Else
+                        dtpDen_ngay_phu_cap_qua_trinh.Checked = False
                     End If
                     cmbChucDanhQuaTrinh.SelectedValue = objPhuCapThamNien.ID_chuc_danh
                     txtHe_so_phu_cap_qua_trinh.Text = objPhuCapThamNien.He_so_phu_cap_tham_nien_qua_trinh

@@ -415,6 +415,8 @@ Public Class QuaTrinhChucVu
                     If objBoNhiemChucVu.Tu_ngay_bo_nhiem <> Nothing Then
                         dtpTu_ngay_bo_nhiem.Checked = True
                         dtpTu_ngay_bo_nhiem.Value = objBoNhiemChucVu.Tu_ngay_bo_nhiem
+                    Else
+                        dtpTu_ngay_bo_nhiem.Checked = False
                     End If
                     ' A missing date unchecks the picker, meaning no date. Save then leaves the
                     ' field unset.

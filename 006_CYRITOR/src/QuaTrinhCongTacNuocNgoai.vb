@@ -302,14 +302,18 @@ Public Class QuaTrinhCongTacNuocNgoai
                         objCongTacNuocNgoai = Converting(dtvCongTacNuocNgoai_view(index).Row)
                         mID_cong_tac_NN = objCongTacNuocNgoai.ID_cong_tac_NN
                         ' Converting leaves a date at Nothing when its column is empty. In that
-                        ' case the picker is left as it was rather than cleared.
+                        ' case the picker is unticked.
                         If (objCongTacNuocNgoai.Tu_ngay_cong_tac_NN <> Nothing) Then
                             dtpTu_ngay_cong_tac_NN.Checked = True
                             dtpTu_ngay_cong_tac_NN.Value = objCongTacNuocNgoai.Tu_ngay_cong_tac_NN
+                        Else
+                            dtpTu_ngay_cong_tac_NN.Checked = False
                         End If
                         If (objCongTacNuocNgoai.Den_ngay_cong_tac_NN <> Nothing) Then
                             dtpDen_ngay_cong_tac_NN.Checked = True
                             dtpDen_ngay_cong_tac_NN.Value = objCongTacNuocNgoai.Den_ngay_cong_tac_NN
+                        Else
+                            dtpDen_ngay_cong_tac_NN.Checked = False
                         End If
                         If objCongTacNuocNgoai.ID_quoc_gia_cong_tac_NN >= 0 Then
                             ' Mono's combo given a value no item holds, from an item other than its first, shows its first: cleared first, it stays empty.

@@ -278,10 +278,14 @@ Public Class QuaTrinhDBQHHDND
                         If objDaiBieuQHHDND.Tu_ngay_dai_bieu_QH <> Nothing Then
                             dtpTu_ngay_dai_bieu_QH.Checked = True
                             dtpTu_ngay_dai_bieu_QH.Value = objDaiBieuQHHDND.Tu_ngay_dai_bieu_QH
+                        Else
+                            dtpTu_ngay_dai_bieu_QH.Checked = False
                         End If
                         If objDaiBieuQHHDND.Den_ngay_dai_bieu_QH <> Nothing Then
                             dtpDen_ngay_dai_bieu_QH.Checked = True
                             dtpDen_ngay_dai_bieu_QH.Value = objDaiBieuQHHDND.Den_ngay_dai_bieu_QH
+                        Else
+                            dtpDen_ngay_dai_bieu_QH.Checked = False
                         End If
                         ' True means a national assembly delegate and False a people's council
                         ' delegate, which matches the grid's "Đại biểu quốc hội" check column.

@@ -279,14 +279,18 @@ Public Class QuaTrinhDangDoan
                 ' Save.
                 mID_chuc_vu_dang_doan = .ID_chuc_vu_dang_doan
                 ' Nothing for a Date is DateTime.MinValue, so Compare is nonzero, and true, only
-                ' when the row had a start date; a row without one leaves the picker as it was.
+                ' when the row had a start date; a row without one unticks the picker.
                 If DateTime.Compare(.Tu_ngay_dang_doan, Nothing) Then
                     Me.dtpTu_ngay_dang_doan.Checked = True
                     Me.dtpTu_ngay_dang_doan.Value = .Tu_ngay_dang_doan
+                Else
+                    Me.dtpTu_ngay_dang_doan.Checked = False
                 End If
                 If DateTime.Compare(.Den_ngay_dang_doan, Nothing) Then
                     Me.dtpDen_ngay_dang_doan.Checked = True
                     Me.dtpDen_ngay_dang_doan.Value = .Den_ngay_dang_doan
+                Else
+                    Me.dtpDen_ngay_dang_doan.Checked = False
                 End If
                 If .Loai_dam_nhiem_dang_doan = True Then
                     'rdDang la 1

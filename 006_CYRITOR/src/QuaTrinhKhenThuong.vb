@@ -262,6 +262,8 @@ Public Class QuaTrinhKhenThuong
                             If objKhenThuong.Ngay_QD_khen_thuong <> Nothing Then
                                 dtpNgay_QD_khen_thuong.Checked = True
                                 dtpNgay_QD_khen_thuong.Value = objKhenThuong.Ngay_QD_khen_thuong
+                            Else
+                                dtpNgay_QD_khen_thuong.Checked = False
                             End If
                             ' Edit is refused until this is above 0, which only happens once a row
                             ' has been shown here.

@@ -327,6 +327,8 @@ Public Class QuaTrinhKyLuat
                 If objKyLuat.Ngay_QD_ky_luat <> Date.MinValue Then
                     dtpNgay_QD_ky_luat.Checked = True
                     dtpNgay_QD_ky_luat.Value = objKyLuat.Ngay_QD_ky_luat
+                Else
+                    dtpNgay_QD_ky_luat.Checked = False
                 End If
                 mID_ky_luat = objKyLuat.ID_ky_luat
                 mSo_quyet_dinh = objKyLuat.So_QD_ky_luat

@@ -315,8 +315,8 @@ Public Class Quyet_Dinh
                         ' order.
                         objQuyetDinh = Converting(dv_(iIndex).Row)
                         mID_quyet_dinh = objQuyetDinh.ID_quyet_dinh
-                        ' A blank date leaves the picker on the previous row's value.
-                        If objQuyetDinh.Den_ngay <> Nothing Then dtpDen_ngay.Checked = True : dtpDen_ngay.Value = objQuyetDinh.Den_ngay
+                        ' A blank date unticks the picker.
+                        If objQuyetDinh.Den_ngay <> Nothing Then dtpDen_ngay.Checked = True : dtpDen_ngay.Value = objQuyetDinh.Den_ngay Else dtpDen_ngay.Checked = False
                         txtDon_vi_quyet_dinh.Text = objQuyetDinh.Don_vi_quyet_dinh
                         txtGhi_chu.Text = objQuyetDinh.Ghi_chu
                         ' Mono's combo given a value no item holds (0), from an item other than its first, shows its first: cleared first, it stays empty.
@@ -329,11 +329,11 @@ Public Class Quyet_Dinh
                         ' Works only while the combo items keep the order the type codes were
                         ' saved with.
                         cmbLoai_quyet_dinh.SelectedIndex = objQuyetDinh.Loai_quyet_dinh
-                        If objQuyetDinh.Ngay_quyet_dinh <> Nothing Then dtpNgay_quyet_dinh.Checked = True : dtpNgay_quyet_dinh.Value = objQuyetDinh.Ngay_quyet_dinh
+                        If objQuyetDinh.Ngay_quyet_dinh <> Nothing Then dtpNgay_quyet_dinh.Checked = True : dtpNgay_quyet_dinh.Value = objQuyetDinh.Ngay_quyet_dinh Else dtpNgay_quyet_dinh.Checked = False
                         txtNguoi_ky_quyet_dinh.Text = objQuyetDinh.Nguoi_ky_quyet_dinh
                         txtNoi_dung_quyet_dinh.Text = objQuyetDinh.Noi_dung_quyet_dinh
                         txtSo_quyet_dinh.Text = objQuyetDinh.So_quyet_dinh
-                        If objQuyetDinh.Tu_ngay <> Nothing Then dtpTu_ngay.Checked = True : dtpTu_ngay.Value = objQuyetDinh.Tu_ngay
+                        If objQuyetDinh.Tu_ngay <> Nothing Then dtpTu_ngay.Checked = True : dtpTu_ngay.Value = objQuyetDinh.Tu_ngay Else dtpTu_ngay.Checked = False
                     End If
                 End If
             End If
@@ -383,7 +383,7 @@ Public Class Quyet_Dinh
                         Dim objQuyetDinh As New QuyetDinh
                         objQuyetDinh = Converting(dv_(iIndex).Row)
                         mID_quyet_dinh = objQuyetDinh.ID_quyet_dinh
-                        If objQuyetDinh.Den_ngay <> Nothing Then dtpDen_ngay.Checked = True : dtpDen_ngay.Value = objQuyetDinh.Den_ngay
+                        If objQuyetDinh.Den_ngay <> Nothing Then dtpDen_ngay.Checked = True : dtpDen_ngay.Value = objQuyetDinh.Den_ngay Else dtpDen_ngay.Checked = False
                         txtDon_vi_quyet_dinh.Text = objQuyetDinh.Don_vi_quyet_dinh
                         txtGhi_chu.Text = objQuyetDinh.Ghi_chu
                         cmbPhong_ban_cu.SelectedIndex = -1 : cmbPhong_ban_moi.SelectedIndex = -1
@@ -393,11 +393,11 @@ Public Class Quyet_Dinh
                         cmbTrang_thai_lam_viec_cu.SelectedValue = objQuyetDinh.ID_trang_thai_lam_viec_cu
                         cmbTrang_thai_lam_viec_moi.SelectedValue = objQuyetDinh.ID_trang_thai_lam_viec_moi
                         cmbLoai_quyet_dinh.SelectedIndex = objQuyetDinh.Loai_quyet_dinh
-                        If objQuyetDinh.Ngay_quyet_dinh <> Nothing Then dtpNgay_quyet_dinh.Checked = True : dtpNgay_quyet_dinh.Value = objQuyetDinh.Ngay_quyet_dinh
+                        If objQuyetDinh.Ngay_quyet_dinh <> Nothing Then dtpNgay_quyet_dinh.Checked = True : dtpNgay_quyet_dinh.Value = objQuyetDinh.Ngay_quyet_dinh Else dtpNgay_quyet_dinh.Checked = False
                         txtNguoi_ky_quyet_dinh.Text = objQuyetDinh.Nguoi_ky_quyet_dinh
                         txtNoi_dung_quyet_dinh.Text = objQuyetDinh.Noi_dung_quyet_dinh
                         txtSo_quyet_dinh.Text = objQuyetDinh.So_quyet_dinh
-                        If objQuyetDinh.Tu_ngay <> Nothing Then dtpTu_ngay.Checked = True : dtpTu_ngay.Value = objQuyetDinh.Tu_ngay
+                        If objQuyetDinh.Tu_ngay <> Nothing Then dtpTu_ngay.Checked = True : dtpTu_ngay.Value = objQuyetDinh.Tu_ngay Else dtpTu_ngay.Checked = False
                     End If
                 End If
             End If

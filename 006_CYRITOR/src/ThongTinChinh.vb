@@ -283,10 +283,12 @@ Public Class ThongTinChinh
                 txtMa_so_tcn.Text = objEntityHoSoChinh.Ma_so_tcn
 
                 ' Checked is set before Value so a stored date appears ticked. When no date is
-                ' stored, this picker keeps its current state.
+                ' stored, the picker is unticked.
                 If objEntityHoSoChinh.Ngay_cap_tcn <> Nothing Then
                     dtp_Ngay_cap_tcn.Checked = True
                     dtp_Ngay_cap_tcn.Value = objEntityHoSoChinh.Ngay_cap_tcn
+                Else
+                    dtp_Ngay_cap_tcn.Checked = False
                 End If
 
                 txtDon_vi_quan_ly_tcn.Text = objEntityHoSoChinh.Don_vi_quan_ly_tcn

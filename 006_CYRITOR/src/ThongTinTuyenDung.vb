@@ -52,18 +52,24 @@ Public Class ThongTinTuyenDung
             End If
             txtLinh_vuc_theo_doi.Text = dtuyendung.Linh_vuc_theo_doi
             ' A Date compared with Nothing is compared with its default value, so an unset date
-            ' leaves the picker as it is.
+            ' unticks the picker.
             If dtuyendung.Ngay_bat_dau_lam_viec <> Nothing Then
                 dtpNgay_bat_dau_lam_viec.Checked = True
                 dtpNgay_bat_dau_lam_viec.Value = dtuyendung.Ngay_bat_dau_lam_viec.Date
+            Else
+                dtpNgay_bat_dau_lam_viec.Checked = False
             End If
             If dtuyendung.Ngay_tuyen_dung <> Nothing Then
                 dtpNgay_tuyen_dung.Checked = True
                 dtpNgay_tuyen_dung.Value = dtuyendung.Ngay_tuyen_dung.Date
+            Else
+                dtpNgay_tuyen_dung.Checked = False
             End If
             If dtuyendung.Ngay_vao_nganh <> Nothing Then
                 dtpNgay_vao_nganh.Checked = True
                 dtpNgay_vao_nganh.Value = dtuyendung.Ngay_vao_nganh.Date
+            Else
+                dtpNgay_vao_nganh.Checked = False
             End If
             txtNghe_nghiep_tuyen_dung.Text = dtuyendung.Nghe_nghiep_tuyen_dung
             If dtuyendung.ID_doi_tuong_can_bo.ToString <> "" Then
