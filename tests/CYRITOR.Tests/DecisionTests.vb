@@ -111,6 +111,40 @@ Public Class DecisionTests
         Assert.Contains("Bạn đã thêm mới thành công!", msgs)
         Assert.Equal(6, CInt(Db.Scalar("SELECT So_thang_khong_nang_luong FROM hrKyLuat WHERE ID_can_bo = @ID AND So_QD_ky_luat = 'KLA/QĐ-KL'", Db.P("@ID", id))))
     End Sub
+
+    ''' <summary>Issue 36: a decision or contract without dates, clicked after one with them, shows unticked pickers; Sửa, Lưu stores no date.</summary>
+    <Fact>
+    Public Sub RowsWithoutDatesShowNoneAndAnEditStoresNone()
+        Dim id As Integer = HrTestData.CanBo("NDA1", "Người không ngày", New Date(1980, 5, 5), 0)
+        Db.Exec("INSERT INTO hrQuyetDinh (ID_can_bo, Loai_quyet_dinh, So_quyet_dinh, Ngay_quyet_dinh, Tu_ngay, Den_ngay, ID_trang_thai_lam_viec_cu, ID_trang_thai_lam_viec_moi) " & _
+                "VALUES (@ID, 6, 'NDA-QD1', '2024-01-01', '2024-02-01', '2024-12-31', 1, 1), (@ID, 6, 'NDA-QD2', '2025-01-01', NULL, NULL, 1, 1)", Db.P("@ID", id))
+        Db.Exec("INSERT INTO hrBienCheHopDong (ID_can_bo, ID_loai_hop_dong, So_quyet_dinh_hop_dong, Ngay_quyet_dinh_hop_dong, Ngay_bat_dau_hop_dong, Ngay_ket_thuc_hop_dong, Hieu_luc_hop_dong) " & _
+                "VALUES (@ID, 2, 'NDA-HD1', '2019-12-15', '2020-01-01', '2020-12-31', 0), (@ID, 2, 'NDA-HD2', '2020-12-20', '2021-01-01', NULL, 1)", Db.P("@ID", id))
+        Dim ticked As New List(Of Boolean)
+        Dim msgs = OnForm(Of Quyet_Dinh)(Sub(c) c.Load_data(id, 0),
+                                         Sub(c)
+                                             UserInput.ClickCell(c.grdViewQuyetDinh, "So_quyet_dinh", "NDA-QD1")
+                                             UserInput.ClickCell(c.grdViewQuyetDinh, "So_quyet_dinh", "NDA-QD2")
+                                             ticked.AddRange({c.dtpTu_ngay.Checked, c.dtpDen_ngay.Checked})
+                                             c.cmdEdit.PerformClick()
+                                             c.txtGhi_chu.Text = "Sửa QĐ"
+                                             c.cmdSave.PerformClick()
+                                         End Sub)
+        msgs.AddRange(OnForm(Of HopDong)(Sub(c) c.Load_ThongTin_HopDong(id),
+                                         Sub(c)
+                                             UserInput.ClickCell(c.grdViewHopDong, "So_quyet_dinh_hop_dong", "NDA-HD1")
+                                             UserInput.ClickCell(c.grdViewHopDong, "So_quyet_dinh_hop_dong", "NDA-HD2")
+                                             ticked.Add(c.dtpNgay_ket_thuc_hop_dong.Checked)
+                                             c.cmdEdit.PerformClick()
+                                             c.txtGhi_chu_hop_dong.Text = "Sửa HĐ"
+                                             c.cmdSave.PerformClick()
+                                         End Sub))
+        Assert.Equal({False, False, False}, ticked)
+        Assert.Equal({"Bạn đã chỉnh sửa thành công!", "Bạn đã cập nhật thành công thông tin về hợp đồng !"}, msgs)
+        Assert.Equal("||Sửa QĐ", String.Join("|", Db.Table("SELECT Tu_ngay, Den_ngay, Ghi_chu FROM hrQuyetDinh WHERE So_quyet_dinh = 'NDA-QD2'").Rows(0).ItemArray))
+        Assert.Equal("|Sửa HĐ", String.Join("|", Db.Table("SELECT Ngay_ket_thuc_hop_dong, Ghi_chu_hop_dong FROM hrBienCheHopDong WHERE So_quyet_dinh_hop_dong = 'NDA-HD2'").Rows(0).ItemArray))
+    End Sub
+
     ''' <summary>Answers the staff picker by ticking, with the mouse, the people whose code starts with Prefix.</summary>
     Private Shared Function ChonNhanSu(ByVal d As DialogCloser, ByVal Prefix As String) As Func(Of Form, Boolean)
         Return Function(f)
