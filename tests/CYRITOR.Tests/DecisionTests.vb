@@ -112,7 +112,7 @@ Public Class DecisionTests
         Assert.Equal(6, CInt(Db.Scalar("SELECT So_thang_khong_nang_luong FROM hrKyLuat WHERE ID_can_bo = @ID AND So_QD_ky_luat = 'KLA/QĐ-KL'", Db.P("@ID", id))))
     End Sub
 
-    ''' <summary>Issue 36: a decision or contract without dates, clicked after one with them, shows unticked pickers; Sửa, Lưu stores no date.</summary>
+    ''' <summary>A decision or contract without dates, clicked after one with them, shows unticked pickers; Sửa, Lưu stores no date.</summary>
     <Fact>
     Public Sub RowsWithoutDatesShowNoneAndAnEditStoresNone()
         Dim id As Integer = HrTestData.CanBo("NDA1", "Người không ngày", New Date(1980, 5, 5), 0)
