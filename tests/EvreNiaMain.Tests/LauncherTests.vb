@@ -165,7 +165,9 @@ Public Class LauncherTests
             File.WriteAllText(Path.Combine(srv, n), "[EVRENIA_UPDATE]" & vbLf & "VersionID=2" & vbLf & "file0=uu_moi.txt" & vbLf)
         Next
         File.WriteAllText(Path.Combine(srv, "uu_moi.txt"), "phien ban 2")
-        Dim port As Integer = New Random().Next(30000, 40000)
+        ' A port the system gives as free (a random one could be a connection's own port, and the server then ended at once).
+        Dim probe As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        probe.Start() : Dim port As Integer = CType(probe.LocalEndpoint, Net.IPEndPoint).Port : probe.Stop()
         Dim server As Process = Process.Start(New ProcessStartInfo("python3", "-m http.server " & port & " --bind 127.0.0.1 --directory """ & srv & """") With {.UseShellExecute = False, .RedirectStandardError = True})
         Dim ini As String = Path.Combine(prog, "EvreniaSetup.ini")
         TestEnv.WriteIni(ini)
