@@ -481,9 +481,9 @@ Partial Public Class frmHoSoNhanSu
 
             For i As Integer = 0 To dt_qtl.Rows.Count - 1
                 ' This matches every salary row with the same grade, step and coefficient as row
-                ' i. The values are pasted into the filter unquoted, so each must format as a
-                ' plain number the DataView expression parser accepts.
-                dv.RowFilter = "ID_ngach_luong_qua_trinh = " & dt_qtl.Rows(i)("ID_ngach_luong_qua_trinh").ToString & " And " & "Bac_luong_qua_trinh = " & dt_qtl.Rows(i)("Bac_luong_qua_trinh").ToString & " And " & "He_so_luong_qua_trinh =" & dt_qtl.Rows(i)("He_so_luong_qua_trinh").ToString
+                ' i. The values are pasted into the filter unquoted; the coefficient is written
+                ' with the invariant culture, so 2.67 and never "2,67" under the users' settings.
+                dv.RowFilter = "ID_ngach_luong_qua_trinh = " & dt_qtl.Rows(i)("ID_ngach_luong_qua_trinh").ToString & " And " & "Bac_luong_qua_trinh = " & dt_qtl.Rows(i)("Bac_luong_qua_trinh").ToString & " And " & "He_so_luong_qua_trinh =" & Convert.ToString(dt_qtl.Rows(i)("He_so_luong_qua_trinh"), Globalization.CultureInfo.InvariantCulture)
 
                 ' When the same grade/step/coefficient combination occurs more than once, the
                 ' start date comes from the earliest-ending match rather than from row i.

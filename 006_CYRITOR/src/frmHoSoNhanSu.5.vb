@@ -266,10 +266,10 @@ Partial Public Class frmHoSoNhanSu
             ' same row count as dt_luongqt. The grid below relies on that when it indexes one
             ' table by the other's count.
             For i As Integer = 0 To dt_luongqt.Rows.Count - 1
-                ' The filter text is built from the row's raw values with no quotes. Each value
-                ' must therefore read as a number in DataView expression syntax. A coefficient
-                ' written with a decimal comma will not parse.
-                dv.RowFilter = "ID_ngach_luong_qua_trinh = " & dt_luongqt.Rows(i)("ID_ngach_luong_qua_trinh").ToString & " And Bac_luong_qua_trinh = " & dt_luongqt.Rows(i)("Bac_luong_qua_trinh").ToString & " And He_so_luong_qua_trinh =" & dt_luongqt.Rows(i)("He_so_luong_qua_trinh").ToString
+                ' The filter text is built from the row's raw values with no quotes. The
+                ' coefficient is written with the invariant culture, so it reads as a number in
+                ' DataView expression syntax (2.67, not the users' "2,67").
+                dv.RowFilter = "ID_ngach_luong_qua_trinh = " & dt_luongqt.Rows(i)("ID_ngach_luong_qua_trinh").ToString & " And Bac_luong_qua_trinh = " & dt_luongqt.Rows(i)("Bac_luong_qua_trinh").ToString & " And He_so_luong_qua_trinh =" & Convert.ToString(dt_luongqt.Rows(i)("He_so_luong_qua_trinh"), Globalization.CultureInfo.InvariantCulture)
                 ' More than one match means other pay rows share this grade, step and coefficient.
                 ' For example, two such rows ending in 2015 and 2018 both take the start date of
                 ' the one ending in 2015.
