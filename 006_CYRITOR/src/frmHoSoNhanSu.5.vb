@@ -272,14 +272,14 @@ Partial Public Class frmHoSoNhanSu
                 dv.RowFilter = "ID_ngach_luong_qua_trinh = " & dt_luongqt.Rows(i)("ID_ngach_luong_qua_trinh").ToString & " And Bac_luong_qua_trinh = " & dt_luongqt.Rows(i)("Bac_luong_qua_trinh").ToString & " And He_so_luong_qua_trinh =" & Convert.ToString(dt_luongqt.Rows(i)("He_so_luong_qua_trinh"), Globalization.CultureInfo.InvariantCulture)
                 ' More than one match means other pay rows share this grade, step and coefficient.
                 ' For example, two such rows ending in 2015 and 2018 both take the start date of
-                ' the one ending in 2015.
+                ' the one ending in 2015, and keep their own grade, step and coefficient.
                 If dv.Count > 1 Then
                     ' gộp lại thành 1 dòng
                     Dim dr As DataRow = dt_luongqt_usprint.NewRow()
                     dr("Tu_ngay_luong_qua_trinh") = dv(0)("Tu_ngay_luong_qua_trinh")
-                    dr("Ten_ngach_luong_qua_trinh") = dt_luongqt.Rows(0)("Ten_ngach_luong_qua_trinh")
-                    dr("Bac_luong_qua_trinh") = dt_luongqt.Rows(0)("Bac_luong_qua_trinh")
-                    dr("He_so_luong_qua_trinh") = dt_luongqt.Rows(0)("He_so_luong_qua_trinh")
+                    dr("Ten_ngach_luong_qua_trinh") = dt_luongqt.Rows(i)("Ten_ngach_luong_qua_trinh")
+                    dr("Bac_luong_qua_trinh") = dt_luongqt.Rows(i)("Bac_luong_qua_trinh")
+                    dr("He_so_luong_qua_trinh") = dt_luongqt.Rows(i)("He_so_luong_qua_trinh")
                     dt_luongqt_usprint.Rows.Add(dr)
                 Else
                     Dim dr As DataRow = dt_luongqt_usprint.NewRow()

@@ -8,7 +8,7 @@ Public Class CvPrintTests
         Return CType(m.Invoke(rpt, Nothing), List(Of C1.C1Report.ReportLine)).Select(Function(l) l.Text).ToList()
     End Function
 
-    ''' <summary>In each template (the parameter In_mau_ho_so_2c_Bo_noi_vu picks it): the person's data (his home town and identity card number too), then the lists (his salary history's coefficient 2,67 too).</summary>
+    ''' <summary>In each template (the parameter In_mau_ho_so_2c_Bo_noi_vu picks it): the person's data (his home town and identity card number too), then the lists (his salary history's grade, step and coefficients with decimals too).</summary>
     <Fact>
     Public Sub CvPreviewShowsThePersonAndHisWorkHistory()
         Dim id As Integer = HrTestData.CanBo("CV6R01", "Trần Thị Lý Lịch", New Date(1982, 3, 15), 1)
@@ -16,9 +16,11 @@ Public Class CvPrintTests
         Db.Exec("UPDATE hrHoSoChinh SET So_CMND = '001082000123', Dia_chi_que_quan = 'Xã Thử, Nam Định' WHERE ID_can_bo = @ID", Db.P("@ID", id))
         Db.Exec("INSERT INTO hrCongTacTrongNuoc (ID_can_bo, Tu_ngay_cong_tac, Don_vi_cong_tac, Chuc_vu_cong_tac) VALUES (@ID, '2006-09-01', 'Trường Đại học Thử', 'Giảng viên')", _
                 Db.P("@ID", id))
-        ' A salary history row whose coefficient has decimals (2,67 under the users' settings).
+        ' A salary history whose coefficients have decimals (2,34 and 2,67 under the users' settings); step 2 at 2,67
+        ' twice, as after a change of percentage, so the CV groups those two rows.
         Db.Exec("INSERT INTO hrNgachLuong (ID_ngach_luong, Ma_ngach_luong, Ten_ngach_luong, So_nam_nang_bac, So_bac_luong) VALUES (9391, 'V.07.01.03', 'Giảng viên', 3, 9)")
-        Db.Exec("INSERT INTO hrLuongQuaTrinh (ID_can_bo, ID_ngach_luong_qua_trinh, Bac_luong_qua_trinh, He_so_luong_qua_trinh, Tu_ngay_luong_qua_trinh) VALUES (@ID, 9391, 2, 2.67, '2016-01-01')", Db.P("@ID", id))
+        Db.Exec("INSERT INTO hrLuongQuaTrinh (ID_can_bo, ID_ngach_luong_qua_trinh, Bac_luong_qua_trinh, He_so_luong_qua_trinh, Tu_ngay_luong_qua_trinh, Den_ngay_luong_qua_trinh) VALUES " & _
+                "(@ID, 9391, 1, 2.34, '2010-01-01', '2012-12-31'), (@ID, 9391, 2, 2.67, '2013-01-01', '2015-12-31'), (@ID, 9391, 2, 2.67, '2016-01-01', NULL)", Db.P("@ID", id))
         ' The template, then how it prints the name and the birth date.
         For Each mau As String() In {New String() {"0", "TRẦN THỊ LÝ LỊCH", "15 tháng 03 năm 1982"}, New String() {"1", "Trần Thị Lý Lịch", "15/03/1982"}}
             Db.Exec("UPDATE htThamSoHeThong SET Gia_tri = @V WHERE ID_tham_so = 'In_mau_ho_so_2c_Bo_noi_vu'", Db.P("@V", mau(0)))
@@ -41,7 +43,8 @@ Public Class CvPrintTests
             Assert.Contains(shown, Function(l) l.Contains("Trường Đại học Thử | Giảng viên"))
             Assert.Contains(shown, Function(l) l.Contains("Số CMND: 001082000123"))
             Assert.Contains("Quê quán: Xã Thử, Nam Định", shown)
-            Assert.Contains("Hệ số lương:  | 2,67", shown)
+            Assert.Contains("Ngạch/bậc:  | Giảng viên/1 | Giảng viên/2 | Giảng viên/2", shown)
+            Assert.Contains("Hệ số lương:  | 2,34 | 2,67 | 2,67", shown)
         Next
     End Sub
 End Class
