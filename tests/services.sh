@@ -44,7 +44,9 @@ start_data_server() {
 start_xvfb() {
     # Xvfb picks a free display and writes its number to fd 3.
     local f; f=$(mktemp)
-    Xvfb -displayfd 3 -screen 0 1600x1000x24 -nolisten tcp 3>"$f" >/dev/null 2>&1 &
+    # -noreset: the server does not reset when the last client (one test class's process) leaves, which
+    # can refuse the next class's process while it runs ("Could not open display").
+    Xvfb -displayfd 3 -screen 0 1600x1000x24 -nolisten tcp -noreset 3>"$f" >/dev/null 2>&1 &
     PIDS+=($!)
     for _ in $(seq 1 100); do [ -s "$f" ] && break; sleep 0.1; done
     export DISPLAY=":$(tr -d '\n' < "$f")"
