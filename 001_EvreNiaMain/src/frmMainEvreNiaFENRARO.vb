@@ -34,7 +34,7 @@ Public Class frmMainEvreNiaFENRARO
             GarviLin.Catalogue.mdlCommon.gobjUser = mdlCommon.gobjUser
             GarviLin.Catalogue.mdlCommon.gFunctionID = mdlCommon.gFunctionID
             GarviLin.Catalogue.mdlCommon.gLang_tran = mdlCommon.gLang_tran
-            Dim StartupPath As String = IO.Directory.GetCurrentDirectory
+            Dim StartupPath As String = System.Windows.Forms.Application.StartupPath
             Dim psi As New ProcessStartInfo
             Dim obj As New Users_BLL
             Select Case idx
