@@ -28,6 +28,7 @@ Public Class frmChangePassword
         rec = New Rectangle(0, 0, Me.Width, Me.Height)
         br = New Drawing2D.LinearGradientBrush(rec, gBgColor1, gBgColor2, 90F)
         e.Graphics.FillRectangle(br, 0, 0, Me.Width, Me.Height)
+        br.Dispose()
     End Sub
     Private Sub frmChangePassword_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
         If e.KeyCode = Keys.Enter Then
@@ -69,7 +70,7 @@ Public Class frmChangePassword
             Dim sPassWord As String
             Dim sMoTa As String
             iUsersID = gobjUser.UserID
-            sPassWord = txtNewPassword.Text
+            sPassWord = txtNewPassword.Text.Trim()
             Dim objUserBLL = New GarviLin.BLL.Business.Users_BLL()
             objUserBLL.ChangePassword(txtUserName.Text, sPassWord)
             'Save Logs
@@ -79,7 +80,7 @@ Public Class frmChangePassword
             If (chkSendEmail.Checked) Then
                 If (chkSendEmail.Checked AndAlso mEmail <> "" AndAlso mEmail.Contains("@") AndAlso mEmail.Contains(".")) Then
                     Dim objFunc = New PushNotification()
-                    objFunc.SendEmailToUser(mFullName, mEmail, txtUserName.Text, txtNewPassword.Text)
+                    objFunc.SendEmailToUser(mFullName, mEmail, txtUserName.Text, sPassWord)
                 End If
             End If
             Me.Close()
