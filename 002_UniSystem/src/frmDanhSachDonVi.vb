@@ -29,7 +29,7 @@ Public Class frmDanhSachDonVi
         If (ErrorProvider1 IsNot Nothing) Then
             ErrorProvider1.Dispose()
         End If
-        If Me.txtMa_dv.Text = "" Then
+        If Me.txtMa_dv.Text.Trim = "" Then
             SetErrPro(Me.txtMa_dv, ErrorProvider1, "Bạn hãy nhập mã đơn vị !", System.Windows.Forms.ErrorIconAlignment.MiddleLeft)
             ' Only the first failing box is kept, so focus goes to the code box before the name
             ' box.
@@ -65,6 +65,8 @@ Public Class frmDanhSachDonVi
         txtMa_so_thue.Enabled = status
         txtSo_dien_thoai.Enabled = status
         txtSo_fax.Enabled = status
+        txtEmail.Enabled = status
+        txtTen_don_vi_cap_tren.Enabled = status
     End Sub
     Private Sub Clear_Control()
         txtMa_dv.Text = ""
@@ -105,6 +107,7 @@ Public Class frmDanhSachDonVi
         Dim oBrush As Brush
         oBrush = New LinearGradientBrush(oRectangle, gBgColor1, gBgColor2, 90)
         e.Graphics.FillRectangle(oBrush, 0, 0, Me.Width, Me.Height)
+        oBrush.Dispose()
     End Sub
     Private Sub cmdClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Me.Close()
@@ -149,14 +152,17 @@ Public Class frmDanhSachDonVi
             _Entity.Ten_don_vi_cap_tren = Me.txtTen_don_vi_cap_tren.Text
             _Entity.Ten_don_vi_viet_tat = ""
 
-            ' Replaces the untrimmed code set above. A code of only spaces passes ValidForm but is
-            ' empty here, so nothing is saved and the form still returns to browse mode.
+            ' Replaces the untrimmed code set above. A code of only spaces is rejected by
+            ' ValidForm.
             _Entity.Ma_don_vi = Me.txtMa_dv.Text.Trim
             If _Entity.Ma_don_vi <> "" Then
                 If add Then
-                    ' When the code already exists, the insert is skipped.
-                    If Not _cls.CheckExist_MaDonVi(_Entity.Ma_don_vi, mID_don_vi) Then
+                    ' When the code already exists, the insert is skipped and the form stays in add mode.
+                    If Not _cls.CheckExist_MaDonVi(_Entity.Ma_don_vi, 0) Then
                         _cls.Insert_DonVi(_Entity)
+                    Else
+                        Thongbao("Mã đơn vị đã tồn tại !", MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
+                        Exit Sub
                     End If
                 ElseIf edit Then
                     _cls.Update_DonVi(_Entity, mID_don_vi)
