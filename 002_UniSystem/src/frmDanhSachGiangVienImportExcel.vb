@@ -35,6 +35,7 @@ Public Class frmDanhSachGiangVienImportExcel
         Dim rect As Rectangle = New Rectangle(0, 0, Me.Width, Me.Height)
         Dim brush As Brush = New Drawing2D.LinearGradientBrush(rect, mdlCommon.gBgColor1, mdlCommon.gBgColor2, 90)
         e.Graphics.FillRectangle(brush, 0, 0, Me.Width, Me.Height)
+        brush.Dispose()
     End Sub
 
 
@@ -169,6 +170,8 @@ Public Class frmDanhSachGiangVienImportExcel
             End If
         Catch ex As Exception
             Thongbao(ex.Message, MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
+        Finally
+            Me.Cursor = Cursors.Default
         End Try
 
     End Sub
@@ -184,7 +187,7 @@ Public Class frmDanhSachGiangVienImportExcel
             If dlgSaveFile.ShowDialog = Windows.Forms.DialogResult.OK Then
                 Dim Path As String = dlgSaveFile.FileName
                 Dim Mstream As New MemoryStream(My.Resources.Resources.DanhSachGiangVienMau)
-                Dim Fstream As FileStream = File.OpenWrite(Path)
+                Dim Fstream As FileStream = File.Create(Path)
                 Mstream.WriteTo(Fstream)
                 Fstream.Close()
                 If Thongbao("Đã tải file mẫu thành công, bạn có muốn mở file không?", MsgBoxStyle.YesNo, "Thông báo", ContentAlignment.MiddleCenter) = MsgBoxResult.Yes Then
