@@ -102,6 +102,7 @@ Public Class frmDanhSachPhongBan
         ' An angle of 90 runs the gradient from gBgColor1 at the top to gBgColor2 at the bottom.
         Dim fillBrush As Brush = New System.Drawing.Drawing2D.LinearGradientBrush(rect, mdlCommon.gBgColor1, mdlCommon.gBgColor2, 90.0F)
         e.Graphics.FillRectangle(fillBrush, 0, 0, Me.Width, Me.Height)
+        fillBrush.Dispose()
     End Sub
 
     Private Sub cmdClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
@@ -153,7 +154,7 @@ Public Class frmDanhSachPhongBan
             objPhongBan.Ten_phong_ban_viet_tat = txtTen_phong_ban.Text
             objPhongBan.Hien_thi = chkHien_thi.Checked
             If (add) Then
-                If objPhongBan.Ma_phong_ban <> "" Or Not blThaoTac.CheckExist_MaPhongBan(objPhongBan.Ma_phong_ban, mID_phong_ban) Then
+                If objPhongBan.Ma_phong_ban <> "" AndAlso Not blThaoTac.CheckExist_MaPhongBan(objPhongBan.Ma_phong_ban, 0) Then
                     Dim result As Integer = 0
                     result = blThaoTac.Insert_PhongBan(objPhongBan)
                     If result > 0 AndAlso mdlCommon.gobjUser.ID_phong_ban_access_list <> "" Then
@@ -161,6 +162,9 @@ Public Class frmDanhSachPhongBan
                         ' with a result of 12 becomes "3,7,12".
                         mdlCommon.gobjUser.ID_phong_ban_access_list &= "," & CStr(result)
                     End If
+                Else
+                    mdlMsg.Thongbao("Mã phòng ban đã tồn tại !", MsgBoxStyle.Information + MsgBoxStyle.OkOnly, "Thông báo", ContentAlignment.MiddleCenter)
+                    Exit Sub
                 End If
             ElseIf (edit) Then
                 blThaoTac.Update_PhongBan(objPhongBan, mID_phong_ban)
