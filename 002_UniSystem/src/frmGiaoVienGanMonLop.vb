@@ -36,9 +36,10 @@ Public Class frmGiaoVienGanMonLop
         Dim r As New Rectangle(0, 0, Me.Width, Me.Height)
         ' The 90 degree angle gives a vertical gradient from gBgColor1 to gBgColor2 over the whole
         ' form.
-        Dim b As Brush = New LinearGradientBrush(r, gBgColor1, gBgColor2, 90.0F)
-        Dim g As Graphics = e.Graphics
-        g.FillRectangle(b, 0, 0, Me.Width, Me.Height)
+        Using b As Brush = New LinearGradientBrush(r, gBgColor1, gBgColor2, 90.0F)
+            Dim g As Graphics = e.Graphics
+            g.FillRectangle(b, 0, 0, Me.Width, Me.Height)
+        End Using
     End Sub
     Private Sub cmdClose_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdClose.Click
         Me.Close()
