@@ -42,6 +42,7 @@ Public Class frmKhoaDulieuDiemThiLopHC
     ''' One item is shared by every rebuild of the TBCMH context menu.
     ''' </summary>
     Private WithEvents toolStripItem1 As New ToolStripMenuItem
+    Private mTBCMHMenu As ContextMenuStrip
     Private Sub LoadComboBox()
         Try
             'Load cho tab khóa điểm thi:
@@ -65,8 +66,8 @@ Public Class frmKhoaDulieuDiemThiLopHC
 
     ''' <summary>
     ''' Ky2to10 turns term and year into the term number within the curriculum for mNien_khoa. With
-    ''' chkAll ticked the whole curriculum is loaded. chkAll also ticks every row in
-    ''' chkAll_CheckedChanged, so one box drives both.
+    ''' CheckBox1 ticked the whole curriculum is loaded. chkAll only ticks every row in
+    ''' chkAll_CheckedChanged.
     ''' </summary>
     Private Sub Add_MonHoc()
         Try
@@ -77,7 +78,7 @@ Public Class frmKhoaDulieuDiemThiLopHC
 
             clsCTDT = New GarviLin.BLL.Business.ChuongTrinhDaoTao_BLL
 
-            If chkAll.Checked Then
+            If CheckBox1.Checked Then
                 dtMonHoc = clsCTDT.Load_MonHocTrongCTDT(dsID_dt, mdlCommon.gobjUser.ID_Bomon, 0)
             Else
                 dtMonHoc = clsCTDT.Load_MonHocTrongCTDT_KyThu(dsID_dt, Ky_hoc_chuyen_hoc_ky, mdlCommon.gobjUser.ID_Bomon)
@@ -126,7 +127,12 @@ Public Class frmKhoaDulieuDiemThiLopHC
         Dim clsTBCMH As New ContextMenuStrip
 
         Me.grdViewDiem.Columns("TBCMH").ContextMenuStrip = clsTBCMH
+        ' Mono keeps the item in the old menu when it is added to the new one, so it is taken out
+        ' first; otherwise disposing the old menu disposes the item too.
+        If mTBCMHMenu IsNot Nothing Then mTBCMHMenu.Items.Remove(Me.toolStripItem1)
         Me.grdViewDiem.Columns("TBCMH").ContextMenuStrip.Items.Add(Me.toolStripItem1)
+        If mTBCMHMenu IsNot Nothing Then mTBCMHMenu.Dispose()
+        mTBCMHMenu = clsTBCMH
     End Sub
     ''' <summary>
     ''' Rebuilds every column on each load. KhoaDuLieu and the lock buttons find Locked,
@@ -589,6 +595,7 @@ Public Class frmKhoaDulieuDiemThiLopHC
         ' bottom.
         grBrush = New System.Drawing.Drawing2D.LinearGradientBrush(rect, mdlCommon.gBgColor1, mdlCommon.gBgColor2, 90.0F)
         e.Graphics.FillRectangle(grBrush, 0, 0, Me.Width, Me.Height)
+        grBrush.Dispose()
     End Sub
 #End Region
 
@@ -609,8 +616,8 @@ Public Class frmKhoaDulieuDiemThiLopHC
 
                     ' Loader is off while the subject and attempt lists are refilled, so the
                     ' change events they raise do not load the grid for half-set state. The grid
-                    ' then loads once by the explicit call below. If anything throws before Loader
-                    ' is set back, every Loader-gated handler stays inert.
+                    ' then loads once by the explicit call below. If anything throws, the handler
+                    ' sets Loader back on before showing the message.
                     Loader = False
 
                     If dsID_dt <> "" Then
@@ -632,6 +639,7 @@ Public Class frmKhoaDulieuDiemThiLopHC
                 End If
             End If
         Catch ex As Exception
+            Loader = True
             Call mdlMsg.Thongbao(ex.Message)
         End Try
     End Sub
