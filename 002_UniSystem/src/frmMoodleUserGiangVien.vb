@@ -43,8 +43,9 @@ Public Class frmMoodleUserGiangVien
 
     Private Sub frmUserSinhVien_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles MyBase.Paint
         Dim rect As New Rectangle(0, 0, Width, Height)
-        Dim aBrush As Brush = New System.Drawing.Drawing2D.LinearGradientBrush(rect, gBgColor1, gBgColor2, 90.0F)
-        e.Graphics.FillRectangle(aBrush, 0, 0, Width, Height)
+        Using aBrush As Brush = New System.Drawing.Drawing2D.LinearGradientBrush(rect, gBgColor1, gBgColor2, 90.0F)
+            e.Graphics.FillRectangle(aBrush, 0, 0, Width, Height)
+        End Using
     End Sub
 
 
@@ -134,6 +135,7 @@ Public Class frmMoodleUserGiangVien
                     clsMoodle.core_cohort_create_cohorts(urlHost, token, IdNumber, "Nhóm giảng viên " + TenKhoa, TenKhoa)
                     For i As Integer = 0 To dv.Count - 1
                         If dv(i)("Chon").ToString <> "" AndAlso CBool(dv(i)("Chon")) Then
+                          Try
                             Dim user As New User
                             Dim usernamevalue As String = dv(i)("Ten_dang_nhap").ToString().ToLower
                             user.username = usernamevalue
@@ -153,6 +155,9 @@ Public Class frmMoodleUserGiangVien
                             Else
                                 dv(i)("CreateUserResult") = output.message
                             End If
+                          Catch exUser As Exception
+                            dv(i)("CreateUserResult") = exUser.Message
+                          End Try
                         End If
                     Next
                 End If
@@ -168,10 +173,13 @@ Public Class frmMoodleUserGiangVien
             End If
         Catch ex As Exception
             mdlMsg.Thongbao(ex.Message, MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
+        Finally
+            Me.Cursor = Cursors.Default
         End Try
 
     End Sub
     Private Sub cmdDeleteUserMoodle_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdDeleteUserMoodle.Click
+      Try
         Dim dv As DataView = grdViewUserMoodle.DataSource
         Dim dem As Integer = 0
         Dim ResultDelete As String = ""
@@ -194,6 +202,11 @@ Public Class frmMoodleUserGiangVien
         Else
             mdlMsg.Thongbao("Bạn hãy chọn tài khoản học viên để xóa !", MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
         End If
+      Catch ex As Exception
+        mdlMsg.Thongbao(ex.Message, MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
+      Finally
+        Me.Cursor = Cursors.Default
+      End Try
     End Sub
     Private Sub cmdImportExcel_Click(sender As Object, e As EventArgs) Handles cmdImportExcel.Click
         If cmbKhoa.SelectedValue > 0 Then
