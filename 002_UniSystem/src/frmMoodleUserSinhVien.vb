@@ -33,6 +33,7 @@ Public Class frmMoodleUserSinhVien
         rect = New Rectangle(0, 0, Me.Width, Me.Height)
         fillBrush = New Drawing2D.LinearGradientBrush(rect, mdlCommon.gBgColor1, mdlCommon.gBgColor2, 90)
         e.Graphics.FillRectangle(fillBrush, 0, 0, Me.Width, Me.Height)
+        fillBrush.Dispose()
     End Sub
 
     Private Sub trvLop_Select() Handles trvLop.TreeNodeSelected_
@@ -156,7 +157,9 @@ Public Class frmMoodleUserSinhVien
     End Sub
 
     Private Sub cmdDeleteUserMoodle_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdDeleteUserMoodle.Click
+      Try
         Dim dv As DataView = grdViewUserMoodle.DataSource
+        If dv Is Nothing Then Return
         Dim iDem As Integer = 0
         Dim Ret As String = ""
         Cursor = Cursors.WaitCursor
@@ -177,6 +180,11 @@ Public Class frmMoodleUserSinhVien
         Else
             Thongbao("Bạn hãy chọn tài khoản học viên để xóa !", MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
         End If
+      Catch ex As Exception
+        Thongbao(ex.Message, MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
+      Finally
+        Cursor = Cursors.Default
+      End Try
     End Sub
 
     Private Sub cmdAddLop_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdAddLop.Click
@@ -215,7 +223,7 @@ Public Class frmMoodleUserSinhVien
     Private Sub txtMa_sv_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtMa_sv.KeyPress
         Dim dv As DataView
         Dim strFilter As String
-        If grdViewDanhSachSinhVien.CurrentRow Is Nothing Then
+        If grdViewDanhSachSinhVien.DataSource Is Nothing Then
             Exit Sub
         End If
         dv = grdViewDanhSachSinhVien.DataSource
@@ -229,6 +237,10 @@ Public Class frmMoodleUserSinhVien
         grdViewDanhSachSinhVien.DataSource = dv
         txtSo_sv.Text = dv.Count
 
+    End Sub
+
+    Private Sub txtMa_sv_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtMa_sv.TextChanged
+        txtMa_sv_KeyPress(Nothing, Nothing)
     End Sub
 
     Private Sub grdDanhSachSinhVien_CellFormatting(sender As System.Object, e As System.Windows.Forms.DataGridViewCellFormattingEventArgs) Handles grdViewDanhSachSinhVien.CellFormatting
