@@ -142,7 +142,7 @@ Public Class frmMoodleUserStudentReportGrades
 
         Dim list As DataTable = clsMoodleCourse.core_course_get_categories(urlHost, token)
         ' Courses are not filled here. While Loader is False, the category handler ignores the
-        ' initial selection, so courses load only when the user changes category.
+        ' initial selection, so it is run once for that selection after Loader is set.
         If cmbCategories IsNot Nothing Then
             FillCombo(cmbCategories, list.DefaultView, "id", "name")
         End If
@@ -150,14 +150,16 @@ Public Class frmMoodleUserStudentReportGrades
         ' Set last, so that selection events raised while the tree and combos are filled do not
         ' reach the web calls before the URL and token are read.
         Loader = True
+        cmbCategories_SelectedIndexChanged(Nothing, Nothing)
     End Sub
 
     Private Sub frmUserSinhVien_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles MyBase.Paint
         Dim rect As New Rectangle(0, 0, Me.Width, Me.Height)
         ' Vertical gradient from gBgColor1 at the top to gBgColor2 at the bottom, covering the
         ' whole form.
-        Dim brush As Drawing.Brush = New LinearGradientBrush(rect, gBgColor1, gBgColor2, 90.0F)
-        e.Graphics.FillRectangle(brush, 0, 0, Me.Width, Me.Height)
+        Using brush As Drawing.Brush = New LinearGradientBrush(rect, gBgColor1, gBgColor2, 90.0F)
+            e.Graphics.FillRectangle(brush, 0, 0, Me.Width, Me.Height)
+        End Using
     End Sub
     Private Sub trvLop_Select() Handles trvLop.TreeNodeSelected_
         Try
@@ -202,13 +204,25 @@ Public Class frmMoodleUserStudentReportGrades
             Dim _Text As String = txtUser.Text.Trim.Replace("'", "''")
             ' Login must match exactly, while the full name matches anywhere in the text. For
             ' example, "an" matches "Tran Van An".
-            _RowFilter += " AND (username = '" & _Text & "' OR fullname like '%" & _Text & "%')"
+            _RowFilter += " AND (username = '" & _Text & "' OR fullname like '%" & EscapeLike(_Text) & "%')"
         End If
         dv.RowFilter = _RowFilter
         grdViewDiem.DataSource = dv
         ' Shows the filtered count, not the total loaded for the class.
         lblUsers.Text = CStr(dv.Count)
     End Sub
+
+    Private Function EscapeLike(ByVal s As String) As String
+        Dim sb As New System.Text.StringBuilder
+        For Each c As Char In s
+            If c = "["c OrElse c = "]"c OrElse c = "*"c OrElse c = "%"c Then
+                sb.Append("[").Append(c).Append("]")
+            Else
+                sb.Append(c)
+            End If
+        Next
+        Return sb.ToString
+    End Function
 
     Private Sub cmbCategories_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbCategories.SelectedIndexChanged
         If (Loader) Then
