@@ -45,6 +45,7 @@ Public Class frmMoodleUserTeacherRegisterCourse
         Dim rect As New Rectangle(0, 0, Me.Width, Me.Height)
         Dim brush As Brush = New Drawing2D.LinearGradientBrush(rect, gBgColor1, gBgColor2, 90.0F)
         e.Graphics.FillRectangle(brush, 0, 0, Me.Width, Me.Height)
+        brush.Dispose()
     End Sub
     Private Sub trvLop_Select() Handles cmbKhoa.SelectedIndexChanged
         Try
@@ -148,12 +149,14 @@ Public Class frmMoodleUserTeacherRegisterCourse
                 Thongbao("Bạn phải chọn đến lớp và khóa học để phân giảng dạy cho tài khoản giảng viên !", MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
             End If
         Catch ex As Exception
+            Me.Cursor = Cursors.Default
             Thongbao(ex.Message, MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
         End Try
 
     End Sub
 
     Private Sub cmdRemoveCourse_Click(sender As System.Object, e As System.EventArgs) Handles cmdRemoveCourse.Click
+      Try
         Dim DvUser As DataView = grdViewUserMoodle.DataSource
         Dim iCount As Integer = 0
         Dim roleId As Integer = 4
@@ -176,7 +179,7 @@ Public Class frmMoodleUserTeacherRegisterCourse
             If iCount > 0 Then
                 Thongbao("Đã xóa thành công " & iCount.ToString & " giảng viên khỏi khóa học trên hệ thống LMS Moodle !", MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
                 Dim dt As DataTable
-                dt = clsMoodleUser.core_user_get_users_by_field(urlHost, token, dsID_lop)
+                dt = clsMoodleUser.core_user_get_users_by_field(urlHost, token, "Khoa" & cmbKhoa.SelectedValue.ToString())
                 grdViewUserMoodle.DataSource = dt.DefaultView
                 lblUsers.Text = dt.Rows.Count
             Else
@@ -186,6 +189,11 @@ Public Class frmMoodleUserTeacherRegisterCourse
             Me.Cursor = Cursors.Default
             Thongbao("Bạn phải chọn đến lớp và khóa học để xóa giảng viên ra khỏi khóa học !", MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
         End If
+      Catch ex As Exception
+        Thongbao(ex.Message, MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
+      Finally
+        Me.Cursor = Cursors.Default
+      End Try
     End Sub
 
     Private Sub cmdExportExcel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdExportExcel.Click
