@@ -31,8 +31,9 @@ Public Class frmSaoLuuDuLieu
 
     Private Sub frmThamSoQuyChe_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
         Dim FormRect As New Rectangle(0, 0, Width, Height)
-        Dim Brush As Brush = New Drawing2D.LinearGradientBrush(FormRect, gBgColor1, gBgColor2, 90.0F)
-        e.Graphics.FillRectangle(Brush, 0, 0, Width, Height)
+        Using Brush As Brush = New Drawing2D.LinearGradientBrush(FormRect, gBgColor1, gBgColor2, 90.0F)
+            e.Graphics.FillRectangle(Brush, 0, 0, Width, Height)
+        End Using
     End Sub
     Private Sub frmThamSoQuyChe_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         ' KeyPreview is on, so the form sees Delete before the focused control.
