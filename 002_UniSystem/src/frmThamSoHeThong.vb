@@ -51,6 +51,9 @@ Public Class frmThamSoHeThong
                 ' Single quotes are doubled so the group name stays a valid RowFilter literal.
                 ' Empty text keeps "1=1" and shows every row.
                 If cmbNhomThamso.Text <> "" Then filter &= " AND Nhom_tham_so='" & cmbNhomThamso.Text.Replace("'", "''") & "'"
+                ' The edit of the group left is ended, so its row is Modified and saved.
+                grdThamSoHeThong.EndEdit()
+                Me.BindingContext(dv).EndCurrentEdit()
                 dv.RowFilter = filter
             End If
         Catch ex As Exception
@@ -63,11 +66,11 @@ Public Class frmThamSoHeThong
             'Cập nhật tham số hệ thống
             Dim Count As Integer = 0
             Dim dv As DataView = grdThamSoHeThong.DataSource
-            For i As Integer = 0 To dv.Count - 1
-                ' Only rows in the current filtered view are walked, and only those with RowState
-                ' Modified are saved.
-                If dv(i).Row.RowState = DataRowState.Modified Then
-                    clsTS.Update_ThamSoHeThong(CStr(dv(i)("ID_tham_so")), dv(i)("Gia_tri").ToString.Trim, gobjUser.UserName)
+            For Each r As DataRow In dv.Table.Rows
+                ' All rows of the table are walked, whatever the group filter, and only those
+                ' with RowState Modified are saved.
+                If r.RowState = DataRowState.Modified Then
+                    clsTS.Update_ThamSoHeThong(CStr(r("ID_tham_so")), r("Gia_tri").ToString.Trim, gobjUser.UserName)
                     Count += 1
                 End If
             Next
