@@ -23,6 +23,7 @@ Public Class frmThamSoQuyChe
         Dim rect As Rectangle = New Drawing.Rectangle(0, 0, Me.Width, Me.Height)
         bmpBrush = New System.Drawing.Drawing2D.LinearGradientBrush(rect, gBgColor1, gBgColor2, 90.0F)
         e.Graphics.FillRectangle(bmpBrush, 0, 0, Me.Width, Me.Height)
+        bmpBrush.Dispose()
     End Sub
     Private Sub frmThamSoQuyChe_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
         If (e.KeyCode = Keys.Delete) Then
@@ -49,6 +50,9 @@ Public Class frmThamSoQuyChe
                 ' Apostrophes are doubled so the typed text cannot end the quoted literal in the
                 ' filter expression.
                 If Me.txtTham_so.Text <> "" Then Filter &= " AND (Ma_tham_so LIKE '%" & Me.txtTham_so.Text.Replace("'", "''") & "%' OR Ten_tham_so LIKE '%" & Me.txtTham_so.Text.Replace("'", "''") & "%')"
+                ' The edit of a row the filter may hide is ended, so its row is Modified and saved.
+                Me.grdThamSoQC.EndEdit()
+                Me.BindingContext(oData).EndCurrentEdit()
                 oData.RowFilter = Filter
             End If
         Catch ex As Exception
@@ -64,16 +68,17 @@ Public Class frmThamSoQuyChe
                 Me.grdThamSoQC.EndEdit()
                 Dim oData As DataView = CType(Me.grdThamSoQC.DataSource, DataView)
                 If mdlMsg.Thongbao("Bạn có thực sự muốn thay đổi không ? ", MsgBoxStyle.OkCancel, "Thông Báo", ContentAlignment.MiddleCenter) = MsgBoxResult.Ok Then
-                    ' Only rows passing the current RowFilter are visited, so edits in rows hidden
-                    ' by the filter are not saved.
-                    For i As Integer = 0 To oData.Count - 1
-                        If oData.Item(i).Row.RowState = DataRowState.Modified Then
+                    ' Every row of the table is visited, so edits in rows hidden by the filter
+                    ' are saved too.
+                    For i As Integer = 0 To oData.Table.Rows.Count - 1
+                        Dim oRow As DataRow = oData.Table.Rows(i)
+                        If oRow.RowState = DataRowState.Modified Then
                             ' Inactive parameters are always stored with value 0, whatever was
                             ' typed.
-                            If Not CBool(oData.Item(i)("Active")) Then oData.Item(i)("Gia_tri") = 0
-                            ClsQC.Update_ThamSoQuyChe(CInt(oData.Item(i)("ID_tham_so_qc")), _
-                                CDbl(oData.Item(i)("Gia_tri")), _
-                                CBool(oData.Item(i)("Active")), gobjUser.UserName)
+                            If Not CBool(oRow("Active")) Then oRow("Gia_tri") = 0
+                            ClsQC.Update_ThamSoQuyChe(CInt(oRow("ID_tham_so_qc")), _
+                                CDbl(oRow("Gia_tri")), _
+                                CBool(oRow("Active")), gobjUser.UserName)
                             Updated += 1
                         End If
                     Next
