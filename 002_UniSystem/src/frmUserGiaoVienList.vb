@@ -178,7 +178,7 @@ Public Class frmUserGiaoVienList
 
 
         Catch ex As Exception
-
+            mdlMsg.Thongbao(ex.Message(), MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
         End Try
     End Sub
 
@@ -207,7 +207,7 @@ Public Class frmUserGiaoVienList
             LoadGiaoVienMonDay()
 
         Catch ex As Exception
-
+            mdlMsg.Thongbao(ex.Message(), MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
         End Try
     End Sub
     Private Sub cmdDeleteMon_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdDeleteMon.Click
@@ -297,6 +297,7 @@ Public Class frmUserGiaoVienList
             strRowFilter += " AND Ho_ten LIKE '%" + txtHo_ten.Text.Replace("'", "''") + "%'"
 
             dv.RowFilter = strRowFilter
+            KhoaDuLieu()
             txtSo_sv.Text = dv.Count()
         Catch ex As Exception
             mdlMsg.Thongbao(ex.Message(), MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
