@@ -26,8 +26,9 @@ Public Class frmUserSinhVien
     ''' <remarks></remarks>
     Private Sub frmUserSinhVien_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
         Dim r As New Rectangle(0, 0, Me.Width, Me.Height)
-        Dim backgroundBrush As Brush = New System.Drawing.Drawing2D.LinearGradientBrush(r, gBgColor1, gBgColor2, 90.0F)
-        e.Graphics.FillRectangle(backgroundBrush, 0, 0, Me.Width, Me.Height)
+        Using backgroundBrush As Brush = New System.Drawing.Drawing2D.LinearGradientBrush(r, gBgColor1, gBgColor2, 90.0F)
+            e.Graphics.FillRectangle(backgroundBrush, 0, 0, Me.Width, Me.Height)
+        End Using
     End Sub
     ''' <summary>
     ''' Khi click chon tên lop thi load danh sách sinh viên của lớp đó lên!
@@ -169,7 +170,7 @@ Public Class frmUserSinhVien
         End Try
     End Sub
     Private Sub txtMa_sv_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtMa_sv.KeyPress, txtHo_ten.KeyPress
-        If grdDanhSachSinhVien.CurrentRow Is Nothing Then Exit Sub
+        If grdDanhSachSinhVien.DataSource Is Nothing Then Exit Sub
         Dim mdv As DataView = grdDanhSachSinhVien.DataSource
         mdv.RowFilter = ""
         Dim mFilter As String = "1=1"
@@ -183,6 +184,10 @@ Public Class frmUserSinhVien
         grdDanhSachSinhVien.DataSource = mdv
         txtSo_sv.Text = mdv.Count
         Return
+    End Sub
+
+    Private Sub txtMa_sv_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtMa_sv.TextChanged, txtHo_ten.TextChanged
+        txtMa_sv_KeyPress(sender, Nothing)
     End Sub
 
     Private Function EscapeLike(ByVal value As String) As String
