@@ -24,6 +24,7 @@ Public Class frmUsersFunction
         gR = New Rectangle(0, 0, Me.Width, Me.Height)
         grBrush = New System.Drawing.Drawing2D.LinearGradientBrush(gR, gBgColor1, gBgColor2, 90.0!)
         e.Graphics.FillRectangle(grBrush, 0, 0, Me.Width, Me.Height)
+        grBrush.Dispose()
     End Sub
 
     ''' <summary>
