@@ -18,6 +18,7 @@ Public Class frmUsersList
         ' An angle of 90 gives a vertical blend from gBgColor1 to gBgColor2 across the whole form.
         Dim brush As Drawing.Brush = New Drawing2D.LinearGradientBrush(Bgrect, gBgColor1, gBgColor2, 90)
         e.Graphics.FillRectangle(brush, 0, 0, Me.Width, Me.Height)
+        brush.Dispose()
     End Sub
 
     Private Sub cmdAdd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdAdd.Click
@@ -79,6 +80,10 @@ Public Class frmUsersList
     Private Sub cmdGan_quyen_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdGan_quyen.Click
         Dim dv As DataView
         dv = grdViewVaiTro.DataSource
+        If dv.Count = 0 OrElse grdViewVaiTro.CurrentRow Is Nothing Then
+            Thongbao("Không có User nào để sửa ", MsgBoxStyle.Information)
+            Exit Sub
+        End If
         Dim frm As New frmUsersGanVaiTro(user, dv.Item(grdViewVaiTro.CurrentRow.Index)("Idx_user"))
         frm.ShowDialog()
 
@@ -150,7 +155,7 @@ Public Class frmUsersList
             End If
             ' Only one unit restriction applies, and the first positive id wins: department, then
             ' faculty, then subject group.
-            If Not gobjUSer.Supervisor Then
+            If Not gobjUSer.Supervisor And gobjUser.UserName.ToUpper <> "ADMIN" Then
                 If gobjUser.ID_phong > 0 Then
                     Rowfilter += " AND ID_phong=" & gobjUser.ID_phong.ToString
                 ElseIf gobjUser.ID_khoa > 0 Then
