@@ -70,6 +70,7 @@ Public Class frmVaiTroGanLop
         ' An angle of 90 runs the gradient from gBgColor1 at the top to gBgColor2 at the bottom.
         Dim backgroundBrush As Brush = New Drawing2D.LinearGradientBrush(dRect, gBgColor1, gBgColor2, 90)
         e.Graphics.FillRectangle(backgroundBrush, 0, 0, Me.Width, Me.Height)
+        backgroundBrush.Dispose()
     End Sub
     Private Sub cmdAdd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdAdd.Click
         Try
@@ -111,11 +112,13 @@ Public Class frmVaiTroGanLop
         End Try
     End Sub
     Private Sub cmdDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdDelete.Click
+        If grdLopAccess.CurrentRow Is Nothing Then Exit Sub
         Dim objUsers As Users = _users.Tim_ID_Users(_UserID)
         If ThongBao("Bạn chắc chắn muốn xóa không ? ", MsgBoxStyle.OkCancel, "Thông báo", ContentAlignment.MiddleCenter) = MsgBoxResult.Ok Then
-            ' The grid row index is used as the position in HeAccess, so the grid's row order must
-            ' match HeAccess.
-            objUsers.HeAccess.Remove(grdLopAccess.CurrentRow.Index)
+            ' The row's position in the underlying table is used as the position in HeAccess, so
+            ' the table's row order must match HeAccess.
+            Dim drvAccess As DataRowView = grdLopAccess.CurrentRow.DataBoundItem
+            objUsers.HeAccess.Remove(drvAccess.Row.Table.Rows.IndexOf(drvAccess.Row))
             grdLopAccess.DataSource = _users.Load_UsersHeAccessGan_Theo_UserID(_UserID).DefaultView()
         End If
     End Sub
@@ -156,6 +159,11 @@ Public Class frmVaiTroGanLop
                         End If
                     Next
                 End If
+                ID_he = cmbID_he.SelectedValue
+                ID_khoa = cmbID_khoa.SelectedValue
+                mKhoa_hoc = cmbKhoa_hoc.SelectedValue
+                ID_nganh = cmbID_nganh.SelectedValue
+                ID_chuyen_nganh = cmbID_chuyen_nganh.SelectedValue
                 ' Rows come from the table bound to grdLopAccess, because HeAccess was emptied
                 ' above.
                 For i As Integer = 0 To dtLopAcess.Rows.Count - 1
