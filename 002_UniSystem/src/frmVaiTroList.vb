@@ -16,8 +16,9 @@ Public Class frmVaiTroList
         Dim rect As Rectangle = New Rectangle(0, 0, Width, Height)
         ' A 90 degree angle runs the gradient from gBgColor1 at the top to gBgColor2 at the
         ' bottom.
-        Dim objBrush As Brush = New Drawing2D.LinearGradientBrush(rect, gBgColor1, gBgColor2, 90.0F)
-        e.Graphics.FillRectangle(objBrush, 0, 0, Width, Height)
+        Using objBrush As Brush = New Drawing2D.LinearGradientBrush(rect, gBgColor1, gBgColor2, 90.0F)
+            e.Graphics.FillRectangle(objBrush, 0, 0, Width, Height)
+        End Using
     End Sub
 #Region "Toolbar Handling"
     Private Sub cmdAdd_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdAdd.Click
