@@ -13,6 +13,7 @@ Public Class frmVaiTroNguoidung
         ' At 90 degrees the gradient runs top to bottom, from gBgColor1 to gBgColor2.
         gbr = New LinearGradientBrush(r, gBgColor1, gBgColor2, 90.0F)
         e.Graphics.FillRectangle(gbr, 0, 0, Me.Width, Me.Height)
+        gbr.Dispose()
     End Sub
     ''' <summary>
     ''' Loads the users holding role ID_vai_tro and binds them before the modal show, so the Load
