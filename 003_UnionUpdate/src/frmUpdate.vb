@@ -95,13 +95,9 @@ Public Class frmUpdate
             For i As Integer = 0 To fname.Count - 1
                 Dim url_file As String = url + "/" + fname(i)
                 Dim savefile As String = fname(i)
-                Dim parts As String() = savefile.Split("/"c)
+                Dim parts As String() = savefile.Split(New Char() {"/"c, "\"c})
                 savefile = AppDomain.CurrentDomain.BaseDirectory + parts(parts.Length - 1)
-                If (File.Exists(savefile)) Then
-                    File.SetAttributes(savefile, IO.FileAttributes.Archive)
-                    Kill(savefile)
-                End If
-                Dim dwn As New HttpDownload.HttpDownload(url_file, savefile)
+                Dim dwn As New HttpDownload.HttpDownload(url_file, savefile & ".tmp")
                 filenameLabel.Text = "Tên file : " + url_file
                 filesizeLabel.Text = "Dung lượng : " + Format(dwn.File_Size, "###,###").ToString
                 prgDownload.Maximum = dwn.File_Size
@@ -109,6 +105,11 @@ Public Class frmUpdate
                 Do
                     dwn.Download()
                 Loop Until dwn.Download_complete
+                If (File.Exists(savefile)) Then
+                    File.SetAttributes(savefile, IO.FileAttributes.Archive)
+                    Kill(savefile)
+                End If
+                File.Move(savefile & ".tmp", savefile)
             Next
             MsgBox("Bạn đã cập nhật thành công phiên bản mới nhất !", MsgBoxStyle.Information, "Update Version")
             Dim ini As New IniFile(AppDomain.CurrentDomain.BaseDirectory & "EvreNiaSetup.ini")
@@ -123,14 +124,15 @@ Public Class frmUpdate
 
     Private Sub frmUpdate_Closed(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Closed
         If (Not Updated) Then
-            File.Delete(AppDomain.CurrentDomain.BaseDirectory & "EvreNiaServerUpdate.ini")
+            File.Delete(AppDomain.CurrentDomain.BaseDirectory & "EvreNiaServerUpdate.txt")
         End If
     End Sub
 
     Private Sub frmUpdate_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles MyBase.Paint
         Dim r As New Rectangle(0, 0, Me.Width, Me.Height)
-        Dim b As Brush = New System.Drawing.Drawing2D.LinearGradientBrush(r, Color.FromArgb(100, 0, 102, 204), Color.FromArgb(100, 153, 204, 255), 90)
-        e.Graphics.FillRectangle(b, 0, 0, Me.Width, Me.Height)
+        Using b As Brush = New System.Drawing.Drawing2D.LinearGradientBrush(r, Color.FromArgb(100, 0, 102, 204), Color.FromArgb(100, 153, 204, 255), 90)
+            e.Graphics.FillRectangle(b, 0, 0, Me.Width, Me.Height)
+        End Using
     End Sub
 
 End Class
