@@ -277,7 +277,7 @@ Partial Public Class frmXetTotNghiep
                 cmbNam_hoc.Focus()
                 If chkExportPDF.Checked Then
                     ' One folder is chosen for the whole batch.
-                    FolderBrowserDialog1.ShowDialog()
+                    If FolderBrowserDialog1.ShowDialog() <> System.Windows.Forms.DialogResult.OK Then Exit Sub
                     Duong_dan_pdf = FolderBrowserDialog1.SelectedPath
                 End If
                 For i As Integer = 0 To dv.Count - 1
