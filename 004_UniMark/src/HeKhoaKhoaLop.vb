@@ -137,6 +137,7 @@ Public Class HeKhoaKhoaLop
                 cmbHeKhoaKhoaHoc_SelectedIndexChanged(Nothing, Nothing)
             End If
         Catch ex As Exception
+            Throw
         End Try
     End Sub
 
