@@ -61,6 +61,7 @@ Public Class HeKhoaKhoaNganh2
             mKhoa_hoc = cmbKhoa_hoc.SelectedValue
             mID_nganh = cmbID_nganh.SelectedValue
             mID_chuyen_nganh = cmbID_chuyen_nganh.SelectedValue
+            GetDanhSachID_dt()
             ' Set only after every combo is filled and restored, so the change handlers ignore
             ' events raised while loading. If any step throws, the exception is swallowed, flag
             ' stays False and the panel never reacts to selections.
@@ -192,10 +193,10 @@ Public Class HeKhoaKhoaNganh2
                 strTieuDe &= " - Khóa: " & cmbKhoa_hoc.Text
             End If
             If cmbID_nganh.SelectedValue > 0 Then
-                strTieuDe &= " - CN: " & cmbID_nganh.Text
+                strTieuDe &= " - Ngành: " & cmbID_nganh.Text
             End If
             If cmbID_chuyen_nganh.SelectedValue > 0 Then
-                strTieuDe &= " - Lớp: " & cmbID_chuyen_nganh.Text
+                strTieuDe &= " - CN: " & cmbID_chuyen_nganh.Text
             End If
             Return strTieuDe.Trim
         End Get
