@@ -348,8 +348,8 @@ Public Class frmBangDiemChiTietSinhVien
                     dr("STT1") = i + NumMon + 1
                     dr("Ten_mon1") = dv(i + NumMon)("Ten_mon")
                     dr("So_tin_chi1") = dv(i + NumMon)("So_tin_chi")
-                    dr("TBCMH_lan1") = dv(i + NumMon)("TBCMH_lan1")
-                    dr("TBCMH") = dv(i + NumMon)("TBCMH")
+                    dr("TBCMH_lan11") = dv(i + NumMon)("TBCMH_lan1")
+                    dr("TBCMH1") = dv(i + NumMon)("TBCMH")
                     dr("Diem_so1") = dv(i + NumMon)("Diem_so")
                     dr("Diem_chu1") = dv(i + NumMon)("Diem_chu")
                 End If
@@ -406,6 +406,7 @@ Public Class frmBangDiemChiTietSinhVien
         Dim gradientRectangle As Rectangle = New Rectangle(0, 0, Width, Height)
         backBrush = New Drawing2D.LinearGradientBrush(gradientRectangle, gBgColor1, gBgColor2, 90)
         e.Graphics.FillRectangle(backBrush, 0, 0, Width, Height)
+        backBrush.Dispose()
     End Sub
     Private Sub frmToChucThiAdd_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         ' KeyPreview is on, so the form sees keys before the focused control. Delete passes the
