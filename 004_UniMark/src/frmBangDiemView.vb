@@ -39,9 +39,10 @@ Public Class frmBangDiemView
         ' Uses the full form size so the gradient covers the whole surface. The 90-degree angle
         ' runs it vertically, from gBgColor1 to gBgColor2.
         Dim rectangle As Rectangle = New Rectangle(0, 0, Width, Height)
-        Dim brush As Brush = New System.Drawing.Drawing2D.LinearGradientBrush(rectangle, gBgColor1, gBgColor2, 90.0F)
+        Using brush As Brush = New System.Drawing.Drawing2D.LinearGradientBrush(rectangle, gBgColor1, gBgColor2, 90.0F)
 
-        e.Graphics.FillRectangle(brush, 0, 0, Width, Height)
+            e.Graphics.FillRectangle(brush, 0, 0, Width, Height)
+        End Using
     End Sub
 
     Private Sub frmBangDiemView_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
