@@ -42,6 +42,7 @@ Public Class frmChungChiAddMonHoc
         Dim rect As New Rectangle(0, 0, Me.Width, Me.Height)
         Dim lgb As System.Drawing.Brush = New System.Drawing.Drawing2D.LinearGradientBrush(rect, gBgColor1, gBgColor2, 90)
         e.Graphics.FillRectangle(lgb, 0, 0, Me.Width, Me.Height)
+        lgb.Dispose()
     End Sub
 
 
