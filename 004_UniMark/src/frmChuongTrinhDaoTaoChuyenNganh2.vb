@@ -99,6 +99,7 @@ Public Class frmChuongTrinhDaoTaoChuyenNganh2
         ' An angle of 90 runs the gradient from gBgColor1 at the top to gBgColor2 at the bottom.
         brushBg = New System.Drawing.Drawing2D.LinearGradientBrush(rectBg, gBgColor1, gBgColor2, 90.0F)
         e.Graphics.FillRectangle(brushBg, 0, 0, Me.Width, Me.Height)
+        brushBg.Dispose()
     End Sub
 
     Private Sub frmChuongTrinhDaoTaoList_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
