@@ -46,6 +46,7 @@ Public Class frmChuongTrinhDaoTaoGanLop
         ' An angle of 90 degrees runs the gradient from top to bottom.
         Dim bg As Brush = New LinearGradientBrush(rectBg, gBgColor1, gBgColor2, 90.0F)
         e.Graphics.FillRectangle(bg, 0, 0, Width, Height)
+        bg.Dispose()
     End Sub
 
     Private Sub chkAll1_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkAll1.CheckedChanged
