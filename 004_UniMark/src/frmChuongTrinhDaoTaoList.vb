@@ -516,6 +516,7 @@ Public Class frmChuongTrinhDaoTaoList
         ' across the whole form.
         drawBrush = New System.Drawing.Drawing2D.LinearGradientBrush(rect, gBgColor1, gBgColor2, 90.0F)
         e.Graphics.FillRectangle(drawBrush, 0, 0, Me.Width, Me.Height)
+        drawBrush.Dispose()
     End Sub
     Private Sub frmChuongTrinhDaoTaoList_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
         ' KeyPreview is True, so the form sees Delete before the focused control does.
@@ -679,8 +680,8 @@ Public Class frmChuongTrinhDaoTaoList
                 ' Ky_thu is compared as a number, so the combo text is inserted without quotes.
                 If cmbKy_thu.Text.Length > 0 Then strRowFilter = strRowFilter & " AND Ky_thu=" & cmbKy_thu.Text.Trim
                 ' Like with '%' on both sides matches the text anywhere in the code or name.
-                If txtKy_hieu.Text.Length > 0 Then strRowFilter = strRowFilter & " AND Ky_hieu Like '%" & txtKy_hieu.Text.Trim & "%'"
-                If txtTen_mon.Text.Length > 0 Then strRowFilter = strRowFilter & " AND Ten_mon Like '%" & txtTen_mon.Text.Trim & "%'"
+                If txtKy_hieu.Text.Length > 0 Then strRowFilter = strRowFilter & " AND Ky_hieu Like '%" & EscapeLikeValue(txtKy_hieu.Text.Trim) & "%'"
+                If txtTen_mon.Text.Length > 0 Then strRowFilter = strRowFilter & " AND Ten_mon Like '%" & EscapeLikeValue(txtTen_mon.Text.Trim) & "%'"
 
                 dvTam.RowFilter = strRowFilter
                 ' The count shows the rows left after filtering.
@@ -691,6 +692,21 @@ Public Class frmChuongTrinhDaoTaoList
         End Try
     End Sub
 #End Region
+
+    Private Function EscapeLikeValue(ByVal value As String) As String
+        Dim sb As New System.Text.StringBuilder
+        For Each c As Char In value
+            Select Case c
+                Case "'"c
+                    sb.Append("''")
+                Case "["c, "]"c
+                    sb.Append("[").Append(c).Append("]")
+                Case Else
+                    sb.Append(c)
+            End Select
+        Next
+        Return sb.ToString
+    End Function
 
 #Region "CommandButton Click"
 
@@ -794,12 +810,11 @@ Public Class frmChuongTrinhDaoTaoList
                     Dim obj As New GarviLin.Entity.Entity.ChuongTrinhDaoTao
                     obj = Converting(dv.Item(i).Row)
                     ' These four values are assigned straight from the row after Converting. A
-                    ' null in any of them throws and ends the save in the catch, before
-                    ' AcceptChanges, so rows already written stay Modified.
-                    obj.So_tin_chi = dv(i)("So_tin_chi")
-                    obj.So_tin_chi_dinh_muc = dv(i)("So_tin_chi_dinh_muc")
-                    obj.So_ky_hoc = dv(i)("So_Ky_hoc")
-                    obj.So = dv(i)("So")
+                    ' null in any of them leaves the value set by Converting.
+                    If Not IsDBNull(dv(i)("So_tin_chi")) Then obj.So_tin_chi = dv(i)("So_tin_chi")
+                    If Not IsDBNull(dv(i)("So_tin_chi_dinh_muc")) Then obj.So_tin_chi_dinh_muc = dv(i)("So_tin_chi_dinh_muc")
+                    If Not IsDBNull(dv(i)("So_Ky_hoc")) Then obj.So_ky_hoc = dv(i)("So_Ky_hoc")
+                    If Not IsDBNull(dv(i)("So")) Then obj.So = dv(i)("So")
                     clsCTDT.Update_ChuongTrinhDaoTao(obj, dv(i)("ID_dt"))
                     ' The standard credits are also written by a separate call after the main
                     ' update.
