@@ -136,6 +136,7 @@ Public Class frmChuongTrinhDaoTaoMonHocAnhXa
         ' colours.
         Dim myStripaBrush As New System.Drawing.Drawing2D.LinearGradientBrush(rectSize, gBgColor1, gBgColor2, 90.0F)
         e.Graphics.FillRectangle(myStripaBrush, 0, 0, Me.Width, Me.Height)
+        myStripaBrush.Dispose()
     End Sub
     ''' <summary>
     ''' Shared by the system and faculty combos. Loader is cleared so refilling the major and intake
@@ -156,6 +157,7 @@ Public Class frmChuongTrinhDaoTaoMonHocAnhXa
                 dv.RowFilter = IIf(cmbID_he1.Text = "", "1=1 ", "ID_he=" & cmbID_he1.SelectedValue)
                 FillCombo(cmbKhoa_hoc1, dv.Table)
                 Loader = True
+                cmbID_chuyen_nganh1_SelectedIndexChanged(sender, e)
             End If
         Catch ex As Exception
             ' Restored here so an error does not leave every handler switched off.
@@ -179,6 +181,7 @@ Public Class frmChuongTrinhDaoTaoMonHocAnhXa
                 dv.RowFilter = IIf(cmbID_he2.Text = "", "1=1 ", "ID_he=" & cmbID_he2.SelectedValue)
                 FillCombo(cmbKhoa_hoc2, dv.Table)
                 Loader = True
+                cmbID_chuyen_nganh2_SelectedIndexChanged(sender, e)
             End If
 
         Catch ex As Exception
@@ -216,9 +219,12 @@ Public Class frmChuongTrinhDaoTaoMonHocAnhXa
                         ' Zero marks "no programme found". The mapping list below is reloaded only
                         ' when both sides hold an ID above zero.
                         mID_dt1 = 0
+                        grdMonCTDT1.DataSource = Nothing
                     End If
                     If mID_dt1 > 0 And mID_dt2 > 0 Then
                         grdMonAnhXa.DataSource = clsCTDT.Load_ChuongTrinhDaoTaoMonAnhXa_List(mID_dt1, mID_dt2).DefaultView
+                    Else
+                        grdMonAnhXa.DataSource = Nothing
                     End If
                 Else
                     grdMonCTDT1.DataSource = Nothing
@@ -249,9 +255,12 @@ Public Class frmChuongTrinhDaoTaoMonHocAnhXa
                         grdMonCTDT2.DataSource = clsCTDT.DanhSachChuongTrinhDaoTaoChiTiet(mID_dt2).DefaultView
                     Else
                         mID_dt2 = 0
+                        grdMonCTDT2.DataSource = Nothing
                     End If
                     If mID_dt1 > 0 And mID_dt2 > 0 Then
                         grdMonAnhXa.DataSource = clsCTDT.Load_ChuongTrinhDaoTaoMonAnhXa_List(mID_dt1, mID_dt2).DefaultView
+                    Else
+                        grdMonAnhXa.DataSource = Nothing
                     End If
                 Else
                     grdMonCTDT2.DataSource = Nothing
