@@ -106,6 +106,7 @@ Public Class frmChuongTrinhDaoTaoMonHocDongBo
         Dim drawRect As New Rectangle(0, 0, Me.Width, Me.Height)
         drawBrush = New System.Drawing.Drawing2D.LinearGradientBrush(drawRect, gBgColor1, gBgColor2, 90)
         e.Graphics.FillRectangle(drawBrush, 0, 0, Me.Width, Me.Height)
+        drawBrush.Dispose()
     End Sub
 
     Private Sub cmdTimMonTrung_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdTimMonTrung.Click
