@@ -34,5 +34,6 @@ Public Class frmChuongTrinhDaoTaoMonHocDongBoXemDiem
         gb = New Drawing.Rectangle(0, 0, Me.Width, Me.Height)
         Dim b As System.Drawing.Brush = New System.Drawing.Drawing2D.LinearGradientBrush(gb, gBgColor1, gBgColor2, 90)
         e.Graphics.FillRectangle(b, 0, 0, Me.Width, Me.Height)
+        b.Dispose()
     End Sub
 End Class
