@@ -58,20 +58,20 @@ Public Class frmChuongTrinhDaoTaoSoSanh
             ' Each combo of a pair gets its own copy of the table. Two combos bound to the same
             ' list share one binding position, so picking a value in one would also move the
             ' other.
-            FillCombo(cmbID_he, dt.Copy.DefaultView)
-            FillCombo(cmbID_he2, dt.Copy.DefaultView)
+            FillCombo(cmbID_he, New DataView(dt.Copy, "", dt.DefaultView.Sort, DataViewRowState.CurrentRows))
+            FillCombo(cmbID_he2, New DataView(dt.Copy, "", dt.DefaultView.Sort, DataViewRowState.CurrentRows))
             dt = clsLop.Khoa
             dt.DefaultView.Sort = "Ten_khoa"
-            FillCombo(cmbID_khoa, dt.Copy.DefaultView)
-            FillCombo(cmbID_khoa2, dt.Copy.DefaultView)
+            FillCombo(cmbID_khoa, New DataView(dt.Copy, "", dt.DefaultView.Sort, DataViewRowState.CurrentRows))
+            FillCombo(cmbID_khoa2, New DataView(dt.Copy, "", dt.DefaultView.Sort, DataViewRowState.CurrentRows))
             dt = clsLop.Khoa_hoc
             dt.DefaultView.Sort = "Khoa_hoc DESC"
-            FillCombo(cmbKhoa_hoc, dt.Copy.DefaultView)
-            FillCombo(cmbKhoa_hoc2, dt.Copy.DefaultView)
+            FillCombo(cmbKhoa_hoc, New DataView(dt.Copy, "", dt.DefaultView.Sort, DataViewRowState.CurrentRows))
+            FillCombo(cmbKhoa_hoc2, New DataView(dt.Copy, "", dt.DefaultView.Sort, DataViewRowState.CurrentRows))
             dt = clsLop.Chuyen_nganh_dao_tao
             dt.DefaultView.Sort = "Ten_chuyen_nganh"
-            FillCombo(cmbID_chuyen_nganh, dt.Copy.DefaultView)
-            FillCombo(cmbID_chuyen_nganh2, dt.Copy.DefaultView)
+            FillCombo(cmbID_chuyen_nganh, New DataView(dt.Copy, "", dt.DefaultView.Sort, DataViewRowState.CurrentRows))
+            FillCombo(cmbID_chuyen_nganh2, New DataView(dt.Copy, "", dt.DefaultView.Sort, DataViewRowState.CurrentRows))
 
             dt = clsDanhMuc.DanhMuc_Load("svChuongTrinhDaoTaoKienThuc", "ID_kien_thuc", "Ten_kien_thuc")
             FillCombo(cmbKien_thuc, dt)
@@ -500,8 +500,9 @@ Public Class frmChuongTrinhDaoTaoSoSanh
     ''' </summary>
     Private Sub frmChuongTrinhDaoTaoList_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
         Dim rect As Rectangle = New Rectangle(0, 0, Me.Width, Me.Height)
-        Dim gBrush As Brush = New System.Drawing.Drawing2D.LinearGradientBrush(rect, gBgColor1, gBgColor2, 90.0F)
-        e.Graphics.FillRectangle(gBrush, 0, 0, Me.Width, Me.Height)
+        Using gBrush As Brush = New System.Drawing.Drawing2D.LinearGradientBrush(rect, gBgColor1, gBgColor2, 90.0F)
+            e.Graphics.FillRectangle(gBrush, 0, 0, Me.Width, Me.Height)
+        End Using
     End Sub
 
     Private Sub frmChuongTrinhDaoTaoList_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
