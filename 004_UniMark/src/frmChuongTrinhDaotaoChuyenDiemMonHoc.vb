@@ -112,6 +112,7 @@ Public Class frmChuongTrinhDaotaoChuyenDiemMonHoc
     Dim myBrush As Drawing.Drawing2D.LinearGradientBrush
     myBrush = New Drawing.Drawing2D.LinearGradientBrush(myRec, gBgColor1, gBgColor2, 90)
     e.Graphics.FillRectangle(myBrush, 0, 0, Me.Width, Me.Height)
+    myBrush.Dispose()
   End Sub
 
   Private Sub btnUpdateMon_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnUpdateMon.Click
