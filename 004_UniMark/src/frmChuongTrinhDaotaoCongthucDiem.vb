@@ -108,6 +108,7 @@ Public Class frmChuongTrinhDaotaoCongthucDiem
         Dim b As Brush
         b = New System.Drawing.Drawing2D.LinearGradientBrush(rec, gBgColor1, gBgColor2, 90)
         e.Graphics.FillRectangle(b, 0, 0, Me.Width, Me.Height)
+        b.Dispose()
     End Sub
 
     Private Sub cmdSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdSave.Click
@@ -143,6 +144,8 @@ Public Class frmChuongTrinhDaotaoCongthucDiem
         If cmbID_he.SelectedValue > 0 Then
             Dim c As New frmCongThucTinhDiemTBCHPAdd
             c.ShowDialog(cmbID_he.SelectedValue)
+            c.Dispose()
+            grdCong_thuc_diem.DataSource = clsDiemCore.Load_DiemCongThuc
         Else
             Thongbao("Bạn phải chọn hệ đào tạo !", MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
         End If
