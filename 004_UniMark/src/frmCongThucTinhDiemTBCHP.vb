@@ -28,5 +28,6 @@ Public Class frmCongThucTinhDiemTBCHP
         ' An angle of 90 runs the gradient from gBgColor1 at the top to gBgColor2 at the bottom.
         gBrush = New Drawing2D.LinearGradientBrush(rect, gBgColor1, gBgColor2, 90)
         e.Graphics.FillRectangle(gBrush, 0, 0, Me.Width, Me.Height)
+        gBrush.Dispose()
     End Sub
 End Class
