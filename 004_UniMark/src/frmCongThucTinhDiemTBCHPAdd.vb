@@ -203,8 +203,9 @@ Public Class frmCongThucTinhDiemTBCHPAdd
     Private Sub frmDM_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles MyBase.Paint
         Dim rect As Rectangle = New Rectangle(0, 0, Width, Height)
         ' An angle of 90 degrees makes the gradient run from top to bottom across the whole form.
-        Dim myBrush As Brush = New System.Drawing.Drawing2D.LinearGradientBrush(rect, gBgColor1, gBgColor2, 90.0F)
-        e.Graphics.FillRectangle(myBrush, 0, 0, Width, Height)
+        Using myBrush As Brush = New System.Drawing.Drawing2D.LinearGradientBrush(rect, gBgColor1, gBgColor2, 90.0F)
+            e.Graphics.FillRectangle(myBrush, 0, 0, Width, Height)
+        End Using
     End Sub
 
     Private Sub cmdAdd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdAdd.Click
@@ -217,6 +218,7 @@ Public Class frmCongThucTinhDiemTBCHPAdd
             grdCong_thuc.Enabled = False
             txtTen_cong_thuc.Text = ""
             txtCong_thuc_tinh_diem_TBCHP.Text = ""
+            txtCong_thuc_tinh_diem_TBCBP.Text = ""
 
             add = True
         Catch ex As Exception
@@ -282,7 +284,7 @@ Public Class frmCongThucTinhDiemTBCHPAdd
 
                 End If
             ElseIf edit Then
-                If ValueMa <> txtTen_cong_thuc.Text Then
+                If ValueTen <> txtTen_cong_thuc.Text Then
                     If Not CheckExist(txtTen_cong_thuc.Text) Then
                         GetValueFromUI()
                         clsDiemCore.Update_DiemCongThuc(ValueTen, ValueMa, ValueMa1, ValueID)
@@ -298,7 +300,7 @@ Public Class frmCongThucTinhDiemTBCHPAdd
             End If
 
         Catch ex As Exception
-
+            Thongbao(ex.Message, MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
 
         End Try
 
@@ -353,7 +355,7 @@ Public Class frmCongThucTinhDiemTBCHPAdd
         '-----------------------------------------
         'sự kiện khi thay đổi bản ghi trên gridview
         '-----------------------------------------
-        If Not loaded Then Exit Sub
+        If Not loaded OrElse grdCong_thuc.CurrentCell Is Nothing Then Exit Sub
         CheckSelectedGridView()
     End Sub
 End Class
