@@ -101,6 +101,7 @@ Public Class frmDanhSachDangKyHocLai
         ' bottom.
         Dim brush As Brush = New System.Drawing.Drawing2D.LinearGradientBrush(rect, gBgColor1, gBgColor2, 90.0F)
         e.Graphics.FillRectangle(brush, 0, 0, Me.Width, Me.Height)
+        brush.Dispose()
     End Sub
 
     Private Sub LoadComboBoxHocKyNamHoc()
@@ -162,6 +163,7 @@ Public Class frmDanhSachDangKyHocLai
             Me.Cursor = System.Windows.Forms.Cursors.Default
             mdlMsg.Thongbao("Đã xóa danh sách đăng ký học lại thành công !", MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
         Catch ex As Exception
+            Me.Cursor = System.Windows.Forms.Cursors.Default
             mdlMsg.Thongbao(ex.Message, MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
         End Try
     End Sub
@@ -188,9 +190,9 @@ Public Class frmDanhSachDangKyHocLai
             subTitle = "Học phần " & Ten_mon & " (" & So_hoc_trinh.ToString & " ĐV tín chỉ)"
             Dim rv As New frmReportView
             Dim Rep As String = "DanhSachHocLaiDangKyChiTiet"
-            ' Passes the table behind the view, so the class filter on the view is not carried
-            ' into the report.
-            rv.ShowDialog(Rep, dv.Table, Title, subTitle, "", "", False)
+            ' Passes the rows of the view, so the class filter on the view is carried into the
+            ' report.
+            rv.ShowDialog(Rep, dv.ToTable(), Title, subTitle, "", "", False)
             Me.Cursor = System.Windows.Forms.Cursors.Default
         Catch ex As Exception
             Me.Cursor = System.Windows.Forms.Cursors.Default
