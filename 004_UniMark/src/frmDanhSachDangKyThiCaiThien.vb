@@ -82,6 +82,7 @@ Public Class frmDanhSachDangKyThiCaiThien
         ' colours.
         gBrush = New Drawing2D.LinearGradientBrush(ttBounds, mdlCommon.gBgColor1, mdlCommon.gBgColor2, 90.0F)
         e.Graphics.FillRectangle(gBrush, 0, 0, Me.Width, Me.Height)
+        gBrush.Dispose()
     End Sub
 
     Private Sub LoadComboBoxHocKyNamHoc()
@@ -138,6 +139,7 @@ Public Class frmDanhSachDangKyThiCaiThien
             Me.Cursor = Cursors.Default
             mdlMsg.Thongbao("Đã xóa danh sách đăng ký học lại thành công !", MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
         Catch ex As Exception
+            Me.Cursor = Cursors.Default
             mdlMsg.Thongbao(ex.Message)
         End Try
     End Sub
