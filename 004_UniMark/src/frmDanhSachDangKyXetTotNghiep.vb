@@ -47,6 +47,7 @@ Public Class frmDanhSachDangKyXetTotNghiep
         ' An angle of 90 degrees blends gBgColor1 at the top into gBgColor2 at the bottom.
         brush = New System.Drawing.Drawing2D.LinearGradientBrush(rectAngle, gBgColor1, gBgColor2, 90.0F)
         e.Graphics.FillRectangle(brush, 0, 0, Me.Width, Me.Height)
+        brush.Dispose()
     End Sub
     Private Sub frmDanhSachDangKyXetTotNghiep_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         If e.KeyCode = Keys.Delete Then
