@@ -111,6 +111,7 @@ Public Class frmDanhSachKhongDuDieuKienThi
             New System.Drawing.Drawing2D.LinearGradientBrush( _
                    rect, mdlCommon.gBgColor1, mdlCommon.gBgColor2, 90.0F)
         e.Graphics.FillRectangle(GrBrush, 0, 0, Me.Width, Me.Height)
+        GrBrush.Dispose()
     End Sub
 
     ''' <summary>
@@ -271,6 +272,7 @@ Public Class frmDanhSachKhongDuDieuKienThi
                 mdlMsg.Thongbao("Bạn phải chọn hệ, khoa, khóa học và chuyên ngành để cập nhật !", MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
             End If
         Catch ex As Exception
+            Me.Cursor = Cursors.Default
             mdlMsg.Thongbao(ex.Message, MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
         End Try
     End Sub
@@ -305,10 +307,9 @@ Public Class frmDanhSachKhongDuDieuKienThi
         Try
             If cmbID_mon.SelectedIndex >= 0 Then
                 Dim dv As DataView = Me.grdViewKhongDuThi.DataSource
-                ' The report gets a copy of the whole underlying table, so rows hidden by the
-                ' current filter are included. The empty check below still uses the filtered
-                ' count.
-                Dim dt As DataTable = dv.Table.Copy
+                ' The report gets a copy of only the rows the current filter shows. The empty
+                ' check below still uses the filtered count.
+                Dim dt As DataTable = dv.ToTable()
                 If dv.Count > 0 Then
                     Dim Title As String = "DANH SÁCH SINH VIÊN KHÔNG ĐỦ ĐIỀU KIỆN THI KẾT THÚC HỌC PHẦN"
                     Dim Hoc_phan As String = "Học phần: " & cmbID_mon.Text
