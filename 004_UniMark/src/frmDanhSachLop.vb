@@ -56,13 +56,14 @@ Public Class frmDanhSachLop
         ' bottom.
         Dim brush As Brush = New LinearGradientBrush(rect, gBgColor1, gBgColor2, 90.0F)
         e.Graphics.FillRectangle(brush, 0, 0, Me.Width, Me.Height)
+        brush.Dispose()
     End Sub
 
     Private Sub cmdAdd_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdAdd.Click
         Dim Id_lop_list As String = Me.trvLop.ID_lop_list
         Dim frmHs As New frmDanhsach_lop_add(Id_lop_list)
+        AddHandler frmHs.FormClosed, Sub() If Not Me.IsDisposed Then trvLop_Select()
         frmHs.Show()
-        Call trvLop_Select()
     End Sub
 
     Private Sub cmdView_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdView.Click

@@ -359,7 +359,7 @@ Public Class MoreJobTests
                                              Dim f As New frmDanhSachLop
                                              f.Show()
                                              MarkEntryTests.Chon_lop(f.trvLop, d)
-                                             ' The new student's window opens beside the list; the class is picked again to see him.
+                                             ' The new student's window opens beside the list, which shows him once he is saved.
                                              f.cmdAdd.PerformClick()
                                              Dim a As frmDanhsach_lop_add = Application.OpenForms.OfType(Of frmDanhsach_lop_add)().Last()
                                              a.cmbID_lop.SelectedValue = d.ID_lop
@@ -368,7 +368,6 @@ Public Class MoreJobTests
                                              a.dtmNgay_sinh.Checked = True
                                              a.dtmNgay_sinh.Value = New Date(2005, 5, 5)
                                              a.cmdSave.PerformClick()
-                                             Goi(f, "trvLop_Select")
                                              Dim dv As DataView = Luoi(f.grdDanhSachSinhVien)
                                              Dim sau_them As Integer = dv.Count
                                              ' The first student leaves the class.
