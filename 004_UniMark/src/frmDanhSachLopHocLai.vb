@@ -52,10 +52,11 @@ Public Class frmDanhSachLopHocLai
     Private Sub frmDanhSachLopHocLai_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles MyBase.Paint
         'Tạo ra form màu        
         Dim rect As New Rectangle(0, 0, Width, Height)
-        Dim MyBrush As Brush = New _
+        Using MyBrush As Brush = New _
                                 System.Drawing.Drawing2D.LinearGradientBrush _
                                 (rect, gBgColor1, gBgColor2, 90.0F)
-        e.Graphics.FillRectangle(MyBrush, 0, 0, Width, Height)
+            e.Graphics.FillRectangle(MyBrush, 0, 0, Width, Height)
+        End Using
     End Sub
 
     Private Sub LoadComboBoxHocKyNamHoc()
