@@ -27,8 +27,9 @@ Public Class frmDanhSachNoTotNghiepKhac
 
     Private Sub frmDanhSachNoTotNghiepKhac_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles MyBase.Paint
         Dim r As New Rectangle(0, 0, Me.Width, Me.Height)
-        Dim brush As Drawing.Brush = New Drawing2D.LinearGradientBrush(r, gBgColor1, gBgColor2, 90.0F)
-        e.Graphics.FillRectangle(brush, 0, 0, Me.Width, Me.Height)
+        Using brush As Drawing.Brush = New Drawing2D.LinearGradientBrush(r, gBgColor1, gBgColor2, 90.0F)
+            e.Graphics.FillRectangle(brush, 0, 0, Me.Width, Me.Height)
+        End Using
     End Sub
 #End Region
     Private Sub trvLop_Select() Handles trvLop.TreeNodeSelected_
