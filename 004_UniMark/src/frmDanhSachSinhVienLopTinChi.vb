@@ -47,6 +47,7 @@ Public Class frmDanhSachSinhVienLopTinChi
         brush = New System.Drawing.Drawing2D.LinearGradientBrush(rect, mdlCommon.gBgColor1, mdlCommon.gBgColor2, 90.0F)
         Dim graph As Graphics = e.Graphics
         graph.FillRectangle(brush, 0, 0, Me.Width, Me.Height)
+        brush.Dispose()
     End Sub
 
     Private Sub trvLopTinChi_Select() Handles trvLopTinChi.TreeNodeSelected_
@@ -99,10 +100,10 @@ Public Class frmDanhSachSinhVienLopTinChi
                 txtNam.Text = Nam
                 txtNu.Text = Nu
             End If
-            Me.Cursor = Cursors.Default
         Catch ex As Exception
             Thongbao(ex.Message)
         End Try
+        Me.Cursor = Cursors.Default
     End Sub
 
     Private Sub cmdPrintLopTC_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdPrintLopTC.Click
@@ -182,15 +183,18 @@ Public Class frmDanhSachSinhVienLopTinChi
         End Try
     End Sub
     Private Sub cmdPrintThucTapTheoDoan_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdPrintThucTapTheoDoan.Click
-        Dim dv As DataView
-        dv = clsLopTC.Danh_sach_sinh_vien_thuc_tap(trvLopTinChi.ID_mon_tc, trvLopTinChi.ID_lop_tc).DefaultView
-        dv.Sort = "Ten_phong"
-        Dim title As String = "BẢNG TỔNG HỢP KẾT QUẢ " & trvLopTinChi.Ten_mon.ToString
-        Dim subtitle As String = "NĂM HỌC " & trvLopTinChi.Nam_hoc.ToString
-        Dim rpt As frmReportView
-        rpt = New frmReportView
-        rpt.ShowDialog("DS thuc tap theo mon", dv, title, subtitle)
-
+        Try
+            Dim dv As DataView
+            dv = clsLopTC.Danh_sach_sinh_vien_thuc_tap(trvLopTinChi.ID_mon_tc, trvLopTinChi.ID_lop_tc).DefaultView
+            dv.Sort = "Ten_phong"
+            Dim title As String = "BẢNG TỔNG HỢP KẾT QUẢ " & trvLopTinChi.Ten_mon.ToString
+            Dim subtitle As String = "NĂM HỌC " & trvLopTinChi.Nam_hoc.ToString
+            Dim rpt As frmReportView
+            rpt = New frmReportView
+            rpt.ShowDialog("DS thuc tap theo mon", dv, title, subtitle)
+        Catch ex As Exception
+            Thongbao(ex.Message)
+        End Try
     End Sub
 
     Private Sub cmdExcel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdExcel.Click
