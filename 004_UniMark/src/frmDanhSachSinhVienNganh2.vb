@@ -50,8 +50,9 @@ Public Class frmDanhSachSinhVienNganh2
 
     Private Sub frmDanhSachSinhVienNganh2_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
         Dim rect As New Rectangle(0, 0, Width, Height)
-        Dim brush = New Drawing2D.LinearGradientBrush(rect, gBgColor1, gBgColor2, 90.0F)
-        e.Graphics.FillRectangle(brush, 0, 0, Width, Height)
+        Using brush = New Drawing2D.LinearGradientBrush(rect, gBgColor1, gBgColor2, 90.0F)
+            e.Graphics.FillRectangle(brush, 0, 0, Width, Height)
+        End Using
     End Sub
 
     Private Sub frmDanhSachSinhVienNganh2_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
@@ -288,6 +289,7 @@ Public Class frmDanhSachSinhVienNganh2
                     End If
                 End If
             Catch ex As Exception
+                Me.Cursor = Cursors.Default
                 Thongbao(ex.Message, MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
             End Try
         Catch ex As Exception
