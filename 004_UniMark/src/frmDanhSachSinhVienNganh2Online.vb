@@ -69,8 +69,9 @@ Public Class frmDanhSachSinhVienNganh2Online
     Private Sub frmNhapDiemThiLop_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles MyBase.Paint
         Dim myRect As New Rectangle(0, 0, MyClass.Width, MyClass.Height)
         ' An angle of 90 degrees runs the gradient from top to bottom over the whole form.
-        Dim brush As Drawing.Brush = New Drawing2D.LinearGradientBrush(myRect, gBgColor1, gBgColor2, 90.0F)
-        e.Graphics.FillRectangle(brush, 0, 0, MyClass.Width, MyClass.Height)
+        Using brush As Drawing.Brush = New Drawing2D.LinearGradientBrush(myRect, gBgColor1, gBgColor2, 90.0F)
+            e.Graphics.FillRectangle(brush, 0, 0, MyClass.Width, MyClass.Height)
+        End Using
     End Sub
 
     Private Sub chkAll_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkAll.CheckedChanged
