@@ -33,7 +33,7 @@ Public Class frmDanhsach_lop_add
             If ControlNhapLieu Is Nothing Then ControlNhapLieu = txtMa_sv
         Else
             ' An existing student code is rejected here, before any record is inserted.
-            If obj.CheckExist_MaSinhVien(txtMa_sv.Text) Then
+            If obj.CheckExist_MaSinhVien(txtMa_sv.Text.Trim) Then
                 SetErrPro(txtMa_sv, ErrorProvider1, "Bạn hãy nhập lại mã sinh viên,mã này đã tồn tại!", Windows.Forms.ErrorIconAlignment.MiddleLeft)
                 If ControlNhapLieu Is Nothing Then ControlNhapLieu = txtMa_sv
             End If
@@ -115,6 +115,7 @@ Public Class frmDanhsach_lop_add
         ' at the bottom.
         grb = New System.Drawing.Drawing2D.LinearGradientBrush(rec, gBgColor1, gBgColor2, 90.0F)
         e.Graphics.FillRectangle(grb, 0, 0, Me.Width, Me.Height)
+        CType(grb, IDisposable).Dispose()
 
     End Sub
 
@@ -147,7 +148,7 @@ Public Class frmDanhsach_lop_add
             obj_bll.Insert_HoSo(obj)
             ' The new record's ID is read back by student code after the insert, because enrolment
             ' needs it.
-            ID_sv = obj_bll.GetID_SV(txtMa_sv.Text)
+            ID_sv = obj_bll.GetID_SV(txtMa_sv.Text.Trim)
 
             ' When no ID is found, no class enrolment row is written, but the success message
             ' below is still shown.
@@ -164,7 +165,7 @@ Public Class frmDanhsach_lop_add
             ThongBao("Đã bổ xung thành công sinh viên :" + txtHo_Ten.Text + " Vào lớp :" + cmbID_lop.Text, MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
             Me.Close()
         Catch ex As Exception
-            Throw ex
+            ThongBao(ex.Message, MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
         End Try
     End Sub
 
@@ -234,10 +235,10 @@ Public Class frmDanhsach_lop_add
                 RowFilter += " and ID_khoa=" & cmbKhoa.SelectedValue
             If cmbKhoaHoc.SelectedValue > 0 Then _
                 RowFilter += " and Khoa_hoc=" & cmbKhoaHoc.SelectedValue
-            If cmbCN.SelectedValue > 0 Then _
-                RowFilter += " and ID_chuyen_nganh=" & cmbCN.SelectedValue
             dv.RowFilter = RowFilter
             FillCombo(cmbCN, dv)
+            If cmbCN.SelectedValue > 0 Then _
+                RowFilter += " and ID_chuyen_nganh=" & cmbCN.SelectedValue
             dvDSLop.RowFilter = RowFilter
         Catch ex As Exception
             ThongBao(ex.Message, MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
