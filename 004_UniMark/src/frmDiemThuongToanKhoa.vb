@@ -29,6 +29,7 @@ Public Class frmDiemThuongToanKhoa
         ' An angle of 90 gives a vertical gradient from gBgColor1 to gBgColor2.
         aBrush = New System.Drawing.Drawing2D.LinearGradientBrush(aRect, gBgColor1, gBgColor2, 90)
         e.Graphics.FillRectangle(aBrush, 0, 0, Me.Width, Me.Height)
+        aBrush.Dispose()
     End Sub
 #End Region
 
@@ -297,7 +298,7 @@ Public Class frmDiemThuongToanKhoa
             Load_DiemThuongHocTap()
 
         Catch ex As Exception
-            Throw ex
+            Thongbao(ex.Message, MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
         End Try
     End Sub
 #End Region
