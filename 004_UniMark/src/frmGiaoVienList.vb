@@ -90,6 +90,7 @@ Public Class frmGiaoVienList
     ''' </summary>
     Private Function CheckSelectedGiangVien() As Boolean
         Dim dvGiangVien As DataView = Me.grdViewGiangVien.DataSource
+        If Me.grdViewGiangVien.CurrentRow Is Nothing Then Return False
         Dim i As Integer = Me.grdViewGiangVien.CurrentRow.Index
         If i >= 0 Then
             mID_cb = dvGiangVien(i)("ID_cb")
@@ -254,9 +255,9 @@ Public Class frmGiaoVienList
     End Sub
     Private Sub cmdDeleteMon_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdDeleteMon.Click
         Try
-            ' Takes the lecturer from the current row again, so removal applies to whoever is
-            ' selected now, even if mID_cb was set earlier.
-            If CheckSelectedGiangVien() = False Then Exit Sub
+            ' Uses the lecturer whose subjects were last loaded into mID_cb, so removal applies to
+            ' the subjects on screen.
+            If mID_cb = 0 Then Exit Sub
             Dim oGiangVienMonDay_BLL As New GiangVienMonDay_BLL
             If Thongbao("Bạn có muốn xóa môn học này ra khỏi bộ môn không ?", MsgBoxStyle.YesNo, "Thông báo", ContentAlignment.MiddleCenter) = MsgBoxResult.Yes Then
                 Dim objDelete_BLL As New GiangVienMonDay_BLL()
@@ -271,6 +272,7 @@ Public Class frmGiaoVienList
                 LoadGiaoVienMonDay()
             End If
         Catch ex As Exception
+            Thongbao(ex.Message, MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
         End Try
     End Sub
     Private Sub dgvGiangVien_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdViewGiangVien.Click
@@ -288,6 +290,7 @@ Public Class frmGiaoVienList
         Try
             If Loader = False Then Exit Sub
             Dim dv As DataView = Me.grdViewGiangVien.DataSource
+            If dv Is Nothing Then Exit Sub
             ' Starting from "1=1" lets each condition be appended with AND whether or not earlier
             ' ones were added.
             Dim sFilter As String = "1=1"
@@ -408,9 +411,12 @@ Public Class frmGiaoVienList
             If Thongbao("Bạn có muốn xóa không ?", MsgBoxStyle.YesNo, "Thông báo", ContentAlignment.MiddleCenter) = MsgBoxResult.Yes Then
                 objGiangVien_bll.Delete_GiangVien(mID_cb)
                 Thongbao("Đã cập nhật thành công !", MsgBoxStyle.OkOnly, "Thông báo", ContentAlignment.MiddleCenter)
+                LoadDanhSachGiaoVien()
+                mID_cb = 0
+                LoadGiaoVienMonDay()
             End If
         Catch ex As Exception
-
+            Thongbao(ex.Message, MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
         End Try
     End Sub
 
