@@ -37,6 +37,7 @@ Public Class frmHocKyDangKyCaiThien
         ' An angle of 90 runs the gradient top to bottom, gBgColor1 to gBgColor2.
         newBrush = New LinearGradientBrush(mRectangle, gBgColor1, gBgColor2, 90)
         e.Graphics.FillRectangle(newBrush, 0, 0, Me.Width, Me.Height)
+        newBrush.Dispose()
     End Sub
     Private Sub LoadComboBoxHocKyNamHoc()
         Try
@@ -51,10 +52,10 @@ Public Class frmHocKyDangKyCaiThien
         Try
             ' Tag is set to 1 only on confirm; closing with cmdClose leaves it unset, so the
             ' caller can tell acceptance from cancel.
-            Me.Tag = 1
             ' Non-numeric text makes CInt throw; the message is shown and the form stays open.
             mHoc_ky = CInt(cmbHoc_ky.Text())
             mNam_hoc = cmbNam_hoc.Text()
+            Me.Tag = 1
             Me.Close()
         Catch ex As System.Exception
             mdlMsg.Thongbao(ex.Message, MsgBoxStyle.Information, "Thông báo", System.Drawing.ContentAlignment.MiddleCenter)
