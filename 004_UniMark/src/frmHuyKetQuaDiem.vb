@@ -82,6 +82,7 @@ Public Class frmHuyKetQuaDiem
         ' Angle 90 runs the gradient from top to bottom, from gBgColor1 to gBgColor2.
         b = New System.Drawing.Drawing2D.LinearGradientBrush(rect, gBgColor1, gBgColor2, 90)
         e.Graphics.FillRectangle(b, 0, 0, Me.Width, Me.Height)
+        b.Dispose()
     End Sub
 
     ''' <summary>
