@@ -535,6 +535,7 @@ Public Class frmKhoaDiemHocPhanDotThi
         ' The 90° gradient runs from gBgColor1 at the top to gBgColor2 at the bottom.
         brush = New Drawing.Drawing2D.LinearGradientBrush(bgRect, gBgColor1, gBgColor2, 90.0F)
         e.Graphics.FillRectangle(brush, 0, 0, Me.Width, Me.Height)
+        brush.Dispose()
     End Sub
 
 #End Region
@@ -661,6 +662,7 @@ Public Class frmKhoaDiemHocPhanDotThi
     Private Sub chkAll_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkAll.CheckedChanged
         Try
             Dim dv As DataView = grdViewDiem.DataSource
+            If dv Is Nothing Then Exit Sub
             ' Only rows visible through the current filter are checked or unchecked.
             For i As Integer = 0 To dv.Count - 1
                 dv(i)("Chon") = chkAll.Checked
@@ -730,6 +732,7 @@ Public Class frmKhoaDiemHocPhanDotThi
 
                     FormatDataView(dt)
 
+                    cmbHien_thi_SelectedIndexChanged(Nothing, Nothing)
                     KhoaDuLieu()
                     If grdViewDiem.DataSource IsNot Nothing Then
                         txtSo_sv.Text = grdViewDiem.DataSource.Count
