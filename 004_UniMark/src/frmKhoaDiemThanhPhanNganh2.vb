@@ -384,6 +384,7 @@ Public Class frmKhoaDiemThanhPhanNganh2
         ' An angle of 90 makes the gradient run top to bottom, from gBgColor1 to gBgColor2.
         br = New Drawing2D.LinearGradientBrush(rect, gBgColor1, gBgColor2, 90.0F)
         e.Graphics.FillRectangle(br, 0, 0, Me.Width, Me.Height)
+        br.Dispose()
     End Sub
 
     Private Sub frmNhapDiemThanhPhanLop_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
@@ -516,12 +517,11 @@ Public Class frmKhoaDiemThanhPhanNganh2
 
                     ' Order matters: the grade core must be rebuilt before FormatDataView, because
                     ' the columns come from its ThanhPhanDiem and QuyChe.
-                    ' Load_DanhSachDiem_ThanhPhan already ran KhoaDuLieu, but FormatDataView then
-                    ' clears and rebuilds the columns. The filter handler below runs KhoaDuLieu
-                    ' again, and that call is what sets the icons and read-only cells on the new
-                    ' columns.
-                    Load_DanhSachDiem_ThanhPhan()
+                    ' FormatDataView runs before Load_DanhSachDiem_ThanhPhan, so the KhoaDuLieu
+                    ' call made while loading finds the new columns. The filter handler below
+                    ' runs KhoaDuLieu again after the filter is applied.
                     FormatDataView()
+                    Load_DanhSachDiem_ThanhPhan()
                     '' Event style color
                     cmbHien_thi_SelectedIndexChanged(Nothing, Nothing)
                 Else
@@ -643,7 +643,7 @@ Public Class frmKhoaDiemThanhPhanNganh2
             frm.ShowDialog("BangDiemQuaTrinhMacDinhTrungCap", dv, tieu_de_o_1, tieu_de_o_2, tieu_de_o_3, "", False)
 
         Catch ex As Exception
-
+            Thongbao(ex.Message, MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
         End Try
         Cursor = Cursors.Default
     End Sub
@@ -664,7 +664,7 @@ Public Class frmKhoaDiemThanhPhanNganh2
             frm.ShowDialog("BangDiemQuaTrinhMacDinh", dt, tieu_de_o_1, tieu_de_o_2, tieu_de_o_3, "", False)
 
         Catch ex As Exception
-
+            Thongbao(ex.Message, MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
         End Try
         Cursor = Cursors.Default
     End Sub
@@ -689,8 +689,8 @@ Public Class frmKhoaDiemThanhPhanNganh2
 
                 ' The totals are added to the bound table itself, so the report reads them through
                 ' dv.
-                dv.Table.Columns.Add("Tong_so_sv", GetType(Integer))
-                dv.Table.Columns.Add("Tong_so_sv_du_dk", GetType(Integer))
+                If Not dv.Table.Columns.Contains("Tong_so_sv") Then dv.Table.Columns.Add("Tong_so_sv", GetType(Integer))
+                If Not dv.Table.Columns.Contains("Tong_so_sv_du_dk") Then dv.Table.Columns.Add("Tong_so_sv_du_dk", GetType(Integer))
                 Dim i As Integer
                 For i = 0 To dv.Table.Rows.Count - 1
                     ' Both totals count every row of the table, whatever the grid's filter.
@@ -724,7 +724,7 @@ Public Class frmKhoaDiemThanhPhanNganh2
             Dim frm As New frmReportView
             frm.ShowDialog("BangDiemDanhTrenLop", dt, tieu_de_o_1, tieu_de_o_2, tieu_de_o_3, "", False)
         Catch ex As Exception
-
+            Thongbao(ex.Message, MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
         End Try
         Cursor = Cursors.Default
     End Sub
@@ -762,6 +762,7 @@ Public Class frmKhoaDiemThanhPhanNganh2
     Private Sub chkCheck_All_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkCheck_All.CheckedChanged
         Try
             Dim dv As DataView = grdViewDiem.DataSource
+            If dv Is Nothing Then Exit Sub
             Dim i As Integer
             ' Only rows visible through the current filter are ticked or cleared. Rows filtered
             ' out keep their earlier Chon value, and the lock and unlock loops still act on them.
