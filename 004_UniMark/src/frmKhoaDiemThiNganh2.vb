@@ -20,8 +20,8 @@ Public Class frmKhoaDiemThiNganh2
     Private mdtDanhSachSinhVien As New DataTable
     Dim dtMon As DataTable
     ''' <summary>
-    ''' The attempt number used by every full reload through cmbMonHoc_SelectedIndexChanged. The
-    ''' cmbLan_thi handler passes SelectedIndex + 1 directly and does not change this field.
+    ''' The attempt number used by every full reload through cmbMonHoc_SelectedIndexChanged, which
+    ''' takes it from cmbLan_thi. The cmbLan_thi handler passes SelectedIndex + 1 directly.
     ''' </summary>
     Dim mLan_thi As Integer = 1
     Dim mKhoa_hoc As Integer = 0
@@ -455,7 +455,7 @@ Public Class frmKhoaDiemThiNganh2
             tblSvMon = grdViewDiem.DataSource
             Dim i_d_Lock As Integer = 0
             For i As Integer = 0 To grdViewDiem.RowCount - 1
-                If grdViewDiem.Rows(i).Cells("Locked").Value = True Then
+                If LaTrue(grdViewDiem.Rows(i).Cells("Locked").Value) Then
                     i_d_Lock = i_d_Lock + 1
                     grdViewDiem.Rows(i).Cells("Diem_thi").ReadOnly = True
                     grdViewDiem.Rows(i).Cells("Diem_thuc_hanh").ReadOnly = True
@@ -469,7 +469,7 @@ Public Class frmKhoaDiemThiNganh2
                     ' A row counts as locked when Locked is set. Otherwise, a subject without a
                     ' theory and practice split needs only Locked_diem_thi. A theory plus practice
                     ' subject needs both exam flags set.
-                    If Not clsDiemCore.Mon_ly_thuyet_thuc_hanh And tblSvMon(i)("Locked_diem_thi") = True Then
+                    If Not clsDiemCore.Mon_ly_thuyet_thuc_hanh And LaTrue(tblSvMon(i)("Locked_diem_thi")) Then
                         i_d_Lock = i_d_Lock + 1
                         grdViewDiem.Rows(i).Cells("Diem_thi").ReadOnly = True
                         grdViewDiem.Rows(i).Cells("Diem_thuc_hanh").ReadOnly = True
@@ -479,7 +479,7 @@ Public Class frmKhoaDiemThiNganh2
                         image1.Value = My.Resources.Locked
                         image1.ImageLayout = DataGridViewImageCellLayout.Normal
                         grdViewDiem.Rows(i).Cells("imgLock").Value = image1.Value
-                    ElseIf clsDiemCore.Mon_ly_thuyet_thuc_hanh And tblSvMon(i)("Locked_diem_thi") = True And tblSvMon(i)("Locked_diem_thuc_hanh") = True Then
+                    ElseIf clsDiemCore.Mon_ly_thuyet_thuc_hanh And LaTrue(tblSvMon(i)("Locked_diem_thi")) And LaTrue(tblSvMon(i)("Locked_diem_thuc_hanh")) Then
                         'Neu la lt + th
                         i_d_Lock = i_d_Lock + 1
                         grdViewDiem.Rows(i).Cells("Diem_thi").ReadOnly = True
@@ -491,10 +491,10 @@ Public Class frmKhoaDiemThiNganh2
                         image1.ImageLayout = DataGridViewImageCellLayout.Normal
                         grdViewDiem.Rows(i).Cells("imgLock").Value = image1.Value
                     Else
-                        If tblSvMon(i)("Locked_diem_thi") = True Then grdViewDiem.Rows(i).Cells("Diem_thi").ReadOnly = True
-                        If tblSvMon(i)("Locked_diem_thuc_hanh") = True Then grdViewDiem.Rows(i).Cells("Diem_thuc_hanh").ReadOnly = True
+                        If LaTrue(tblSvMon(i)("Locked_diem_thi")) Then grdViewDiem.Rows(i).Cells("Diem_thi").ReadOnly = True
+                        If LaTrue(tblSvMon(i)("Locked_diem_thuc_hanh")) Then grdViewDiem.Rows(i).Cells("Diem_thuc_hanh").ReadOnly = True
 
-                        If grdViewDiem.Rows(i).Cells("status_edit").Value Then
+                        If LaTrue(grdViewDiem.Rows(i).Cells("status_edit").Value) Then
                             Dim image1 As New DataGridViewImageCell
                             image1.Value = My.Resources.Edit
                             image1.ImageLayout = DataGridViewImageCellLayout.Normal
@@ -543,12 +543,18 @@ Public Class frmKhoaDiemThiNganh2
         End Try
     End Sub
 
+    Private Function LaTrue(ByVal v As Object) As Boolean
+        If v Is Nothing OrElse IsDBNull(v) OrElse v.ToString = "" Then Return False
+        Return v = True
+    End Function
+
+    Private mContextMenu As ContextMenuStrip
     Private Sub AddContextMenu()
         ' Them phuong thuc tinh diem TBCMH
         toolStripItem1.Text = "Công thức tính TBCHP"
 
-        Dim m As New ContextMenuStrip
-        grdViewDiem.Columns("TBCMH").ContextMenuStrip = m
+        If mContextMenu Is Nothing Then mContextMenu = New ContextMenuStrip
+        grdViewDiem.Columns("TBCMH").ContextMenuStrip = mContextMenu
         grdViewDiem.Columns("TBCMH").ContextMenuStrip.Items.Add(toolStripItem1)
     End Sub
 
@@ -558,6 +564,7 @@ Public Class frmKhoaDiemThiNganh2
         ' The row comes from the last cell the mouse entered. Because the menu is attached to the
         ' TBCMH column, this is the TBCMH cell that was right-clicked. The red back colour marks
         ' the cell whose formula was opened.
+        If Me.mouseLocation Is Nothing OrElse Me.mouseLocation.RowIndex < 0 Then Return
         grdViewDiem.Rows(mouseLocation.RowIndex).Cells(mouseLocation.ColumnIndex).Style.BackColor = Color.Red
 
         Dim congthuctinhdiem As String = grdViewDiem.Rows(mouseLocation.RowIndex).Cells(grdViewDiem.Columns.Item("Cong_thuc_tinh_diem").Index).Value.ToString()
@@ -565,6 +572,7 @@ Public Class frmKhoaDiemThiNganh2
 
         Dim frm As New frmCongThucTinhDiemTBCHP()
         frm.ShowDialog(congthuctinhdiem, dulieutinhdiem)
+        frm.Dispose()
 
     End Sub
 
@@ -605,6 +613,7 @@ Public Class frmKhoaDiemThiNganh2
         Dim rec As New Rectangle(0, 0, Me.Width, Me.Height)
         myBrush = New Drawing2D.LinearGradientBrush(rec, gBgColor1, gBgColor2, 90.0F)
         e.Graphics.FillRectangle(myBrush, 0, 0, Me.Width, Me.Height)
+        myBrush.Dispose()
     End Sub
 
     ''' <summary>
@@ -629,6 +638,7 @@ Public Class frmKhoaDiemThiNganh2
             Loader = True
             Me.cmbMonHoc_SelectedIndexChanged(Nothing, Nothing)
         Catch ex As Exception
+            Loader = True
             Thongbao(ex.Message, MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
         End Try
     End Sub
@@ -700,6 +710,7 @@ Public Class frmKhoaDiemThiNganh2
             If mdtDanhSachSinhVien.Rows.Count > 0 And mID_mon > 0 Then
                 clsDiemCore = New GarviLin.MarkCore.Business.DiemMonHoc(mID_he, mLan_hoc, mHoc_ky, mNam_hoc, mID_mon, mID_dt, mdtDanhSachSinhVien)
 
+                If Me.cmbLan_thi.SelectedIndex >= 0 Then mLan_thi = Me.cmbLan_thi.SelectedIndex + 1
                 grdViewDiem.DataSource = clsDiemCore.Load_DanhSachDiemThi(mLan_thi)
 
                 Dim dtKyHieuDiem As DataTable
@@ -959,6 +970,7 @@ Public Class frmKhoaDiemThiNganh2
             Dim dt As DataView
 
             dt = grdViewDiem.DataSource
+            If dt Is Nothing Then Exit Sub
 
             For i As Integer = 0 To dt.Count - 1
                 dt.Item(i)("Chon") = chkCheck_All.Checked
