@@ -69,7 +69,7 @@ Public Class frmKhoaDuLieuDiemThanhPhanLop
 
                 ' Checked loads every subject of the programme. Unchecked keeps only those of term
                 ' Ky_thu.
-                If chkAll.Checked = True Then
+                If CheckBox1.Checked = True Then
                     dtMon = clsCTDT.Load_MonHocTrongCTDT(Me.TreeViewLop.ID_dt_list, gobjUser.ID_Bomon, 0)
                 Else
                     dtMon = clsCTDT.Load_MonHocTrongCTDT_KyThu(Me.TreeViewLop.ID_dt_list, Ky_thu, gobjUser.ID_Bomon)
@@ -84,7 +84,7 @@ Public Class frmKhoaDuLieuDiemThanhPhanLop
             Else
                 clsCTDT = New GarviLin.BLL.Business.ChuongTrinhDaoTao_BLL
 
-                If chkAll.Checked = True Then
+                If CheckBox1.Checked = True Then
                     dtMon = clsCTDT.Load_MonHocTrongCTDT(Me.TreeViewLop.ID_dt_list, 0, 0)
                 Else
                     dtMon = clsCTDT.Load_MonHocTrongCTDT_KyThu(Me.TreeViewLop.ID_dt_list, Ky_thu, 0)
@@ -434,6 +434,7 @@ Public Class frmKhoaDuLieuDiemThanhPhanLop
         gBgColor2, 90)
 
         e.Graphics.FillRectangle(p, 0, 0, Me.Width, Me.Height)
+        p.Dispose()
     End Sub
 
 #End Region
@@ -483,6 +484,7 @@ Public Class frmKhoaDuLieuDiemThanhPhanLop
                 cmbHoc_ky_TP.SelectedIndex = cmbHoc_ky.SelectedIndex
                 cmbNam_hoc_TP.SelectedIndex = cmbNam_hoc.SelectedIndex
                 Loader = True
+                cmbMonHoc_SelectedIndexChanged(Nothing, Nothing)
             End If
         Catch ex As Exception
             Thongbao(ex.Message)
