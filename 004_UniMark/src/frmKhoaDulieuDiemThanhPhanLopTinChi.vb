@@ -358,6 +358,7 @@ Public Class frmKhoaDulieuDiemThanhPhanLopTinChi
         ' Vertical gradient (90 degrees) from gBgColor1 to gBgColor2 over the whole form.
         br = New System.Drawing.Drawing2D.LinearGradientBrush(rect, gBgColor1, gBgColor2, 90.0F)
         e.Graphics.FillRectangle(br, 0, 0, Me.Width, Me.Height)
+        br.Dispose()
     End Sub
     Private Sub trvLop_Select() Handles trvLopTinChi.TreeNodeSelected_
         Try
@@ -386,6 +387,8 @@ Public Class frmKhoaDulieuDiemThanhPhanLopTinChi
                     If mdtDanhSachSinhVien.Rows.Count > 0 And mID_mon > 0 Then
                         clsDiemCore = New DiemMonHoc(mId_he, mLan_hoc, mHoc_ky, mNam_hoc, mID_mon, mID_mon_tc, mID_lop_tc, mdtDanhSachSinhVien, False)
                         Me.Load_DanhSachDiem_ThanhPhan()
+                        Call cmbOrder_SelectedIndexChanged(Nothing, Nothing)
+                        Call cmbHien_thi_SelectedIndexChanged(Nothing, Nothing)
                     Else
                         Me.grdViewDiem.DataSource = Nothing
                     End If
@@ -489,6 +492,7 @@ Public Class frmKhoaDulieuDiemThanhPhanLopTinChi
     Private Sub chkAll_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkAll.CheckedChanged
         Try
             Dim Dv As DataView = Me.grdViewDiem.DataSource
+            If Dv Is Nothing Then Exit Sub
             For i As Integer = 0 To Dv.Count - 1
                 Dv(i)("Chon") = Me.chkAll.Checked
             Next
@@ -586,7 +590,7 @@ Public Class frmKhoaDulieuDiemThanhPhanLopTinChi
     ''' </summary>
     Private Sub cmbLan_kiem_tra_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmbLan_kiem_tra.SelectedIndexChanged
         Try
-            If Loader Then
+            If Loader And mdtDanhSachSinhVien.Rows.Count > 0 And mID_mon > 0 And Me.grdViewDiem.DataSource IsNot Nothing Then
                 mLan_kiem_tra = Me.cmbLan_kiem_tra.SelectedIndex + 1
                 Me.Cursor = Cursors.WaitCursor
                 Me.Load_DanhSachDiem_ThanhPhan()
