@@ -25,6 +25,7 @@ Public Class frmKhoaDulieuDiemThiLopTinChi
     Dim clsDiemCore As New DiemMonHoc
     Private mouseLocation As DataGridViewCellEventArgs
     Private WithEvents toolStripItem1 As New ToolStripMenuItem()
+    Private ctxHeaderMenu As ContextMenuStrip
     ''' <summary>
     ''' Student list of the selected class. The attempt combos reuse it to rebuild DiemMonHoc
     ''' without fetching the class again.
@@ -46,12 +47,13 @@ Public Class frmKhoaDulieuDiemThiLopTinChi
         End Try
     End Sub
     Private Sub AddContextMenu()
-        Dim ctxHeaderMenu As ContextMenuStrip
 
         ' This menu item appears only on the TBC HP column header and cells.
         toolStripItem1.Text = "Công thức tính TBCHP"
 
-        ctxHeaderMenu = New ContextMenuStrip()
+        If ctxHeaderMenu Is Nothing Then
+            ctxHeaderMenu = New ContextMenuStrip()
+        End If
 
         ' Needs the TBCMH column to exist already, so this runs at the end of FormatDataView. The
         ' menu appears only on that column's cells.
@@ -569,8 +571,9 @@ Public Class frmKhoaDulieuDiemThiLopTinChi
     Private Sub frmKhoaDulieuDiemThiLopTinChi_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles MyBase.Paint
         ' Paints a vertical gradient over the whole form between the two shared background colors.
         Dim rec As Rectangle = New Rectangle(0, 0, Me.Width, Me.Height)
-        Dim Col As Brush = New System.Drawing.Drawing2D.LinearGradientBrush(rec, gBgColor1, gBgColor2, 90)
-        e.Graphics.FillRectangle(Col, 0, 0, Me.Width, Me.Height)
+        Using Col As Brush = New System.Drawing.Drawing2D.LinearGradientBrush(rec, gBgColor1, gBgColor2, 90)
+            e.Graphics.FillRectangle(Col, 0, 0, Me.Width, Me.Height)
+        End Using
     End Sub
 
     ''' <summary>
@@ -630,6 +633,7 @@ Public Class frmKhoaDulieuDiemThiLopTinChi
             Me.Cursor = Cursors.Default
 
         Catch ex As Exception
+            Me.Cursor = Cursors.Default
             Thongbao(ex.Message, MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
         End Try
     End Sub
@@ -715,7 +719,7 @@ Public Class frmKhoaDulieuDiemThiLopTinChi
             Next
             grdViewDiem.DataSource = dta
         Catch ex As Exception
-            Throw ex
+            Thongbao(ex.Message, MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
         End Try
     End Sub
 
