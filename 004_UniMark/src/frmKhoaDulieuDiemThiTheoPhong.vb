@@ -32,6 +32,7 @@ Public Class frmKhoaDulieuDiemThiTheoPhong
     Dim mdtDanhSachSinhVien As New DataTable
 
     Dim mouseLocation As DataGridViewCellEventArgs
+    Private mcmnuTBCMH As ContextMenuStrip
 
     Private WithEvents toolStripItem1 As New ToolStripMenuItem
     Dim clsDiemCore As New DiemMonHoc
@@ -508,14 +509,14 @@ Public Class frmKhoaDulieuDiemThiTheoPhong
     End Sub
 
     ''' <summary>
-    ''' The one shared menu item moves into each new ContextMenuStrip, because a ToolStripItem
-    ''' belongs to only one strip at a time. Each grid rebuild gets a fresh strip.
+    ''' The one shared menu item sits in one ContextMenuStrip, made once and given to each
+    ''' rebuilt TBCMH column.
     ''' </summary>
     Private Sub AddContextMenu()
         toolStripItem1.Text = "Công thức tính TBCHP"
 
-        Dim cmnu As New ContextMenuStrip
-        Me.grdViewDiem.Columns.Item("TBCMH").ContextMenuStrip = cmnu
+        If mcmnuTBCMH Is Nothing Then mcmnuTBCMH = New ContextMenuStrip
+        Me.grdViewDiem.Columns.Item("TBCMH").ContextMenuStrip = mcmnuTBCMH
         Me.grdViewDiem.Columns.Item("TBCMH").ContextMenuStrip.Items.Add(toolStripItem1)
     End Sub
 
@@ -541,6 +542,7 @@ Public Class frmKhoaDulieuDiemThiTheoPhong
         ' An angle of 90 runs the gradient from gBgColor1 at the top to gBgColor2 at the bottom.
         brush = New System.Drawing.Drawing2D.LinearGradientBrush(rect, gBgColor1, gBgColor2, 90)
         e.Graphics.FillRectangle(brush, 0, 0, Me.Width, Me.Height)
+        brush.Dispose()
     End Sub
     ''' <summary>
     ''' Needs an exam session or room. A room ID loads that room's students; otherwise the whole
@@ -714,7 +716,7 @@ Public Class frmKhoaDulieuDiemThiTheoPhong
                         Filter = "Thi_lai=0"
                     Else
                         If Filter <> "" Then
-                            Filter += "AND Thi_lai=1"
+                            Filter += " AND Thi_lai=1"
                         Else
                             Filter = "Thi_lai=1"
                         End If
@@ -777,6 +779,8 @@ Public Class frmKhoaDulieuDiemThiTheoPhong
                     dtKyhieuDiem = clsDiemCore.Load_DiemKyHieu_List()
                     ' Format grdView
                     Call FormatDataView(dtKyhieuDiem)
+                    Call cmbOrder_SelectedIndexChanged(Nothing, Nothing)
+                    Call cmbHien_thi_SelectedIndexChanged(Nothing, Nothing)
 
                     ' Khoa du lieu
                     Call KhoaDuLieu()
