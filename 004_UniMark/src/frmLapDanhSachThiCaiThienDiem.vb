@@ -81,8 +81,9 @@ Public Class frmLapDanhSachThiCaiThienDiem
         Dim MainRect As New Rectangle(0, 0, Width, Height)
         ' An angle of 90 gives a vertical gradient from gBgColor1 at the top to gBgColor2 at the
         ' bottom, over the full form size.
-        Dim mainGradientBrush As Brush = New System.Drawing.Drawing2D.LinearGradientBrush(MainRect, gBgColor1, gBgColor2, 90)
-        e.Graphics.FillRectangle(mainGradientBrush, 0, 0, Width, Height)
+        Using mainGradientBrush As Brush = New System.Drawing.Drawing2D.LinearGradientBrush(MainRect, gBgColor1, gBgColor2, 90)
+            e.Graphics.FillRectangle(mainGradientBrush, 0, 0, Width, Height)
+        End Using
     End Sub
     ''' <summary>
     ''' The class lists are kept only after loading has finished and when the selector has a list.
@@ -368,10 +369,12 @@ Public Class frmLapDanhSachThiCaiThienDiem
     ''' </summary>
     Private Sub cmdPrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdPrint.Click
         Dim dtData As DataView = CType(grdDanhSachThiCaiThien.DataSource, DataView)
+        If dtData Is Nothing Then Exit Sub
         Dim strTitle As String = "DANH SÁCH SINH VIÊN ĐĂNG KÝ THI CẢI THIỆN ĐIỂM"
         Dim strSubTitle As String = ""
-        Dim frmReport As New frmReportView
-        frmReport.ShowDialog("DanhSachThiCaiThienDiem", dtData.Table, strTitle, strSubTitle, "", "", False)
+        Using frmReport As New frmReportView
+            frmReport.ShowDialog("DanhSachThiCaiThienDiem", dtData.Table, strTitle, strSubTitle, "", "", False)
+        End Using
     End Sub
 
     Private Sub cmdExcel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdExcel.Click
