@@ -62,6 +62,7 @@ Public Class frmLogin
         Dim rect As New Rectangle(0, 0, Me.Width, Me.Height)
         Dim BackBrush As Brush = New LinearGradientBrush(rect, gBgColor1, gBgColor2, 90.0F)
         e.Graphics.FillRectangle(BackBrush, 0, 0, Me.Width, Me.Height)
+        BackBrush.Dispose()
     End Sub
     
     ''' <summary>
@@ -98,7 +99,7 @@ Public Class frmLogin
                         If objUsers_BLL.Count > 0 Then
                             gobjUser = objUsers_BLL.Users(0)
                         End If
-                        If gobjUser.UserID > 0 And gobjUser.Active Then
+                        If objUsers_BLL.Count > 0 AndAlso gobjUser.UserID > 0 AndAlso gobjUser.Active Then
                             If Not objUsers_BLL.CheckUser(newpass, gobjUser, Password) Then
                                 Thongbao("Mật khẩu không đúng, nhập mật khẩu khác !", MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
                             Else
