@@ -98,7 +98,10 @@ Public Class frmMain
 
         ' When a window with this Name is open, the new instance is dropped unshown and no log
         ' entry is sent.
-        If CheckFormExist(frm) Then Exit Sub
+        If CheckFormExist(frm) Then
+            frm.Dispose()
+            Exit Sub
+        End If
         frm.MdiParent = Me
         frm.StartPosition = FormStartPosition.CenterScreen
         frm.WindowState = FormWindowState.Maximized
