@@ -114,6 +114,7 @@ Public Class frmMonHocTuongDuong
         ' An angle of 90 makes the gradient run from top to bottom.
         Dim bg As Brush = New LinearGradientBrush(r, gBgColor1, gBgColor2, 90)
         e.Graphics.FillRectangle(bg, 0, 0, Me.Width, Me.Height)
+        bg.Dispose()
     End Sub
 
     ''' <summary>
