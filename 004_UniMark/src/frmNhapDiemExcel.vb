@@ -419,7 +419,7 @@ Public Class frmNhapDiemExcel
             Dim dv = CType(grdViewDiem.DataSource, DataView)
             Dim _abc As Integer = 0
             For i As Integer = 0 To grdViewDiem.RowCount - 1
-                If grdViewDiem.Rows(i).Cells("Locked").Value = True Then
+                If Convert.ToString(grdViewDiem.Rows(i).Cells("Locked").Value) <> "" AndAlso grdViewDiem.Rows(i).Cells("Locked").Value = True Then
                     _abc += 1
                     grdViewDiem.Rows(i).Cells("Diem_thi").ReadOnly = True
                     grdViewDiem.Rows(i).Cells("Diem_thuc_hanh").ReadOnly = True
@@ -601,7 +601,7 @@ Public Class frmNhapDiemExcel
             End If
 
         Catch ex As Exception
-            Thongbao(ex.Message, MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
+            Throw
         End Try
         Me.Cursor = Cursors.Default
     End Sub
@@ -632,7 +632,7 @@ Public Class frmNhapDiemExcel
                 diem_core.ID_sv = dvDiem(i)("ID_sv")
                 diem_core.ID_dt = dvDiem(i)("ID_dt")
                 diem_core.UserName = gobjUser.UserName
-                If radDiemThi.Checked = True AndAlso Not (dvDiem(i)("Locked_diem_thi").ToString() = "" OrElse CBool(dvDiem(i)("Locked_diem_thi"))) Then
+                If radDiemThi.Checked = True AndAlso (dvDiem(i)("Locked_diem_thi").ToString() = "" OrElse Not CBool(dvDiem(i)("Locked_diem_thi"))) Then
                     diem_thi.Edited = True
                     diem_thi.Lan_hoc_thi = lan_hoc
                     diem_thi.Hoc_ky_thi = hoc_ky_thi
@@ -660,7 +660,7 @@ Public Class frmNhapDiemExcel
                     clsDiemCore.Push_DiemThiLyThuyet(idx_diem, diem_core, idx_diem_thi, diem_thi)
                     lt = True
 
-                ElseIf radDiemThiTH.Checked = True AndAlso Not (dvDiem(i)("Locked_diem_thuc_hanh").ToString() = "" OrElse CBool(dvDiem(i)("Locked_diem_thuc_hanh"))) Then
+                ElseIf radDiemThiTH.Checked = True AndAlso (dvDiem(i)("Locked_diem_thuc_hanh").ToString() = "" OrElse Not CBool(dvDiem(i)("Locked_diem_thuc_hanh"))) Then
                     diem_thuc_hanh.Edited = True
                     diem_thuc_hanh.Hoc_ky_thuc_hanh = hoc_ky_thi
                     diem_thuc_hanh.Nam_hoc_thuc_hanh = nam_hoc_thi
@@ -681,7 +681,7 @@ Public Class frmNhapDiemExcel
                 clsDiemCore.Save_DiemThiLyThuyetVaThucHanh()
             End If
         Catch ex As Exception
-            Thongbao(ex.Message, MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
+            Throw
         End Try
     End Sub
     Private Function Noi_dung_nhap_lieu() As String
@@ -1078,6 +1078,7 @@ Public Class frmNhapDiemExcel
         Dim b As Brush
         b = New System.Drawing.Drawing2D.LinearGradientBrush(r, gBgColor1, gBgColor2, 90)
         e.Graphics.FillRectangle(b, 0, 0, Me.Width, Me.Height)
+        b.Dispose()
     End Sub
 
 #End Region
