@@ -346,7 +346,7 @@ Public Class frmNhapDiemThanhPhanLopKeHoach
                 ' The buttons are enabled first, then SetQuyenTruyCap is applied again so user
                 ' rights can switch them back off.
                 SetQuyenTruyCap(Nothing, cmdSave, Nothing, cmdDelete)
-                SetQuyenTruyCap(Nothing, cmdLock, Nothing, Nothing)
+                SetQuyenTruyCap(Nothing, cmdLock, cmdThanh_phan_diem, Nothing)
 
             End If
             ' With a course-mark formula in use, component settings cannot be changed, whatever
@@ -469,6 +469,7 @@ Public Class frmNhapDiemThanhPhanLopKeHoach
         ' form.
         Dim lg As New System.Drawing.Drawing2D.LinearGradientBrush(New Rectangle(0, 0, Me.Width, Me.Height), gBgColor1, gBgColor2, 90.0F)
         e.Graphics.FillRectangle(lg, 0, 0, Me.Width, Me.Height)
+        lg.Dispose()
     End Sub
 
     Private Sub frmNhapDiemThanhPhanLopKeHoach_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
@@ -477,10 +478,11 @@ Public Class frmNhapDiemThanhPhanLopKeHoach
             HandleCombo_Delkey(Me)
         End If
         If e.KeyCode = Keys.Escape Then
+            Check_DanhSachDiem_ThanhPhan_Thaydoi()
             Me.Close()
         End If
         ' Ctrl+S goes through the same path as the Save button, including its conditions.
-        If e.Control And e.KeyCode = Keys.S Then
+        If e.Control And e.KeyCode = Keys.S AndAlso cmdSave.Enabled Then
             cmdSave_Click(Nothing, Nothing)
         End If
     End Sub
@@ -651,16 +653,15 @@ Public Class frmNhapDiemThanhPhanLopKeHoach
                                 If mDataTable.Rows(i)("TP" & ID_TP.ToString).ToString <> "" Then
                                     clsDiemCore.Delete_DiemThanhPhan(idx_diem, ID_TP, cmbLan_kiem_tra.SelectedValue, cmbLan_hoc.SelectedValue, mHoc_ky, mNam_hoc, gobjUser.UserName)
                                     mDataTable.Rows(i)("TP" & ID_TP.ToString) = DBNull.Value
-                                    ' Error_ is set only when at least one non-empty component
-                                    ' mark was deleted. Rows that had only attendance data are
-                                    ' cleared in the database, but they alone lead to the "cannot
-                                    ' delete" message.
+                                    ' Error_ is set here for a deleted component mark, and also
+                                    ' below for every row whose attendance data is cleared.
                                     Error_ = True
                                 End If
                             End If
                         Next
                         ''''''cap nhat/xoa diem danh
                         clsDiemCore.Delete_DiemDanh(idx_diem, cmbLan_hoc.SelectedValue, mHoc_ky, mNam_hoc)
+                        Error_ = True
                         mDataTable.Rows(i)("So_tiet_nghi") = DBNull.Value
                         mDataTable.Rows(i)("Thieu_bai_thuc_hanh") = False
                         mDataTable.Rows(i)("Khong_thi_lan") = False
@@ -1126,18 +1127,17 @@ Public Class frmNhapDiemThanhPhanLopKeHoach
                     ID_lop = dsID_lop.GetValue(j)
                     Ten_lop = dsTen_lop.GetValue(j)
                     If ID_lop > 0 Then
-                        clsLopTC = New GarviLin.BLL.Business.DanhSachLopTinChi_BLL(mID_mon, ID_lop, False, 0, 0, "", "")
-                        mdtDanhSachSinhVien = clsLopTC.Danh_sach_sinh_vien()
-                        ' clsLopTC, mdtDanhSachSinhVien and clsDiemCore are replaced for each
-                        ' printed class. After the loop they refer to the last class, not the one
-                        ' shown in the grid.
-                        clsDiemCore = New GarviLin.MarkCore.Business.DiemMonHoc(mId_he, mLan_hoc, mHoc_ky, mNam_hoc, mID_mon, ID_lop, mdtDanhSachSinhVien, False)
-                        mView = clsDiemCore.Load_DanhSachDiemThanhPhan(mLan_kiem_tra)
-                        dtTTLTC = clsLopTC.ThongTnLopTInChi_Select(ID_lop)
+                        Dim lopTC As New GarviLin.BLL.Business.DanhSachLopTinChi_BLL(mID_mon, ID_lop, False, 0, 0, "", "")
+                        Dim dtSinhVien As DataTable = lopTC.Danh_sach_sinh_vien()
+                        ' Each printed class uses its own list and core, so clsLopTC,
+                        ' mdtDanhSachSinhVien and clsDiemCore keep the class shown in the grid.
+                        Dim diemCore As New GarviLin.MarkCore.Business.DiemMonHoc(mId_he, mLan_hoc, mHoc_ky, mNam_hoc, mID_mon, ID_lop, dtSinhVien, False)
+                        mView = diemCore.Load_DanhSachDiemThanhPhan(mLan_kiem_tra)
+                        dtTTLTC = lopTC.ThongTnLopTInChi_Select(ID_lop)
                         mNoiDung1 = "BẢNG ĐIỂM QUÁ TRÌNH"
                         mNoiDung2 = "Học kỳ: " & trvLopKeHoach.Hoc_ky.ToString & " - Năm học: " & trvLopKeHoach.Nam_hoc
                         mNoiDung3 = "Học phần: " & trvLopKeHoach.Ten_mon.ToUpper() & " - Lớp tín chỉ : " & Ten_lop.ToUpper()
-                        dtsTP = clsDiemCore.DanhSachThanhPhanChon()
+                        dtsTP = diemCore.DanhSachThanhPhanChon()
                         TaoBaoCaoBangDiemQuaTrinhNhieuLopBienDong(C1Report1, "BangDiemQuaTrinhBienDong", mView, mNoiDung1, mNoiDung2, mNoiDung3, dtsTP)
                         mRep = New frmReportView
                         mRep.mReportName = "BangDiemQuaTrinhBienDong"
