@@ -380,7 +380,7 @@ Public Class frmNhapDiemThanhPhanLopTinChi
                 cmdThanh_phan_diem.Enabled = True
                 cmdLock.Enabled = True
                 SetQuyenTruyCap(Nothing, cmdSave, Nothing, cmdDelete)
-                SetQuyenTruyCap(Nothing, cmdLock, Nothing, Nothing)
+                SetQuyenTruyCap(Nothing, cmdLock, cmdThanh_phan_diem, Nothing)
             End If
             ' This runs after the enable block so a formula-based mark always wins and component
             ' settings stay locked.
@@ -513,11 +513,12 @@ Public Class frmNhapDiemThanhPhanLopTinChi
         Dim rect As New Rectangle(0, 0, Me.Width, Me.Height)
         Dim br As Brush = New System.Drawing.Drawing2D.LinearGradientBrush(rect, gBgColor1, gBgColor2, 90.0F)
         e.Graphics.FillRectangle(br, 0, 0, Me.Width, Me.Height)
+        br.Dispose()
     End Sub
 
     ''' <summary>
-    ''' KeyPreview is on, so these keys reach the form before the grid. Escape closes without the
-    ''' save prompt that cmdClose shows.
+    ''' KeyPreview is on, so these keys reach the form before the grid. Escape shows the save
+    ''' prompt that cmdClose shows, then closes.
     ''' </summary>
     Private Sub frmNhapDiemThanhPhanLopTinChi_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         If e.KeyCode = Keys.Delete Then
@@ -525,11 +526,12 @@ Public Class frmNhapDiemThanhPhanLopTinChi
         End If
 
         If e.KeyCode = Keys.Escape Then
+            Check_DanhSachDiem_ThanhPhan_Thaydoi()
             Me.Close()
         End If
 
         ' = binds tighter than And, so this is Control held and the key being S.
-        If e.Control And e.KeyCode = Keys.S Then
+        If e.Control And e.KeyCode = Keys.S AndAlso cmdSave.Enabled Then
             'Luu du lieu
             cmdSave_Click(Nothing, Nothing)
         End If
@@ -1190,15 +1192,14 @@ Public Class frmNhapDiemThanhPhanLopTinChi
                     ID_lop_tc = arr_ID_lop_tc.GetValue(i)
                     Ten_lop_tc = arr_Ten_lop_tc.GetValue(i)
                     If ID_lop_tc > 0 Then
-                        ' These assignments replace the form's clsLopTC, mdtDanhSachSinhVien and
-                        ' clsDiemCore. After the loop they hold the last section in the list, and
-                        ' later reload and save calls use them.
-                        clsLopTC = New DanhSachLopTinChi_BLL(mID_mon_tc, ID_lop_tc, False, 0, 0, "", "")
-                        mdtDanhSachSinhVien = clsLopTC.Danh_sach_sinh_vien()
+                        ' These objects are local to the loop, so the form's clsLopTC,
+                        ' mdtDanhSachSinhVien and clsDiemCore keep the section shown in the grid.
+                        Dim clsLopTCIn As New DanhSachLopTinChi_BLL(mID_mon_tc, ID_lop_tc, False, 0, 0, "", "")
+                        Dim dtSinhVienIn As DataTable = clsLopTCIn.Danh_sach_sinh_vien()
 
-                        clsDiemCore = New GarviLin.MarkCore.Business.DiemMonHoc(mId_he, mLan_hoc, mHoc_ky, mNam_hoc, mID_mon, mID_mon_tc, ID_lop_tc, mdtDanhSachSinhVien, False)
-                        Dim Source As DataView = clsDiemCore.Load_DanhSachDiemThanhPhan(mLan_kiem_tra)
-                        Dim mSource As DataTable = clsLopTC.ThongTnLopTInChi_Select(ID_lop_tc)
+                        Dim clsDiemIn As New GarviLin.MarkCore.Business.DiemMonHoc(mId_he, mLan_hoc, mHoc_ky, mNam_hoc, mID_mon, mID_mon_tc, ID_lop_tc, dtSinhVienIn, False)
+                        Dim Source As DataView = clsDiemIn.Load_DanhSachDiemThanhPhan(mLan_kiem_tra)
+                        Dim mSource As DataTable = clsLopTCIn.ThongTnLopTInChi_Select(ID_lop_tc)
 
                         Dim tieu_de As String = "BẢNG ĐIỂM QUÁ TRÌNH"
                         Dim tieu_de_1 As String = "Học kỳ: " & trvLopTinChi.Hoc_ky.ToString & " - Năm học: " & trvLopTinChi.Nam_hoc
@@ -1206,7 +1207,7 @@ Public Class frmNhapDiemThanhPhanLopTinChi
                         tieu_de_2 = "Học phần: " & trvLopTinChi.Ten_mon.ToUpper & " - Lớp tín chỉ : " & Ten_lop_tc.ToUpper
 
                         'Tao bao cao
-                        Dim dsThanhPhanDiem As DataTable = clsDiemCore.DanhSachThanhPhanChon
+                        Dim dsThanhPhanDiem As DataTable = clsDiemIn.DanhSachThanhPhanChon
                         mdlBaoCaoTongHop.TaoBaoCaoBangDiemQuaTrinhNhieuLopBienDong(Me.C1Report1, "BangDiemQuaTrinhBienDong", Source, tieu_de, tieu_de_1, tieu_de_2, dsThanhPhanDiem)
                         Dim pView As New frmReportView
                         pView.mReportName = "BangDiemQuaTrinhBienDong"
