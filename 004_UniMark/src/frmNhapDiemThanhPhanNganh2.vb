@@ -425,6 +425,7 @@ Public Class frmNhapDiemThanhPhanNganh2
         Dim rect As New Rectangle(0, 0, Me.Width, Me.Height)
         brsh = New LinearGradientBrush(rect, gBgColor1, gBgColor2, 90.0F)
         e.Graphics.FillRectangle(brsh, 0, 0, Me.Width, Me.Height)
+        brsh.Dispose()
     End Sub
     Private Sub frmNhapDiemThanhPhanNganh2_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         If e.KeyCode = Keys.Delete Then
@@ -463,11 +464,12 @@ Public Class frmNhapDiemThanhPhanNganh2
             Dim dt As DataTable = grdViewDiem.DataSource.Table, ID_tp As Integer = 0
             For i As Integer = 0 To clsDiemCore.ThanhPhanDiem.Count - 1
                 If clsDiemCore.ThanhPhanDiem.ThanhPhanDiem(i).Checked Then
-                    ' Writes to every table row, including rows hidden by the current filter. Each
+                    ' Writes to every unlocked table row, including rows hidden by the current filter. Each
                     ' touched row becomes Modified and is saved.
                     If clsDiemCore.ThanhPhanDiem.ThanhPhanDiem(i).Chuyen_can Then ' Chỉ gán mặc định với thành phần Chuyên cần
                         ID_tp = clsDiemCore.ThanhPhanDiem.ThanhPhanDiem(i).ID_thanh_phan
                         For j As Integer = 0 To dt.Rows.Count - 1
+                            If dt.Rows(j)("Locked").ToString() <> "" AndAlso dt.Rows(j)("Locked") = True Then Continue For
                             If chkDefaultChuyenCan.Checked Then
                                 dt.Rows(j)("TP" & ID_tp.ToString()) = 10
                                 DataChange = True
@@ -551,6 +553,7 @@ Public Class frmNhapDiemThanhPhanNganh2
                 ' Columns are not rebuilt because clsDiemCore and its component list are kept.
                 Load_DanhSachDiem_ThanhPhan()
                 cmbHien_thi_SelectedIndexChanged(Nothing, Nothing)
+                cmbOrder_SelectedIndexChanged(Nothing, Nothing)
 
                 Me.Cursor = Cursors.Default
             End If
@@ -920,7 +923,8 @@ Public Class frmNhapDiemThanhPhanNganh2
                 thong_tin2 = "Học phần: " & cmbID_mon.Text.ToUpper() & "-" & TreeViewNganh2.Tieu_de.ToUpper()
                 Dim frm As New frmReportView()
                 frm.ShowDialog("DanhSachSinhVienKhongDuDieuKienDuThi", dv, tieu_de, thong_tin1, thong_tin2, "", False)
-            Catch
+            Catch ex As Exception
+                gError = True : Thongbao(ex.Message)
             End Try
             Me.Cursor = Cursors.Default
         Catch ex As Exception
