@@ -699,17 +699,17 @@ Public Class frmNhapDiemThiLop
         Dim rec As New Rectangle(0, 0, Me.Width, Me.Height)
         Dim br As Drawing.Brush = New Drawing2D.LinearGradientBrush(rec, gBgColor1, gBgColor2, 90.0F)
         e.Graphics.FillRectangle(br, 0, 0, Me.Width, Me.Height)
+        br.Dispose()
     End Sub
 
     ''' <summary>
-    ''' KeyPreview is on, so these keys reach the form before the grid. Ctrl+S calls the save
-    ''' handler directly, whether or not cmdSave is enabled. Escape calls Close without the save
-    ''' prompt in cmdClose_Click.
+    ''' KeyPreview is on, so these keys reach the form before the grid. Ctrl+S saves only while
+    ''' cmdSave is enabled. Escape offers to save unsaved edits before it closes.
     ''' </summary>
     Private Sub frmNhapDiemThiLop_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         If e.KeyCode = Keys.Delete Then HandleCombo_Delkey(Me)
-        If e.KeyCode = Keys.Escape Then Me.Close()
-        If e.Control And e.KeyCode = Keys.S Then cmdSave_Click(Nothing, Nothing)
+        If e.KeyCode = Keys.Escape Then Check_DanhSachDiemThi_Thaydoi() : Me.Close()
+        If e.Control And e.KeyCode = Keys.S AndAlso cmdSave.Enabled Then cmdSave_Click(Nothing, Nothing)
     End Sub
 #End Region
 
@@ -737,7 +737,7 @@ Public Class frmNhapDiemThiLop
         End Try
     End Sub
     ''' <summary>
-    ''' Pushes every Modified row in the current view to clsDiemCore as an exam record and a
+    ''' Pushes every Modified row in the table to clsDiemCore as an exam record and a
     ''' practical record, then saves once, reloads the grid and writes the log.
     ''' </summary>
     Private Sub cmdSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdSave.Click
@@ -764,7 +764,7 @@ Public Class frmNhapDiemThiLop
                 Exit Sub
             End If
             Dim key As Integer = 0
-            Dim dv As DataView = grdViewDiem.DataSource
+            Dim dv As DataView = New DataView(CType(grdViewDiem.DataSource, DataView).Table)
             Dim diem As GarviLin.MarkCore.Entity.Diem
             Dim diemThi As GarviLin.MarkCore.Entity.DiemThi
             Dim diemThucHanh As GarviLin.MarkCore.Entity.DiemThucHanh
@@ -774,8 +774,8 @@ Public Class frmNhapDiemThiLop
             sLog += " lần thi " + cmbLan_thi.Text
             sLog += " hoc phần " + cmbID_mon.Text + " gồm những sinh viên sau: "
             clsDiemCore.Cap_nhat_diem_hoc_phan = chkTinhLaiDiem.Checked
-            ' dv.Count counts only the rows that pass the current RowFilter. A Modified row hidden
-            ' by cmbHien_thi is not pushed in this pass.
+            ' dv is an unfiltered view of the table, so a Modified row hidden by cmbHien_thi is
+            ' pushed too.
             For i = 0 To dv.Count - 1
 
                 If dv(i).Row.RowState = DataRowState.Modified Then
@@ -980,7 +980,7 @@ Public Class frmNhapDiemThiLop
         End Try
     End Sub
     ''' <summary>
-    ''' Unlocks only the exam score. Practical locks set by cmdLock stay in place.
+    ''' Unlocks the exam score, and the practical score locked by cmdLock.
     ''' </summary>
     Private Sub cmdUnLock_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdUnLock.Click
         Try
@@ -988,6 +988,9 @@ Public Class frmNhapDiemThiLop
             Dim i As Integer
             For i = 0 To dt.Rows.Count - 1
                 If dt.Rows(i).Item("TBCMH").ToString <> "" Then
+                    If clsDiemCore.Mon_ly_thuyet_thuc_hanh Or clsDiemCore.Mon_thuc_hanh Then
+                        clsDiemCore.Locked_DiemThucHanh(dt.Rows(i).Item("ID_diem"), cmbLan_hoc.SelectedIndex + 1, cmbHoc_ky_Thi.SelectedValue, cmbNam_hoc_Thi.Text, cmbLan_thi.SelectedIndex + 1, False)
+                    End If
                     ' Mở Khóa Lock điểm thi
                     clsDiemCore.Locked_DiemThi(dt.Rows(i).Item("ID_diem"), cmbLan_thi.SelectedIndex + 1, cmbLan_hoc.SelectedIndex + 1, cmbHoc_ky_Thi.SelectedValue, cmbNam_hoc_Thi.Text, False)
                 End If
@@ -1062,7 +1065,7 @@ Public Class frmNhapDiemThiLop
                             ' For this unit, the checked component scores are moved too. Their
                             ' result does not count toward So_sv; only the exam move's return
                             ' value does.
-                            If Me.Don_vi_su_dung = "CDKTCNVNHQ" Then
+                            If gDon_vi_su_dung = "CDKTCNVNHQ" Then
                                 For j = 0 To clsDiemCore.ThanhPhanDiem.Count - 1
                                     'chuyen diem thanh phan
                                     If clsDiemCore.ThanhPhanDiem(j).Checked Then clsDiemCore.Chuyen_HocKyNamHocDiemThanhPhan(gobjUser.UserName, dv(i).Item("ID_diem"), _
@@ -1228,6 +1231,7 @@ Public Class frmNhapDiemThiLop
                 cmbHoc_ky_Thi.SelectedIndex = cmbHoc_ky.SelectedIndex
                 cmbNam_hoc_Thi.SelectedIndex = cmbNam_hoc.SelectedIndex
                 Loader = True
+                cmbMonHoc_SelectedIndexChanged(Nothing, Nothing)
 
             End If
         Catch ex As Exception
@@ -1412,9 +1416,15 @@ Public Class frmNhapDiemThiLop
         Dim c As New ContextMenuStrip
 
         grdViewDiem.Columns("TBCMH").ContextMenuStrip = c ' Add context menu at cell location
+        ' Mono keeps the item in the old strip when it is added to the new one, so it is taken out
+        ' first; otherwise disposing the old strip disposes the item too.
+        If mnuTBCMH IsNot Nothing Then mnuTBCMH.Items.Remove(toolStripItem1)
         grdViewDiem.Columns("TBCMH").ContextMenuStrip.Items.Add(toolStripItem1)
+        If mnuTBCMH IsNot Nothing Then mnuTBCMH.Dispose()
+        mnuTBCMH = c
 
     End Sub
+    Private mnuTBCMH As ContextMenuStrip
     Dim WithEvents toolStripItem1 As New ToolStripMenuItem
     Private Don_vi_su_dung As String = ""
     Private Thang_nhap_diem As Integer = 10
@@ -1422,6 +1432,7 @@ Public Class frmNhapDiemThiLop
         ' mouseLocation is the last cell entered by the mouse, which for this column menu is the
         ' TBCMH cell that was right-clicked. The red back colour stays until FormatDataView
         ' rebuilds the columns.
+        If Me.mouseLocation Is Nothing OrElse Me.mouseLocation.RowIndex < 0 Then Return
         grdViewDiem.Rows(Me.mouseLocation.RowIndex).Cells(Me.mouseLocation.ColumnIndex).Style.BackColor = Color.Red
         Dim Cong_thuc_tinh_diem As String = grdViewDiem.Rows(Me.mouseLocation.RowIndex).Cells(grdViewDiem.Columns("Cong_thuc_tinh_diem").Index).Value.ToString
         Dim Du_lieu_tinh_diem As String = grdViewDiem.Rows(Me.mouseLocation.RowIndex).Cells(grdViewDiem.Columns("Du_lieu_tinh_diem").Index).Value.ToString
