@@ -642,14 +642,13 @@ Public Class frmNhapDiemThiLopKeHoach
 #Region "Add Context Menu"
 
     ''' <summary>
-    ''' The same toolStripItem1 instance is added to a new ContextMenuStrip on each rebuild. A
-    ''' ToolStripItem belongs to one strip at a time, so adding it moves it, and the WithEvents
-    ''' Click handler stays wired to it.
+    ''' The same toolStripItem1 instance is added on each rebuild to the strip it already sits on
+    ''' (a new one the first time), and the WithEvents Click handler stays wired to it.
     ''' </summary>
     Private Sub AddContextMenu()
         toolStripItem1.Text = "Công thức tính TBCHP"
 
-        Dim cms As New ContextMenuStrip
+        Dim cms As ContextMenuStrip = If(TryCast(toolStripItem1.Owner, ContextMenuStrip), New ContextMenuStrip)
         grdViewDiem.Columns("TBCMH").ContextMenuStrip = cms
 
         'OK, add items into menu
@@ -661,6 +660,7 @@ Public Class frmNhapDiemThiLopKeHoach
     Private Sub toolStripItem1_Click(ByVal sender As Object, ByVal args As EventArgs) Handles toolStripItem1.Click
         ' The cell is marked red to show which row's formula was opened. The colour stays until
         ' the grid is rebuilt.
+        If mouseLocation Is Nothing OrElse mouseLocation.RowIndex < 0 OrElse mouseLocation.ColumnIndex < 0 Then Exit Sub
         grdViewDiem.Rows(mouseLocation.RowIndex).Cells(mouseLocation.ColumnIndex).Style.BackColor = Color.Red
         ' The row and column come from the last CellMouseEnter, which is the cell the right-click
         ' was made on.
@@ -720,6 +720,7 @@ Public Class frmNhapDiemThiLopKeHoach
         Dim BG_Brush = New Drawing2D.LinearGradientBrush(rect, _
                                                          gBgColor1, gBgColor2, 90.0F)
         e.Graphics.FillRectangle(BG_Brush, 0, 0, Me.Width, Me.Height)
+        BG_Brush.Dispose()
     End Sub
 #End Region
 
@@ -968,8 +969,11 @@ Public Class frmNhapDiemThiLopKeHoach
             Dim dt As DataTable = grdViewDiem.DataSource.Table
             For i As Integer = 0 To dt.Rows.Count - 1
                 If Not dt.Rows(i)("TBCMH").ToString() = "" Then
-                    ' Only the theory exam lock is cleared here. Practical locks set by
-                    ' cmdLock_Click stay as they are.
+                    ' The theory exam lock is cleared here, and for courses with a practical part
+                    ' the practical lock set by cmdLock_Click is cleared too.
+                    If clsDiemCore.Mon_ly_thuyet_thuc_hanh Or clsDiemCore.Mon_thuc_hanh Then
+                        clsDiemCore.Locked_DiemThucHanh(dt.Rows(i)("ID_diem"), cmbLan_hoc.SelectedIndex + 1, mHoc_ky, mNam_hoc, cmbLan_thi.SelectedIndex + 1, False)
+                    End If
                     clsDiemCore.Locked_DiemThi(dt.Rows(i)("ID_diem"), cmbLan_thi.SelectedIndex + 1, cmbLan_hoc.SelectedIndex + 1, mHoc_ky, mNam_hoc, False)
                 End If
             Next
@@ -1155,6 +1159,7 @@ Public Class frmNhapDiemThiLopKeHoach
             'Truoc khi nhay den sinh vien tiep theo se hoi xem trong luoi diem
             'co su thay doi ma chua luu lai hay khong 'de luu lai cho phep thay doi nay
             If Loader And cmbLan_thi.SelectedIndex >= 0 Then
+                Check_DanhSachDiemThi_Thaydoi()
                 Dim dtKyHieuDiem As New DataTable
                 mLan_thi = cmbLan_thi.SelectedIndex + 1
                 ' clsDiemCore and the columns from the last FormatDataView are reused. Only the
@@ -1210,7 +1215,7 @@ Public Class frmNhapDiemThiLopKeHoach
                         ' SelectedIndexChanged handler does not reload the grid mid-setup. The
                         ' real load follows below.
                         Loader = False
-                        Add_LanThi(cmbLan_thi, clsDiemCore.QuyChe.So_lan_thi_lai)
+                        Add_LanThi(cmbLan_thi, clsDiemCore.QuyChe.So_lan_thi_lai + 1)
                         Loader = True
                         grdViewDiem.DataSource = clsDiemCore.Load_DanhSachDiemThi(Me.mLan_thi)
                         dtKyHieuDiem = clsDiemCore.Load_DiemKyHieu_List()
@@ -1518,10 +1523,9 @@ Public Class frmNhapDiemThiLopKeHoach
 
                 Dim _dtThanhPhan As DataTable = clsDiemCore.DanhSachThanhPhanChon()
                 Dim _dataView As DataView = grdViewDiem.DataSource
-                Dim _table As DataView = _dataView
-                ' _table is the same DataView the grid is bound to, so this filter also replaces
-                ' the grid's own filter. After printing, the grid shows only rows whose Ghi_chu
-                ' equals this symbol until cmbHienThi or a reload resets RowFilter.
+                Dim _table As DataView = New DataView(_dataView.Table, "", _dataView.Sort, DataViewRowState.CurrentRows)
+                ' _table is a separate DataView over the same table, so this filter leaves the
+                ' grid's own filter and lock states as they are.
                 _table.RowFilter = "Ghi_chu = 'NC'"
 
                 Dim _NameReport As String = ""
