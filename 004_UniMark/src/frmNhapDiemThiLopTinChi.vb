@@ -527,7 +527,7 @@ Public Class frmNhapDiemThiLopTinChi
 
         Me.toolStripItem1.Text = "Công thức tính TBCHP"
         Dim contextMenStrip As System.Windows.Forms.ContextMenuStrip = _
-        New System.Windows.Forms.ContextMenuStrip
+        If(TryCast(toolStripItem1.Owner, ContextMenuStrip), New System.Windows.Forms.ContextMenuStrip) ' the strip of the last rebuild is reused
 
         grdViewDiem.Columns("TBCMH").ContextMenuStrip = contextMenStrip
         grdViewDiem.Columns("TBCMH").ContextMenuStrip.Items.Add(toolStripItem1)
@@ -538,6 +538,7 @@ Public Class frmNhapDiemThiLopTinChi
         ' Uses the last cell recorded by grdViewDiem_CellMouseEnter, which is the cell under the
         ' pointer when the menu opened. The red background marks the row whose formula was viewed,
         ' until the columns are rebuilt.
+        If mouseLocation Is Nothing OrElse mouseLocation.RowIndex < 0 OrElse mouseLocation.ColumnIndex < 0 Then Exit Sub
         grdViewDiem.Rows(mouseLocation.RowIndex).Cells(mouseLocation.ColumnIndex).Style.BackColor = Color.Red
         Dim cthuc As String = grdViewDiem.Rows(mouseLocation.RowIndex).Cells(grdViewDiem.Columns("Cong_thuc_tinh_diem").Index).Value.ToString
         Dim dlieu As String = grdViewDiem.Rows(mouseLocation.RowIndex).Cells(grdViewDiem.Columns("Du_lieu_tinh_diem").Index).Value.ToString
@@ -623,6 +624,7 @@ Public Class frmNhapDiemThiLopTinChi
 
         e.Graphics.FillRectangle(myBrush, 0, 0, _
              Me.Width, Me.Height)
+        myBrush.Dispose()
     End Sub
 #End Region
 
@@ -842,8 +844,11 @@ Public Class frmNhapDiemThiLopTinChi
 
             For i As Integer = 0 To dtData.Rows.Count - 1
                 If dtData.Rows(i).Item("TBCMH").ToString <> "" Then
-                    ' Only the theory exam lock is cleared here. The practical lock set by
-                    ' cmdLock_Click is left in place.
+                    ' The theory exam lock is cleared here, and for courses with a practical part
+                    ' the practical lock set by cmdLock_Click is cleared too.
+                    If clsDiemCore.Mon_ly_thuyet_thuc_hanh Or clsDiemCore.Mon_thuc_hanh Then
+                        clsDiemCore.Locked_DiemThucHanh(CInt(dtData.Rows(i).Item("ID_diem")), cmbLan_hoc.SelectedIndex + 1, mHoc_ky, mNam_hoc, cmbLan_thi.SelectedIndex + 1, False)
+                    End If
                     clsDiemCore.Locked_DiemThi(CInt(dtData.Rows(i).Item("ID_diem")), cmbLan_thi.SelectedIndex + 1, cmbLan_hoc.SelectedIndex + 1, mHoc_ky, mNam_hoc, False)
                 End If
             Next
@@ -1001,6 +1006,7 @@ Public Class frmNhapDiemThiLopTinChi
         Try
             Dim dtKyHieuDiem As DataTable
             If Loader And (cmbLan_thi.SelectedIndex >= 0) Then
+                Check_DanhSachDiemThi_Thaydoi()
 
                 dtKyHieuDiem = New DataTable
                 mLan_thi = cmbLan_thi.SelectedIndex + 1
@@ -1057,7 +1063,7 @@ Public Class frmNhapDiemThiLopTinChi
                         ' cmbLan_thi_SelectedIndexChanged does not reload rows from the previous
                         ' class's score object.
                         Loader = False
-                        Call Add_LanThi(cmbLan_thi, clsDiemCore.QuyChe.So_lan_thi_lai)
+                        Call Add_LanThi(cmbLan_thi, clsDiemCore.QuyChe.So_lan_thi_lai + 1)
                         Loader = True
 
                         grdViewDiem.DataSource = clsDiemCore.Load_DanhSachDiemThi(mLan_thi)
@@ -1338,6 +1344,7 @@ Public Class frmNhapDiemThiLopTinChi
                 ' also applies to the on-screen grid and replaces the one set by cmbHienThi.
                 Dim dtv = dtvAllow
                 dtv.RowFilter = "Ghi_chu = 'NC'"
+                KhoaDuLieu()
 
                 Dim ReportName As String = ""
                 Dim Tieu_de1 As String, Tieu_de2 As String, Tieu_de3 As String
