@@ -104,13 +104,18 @@ Public Class FrmNhapDiemThiLopTinChiImportExcel
                 If dv.Count > 0 Then
                     ' Only non-empty numeric cells are taken. The 0 to Thang_nhap_diem range
                     ' checked in grdViewDiem_CellEndEdit does not apply here, because the value
-                    ' goes straight into the DataView row. Writing through the DataView also
-                    ' bypasses the cell ReadOnly flags that KhoaDuLieu sets.
+                    ' goes straight into the DataView row. Rows and scores locked as in
+                    ' KhoaDuLieu are skipped.
                     If dtDiemExcel.Rows(intLoop)(CStr(cmbCot_diem.Text)).ToString <> "" AndAlso IsNumeric(dtDiemExcel.Rows(intLoop)(CStr(cmbCot_diem.Text)).ToString) Then
                         If radThiLT.Checked Then
-                            dv(0)("Diem_thi") = dtDiemExcel.Rows(intLoop)(CStr(cmbCot_diem.Text))
+                            If Not (LaDaKhoa(dv(0)("Locked")) OrElse LaDaKhoa(dv(0)("Locked_diem_thi"))) Then
+                                dv(0)("Diem_thi") = dtDiemExcel.Rows(intLoop)(CStr(cmbCot_diem.Text))
+                            End If
                         Else
-                            dv(0)("Diem_thuc_hanh") = dtDiemExcel.Rows(intLoop)(CStr(cmbCot_diem.Text))
+                            If Not (LaDaKhoa(dv(0)("Locked")) OrElse LaDaKhoa(dv(0)("Locked_diem_thuc_hanh")) _
+                                OrElse (Not clsDiemCore.Mon_ly_thuyet_thuc_hanh AndAlso LaDaKhoa(dv(0)("Locked_diem_thi")))) Then
+                                dv(0)("Diem_thuc_hanh") = dtDiemExcel.Rows(intLoop)(CStr(cmbCot_diem.Text))
+                            End If
                         End If
                     End If
                 End If
@@ -120,6 +125,10 @@ Public Class FrmNhapDiemThiLopTinChiImportExcel
             dv.RowFilter = ""
         End If
     End Sub
+
+    Private Function LaDaKhoa(ByVal value As Object) As Boolean
+        Return value IsNot Nothing AndAlso Not IsDBNull(value) AndAlso value.ToString <> "" AndAlso CBool(value)
+    End Function
 
     '-------------------------------------------------------------------
     ' Mục đích: Hiển thị dữ liệu cho lưới và format lưới
@@ -588,7 +597,7 @@ Public Class FrmNhapDiemThiLopTinChiImportExcel
     Private Sub AddContextMenu()
         toolStripItem1.Text = "Công thức tính TBCHP"
 
-        Dim contextMenu1 As New ContextMenuStrip()
+        Dim contextMenu1 As ContextMenuStrip = If(TryCast(toolStripItem1.Owner, ContextMenuStrip), New ContextMenuStrip()) ' the strip of the last rebuild is reused
         grdViewDiem.Columns("TBCMH").ContextMenuStrip = contextMenu1
         grdViewDiem.Columns("TBCMH").ContextMenuStrip.Items.Add(toolStripItem1)
 
@@ -598,6 +607,7 @@ Public Class FrmNhapDiemThiLopTinChiImportExcel
     ''' mouse entered. That cell is painted red.
     ''' </summary>
     Private Sub toolStripItem1_Click(ByVal sender As Object, ByVal args As EventArgs) Handles toolStripItem1.Click
+        If mouseLocation Is Nothing OrElse mouseLocation.RowIndex < 0 OrElse mouseLocation.ColumnIndex < 0 Then Exit Sub
         grdViewDiem.Rows(mouseLocation.RowIndex).Cells(mouseLocation.ColumnIndex).Style.BackColor = Color.Red
 
         Dim Cong_thuc_tinh_diem As String = grdViewDiem.Rows(mouseLocation.RowIndex).Cells(grdViewDiem.Columns("Cong_thuc_tinh_diem").Index).Value.ToString
@@ -646,8 +656,9 @@ Public Class FrmNhapDiemThiLopTinChiImportExcel
     '------------------------------------------------------------------
     Private Sub frmNhapDiemThiLop_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles MyBase.Paint
         Dim bounds As New Rectangle(0, 0, Me.Width, Me.Height)
-        Dim Pen1 As New Drawing2D.LinearGradientBrush(bounds, gBgColor1, gBgColor2, 90.0F)
-        e.Graphics.FillRectangle(Pen1, 0, 0, Me.Width, Me.Height)
+        Using Pen1 As New Drawing2D.LinearGradientBrush(bounds, gBgColor1, gBgColor2, 90.0F)
+            e.Graphics.FillRectangle(Pen1, 0, 0, Me.Width, Me.Height)
+        End Using
     End Sub
 
     '------------------------------------------------------------------
@@ -793,7 +804,7 @@ Public Class FrmNhapDiemThiLopTinChiImportExcel
                     If cmbHienThi.SelectedIndex = 2 Then
                         sFind = "Thi_lai=0"
                     ElseIf sFind <> "" Then
-                        sFind = sFind & "AND Thi_lai=1 OR Diem_thi>0"
+                        sFind = sFind & " AND (Thi_lai=1 OR Diem_thi>0)"
                     Else : sFind = "Thi_lai=1 OR Diem_thi>0"
                     End If
                 End If
@@ -846,6 +857,7 @@ Public Class FrmNhapDiemThiLopTinChiImportExcel
         Try
             Dim tb As DataTable
             If Loader And cmbLan_thi.SelectedIndex >= 0 Then
+                Check_DanhSachDiemThi_Thaydoi()
                 tb = New DataTable
                 mLan_thi = cmbLan_thi.SelectedIndex + 1
                 grdViewDiem.DataSource = clsDiemCore.Load_DanhSachDiemThi(mLan_thi)
@@ -888,7 +900,7 @@ Public Class FrmNhapDiemThiLopTinChiImportExcel
                         ' Loader is held False while cmbLan_thi is refilled, so its change handler
                         ' does not load the grid. The single load follows below.
                         Loader = False
-                        Add_LanThi(cmbLan_thi, Me.clsDiemCore.QuyChe.So_lan_thi_lai)
+                        Add_LanThi(cmbLan_thi, Me.clsDiemCore.QuyChe.So_lan_thi_lai + 1)
                         Loader = True
                         grdViewDiem.DataSource = clsDiemCore.Load_DanhSachDiemThi(mLan_thi)
                         tb = clsDiemCore.Load_DiemKyHieu_List
@@ -1014,7 +1026,6 @@ Public Class FrmNhapDiemThiLopTinChiImportExcel
                     oReport.ShowDialog(ReportName, dv, tieu_de, tieu_de_1, tieu_de_2, "", False)
                 End If
                 oReport.mReportName = ReportName
-                oReport.ShowDialog(C1Report1, False)
             Else
                 Thongbao("Bạn phải chọn học phần trước", MsgBoxStyle.Information, "Thông báo")
             End If
