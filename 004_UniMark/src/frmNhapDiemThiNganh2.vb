@@ -609,12 +609,12 @@ Public Class frmNhapDiemThiNganh2
         DataChange = False
     End Sub
     ''' <summary>
-    ''' Moves the shared menu item onto a fresh strip on the newly built TBCMH column.
+    ''' Puts the shared menu item's strip (a fresh one the first time) on the newly built TBCMH column.
     ''' </summary>
     Private Sub AddContextMenu()
         toolStripItem1.Text = "Công thức tính TBCHP"
 
-        Dim columnContextMenu As New ContextMenuStrip
+        Dim columnContextMenu As ContextMenuStrip = If(TryCast(toolStripItem1.Owner, ContextMenuStrip), New ContextMenuStrip)
         grdViewDiem.Columns("TBCMH").ContextMenuStrip = columnContextMenu
         grdViewDiem.Columns("TBCMH").ContextMenuStrip.Items.Add(toolStripItem1)
     End Sub
@@ -626,6 +626,7 @@ Public Class frmNhapDiemThiNganh2
     Private Sub toolStripItem1_Click( _
                     ByVal sender As Object, _
                     ByVal args As EventArgs) Handles toolStripItem1.Click
+        If mouseLocation Is Nothing OrElse mouseLocation.RowIndex < 0 OrElse mouseLocation.ColumnIndex < 0 Then Exit Sub
         grdViewDiem.Rows(mouseLocation.RowIndex).Cells(mouseLocation.ColumnIndex).Style.BackColor = Color.Red
         Dim formular As String = grdViewDiem.Rows(mouseLocation.RowIndex).Cells(grdViewDiem.Columns("Cong_thuc_tinh_diem").Index).Value.ToString
         Dim data As String = grdViewDiem.Rows(mouseLocation.RowIndex).Cells(grdViewDiem.Columns("Du_lieu_tinh_diem").Index).Value.ToString
@@ -710,6 +711,7 @@ Public Class frmNhapDiemThiNganh2
         Dim oRect As New Rectangle(0, 0, Width, Height)
         Dim oBrush As Brush = New Drawing2D.LinearGradientBrush(oRect, gBgColor1, gBgColor2, 90.0F)
         e.Graphics.FillRectangle(oBrush, 0, 0, Width, Height)
+        oBrush.Dispose()
     End Sub
 
     Private Sub frmNhapDiemThiNganh2_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
@@ -718,9 +720,10 @@ Public Class frmNhapDiemThiNganh2
             HandleCombo_Delkey(Me)
         End If
         If e.KeyCode = Windows.Forms.Keys.Escape Then
+            Check_DanhSachDiemThi_Thaydoi()
             Close()
         End If
-        If e.Control And e.KeyCode = Keys.S Then
+        If e.Control And e.KeyCode = Keys.S AndAlso cmdSave.Enabled Then
             cmdSave_Click(Nothing, Nothing)
         End If
     End Sub
@@ -915,12 +918,13 @@ Public Class frmNhapDiemThiNganh2
     End Sub
 
     Private Sub cmdClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdClose.Click
-        If FlagSave = False And cmdSave.Enabled Then
+        If DataChange = True And cmdSave.Enabled Then
             If Thongbao("Bạn vừa nhập mới hoặc thay đổi điểm thi, bạn có muốn lưu lại không?", MsgBoxStyle.YesNo, "Thông báo") = MsgBoxResult.Yes Then
                 cmdSave_Click(sender, e)
                 FlagSave = False
             Else
                 FlagSave = False
+                DataChange = False
                 cmbMonHoc_SelectedIndexChanged(sender, e)
             End If
         End If
@@ -1004,12 +1008,14 @@ Public Class frmNhapDiemThiNganh2
                 If mdtDanhSachSinhVien.Rows.Count > 0 And mID_mon > 0 Then
                     clsDiemCore = New DiemMonHoc(mID_he, mLan_hoc, mHoc_ky, mNam_hoc, mID_mon, mID_dt, mdtDanhSachSinhVien)
                     Thang_nhap_diem = CInt(Me.clsDiemCore.Thang_nhap_diem)
-                    ' mLan_thi is never changed in this class, so a reload always starts on
-                    ' attempt 1 whatever cmbLan_thi shows.
+                    ' mLan_thi follows the attempt shown in cmbLan_thi, and is 1 when none is
+                    ' selected.
+                    mLan_thi = Math.Max(cmbLan_thi.SelectedIndex + 1, 1)
                     grdViewDiem.DataSource = clsDiemCore.Load_DanhSachDiemThi(mLan_thi)
                     dtKyHieuDiem = clsDiemCore.Load_DiemKyHieu_List
                     FormatDataView(dtKyHieuDiem)
                     cmbOrder_SelectedIndexChanged(Nothing, Nothing)
+                    cmbHien_thi_SelectedIndexChanged(Nothing, Nothing)
                 Else
                     grdViewDiem.DataSource = Nothing
                 End If
