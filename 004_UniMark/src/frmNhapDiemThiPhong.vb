@@ -535,12 +535,12 @@ Public Class frmNhapDiemThiPhong
     End Sub
 
     ''' <summary>
-    ''' The same toolStripItem1 instance goes onto a new ContextMenuStrip each time the columns are
-    ''' rebuilt.
+    ''' The same toolStripItem1 instance and its strip (a new one the first time) go onto the TBCMH
+    ''' column each time the columns are rebuilt.
     ''' </summary>
     Private Sub AddContextMenu()
         toolStripItem1.Text = "Công thức tính TBCHP"
-        Dim ContextStrip As New ContextMenuStrip
+        Dim ContextStrip As ContextMenuStrip = If(TryCast(toolStripItem1.Owner, ContextMenuStrip), New ContextMenuStrip)
         grdViewDiem.Columns("TBCMH").ContextMenuStrip = ContextStrip
         grdViewDiem.Columns("TBCMH").ContextMenuStrip.Items.Add(toolStripItem1)
     End Sub
@@ -570,6 +570,7 @@ Public Class frmNhapDiemThiPhong
         Dim rec As New System.Drawing.Rectangle(0, 0, Me.Width, Me.Height)
         bg = New System.Drawing.Drawing2D.LinearGradientBrush(rec, gBgColor1, gBgColor2, 90.0F)
         e.Graphics.FillRectangle(bg, 0, 0, Me.Width, Me.Height)
+        bg.Dispose()
     End Sub
 
     Private Sub frmNhapDiemThiPhong_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
@@ -583,6 +584,7 @@ Public Class frmNhapDiemThiPhong
     ''' is shown. That cell is painted red.
     ''' </summary>
     Private Sub toolStripItem1_Click(ByVal sender As Object, ByVal args As EventArgs) Handles toolStripItem1.Click
+        If mouseLocation Is Nothing OrElse mouseLocation.RowIndex < 0 OrElse mouseLocation.ColumnIndex < 0 Then Exit Sub
         grdViewDiem.Rows(mouseLocation.RowIndex).Cells(mouseLocation.ColumnIndex).Style.BackColor = Color.Red
         Dim Cong_thuc As String = grdViewDiem.Rows(mouseLocation.RowIndex).Cells(grdViewDiem.Columns("Cong_thuc_tinh_diem").Index).Value.ToString
         Dim Dulieu As String = grdViewDiem.Rows(mouseLocation.RowIndex).Cells(grdViewDiem.Columns("Du_lieu_tinh_diem").Index).Value.ToString
@@ -616,7 +618,7 @@ Public Class frmNhapDiemThiPhong
                 clsDiemCore.Cap_nhat_diem_hoc_phan = chkTinhLaiDiem.Checked
                 ' Pending edits have to be committed before RowState is read below. Otherwise the
                 ' last edited row would not count as Modified.
-                BindingContext(dtvDiem.Table).EndCurrentEdit()
+                grdViewDiem.BindingContext(dtvDiem).EndCurrentEdit()
 
                 For i As Integer = 0 To dtvDiem.Count - 1
                     updateYN = dtvDiem(i).Row.RowState = DataRowState.Modified
@@ -877,6 +879,7 @@ Public Class frmNhapDiemThiPhong
                     DataChange = False
                     mID_he = trvPhongThi.ID_he
                     mID_mon = trvPhongThi.ID_mon
+                    mTen_mon = trvPhongThi.Ten_mon
                     mHoc_ky = trvPhongThi.Hoc_ky
                     mNam_hoc = trvPhongThi.Nam_hoc
                     ' mLan_hoc comes from SelectedValue here, but cmbLan_hoc_SelectedIndexChanged
@@ -902,6 +905,11 @@ Public Class frmNhapDiemThiPhong
                         'Load Diem thi
                         Dim dv As DataView = clsDiemCore.Load_DanhSachDiemThi(mLan_thi)
                         dv.Sort = "So_bao_danh, Ma_sv, OrderBy"
+                        If mID_phong_thi > 0 AndAlso dv.Count > 0 Then
+                            mTen_phong = dv(0)("Ten_phong").ToString
+                        Else
+                            mTen_phong = ""
+                        End If
                         grdViewDiem.DataSource = dv
                         'Load combbox ky hieu diem
                         dt = clsDiemCore.Load_DiemKyHieu_List()
@@ -968,7 +976,7 @@ Public Class frmNhapDiemThiPhong
         ' Only edits to Diem_thi mark the form as changed. Edits to other columns do not trigger
         ' the save prompt.
         If e.ColumnIndex = grdViewDiem.Columns("Diem_thi").Index Then
-            If grdViewDiem.CurrentCell.State = DataGridViewElementStates.Selected Then
+            If (grdViewDiem.CurrentCell.State And DataGridViewElementStates.Selected) = DataGridViewElementStates.Selected Then
                 DataChange = True
             End If
         End If
@@ -1087,7 +1095,7 @@ Public Class frmNhapDiemThiPhong
                     For k As Integer = 12 To 15
                         If dtD.Columns.Contains("TP" & k) Then
                             If k = 12 Then
-                                dtD.Rows(i)("cac_bai_kien_tra") &= IIf(dtD.Rows(i)("TP" & k).ToString = "", "", dtD.Rows(i)("TP" & k).ToString)
+                                dtD.Rows(i)("cac_bai_kien_tra") = IIf(dtD.Rows(i)("TP" & k).ToString = "", "", dtD.Rows(i)("TP" & k).ToString)
                             Else
                                 dtD.Rows(i)("cac_bai_kien_tra") &= IIf(dtD.Rows(i)("TP" & k).ToString = "", "", ", " & dtD.Rows(i)("TP" & k).ToString)
                             End If
