@@ -550,11 +550,16 @@ Public Class frmNhapDiemThiPhongImportExcel
     ''' </summary>
     Private Sub AddContextMenu()
         toolStripItem1.Text = "Công thức tính TBCHP"
+        Dim oldMenu As ToolStrip = toolStripItem1.Owner
+        ' Mono keeps the item in the old strip when it is added to the new one, so it is taken out
+        ' first; otherwise disposing the old strip disposes the item too.
+        If oldMenu IsNot Nothing Then oldMenu.Items.Remove(toolStripItem1)
         Dim contextMenu As New ContextMenuStrip
 
         'Thêm sự kiện hiện form chọn công thức cho cột "TBCMH"
         grdViewDiem.Columns("TBCMH").ContextMenuStrip = contextMenu
         grdViewDiem.Columns("TBCMH").ContextMenuStrip.Items.Add(toolStripItem1)
+        If oldMenu IsNot Nothing AndAlso oldMenu IsNot contextMenu Then oldMenu.Dispose()
     End Sub
 
     ''' <summary>
@@ -572,6 +577,7 @@ Public Class frmNhapDiemThiPhongImportExcel
             ' into it.
             dv.Table.AcceptChanges()
             Dim SBD_ As Integer
+            Try
             For i As Integer = 0 To dtDiemExcel.Rows.Count - 1
 
 
@@ -601,9 +607,14 @@ Public Class frmNhapDiemThiPhongImportExcel
                     End If
                 End If
             Next
+            Catch
+                dv.Table.RejectChanges()
+                Throw
+            Finally
             ' Clearing the filter also drops any filter set from cmbHien_thi, so the save loop
             ' that follows walks every student row.
             dv.RowFilter = ""
+            End Try
         End If
     End Sub
 
@@ -624,8 +635,9 @@ Public Class frmNhapDiemThiPhongImportExcel
 
     Private Sub frmNhapDiemThiLop_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
         Dim Rec As New Rectangle(0, 0, Me.Width, Me.Height)
-        Dim br As Brush = New System.Drawing.Drawing2D.LinearGradientBrush(Rec, gBgColor1, gBgColor2, 90S)
-        e.Graphics.FillRectangle(br, 0S, 0S, Me.Width, Me.Height)
+        Using br As Brush = New System.Drawing.Drawing2D.LinearGradientBrush(Rec, gBgColor1, gBgColor2, 90S)
+            e.Graphics.FillRectangle(br, 0S, 0S, Me.Width, Me.Height)
+        End Using
     End Sub
 
     Private Sub frmNhapDiemThiPhong_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
@@ -642,8 +654,9 @@ Public Class frmNhapDiemThiPhongImportExcel
         Me.grdViewDiem.Rows(Me.mouseLocation.RowIndex).Cells(Me.mouseLocation.ColumnIndex).Style.BackColor = Color.Red
         Dim congthucTinhDiem As String = Me.grdViewDiem.Rows(Me.mouseLocation.RowIndex).Cells(Me.grdViewDiem.Columns("Cong_thuc_tinh_diem").Index).Value.ToString
         Dim duLieuTinhDiem As String = Me.grdViewDiem.Rows(Me.mouseLocation.RowIndex).Cells(Me.grdViewDiem.Columns("Du_lieu_tinh_diem").Index).Value.ToString
-        Dim dlgCongThucTinhDiem As New frmCongThucTinhDiemTBCHP
-        dlgCongThucTinhDiem.ShowDialog(congthucTinhDiem, duLieuTinhDiem)
+        Using dlgCongThucTinhDiem As New frmCongThucTinhDiemTBCHP
+            dlgCongThucTinhDiem.ShowDialog(congthucTinhDiem, duLieuTinhDiem)
+        End Using
     End Sub
 
     Private Sub dataGridView_CellMouseEnter(ByVal sender As Object, _
@@ -676,7 +689,7 @@ Public Class frmNhapDiemThiPhongImportExcel
 
                 ' Commits the cell still being edited, so its value is in the view before the loop
                 ' reads it.
-                BindingContext(dv.Table).EndCurrentEdit()
+                BindingContext(dv).EndCurrentEdit()
                 ' Row order and count follow the view, which has no filter at this point because
                 ' the import has just cleared it.
                 For i As Integer = 0 To dv.Count - 1
