@@ -537,9 +537,9 @@ Public Class frmNhapDiemTuiThi
     Private Sub AddContextMenu()
         'Thêm vào nút tính toán trung nình
         toolStripItem1.Text = "Công thức tính TBCHP"
-        ' A new menu strip is made on every column rebuild. toolStripItem1 is the same instance
-        ' each time, so its Click handler stays wired.
-        Dim cmsTBCMH As New ContextMenuStrip()
+        ' The menu strip of the first column build is reused on every rebuild. toolStripItem1 is
+        ' the same instance each time, so its Click handler stays wired.
+        Dim cmsTBCMH As ContextMenuStrip = If(TryCast(toolStripItem1.Owner, ContextMenuStrip), New ContextMenuStrip())
 
         grdViewDiem.Columns("TBCMH").ContextMenuStrip = cmsTBCMH
         grdViewDiem.Columns("TBCMH").ContextMenuStrip.Items.Add(toolStripItem1)
@@ -590,6 +590,7 @@ Public Class frmNhapDiemTuiThi
         Dim myBrush As Brush = New System.Drawing.Drawing2D.LinearGradientBrush(myRectangle, gBgColor1, gBgColor2, 90.0F)
 
         e.Graphics.FillRectangle(myBrush, 0, 0, Me.Width, Me.Height)
+        myBrush.Dispose()
     End Sub
     Private Sub frmNhapDiemTuiThi_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
         If e.KeyCode = Keys.Delete Then
@@ -603,6 +604,7 @@ Public Class frmNhapDiemTuiThi
 
         ' The menu is attached only to TBCMH, so mouseLocation holds the TBCMH cell that
         ' CellMouseEnter recorded last. That cell is turned red before the dialog opens.
+        If mouseLocation Is Nothing OrElse mouseLocation.RowIndex < 0 OrElse mouseLocation.ColumnIndex < 0 Then Exit Sub
         grdViewDiem.Rows(mouseLocation.RowIndex).Cells(mouseLocation.ColumnIndex).Style.BackColor = Color.Red
         Dim Cong_thuc_tinh_diem, Du_lieu_tinh_diem As String
         Cong_thuc_tinh_diem = grdViewDiem.Rows(mouseLocation.RowIndex).Cells(grdViewDiem.Columns("Cong_thuc_tinh_diem").Index).Value.ToString
@@ -641,10 +643,11 @@ Public Class frmNhapDiemTuiThi
 
 
                 clsDiemCore.Cap_nhat_diem_hoc_phan = Me.chkTinhLaiDiem.Checked
+                view.RowFilter = ""
                 For i = 0 To view.Count - 1
                     ' Only rows marked Modified are sent, except that a view with exactly one row
-                    ' is always sent. The loop walks the filtered view, so rows hidden by
-                    ' cmbHien_thi are not saved.
+                    ' is always sent. The display filter is cleared first, so rows hidden by
+                    ' cmbHien_thi are saved too; the reload below applies the filter again.
                     If view(i).Row.RowState = DataRowState.Modified Or view.Count = 1 Then
                         mDiem = New Diem
                         mDiemThi = New DiemThi
@@ -729,7 +732,7 @@ Public Class frmNhapDiemTuiThi
         End Try
     End Sub
     ''' <summary>
-    ''' Works on the whole DataTable, so rows hidden by the display filter are included, unlike in
+    ''' Works on the whole DataTable, so rows hidden by the display filter are included, as in
     ''' save. Rows with Locked set are skipped entirely, and each part is deleted only if it has a
     ''' value and is not locked itself.
     ''' </summary>
@@ -1185,6 +1188,7 @@ Public Class frmNhapDiemTuiThi
                     grdViewDiem.DataSource = viewDiem
                     dtDanhSachDiemSinhVien = Me.clsDiemCore.Load_DiemKyHieu_List()
                     FormatDataView(dtDanhSachDiemSinhVien)
+                    cmbHien_thi_SelectedIndexChanged(Nothing, Nothing)
                     KhoaDuLieu()
                     If grdViewDiem.DataSource IsNot Nothing Then
                         txtSo_sv.Text = grdViewDiem.DataSource.Count
