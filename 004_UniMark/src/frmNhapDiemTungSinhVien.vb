@@ -21,6 +21,7 @@ Public Class frmNhapDiemTungSinhVien
     Dim mLan_hoc As Integer, mLan_thi As Integer, mHoc_ky_thi As Integer
     Dim mNam_hoc As String = "", mNam_hoc_thi As String = ""
     Dim clsDiemCore As New DiemMonHoc
+    Private mContextMenuStrip As ContextMenuStrip
 
 #Region "Function"
     Public Sub Doc_tham_so_he_thong()
@@ -548,16 +549,28 @@ Public Class frmNhapDiemTungSinhVien
     Private Sub AddContextMenu()
         toolStripItem1.Text = "Công thức tính TBCHP"
 
-        ' A new strip is built on each rebuild, but the single toolStripItem1 field is added to
-        ' it. That way the Handles clause on toolStripItem1_Click keeps working.
-        Dim contextMenuStrip As New ContextMenuStrip()
-        grdViewDiem.Columns("TBCMH").ContextMenuStrip = contextMenuStrip
-        grdViewDiem.Columns("TBCMH").ContextMenuStrip.Items.Add(toolStripItem1)
+        ' One strip is kept for the form and attached on each rebuild, and the single
+        ' toolStripItem1 field is added to it. That way the Handles clause on toolStripItem1_Click keeps working.
+        If mContextMenuStrip Is Nothing Then
+            mContextMenuStrip = New ContextMenuStrip()
+        End If
+        grdViewDiem.Columns("TBCMH").ContextMenuStrip = mContextMenuStrip
+        If Not mContextMenuStrip.Items.Contains(toolStripItem1) Then
+            mContextMenuStrip.Items.Add(toolStripItem1)
+        End If
+    End Sub
+
+    Private Sub frmNhapDiemTungSinhVien_FormClosed(ByVal sender As Object, ByVal e As FormClosedEventArgs) Handles Me.FormClosed
+        If mContextMenuStrip IsNot Nothing Then
+            mContextMenuStrip.Dispose()
+            mContextMenuStrip = Nothing
+        End If
     End Sub
 
     Private Sub toolStripItem1_Click(ByVal sender As Object, ByVal args As EventArgs) Handles toolStripItem1.Click
         ' mouseLocation is the cell the mouse last entered, which is the TBCMH cell that was
         ' right-clicked. That cell is coloured red and stays red until the grid is rebuilt.
+        If mouseLocation Is Nothing OrElse mouseLocation.RowIndex < 0 OrElse mouseLocation.ColumnIndex < 0 Then Exit Sub
         grdViewDiem.Rows(mouseLocation.RowIndex).Cells(mouseLocation.ColumnIndex).Style.BackColor = Color.Red
         ' The formula and its input data come from the hidden columns of the same row.
         Dim CongThucTinhDiem As String = grdViewDiem.Rows(mouseLocation.RowIndex).Cells(grdViewDiem.Columns("Cong_thuc_tinh_diem").Index).Value.ToString
@@ -589,8 +602,9 @@ Public Class frmNhapDiemTungSinhVien
         Loader = True
     End Sub
     Private Sub frmBangDiemChiTietSinhVien_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles MyBase.Paint
-        Dim linearBrush As Brush = New System.Drawing.Drawing2D.LinearGradientBrush(New Rectangle(0, 0, Me.Width, Me.Height), gBgColor1, gBgColor2, 90)
-        e.Graphics.FillRectangle(linearBrush, 0, 0, Me.Width, Me.Height)
+        Using linearBrush As Brush = New System.Drawing.Drawing2D.LinearGradientBrush(New Rectangle(0, 0, Me.Width, Me.Height), gBgColor1, gBgColor2, 90)
+            e.Graphics.FillRectangle(linearBrush, 0, 0, Me.Width, Me.Height)
+        End Using
     End Sub
 
     ''' <summary>
