@@ -40,6 +40,7 @@ Public Class frmPhanCongThucTap
         Dim r As New System.Drawing.Rectangle(0, 0, Me.Width, Me.Height)
         myBrush = New System.Drawing.Drawing2D.LinearGradientBrush(r, gBgColor1, gBgColor2, 90.0F)
         e.Graphics.FillRectangle(myBrush, 0, 0, Me.Width, Me.Height)
+        myBrush.Dispose()
     End Sub
     Private Sub LoadComBox()
         Dim clsDM As New GarviLin.BLL.Business.DanhMuc_BLL
@@ -229,9 +230,9 @@ Public Class frmPhanCongThucTap
     Private Sub txtMa_sv_Leave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtMa_sv.Leave
         Try
             If mLoader = True Then
-                ' A grid with no current row is empty, so there is nothing to filter.
-                If Not grdViewDanhSach.CurrentRow Is Nothing Then Fillter1()
-                If Not grdViewNoiThucTap.CurrentRow Is Nothing Then Fillter2()
+                ' The filter is reapplied even when a grid is empty, so an earlier filter can be cleared.
+                Fillter1()
+                Fillter2()
             End If
 
         Catch ex As Exception
