@@ -299,9 +299,11 @@ Public Class frmReportView
                     rptSub2.LoadXml(rptContent2)
                     rptSub_Report2.Load(rptSub2, rptName_sub2)
                     rptSub_Report2.DataSource.Recordset = dtRpt_sub2
-                    ' This assignment has no Contains check. Whenever a second sub layout is
-                    ' stored, FieldReportSub2 must name a field of the main layout.
-                    C1Report1.Fields(FieldReportSub2).Subreport = rptSub_Report2
+                    ' As for subreport 1, this goes only into FieldReportSub2 when the main layout
+                    ' has that field.
+                    If C1Report1.Fields.Contains(FieldReportSub2) Then
+                        C1Report1.Fields(FieldReportSub2).Subreport = rptSub_Report2
+                    End If
                     If Not FieldReportSub2 = "" And C1Report1.Fields.Contains(FieldReportSub2) Then
                         C1Report1.Fields(FieldReportSub2).Subreport = rptSub_Report2
                     End If
