@@ -23,7 +23,7 @@ Public Class frmThamTraVanBang
         Dim model As New DanhMuc_BLL
         ' After the table and key, the arguments go in column/value pairs, and the trailing empty
         ' strings fill the unused pairs. CStr writes the date in the current culture's format.
-        model.DanhMuc_Update("svDanhSachTotNghiep", "ID_sv", ID_sv, "Ngay_tham_tra", CStr(dtpNgayQD.Value), "So_QD_tham_tra", txtSoQD.Text, "Noi_dung_tham_tra", txtNoi_dung.Text, "Ket_qua_tham_tra", txtKetQua.Text, "", "", "", "", "", "", "", "", "", "", "", "")
+        model.DanhMuc_Update("svDanhSachTotNghiep", "ID_sv", ID_sv, "Ngay_tham_tra", If(dtpNgayQD.Checked, CStr(dtpNgayQD.Value), ""), "So_QD_tham_tra", txtSoQD.Text, "Noi_dung_tham_tra", txtNoi_dung.Text, "Ket_qua_tham_tra", txtKetQua.Text, "", "", "", "", "", "", "", "", "", "", "", "")
         Thongbao("Đã cập nhật thành công !", MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
         Me.Close()
     End Sub
