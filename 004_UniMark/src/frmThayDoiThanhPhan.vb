@@ -13,8 +13,8 @@ Public Class frmThayDoiThanhPhan
                 Thongbao("Bạn phải thêm thành phần trước khi lưu !", MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
                 Return False
             End If
-            If CBool(dv(i).Item("Chon")) Then
-                intTyle += dv(i).Item("Ty_le")
+            If dv(i).Item("Chon").ToString <> "" AndAlso CBool(dv(i).Item("Chon")) Then
+                intTyle += IIf(dv(i).Item("Ty_le").ToString = "", 0, dv(i).Item("Ty_le"))
             End If
         Next
         ' Only checked rows count, and a total of 0 passes. For example, 30 + 30 + 40 = 100
@@ -59,11 +59,12 @@ Public Class frmThayDoiThanhPhan
             Dim dv As DataView = CType(grdViewTP.DataSource, DataView)
             Dim i As Integer = grdViewTP.CurrentRow.Index
             ' Runs after an edit in any column and reads the group of the current row. A blank
-            ' group counts as 0 and is accepted.
-            If CBool(IIf(dv(i).Item("Nhom_thanh_phan").ToString = "", 0, dv(i).Item("Nhom_thanh_phan"))) AndAlso Not IsNumeric(IIf(dv(i).Item("Nhom_thanh_phan").ToString = "", 0, dv(i).Item("Nhom_thanh_phan"))) Then
+            ' group, or 0 (the value a blank is saved as), is accepted.
+            Dim strNhom As String = dv(i).Item("Nhom_thanh_phan").ToString
+            If strNhom <> "" AndAlso strNhom <> "0" AndAlso (Not IsNumeric(strNhom) OrElse CDbl(strNhom) < 1 OrElse CDbl(strNhom) > 10) Then
                 Thongbao("Bạn phải nhập nhóm thành phần là số từ 1 đến 10 !", MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
 
-                grdViewTP.CurrentCell.Value = DBNull.Value
+                dv(i).Item("Nhom_thanh_phan") = DBNull.Value
             End If
 
         Catch ex As Exception
@@ -143,5 +144,6 @@ Public Class frmThayDoiThanhPhan
         ' An angle of 90 degrees fills top to bottom, from gBgColor1 to gBgColor2.
         lbrush = New Drawing2D.LinearGradientBrush(ltb, gBgColor1, gBgColor2, 90.0F)
         e.Graphics.FillRectangle(lbrush, 0, 0, Width, Height)
+        lbrush.Dispose()
     End Sub
 End Class
