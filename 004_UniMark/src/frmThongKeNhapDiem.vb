@@ -60,6 +60,7 @@ Public Class frmThongKeNhapDiem
         Dim rect As New Rectangle(0, 0, Me.Width, Me.Height)
         Dim BrushGradient As Brush = New Drawing2D.LinearGradientBrush(rect, gBgColor1, gBgColor2, 90)
         e.Graphics.FillRectangle(BrushGradient, 0, 0, Me.Width, Me.Height)
+        BrushGradient.Dispose()
     End Sub
 
     Private Sub frmTongHopSinhVienThiLai_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
@@ -162,6 +163,7 @@ Public Class frmThongKeNhapDiem
             End If
 
         Catch ex As Exception
+            Me.Cursor = Cursors.Default
             Thongbao(ex.Message, MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
         End Try
     End Sub
