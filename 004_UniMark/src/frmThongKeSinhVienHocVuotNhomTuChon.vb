@@ -43,6 +43,7 @@ Public Class frmThongKeSinhVienHocVuotNhomTuChon
         Dim rect As Rectangle = New Rectangle(0, 0, Me.Width, Me.Height)
         Dim brush As Drawing.Brush = New System.Drawing.Drawing2D.LinearGradientBrush(rect, gBgColor1, gBgColor2, 90.0F)
         e.Graphics.FillRectangle(brush, 0, 0, Me.Width, Me.Height)
+        brush.Dispose()
     End Sub
 
     Private Sub frmThongKeSinhVienThieuDiemThanhPhanVaDiemThi_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
@@ -57,6 +58,7 @@ Public Class frmThongKeSinhVienHocVuotNhomTuChon
     Private Sub txtMa_ho_ten_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtMa_ho_ten.TextChanged
         Try
             Dim dvData As DataView = CType(Me.grdViewHocPhan.DataSource, DataView)
+            If dvData Is Nothing Then Exit Sub
             'Loc ma sinh vien 
             Dim strFilterMasv As String = ""
             If (txtMa_ho_ten.Text <> "") Then
@@ -92,6 +94,7 @@ Public Class frmThongKeSinhVienHocVuotNhomTuChon
                 Thongbao("Bạn phải chọn hệ, khoa và khóa học để thống kê !", MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
             End If
         Catch ex As Exception
+            Me.Cursor = Cursors.Default
             Thongbao(ex.Message, MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
         End Try
     End Sub
