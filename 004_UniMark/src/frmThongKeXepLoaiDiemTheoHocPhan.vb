@@ -225,6 +225,7 @@ Public Class frmThongKeXepLoaiDiemTheoHocPhan
         ' An angle of 90 draws the gradient top to bottom, from gBgColor1 to gBgColor2.
         myBrush = New System.Drawing.Drawing2D.LinearGradientBrush(myRectangle, gBgColor1, gBgColor2, 90S)
         e.Graphics.FillRectangle(myBrush, 0, 0, Me.Width, Me.Height)
+        myBrush.Dispose()
     End Sub
 
     ''' <summary>
@@ -260,6 +261,8 @@ Public Class frmThongKeXepLoaiDiemTheoHocPhan
                 ' Binding comes before formatting because the formatter finds columns by name. The
                 ' chart reads mdvLop, so it must be assigned first.
                 fgKetQuaThongKe.DataSource = mdvLop
+                mHoc_ky = cmbHoc_ky.SelectedIndex + 1
+                mNam_hoc = cmbNam_hoc.Text
                 FormatFlexGrid_ThongKeXepLoai(clsDiemCore, mdvLop.Table)
                 FormatChart_ThongKeXepLoai(clsDiemCore)
                 Me.Cursor = Cursors.Default
@@ -268,6 +271,8 @@ Public Class frmThongKeXepLoaiDiemTheoHocPhan
             End If
         Catch ex As Exception
             Thongbao(ex.Message, MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
+        Finally
+            Me.Cursor = Cursors.Default
         End Try
     End Sub
 
@@ -307,8 +312,8 @@ Public Class frmThongKeXepLoaiDiemTheoHocPhan
                 If fgKetQuaThongKe.DataSource IsNot Nothing Then
                     Dim dvInput As DataView = CType(fgKetQuaThongKe.DataSource, DataView)
                     Dim mTenBaoCao, mTieuDe, mDanhMucHienThi As String
-                    ' The title uses mHoc_ky and mNam_hoc, the values given to ShowDialog. A
-                    ' semester or year chosen in the combos after loading does not reach it.
+                    ' The title uses mHoc_ky and mNam_hoc, which hold the semester and year of the
+                    ' last statistics run.
                     If mHoc_ky > 0 And mNam_hoc <> "" Then
                         mTenBaoCao = "THỐNG KÊ XẾP LOẠI HỌC TẬP HỌC KỲ " & mHoc_ky.ToString & " NĂM HỌC " & mNam_hoc
                     ElseIf mNam_hoc <> "" Then
