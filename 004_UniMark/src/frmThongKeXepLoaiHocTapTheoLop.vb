@@ -252,6 +252,7 @@ Public Class frmThongKeXepLoaiHocTapTheoLop
         ' An angle of 90 makes the gradient run from top to bottom.
         gbrush = New System.Drawing.Drawing2D.LinearGradientBrush(gbounds, gBgColor1, gBgColor2, 90)
         e.Graphics.FillRectangle(gbrush, 0, 0, Me.Width, Me.Height)
+        gbrush.Dispose()
     End Sub
     Private Sub frmThongKeXepLoaiTheoLop_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
         ' KeyPreview is on, so these keys reach the form before the focused control.
@@ -275,6 +276,9 @@ Public Class frmThongKeXepLoaiHocTapTheoLop
                 ' The semester is passed 1-based, so combo index 0 becomes semester 1. The
                 ' remaining indexes go through unchanged as the period, grouping and scale codes.
                 mdvLop = clsDiemCore.ThongKeXepLoaiHocTap(cmbKyThongKe.SelectedIndex, cmbHoc_ky.SelectedIndex + 1, cmbNam_hoc.Text, HeKhoaKhoaLop1.objLop, cmbNhomTheo.SelectedIndex, cmbThangDiem.SelectedIndex)
+                ' The titles name the period counted: items 0-1 a term, 2-3 a year, 4-6 the whole course.
+                mHoc_ky = If(cmbKyThongKe.SelectedIndex < 2, cmbHoc_ky.SelectedIndex + 1, 0)
+                mNam_hoc = If(cmbKyThongKe.SelectedIndex < 4, cmbNam_hoc.Text, "")
                 ' The data source must be bound before formatting. The grid only has columns named
                 ' after the table's columns once it is bound, and the formatting looks them up by
                 ' name.
@@ -286,6 +290,7 @@ Public Class frmThongKeXepLoaiHocTapTheoLop
                 Thongbao("Bạn phải chọn hệ đào tạo !", MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
             End If
         Catch ex As Exception
+            Me.Cursor = Cursors.Default
             Thongbao(ex.Message, MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
         End Try
     End Sub
