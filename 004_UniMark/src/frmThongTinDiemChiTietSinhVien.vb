@@ -27,6 +27,7 @@ Public Class frmThongTinDiemChiTietSinhVien
         ' bottom, across the whole form.
         bgBrush = New System.Drawing.Drawing2D.LinearGradientBrush(r, gBgColor1, gBgColor2, 90)
         e.Graphics.FillRectangle(bgBrush, 0, 0, Me.Width, Me.Height)
+        bgBrush.Dispose()
     End Sub
     Private Sub frmToChucThiAdd_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
         ' KeyPreview is set on the form, so Enter in any control reruns the lookup. Without this,
@@ -64,7 +65,7 @@ Public Class frmThongTinDiemChiTietSinhVien
             If objView IsNot Nothing Then
                 ' The typed text matches anywhere in Ten_mon, but must equal Ky_hieu exactly to
                 ' match on the course code.
-                objView.RowFilter = "Ten_mon like '%" & Me.txtTen_mon.Text & "%' OR Ky_hieu='" & txtTen_mon.Text & "'"
+                objView.RowFilter = "Ten_mon like '%" & Me.txtTen_mon.Text.Replace("'", "''") & "%' OR Ky_hieu='" & txtTen_mon.Text.Replace("'", "''") & "'"
                 Me.grdViewDiem.DataSource = objView
             End If
         Catch ex As Exception
@@ -144,6 +145,10 @@ Public Class frmThongTinDiemChiTietSinhVien
                     Dim intRowIndex As Integer = Me.grdViewDiem.CurrentCell.RowIndex
                     If intRowIndex >= 0 Then
                         Dim objViewDiem As DataView = Me.grdViewDiem.DataSource
+                        If objViewTP Is Nothing OrElse objViewTP.Count = 0 OrElse objViewTP(0).Item("ID_diem").ToString <> objViewDiem(intRowIndex).Item("ID_diem").ToString Then
+                            Dim objBLL As New ThongTinDiemSinhVien_BLL
+                            objViewTP = objBLL.getThongTinDiemThanhPhan(objViewDiem(intRowIndex).Item("ID_diem")).DefaultView
+                        End If
                         ' There are two delete paths. With an exam attempt number, deletes are
                         ' scoped to that attempt, study attempt, term and year. Without one, the
                         ' course result and the mark record are deleted by ID_diem alone.
@@ -154,9 +159,9 @@ Public Class frmThongTinDiemChiTietSinhVien
                             Call objController.Delete_DiemHocPhan(objViewDiem(intRowIndex).Item("ID_diem").ToString)
                             Call objController.Delete_Diem(objViewDiem(intRowIndex).Item("ID_diem").ToString)
                         End If
-                        ' The component rows removed are the ones currently in grdDiemThanhPhan.
-                        ' This relies on that grid having been loaded for this same row by a cell
-                        ' click. Components are only deleted when Lan_thi_hp is set.
+                        ' The component rows removed are the ones in grdDiemThanhPhan when a click
+                        ' loaded it for this row, else the ones fetched for this row's ID_diem.
+                        ' Components are only deleted when Lan_thi_hp is set.
                         For i As Integer = 0 To objViewTP.Count - 1
                             If objViewDiem(intRowIndex).Item("Lan_thi_hp").ToString <> "" Then
                                 Call objController.Delete_DiemThanhPhan(objViewDiem(intRowIndex).Item("ID_diem"), objViewTP(i).Item("ID_thanh_phan"), objViewDiem(intRowIndex).Item("Lan_thi_hp"), objViewDiem(intRowIndex).Item("Lan_hoc_hp"), objViewDiem(intRowIndex).Item("Hoc_ky_hp"), objViewDiem(intRowIndex).Item("Nam_hoc_hp"), gobjUser.UserName)
@@ -208,9 +213,12 @@ Public Class frmThongTinDiemChiTietSinhVien
             If objViewDiem.Count > 0 AndAlso intRowIndex >= 0 Then
                 Dim intIDDIem As Integer = objViewDiem(intRowIndex).Item("ID_diem")
                 intCount = objController.Diem_CapNhat_IDDT_Nganh2(intIDDIem)
-                ' The success message appears whenever no exception is raised, whatever intCount
-                ' holds.
-                Call Thongbao("Đã cập nhật thành công !", MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
+                ' The success message appears only when at least one record was updated.
+                If intCount > 0 Then
+                    Call Thongbao("Đã cập nhật thành công !", MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
+                Else
+                    Call Thongbao("Không cập nhật được bản ghi nào, bạn hãy kiểm tra lại !", MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
+                End If
             End If
         Catch ex As Exception
             Call Thongbao(ex.Message, MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
@@ -227,9 +235,12 @@ Public Class frmThongTinDiemChiTietSinhVien
             If objViewDiem.Count > 0 AndAlso intRowIndex >= 0 Then
                 Dim intIDDIem As Integer = objViewDiem(intRowIndex).Item("ID_diem")
                 intCount = objController.Diem_CapNhat_IDDT_Nganh1(intIDDIem)
-                ' The success message appears whenever no exception is raised, whatever intCount
-                ' holds.
-                Call Thongbao("Đã cập nhật thành công !", MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
+                ' The success message appears only when at least one record was updated.
+                If intCount > 0 Then
+                    Call Thongbao("Đã cập nhật thành công !", MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
+                Else
+                    Call Thongbao("Không cập nhật được bản ghi nào, bạn hãy kiểm tra lại !", MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
+                End If
             End If
         Catch ex As Exception
             Call Thongbao(ex.Message, MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
