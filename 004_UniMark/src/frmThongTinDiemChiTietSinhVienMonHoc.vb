@@ -37,6 +37,7 @@ Public Class frmThongTinDiemChiTietSinhVienMonHoc
         ' gBgColor2 at the bottom.
         bBrush = New System.Drawing.Drawing2D.LinearGradientBrush(rClient, gBgColor1, gBgColor2, 90)
         e.Graphics.FillRectangle(bBrush, 0, 0, Me.Width, Me.Height)
+        bBrush.Dispose()
     End Sub
 
 
