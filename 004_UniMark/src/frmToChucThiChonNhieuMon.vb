@@ -60,6 +60,7 @@ Public Class frmToChucThiChonNhieuMon
 			Return dtsource
 		Catch ex As Exception
 			Thongbao("Không lấy được danh sách môn học", MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
+			Return New DataTable
 		End Try
 	End Function
 
@@ -77,9 +78,9 @@ Public Class frmToChucThiChonNhieuMon
 
 	Private Sub cmdAdd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdAdd.Click
 		Try
-			' Moving focus off the grid commits a checkbox edit still in progress, so the last
+			' Ending the grid edit commits a checkbox edit still in progress, so the last
 			' tick is counted when Chon is read below.
-			Label1.Focus()
+			grdDanhsachHocPhan.EndEdit()
 			Dim dt As DataTable = grdDanhsachHocPhan.DataSource.Table
 			For i As Integer = dt.Rows.Count - 1 To 0 Step -1
 				' Delete only marks unticked rows; AcceptChanges then removes them, so dtMonHoc
