@@ -52,8 +52,9 @@ Public Class frmToChucThiDongTuiTheoQuyTac
 
     Private Sub frmDongTuiThi_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles MyBase.Paint
         Dim rect As New Rectangle(0, 0, Me.Width, Me.Height)
-        Dim blueBrush As Brush = New System.Drawing.Drawing2D.LinearGradientBrush(rect, gBgColor1, gBgColor2, 90.0F)
-        e.Graphics.FillRectangle(blueBrush, 0, 0, Me.Width, Me.Height)
+        Using blueBrush As Brush = New System.Drawing.Drawing2D.LinearGradientBrush(rect, gBgColor1, gBgColor2, 90.0F)
+            e.Graphics.FillRectangle(blueBrush, 0, 0, Me.Width, Me.Height)
+        End Using
     End Sub
 
     Private Sub trvPhongThi_Select() Handles trvPhongThi.TreeNodeSelected_
@@ -149,16 +150,16 @@ Public Class frmToChucThiDongTuiTheoQuyTac
             trvPhongThi_Select()
             cmbTui_thi.SelectedIndex = 0
             ' The log is written only after the bags are closed. An exception anywhere above ends
-            ' the handler without a message or log entry.
+            ' the handler with an error message and no log entry.
             SaveLog(mdlEnumNConst.LoaiSuKien.Them, mNoiDungLog)
             Thongbao("Đã đóng túi và lập xong số phách ", MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
         Catch ex As Exception
-
+            mdlMsg.Thongbao(ex.Message, MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
         End Try
     End Sub
 
     ''' <summary>
-    ''' Any failure while reloading leaves the grid as it was, with no message.
+    ''' Any failure while reloading leaves the grid as it was and shows the error.
     ''' </summary>
     Private Sub cmbTui_thi_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs) Handles cmbTui_thi.SelectedIndexChanged
         Try
@@ -168,6 +169,7 @@ Public Class frmToChucThiDongTuiTheoQuyTac
             grdViewDanhSach.DataSource = mdtSinhVien.DefaultView
             txtSo_sv.Text = mdtSinhVien.DefaultView.Count
         Catch ex As Exception
+            mdlMsg.Thongbao(ex.Message, MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
         End Try
     End Sub
     Private Sub cmdClose_Click(ByVal sender As Object, ByVal e As EventArgs) Handles cmdClose.Click
@@ -233,7 +235,7 @@ Public Class frmToChucThiDongTuiTheoQuyTac
                 p.ShowDialog("TocChucThiThuCongHoiPhach", dv, tieude, tieu_de_phai, tieude_duoi_phai, "", chkInLuon.Checked)
             End If
         Catch ex As Exception
-
+            mdlMsg.Thongbao(ex.Message, MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
         End Try
 
     End Sub
@@ -250,6 +252,7 @@ Public Class frmToChucThiDongTuiTheoQuyTac
                 p.ShowDialog("TocChucThiThuCongHoiPhachDayDu", dv, tieude, tieude_phu, tieu_de_phai, tieude_duoi_phai, chkInLuon.Checked)
             End If
         Catch ex As Exception
+            mdlMsg.Thongbao(ex.Message, MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
         End Try
     End Sub
     Private Sub cmdPrint_DoiChieu_PhachSBD_Click(ByVal sender As Object, ByVal e As EventArgs) Handles cmdPrint_DoiChieu_PhachSBD.Click
@@ -338,6 +341,7 @@ Public Class frmToChucThiDongTuiTheoQuyTac
                 p1.ShowDialog("DanhsachvaodiemtheoSBD", dv, tieude, tieude_phu, tieu_de_phai, tieude_duoi_phai, chkInLuon.Checked)
             End If
         Catch ex As Exception
+            mdlMsg.Thongbao(ex.Message, MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
         End Try
     End Sub
 
@@ -354,6 +358,7 @@ Public Class frmToChucThiDongTuiTheoQuyTac
                 p.ShowDialog("Danhsachvaodiemtheosophach", dv, tieude, tieude_phu, tieu_de_phai, tieude_duoi_phai, chkInLuon.Checked)
             End If
         Catch ex As Exception
+            mdlMsg.Thongbao(ex.Message, MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
         End Try
     End Sub
     Private Sub cmdHoi_phach_TN_Click(ByVal sender As Object, ByVal e As EventArgs) Handles cmdHoi_phach_TN.Click
@@ -370,7 +375,7 @@ Public Class frmToChucThiDongTuiTheoQuyTac
                 p.ShowDialog("TocChucThiThuCongHoiPhachDayDu", dv, tieude, tieu_de_phai, tieude_duoi_phai, "", chkInLuon.Checked)
             End If
         Catch ex As Exception
-
+            mdlMsg.Thongbao(ex.Message, MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
         End Try
     End Sub
 
@@ -432,7 +437,7 @@ Public Class frmToChucThiDongTuiTheoQuyTac
             trvPhongThi_Select()
             SaveLog(mdlEnumNConst.LoaiSuKien.Xoa, mNoiDungLog)
         Catch ex As Exception
-
+            mdlMsg.Thongbao(ex.Message, MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
         End Try
     End Sub
 End Class
