@@ -52,6 +52,7 @@ Public Class frmToChucThiDongTuiTuDong
         ' An angle of 90 runs the gradient from top to bottom, with gBgColor1 at the top.
         Dim gBmp As Drawing.Brush = New LinearGradientBrush(ret, gBgColor1, gBgColor2, 90!)
         e.Graphics.FillRectangle(gBmp, 0, 0, Me.Width, Me.Height)
+        gBmp.Dispose()
     End Sub
 #End Region
 
@@ -209,7 +210,7 @@ Public Class frmToChucThiDongTuiTuDong
                 frm.ShowDialog("TocChucThiThuCongHoiPhach", dv, tieu_de, ten_mon, ten_phong, "", Me.chkInLuon.Checked)
             End If
         Catch ex As Exception
-
+            Thongbao(ex.Message, MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
         End Try
     End Sub
     Private Sub cmdPrint_Full_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdPrint_Full.Click
@@ -229,7 +230,7 @@ Public Class frmToChucThiDongTuiTuDong
                 frm.ShowDialog("TocChucThiThuCongHoiPhachDayDu", dv, tieu_de, ten_phong, ten_mon, "", Me.chkInLuon.Checked)
             End If
         Catch ex As Exception
-
+            Thongbao(ex.Message, MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
         End Try
     End Sub
     Private Sub cmdPrint_DoiChieu_PhachSBD_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdPrint_DoiChieu_PhachSBD.Click
@@ -287,7 +288,7 @@ Public Class frmToChucThiDongTuiTuDong
                 frm.ShowDialog("DanhsachvaodiemtheoSBD", dv, tieu_de, ten_phong, ten_mon, "", Me.chkInLuon.Checked)
             End If
         Catch ex As Exception
-
+            Thongbao(ex.Message, MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
         End Try
     End Sub
     Private Sub cmd_so_chu_TN_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmd_so_chu_TN.Click
@@ -307,7 +308,7 @@ Public Class frmToChucThiDongTuiTuDong
 
             End If
         Catch ex As Exception
-
+            Thongbao(ex.Message, MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
         End Try
     End Sub
     Private Sub cmdHoi_phach_TN_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdHoi_phach_TN.Click
@@ -325,7 +326,7 @@ Public Class frmToChucThiDongTuiTuDong
 
             End If
         Catch ex As Exception
-
+            Thongbao(ex.Message, MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
         End Try
     End Sub
     Private Sub cmdDiemPhach_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdDiemPhach.Click
