@@ -33,6 +33,7 @@ Public Class frmToChucThiKeHoachGiangDay
         Dim myRectangle As Rectangle = New Rectangle(0, 0, Width, Height)
         myBrush = New Drawing2D.LinearGradientBrush(myRectangle, gBgColor1, gBgColor2, 90)
         e.Graphics.FillRectangle(myBrush, 0, 0, Width, Height)
+        myBrush.Dispose()
     End Sub
 
     Private Sub frmToChucThiKeHoachGiangDay_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
