@@ -180,8 +180,9 @@ Partial Public Class frmToChucThiList
         Dim rect As New Rectangle(0, 0, Me.Width, Me.Height)
         ' The 90 degree angle runs the gradient from gBgColor1 at the top to gBgColor2 at the
         ' bottom.
-        Dim br As Brush = New Drawing2D.LinearGradientBrush(rect, gBgColor1, gBgColor2, 90.0F)
-        e.Graphics.FillRectangle(br, 0, 0, Me.Width, Me.Height)
+        Using br As Brush = New Drawing2D.LinearGradientBrush(rect, gBgColor1, gBgColor2, 90.0F)
+            e.Graphics.FillRectangle(br, 0, 0, Me.Width, Me.Height)
+        End Using
     End Sub
     Private Sub cmbLan_thi_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmbLan_thi.SelectedIndexChanged, cmbCa.SelectedIndexChanged, dtpNgay_thi.ValueChanged, txtTen_mon.TextChanged, cmbDot_thi.SelectedIndexChanged, chkMon_chung.CheckedChanged
         Try
@@ -237,9 +238,9 @@ Partial Public Class frmToChucThiList
                     mLan_thi = dvTCThi(so_dong)("Lan_thi")
                     mDot_thi = CInt(dvTCThi(so_dong)("Dot_thi"))
                     mID_thi = dvTCThi(so_dong)("ID_thi")
-                    ' An empty cell (DBNull gives "") leaves the previous row's room, room id and
-                    ' student count in place instead of overwriting them.
-                    If dvTCThi(so_dong)("ID_phong_thi").ToString() <> "" Then mID_phong_thi = dvTCThi(so_dong)("ID_phong_thi")
+                    ' An empty cell (DBNull gives "") resets the room id to zero and leaves the
+                    ' previous row's room and student count in place instead of overwriting them.
+                    If dvTCThi(so_dong)("ID_phong_thi").ToString() <> "" Then mID_phong_thi = dvTCThi(so_dong)("ID_phong_thi") Else mID_phong_thi = 0
                     If dvTCThi(so_dong)("ID_phong").ToString() <> "" Then mID_phong = dvTCThi(so_dong)("ID_phong")
                     If dvTCThi(so_dong)("So_sv").ToString() <> "" Then mSo_sv_phong = dvTCThi(so_dong)("So_sv")
                     mID_khoa = dvTCThi(so_dong)("ID_khoa")
@@ -340,6 +341,7 @@ Partial Public Class frmToChucThiList
                 ' student list for the current room once the dialog reports a change.
                 grdViewDanhSachPhongThi_CellClick(Nothing, Nothing)
             End If
+            frmTCThiAdd.Dispose()
         Catch ex As Exception
             Thongbao(ex.Message, MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
         End Try
@@ -362,6 +364,7 @@ Partial Public Class frmToChucThiList
             If frmTCThiAdd.Tag = 1 Then
                 grdViewDanhSachPhongThi_CellClick(Nothing, Nothing)
             End If
+            frmTCThiAdd.Dispose()
         Catch ex As Exception
             Thongbao(ex.Message, MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
         End Try
