@@ -164,8 +164,8 @@ Partial Public Class frmToChucThiList
                 ' "1=1" lets each condition be appended with " AND " without checking whether it
                 ' is the first.
                 ss = "1=1"
-                If Not txtMa_sv.Text.Trim() = "" Then ss += " AND Ma_sv like'%" & txtMa_sv.Text.Trim() & "%'"
-                If Not txtHo_ten.Text.Trim = "" Then ss += " AND Ho_ten like'%" & txtHo_ten.Text.Trim() & "%'"
+                If Not txtMa_sv.Text.Trim() = "" Then ss += " AND Ma_sv like'%" & txtMa_sv.Text.Trim().Replace("'", "''") & "%'"
+                If Not txtHo_ten.Text.Trim = "" Then ss += " AND Ho_ten like'%" & txtHo_ten.Text.Trim().Replace("'", "''") & "%'"
                 ' Setting RowFilter replaces the whole filter, so this drops a filter set from
                 ' cmbHienThiSV, and the reverse also holds. The last control changed decides which
                 ' rows are shown.
