@@ -415,10 +415,12 @@ Partial Public Class frmToChucThiList
                 Dim title As String
                 Dim key_1, key_2 As String
                 Dim Khoa_hoc As String
+                Dim dsID_thi_da_in As New System.Collections.Generic.List(Of Integer)
                 Count = 0
                 For msg = 0 To grdView.Count - 1
-                    If grdView(msg).Item("Chon") = True Then
+                    If grdView(msg).Item("Chon") = True AndAlso Not dsID_thi_da_in.Contains(CInt(grdView(msg).Item("ID_thi"))) Then
                         mID_thi = CInt(grdView(msg).Item("ID_thi"))
+                        dsID_thi_da_in.Add(mID_thi)
                         mID_phong_thi = CInt(grdView(msg).Item("ID_phong_thi"))
                         mTen_mon = grdView(msg).Item("Ten_mon").ToString
                         mHoc_ky = CInt(grdView(msg).Item("Hoc_ky").ToString)
