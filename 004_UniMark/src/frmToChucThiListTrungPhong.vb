@@ -41,9 +41,10 @@ Public Class frmToChucThiListTrungPhong
     ''' </summary>
     Private Sub frmToChucThiList_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles MyBase.Paint
         Dim rec As New Rectangle(0, 0, Me.Width, Me.Height)
-        Dim b As Brush = New System.Drawing.Drawing2D.LinearGradientBrush(rec, _
+        Using b As Brush = New System.Drawing.Drawing2D.LinearGradientBrush(rec, _
             gBgColor1, gBgColor2, 90.0F)
-        e.Graphics.FillRectangle(b, 0, 0, Me.Width, Me.Height)
+            e.Graphics.FillRectangle(b, 0, 0, Me.Width, Me.Height)
+        End Using
     End Sub
 
     ''' <summary>
