@@ -59,6 +59,7 @@ Public Class frmToChucThiListTrungSinhVien
                 gBgColor1, gBgColor2, 90)
 
         e.Graphics.FillRectangle(aGradientBrush, 0, 0, Me.Width, Me.Height)
+        aGradientBrush.Dispose()
     End Sub
 
     Private Sub cmdExcel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdExcel.Click
