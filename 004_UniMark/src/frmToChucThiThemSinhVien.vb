@@ -148,6 +148,7 @@ Public Class frmToChucThiThemSinhVien
         Dim bgBrush As Brush = New System.Drawing.Drawing2D.LinearGradientBrush(rctForm, gBgColor1, gBgColor2, 90.0F)
 
         e.Graphics.FillRectangle(bgBrush, 0, 0, Me.Width, Me.Height)
+        bgBrush.Dispose()
     End Sub
 
     Private Sub LoadComboBox()
@@ -556,9 +557,9 @@ Public Class frmToChucThiThemSinhVien
 
                 ' The credit-class name is a prefix match, while the student code below matches
                 ' anywhere in Ma_sv.
-                If txtLop_tc.Text <> "" Then sFillter = sFillter & " And Ten_lop_tc like'" & txtLop_tc.Text & "%'"
+                If txtLop_tc.Text <> "" Then sFillter = sFillter & " And Ten_lop_tc like'" & txtLop_tc.Text.Replace("'", "''") & "%'"
 
-                If txtMa_sv.Text <> "" Then sFillter = sFillter & " And Ma_sv like '%" & txtMa_sv.Text & "%'"
+                If txtMa_sv.Text <> "" Then sFillter = sFillter & " And Ma_sv like '%" & txtMa_sv.Text.Replace("'", "''") & "%'"
 
                 ' For unit MITEZO only, faculty, intake and major from HeKhoaKhoaLop1 narrow the
                 ' list. Each applies only when its value is above zero and the column exists.
@@ -713,6 +714,7 @@ Public Class frmToChucThiThemSinhVien
             dvSearch = grdViewDanhSach.DataSource
             dvAdd = grdViewDanhSachChon.DataSource
             If dvAdd Is Nothing Then Exit Sub
+            If dvSearch Is Nothing Then dvSearch = New DataView(dvAdd.Table.Clone())
 
             For i As Integer = dvAdd.Count - 1 To 0 Step -1
                 If CBool(dvAdd.Item(i)("Chon")) Then
