@@ -882,6 +882,7 @@ Public Class frmTongHopHocKy
             ' Starts at column 12, past STT and the student and summary columns. Only columns
             ' whose name starts with "M" are tested, and empty cells are left alone.
             For j As Integer = 12 To fg.Cols.Count - 1
+                fg.SetCellStyle(i, j, CType(Nothing, C1.Win.C1FlexGrid.CellStyle))
                 If Mid(fg.Cols(j).Name, 1, 1) = "M" And fg(i, j).ToString <> "" Then
                     ' The failing test depends on the scale index. Index 0 compares the number
                     ' with the pass mark held by the rules object. Index 1 matches the exact text
@@ -1056,6 +1057,7 @@ Public Class frmTongHopHocKy
         ' An angle of 90 draws the gradient from top to bottom across the whole form.
         oBrush = New System.Drawing.Drawing2D.LinearGradientBrush(oRectangle, gBgColor1, gBgColor2, 90)
         e.Graphics.FillRectangle(oBrush, 0, 0, Width, Height)
+        oBrush.Dispose()
     End Sub
     Private Sub frmTongHopHocKy_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
         ' KeyPreview is on, so these keys reach the form even when a child control has focus.
@@ -1107,7 +1109,7 @@ Public Class frmTongHopHocKy
                 If cmbLan_thi.SelectedIndex = 0 Then
                     dt = clsDiemCore.Load_DiemTongHopHocKy_XetHocBong(Hoc_ky, Hocky_name, HeKhoaKhoaLop1.objLop, cmbThangDiem.SelectedIndex, chkGhi_chu.Checked, chkHien_thi_hp_khong_tinh_TBC.Checked, chkHien_thi_diem_TP.Checked, False)
                 Else
-                    dt = clsDiemCore.Load_DiemTongHopHocKy(Hoc_ky, Hocky_name, HeKhoaKhoaLop1.objLop, cmbThangDiem.SelectedIndex, chkGhi_chu.Checked, chkHien_thi_hp_khong_tinh_TBC.Checked, chkHien_thi_diem_TP.Checked, chkHien_thi_cac_lan_diem.Checked, True, True)
+                    dt = clsDiemCore.Load_DiemTongHopHocKy(Hoc_ky, Hocky_name, HeKhoaKhoaLop1.objLop, cmbThangDiem.SelectedIndex, chkGhi_chu.Checked, chkHien_thi_hp_khong_tinh_TBC.Checked, chkHien_thi_diem_TP.Checked, False, True, chkHien_thi_cac_lan_diem.Checked)
                 End If
 
                 fgTongHopKy.DataSource = dt.DefaultView
@@ -1450,14 +1452,14 @@ Public Class frmTongHopHocKy
             Dim dt As DataTable
             dt = dv.Table.Copy
 
-            ' For every column whose name contains "M" plus a subject ID, checks whether that
-            ' subject's column M<ID>_<credits> holds at least one non-empty mark in any row.
+            ' For every column named M<ID>_<credits> after a subject, checks whether that
+            ' subject's column holds at least one non-empty mark in any row.
             For i As Integer = 0 To dv.Table.Columns.Count - 1
                 For b As Integer = 0 To clsDiemCore.MonHoc.Count - 1
-                    If dv.Table.Columns(i).ColumnName.Contains("M" & CType(CType(clsDiemCore.MonHoc.ChuongTrinhDaoTaoChiTiet(b), MonHoc).ID_mon, String)) Then
+                    If dv.Table.Columns(i).ColumnName = "M" & CType(CType(clsDiemCore.MonHoc.ChuongTrinhDaoTaoChiTiet(b), MonHoc).ID_mon, String) & "_" & CType(clsDiemCore.MonHoc.ChuongTrinhDaoTaoChiTiet(b), ChuongTrinhDaoTaoChiTiet).So_hoc_trinh.ToString.Replace(",", "_").Replace(".", "_") Then
 
                         With dt.DefaultView
-                            .RowFilter = "M" & CType(CType(clsDiemCore.MonHoc.ChuongTrinhDaoTaoChiTiet(b), MonHoc).ID_mon, String) & "_" & CType(clsDiemCore.MonHoc.ChuongTrinhDaoTaoChiTiet(b), ChuongTrinhDaoTaoChiTiet).So_hoc_trinh.ToString & "<>''"
+                            .RowFilter = "M" & CType(CType(clsDiemCore.MonHoc.ChuongTrinhDaoTaoChiTiet(b), MonHoc).ID_mon, String) & "_" & CType(clsDiemCore.MonHoc.ChuongTrinhDaoTaoChiTiet(b), ChuongTrinhDaoTaoChiTiet).So_hoc_trinh.ToString.Replace(",", "_").Replace(".", "_") & "<>''"
                             If dt.DefaultView.Count > 0 Then
                                 so_mon_no = so_mon_no + 1
                             End If
@@ -1528,10 +1530,10 @@ Public Class frmTongHopHocKy
 
             For i As Integer = 0 To dv.Table.Columns.Count - 1
                 For b As Integer = 0 To clsDiemCore.MonHoc.Count - 1
-                    If dv.Table.Columns(i).ColumnName.Contains("M" & CType(CType(clsDiemCore.MonHoc.ChuongTrinhDaoTaoChiTiet(b), MonHoc).ID_mon, String)) Then
+                    If dv.Table.Columns(i).ColumnName = "M" & CType(CType(clsDiemCore.MonHoc.ChuongTrinhDaoTaoChiTiet(b), MonHoc).ID_mon, String) & "_" & CType(clsDiemCore.MonHoc.ChuongTrinhDaoTaoChiTiet(b), ChuongTrinhDaoTaoChiTiet).So_hoc_trinh.ToString.Replace(",", "_").Replace(".", "_") Then
 
                         With dt.DefaultView
-                            .RowFilter = "M" & CType(CType(clsDiemCore.MonHoc.ChuongTrinhDaoTaoChiTiet(b), MonHoc).ID_mon, String) & "_" & CType(clsDiemCore.MonHoc.ChuongTrinhDaoTaoChiTiet(b), ChuongTrinhDaoTaoChiTiet).So_hoc_trinh.ToString & "<>''"
+                            .RowFilter = "M" & CType(CType(clsDiemCore.MonHoc.ChuongTrinhDaoTaoChiTiet(b), MonHoc).ID_mon, String) & "_" & CType(clsDiemCore.MonHoc.ChuongTrinhDaoTaoChiTiet(b), ChuongTrinhDaoTaoChiTiet).So_hoc_trinh.ToString.Replace(",", "_").Replace(".", "_") & "<>''"
                             If dt.DefaultView.Count > 0 Then
                                 so_mon_no = so_mon_no + 1
                             End If
