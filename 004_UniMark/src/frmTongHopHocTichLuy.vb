@@ -555,6 +555,8 @@ Public Class frmTongHopHocTichLuy
             For j As Integer = 12 To fg.Cols.Count - 1
                 If (Mid(fg.Cols(j).Name, 1, 1) = "M" And fg(i, j).ToString <> "") AndAlso (fg(i, j).ToString = "F" Or fg(i, j).ToString = "0") Then
                     fg.SetCellStyle(i, j, fg.Styles("ThiLai_Style"))
+                Else
+                    fg.SetCellStyle(i, j, CType(Nothing, C1.Win.C1FlexGrid.CellStyle))
                 End If
             Next
         Next
@@ -676,6 +678,7 @@ Public Class frmTongHopHocTichLuy
         Dim b As Brush
         b = New System.Drawing.Drawing2D.LinearGradientBrush(rClient, gBgColor1, gBgColor2, 90.0!)
         e.Graphics.FillRectangle(b, 0, 0, Me.Width, Me.Height)
+        b.Dispose()
     End Sub
     ''' <summary>
     ''' KeyPreview is on, so these keys reach the form even when a child control has focus. F5
@@ -708,6 +711,7 @@ Public Class frmTongHopHocTichLuy
                 sFilter = sFilter & " AND Xep_hang='" & cmbXep_hang.Text.ToString & "'"
             End If
             objData.RowFilter = sFilter
+            Me.Set_Style(fgTongHopToanKhoa)
             Me.labSo_ban_ghi.Text = objData.Count
         Catch ex As Exception
             gError = True
@@ -752,10 +756,12 @@ Public Class frmTongHopHocTichLuy
             If HeKhoaKhoaLop1.ID_he <= 0 And HeKhoaKhoaLop1.ID_khoa <= 0 And HeKhoaKhoaLop1.Khoa_hoc = 0 Then
                 Thongbao("Bạn phải chọn học hệ đào tạo, khoa và khóa học trước khi tổng hợp", MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
                 HeKhoaKhoaLop1.cmbID_he.Focus()
+                Exit Try
             End If
             If cmbThang_diem.SelectedIndex < 0 Then
                 Thongbao("Bạn phải chọn thang điểm", MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
                 cmbThang_diem.Focus()
+                Exit Try
             End If
             Dim ID_dv As String = gobjUser.ID_dv
             Dim ID_he As Integer = HeKhoaKhoaLop1.ID_he
@@ -831,6 +837,7 @@ Public Class frmTongHopHocTichLuy
                 sFilter = "Ma_sv='" & sText & "' Or Ho_ten Like '%" & sText & "%'"
             End If
             objData.RowFilter = (sFilter)
+            Me.Set_Style(fgTongHopToanKhoa)
         Catch ex As Exception
             gError = True
             Thongbao(ex.Message, MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
