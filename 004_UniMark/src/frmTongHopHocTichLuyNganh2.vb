@@ -290,6 +290,8 @@ Public Class frmTongHopHocTichLuyNganh2
             For j = 12 To fg.Cols.Count - 1
                 If (Mid(fg.Cols(j).Name, 1, 1) = "M" And fg(i, j).ToString <> "") AndAlso ((fg(i, j).ToString = "F") Or (fg(i, j).ToString = "0")) Then
                     fg.SetCellStyle(i, j, fg.Styles("ThiLai_Style"))
+                Else
+                    fg.SetCellStyle(i, j, CType(Nothing, C1.Win.C1FlexGrid.CellStyle))
                 End If
             Next
         Next
@@ -403,6 +405,7 @@ Public Class frmTongHopHocTichLuyNganh2
         Dim form1Rectangle As New Rectangle(0, 0, Me.Width, Me.Height)
         myBrush = New System.Drawing.Drawing2D.LinearGradientBrush(form1Rectangle, gBgColor1, gBgColor2, 90.0F)
         e.Graphics.FillRectangle(myBrush, 0, 0, Me.Width, Me.Height)
+        myBrush.Dispose()
     End Sub
 
     Private Sub frmTongHopHocTichLuy_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
@@ -431,6 +434,7 @@ Public Class frmTongHopHocTichLuyNganh2
             ' RowFilter is replaced, not combined. This filter drops any name filter set from
             ' txtMa_ho_ten, and that handler drops this one.
             dv.RowFilter = Row_Filter
+            Call Set_Style(fgTongHopToanKhoa)
 
             labSo_ban_ghi.Text = dv.Count
         Catch ex As Exception
@@ -474,9 +478,10 @@ Public Class frmTongHopHocTichLuyNganh2
                 Me.Cursor = Cursors.Default
                 Exit Sub
             End If
-            If cmbThang_diem.SelectedIndex < 0 Then '  if he chon =-1 => thi coi nhu bang 2= he 10
+            If cmbThang_diem.SelectedIndex < 0 Then
                 Thongbao("Bạn phải chọn thang điểm")
                 cmbThang_diem.Focus()
+                Exit Try
             End If
             Dim ID_dv As String = gobjUser.ID_dv
             Dim ID_he As Integer = HeKhoaKhoaNganh21.ID_he
@@ -504,6 +509,7 @@ Public Class frmTongHopHocTichLuyNganh2
     Private Sub cmdViewBangDiem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdViewBangDiem.Click
         Dim dv As DataView = CType(fgTongHopToanKhoa.DataSource, DataView)
         If dv Is Nothing OrElse dv.Count = 0 Then Exit Sub
+        If fgTongHopToanKhoa.Row < 2 Then Exit Sub
         Dim X As New frmBangDiemView
 
         ' The grid has two fixed header rows, so grid row r shows view row r - 2. The grid is
@@ -532,6 +538,7 @@ Public Class frmTongHopHocTichLuyNganh2
         Try
             'Lọc thông tin theo chuỗi nhập vào textbox
             Dim dv As DataView = CType(fgTongHopToanKhoa.DataSource, DataView)
+            If dv Is Nothing Then Exit Sub
             Dim r_filter As String = ""
             ' Empty text clears the filter and shows every row.
             If txtMa_ho_ten.Text <> "" Then
@@ -543,6 +550,7 @@ Public Class frmTongHopHocTichLuyNganh2
             End If
             ' Áp dụng Filter (chức năng lọc) vào bảng dữ liệu
             dv.RowFilter = r_filter
+            Call Set_Style(fgTongHopToanKhoa)
         Catch ex As Exception
             Thongbao(ex.Message)
         End Try
