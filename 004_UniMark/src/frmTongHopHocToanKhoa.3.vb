@@ -42,7 +42,7 @@ Partial Public Class frmTongHopHocToanKhoa
         fg.Cols(0).AllowMerging = True
         Dim dtb_grid As DataView = fgTongHopToanKhoa.DataSource
         For J As Integer = 0 To dtb_grid.Count - 1
-            fg(J + 2, 0) = J + 1
+            fg(J + fg.Rows.Fixed, 0) = J + 1
         Next
         ' Cols("...") by name needs each of these columns in the source table.
         fg.Cols("Ma_sv").Visible = True
