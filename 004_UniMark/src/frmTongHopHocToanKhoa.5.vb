@@ -107,7 +107,7 @@ Partial Public Class frmTongHopHocToanKhoa
 
         ' TBCHT4 and Xep_loai4 use the same condition, so keep the two checks in step.
         If clsDiemCore.QuyChe.Quy_che_theo_tin_chi Or _
-            (clsDiemCore.Don_vi_su_dung = "CDSPLS" And clsDiemCore.QuyChe.Quy_che = EnumQuyChe.QuyChe92 Or clsDiemCore.QuyChe.Quy_che = EnumQuyChe.QuyChe91 Or clsDiemCore.QuyChe.Quy_che = EnumQuyChe.QuyChe81) Then
+            (clsDiemCore.Don_vi_su_dung = "CDSPLS" And (clsDiemCore.QuyChe.Quy_che = EnumQuyChe.QuyChe92 Or clsDiemCore.QuyChe.Quy_che = EnumQuyChe.QuyChe91 Or clsDiemCore.QuyChe.Quy_che = EnumQuyChe.QuyChe81)) Then
             fg.Cols.Item("TBCHT4").Visible = True
 
         Else
@@ -124,7 +124,7 @@ Partial Public Class frmTongHopHocToanKhoa
 
 
         If clsDiemCore.QuyChe.Quy_che_theo_tin_chi Or _
-            (clsDiemCore.Don_vi_su_dung = "CDSPLS" And clsDiemCore.QuyChe.Quy_che = EnumQuyChe.QuyChe92 Or clsDiemCore.QuyChe.Quy_che = EnumQuyChe.QuyChe91 Or clsDiemCore.QuyChe.Quy_che = EnumQuyChe.QuyChe81) Then
+            (clsDiemCore.Don_vi_su_dung = "CDSPLS" And (clsDiemCore.QuyChe.Quy_che = EnumQuyChe.QuyChe92 Or clsDiemCore.QuyChe.Quy_che = EnumQuyChe.QuyChe91 Or clsDiemCore.QuyChe.Quy_che = EnumQuyChe.QuyChe81)) Then
             fg.Cols.Item("Xep_loai4").Visible = True
 
         Else
@@ -246,7 +246,9 @@ Partial Public Class frmTongHopHocToanKhoa
                         fg.Cols(column_name).Width = 48
                         fg.Cols(column_name & "_4").Width = 48
                         fg.Cols(column_name & "_C").Width = 45
-                        fg.Cols(column_name & "Lan1").TextAlign = TextAlignEnum.CenterCenter
+                        If clsDiemCore.Don_vi_su_dung = "HVYDHCTVN" Then
+                            fg.Cols(column_name & "Lan1").TextAlign = TextAlignEnum.CenterCenter
+                        End If
 
                         fg.Cols(column_name).TextAlign = TextAlignEnum.CenterCenter
                         fg.Cols(column_name & "_4").TextAlign = TextAlignEnum.CenterCenter
