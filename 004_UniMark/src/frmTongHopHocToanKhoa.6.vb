@@ -202,6 +202,7 @@ Partial Public Class frmTongHopHocToanKhoa
         Dim rectF As New Rectangle(0, 0, Me.Width, Me.Height)
         Dim lgBrush As Brush = New Drawing2D.LinearGradientBrush(rectF, gBgColor1, gBgColor2, 90.0F)
         e.Graphics.FillRectangle(lgBrush, 0, 0, Me.Width, Me.Height)
+        lgBrush.Dispose()
     End Sub
 
     Private Sub frmTongHopHocToanKhoa_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
@@ -282,6 +283,8 @@ Partial Public Class frmTongHopHocToanKhoa
             If Me.HeKhoaKhoaLop1.ID_he <= 0 Then
                 Thongbao("Bạn phải chọn học Hệ đào tạo trước khi tổng hợp", MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
                 Me.HeKhoaKhoaLop1.cmbID_he.Focus()
+                Me.Cursor = Cursors.Default
+                Exit Sub
             End If
 
             Dim ID_dv As String = gobjUser.ID_dv
@@ -360,6 +363,7 @@ Partial Public Class frmTongHopHocToanKhoa
             If Me.HeKhoaKhoaLop1.ID_he <= 0 And Me.HeKhoaKhoaLop1.ID_khoa <= 0 And Me.HeKhoaKhoaLop1.Khoa_hoc = 0 Then
                 Thongbao("Bạn phải chọn học hệ đào tạo, khoa và khóa học trước khi tổng hợp", MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
                 Me.HeKhoaKhoaLop1.cmbID_he.Focus()
+                Me.Cursor = Cursors.Default
                 Exit Sub
             End If
 
