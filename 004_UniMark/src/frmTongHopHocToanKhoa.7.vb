@@ -263,6 +263,7 @@ Partial Public Class frmTongHopHocToanKhoa
             ' This is the same value as the line above, because sheet two has one sheet before it.
             ' With 25 subjects on 2 sheets, 12.5 rounds to even, giving 12 and not 13.
             Dim so_mon_dong_cot_1 As Integer = CInt(Math.Round(clsDiemCore.DanhSachMonHoc.Rows.Count / (cmbSo_to.SelectedIndex + 1), 0))
+            If cmbSo_to.SelectedIndex + 1 = 2 Then so_mon_dong_cot_2 = clsDiemCore.DanhSachMonHoc.Rows.Count - so_mon_dong_cot_1
             Dim Dt_view As System.Data.DataView = CType(fgTongHopToanKhoa.DataSource, System.Data.DataView)
             Dim strPhanLoaiKetQuaHocTap As String = clsDiemCore.get_TongHopPhanLoaiKetQuaKiem_Thang10(Dt_view)
             If Don_vi_su_dung = "ZALRELIO" Then
@@ -303,6 +304,7 @@ Partial Public Class frmTongHopHocToanKhoa
             ' The multiply applies after rounding: the rounded per-sheet count times 2. With 30
             ' subjects on 3 sheets this gives 10 and 20.
             Dim so_mon_dong_cot_1 As Integer = CInt(Math.Round(clsDiemCore.DanhSachMonHoc.Rows.Count / (cmbSo_to.SelectedIndex + 1), 0) * 2)
+            If cmbSo_to.SelectedIndex + 1 = 3 Then so_mon_dong_cot_2 = clsDiemCore.DanhSachMonHoc.Rows.Count - so_mon_dong_cot_1
             Dim Dt_view As System.Data.DataView = CType(fgTongHopToanKhoa.DataSource, System.Data.DataView)
             Dim strPhanLoaiKetQuaHocTap As String = clsDiemCore.get_TongHopPhanLoaiKetQuaKiem_Thang10(Dt_view)
             If Don_vi_su_dung = "ZALRELIO" Then
@@ -343,6 +345,7 @@ Partial Public Class frmTongHopHocToanKhoa
             so_mon_dong_cot_2 = CInt(Math.Round(clsDiemCore.DanhSachMonHoc.Rows.Count / (cmbSo_to.SelectedIndex + 1), 0))
             ' This is the rounded per-sheet count times 3, for the three sheets before this one.
             Dim so_mon_dong_cot_1 As Integer = CInt(Math.Round(clsDiemCore.DanhSachMonHoc.Rows.Count / (cmbSo_to.SelectedIndex + 1), 0) * 3)
+            If cmbSo_to.SelectedIndex + 1 = 4 Then so_mon_dong_cot_2 = clsDiemCore.DanhSachMonHoc.Rows.Count - so_mon_dong_cot_1
             Dim Dt_view As System.Data.DataView = CType(fgTongHopToanKhoa.DataSource, System.Data.DataView)
             Dim strPhanLoaiKetQuaHocTap As String = clsDiemCore.get_TongHopPhanLoaiKetQuaKiem_Thang10(Dt_view)
             If Don_vi_su_dung = "ZALRELIO" Then
@@ -385,6 +388,7 @@ Partial Public Class frmTongHopHocToanKhoa
             so_mon_dong_cot_2 = CInt(Math.Round(clsDiemCore.DanhSachMonHoc.Rows.Count / (cmbSo_to.SelectedIndex + 1), 0))
             ' This is the rounded per-sheet count times 4, for the four sheets before this one.
             Dim so_mon_dong_cot_1 As Integer = CInt(Math.Round(clsDiemCore.DanhSachMonHoc.Rows.Count / (cmbSo_to.SelectedIndex + 1), 0) * 4)
+            If cmbSo_to.SelectedIndex + 1 = 5 Then so_mon_dong_cot_2 = clsDiemCore.DanhSachMonHoc.Rows.Count - so_mon_dong_cot_1
             Dim Dt_view As System.Data.DataView = CType(fgTongHopToanKhoa.DataSource, System.Data.DataView)
             Dim strPhanLoaiKetQuaHocTap As String = clsDiemCore.get_TongHopPhanLoaiKetQuaKiem_Thang10(Dt_view)
             If Don_vi_su_dung = "ZALRELIO" Then
