@@ -58,7 +58,7 @@ Public Class frmTongHopHocToanKhoaNganh2
         fg.Cols(0).AllowMerging = True
         'so thu tu
         For i As Integer = 0 To CType(fgTongHopToanKhoa.DataSource, DataView).Count - 1
-            fg(i + 2, 0) = i + 1
+            fg(i + fg.Rows.Fixed, 0) = i + 1
         Next
         '
         'Mã sinh viên
@@ -435,12 +435,14 @@ Public Class frmTongHopHocToanKhoaNganh2
         ' restyled, and only columns whose name starts with "M" are candidates.
         For i As Integer = fg.Rows.Fixed To fg.Rows.Count - 1
             For j As Integer = 12 To fg.Cols.Count - 1
-                ' A score cell gets ThiLai_Style when its text is "F" or compares below "5" as a
-                ' string; empty cells are left alone.
-                If (Mid(fg.Cols(j).Name, 1, 1) = "M" And (fg(i, j)).ToString() <> "") AndAlso ((fg(i, j)).ToString() = "F" Or (fg(i, j)).ToString() < "5") Then
+                ' A score cell gets ThiLai_Style when its text is "F" or a number below 5 (read with
+                ' Val, as the marks are written "4.5"); every other cell loses an earlier highlight.
+                If (Mid(fg.Cols(j).Name, 1, 1) = "M" And (fg(i, j)).ToString() <> "") AndAlso ((fg(i, j)).ToString() = "F" Or ((fg(i, j)).ToString() Like "#*" AndAlso Val((fg(i, j)).ToString()) < 5)) Then
                     ' ThiLai_Style must already exist; the Load handler adds it through
                     ' Flexgrid_setup before any data is bound.
                     fg.SetCellStyle(i, j, fg.Styles("ThiLai_Style"))
+                Else
+                    fg.SetCellStyle(i, j, CType(Nothing, C1.Win.C1FlexGrid.CellStyle))
                 End If
             Next
         Next
@@ -540,6 +542,7 @@ Public Class frmTongHopHocToanKhoaNganh2
         ' An angle of 90 gives a top-to-bottom gradient over the whole form.
         brush = New Drawing2D.LinearGradientBrush(rect, gBgColor1, gBgColor2, 90)
         e.Graphics.FillRectangle(brush, 0, 0, Me.Width, Me.Height)
+        brush.Dispose()
     End Sub
     Private Sub frmTongHopHocToanKhoa_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         ' KeyPreview is on, so these keys reach the form even while a child control has focus.
@@ -563,6 +566,7 @@ Public Class frmTongHopHocToanKhoaNganh2
             If HeKhoaKhoaNganh21.ID_he <= 0 Then
                 Thongbao("Bạn phải chọn học Hệ đào tạo trước khi tổng hợp", MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
                 HeKhoaKhoaNganh21.cmbID_he.Focus()
+                Exit Try
             End If
             '
             Dim ID_dv As String = gobjUser.ID_dv
@@ -592,6 +596,7 @@ Public Class frmTongHopHocToanKhoaNganh2
             If HeKhoaKhoaNganh21.ID_he <= 0 Then
                 Thongbao("Bạn phải chọn học Hệ đào tạo trước khi tổng hợp", MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
                 HeKhoaKhoaNganh21.cmbID_he.Focus()
+                Exit Try
             End If
             '
             Dim ID_dv As String = gobjUser.ID_dv
@@ -617,6 +622,7 @@ Public Class frmTongHopHocToanKhoaNganh2
     Private Sub cmdViewBangDiem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdViewBangDiem.Click
         Dim dtv As DataView = fgTongHopToanKhoa.DataSource
         If dtv Is Nothing OrElse dtv.Count = 0 Then Exit Sub
+        If fgTongHopToanKhoa.Row < 2 Then Exit Sub
         Dim frm As New frmBangDiemView
         ' Grid row minus the two fixed header rows gives the DataView index, so the student opened
         ' follows the current sort and filter.
@@ -649,6 +655,7 @@ Public Class frmTongHopHocToanKhoaNganh2
     Private Sub txtMa_ho_ten_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtMa_ho_ten.TextChanged
         Try
             Dim dtv As DataView = fgTongHopToanKhoa.DataSource
+            If dtv Is Nothing Then Exit Sub
             Dim sql As String = ""
             If txtMa_ho_ten.Text <> "" Then
                 ' Quotes are doubled so typed text stays inside the filter literal. The code must
@@ -657,9 +664,8 @@ Public Class frmTongHopHocToanKhoaNganh2
                 Dim strTim As String = txtMa_ho_ten.Text.Replace("'", "''")
                 sql = "Ma_sv='" + strTim + "' Or Ho_ten Like '%" + strTim + "%'"
             End If
-            ' dtv is Nothing before the first load, so typing then raises an error that is caught
-            ' and reported.
             dtv.RowFilter = sql
+            Set_Style(fgTongHopToanKhoa)
         Catch ex As Exception
             gError = True
             Thongbao(ex.Message, MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
