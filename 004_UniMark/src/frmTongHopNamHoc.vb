@@ -136,7 +136,7 @@ Public Class frmTongHopNamHoc
             .Cols("Ten_lop").Width = 100
 
             'TBC
-            If clsDiemCore.QuyChe.Quy_che = 43 Or clsDiemCore.Don_vi_su_dung = "MIVITEC" And clsDiemCore.QuyChe.Quy_che = 92 Or clsDiemCore.QuyChe.Quy_che = 91 Or clsDiemCore.QuyChe.Quy_che = 81 Then
+            If clsDiemCore.QuyChe.Quy_che = 43 Or clsDiemCore.Don_vi_su_dung = "MIVITEC" And (clsDiemCore.QuyChe.Quy_che = 92 Or clsDiemCore.QuyChe.Quy_che = 91 Or clsDiemCore.QuyChe.Quy_che = 81) Then
                 .Cols("TBCHT4").Visible = True
             Else
                 .Cols("TBCHT4").Visible = False
@@ -149,7 +149,7 @@ Public Class frmTongHopNamHoc
             .Cols("TBCHT4").AllowMerging = True
 
             'Xếp loại
-            If clsDiemCore.QuyChe.Quy_che = 43 Or clsDiemCore.Don_vi_su_dung = "MIVITEC" And clsDiemCore.QuyChe.Quy_che = 92 Or clsDiemCore.QuyChe.Quy_che = 91 Or clsDiemCore.QuyChe.Quy_che = 81 Then
+            If clsDiemCore.QuyChe.Quy_che = 43 Or clsDiemCore.Don_vi_su_dung = "MIVITEC" And (clsDiemCore.QuyChe.Quy_che = 92 Or clsDiemCore.QuyChe.Quy_che = 91 Or clsDiemCore.QuyChe.Quy_che = 81) Then
                 .Cols("Xep_loai4").Visible = True
             Else
                 .Cols("Xep_loai4").Visible = False
@@ -360,7 +360,7 @@ Public Class frmTongHopNamHoc
             .Cols("Ten_lop").AllowMerging = True
 
             'TBC
-            If clsDiemCore.QuyChe.Quy_che = 43 Or clsDiemCore.Don_vi_su_dung = "MIVITEC" And clsDiemCore.QuyChe.Quy_che = 92 Or clsDiemCore.QuyChe.Quy_che = 91 Or clsDiemCore.QuyChe.Quy_che = 81 Then
+            If clsDiemCore.QuyChe.Quy_che = 43 Or clsDiemCore.Don_vi_su_dung = "MIVITEC" And (clsDiemCore.QuyChe.Quy_che = 92 Or clsDiemCore.QuyChe.Quy_che = 91 Or clsDiemCore.QuyChe.Quy_che = 81) Then
                 .Cols("TBCHT4").Visible = True
             Else
                 .Cols("TBCHT4").Visible = False
@@ -375,7 +375,7 @@ Public Class frmTongHopNamHoc
             .Cols("TBCHT4").AllowMerging = True
 
             'Xếp loại
-            If clsDiemCore.QuyChe.Quy_che = 43 Or clsDiemCore.Don_vi_su_dung = "MIVITEC" And clsDiemCore.QuyChe.Quy_che = 92 Or clsDiemCore.QuyChe.Quy_che = 91 Or clsDiemCore.QuyChe.Quy_che = 81 Then
+            If clsDiemCore.QuyChe.Quy_che = 43 Or clsDiemCore.Don_vi_su_dung = "MIVITEC" And (clsDiemCore.QuyChe.Quy_che = 92 Or clsDiemCore.QuyChe.Quy_che = 91 Or clsDiemCore.QuyChe.Quy_che = 81) Then
                 .Cols("Xep_loai4").Visible = True
             Else
                 .Cols("Xep_loai4").Visible = False
@@ -773,7 +773,7 @@ Public Class frmTongHopNamHoc
     End Function
 
     ''' <summary>
-    ''' Called only when the table has rows. With chkThanh_phan checked, the caption goes into row 2
+    ''' Called only when the table has rows. With chkThanh_phan checked and three fixed rows, the caption goes into row 2
     ''' and rows 0 and 2 may merge. Otherwise it goes into row 1, and only row 1 merges across
     ''' columns.
     ''' </summary>
@@ -782,7 +782,7 @@ Public Class frmTongHopNamHoc
         ' flagged here. Every data column first gets the same credits caption, which the layout
         ' methods later overwrite for the columns they show.
         fg.AllowMerging = C1.Win.C1FlexGrid.AllowMergingEnum.FixedOnly
-        If chkThanh_phan.Checked Then
+        If chkThanh_phan.Checked AndAlso fg.Rows.Fixed > 2 Then
             fg.Rows(0).AllowMerging = True
             fg.Rows(2).AllowMerging = True
             For i As Integer = 0 To Column_count - 1
@@ -832,6 +832,7 @@ Public Class frmTongHopNamHoc
                 ' freeze. The "M" prefix test alone would also match Ma_sv, so that column has to
                 ' stay left of index 12.
                 For j As Integer = 12 To .Cols.Count - 1
+                    .SetCellStyle(i, j, CType(Nothing, C1.Win.C1FlexGrid.CellStyle))
                     If Mid(.Cols(j).Name, 1, 1) = "M" And .Item(i, j).ToString <> "" Then
                         If cmbThangDiem.SelectedIndex = 0 Then
                             ' IsNumeric skips non-numeric text before CDbl can fail on it.
@@ -1035,6 +1036,7 @@ Public Class frmTongHopNamHoc
         Dim rect As New Rectangle(0, 0, Me.Width, Me.Height)
         brush = New System.Drawing.Drawing2D.LinearGradientBrush(rect, gBgColor1, gBgColor2, 90.0F)
         e.Graphics.FillRectangle(brush, 0, 0, Me.Width, Me.Height)
+        brush.Dispose()
     End Sub
 
     ''' <summary>
@@ -1188,6 +1190,7 @@ Public Class frmTongHopNamHoc
                 sRowFiter = "Ma_sv='" & sTuKhoa & "' Or Ho_ten Like '%" & sTuKhoa & "%'"
             End If
             dv_KQHT.RowFilter = sRowFiter
+            Set_Style(fgTongHopKy)
 
 
         Catch ex As Exception
@@ -1405,6 +1408,7 @@ Public Class frmTongHopNamHoc
 
         Catch ex As Exception
             gError = True
+            Me.Cursor = Cursors.Default
             mdlMsg.Thongbao(ex.Message, MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
         End Try
     End Sub
