@@ -78,6 +78,7 @@ Public Class frmTongHopSinhVienThiLai
         ' Vertical gradient (90 degrees) from gBgColor1 to gBgColor2 over the whole form.
         Dim brush As Brush = New System.Drawing.Drawing2D.LinearGradientBrush(rect, gBgColor1, gBgColor2, 90.0F)
         e.Graphics.FillRectangle(brush, 0, 0, Me.Width, Me.Height)
+        brush.Dispose()
 
     End Sub
 
@@ -115,12 +116,12 @@ Public Class frmTongHopSinhVienThiLai
             Dim sFillter As String = Fillter
 
             ' Ma_sv must match exactly; Ho_ten matches anywhere in the name.
-            If txtHo_ten.Text <> "" Then sFillter &= " AND (Ma_sv='" & txtHo_ten.Text.Trim & "' OR Ho_ten like '%" & txtHo_ten.Text.Trim & "%')"
+            If txtHo_ten.Text <> "" Then sFillter &= " AND (Ma_sv='" & txtHo_ten.Text.Trim.Replace("'", "''") & "' OR Ho_ten like '%" & txtHo_ten.Text.Trim.Replace("'", "''") & "%')"
 
             ' Course names match by prefix on the typed text, not on the selected ID, so partial
             ' typing also filters.
-            If cmbID_mon.Text <> "" Then sFillter &= " AND Ten_mon LIKE '" & cmbID_mon.Text.Trim & "%'"
-            If txtTen_lop_tc.Text <> "" Then sFillter &= " AND Ten_lop_tc LIKE '%" & txtTen_lop_tc.Text & "%'"
+            If cmbID_mon.Text <> "" Then sFillter &= " AND Ten_mon LIKE '" & cmbID_mon.Text.Trim.Replace("'", "''") & "%'"
+            If txtTen_lop_tc.Text <> "" Then sFillter &= " AND Ten_lop_tc LIKE '%" & txtTen_lop_tc.Text.Replace("'", "''") & "%'"
 
             ' Combo index + 1 gives the stored value, e.g. the third item (index 2) filters
             ' Lan_hoc_hp = 3. This relies on the items being in order starting at 1.
@@ -354,6 +355,7 @@ Public Class frmTongHopSinhVienThiLai
                 ' Recreated for each load with the chosen system. Modes 2 and 3 read its QuyChe,
                 ' and F5 reports the timings of this instance.
                 clsDiemCore = New GarviLin.MarkCore.Business.DiemMonHoc(HeKhoaKhoaLop1.ID_he)
+                Fillter = "1=1"
 
                 If cmbHienThi.SelectedIndex = 0 Then
                     ' Modes 0, 1, 4, 5 and 6 call the same loader and differ only in the boolean
@@ -421,6 +423,7 @@ Public Class frmTongHopSinhVienThiLai
             End If
 
         Catch ex As Exception
+            Cursor = Cursors.Default
             Thongbao(ex.Message, MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
         End Try
     End Sub
