@@ -82,7 +82,7 @@ Public Class frmTraCuuLogDiem
 
 
         Catch ex As Exception
-            Thongbao(ex.Message, MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
+            Throw
         End Try
     End Sub
 
@@ -115,8 +115,9 @@ Public Class frmTraCuuLogDiem
         Dim rec As New Rectangle(0, 0, Me.Width, Me.Height)
         ' At 90 degrees the gradient runs vertically, from gBgColor1 at the top to gBgColor2 at
         ' the bottom.
-        Dim grBrush As Brush = New System.Drawing.Drawing2D.LinearGradientBrush(rec, gBgColor1, gBgColor2, 90S)
-        e.Graphics.FillRectangle(grBrush, 0, 0, Me.Width, Me.Height)
+        Using grBrush As Brush = New System.Drawing.Drawing2D.LinearGradientBrush(rec, gBgColor1, gBgColor2, 90S)
+            e.Graphics.FillRectangle(grBrush, 0, 0, Me.Width, Me.Height)
+        End Using
     End Sub
 
     Private Sub HeKhoaKhoaChuyenNganhLop_Selected() Handles HeKhoaKhoaLop1.HeKhoaKhoaChuyenNganhLop_Selected_
@@ -136,8 +137,8 @@ Public Class frmTraCuuLogDiem
             If HeKhoaKhoaLop1.ID_he > 0 And HeKhoaKhoaLop1.ID_khoa > 0 And HeKhoaKhoaLop1.Khoa_hoc > 0 Then
                 Me.Cursor = Cursors.WaitCursor
                 TraCuuDiemLog()
-                ' TraCuuDiemLog reports its own errors, so this completion message follows both a
-                ' successful and a failed search.
+                ' TraCuuDiemLog passes its errors to the handler below, so this completion message
+                ' follows only a successful search.
                 Me.Cursor = Cursors.Default
                 Thongbao("Đã tra cứu xong điểm Log thi và thành phần", MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
             Else
