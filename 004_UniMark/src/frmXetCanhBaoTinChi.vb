@@ -35,9 +35,10 @@ Public Class frmXetCanhBaoTinChi
     Private Sub frmXetLenLop_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
         Dim bg_rect As New Rectangle(0, 0, Width, Height)
         ' Vertical gradient (90 degrees) from gBgColor1 to gBgColor2 over the whole form.
-        Dim bg_brush As Brush = New _
+        Using bg_brush As Brush = New _
             System.Drawing.Drawing2D.LinearGradientBrush(bg_rect, gBgColor1, gBgColor2, 90.0F)
-        e.Graphics.FillRectangle(bg_brush, 0, 0, Width, Height)
+            e.Graphics.FillRectangle(bg_brush, 0, 0, Width, Height)
+        End Using
     End Sub
     ''' <summary>
     ''' KeyPreview is on, so these keys reach the form even when a child control has focus. Escape
@@ -89,9 +90,9 @@ Public Class frmXetCanhBaoTinChi
                 objBll = New GarviLin.MarkCore.Business.DiemHocVu(HeKhoaKhoaLop1.ID_he, gobjUser.UserName)
 
                 If optDSSVCanhBao.Checked Then
-                    ' The warning list goes into the warning tab's candidate grid, although these
-                    ' radio buttons sit on the dismissal tab.
-                    grdViewXetCanhBao.DataSource = objBll.Load_DanhSachSinhVien_CanhBaoHocTap_TinChi(HeKhoaKhoaLop1.objLop)
+                    ' The warning list goes into the dismissal tab's candidate grid, where these
+                    ' radio buttons sit.
+                    grdViewXetThoiHoc.DataSource = objBll.Load_DanhSachSinhVien_CanhBaoHocTap_TinChi(HeKhoaKhoaLop1.objLop)
                 Else
                     grdViewXetThoiHoc.DataSource = objBll.Load_DanhSachSinhVien_BuocThoiHoc_TinChi(HeKhoaKhoaLop1.objLop)
                 End If
@@ -431,6 +432,7 @@ Public Class frmXetCanhBaoTinChi
                 Thongbao("Bạn phải chọn hệ đào tạo, khoa và khóa học !", MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter) : Exit Sub
             End If
         Catch ex As Exception
+            Me.Cursor = Cursors.Default
             Thongbao(ex.Message, MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
         End Try
     End Sub
