@@ -42,6 +42,7 @@ Public Class frmXetDieuKienTotNghiepKhac
         Dim r As Rectangle = New Rectangle(0, 0, Me.Width, Me.Height)
         Dim b As Brush = New LinearGradientBrush(r, mdlCommon.gBgColor1, mdlCommon.gBgColor2, 90)
         e.Graphics.FillRectangle(b, 0, 0, Me.Width, Me.Height)
+        b.Dispose()
     End Sub
 
     Private Sub cmdClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdClose.Click
@@ -228,6 +229,7 @@ Public Class frmXetDieuKienTotNghiepKhac
             ' This keeps an unfiltered snapshot. cmbLoc filters start from it, so each filter
             ' applies to the full result, not to the previous filter.
             mdtDanhSachSinhVien = dtbBang_DanhSachSinhVien.Copy
+            cmbLoc.SelectedIndex = 0
             grdViewDanhSachChuaXet.DataSource = dtbBang_DanhSachSinhVien.DefaultView
             labSo_sv.Text = dtbBang_DanhSachSinhVien.DefaultView.Count
         Catch ex As Exception
