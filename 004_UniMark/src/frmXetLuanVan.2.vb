@@ -176,6 +176,7 @@ Partial Class frmXetLuanVan
 
         ' draw
         e.Graphics.FillRectangle(brush, 0, 0, Me.Width, Me.Height)
+        brush.Dispose()
     End Sub
 
 End Class
