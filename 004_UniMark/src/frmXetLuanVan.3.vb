@@ -48,7 +48,7 @@ Partial Public Class frmXetLuanVan
                 Fillter_DanhSachSinhVien_LuanVanThiNoTotNghiep()
 
                 Dim strMsg As String = "Xét điều kiện khóa luận và thi tốt nghiệp đợt xét " & Me.cmbLan_thu.Text & " năm học " & Me.cmbNam_hoc.Text & HeKhoaKhoaLop1.Tieu_de
-                SaveLog(LoaiSuKien.Xoa, strMsg)
+                SaveLog(LoaiSuKien.Sua, strMsg)
                 Me.Cursor = Cursors.Default
                 Thongbao("Đã xét đồ án/khóa luận và thi tốt nghiệp thành công !", MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
             Else
@@ -56,6 +56,7 @@ Partial Public Class frmXetLuanVan
                 Me.cmbLan_thu.Focus()
             End If
         Catch ex As Exception
+            Me.Cursor = Cursors.Default
             Thongbao(ex.Message, MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
         End Try
     End Sub
@@ -82,6 +83,7 @@ Partial Public Class frmXetLuanVan
         ' mouseLocation is the last cell the mouse entered. Because the menu exists only on
         ' TBCHT10, that is the right-clicked score cell. The red mark stays after the dialog
         ' closes.
+        If Me.mouseLocation Is Nothing OrElse Me.mouseLocation.RowIndex < 0 Then Return
         grdViewLuanVan.Rows(mouseLocation.RowIndex).Cells(mouseLocation.ColumnIndex).Style.BackColor = Color.Red
         ' The grid must have Cong_thuc_tinh_diem and Du_lieu_tinh_diem columns. Both values are
         ' passed as text to the formula dialog.
@@ -333,7 +335,7 @@ Partial Public Class frmXetLuanVan
                     If dvwData(iRow).Item("Chon") Then
                         ' Locked rows are skipped and left out of iCount, so choosing only locked
                         ' rows ends with the "choose students" message.
-                        If Not dvwData(iRow).Item("Locked") Then
+                        If IsDBNull(dvwData(iRow).Item("Locked")) OrElse Not dvwData(iRow).Item("Locked") Then
                             ' The round is passed 1-based: the second entry in cmbLan_thu sends 2.
                             clsDiemCore.RemoveFromThiTotNghiepToDoAnKhoaLuan(dvwData(iRow).Row, Me.cmbNam_hoc.Text, Me.cmbLan_thu.SelectedIndex + 1, gobjUser.UserName)
                             iCount += 1
@@ -376,7 +378,7 @@ Partial Public Class frmXetLuanVan
 
                     For iRow As Integer = 0 To dvwData.Count - 1
                         If dvwData(iRow).Item("Chon") Then
-                            If Not dvwData(iRow).Item("Locked") Then
+                            If IsDBNull(dvwData(iRow).Item("Locked")) OrElse Not dvwData(iRow).Item("Locked") Then
                                 clsDiemCore.RemoveFromDoAnKhoaLuanToThiTotNghiep(dvwData(iRow).Row, Me.cmbNam_hoc.Text, Me.cmbLan_thu.SelectedIndex + 1, gobjUser.UserName)
                                 iCount += 1
                                 strMsg &= dvwData(iRow).Item("Ma_sv").ToString & "; "
