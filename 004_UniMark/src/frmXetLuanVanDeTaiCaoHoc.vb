@@ -82,6 +82,7 @@ Public Class frmXetLuanVanDeTaiCaoHoc
         ' at the bottom.
         Dim oBrush As System.Drawing.Brush = New Drawing2D.LinearGradientBrush(oRectangle, gBgColor1, gBgColor2, 90.0F)
         e.Graphics.FillRectangle(oBrush, 0, 0, Me.Width, Me.Height)
+        oBrush.Dispose()
     End Sub
     Private Sub btnMucKyLuat1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Dim frmDMXuLy As New GarviLin.Catalogue.frmDMXuLy
@@ -380,7 +381,7 @@ Public Class frmXetLuanVanDeTaiCaoHoc
 
     Private Sub btnDelete_sinh_vien_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDelete_sinh_vien.Click
         Try
-            If grdViewSinhVienChuaPhanHoiDong.DataSource IsNot Nothing And cmbNam_hoc.Text <> "" And cmbLan_thu.Text.Trim <> "" Then
+            If grdViewSinhVienDaPhanHoiDong.DataSource IsNot Nothing And cmbNam_hoc.Text <> "" And cmbLan_thu.Text.Trim <> "" Then
                 Dim clsDeTaiTotNghiepCaoHoc As New QuanLyDeTaiTotNghiepCaoHoc_BLL()
                 Dim dv As DataView = CType(grdViewSinhVienDaPhanHoiDong.DataSource, DataView)
                 Dim dv_Hoi_dong As DataView = CType(grdViewHoiDong.DataSource, DataView)
@@ -414,7 +415,7 @@ Public Class frmXetLuanVanDeTaiCaoHoc
 
     Private Sub btnSave_hoan_thanh_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSave_hoan_thanh.Click
         Try
-            If grdViewSinhVienChuaPhanHoiDong.DataSource IsNot Nothing And cmbNam_hoc.Text <> "" And cmbLan_thu.Text.Trim <> "" Then
+            If grdViewSinhVienDaPhanHoiDong.DataSource IsNot Nothing And cmbNam_hoc.Text <> "" And cmbLan_thu.Text.Trim <> "" Then
                 Dim clsDeTaiTotNghiepCaoHoc As New QuanLyDeTaiTotNghiepCaoHoc_BLL()
                 Dim Hoan_thanh_sua_chua As Integer
                 Dim dv As DataView = CType(grdViewSinhVienDaPhanHoiDong.DataSource, DataView)
