@@ -41,6 +41,7 @@ Public Class frmXetLuanVanDeTaiCaoHocImportExcel
         myBrush = New System.Drawing.Drawing2D.LinearGradientBrush(myRectangle, gBgColor1, gBgColor2, 90.0F)
         ' 90 degrees draws the gradient top to bottom, from gBgColor1 to gBgColor2.
         formGraphics.FillRectangle(myBrush, 0, 0, Me.Width, Me.Height)
+        myBrush.Dispose()
     End Sub
 
     Private Sub frmXetLuanVanDeTaiCaoHocImportExcel_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
@@ -183,7 +184,7 @@ Public Class frmXetLuanVanDeTaiCaoHocImportExcel
                 Dim fileName As String = dlgSaveFile.FileName
                 ' The template bytes come from the embedded resource, not from any file on disk.
                 Dim fStream As New System.IO.MemoryStream(My.Resources.FileMauDeTaiTotNghiep)
-                Dim objFile As System.IO.FileStream = System.IO.File.OpenWrite(fileName)
+                Dim objFile As System.IO.FileStream = System.IO.File.Create(fileName)
                 fStream.WriteTo(objFile)
                 objFile.Close()
                 If Thongbao("Đã tải file mẫu thành công, bạn có muốn mở file không?", MsgBoxStyle.YesNo, "Thông báo", ContentAlignment.MiddleCenter) = MsgBoxResult.Yes Then Process.Start(fileName)
@@ -214,6 +215,8 @@ Public Class frmXetLuanVanDeTaiCaoHocImportExcel
         Dim objGV As New GiangVien_BLL
         Dim dtGV As DataView = objGV.DanhSachGiaoVienList().DefaultView
         If Not dtDeTai.Columns.Contains("ID_cb") Then dtDeTai.Columns.Add("ID_cb", GetType(Integer))
+        Dim sSort As String = dtDeTai.DefaultView.Sort
+        dtDeTai.DefaultView.Sort = ""
         For i As Integer = 0 To dtDeTai.DefaultView.Count - 1
             If dtDeTai.DefaultView.Item(i)("Ma_cb").ToString.Trim <> "" Then
                 ' Single quotes are doubled for the filter literal, e.g. A'1 becomes 'A''1'.
@@ -229,6 +232,7 @@ Public Class frmXetLuanVanDeTaiCaoHocImportExcel
                 dtDeTai.DefaultView.Item(i)("ID_cb") = 0
             End If
         Next
+        dtDeTai.DefaultView.Sort = sSort
     End Sub
 
     Private Function GetID_tinh(ByVal dvDM As DataView, ByVal Ten_tinh As String) As String
