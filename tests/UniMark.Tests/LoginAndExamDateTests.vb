@@ -81,4 +81,23 @@ Public Class LoginAndExamDateTests
         Assert.Equal(New Date(2026, 5, 4), CDate(r(0)))
         Assert.Equal(New Date(2026, 6, 15), CDate(r(1)))
     End Sub
+    <Fact>
+    Public Sub LoginRefusesAnUnknownNameAfterAWrongPassword()
+        Dim m As frmMain = UniMarkApp.Main
+        Dim r As String = Ui.Run(Function()
+                                     Using dc As New DialogCloser()
+                                         Dim l As New frmLogin
+                                         l.Show()
+                                         ' A wrong password for admin, then admin's password under a name no account has.
+                                         l.txtUserName.Text = "admin" : l.txtPassWord.Text = "sai"
+                                         l.cmdDangNhap.PerformClick()
+                                         l.txtUserName.Text = "khongcoai" : l.txtPassWord.Text = "Admin@2026"
+                                         l.cmdDangNhap.PerformClick()
+                                         Dim t As String = If(l.Tag Is Nothing, "", l.Tag.ToString())
+                                         l.Dispose()
+                                         Return t & " | " & dc.Last
+                                     End Using
+                                 End Function)
+        Assert.Equal("0 | Không tồn tại tên đăng nhập này, hãy nhập tên đăng nhập khác !", r)
+    End Sub
 End Class
