@@ -363,7 +363,10 @@ Public Class frmMain
     ''' forward and the new instance is never shown.
     ''' </summary>
     Private Sub FormSelected(ByVal frm As Form, ByVal FunctionID As String)
-        If CheckFormExist(frm) Then Exit Sub
+        If CheckFormExist(frm) Then
+            frm.Dispose()
+            Exit Sub
+        End If
         ' MdiParent must be set before Show so the form opens as a tab of this window, which
         ' UiPanelManager1 runs as tabbed MDI.
         frm.MdiParent = Me
