@@ -114,4 +114,30 @@ Public Class CreditClassTests
         Assert.True(CLng(Db.Scalar(Sql, Db.P("@M", d.ID_mon(0)), Db.P("@L", 1))) = 6, String.Join("; ", msgs))
         Assert.Equal(0L, CLng(Db.Scalar(Sql, Db.P("@M", d.ID_mon(0)), Db.P("@L", 0))))
     End Sub
+
+    <Fact>
+    Public Sub UnlockByCreditClassAlsoUnlocksThePracticalMarks()
+        Dim d As New MarkData("MTH", 2, 3)
+        For Each sv As Integer In d.ID_sv
+            d.Nhap_diem(d.ID_mon(0), sv, 8, 6, 7)
+        Next
+        ' A subject with a practical part, each student with a practical mark.
+        Db.Exec("UPDATE svChuongTrinhDaoTaoChiTiet SET Mon_thuc_hanh=1 WHERE ID_mon=@M", Db.P("@M", d.ID_mon(0)))
+        Db.Exec("INSERT INTO svDiemThucHanh (ID_diem, Lan_thi, Lan_hoc, Hoc_ky, Nam_hoc, Diem_thuc_hanh) SELECT ID_diem, 1, 1, 1, @NH, 7 FROM svDiem WHERE ID_mon=@M",
+            Db.P("@NH", d.Nam_hoc), Db.P("@M", d.ID_mon(0)))
+        Dim tc() As Integer = d.Lop_tin_chi(d.ID_mon(0))
+        Dim f As frmNhapDiemThiLopTinChi = UniMarkApp.Mo(Of frmNhapDiemThiLopTinChi)("336")
+        Dim kq As String = Ui.Run(Function()
+                                      Using dc As New DialogCloser()
+                                          MarkEntryTests.Chon_node(f.trvLopTinChi, d, tc(0), tc(1))
+                                          f.cmdLock.PerformClick()
+                                          f.cmdUnLock.PerformClick()
+                                          Return f.grdViewDiem.Rows.Cast(Of DataGridViewRow)().Count(Function(r) r.Cells("Diem_thuc_hanh").ReadOnly) & "/" & String.Join("; ", dc.Messages)
+                                      End Using
+                                  End Function)
+        UniMarkApp.Dong(f)
+        Assert.Equal(2L, CLng(Db.Scalar("SELECT COUNT(*) FROM svDiemThucHanh t JOIN svDiem d ON d.ID_diem=t.ID_diem WHERE d.ID_mon=@M AND t.Locked=0", Db.P("@M", d.ID_mon(0)))))
+        ' Unlocked, the practical marks can be typed again.
+        Assert.StartsWith("0/", kq)
+    End Sub
 End Class

@@ -163,4 +163,29 @@ Public Class MarkEntryTests
         Assert.Equal("Giải Olympic", r("Ly_do").ToString())
         Assert.Equal(0L, CLng(Db.Scalar("SELECT COUNT(*) FROM svDiemThuongToanKhoa WHERE ID_sv=@S", Db.P("@S", d.ID_sv(1)))))
     End Sub
+
+    <Fact>
+    Public Sub ExamMarksHiddenByTheDisplayFilterAreSavedToo()
+        Dim d As New MarkData("NTA", 3, 3)
+        For Each sv As Integer In d.ID_sv
+            d.Nhap_diem(d.ID_mon(0), sv, 8, 6, -1)
+        Next
+        Dim f As frmNhapDiemThiLop = UniMarkApp.Mo(Of frmNhapDiemThiLop)("335")
+        ' Exam marks typed, then the list narrowed to retaking students (none here), then saved.
+        Dim msgs As String = Ui.Run(Function()
+                                        Using dc As New DialogCloser()
+                                            f.cmbHoc_ky.SelectedValue = 1
+                                            f.cmbNam_hoc.Text = d.Nam_hoc
+                                            Chon_lop(f.TreeViewLop, d)
+                                            f.cmbID_mon.SelectedValue = d.ID_mon(0)
+                                            Ghi(f.grdViewDiem, Function(x) 7, "Diem_thi")
+                                            f.cmbHien_thi.SelectedIndex = 1
+                                            f.cmdSave.PerformClick()
+                                            Return String.Join("; ", dc.Messages)
+                                        End Using
+                                    End Function)
+        UniMarkApp.Dong(f)
+        Assert.True(3L = CLng(Db.Scalar("SELECT COUNT(*) FROM svDiemThi t JOIN svDiem d ON d.ID_diem=t.ID_diem JOIN svSinhVien s ON s.ID_sv=d.ID_sv WHERE s.ID_lop=@L AND t.Diem_thi=7",
+            Db.P("@L", d.ID_lop))), msgs)
+    End Sub
 End Class
