@@ -29,6 +29,7 @@ Partial Public Class frmToChucThiList
                 If frm.Tag = 1 Then
                     grdViewDanhSachPhongThi_CellClick(Nothing, Nothing)
                 End If
+                frm.Dispose()
             Else
                 Thongbao("Không có dữ liệu môn thi !", MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
             End If
