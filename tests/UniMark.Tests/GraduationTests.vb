@@ -172,6 +172,8 @@ Public Class GraduationTests
         Assert.True(CBool(dt.Rows(1)("Locked")))
         Assert.Equal("TT-7", dt.Rows(0)("So_QD_tham_tra").ToString())
         Assert.Equal("Đúng", dt.Rows(0)("Ket_qua_tham_tra").ToString())
+        ' The review date was left unticked: none is stored.
+        Assert.Equal("", dt.Rows(0)("Ngay_tham_tra").ToString())
     End Sub
     <Fact>
     Public Sub ThesisReviewAndDefenceCommittee()

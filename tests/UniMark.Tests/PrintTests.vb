@@ -152,4 +152,32 @@ Public Class PrintTests
         Assert.True(kq(0) = "TongHopKetQuaDiemTheoToanKhoaA42ToSo1", kq(2))
         Assert.StartsWith("Phân loại kết quả học tập:", kq(1))
     End Sub
+
+    <Fact>
+    Public Sub TermCheckSheetPrintsASubjectOfTwoAndAHalfCredits()
+        MarkEntryTests.DangNhap()
+        Dim d As New MarkData("ITR", 2, 2.5)
+        For Each sv As Integer In d.ID_sv
+            d.Nhap_diem(d.ID_mon(0), sv, 8, 8, 8)
+        Next
+        Dim kq() As String = Ui.Run(Function()
+                                        Dim ten As String = ""
+                                        Using dc As New DialogCloser()
+                                            dc.OnForm = Function(x As Form)
+                                                            Dim rv As frmReportView = TryCast(x, frmReportView)
+                                                            If rv Is Nothing Then Return False
+                                                            ten = rv.mReportName
+                                                            rv.Close()
+                                                            Return True
+                                                        End Function
+                                            Dim f As New frmTongHopHocKy
+                                            f.Show()
+                                            f.AutoTest(d.ID_he, d.ID_khoa, d.Khoa_hoc, d.dsID_lop, 1, d.Nam_hoc, 1)
+                                            f.cmdBangDiemKiemTraTo1.PerformClick()
+                                            f.Close()
+                                            Return {ten, String.Join("; ", dc.Messages)}
+                                        End Using
+                                    End Function)
+        Assert.True(kq(0) <> "", kq(1))
+    End Sub
 End Class
