@@ -97,4 +97,28 @@ Public Class StandingTests
         Assert.Equal({d.ID_sv(2)}, ds(2).ToArray())
         Assert.Contains("qd=1", msgs)
     End Sub
+
+    <Fact>
+    Public Sub DismissalTabsWarningListLeavesTheWarningReview()
+        MarkEntryTests.DangNhap()
+        Dim d As New MarkData("HVW", 2, 3)
+        d.Nhap_diem(d.ID_mon(0), d.ID_sv(0), 2, 2, 2)
+        Dim giu As Boolean = Ui.Run(Function()
+                                        Using dc As New DialogCloser()
+                                            Dim f As New frmXetCanhBaoTinChi
+                                            f.Show()
+                                            Chon(f.HeKhoaKhoaLop1, d)
+                                            f.cmbHoc_ky.SelectedIndex = 0
+                                            f.cmbNam_hoc.Text = d.Nam_hoc
+                                            f.cmdTong_hop.PerformClick()
+                                            Dim xet As Object = f.grdViewXetCanhBao.DataSource
+                                            ' The dismissal tab's radio for the warning list.
+                                            f.optDSSVCanhBao.Checked = True
+                                            Dim r As Boolean = xet IsNot Nothing AndAlso xet Is f.grdViewXetCanhBao.DataSource
+                                            f.Close()
+                                            Return r
+                                        End Using
+                                    End Function)
+        Assert.True(giu, "the warning review's list was replaced")
+    End Sub
 End Class
