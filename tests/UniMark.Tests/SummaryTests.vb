@@ -88,4 +88,17 @@ Public Class SummaryTests
         Assert.Equal(4.0, CDbl(r("So_tin_chi_no")), 2)
         Assert.Equal(1, CInt(r("So_mon_no")))
     End Sub
+
+    <Fact>
+    Public Sub YearSummaryWithComponentsKeepsTheStudentsValues()
+        Dim d As MarkData = Lop_co_diem("TNP")
+        Dim ten As String = Nothing
+        Chay(Of frmTongHopNamHoc)(Function(f)
+                                      f.chkThanh_phan.Checked = True
+                                      Dim ok As Boolean = f.AutoTest(d.ID_he, d.ID_khoa, d.Khoa_hoc, d.dsID_lop, 1, d.Nam_hoc, 1)
+                                      ten = CType(f.fgTongHopKy.DataSource, DataView)(0)("Ho_ten").ToString()
+                                      Return ok
+                                  End Function)
+        Assert.NotEqual("Số học trình/tín chỉ", ten)
+    End Sub
 End Class
