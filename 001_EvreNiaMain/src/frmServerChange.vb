@@ -33,6 +33,7 @@ Public Class frmServerChange
         ' bottom.
         Dim b As System.Drawing.Brush = New Drawing2D.LinearGradientBrush(r, gBgColor1, gBgColor2, 90.0F)
         e.Graphics.FillRectangle(b, 0, 0, Me.Width, Me.Height)
+        b.Dispose()
     End Sub
     Private Sub cmdCheck_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdCheck.Click
 

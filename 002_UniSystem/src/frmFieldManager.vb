@@ -366,6 +366,7 @@ Public Class frmFieldManager
         ' across the whole form.
         Dim lgBrush As Drawing.Brush = New System.Drawing.Drawing2D.LinearGradientBrush(rect, gBgColor1, gBgColor2, 90)
         e.Graphics.FillRectangle(lgBrush, 0, 0, Me.Width, Me.Height)
+        lgBrush.Dispose()
     End Sub
 
 

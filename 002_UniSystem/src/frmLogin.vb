@@ -29,7 +29,9 @@ Public Class frmLogin
 
     Private Sub frmLogin_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
         Dim rect As New Rectangle(0, 0, Me.Width, Me.Height)
-        e.Graphics.FillRectangle(New Drawing2D.LinearGradientBrush(rect, gBgColor1, gBgColor2, 90.0F), rect)
+        Using br As New Drawing2D.LinearGradientBrush(rect, gBgColor1, gBgColor2, 90.0F)
+            e.Graphics.FillRectangle(br, rect)
+        End Using
     End Sub
 
     Private Sub cmdDangNhap_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdDangNhap.Click

@@ -62,6 +62,7 @@ Public Class frmBoMonList
         Dim lrect As New Rectangle(0, 0, Width, Height)
         Dim myBrush As Brush = New System.Drawing.Drawing2D.LinearGradientBrush(lrect, gBgColor1, gBgColor2, 90.0F)
         e.Graphics.FillRectangle(myBrush, 0, 0, Width, Height)
+        myBrush.Dispose()
     End Sub
 
 #End Region

@@ -54,6 +54,7 @@ Public Class frmMonHocList
         Dim aRect As New Rectangle(0, 0, Me.Width, Me.Height)
         Dim gBrush As Brush = New Drawing2D.LinearGradientBrush(aRect, gBgColor1, gBgColor2, 90)
         e.Graphics.FillRectangle(gBrush, 0, 0, Me.Width, Me.Height)
+        gBrush.Dispose()
     End Sub
 
     Private Sub cmdAdd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdAdd.Click

@@ -616,6 +616,7 @@ Public Class frmNhapDiemThanhPhanLop
         ' the whole form on each Paint.
         Dim Brush As System.Drawing.Brush = New System.Drawing.Drawing2D.LinearGradientBrush(Rec, gBgColor1, gBgColor2, 90.0F)
         e.Graphics.FillRectangle(Brush, 0, 0, Me.Width, Me.Height)
+        Brush.Dispose()
     End Sub
     Private Sub frmNhapDiemThanhPhanLop_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown
         ' KeyPreview is set in the designer, so Delete reaches the form before the focused

@@ -195,6 +195,7 @@ Public Class frmToChucThiAdd
         ' A 90-degree angle draws the gradient from top to bottom across the whole form.
         _Black = New LinearGradientBrush(_Grad, gBgColor1, gBgColor2, 90.0F)
         e.Graphics.FillRectangle(_Black, 0, 0, Me.Width, Me.Height)
+        _Black.Dispose()
     End Sub
 
     Private Sub frmToChucThiAdd_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown

@@ -145,6 +145,7 @@ Public Class frmToChucThiPhanGiamThi
         Dim MyRect As New Rectangle(0, 0, Me.Width, Me.Height)
         Dim LBrush As New System.Drawing.Drawing2D.LinearGradientBrush(MyRect, gBgColor1, gBgColor2, 90.0F)
         e.Graphics.FillRectangle(LBrush, 0, 0, Me.Width, Me.Height)
+        LBrush.Dispose()
     End Sub
     Private Sub cmbID_nha_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbID_bm.SelectedIndexChanged
         Try

@@ -95,6 +95,7 @@ Public Class frmXetHocTiepThoiHocNgungHoc
         Dim rec As New Rectangle(0, 0, Me.Width, Me.Height)
         Dim br As Brush = New System.Drawing.Drawing2D.LinearGradientBrush(rec, gBgColor1, gBgColor2, 90S)
         e.Graphics.FillRectangle(br, 0, 0, Me.Width, Me.Height)
+        br.Dispose()
     End Sub
 
     Private Sub cmdSearch_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdSearch.Click

@@ -77,6 +77,7 @@ Public Class frmXetLuanVanHoiDongAdd
         ' the form.
         gBrush = New System.Drawing.Drawing2D.LinearGradientBrush(gRect, gBgColor1, gBgColor2, 90.0!)
         e.Graphics.FillRectangle(gBrush, 0, 0, Width, Height)
+        gBrush.Dispose()
     End Sub
 
     Private Sub cmdClose_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdClose.Click

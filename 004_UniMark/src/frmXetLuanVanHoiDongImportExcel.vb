@@ -28,6 +28,7 @@ Public Class frmXetLuanVanHoiDongImportExcel
         Dim rect As New Rectangle(0, 0, Me.Width, Me.Height)
         Dim b As Brush = New Drawing2D.LinearGradientBrush(rect, gBgColor1, gBgColor2, 90.0F)
         e.Graphics.FillRectangle(b, 0, 0, Me.Width, Me.Height)
+        b.Dispose()
     End Sub
 
     Private Sub frmXetLuanVanDeTaiCaoHocImportExcel_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown

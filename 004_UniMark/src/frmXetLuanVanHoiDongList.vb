@@ -32,6 +32,7 @@ Public Class frmXetLuanVanHoiDongList
         ' An angle of 90 degrees paints top to bottom, from gBgColor1 to gBgColor2.
         b = New System.Drawing.Drawing2D.LinearGradientBrush(rec, gBgColor1, gBgColor2, 90.0F)
         e.Graphics.FillRectangle(b, 0, 0, Me.Width, Me.Height)
+        b.Dispose()
     End Sub
 
 

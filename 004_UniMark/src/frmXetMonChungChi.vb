@@ -62,6 +62,7 @@ Partial Public Class frmXetMonChungChi
         ' The gradient runs at 90 degrees, top to bottom, across the whole form on each paint.
         Dim backBrush As Brush = New Drawing2D.LinearGradientBrush(rect, gBgColor1, gBgColor2, 90)
         e.Graphics.FillRectangle(backBrush, 0, 0, Me.Width, Me.Height)
+        backBrush.Dispose()
     End Sub
 
     Private Sub LoadComboBox()

@@ -38,6 +38,7 @@ Public Class frmXetNgungHocThoiHocNganh2
         Dim r As New Rectangle(0, 0, Me.Width, Me.Height)
         Dim backBrush As Drawing.Brush = New System.Drawing.Drawing2D.LinearGradientBrush(r, gBgColor1, gBgColor2, 90.0F)
         e.Graphics.FillRectangle(backBrush, 0, 0, Me.Width, Me.Height)
+        backBrush.Dispose()
     End Sub
 
 

@@ -52,6 +52,7 @@ Partial Public Class frmXetTotNghiep
         ' A 90 degree angle draws the gradient top to bottom, from gBgColor1 to gBgColor2.
         Dim myBrush As Brush = New System.Drawing.Drawing2D.LinearGradientBrush(myRect, gBgColor1, gBgColor2, 90)
         e.Graphics.FillRectangle(myBrush, 0, 0, Me.Width, Me.Height)
+        myBrush.Dispose()
     End Sub
 
     Private Sub frmXetTotNghiep_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown

@@ -28,6 +28,7 @@ Public Class NhanSuTimNhanh
         ' bottom.
         Dim bgrBrush As Brush = New System.Drawing.Drawing2D.LinearGradientBrush(New Rectangle(0, 0, Width, Height), gBgColor1, gBgColor2, 90.0F)
         e.Graphics.FillRectangle(bgrBrush, 0, 0, Width, Height)
+        bgrBrush.Dispose()
     End Sub
 
 #End Region

@@ -38,6 +38,7 @@ Public Class frmBackUpDataBase
 
         ' Fill the control with the gradient brush
         e.Graphics.FillRectangle(GradBrush, 0, 0, Me.Width, Me.Height)
+        GradBrush.Dispose()
     End Sub
 
     Private Sub frmChangePassword_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles MyBase.KeyDown

@@ -16,6 +16,7 @@ Public Class frmBangDieuKhien
         ' Angle 90 runs the gradient top to bottom, gBgColor1 to gBgColor2.
         b = New LinearGradientBrush(New Rectangle(0, 0, Me.Width, Me.Height), gBgColor1, gBgColor2, 90)
         e.Graphics.FillRectangle(b, 0, 0, Me.Width, Me.Height)
+        b.Dispose()
     End Sub
 
 End Class

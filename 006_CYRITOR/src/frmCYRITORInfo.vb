@@ -42,6 +42,7 @@ Public Class frmCYRITORInfo
         ' Angle 90 runs the gradient top to bottom, gBgColor1 at the top.
         Dim b As Brush = New System.Drawing.Drawing2D.LinearGradientBrush(New Rectangle(0, 0, Me.Width, Me.Height), gBgColor1, gBgColor2, 90)
         e.Graphics.FillRectangle(b, 0, 0, Me.Width, Me.Height)
+        b.Dispose()
     End Sub
 
     ''' <summary>

@@ -34,6 +34,7 @@ Public Class frmDanhSachKeKhaiTaiSan
     ' Vertical gradient across the whole form, drawn on every paint.
     Dim brush As Brush = New System.Drawing.Drawing2D.LinearGradientBrush(New Rectangle(0, 0, Me.Width, Me.Height), gBgColor1, gBgColor2, 90.0F)
     e.Graphics.FillRectangle(brush, 0, 0, Me.Width, Me.Height)
+    brush.Dispose()
   End Sub
 
 #Region "Danh Muc"

@@ -204,5 +204,6 @@ Partial Public Class frmHoSoNhanSu
         'Mau nen
         Dim mBrush As Brush = New System.Drawing.Drawing2D.LinearGradientBrush(New Rectangle(0, 0, Width, Height), gBgColor1, gBgColor2, 90)
         e.Graphics.FillRectangle(mBrush, 0, 0, Width, Height)
+        mBrush.Dispose()
     End Sub
 End Class

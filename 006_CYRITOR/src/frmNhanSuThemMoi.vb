@@ -20,6 +20,7 @@ Public Class frmNhanSuThemMoi
         ' Angle 90 shades top to bottom: gBgColor1 at the top edge, gBgColor2 at the bottom.
         oBrush = New System.Drawing.Drawing2D.LinearGradientBrush(myRectangle, gBgColor1, gBgColor2, 90)
         e.Graphics.FillRectangle(oBrush, 0, 0, Me.Width, Me.Height)
+        oBrush.Dispose()
     End Sub
 
     Private Sub frmNhanSuThemThem_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown

@@ -33,6 +33,7 @@ Partial Public Class frmQuanlyXetLenLuong
         ' A 90 degree angle runs the gradient top to bottom, from gBgColor1 to gBgColor2.
         Dim b As Brush = New Drawing2D.LinearGradientBrush(New Rectangle(0, 0, Me.Width, Me.Height), gBgColor1, gBgColor2, 90S)
         e.Graphics.FillRectangle(b, 0, 0, Me.Width, Me.Height)
+        b.Dispose()
     End Sub
     Private Sub frmQuanlyXetLenLuong_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
         If e.KeyCode = Keys.Delete Then

@@ -31,6 +31,7 @@ Public Class frmSendSMS
     Private Sub frmSendSMS_Paint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles MyBase.Paint
         Dim linearBrush As Brush = New System.Drawing.Drawing2D.LinearGradientBrush(New Rectangle(0, 0, Me.Width, Me.Height), gBgColor1, gBgColor2, 90)
         e.Graphics.FillRectangle(linearBrush, 0, 0, Me.Width, Me.Height)
+        linearBrush.Dispose()
     End Sub
 
     Public Overloads Sub ShowDialog(ByVal dvSinhVien As DataView)

@@ -19,6 +19,7 @@ Public Class frmUsersList
         Dim brBg As System.Drawing.Drawing2D.LinearGradientBrush
         brBg = New System.Drawing.Drawing2D.LinearGradientBrush(New Rectangle(0, 0, Me.Width, Me.Height), gBgColor1, gBgColor2, 90)
         e.Graphics.FillRectangle(brBg, 0, 0, Me.Width, Me.Height)
+        brBg.Dispose()
     End Sub
 
     Private Sub cmdAdd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdAdd.Click
