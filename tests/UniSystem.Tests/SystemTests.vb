@@ -192,4 +192,58 @@ Public Class SystemTests
         Assert.Equal({dv, cha}, {CInt(r("ID_don_vi")), CInt(r("ID_phong_ban_cha"))})
         Assert.Equal("024 3869 2008", r("So_dien_thoai_phong_ban").ToString)
     End Sub
+
+    <Fact>
+    Public Sub ParametersEditedInTwoGroupsAreBothSaved()
+        StandIns.Admin()
+        Db.Exec("INSERT INTO htThamSoHeThong (ID_tham_so, Gia_tri, Ten_tham_so, Nhom_tham_so, ID_ph) VALUES ('Thu_a', '1', 'A', 'Nhóm A', 9), ('Thu_b', '2', 'B', 'Nhóm B', 9)")
+        Dim msgs As List(Of String) = Ui.Run(Function()
+            Using d As New DialogCloser()
+                Dim frm As New frmThamSoHeThong
+                frm.Show()
+                frm.cmbNhomThamso.SelectedValue = "Nhóm A"
+                StandIns.TypeIn(frm.grdThamSoHeThong, "ID_tham_so", "Thu_a", "Gia_tri", "10")
+                frm.cmbNhomThamso.SelectedValue = "Nhóm B"
+                StandIns.TypeIn(frm.grdThamSoHeThong, "ID_tham_so", "Thu_b", "Gia_tri", "20")
+                StandIns.Click(frm.cmdSave)
+                frm.Close()
+                Return d.Messages
+            End Using
+        End Function)
+        Assert.Contains("Đã cập nhật 2 tham số hệ thống thành công !", msgs)
+        Assert.Equal("10|20", CStr(Db.Scalar("SELECT string_agg(Gia_tri, '|' ORDER BY ID_tham_so) FROM htThamSoHeThong WHERE ID_tham_so IN ('Thu_a', 'Thu_b')")))
+    End Sub
+
+    <Fact>
+    Public Sub UnitOrDepartmentWithACodeInUseIsRefused()
+        StandIns.Admin()
+        Db.Exec("INSERT INTO hrDonVi (Ma_don_vi, Ten_don_vi) VALUES ('DVX', 'Đơn vị X')")
+        Db.Exec("INSERT INTO hrPhongBan (Ma_phong_ban, Ten_phong_ban) VALUES ('PBX', 'Phòng X')")
+        Dim msgs As List(Of String) = Ui.Run(Function()
+            Using d As New DialogCloser()
+                ' The row with the code is current when Thêm is clicked.
+                Dim dv As New frmDanhSachDonVi
+                dv.Show()
+                StandIns.SelectRow(dv.grdViewDonvi, "Ma_don_vi", "DVX")
+                StandIns.Click(dv.cmdAdd)
+                dv.txtMa_dv.Text = "DVX"
+                dv.txtTen_dv.Text = "Đơn vị Y"
+                StandIns.Click(dv.cmdSave)
+                Assert.True(dv.cmdSave.Visible)
+                dv.Close()
+                Dim pb As New frmDanhSachPhongBan
+                pb.Show()
+                StandIns.ClickCell(pb.grdViewPhongban, "Ma_phong_ban", "PBX", "Ten_phong_ban")
+                StandIns.Click(pb.cmdAdd)
+                pb.txtMa_phong_ban.Text = "PBX"
+                pb.txtTen_phong_ban.Text = "Phòng Y"
+                StandIns.Click(pb.cmdSave)
+                pb.Close()
+                Return d.Messages
+            End Using
+        End Function)
+        Assert.Equal({"Mã đơn vị đã tồn tại !", "Mã phòng ban đã tồn tại !"}, msgs)
+        Assert.Equal(1, CInt(Db.Scalar("SELECT COUNT(*) FROM hrDonVi WHERE Ma_don_vi = 'DVX'")))
+        Assert.Equal(1, CInt(Db.Scalar("SELECT COUNT(*) FROM hrPhongBan WHERE Ma_phong_ban = 'PBX'")))
+    End Sub
 End Class
