@@ -42,9 +42,8 @@ Public Class frmMainEvreNiaERP
             GarviLin.Catalogue.mdlCommon.gFunctionID = mdlCommon.gFunctionID
             GarviLin.Catalogue.mdlCommon.gLang_tran = mdlCommon.gLang_tran
 
-            ' Program paths are built from the current working directory, not the folder this
-            ' program was started from.
-            Dim folderPath As String = System.IO.Directory.GetCurrentDirectory
+            ' Program paths are built from the folder this program was started from.
+            Dim folderPath As String = System.Windows.Forms.Application.StartupPath
             Dim objStartInfo As New ProcessStartInfo
             Dim objUsers_BLL As New Users_BLL
 
