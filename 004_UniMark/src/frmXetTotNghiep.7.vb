@@ -39,7 +39,7 @@ Partial Public Class frmXetTotNghiep
                 If chkExportPDF.Checked = True Then
                     ' The folder is asked for once per batch, and every file below is written into
                     ' it.
-                    FolderBrowserDialog1.ShowDialog()
+                    If FolderBrowserDialog1.ShowDialog() <> System.Windows.Forms.DialogResult.OK Then Exit Sub
                     FolderPath = FolderBrowserDialog1.SelectedPath
                 End If
                 For i As Integer = 0 To vProfileTotNghiep.Count - 1
@@ -179,7 +179,7 @@ Partial Public Class frmXetTotNghiep
             If vProfileTotNghiep.Count > 0 Then
                 cmbNam_hoc.Focus()
                 If chkExportPDF.Checked = True Then
-                    FolderBrowserDialog1.ShowDialog()
+                    If FolderBrowserDialog1.ShowDialog() <> System.Windows.Forms.DialogResult.OK Then Exit Sub
                     FolderPath = FolderBrowserDialog1.SelectedPath
                 End If
                 For i As Integer = 0 To vProfileTotNghiep.Count - 1
