@@ -248,7 +248,7 @@ Partial Public Class frmXetTotNghiep
         ' An empty list returns without any message, and without asking for a PDF folder.
         If vobjDanhSachTotNghiep.Count > 0 Then
             If chkExportPDF.Checked = True Then
-                Me.FolderBrowserDialog1.ShowDialog()
+                If Me.FolderBrowserDialog1.ShowDialog() <> System.Windows.Forms.DialogResult.OK Then Exit Sub
                 FolderPDF = Me.FolderBrowserDialog1.SelectedPath
             End If
 
@@ -394,7 +394,7 @@ Partial Public Class frmXetTotNghiep
         If vobjDanhSachTotNghiep.Count > 0 Then
             cmbNam_hoc.Focus()
             If chkExportPDF.Checked = True Then
-                Me.FolderBrowserDialog1.ShowDialog()
+                If Me.FolderBrowserDialog1.ShowDialog() <> System.Windows.Forms.DialogResult.OK Then Exit Sub
                 FolderPDF = Me.FolderBrowserDialog1.SelectedPath
             End If
             For i = 0 To vobjDanhSachTotNghiep.Count - 1
