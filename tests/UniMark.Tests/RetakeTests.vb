@@ -137,4 +137,38 @@ Public Class RetakeTests
         UniMarkApp.Dong(f)
         Assert.Equal("2", so_sv)
     End Sub
+
+    <Fact>
+    Public Sub DetailListOfARetakeClassPrintsOnlyItsStudents()
+        MarkEntryTests.DangNhap()
+        Dim d As New MarkData("HLK", 2, 3)
+        For i As Integer = 0 To 1
+            Db.Exec("INSERT INTO svDanhSachHocLai (ID_sv, ID_mon, Hoc_ky, Nam_hoc, So_hoc_trinh, Ten_lop_hoc_lai) VALUES (@S, @M, 2, '2024-2025', 3, @T)", Db.P("@S", d.ID_sv(i)), Db.P("@M", d.ID_mon(0)), Db.P("@T", "HLK-" & i))
+        Next
+        Dim kq = Ui.Run(Function()
+                            Dim o As New List(Of String)
+                            Using dc As New DialogCloser()
+                                dc.OnForm = Function(x As Form)
+                                                Dim rv As frmReportView = TryCast(x, frmReportView)
+                                                If rv Is Nothing Then Return False
+                                                o.Add(CType(rv.C1Report1.DataSource.Recordset, DataTable).Rows.Count.ToString())
+                                                rv.Close()
+                                                Return True
+                                            End Function
+                                Dim l As New frmDanhSachDangKyHocLai
+                                l.Show()
+                                l.cmbHoc_ky.SelectedValue = 2
+                                l.cmbNam_hoc.SelectedValue = 2024
+                                ' The first of the subject's two retake classes, then In › Chi tiết.
+                                Dim dv As DataView = CType(l.grdDanhSachMon.DataSource, DataView)
+                                Dong(l.grdDanhSachMon, Enumerable.Range(0, dv.Count).First(Function(i) dv(i)("Ten_lop_hoc_lai").ToString() = "HLK-0"))
+                                o.Add(CType(l.grdDanhSachSinhVienHocLai.DataSource, DataView).Count.ToString())
+                                l.cmdPrintChiTiet.PerformClick()
+                                l.Close()
+                                o.AddRange(dc.Messages)
+                            End Using
+                            Return o
+                        End Function)
+        Assert.Equal({"1", "1"}, kq.ToArray())
+    End Sub
 End Class
