@@ -6,10 +6,10 @@ Namespace GarviLin.BLL.Business
     Partial Public Class ThongTinDiemSinhVien_BLL
         ''' <summary>One row per subject mark attempt of the student (Ma_sv), with its programme.</summary>
         Public Function getThongTinDiem(ByVal Ma_sv As String) As DataTable
-            Return UDB.SelectTable("SELECT d.ID_diem, d.ID_sv, d.ID_dt, s.Ma_sv, s.Ho_ten, m.Ky_hieu, m.Ten_mon, COALESCE(c.So_hoc_trinh, m.So_hoc_trinh) AS So_hoc_trinh, " & _
+            Return UDB.SelectTable("SELECT d.ID_diem, d.ID_sv, d.ID_dt, s.Ma_sv, s.Ho_ten, l.Ten_lop, m.Ky_hieu, m.Ten_mon, COALESCE(c.So_hoc_trinh, m.So_hoc_trinh) AS So_hoc_trinh, " & _
                 "'CTĐT ' || d.ID_dt AS Chuong_trinh_dao_tao, h.Lan_hoc AS Lan_hoc_hp, h.Lan_thi AS Lan_thi_hp, h.Hoc_ky AS Hoc_ky_hp, h.Nam_hoc AS Nam_hoc_hp, " & _
                 "COALESCE(h.TBCHP, d.TBCHP) AS TBCHP, COALESCE(h.Diem_so, d.Diem_so) AS Diem_so, COALESCE(h.Diem_chu, d.Diem_chu) AS Diem_chu, d.Ghi_chu_hp, f.Cong_thuc_tinh_diem_TBCHP " & _
-                "FROM svDiem d INNER JOIN svSinhVien s ON s.ID_sv=d.ID_sv INNER JOIN svMonHoc m ON m.ID_mon=d.ID_mon LEFT JOIN svDiemHocPhan h ON h.ID_diem=d.ID_diem " & _
+                "FROM svDiem d INNER JOIN svSinhVien s ON s.ID_sv=d.ID_sv LEFT JOIN svLop l ON l.ID_lop=s.ID_lop INNER JOIN svMonHoc m ON m.ID_mon=d.ID_mon LEFT JOIN svDiemHocPhan h ON h.ID_diem=d.ID_diem " & _
                 "LEFT JOIN svChuongTrinhDaoTaoChiTiet c ON c.ID_dt=d.ID_dt AND c.ID_mon=d.ID_mon LEFT JOIN svDiemCongThuc f ON f.ID_cong_thuc=c.ID_cong_thuc " & _
                 "WHERE s.Ma_sv=@Ma_sv ORDER BY h.Nam_hoc, h.Hoc_ky, m.Ten_mon, h.Lan_hoc, h.Lan_thi", New SqlParameter("@Ma_sv", Ma_sv))
         End Function
