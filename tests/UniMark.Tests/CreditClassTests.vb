@@ -140,4 +140,26 @@ Public Class CreditClassTests
         ' Unlocked, the practical marks can be typed again.
         Assert.StartsWith("0/", kq)
     End Sub
+
+    <Fact>
+    Public Sub ComponentLockRoundChangeAfterAFacultyNodeLoadsNoClass()
+        Dim d As New MarkData("KLT", 2, 3)
+        Dim tc() As Integer = d.Lop_tin_chi(d.ID_mon(0))
+        Dim f As frmKhoaDulieuDiemThanhPhanLopTinChi = UniMarkApp.Mo(Of frmKhoaDulieuDiemThanhPhanLopTinChi)("369")
+        ' The class, then its faculty (no class: the grid empties), then the next test round.
+        Dim kq() As String = Ui.Run(Function()
+                                        Using dc As New DialogCloser()
+                                            MarkEntryTests.Chon_node(f.trvLopTinChi, d, tc(0), tc(1))
+                                            Dim lop As String = If(f.grdViewDiem.DataSource Is Nothing, "0", CStr(f.grdViewDiem.Rows.Count))
+                                            MarkEntryTests.Chon_node(f.trvLopTinChi, d)
+                                            If f.cmbLan_kiem_tra.Items.Count < 2 Then Throw New Exception("one test round only")
+                                            f.cmbLan_kiem_tra.SelectedIndex = 1
+                                            Return {lop, If(f.grdViewDiem.DataSource Is Nothing, "0", CStr(f.grdViewDiem.Rows.Count)), String.Join("; ", dc.Messages)}
+                                        End Using
+                                    End Function)
+        UniMarkApp.Dong(f)
+        Assert.True(kq(0) = "2", kq(0) & " | " & kq(2))
+        ' The previous class's marks are not loaded under the faculty.
+        Assert.True(kq(1) = "0", kq(1) & " | " & kq(2))
+    End Sub
 End Class
