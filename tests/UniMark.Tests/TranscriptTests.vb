@@ -71,4 +71,36 @@ Public Class TranscriptTests
         ' Every row carries the student's average over the credits: (6.8*3 + 8*2) / 5 = 7.28.
         Assert.Equal(7.28, CDbl(rows(0)("TBCHT10")), 2)
     End Sub
+    <Fact>
+    Public Sub DetailedMarksOfAStudentShowHisClassAndMarks()
+        MarkEntryTests.DangNhap()
+        Dim d As New MarkData("TTD", 1, 3, 2)
+        d.Nhap_diem(d.ID_mon(0), d.ID_sv(0), 8, 6, 7)
+        d.Nhap_diem(d.ID_mon(1), d.ID_sv(0), 8, 6, 9)
+        Dim nhan As String = "", mon As New List(Of String)
+        Dim msgs As List(Of String) = Ui.Run(Function()
+                                                 Using dc As New DialogCloser()
+                                                     Dim f As New frmThongTinDiemChiTietSinhVien
+                                                     f.Show()
+                                                     ' The user clicks the code box, types the code and leaves the box.
+                                                     BanPhim.Nhan(f.txtMa_sv, 5, 5)
+                                                     BanPhim.Danh(f.txtMa_sv, "TTD01")
+                                                     BanPhim.Nhan(f.txtTen_mon, 5, 5)
+                                                     Application.DoEvents()
+                                                     nhan = f.lblThong_tin.Text
+                                                     Dim dv As DataView = TryCast(f.grdViewDiem.DataSource, DataView)
+                                                     If dv IsNot Nothing Then
+                                                         For Each r As DataRowView In dv
+                                                             mon.Add(r("Ten_mon").ToString())
+                                                         Next
+                                                     End If
+                                                     f.Close()
+                                                     Return dc.Messages
+                                                 End Using
+                                             End Function)
+        Assert.True(msgs.Count = 0, String.Join("; ", msgs))
+        Assert.Equal("Sinh viên TTD 1 - Lớp: Lớp TTD", nhan)
+        mon.Sort()
+        Assert.Equal(New String() {"Môn 1 TTD", "Môn 2 TTD"}, mon.ToArray())
+    End Sub
 End Class
