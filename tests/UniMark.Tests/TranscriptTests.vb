@@ -103,4 +103,43 @@ Public Class TranscriptTests
         mon.Sort()
         Assert.Equal(New String() {"Môn 1 TTD", "Môn 2 TTD"}, mon.ToArray())
     End Sub
+    <Fact>
+    Public Sub ClickOnACourseOfTheDetailedMarksListsItsComponentAndExamMarks()
+        MarkEntryTests.DangNhap()
+        Dim d As New MarkData("TTC", 1, 3)
+        d.Nhap_diem(d.ID_mon(0), d.ID_sv(0), 8, 6, 7)
+        Dim tp As New List(Of String), thi As New List(Of String)
+        Dim msgs As List(Of String) = Ui.Run(Function()
+                                                 Using dc As New DialogCloser()
+                                                     Dim f As New frmThongTinDiemChiTietSinhVien
+                                                     f.Show()
+                                                     BanPhim.Nhan(f.txtMa_sv, 5, 5)
+                                                     BanPhim.Danh(f.txtMa_sv, "TTC01")
+                                                     BanPhim.Nhan(f.txtTen_mon, 5, 5)
+                                                     ' The user clicks the course's row.
+                                                     Dim g As DataGridView = f.grdViewDiem
+                                                     Dim r As Rectangle = g.GetCellDisplayRectangle(g.Columns("Ten_mon").Index, 0, False)
+                                                     BanPhim.Nhan(g, r.X + r.Width \ 2, r.Y + r.Height \ 2)
+                                                     Application.DoEvents()
+                                                     Dim v As DataView = TryCast(f.grdDiemThanhPhan.DataSource, DataView)
+                                                     If v IsNot Nothing Then
+                                                         For Each x As DataRowView In v
+                                                             tp.Add(x("Ten_thanh_phan").ToString() & " " & CDbl(x("Diem")).ToString())
+                                                         Next
+                                                     End If
+                                                     v = TryCast(f.grdDiemThi.DataSource, DataView)
+                                                     If v IsNot Nothing Then
+                                                         For Each x As DataRowView In v
+                                                             thi.Add(CDbl(x("Diem_thi")).ToString())
+                                                         Next
+                                                     End If
+                                                     f.Close()
+                                                     Return dc.Messages
+                                                 End Using
+                                             End Function)
+        Assert.True(msgs.Count = 0, String.Join("; ", msgs))
+        tp.Sort()
+        Assert.Equal(New String() {"Chuyên cần 8", "Giữa kỳ 6"}, tp.ToArray())
+        Assert.Equal(New String() {"7"}, thi.ToArray())
+    End Sub
 End Class

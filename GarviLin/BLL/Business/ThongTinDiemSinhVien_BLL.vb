@@ -15,18 +15,18 @@ Namespace GarviLin.BLL.Business
         End Function
 
         Public Function getThongTinDiemThanhPhan(ByVal ID_diem As Integer) As DataTable
-            Return UDB.SelectTable("SELECT tp.ID_diem, tp.ID_thanh_phan, t.Ten_thanh_phan, tp.Diem, tp.Ty_le, tp.Nhom_thanh_phan, tp.Ty_le_nhom, tp.Lan_kiem_tra AS Lan_thi, tp.Lan_hoc, " & _
+            Return UDB.SelectTable("SELECT tp.ID_diem, tp.ID_thanh_phan, t.Ten_thanh_phan, tp.Diem, tp.Ty_le, tp.Nhom_thanh_phan, tp.Ty_le_nhom, tp.Lan_kiem_tra AS Lan_thi, tp.Lan_hoc AS Lan_hoc_tp, " & _
                 "tp.Hoc_ky AS Hoc_ky_TP, tp.Nam_hoc AS Nam_hoc_TP, tp.UserName AS CreateUserName, tp.DateModify AS CreateDate, tp.UserName AS ModifyUserName, tp.DateModify AS ModifyDate " & _
                 "FROM svDiemThanhPhan tp LEFT JOIN svThanhPhanMon t ON t.ID_thanh_phan=tp.ID_thanh_phan WHERE tp.ID_diem=@ID_diem ORDER BY tp.Lan_hoc, tp.Lan_kiem_tra, t.STT", New SqlParameter("@ID_diem", ID_diem))
         End Function
 
         Public Function getThongTinDiemThi(ByVal ID_diem As Integer) As DataTable
-            Return UDB.SelectTable("SELECT ID_diem, Lan_thi, Lan_hoc, Hoc_ky AS Hoc_ky_thi, Nam_hoc AS Nam_hoc_thi, Diem_thi, Ghi_chu, UserName AS CreateUserName, DateModify AS CreateDate, " & _
+            Return UDB.SelectTable("SELECT ID_diem, Lan_thi, Lan_hoc AS Lan_hoc_thi, Hoc_ky AS Hoc_ky_thi, Nam_hoc AS Nam_hoc_thi, Diem_thi, Ghi_chu, UserName AS CreateUserName, DateModify AS CreateDate, " & _
                 "UserName AS ModifyUserName, DateModify AS ModifyDate FROM svDiemThi WHERE ID_diem=@ID_diem ORDER BY Lan_hoc, Lan_thi", New SqlParameter("@ID_diem", ID_diem))
         End Function
 
         Public Function getThongTinDiemThucHanh(ByVal ID_diem As Integer) As DataTable
-            Return UDB.SelectTable("SELECT ID_diem, Lan_thi AS Lan_thi_thuc_hanh, Lan_hoc, Hoc_ky AS Hoc_ky_thuc_hanh, Nam_hoc AS Nam_hoc_thuc_hanh, Diem_thuc_hanh, UserName AS CreateUserName " & _
+            Return UDB.SelectTable("SELECT ID_diem, Lan_thi AS Lan_thi_thuc_hanh, Lan_hoc AS Lan_hoc_thuc_hanh, Hoc_ky AS Hoc_ky_thuc_hanh, Nam_hoc AS Nam_hoc_thuc_hanh, Diem_thuc_hanh, UserName AS CreateUserName " & _
                 "FROM svDiemThucHanh WHERE ID_diem=@ID_diem ORDER BY Lan_hoc, Lan_thi", New SqlParameter("@ID_diem", ID_diem))
         End Function
     End Class
