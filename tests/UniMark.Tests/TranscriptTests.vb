@@ -142,4 +142,36 @@ Public Class TranscriptTests
         Assert.Equal(New String() {"Chuyên cần 8", "Giữa kỳ 6"}, tp.ToArray())
         Assert.Equal(New String() {"7"}, thi.ToArray())
     End Sub
+    <Fact>
+    Public Sub DeleteOnTheNextCourseAfterADeleteRemovesAllItsComponentMarks()
+        MarkEntryTests.DangNhap()
+        Dim d As New MarkData("TTX", 1, 3, 2)
+        d.Nhap_diem(d.ID_mon(0), d.ID_sv(0), 8, 6, 7)
+        d.Nhap_diem(d.ID_mon(1), d.ID_sv(0), 8, 6, 9)
+        ' The second course has a component mark the first has not.
+        Dim id2 As Integer = CInt(Db.Scalar("SELECT ID_diem FROM svDiem WHERE ID_sv=@S AND ID_mon=@M", Db.P("@S", d.ID_sv(0)), Db.P("@M", d.ID_mon(1))))
+        Db.Exec("INSERT INTO svDiemThanhPhan (ID_diem, ID_thanh_phan, Lan_kiem_tra, Lan_hoc, Hoc_ky, Nam_hoc, Diem, Ty_le) " &
+            "SELECT @D, MAX(ID_thanh_phan) + 1000, 1, 1, 1, @NH, 9, 0 FROM svThanhPhanMon", Db.P("@D", id2), Db.P("@NH", d.Nam_hoc))
+        Dim msgs As List(Of String) = Ui.Run(Function()
+                                                 Using dc As New DialogCloser(MsgBoxResult.Yes)
+                                                     Dim f As New frmThongTinDiemChiTietSinhVien
+                                                     f.Show()
+                                                     BanPhim.Nhan(f.txtMa_sv, 5, 5)
+                                                     BanPhim.Danh(f.txtMa_sv, "TTX01")
+                                                     BanPhim.Nhan(f.txtTen_mon, 5, 5)
+                                                     ' The user clicks the first course and deletes it, then deletes the next one.
+                                                     Dim g As DataGridView = f.grdViewDiem
+                                                     Dim r As Rectangle = g.GetCellDisplayRectangle(g.Columns("Ten_mon").Index, 0, False)
+                                                     BanPhim.Nhan(g, r.X + r.Width \ 2, r.Y + r.Height \ 2)
+                                                     f.cmdDeleteDiem.PerformClick()
+                                                     Application.DoEvents()
+                                                     f.cmdDeleteDiem.PerformClick()
+                                                     Application.DoEvents()
+                                                     f.Close()
+                                                     Return dc.Messages
+                                                 End Using
+                                             End Function)
+        Assert.True(msgs.FindAll(Function(m) m.StartsWith("Đã xóa")).Count = 2, String.Join("; ", msgs))
+        Assert.Equal(0, CInt(Db.Scalar("SELECT COUNT(*) FROM svDiemThanhPhan WHERE ID_diem=@D", Db.P("@D", id2))))
+    End Sub
 End Class
