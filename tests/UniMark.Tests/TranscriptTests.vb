@@ -72,12 +72,12 @@ Public Class TranscriptTests
         Assert.Equal(7.28, CDbl(rows(0)("TBCHT10")), 2)
     End Sub
     <Fact>
-    Public Sub DetailedMarksOfAStudentShowHisClassAndMarks()
+    Public Sub DetailedMarksOfAStudentShowHisClassAndACoursesMarks()
         MarkEntryTests.DangNhap()
         Dim d As New MarkData("TTD", 1, 3, 2)
         d.Nhap_diem(d.ID_mon(0), d.ID_sv(0), 8, 6, 7)
         d.Nhap_diem(d.ID_mon(1), d.ID_sv(0), 8, 6, 9)
-        Dim nhan As String = "", mon As New List(Of String)
+        Dim nhan As String = "", mon As New List(Of String), tp As New List(Of String), thi As New List(Of String)
         Dim msgs As List(Of String) = Ui.Run(Function()
                                                  Using dc As New DialogCloser()
                                                      Dim f As New frmThongTinDiemChiTietSinhVien
@@ -94,32 +94,10 @@ Public Class TranscriptTests
                                                              mon.Add(r("Ten_mon").ToString())
                                                          Next
                                                      End If
-                                                     f.Close()
-                                                     Return dc.Messages
-                                                 End Using
-                                             End Function)
-        Assert.True(msgs.Count = 0, String.Join("; ", msgs))
-        Assert.Equal("Sinh viên TTD 1 - Lớp: Lớp TTD", nhan)
-        mon.Sort()
-        Assert.Equal(New String() {"Môn 1 TTD", "Môn 2 TTD"}, mon.ToArray())
-    End Sub
-    <Fact>
-    Public Sub ClickOnACourseOfTheDetailedMarksListsItsComponentAndExamMarks()
-        MarkEntryTests.DangNhap()
-        Dim d As New MarkData("TTC", 1, 3)
-        d.Nhap_diem(d.ID_mon(0), d.ID_sv(0), 8, 6, 7)
-        Dim tp As New List(Of String), thi As New List(Of String)
-        Dim msgs As List(Of String) = Ui.Run(Function()
-                                                 Using dc As New DialogCloser()
-                                                     Dim f As New frmThongTinDiemChiTietSinhVien
-                                                     f.Show()
-                                                     BanPhim.Nhan(f.txtMa_sv, 5, 5)
-                                                     BanPhim.Danh(f.txtMa_sv, "TTC01")
-                                                     BanPhim.Nhan(f.txtTen_mon, 5, 5)
-                                                     ' The user clicks the course's row.
+                                                     ' Then he clicks the first course's row.
                                                      Dim g As DataGridView = f.grdViewDiem
-                                                     Dim r As Rectangle = g.GetCellDisplayRectangle(g.Columns("Ten_mon").Index, 0, False)
-                                                     BanPhim.Nhan(g, r.X + r.Width \ 2, r.Y + r.Height \ 2)
+                                                     Dim o As Rectangle = g.GetCellDisplayRectangle(g.Columns("Ten_mon").Index, 0, False)
+                                                     BanPhim.Nhan(g, o.X + o.Width \ 2, o.Y + o.Height \ 2)
                                                      Application.DoEvents()
                                                      Dim v As DataView = TryCast(f.grdDiemThanhPhan.DataSource, DataView)
                                                      If v IsNot Nothing Then
@@ -138,6 +116,9 @@ Public Class TranscriptTests
                                                  End Using
                                              End Function)
         Assert.True(msgs.Count = 0, String.Join("; ", msgs))
+        Assert.Equal("Sinh viên TTD 1 - Lớp: Lớp TTD", nhan)
+        mon.Sort()
+        Assert.Equal(New String() {"Môn 1 TTD", "Môn 2 TTD"}, mon.ToArray())
         tp.Sort()
         Assert.Equal(New String() {"Chuyên cần 8", "Giữa kỳ 6"}, tp.ToArray())
         Assert.Equal(New String() {"7"}, thi.ToArray())
