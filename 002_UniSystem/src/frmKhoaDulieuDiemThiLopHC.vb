@@ -42,7 +42,6 @@ Public Class frmKhoaDulieuDiemThiLopHC
     ''' One item is shared by every rebuild of the TBCMH context menu.
     ''' </summary>
     Private WithEvents toolStripItem1 As New ToolStripMenuItem
-    Private mTBCMHMenu As ContextMenuStrip
     Private Sub LoadComboBox()
         Try
             'Load cho tab khóa điểm thi:
@@ -118,21 +117,16 @@ Public Class frmKhoaDulieuDiemThiLopHC
     End Function
 
     ''' <summary>
-    ''' Columns are cleared on every rebuild, so a new menu is attached each time. This must run
-    ''' after the TBCMH column is added.
+    ''' Columns are cleared on every rebuild, so the menu is attached each time: the one the item
+    ''' sits on, a new one the first time. This must run after the TBCMH column is added.
     ''' </summary>
     Private Sub AddContextMenu()
         Me.toolStripItem1.Text = "Công thức tính TBCHP"
 
-        Dim clsTBCMH As New ContextMenuStrip
+        Dim clsTBCMH As ContextMenuStrip = If(TryCast(Me.toolStripItem1.Owner, ContextMenuStrip), New ContextMenuStrip)
 
         Me.grdViewDiem.Columns("TBCMH").ContextMenuStrip = clsTBCMH
-        ' Mono keeps the item in the old menu when it is added to the new one, so it is taken out
-        ' first; otherwise disposing the old menu disposes the item too.
-        If mTBCMHMenu IsNot Nothing Then mTBCMHMenu.Items.Remove(Me.toolStripItem1)
         Me.grdViewDiem.Columns("TBCMH").ContextMenuStrip.Items.Add(Me.toolStripItem1)
-        If mTBCMHMenu IsNot Nothing Then mTBCMHMenu.Dispose()
-        mTBCMHMenu = clsTBCMH
     End Sub
     ''' <summary>
     ''' Rebuilds every column on each load. KhoaDuLieu and the lock buttons find Locked,

@@ -434,9 +434,8 @@ Public Class frmKhoaDiemThiNganh2
             End With
             grdViewDiem.Columns.Add(Du_lieu_tinh_diem)
 
-            ' Called on every rebuild. Each call adds the same toolStripItem1 to a new
-            ' ContextMenuStrip, and a ToolStripItem belongs to one strip at a time, so it moves to
-            ' the newest menu.
+            ' Called on every rebuild. Each call gives the new TBCMH column the strip that the same
+            ' toolStripItem1 sits on (a new one the first time).
             AddContextMenu()
         Catch ex As Exception
             Thongbao(ex.Message, MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
@@ -548,13 +547,12 @@ Public Class frmKhoaDiemThiNganh2
         Return v = True
     End Function
 
-    Private mContextMenu As ContextMenuStrip
     Private Sub AddContextMenu()
         ' Them phuong thuc tinh diem TBCMH
         toolStripItem1.Text = "Công thức tính TBCHP"
 
-        If mContextMenu Is Nothing Then mContextMenu = New ContextMenuStrip
-        grdViewDiem.Columns("TBCMH").ContextMenuStrip = mContextMenu
+        Dim m As ContextMenuStrip = If(TryCast(toolStripItem1.Owner, ContextMenuStrip), New ContextMenuStrip)
+        grdViewDiem.Columns("TBCMH").ContextMenuStrip = m
         grdViewDiem.Columns("TBCMH").ContextMenuStrip.Items.Add(toolStripItem1)
     End Sub
 

@@ -25,7 +25,6 @@ Public Class frmKhoaDulieuDiemThiLopTinChi
     Dim clsDiemCore As New DiemMonHoc
     Private mouseLocation As DataGridViewCellEventArgs
     Private WithEvents toolStripItem1 As New ToolStripMenuItem()
-    Private ctxHeaderMenu As ContextMenuStrip
     ''' <summary>
     ''' Student list of the selected class. The attempt combos reuse it to rebuild DiemMonHoc
     ''' without fetching the class again.
@@ -47,13 +46,12 @@ Public Class frmKhoaDulieuDiemThiLopTinChi
         End Try
     End Sub
     Private Sub AddContextMenu()
+        Dim ctxHeaderMenu As ContextMenuStrip
 
         ' This menu item appears only on the TBC HP column header and cells.
         toolStripItem1.Text = "Công thức tính TBCHP"
 
-        If ctxHeaderMenu Is Nothing Then
-            ctxHeaderMenu = New ContextMenuStrip()
-        End If
+        ctxHeaderMenu = If(TryCast(toolStripItem1.Owner, ContextMenuStrip), New ContextMenuStrip())
 
         ' Needs the TBCMH column to exist already, so this runs at the end of FormatDataView. The
         ' menu appears only on that column's cells.

@@ -32,7 +32,6 @@ Public Class frmKhoaDulieuDiemThiTheoPhong
     Dim mdtDanhSachSinhVien As New DataTable
 
     Dim mouseLocation As DataGridViewCellEventArgs
-    Private mcmnuTBCMH As ContextMenuStrip
 
     Private WithEvents toolStripItem1 As New ToolStripMenuItem
     Dim clsDiemCore As New DiemMonHoc
@@ -509,14 +508,14 @@ Public Class frmKhoaDulieuDiemThiTheoPhong
     End Sub
 
     ''' <summary>
-    ''' The one shared menu item sits in one ContextMenuStrip, made once and given to each
-    ''' rebuilt TBCMH column.
+    ''' The one shared menu item sits in one ContextMenuStrip, made the first time and given to
+    ''' each rebuilt TBCMH column.
     ''' </summary>
     Private Sub AddContextMenu()
         toolStripItem1.Text = "Công thức tính TBCHP"
 
-        If mcmnuTBCMH Is Nothing Then mcmnuTBCMH = New ContextMenuStrip
-        Me.grdViewDiem.Columns.Item("TBCMH").ContextMenuStrip = mcmnuTBCMH
+        Dim cmnu As ContextMenuStrip = If(TryCast(toolStripItem1.Owner, ContextMenuStrip), New ContextMenuStrip)
+        Me.grdViewDiem.Columns.Item("TBCMH").ContextMenuStrip = cmnu
         Me.grdViewDiem.Columns.Item("TBCMH").ContextMenuStrip.Items.Add(toolStripItem1)
     End Sub
 

@@ -506,8 +506,8 @@ Public Class frmNhapDiemThiLop
                 .SortMode = DataGridViewColumnSortMode.NotSortable
             End With
             grdViewDiem.Columns.Add(colDu_lieu_tinh_diem)
-            ' Each rebuild creates a new ContextMenuStrip. Adding the one shared toolStripItem1
-            ' moves it from the previous strip, so the TBCMH menu holds a single item.
+            ' Each rebuild gives the new TBCMH column the strip that the one shared toolStripItem1
+            ' sits on, so the TBCMH menu holds a single item.
             AddContextMenu()
         Catch ex As Exception
             Thongbao(ex.Message, MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
@@ -1413,18 +1413,12 @@ Public Class frmNhapDiemThiLop
     Private Sub AddContextMenu()
         toolStripItem1.Text = "Công thức tính TBCHP"
 
-        Dim c As New ContextMenuStrip
+        Dim c As ContextMenuStrip = If(TryCast(toolStripItem1.Owner, ContextMenuStrip), New ContextMenuStrip)
 
         grdViewDiem.Columns("TBCMH").ContextMenuStrip = c ' Add context menu at cell location
-        ' Mono keeps the item in the old strip when it is added to the new one, so it is taken out
-        ' first; otherwise disposing the old strip disposes the item too.
-        If mnuTBCMH IsNot Nothing Then mnuTBCMH.Items.Remove(toolStripItem1)
         grdViewDiem.Columns("TBCMH").ContextMenuStrip.Items.Add(toolStripItem1)
-        If mnuTBCMH IsNot Nothing Then mnuTBCMH.Dispose()
-        mnuTBCMH = c
 
     End Sub
-    Private mnuTBCMH As ContextMenuStrip
     Dim WithEvents toolStripItem1 As New ToolStripMenuItem
     Private Don_vi_su_dung As String = ""
     Private Thang_nhap_diem As Integer = 10

@@ -546,20 +546,15 @@ Public Class frmNhapDiemThiPhongImportExcel
 
     ''' <summary>
     ''' Attaches the TBCMH context menu, so the TBCMH column must already exist. The single
-    ''' toolStripItem1 instance moves into each new strip, since a ToolStripItem has only one owner.
+    ''' toolStripItem1 instance keeps the strip it sits on (a new one the first time).
     ''' </summary>
     Private Sub AddContextMenu()
         toolStripItem1.Text = "Công thức tính TBCHP"
-        Dim oldMenu As ToolStrip = toolStripItem1.Owner
-        ' Mono keeps the item in the old strip when it is added to the new one, so it is taken out
-        ' first; otherwise disposing the old strip disposes the item too.
-        If oldMenu IsNot Nothing Then oldMenu.Items.Remove(toolStripItem1)
-        Dim contextMenu As New ContextMenuStrip
+        Dim contextMenu As ContextMenuStrip = If(TryCast(toolStripItem1.Owner, ContextMenuStrip), New ContextMenuStrip)
 
         'Thêm sự kiện hiện form chọn công thức cho cột "TBCMH"
         grdViewDiem.Columns("TBCMH").ContextMenuStrip = contextMenu
         grdViewDiem.Columns("TBCMH").ContextMenuStrip.Items.Add(toolStripItem1)
-        If oldMenu IsNot Nothing AndAlso oldMenu IsNot contextMenu Then oldMenu.Dispose()
     End Sub
 
     ''' <summary>

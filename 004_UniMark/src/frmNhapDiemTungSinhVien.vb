@@ -21,7 +21,6 @@ Public Class frmNhapDiemTungSinhVien
     Dim mLan_hoc As Integer, mLan_thi As Integer, mHoc_ky_thi As Integer
     Dim mNam_hoc As String = "", mNam_hoc_thi As String = ""
     Dim clsDiemCore As New DiemMonHoc
-    Private mContextMenuStrip As ContextMenuStrip
 
 #Region "Function"
     Public Sub Doc_tham_so_he_thong()
@@ -549,22 +548,11 @@ Public Class frmNhapDiemTungSinhVien
     Private Sub AddContextMenu()
         toolStripItem1.Text = "Công thức tính TBCHP"
 
-        ' One strip is kept for the form and attached on each rebuild, and the single
-        ' toolStripItem1 field is added to it. That way the Handles clause on toolStripItem1_Click keeps working.
-        If mContextMenuStrip Is Nothing Then
-            mContextMenuStrip = New ContextMenuStrip()
-        End If
-        grdViewDiem.Columns("TBCMH").ContextMenuStrip = mContextMenuStrip
-        If Not mContextMenuStrip.Items.Contains(toolStripItem1) Then
-            mContextMenuStrip.Items.Add(toolStripItem1)
-        End If
-    End Sub
-
-    Private Sub frmNhapDiemTungSinhVien_FormClosed(ByVal sender As Object, ByVal e As FormClosedEventArgs) Handles Me.FormClosed
-        If mContextMenuStrip IsNot Nothing Then
-            mContextMenuStrip.Dispose()
-            mContextMenuStrip = Nothing
-        End If
+        ' The strip the single toolStripItem1 field sits on (a new one the first time) is attached
+        ' on each rebuild. That way the Handles clause on toolStripItem1_Click keeps working.
+        Dim contextMenuStrip As ContextMenuStrip = If(TryCast(toolStripItem1.Owner, ContextMenuStrip), New ContextMenuStrip())
+        grdViewDiem.Columns("TBCMH").ContextMenuStrip = contextMenuStrip
+        grdViewDiem.Columns("TBCMH").ContextMenuStrip.Items.Add(toolStripItem1)
     End Sub
 
     Private Sub toolStripItem1_Click(ByVal sender As Object, ByVal args As EventArgs) Handles toolStripItem1.Click
