@@ -301,9 +301,6 @@ Public Class frmReportView
                     rptSub_Report2.DataSource.Recordset = dtRpt_sub2
                     ' As for subreport 1, this goes only into FieldReportSub2 when the main layout
                     ' has that field.
-                    If C1Report1.Fields.Contains(FieldReportSub2) Then
-                        C1Report1.Fields(FieldReportSub2).Subreport = rptSub_Report2
-                    End If
                     If Not FieldReportSub2 = "" And C1Report1.Fields.Contains(FieldReportSub2) Then
                         C1Report1.Fields(FieldReportSub2).Subreport = rptSub_Report2
                     End If
