@@ -1459,7 +1459,7 @@ Public Class frmTongHopHocKy
                     If dv.Table.Columns(i).ColumnName = "M" & CType(CType(clsDiemCore.MonHoc.ChuongTrinhDaoTaoChiTiet(b), MonHoc).ID_mon, String) & "_" & CType(clsDiemCore.MonHoc.ChuongTrinhDaoTaoChiTiet(b), ChuongTrinhDaoTaoChiTiet).So_hoc_trinh.ToString.Replace(",", "_").Replace(".", "_") Then
 
                         With dt.DefaultView
-                            .RowFilter = "M" & CType(CType(clsDiemCore.MonHoc.ChuongTrinhDaoTaoChiTiet(b), MonHoc).ID_mon, String) & "_" & CType(clsDiemCore.MonHoc.ChuongTrinhDaoTaoChiTiet(b), ChuongTrinhDaoTaoChiTiet).So_hoc_trinh.ToString.Replace(",", "_").Replace(".", "_") & "<>''"
+                            .RowFilter = dv.Table.Columns(i).ColumnName & "<>''"
                             If dt.DefaultView.Count > 0 Then
                                 so_mon_no = so_mon_no + 1
                             End If
@@ -1533,7 +1533,7 @@ Public Class frmTongHopHocKy
                     If dv.Table.Columns(i).ColumnName = "M" & CType(CType(clsDiemCore.MonHoc.ChuongTrinhDaoTaoChiTiet(b), MonHoc).ID_mon, String) & "_" & CType(clsDiemCore.MonHoc.ChuongTrinhDaoTaoChiTiet(b), ChuongTrinhDaoTaoChiTiet).So_hoc_trinh.ToString.Replace(",", "_").Replace(".", "_") Then
 
                         With dt.DefaultView
-                            .RowFilter = "M" & CType(CType(clsDiemCore.MonHoc.ChuongTrinhDaoTaoChiTiet(b), MonHoc).ID_mon, String) & "_" & CType(clsDiemCore.MonHoc.ChuongTrinhDaoTaoChiTiet(b), ChuongTrinhDaoTaoChiTiet).So_hoc_trinh.ToString.Replace(",", "_").Replace(".", "_") & "<>''"
+                            .RowFilter = dv.Table.Columns(i).ColumnName & "<>''"
                             If dt.DefaultView.Count > 0 Then
                                 so_mon_no = so_mon_no + 1
                             End If
