@@ -52,8 +52,7 @@ Public Class frmThamSoHeThong
                 ' Empty text keeps "1=1" and shows every row.
                 If cmbNhomThamso.Text <> "" Then filter &= " AND Nhom_tham_so='" & cmbNhomThamso.Text.Replace("'", "''") & "'"
                 ' The edit of the group left is ended, so its row is Modified and saved.
-                grdThamSoHeThong.EndEdit()
-                Me.BindingContext(dv).EndCurrentEdit()
+                EndGridEdit(grdThamSoHeThong)
                 dv.RowFilter = filter
             End If
         Catch ex As Exception

@@ -51,8 +51,7 @@ Public Class frmThamSoQuyChe
                 ' filter expression.
                 If Me.txtTham_so.Text <> "" Then Filter &= " AND (Ma_tham_so LIKE '%" & Me.txtTham_so.Text.Replace("'", "''") & "%' OR Ten_tham_so LIKE '%" & Me.txtTham_so.Text.Replace("'", "''") & "%')"
                 ' The edit of a row the filter may hide is ended, so its row is Modified and saved.
-                Me.grdThamSoQC.EndEdit()
-                Me.BindingContext(oData).EndCurrentEdit()
+                mdlCommon.EndGridEdit(Me.grdThamSoQC)
                 oData.RowFilter = Filter
             End If
         Catch ex As Exception

@@ -34,10 +34,7 @@ Module mdlCommon
         End With
         ' Mono: a toolbar click commits neither the current cell's edit nor the row its list manager keeps in edit; commit both first.
         For Each bar As ToolStrip In myDataGridView.FindForm().Controls.OfType(Of ToolStrip)()
-            AddHandler bar.ItemClicked, Sub()
-                                            myDataGridView.EndEdit()
-                                            If myDataGridView.DataSource IsNot Nothing Then myDataGridView.BindingContext(myDataGridView.DataSource, myDataGridView.DataMember).EndCurrentEdit()
-                                        End Sub
+            AddHandler bar.ItemClicked, Sub() EndGridEdit(myDataGridView)
         Next
         ' Mono draws and toggles a tick box from its value only when that is a Boolean: a 0/1 tick (0 AS Chon) is given
         ' to it as the Boolean it stands for while it is edited and painted. Joined once per grid.
@@ -47,6 +44,11 @@ Module mdlCommon
         AddHandler myDataGridView.CellEndEdit, AddressOf TickEndEdit
         RemoveHandler myDataGridView.CellPainting, AddressOf TickPainting
         AddHandler myDataGridView.CellPainting, AddressOf TickPainting
+    End Sub
+    ''' <summary>Commits the grid's current cell edit and the row its list manager keeps in edit.</summary>
+    Public Sub EndGridEdit(ByVal grd As DataGridView)
+        grd.EndEdit()
+        If grd.DataSource IsNot Nothing Then grd.BindingContext(grd.DataSource, grd.DataMember).EndCurrentEdit()
     End Sub
     Private Function TickCell(ByVal grd As DataGridView, ByVal col As Integer, ByVal row As Integer) As DataGridViewCheckBoxCell
         If col < 0 OrElse row < 0 OrElse row >= grd.RowCount Then Return Nothing
