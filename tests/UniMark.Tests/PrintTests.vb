@@ -3,7 +3,7 @@ Imports UniMark
 ''' <summary>Diplomas (frmXetTotNghiep), certificates (frmInChungChiSinhVien) and term summaries (frmTongHopHocKy) printed through frmReportView with the layouts stored for them.</summary>
 Public Class PrintTests
     ''' <summary>Runs a print on the UI thread and returns what the preview was given: {report name, its rows, its first title, the messages}.</summary>
-    Private Shared Function In_ra(ByVal print As Action) As Object()
+    Friend Shared Function In_ra(ByVal print As Action) As Object()
         Return Ui.Run(Function()
                           Dim ten As String = "", tieu_de As String = ""
                           Dim rows As DataView = Nothing
@@ -160,24 +160,13 @@ Public Class PrintTests
         For Each sv As Integer In d.ID_sv
             d.Nhap_diem(d.ID_mon(0), sv, 8, 8, 8)
         Next
-        Dim kq() As String = Ui.Run(Function()
-                                        Dim ten As String = ""
-                                        Using dc As New DialogCloser()
-                                            dc.OnForm = Function(x As Form)
-                                                            Dim rv As frmReportView = TryCast(x, frmReportView)
-                                                            If rv Is Nothing Then Return False
-                                                            ten = rv.mReportName
-                                                            rv.Close()
-                                                            Return True
-                                                        End Function
-                                            Dim f As New frmTongHopHocKy
-                                            f.Show()
-                                            f.AutoTest(d.ID_he, d.ID_khoa, d.Khoa_hoc, d.dsID_lop, 1, d.Nam_hoc, 1)
-                                            f.cmdBangDiemKiemTraTo1.PerformClick()
-                                            f.Close()
-                                            Return {ten, String.Join("; ", dc.Messages)}
-                                        End Using
-                                    End Function)
-        Assert.True(kq(0) <> "", kq(1))
+        Dim kq() As Object = In_ra(Sub()
+                                       Dim f As New frmTongHopHocKy
+                                       f.Show()
+                                       f.AutoTest(d.ID_he, d.ID_khoa, d.Khoa_hoc, d.dsID_lop, 1, d.Nam_hoc, 1)
+                                       f.cmdBangDiemKiemTraTo1.PerformClick()
+                                       f.Close()
+                                   End Sub)
+        Assert.True(CStr(kq(0)) <> "", CStr(kq(3)))
     End Sub
 End Class

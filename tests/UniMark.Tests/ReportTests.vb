@@ -131,27 +131,16 @@ Public Class ReportTests
         Dim d As New MarkData("TKY", 2, 3)
         d.Nhap_diem(d.ID_mon(0), d.ID_sv(0), 9, 9, 9)
         Call New GarviLin.MarkCore.Business.DiemTongHop(d.ID_he, "admin").TongHopDiemHocKy(1, d.Nam_hoc, d.Lop(), True)
-        Dim r() As String = Ui.Run(Function()
-                                       Dim tieu_de As String = ""
-                                       Using dc As New DialogCloser()
-                                           dc.OnForm = Function(x As Form)
-                                                           Dim rv As frmReportView = TryCast(x, frmReportView)
-                                                           If rv Is Nothing Then Return False
-                                                           If rv.C1Report1.Fields.Contains("Tieu_de1") Then tieu_de = rv.C1Report1.Fields("Tieu_de1").Text
-                                                           rv.Close()
-                                                           Return True
-                                                       End Function
-                                           ' Opened for term 2; the user picks term 1, counts, then prints.
-                                           Dim f As New frmThongKeXepLoaiHocTapTheoLop
-                                           f.ShowDialog(d.ID_he, 2, d.Nam_hoc, 1)
-                                           StandingTests.Chon(f.HeKhoaKhoaLop1, d)
-                                           f.cmbHoc_ky.SelectedIndex = 0
-                                           f.cmdThongKe.PerformClick()
-                                           f.cmdPrintMau1.PerformClick()
-                                           f.Close()
-                                           Return {tieu_de, String.Join("; ", dc.Messages)}
-                                       End Using
-                                   End Function)
-        Assert.True(r(0) = "THỐNG KÊ XẾP LOẠI HỌC TẬP HỌC KỲ 1 NĂM HỌC " & d.Nam_hoc, r(0) & " | " & r(1))
+        Dim r() As Object = PrintTests.In_ra(Sub()
+                                                 ' Opened for term 2; the user picks term 1, counts, then prints.
+                                                 Dim f As New frmThongKeXepLoaiHocTapTheoLop
+                                                 f.ShowDialog(d.ID_he, 2, d.Nam_hoc, 1)
+                                                 StandingTests.Chon(f.HeKhoaKhoaLop1, d)
+                                                 f.cmbHoc_ky.SelectedIndex = 0
+                                                 f.cmdThongKe.PerformClick()
+                                                 f.cmdPrintMau1.PerformClick()
+                                                 f.Close()
+                                             End Sub)
+        Assert.True(CStr(r(2)) = "THỐNG KÊ XẾP LOẠI HỌC TẬP HỌC KỲ 1 NĂM HỌC " & d.Nam_hoc, CStr(r(2)) & " | " & CStr(r(3)))
     End Sub
 End Class
