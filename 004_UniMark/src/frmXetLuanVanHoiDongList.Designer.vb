@@ -141,6 +141,7 @@ Partial Class frmXetLuanVanHoiDongList
         Me.SoQD_hoi_dong.DataPropertyName = "SoQD_hoi_dong"
         resources.ApplyResources(Me.SoQD_hoi_dong, "SoQD_hoi_dong")
         Me.SoQD_hoi_dong.Name = "SoQD_hoi_dong"
+        Me.SoQD_hoi_dong.ReadOnly = True
         '
         'NgayQD_hoi_dong
         '
