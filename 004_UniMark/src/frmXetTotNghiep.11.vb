@@ -194,6 +194,8 @@ Partial Public Class frmXetTotNghiep
             End If
         Catch ex As System.Exception
             Thongbao(ex.Message, MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
+        Finally
+            Me.Cursor = Cursors.Default
         End Try
 
     End Sub
