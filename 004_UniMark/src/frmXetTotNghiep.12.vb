@@ -148,7 +148,7 @@ Partial Public Class frmXetTotNghiep
         dr("Ngay_ky") = dtpNgay_ky.Value
         dr("Noi_ky") = txtNoi_ky.Text
         ' Joins place and date, for example "Place, 3 June 2021".
-        dr("Noi_ky_en") = txtNoi_ky_en.Text + ", " + dtpNgay_ky.Value.Day.ToString + " " + System.Globalization.CultureInfo.CurrentCulture.DateTimeFormat.MonthNames(dtpNgay_ky.Value.Month - 1).ToString() + " " + dtpNgay_ky.Value.Year.ToString()
+        dr("Noi_ky_en") = txtNoi_ky_en.Text + ", " + dtpNgay_ky.Value.Day.ToString + " " + System.Globalization.CultureInfo.InvariantCulture.DateTimeFormat.MonthNames(dtpNgay_ky.Value.Month - 1).ToString() + " " + dtpNgay_ky.Value.Year.ToString()
 
         dr_moi = dtbTotNghiep.NewRow
         dr_moi.ItemArray = dr.ItemArray
