@@ -101,12 +101,12 @@ Partial Public Class frmXetTotNghiep
                 ' An empty view does nothing and shows no message. A grid with no DataSource
                 ' throws here, and the Catch reports it.
                 If dt.Count > 0 Then
-                    ' The log entry is written before the numbering call, so it stays recorded
-                    ' even if that call throws.
-                    SaveLog(LoaiSuKien.Sua, strNoi_dung)
+                    ' The log entry is written after the numbering call, so nothing is recorded
+                    ' if that call throws.
                     ' Only txtTu_so is checked above. An empty or non-numeric txtSo_ky_tu throws
-                    ' here, and the Catch shows the error after the log has already been written.
+                    ' here, and the Catch shows the error before any log is written.
                     clsDSXetTN.UpdateSoHieuVanBang_DanhSachTotNghiep(dt, CType(txtTu_so.Text, Integer), txtDau_so_bang.Text, txtDuoi_so_bang.Text, CType(txtSo_ky_tu.Text, Integer), txtSo_quyet_dinh.Text, dtpNgay_quyet_dinh.Value, gNganh_xet_tot_nghiep)
+                    SaveLog(LoaiSuKien.Sua, strNoi_dung)
                     Thongbao("Đã cập nhật số văn bằng thành công !", MsgBoxStyle.Information, "Thông báo")
 
                 End If
@@ -233,6 +233,7 @@ Partial Public Class frmXetTotNghiep
                     ' empty view gives the "nothing edited" message.
                     If dt(i).Row.RowState = DataRowState.Modified Then
                         DSTN_BLL.Update_ThongTin_CapPhatVanBang_SoVaoSo_BanSao(dt(i)("ID_sv"), dt(i)("So_hieu_bang_ban_sao").ToString, dt(i)("So_vao_so_ban_sao").ToString, gNganh_xet_tot_nghiep)
+                        dt(i).Row.AcceptChanges()
                         i_count += 1
                     End If
                 Next
@@ -257,6 +258,7 @@ Partial Public Class frmXetTotNghiep
                         If Not CBool(dt(i)("Locked")) Then
                             DSTN_BLL.Update_ThongTin_CapPhatVanBang_SoHieuBang(dt(i)("ID_sv"), dt(i)("So_hieu_bang").ToString, dt(i)("So_quyet_dinh").ToString, dt(i)("Ngay_quyet_dinh").ToString, gNganh_xet_tot_nghiep, dt(i)("So_vao_so").ToString)
                             strNoi_dung += dt(i)("Ma_sv").ToString + "; "
+                            dt(i).Row.AcceptChanges()
                             i_count += 1
                         End If
                     End If
