@@ -446,12 +446,12 @@ Partial Public Class frmXetTotNghiep
                     dt(i)("Xep_loai_rl") = dt(i)("Xep_loai").ToString
                 Next
                 If dt.Count > 0 Then
-                    Dim dt1 As DataTable = dt.Table.Copy
+                    Dim dt1 As DataTable = dt.ToTable
                     dt1.DefaultView.RowFilter = "Ma_xep_loai='XS'"
                     If dt1.DefaultView.Count > 0 Then
                         N_XS = dt1.DefaultView.Count 'So luong xuat sac
-                        ' Percentages divide by all rows of the copied table, while the totals go
-                        ' into the last row of the filtered view.
+                        ' Percentages divide by the rows the list shows, and the totals go into
+                        ' its last row.
                         Tong_xep_loai_xs = dt1.DefaultView.Count / dt1.Rows.Count * 100
                     End If
                     dt1.DefaultView.RowFilter = "Ma_xep_loai='GI' "
@@ -479,6 +479,9 @@ Partial Public Class frmXetTotNghiep
                     End If
 
                 End If
+                For Each Ten_cot As String In New String() {"Xuat_sac", "PTXs", "Gioi", "PTGioi", "Kha", "PTKha", "Trung_binh_kha", "PTTBK", "Trung_binh", "PTTB"}
+                    If dt.Table.Columns.Contains(Ten_cot) Then dt.Table.Columns.Remove(Ten_cot)
+                Next
                 ' Under regulation 43, 91 or 81 no Trung_binh_kha column is added and the TBK
                 ' count is not written. PTTBK is added but left empty.
                 If clsDiemCore.QuyChe.Quy_che = 43 Or clsDiemCore.QuyChe.Quy_che = 91 Or clsDiemCore.QuyChe.Quy_che = 81 Then
@@ -507,9 +510,8 @@ Partial Public Class frmXetTotNghiep
                     End If
                 Else
                     ' The totals columns are added, and the last row filled, only when Xuat_sac is
-                    ' absent. These columns are never removed here, so later prints on the same
-                    ' table keep the counts from the first print even if data or selections
-                    ' changed.
+                    ' absent. These columns are removed above before each print, so every print
+                    ' writes the current counts.
                     If Not dt.Table.Columns.Contains("Xuat_sac") Then
                         dt.Table.Columns.Add("Xuat_sac")
                         dt.Table.Columns.Add("PTXs")
