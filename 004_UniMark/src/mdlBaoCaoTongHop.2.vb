@@ -28,20 +28,20 @@ Partial Module mdlBaoCaoTongHop
             Dim FieldName_Ngay As String = "M" & clsCTDT_CT.ID_mon.ToString & "_" & clsCTDT_CT.So_hoc_trinh.ToString
             If dtDiemTH.Columns.Contains(FieldName_Ngay) Then
                 SoCot += 1
-            End If
-            If dtDiemTH.Columns.Contains(FieldName_Ngay & "_thi") Then
-                SoCot += 1
-            End If
-            If dtDiemTH.Columns.Contains(FieldName_Ngay & "_thi_TH") Then
-                SoCot += 1
-            End If
-            For k As Integer = 0 To clsDiem.ThanhPhanDiem.Count - 1
-                If clsDiem.ThanhPhanDiem.ThanhPhanDiem(k).Checked Then
-                    If dtDiemTH.Columns.Contains(FieldName_Ngay & "_" & clsDiem.ThanhPhanDiem.ThanhPhanDiem(k).ID_thanh_phan.ToString) Then
-                        SoCot += 1
-                    End If
+                If dtDiemTH.Columns.Contains(FieldName_Ngay & "_thi") Then
+                    SoCot += 1
                 End If
-            Next
+                If dtDiemTH.Columns.Contains(FieldName_Ngay & "_thi_TH") Then
+                    SoCot += 1
+                End If
+                For k As Integer = 0 To clsDiem.ThanhPhanDiem.Count - 1
+                    If clsDiem.ThanhPhanDiem.ThanhPhanDiem(k).Checked Then
+                        If dtDiemTH.Columns.Contains(FieldName_Ngay & "_" & clsDiem.ThanhPhanDiem.ThanhPhanDiem(k).ID_thanh_phan.ToString) Then
+                            SoCot += 1
+                        End If
+                    End If
+                Next
+            End If
             clsCTDT_CT = Nothing
         Next
 
@@ -202,7 +202,7 @@ Partial Module mdlBaoCaoTongHop
 
                     ' Subject name spans all of this subject's columns, from the top of the page
                     ' header down to the component row.
-                    f = s1.Fields.Add("2M" & ID_mon.ToString, Ten_mon, Do_rong_int, 0, Rong_O, top)
+                    f = s1.Fields.Add("2M" & ID_mon.ToString, If(Hien_thi_ten_hp, Ten_mon, clsCTDT_CT.Ky_hieu), Do_rong_int, 0, Rong_O, top)
                     f.Align = FieldAlignEnum.RightMiddle
                     f.Font.Name = "Times New Roman"
                     f.Font.Size = 7
@@ -225,7 +225,7 @@ Partial Module mdlBaoCaoTongHop
 
                     ' Credits sit at the bottom of the header: with defaults, y = 2100 - 450 =
                     ' 1650 and height 450, ending at 2100.
-                    f = s1.Fields.Add("3M" & ID_mon.ToString, So_hoc_trinh, Do_rong_int, Rong_cot_ngay - Do_assign_KNang_DDuc, Rong_O, Cao_o_so_hoc_trinh)
+                    f = s1.Fields.Add("3M" & ID_mon.ToString, So_hoc_trinh, Do_rong_int, Rong_cot_ngay - Cao_o_so_hoc_trinh, Rong_O, Cao_o_so_hoc_trinh)
                     f.Align = FieldAlignEnum.RightMiddle
                     f.Font.Name = "Times New Roman"
                     f.Font.Size = 7
