@@ -42,7 +42,7 @@ Partial Module mdlBaoCaoTongHop
             Next
             c = Nothing
         Next
-        If clsDiem.MonHoc.Count > 0 Then
+        If clsDiem.MonHoc.Count > 0 And iSTT > 0 Then
             Dim objField As C1.C1Report.Field
             Dim dblRow_Height_Total As Double
             Dim dblRow_Height_T3 As Double
@@ -217,7 +217,7 @@ Partial Module mdlBaoCaoTongHop
 
                     ' The credits cell on the bottom row spans the same width as the name cell
                     ' above.
-                    objField = objsec.Fields.Add("3M" & idmon.ToString, SoHocTrinh, iLeftsession, dblRow_Height_Total - dblRow_Height_T2, WidthTMP, dblRow_Height_T3)
+                    objField = objsec.Fields.Add("3M" & idmon.ToString, SoHocTrinh, iLeftsession, dblRow_Height_Total - dblRow_Height_T3, WidthTMP, dblRow_Height_T3)
                     objField.Align = C1.C1Report.FieldAlignEnum.CenterCenter
                     objField.Font.Name = "Times New Roman"
                     objField.Font.Size = 7
