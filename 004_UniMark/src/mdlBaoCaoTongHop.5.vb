@@ -193,9 +193,9 @@ Partial Module mdlBaoCaoTongHop
                         With .Sections(C1.C1Report.SectionTypeEnum.Detail)
                             leftTemp = leftLan1
                             If Don_vi_su_dung = "ZALRELIO" Then
-                                ' The extra first cell binds the same base column as the next
-                                ' cell, under the TBCHP1 header.
-                                row = .Fields.Add("1M", ky_hieu_mon, leftTemp, 0, leftChangeWidth, 340)
+                                ' The extra first cell binds the first-attempt column "Lan1",
+                                ' under the TBCHP1 header.
+                                row = .Fields.Add("1M", ky_hieu_mon & "Lan1", leftTemp, 0, leftChangeWidth, 340)
                                 row.Calculated = True
                                 row.Align = C1.C1Report.FieldAlignEnum.CenterCenter
                                 If c1r.Fields.Contains("Ma_sv") Then
