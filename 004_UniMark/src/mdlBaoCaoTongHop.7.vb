@@ -145,8 +145,8 @@ Partial Module mdlBaoCaoTongHop
                         f1.LineWidth = 20
                         f1.BorderStyle = C1.C1Report.BorderStyleEnum.Solid
                         f1.BorderColor = Color.Black
-                        le_trai_nhom = le_trai_nhom + pre_nhom_gia_tri
-                        pre_nhom_gt = do_rong_tp
+                        le_trai_nhom = le_trai_nhom + pre_nhom_gt
+                        pre_nhom_gt = 0
                     End If
                     ' The last row has no next row to trigger a change, so the final group's
                     ' heading is drawn here. This test follows the change test, so when the last
@@ -156,6 +156,8 @@ Partial Module mdlBaoCaoTongHop
                         If .Fields.Contains("Ten_nhom" & pre_nhom.ToString) Then
                             pre_ten_nhom = .Fields("Ten_nhom" & pre_nhom.ToString).Text
                         End If
+                        ' The last row's own width is not yet counted in pre_nhom_gt.
+                        pre_nhom_gt = pre_nhom_gt + do_rong_tp
                         f1 = .Fields.Add("NhanNhom" & pre_nhom.ToString, pre_ten_nhom, le_trai_nhom, 0, pre_nhom_gt, top_nhom)
                         f1.Align = C1.C1Report.FieldAlignEnum.CenterMiddle
                         f1.Font.Name = "Times New Roman"
@@ -274,6 +276,22 @@ Partial Module mdlBaoCaoTongHop
                         f1.BorderColor = Color.Black
                         le_trai_nhom = le_trai_nhom + pre_nhom_gia_tri
                         pre_nhom_gt = do_rong_tp
+                        If iTP = dtTP.Rows.Count - 1 Then
+                            pre_nhom = dtTP.Rows(iTP).Item("Nhom_thanh_phan")
+                            If .Fields.Contains("Ten_nhom" & pre_nhom.ToString) Then
+                                pre_ten_nhom = .Fields("Ten_nhom" & pre_nhom.ToString).Text
+                            End If
+                            f1 = .Fields.Add("NhanNhom" & pre_nhom.ToString, pre_ten_nhom, le_trai_nhom, 0, pre_nhom_gt, top_nhom)
+                            f1.Align = C1.C1Report.FieldAlignEnum.CenterMiddle
+                            f1.Font.Name = "Times New Roman"
+                            f1.Font.Size = 11
+                            f1.Font.Bold = True
+                            f1 = .Fields.Add("DuongNhom" & pre_nhom.ToString, "", le_trai_nhom + pre_nhom_gt, 0, 20, top_nhom)
+                            f1.LineSlant = C1.C1Report.LineSlantEnum.BackSlant
+                            f1.LineWidth = 20
+                            f1.BorderStyle = C1.C1Report.BorderStyleEnum.Solid
+                            f1.BorderColor = Color.Black
+                        End If
                     Else
                         ' This row is still in the same group, and its width has not been added to
                         ' pre_nhom_gt yet. The final heading and its closing line therefore add
