@@ -248,8 +248,9 @@ Module mdlCommon
         ' FieldGroup must be numeric text, such as one of the codes in gFieldGroup_List.
         clsSearch.AddFieldShow(CInt(FieldGroup), gobjUser.UserID, gID_ph, gTruong_he_thong, gobjUser.UserID)
         SetUpDataGridView(grdView)
+        Dim blnChon As Boolean = grdView.Columns.Contains("Chon")
         grdView.Columns.Clear()
-        If (grdView.Columns.Contains("Chon")) Then
+        If (blnChon) Then
             Dim clnChon As New DataGridViewCheckBoxColumn()
             With clnChon
                 .Name = "Chon"
@@ -483,7 +484,7 @@ Module mdlCommon
                 .DisplayMember = "GetText"
                 .ValueMember = "GetValue"
                 If gNam_hoc <> "" Then
-                    .SelectedValue = gNam_hoc
+                    .SelectedValue = CInt(Val(Left(gNam_hoc, 4)))
                 Else
                     ' From September the school year starting this year is chosen, otherwise the
                     ' one that started last year; in March 2025 the value is 2024, shown as
@@ -956,6 +957,7 @@ Module mdlCommon
         Try
             Dim Notification As PushNotification = New PushNotification()
             Notification.postDataSendLogNguoidung(log)
+            Return True
         Catch ex As Exception
             Throw ex
 
