@@ -102,7 +102,7 @@ Partial Class BangDieuKhien2_2
         '
         'Ngay_huong_luong_moi
         '
-        Me.Ngay_huong_luong_moi.DataPropertyName = "Ngay_huong_luong_moi"
+        Me.Ngay_huong_luong_moi.DataPropertyName = "Ngay_xet_luong_lan_sau"
         DataGridViewCellStyle6.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleCenter
         Me.Ngay_huong_luong_moi.DefaultCellStyle = DataGridViewCellStyle6
         Me.Ngay_huong_luong_moi.HeaderText = "Ngày lên lương"

@@ -24,17 +24,17 @@ Public Class BangDieuKhien2_2
             Dim i As Integer
             For i = dt.Rows.Count - 1 To 0 Step -1
                 Dim trongngay As Date = ngay_hien_tai.AddDays(sots)
-                If trongngay < dt.Rows(i).Item("Ngay_xet_luong_lan_sau") Then
+                If IsDBNull(dt.Rows(i).Item("Ngay_xet_luong_lan_sau")) OrElse trongngay < dt.Rows(i).Item("Ngay_xet_luong_lan_sau") Then
                     dt.Rows(i).Delete()
                 End If
             Next
-            Dim dataSource As DataTable = objXetLenLuong.Load_XetLenLuong_List(gobjUser.ID_phong_ban_access_list)
+            Dim dataSource As DataTable = dt
             dataSource.AcceptChanges()
-            dataSource.DefaultView.Sort = "Ngay_huong_luong_moi"
+            dataSource.DefaultView.Sort = "Ngay_xet_luong_lan_sau"
             ' Binding the DefaultView rather than the table keeps the sort set just above.
             grdViewDanhSachCanBo.DataSource = dataSource.DefaultView
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation)
         End Try
     End Sub
 
