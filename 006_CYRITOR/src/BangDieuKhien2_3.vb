@@ -78,9 +78,9 @@ Public Class BangDieuKhien2_3
                     ' Expected retirement is the first day of the month after the age is reached;
                     ' a December date rolls to January of the next year.
                     If ngaynghihuudukien.Month = 12 Then
-                        dtDanhSachCanBo.Rows(i).Item("Ngay_nghi_huu_du_kien") = CDate("01/01/" & (ngaynghihuudukien.Year + 1)).Date
+                        dtDanhSachCanBo.Rows(i).Item("Ngay_nghi_huu_du_kien") = New Date(ngaynghihuudukien.Year + 1, 1, 1)
                     Else
-                        dtDanhSachCanBo.Rows(i).Item("Ngay_nghi_huu_du_kien") = CDate("01/" & (ngaynghihuudukien.Month + 1) & "/" & ngaynghihuudukien.Year).Date
+                        dtDanhSachCanBo.Rows(i).Item("Ngay_nghi_huu_du_kien") = New Date(ngaynghihuudukien.Year, ngaynghihuudukien.Month + 1, 1)
                     End If
                 End If
 
@@ -131,7 +131,7 @@ Public Class BangDieuKhien2_3
 
             GroupBox1.Focus()
         Catch ex As Exception
-
+            System.Windows.Forms.MessageBox.Show(ex.Message)
         End Try
     End Sub
 #End Region
