@@ -34,10 +34,12 @@ Public Class Connect_data
                     ' ServerIP wins when present; HostName is used only when ServerIP is empty.
                     ' Port goes through CInt, so a blank or non-numeric value throws.
                     If sServerIP <> "" Then
-                        If clsClient.ConnectIP(sServerIP, CInt(sPort)) Then
+                        If Not clsClient.ConnectIP(sServerIP, CInt(sPort)) Then
+                            Return False
                         End If
                     Else
-                        If clsClient.ConnectHostName(sHostname, CInt(sPort)) Then
+                        If Not clsClient.ConnectHostName(sHostname, CInt(sPort)) Then
+                            Return False
                         End If
                     End If
                     ' User name and password come from the client service, so the settings file
