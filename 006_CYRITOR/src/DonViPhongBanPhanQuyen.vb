@@ -82,12 +82,11 @@ Public Class DonViPhongBanPhanQuyen
             If e.Node.Checked = False Then
                 UnCheckNode_deleted(e.Node.Tag)
             Else
-                CheckNode_Added(e.Node.Tag)
-                If e.Node.Parent IsNot Nothing Then
+                CheckNode_Added(Split(e.Node.Tag, ",")(0))
+                If e.Node.Parent IsNot Nothing AndAlso e.Node.Parent.Parent IsNot Nothing Then
                     arr = Split(e.Node.Parent.Tag, ",")
-                    ' Second-to-last entry of the parent's Tag, e.g. "5,8,9" gives "8". With a
-                    ' single entry the index is -1 and throws.
-                    CheckNode_Added(arr(arr.Length - 2))
+                    ' First entry of the parent's Tag, its own ID, e.g. "5,8,9" gives "5".
+                    CheckNode_Added(arr(0))
                 End If
             End If
         End If
@@ -124,7 +123,7 @@ Public Class DonViPhongBanPhanQuyen
             dsTen_phong_ban = ""
             If arrRows.Length > 0 Then
                 For Each row As DataRow In arrRows
-                    If dsID_phong_ban.Contains("," & ParentField.ToString & ",") = False Then
+                    If ("," & dsID_phong_ban).Contains("," & ParentValue.ToString & ",") = False Then
                         If ParentValue > 0 Then
                             dsID_phong_ban = dsID_phong_ban & ParentValue.ToString & ","
                         End If
@@ -202,7 +201,7 @@ Public Class DonViPhongBanPhanQuyen
             If blnCheck Then
                 ' Cho true thì nó check tất cả các child con ở dưới
                 Do While ((Child Is Node.LastNode) Or (Not Child Is Node.LastNode)) And Child IsNot Nothing
-                    CheckNode_Added(Child.Tag)
+                    CheckNode_Added(Split(Child.Tag, ",")(0))
                     Child.Checked = True ' dúng ra nó phải là check=true
                     'Đệ quy vòng thứ 2 được chon
                     CheckChild(Child, blnCheck)
@@ -273,10 +272,10 @@ Public Class DonViPhongBanPhanQuyen
         If mdtDonViDaChon.Rows.Count <= 0 Then
             Exit Sub
         End If
-        ' Matches the whole string, so a Tag holding several IDs matches no row; removes at most
-        ' the first match.
+        ' Matches the first ID of the string, so a Tag holding several IDs matches its own ID;
+        ' removes at most the first match.
         For index As Integer = 0 To mdtDonViDaChon.Rows.Count - 1
-            If mdtDonViDaChon.Rows(index)("ID_phong_ban").ToString() = ID_phong_ban Then
+            If mdtDonViDaChon.Rows(index)("ID_phong_ban").ToString() = Split(ID_phong_ban, ",")(0) Then
                 mdtDonViDaChon.Rows(index).Delete()
                 Exit For
             End If
@@ -286,8 +285,10 @@ Public Class DonViPhongBanPhanQuyen
         mdtDonViDaChon.AcceptChanges()
     End Sub
     Private Sub CheckNode_Added(ByVal ID_phong_ban As Integer)
-        ' Appends without looking for an existing row, so checking an ID already listed adds it
-        ' again.
+        ' Appends only when no row holds the ID yet, so each ID is listed once.
+        If mdtDonViDaChon.Select("ID_phong_ban=" & ID_phong_ban).Length > 0 Then
+            Exit Sub
+        End If
         Dim objectNewRow As DataRow = mdtDonViDaChon.NewRow()
         With objectNewRow
             .Item("ID_phong_ban") = ID_phong_ban
