@@ -32,6 +32,7 @@ Public Class LichSuBanThan
 
     Private Sub cmdSave_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdSave.Click
         Try
+            If CheckInputData() = False Then Exit Sub
             Dim objHoSoChinhTri As New HoSoChinhTri
             Dim HoSoChinhTri_BLL As New HoSoChinhTri_BLL
             objHoSoChinhTri.ID_can_bo = mID_can_bo
