@@ -14,6 +14,7 @@ Public Class LichSuBanThanNew
         Try
             ' Kept so that a save and the reload after it use the same employee.
             mID_can_bo = ID_can_bo
+            mID_lich_su_ban_than = 0
             Dim o_LichSuBanThan As New LichSuBanThan_BLL()
             Dim dt As DataTable = o_LichSuBanThan.Load_LichSuBanThan_List(mID_can_bo)
             SetUpDataGridView(grdViewLichSuBanThan)
