@@ -88,9 +88,9 @@ Partial Public Class LuongVaPhuCap
             SetErrPro(cmbLoai_phu_cap, ErrorProvider1, "Bạn hãy nhập loại phụ cấp !", ErrorIconAlignment.MiddleLeft)
             If Control Is Nothing Then Control = cmbLoai_phu_cap
         End If
-        ' Empty text fails, and so does non-empty trimmed text that is not a number. Text made
-        ' only of spaces passes this test, because it is not "" and trims to "".
-        If txtTien_phu_cap.Text = "" Or (txtTien_phu_cap.Text.Trim <> "" AndAlso Not IsNumeric(txtTien_phu_cap.Text.Trim)) Then
+        ' Empty text fails, and so does text made only of spaces or trimmed text that is not a
+        ' number.
+        If txtTien_phu_cap.Text.Trim = "" OrElse Not IsNumeric(txtTien_phu_cap.Text.Trim) Then
             SetErrPro(txtTien_phu_cap, ErrorProvider1, "Bạn phải nhập số tiền phụ cấp hoặc bạn đã nhập sai!", ErrorIconAlignment.MiddleLeft)
             If Control Is Nothing Then Control = txtTien_phu_cap
         End If
