@@ -48,7 +48,7 @@ Partial Public Class LuongVaPhuCap
 
             Dim SoTienLuong As Double = 0
             If txtTien_luong.Text <> "" Then
-                SoTienLuong = CDbl(txtLuong_co_ban.Text)
+                SoTienLuong = CDbl(txtTien_luong.Text)
             End If
 
             ' Both the coefficient and the percent must be positive numbers. Otherwise the
