@@ -8,6 +8,7 @@ Public Class NhanSuHienThiNhanh
     End Sub
     Private Sub Load_Anh(ByVal ID_can_bo As Integer)
         Try
+            Dim oldImage As Image = picAnh.Image
             Dim objReport As New Reports
             Dim objContentType As String = ""
             Dim objObject As Byte() = Nothing
@@ -24,6 +25,7 @@ Public Class NhanSuHienThiNhanh
             Else
                 picAnh.Image = My.Resources.user_blue_big
             End If
+            If oldImage IsNot Nothing Then oldImage.Dispose()
 
         Catch ex As Exception
             Thongbao(ex.Message, MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
@@ -101,8 +103,10 @@ Public Class NhanSuHienThiNhanh
                 ' The file is stored before it is shown. If storing throws, the old picture stays.
                 objReport.StoreFile_HoSoAnh(dlgOpenFile.FileName, mID_can_bo, gobjUser.UserName)
                 With picAnh
-                    .Image = Image.FromFile(dlgOpenFile.FileName)
+                    Dim oldImage As Image = .Image
+                    .Image = Image.FromStream(New System.IO.MemoryStream(System.IO.File.ReadAllBytes(dlgOpenFile.FileName)))
                     .SizeMode = PictureBoxSizeMode.StretchImage
+                    If oldImage IsNot Nothing Then oldImage.Dispose()
                 End With
             End If
         Catch ex As Exception
