@@ -342,10 +342,9 @@ Public Class QuaTrinhChucVu
                         End If
 
                     ElseIf Edit Then
-                        ' Uniqueness of the decision number and the single active main position
-                        ' are checked only when the decision number differs from the row's loaded
-                        ' one. With the number unchanged, the update goes through without either
-                        ' check.
+                        ' Uniqueness of the decision number is checked only when the decision
+                        ' number differs from the row's loaded one. The single active main
+                        ' position is checked in both cases.
                         If objBoNhiemChucVu.So_quyet_dinh_bo_nhiem <> "" And mSo_quyet_dinh_bo_nhiem <> objBoNhiemChucVu.So_quyet_dinh_bo_nhiem Then
                             If obj.CheckExist_hrBoNhiemChucVu(objBoNhiemChucVu.So_quyet_dinh_bo_nhiem, objBoNhiemChucVu.ID_can_bo) = False Then
                                 objBoNhiemChucVu.ID_bo_nhiem_chuc_vu = mID_bo_nhiem_chuc_vu
@@ -368,8 +367,13 @@ Public Class QuaTrinhChucVu
                             End If
                         Else
                             objBoNhiemChucVu.ID_bo_nhiem_chuc_vu = mID_bo_nhiem_chuc_vu
-                            obj.Update_BoNhiemChucVu(objBoNhiemChucVu, mID_bo_nhiem_chuc_vu)
-                            Thongbao("Bạn đã chỉnh sửa thành công!", MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
+                            If (objBoNhiemChucVu.Trang_thai_hieu_luc = True And objBoNhiemChucVu.Kiem_nhiem = False) AndAlso obj.CheckExist_BoNhiemChucVu_HieuLuc(objBoNhiemChucVu.ID_can_bo, mID_bo_nhiem_chuc_vu) Then
+                                'Đã có chức vụ đang còn hiệu lực
+                                Thongbao("Đã tồn tại chức vụ chính đang còn hiệu lực bạn không thể sửa thông tin!", MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
+                            Else
+                                obj.Update_BoNhiemChucVu(objBoNhiemChucVu, mID_bo_nhiem_chuc_vu)
+                                Thongbao("Bạn đã chỉnh sửa thành công!", MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
+                            End If
                         End If
 
                     End If

@@ -30,7 +30,7 @@ Namespace GarviLin.BLL.Business
         End Function
 
         Public Function CheckExist_BoNhiemChucVu_HieuLuc(ByVal ID_can_bo As Integer, ByVal ID_bo_nhiem_chuc_vu As Integer) As Boolean
-            Return UDB.SelectTable("SELECT 1 FROM hrBoNhiemChucVu WHERE ID_can_bo = @ID_can_bo AND Trang_thai_hieu_luc = 1 AND ID_bo_nhiem_chuc_vu <> @ID_bo_nhiem_chuc_vu", hrPar("@ID_can_bo", ID_can_bo), hrPar("@ID_bo_nhiem_chuc_vu", ID_bo_nhiem_chuc_vu)).Rows.Count > 0
+            Return UDB.SelectTable("SELECT 1 FROM hrBoNhiemChucVu WHERE ID_can_bo = @ID_can_bo AND Trang_thai_hieu_luc = 1 AND Kiem_nhiem = 0 AND ID_bo_nhiem_chuc_vu <> @ID_bo_nhiem_chuc_vu", hrPar("@ID_can_bo", ID_can_bo), hrPar("@ID_bo_nhiem_chuc_vu", ID_bo_nhiem_chuc_vu)).Rows.Count > 0
         End Function
 
         Public Function CheckExist_hrBoNhiemChucVu(ByVal So_quyet_dinh_bo_nhiem As String, ByVal ID_can_bo As Integer) As Boolean
