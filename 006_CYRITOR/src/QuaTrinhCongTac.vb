@@ -24,6 +24,7 @@ Public Class QuaTrinhCongTac
             Dim objCongTacTrongNuoc As New CongTacTrongNuoc_BLL
             Enable_control(GroupBox1, False)
             SetUpDataGridView(grdViewQuaTrinhCongTac)
+            If ID_can_bo <> mID_can_bo Then mID_cong_tac = 0
             mID_can_bo = ID_can_bo
             dsCongTacTrongNuoc = objCongTacTrongNuoc.Load_CongTacTrongNuoc_List(ID_can_bo)
             Dim dv As DataView = dsCongTacTrongNuoc.DefaultView
