@@ -262,6 +262,8 @@ Public Class QuaTrinhCongTacNuocNgoai
 
                     If Add = True Then
                         objCongTacNuocNgoai_BLL.Insert_CongTacNuocNgoai(objCongTacNuocNgoai)
+                        ' The new trip's key is not known here, so no row is selected for Edit.
+                        mID_cong_tac_NN = 0
                         Thongbao("Bạn đã thêm mới thành công!", MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
                     ElseIf Edit = True Then
                         ' The key is passed both on the entity and as an argument to the update.
