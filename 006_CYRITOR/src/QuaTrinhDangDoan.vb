@@ -34,6 +34,7 @@ Public Class QuaTrinhDangDoan
             Dim objChucVuDangDoan As New ChucVuDangDoan_BLL
             Enable_control(Me.GroupBox1, False)
             SetUpDataGridView(grdViewQuaTrinhDangDoan)
+            If mID_can_bo <> ID_can_bo Then mID_chuc_vu_dang_doan = 0
             mID_can_bo = ID_can_bo
             Call Load_danh_muc()
             dtChucVuDangDoan = objChucVuDangDoan.Load_ChucVuDangDoan_List(ID_can_bo)
@@ -193,6 +194,7 @@ Public Class QuaTrinhDangDoan
                     ' The database delete runs before the row leaves the view, so a failing delete
                     ' keeps that row shown; rows already handled in this loop stay deleted.
                     objChucVuDangDoan.Delete_ChucVuDangDoan(ID_chuc_vu_dang_doan)
+                    If ID_chuc_vu_dang_doan = mID_chuc_vu_dang_doan Then mID_chuc_vu_dang_doan = 0
                     dv.Item(i).Delete()
                 End If
             Next
@@ -275,7 +277,7 @@ Public Class QuaTrinhDangDoan
             If i < 0 Then Exit Sub
             Dim dv_temp As DataView = grdViewQuaTrinhDangDoan.DataSource
             With Converting(dv_temp(i).Row)
-                ' This is the only place that sets the id later used by Edit and by the update in
+                ' This is the only place that sets a nonzero id later used by Edit and by the update in
                 ' Save.
                 mID_chuc_vu_dang_doan = .ID_chuc_vu_dang_doan
                 ' Nothing for a Date is DateTime.MinValue, so Compare is nonzero, and true, only
