@@ -160,6 +160,7 @@ Public Class QuaTrinhKhenThuongNhieuNguoi
         Else
             Thongbao("Không có nhân sự được thêm vào !", MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
         End If
+        frmPopup.Dispose()
     End Sub
 
     Private Sub cmdDelete_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdDeleteNhanSu.Click
