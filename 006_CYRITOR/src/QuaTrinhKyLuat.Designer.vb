@@ -194,6 +194,7 @@ DataGridViewCellStyle5.Alignment = System.Windows.Forms.DataGridViewContentAlign
 Me.So_thang_khong_nang_luong.DefaultCellStyle = DataGridViewCellStyle5
 Me.So_thang_khong_nang_luong.HeaderText = "Số tháng không tăng lương"
 Me.So_thang_khong_nang_luong.Name = "So_thang_khong_nang_luong"
+Me.So_thang_khong_nang_luong.ReadOnly = True
 '
 'Ghi_chu_ky_luat
 '
