@@ -43,6 +43,7 @@ Public Class QuaTrinhMienNhiemChucVu
             ' mID_can_bo must be set before Load_danh_muc, which fills the position list for this
             ' employee.
             mID_can_bo = ID_can_bo
+            mID_mien_nhiem_chuc_vu = 0
             Load_danh_muc()
             Dim dt As DataTable
             dt = objBL.Load_MienNhiemChucVu(ID_can_bo)
@@ -227,12 +228,16 @@ Public Class QuaTrinhMienNhiemChucVu
 
                     If Add Then
                         ' An insert happens only when this appointment has no removal record yet.
-                        ' Otherwise nothing is written, but the code still goes on to the message
-                        ' and reload.
+                        ' Otherwise nothing is written, the user is told, and the form stays in
+                        ' add mode.
                         If Not objBL.CheckExist_hrMienNhiemChucVu(objMienNhiemChucVu.ID_bo_nhiem_chuc_vu) Then
                             objBL.Insert_MienNhiemChucVu(objMienNhiemChucVu)
+                        Else
+                            Thongbao("Chức vụ này đã có thông tin miễn nhiệm!", MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
+                            Exit Sub
                         End If
                     ElseIf Edit Then
+                        objMienNhiemChucVu.ID_mien_nhiem_chuc_vu = mID_mien_nhiem_chuc_vu
                         objBL.Update_MienNhiemChucVu(objMienNhiemChucVu)
                     End If
                     Visible_Control(False)
