@@ -40,8 +40,8 @@ Public Class ThongTinChinhTri
 
       Can_nang.text = oHoSoChinhTri.Can_nang
       Chieu_cao.Text = oHoSoChinhTri.Chieu_cao
-      ' For a non-member these fields are neither filled nor cleared here, and cmdSave_Click still
-      ' saves whatever they hold.
+      ' For a non-member these fields are cleared here, since cmdSave_Click still saves whatever
+      ' they hold.
       If oHoSoChinhTri.Dang_vien Then
         txtSo_the_dang_vien.Text = oHoSoChinhTri.So_the_dang_vien
 
@@ -67,6 +67,11 @@ Public Class ThongTinChinhTri
         txtNoi_ket_nap_dang.Text = oHoSoChinhTri.Noi_ket_nap_dang
         Enable_control(GroupBox_DangVien, True)
       Else
+        chkDang_vien.Checked = False
+        txtSo_the_dang_vien.Text = ""
+        dtpNgay_vao_dang.Checked = False
+        dtpNgay_vao_dang_chinh_thuc.Checked = False
+        txtNoi_ket_nap_dang.Text = ""
         ' chkDang_vien sits inside GroupBox_DangVien, so it is turned back on after the group is
         ' disabled; otherwise the user could not reopen the section.
         Enable_control(GroupBox_DangVien, False)
@@ -84,6 +89,9 @@ Public Class ThongTinChinhTri
         End If
         Enable_control(GroupBox_Doan_vien, True)
       Else
+        chkDoan_vien.Checked = False
+        txtNoi_vao_doan.Text = ""
+        dtpNgay_vao_doan.Checked = False
         Enable_control(GroupBox_Doan_vien, False)
         ' chkDoan_vien sits inside GroupBox_Doan_vien, so it is turned back on for the same
         ' reason.
@@ -137,6 +145,13 @@ Public Class ThongTinChinhTri
         dtpNgay_nhap_ngu.Enabled = False
         dtpNgay_xuat_ngu.Enabled = False
         dtpNgay_tham_gia_CM.Enabled = False
+        chkTham_gia_quan_doi.Checked = False
+        txtCap_bac_quan_doi.Text = ""
+        txtChuc_vu_quan_doi.Text = ""
+        txtLy_do_xuat_ngu.Text = ""
+        dtpNgay_nhap_ngu.Checked = False
+        dtpNgay_tham_gia_CM.Checked = False
+        dtpNgay_xuat_ngu.Checked = False
       End If
       If oHoSoChinhTri.Thuong_tat Then
         chkThuong_tat.Checked = oHoSoChinhTri.Thuong_tat
@@ -147,6 +162,9 @@ Public Class ThongTinChinhTri
       Else
         txtPhan_tram_thuong_tat.Enabled = False
         txtMuc_do_thuong_tat.Enabled = False
+        chkThuong_tat.Checked = False
+        txtPhan_tram_thuong_tat.Text = ""
+        txtMuc_do_thuong_tat.Text = ""
       End If
 
       chkGia_dinh_liet_si.Checked = oHoSoChinhTri.Gia_dinh_liet_si
