@@ -37,6 +37,7 @@ Public Class ThongTinGiaDinh
             lblThong_tin_nhan_su.Text = gThong_tin_nhan_su
 
             mID_can_bo = ID_can_bo
+            mID_quan_he_gia_dinh = 0
 
             VisibleCmd(True)
             Enable_control(GroupBox1, False)
@@ -225,6 +226,7 @@ Public Class ThongTinGiaDinh
         Enable_control(GroupBox1, True)
         ' Fields are cleared only for Add. The new record gets its ID from the insert.
         Clear_value_control(GroupBox1)
+        mID_quan_he_gia_dinh = 0
         add = True
     End Sub
 
@@ -317,8 +319,10 @@ Public Class ThongTinGiaDinh
                     ' The database record is deleted before its grid row. If a call throws, the
                     ' rows already handled stay deleted, the loop stops, and the total label is
                     ' not updated.
-                    mQuanHeGiaDinh_BLL.Delete_QuanHeGiaDinh(CType(dt.Item(i)("ID_quan_he_gia_dinh"), Integer))
+                    Dim mID_xoa As Integer = CType(dt.Item(i)("ID_quan_he_gia_dinh"), Integer)
+                    mQuanHeGiaDinh_BLL.Delete_QuanHeGiaDinh(mID_xoa)
                     dt(i).Delete()
+                    If mID_xoa = mID_quan_he_gia_dinh Then mID_quan_he_gia_dinh = 0
                 End If
             Next
             ' The count is read after the deletions, so it shows only the rows left in the view.
