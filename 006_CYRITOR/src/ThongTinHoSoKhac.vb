@@ -11,8 +11,7 @@ Public Class ThongTinHoSoKhac
     Private mID_can_bo As Integer = 0
     Private Loader As Boolean = False
     ''' <summary>
-    ''' The text boxes are filled only when a row exists. With no row, they keep whatever they
-    ''' already held.
+    ''' The text boxes are filled only when a row exists. With no row, they are cleared.
     ''' </summary>
     Public Sub Load_ThongTinChinh(ByVal ID_can_bo As Integer)
         Try
@@ -38,6 +37,19 @@ Public Class ThongTinHoSoKhac
                 txtDienTichDatMua.Text = dtThongtinKhac.Rows(0)("Dien_tich_dat_mua").ToString
                 txtDatSanXuatKinhDoanh.Text = dtThongtinKhac.Rows(0)("Dat_san_xuat_kinh_doanh").ToString
                 txtLuongGiaDinh.Text = dtThongtinKhac.Rows(0)("Luong_gia_dinh").ToString
+            Else
+                txtCapUyHienTai.Text = ""
+                txtCapUyKiem.Text = ""
+                txtCongViecDaLamLauNhat.Text = ""
+                txtCacNguonThuKhac.Text = ""
+                txtNhaDuocCap.Text = ""
+                txtDienTichNhaDuocCap.Text = ""
+                txtDienTichDatDuocCap.Text = ""
+                txtNhaMua.Text = ""
+                txtDienTichNhaMua.Text = ""
+                txtDienTichDatMua.Text = ""
+                txtDatSanXuatKinhDoanh.Text = ""
+                txtLuongGiaDinh.Text = ""
             End If
 
             mID_can_bo = ID_can_bo
