@@ -131,7 +131,7 @@ Partial Class ThuNhapKhac_Ctr
         '
         Me.nha_duoc_cap_dien_tich.DataPropertyName = "nha_duoc_cap_dien_tich"
         DataGridViewCellStyle1.Alignment = System.Windows.Forms.DataGridViewContentAlignment.MiddleCenter
-        DataGridViewCellStyle1.Format = "MM/yyyy"
+        DataGridViewCellStyle1.Format = "###,###"
         Me.nha_duoc_cap_dien_tich.DefaultCellStyle = DataGridViewCellStyle1
         Me.nha_duoc_cap_dien_tich.HeaderText = "Diện tích"
         Me.nha_duoc_cap_dien_tich.Name = "nha_duoc_cap_dien_tich"
