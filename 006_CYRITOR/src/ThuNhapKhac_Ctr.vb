@@ -52,7 +52,7 @@ Public Class ThuNhapKhac_Ctr
     Private Function Converting(ByVal drhrBaoHiemQuanTrinh As DataRow) As Entity.ThuNhapKhac
         Try
             Dim hrBaoHiemQuanTrinh As New Entity.ThuNhapKhac
-            If drhrBaoHiemQuanTrinh("id_thu_nhap_khac").ToString <> "" Then hrBaoHiemQuanTrinh.ID_can_bo = CInt(drhrBaoHiemQuanTrinh("id_thu_nhap_khac").ToString)
+            If drhrBaoHiemQuanTrinh("id_thu_nhap_khac").ToString <> "" Then hrBaoHiemQuanTrinh.id_thu_nhap_khac = CInt(drhrBaoHiemQuanTrinh("id_thu_nhap_khac").ToString)
             If drhrBaoHiemQuanTrinh("ID_can_bo").ToString <> "" Then hrBaoHiemQuanTrinh.ID_can_bo = CInt(drhrBaoHiemQuanTrinh("ID_can_bo").ToString)
             hrBaoHiemQuanTrinh.cac_nguon_khac = drhrBaoHiemQuanTrinh("cac_nguon_khac").ToString
             hrBaoHiemQuanTrinh.nha_duoc_cap = drhrBaoHiemQuanTrinh("nha_duoc_cap").ToString
