@@ -44,6 +44,7 @@ Public Class TruongHienThi
         Dim f As New frmHienThiTruong(mFieldGroup, mFieldGroup_List)
         ' The choice is reloaded and listeners are notified whatever the dialog returned.
         f.ShowDialog()
+        f.Dispose()
 
         Dim bl As New GarviLin.BLL.Business.HienThiTruong_BLL
         If gTruong_he_thong = True Then
