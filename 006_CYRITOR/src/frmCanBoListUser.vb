@@ -32,7 +32,7 @@ Public Class frmCanBoListUser
             If loader = False Then Exit Sub
             If Me.cmbPhong_ban.SelectedIndex < 0 Then Exit Sub
 
-            Dim objDTV As DataView = dtHoSoChinh.Copy.DefaultView
+            Dim objDTV As DataView = New DataView(dtHoSoChinh)
             objDTV.RowFilter = "ID_phong_ban = " & Me.cmbPhong_ban.SelectedValue.ToString
             Me.grdViewUser.DataSource = objDTV
             txtSo_nguoi_dung.Text = objDTV.Count
@@ -91,6 +91,7 @@ Public Class frmCanBoListUser
     Private Function GetTen(ByVal Ho_ten As String) As String
         Dim Ket_qua As String = ""
         Ho_ten = Ho_ten.Trim
+        Ket_qua = Ho_ten
         For i As Integer = Ho_ten.Length To 1 Step -1
             If Mid(Ho_ten, i, 1) = " " Then
                 Ket_qua = Mid(Ho_ten, i + 1)
@@ -100,9 +101,8 @@ Public Class frmCanBoListUser
         Return Ket_qua
     End Function
     Private Function KiemTraTrungTenDangNhap(ByVal Ten_dang_nhap As String) As Boolean
-        Dim dtv As DataView = Me.grdViewUser.DataSource
-        For idx As Integer = 0 To dtv.Count - 1
-            If Ten_dang_nhap = dtv.Item(idx).Item("UserName").ToString Then
+        For Each row As DataRow In dtHoSoChinh.Rows
+            If Ten_dang_nhap = row.Item("UserName").ToString Then
                 Return True
             End If
         Next
@@ -121,6 +121,11 @@ Public Class frmCanBoListUser
                     If KiemTraTrungTenDangNhap(Ten_dang_nhap) = True Then Ten_dang_nhap = Ten_dang_nhap & "3"
                     If KiemTraTrungTenDangNhap(Ten_dang_nhap) = True Then Ten_dang_nhap = Ten_dang_nhap & "4"
                     If KiemTraTrungTenDangNhap(Ten_dang_nhap) = True Then Ten_dang_nhap = Ten_dang_nhap & "5"
+                    Dim So_thu_tu As Integer = 6
+                    Do While KiemTraTrungTenDangNhap(Ten_dang_nhap) = True
+                        Ten_dang_nhap = Ten_dang_nhap & So_thu_tu.ToString
+                        So_thu_tu += 1
+                    Loop
                     dtv.Item(idx).Item("UserName") = Ten_dang_nhap
                 End If
             Next
