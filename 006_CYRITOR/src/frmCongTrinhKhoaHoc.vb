@@ -31,6 +31,7 @@ Public Class frmCongTrinhKhoaHoc
             VisibleCmd(True)
             Enable_control(GroupBox1, False)
             Clear_value_control(GroupBox1)
+            grdViewCongTrinhKhoaHoc_CurrentCellChanged(grdViewCongTrinhKhoaHoc, EventArgs.Empty)
             ' This is called again after VisibleCmd(True) shows Add, Edit and Delete, so its
             ' setting is the last one applied to those buttons.
             SetQuyenTruyCap(cmdSave, cmdAdd, cmdEdit, cmdDelete)
@@ -253,6 +254,7 @@ Public Class frmCongTrinhKhoaHoc
                     ' A row is removed from the view only after its delete call returns. An
                     ' exception stops the loop and leaves the remaining rows untouched.
                     ObjCongTrinhKhoaHoc_BLL.Delete_CongTrinhKhoaHoc(dv(i)("ID_can_bo"), dv(i)("ID_cong_trinh_khoa_hoc"))
+                    If CInt(dv(i)("ID_cong_trinh_khoa_hoc")) = mID_cong_trinh_khoa_hoc Then mID_cong_trinh_khoa_hoc = 0
                     dv(i).Delete()
                 End If
             Next
