@@ -124,10 +124,10 @@ Partial Public Class frmHoSoNhanSu
             counter.Text = dvDanhSach.Count
             '--Xác định vị trí con trỏ trên lưới.
             With dvDanhSach
+                mIndex = -1
                 For i As Integer = 0 To .Count - 1
                     ' Linear scan over the view for the current employee's row. If no row matches,
-                    ' mIndex keeps its earlier value, so the shown position can belong to a
-                    ' previous employee.
+                    ' mIndex stays -1, so the shown position is 0.
                     If .Item(i).Item("ID_can_bo") = mID_can_bo Then
                         mIndex = i
                         Exit For

@@ -345,6 +345,8 @@ Partial Public Class frmHoSoNhanSu
         ' Previous stops at the first row, so pressing it there reloads the first employee.
         If mIndex > 0 Then
             mIndex -= 1
+        Else
+            mIndex = 0
         End If
 
         mID_can_bo = dvDanhSach(mIndex)("ID_can_bo")
