@@ -266,7 +266,7 @@ Partial Public Class frmHoSoNhanSu
                     End If
                     Exit Select
                 Case "Tab2DanhGia"
-                    If DanhGiaCanBoControl1.Tag.ToString <> "1" + "-" + mID_can_bo.ToString Then
+                    If DanhGiaCanBoControl1.Tag Is Nothing OrElse DanhGiaCanBoControl1.Tag.ToString <> "1" + "-" + mID_can_bo.ToString Then
                         DanhGiaCanBoControl1.Load_QuaTrinhDanhGia(mID_can_bo)
                         DanhGiaCanBoControl1.Tag = "1" + "-" + mID_can_bo.ToString
                         mTabSelectedName = "Tab2DanhGia"
