@@ -491,9 +491,9 @@ Partial Public Class frmHoSoNhanSu
                     Dim r As DataRow
                     r = dt_new.NewRow()
                     r("Tu_ngay_luong_qua_trinh") = dv(0)("Tu_ngay_luong_qua_trinh")
-                    r("Ten_ngach_luong_qua_trinh") = dt_qtl.Rows(0)("Ten_ngach_luong_qua_trinh")
-                    r("Bac_luong_qua_trinh") = dt_qtl.Rows(0)("Bac_luong_qua_trinh")
-                    r("He_so_luong_qua_trinh") = dt_qtl.Rows(0)("He_so_luong_qua_trinh")
+                    r("Ten_ngach_luong_qua_trinh") = dv(0)("Ten_ngach_luong_qua_trinh")
+                    r("Bac_luong_qua_trinh") = dv(0)("Bac_luong_qua_trinh")
+                    r("He_so_luong_qua_trinh") = dv(0)("He_so_luong_qua_trinh")
                     dt_new.Rows.Add(r)
                 Else
                     Dim r As DataRow
@@ -539,9 +539,9 @@ Partial Public Class frmHoSoNhanSu
 
             Dim iRow As Integer = 0
             Dim vt As Integer = 0
-            If dt_Luong_Qua_trinh.Rows.Count > 11 Then
-                vt = dt_Luong_Qua_trinh.Rows.Count - 11 - 1
-                For iRow = vt - 1 To dt_Luong_Qua_trinh.Rows.Count - 1
+            If dt_new.Rows.Count > 12 Then
+                vt = dt_new.Rows.Count - 12
+                For iRow = vt To dt_new.Rows.Count - 1
                     If iRow < dt_qtl.Rows.Count Then
                         dt_Luong_Qua_trinh.Rows(0)("cot" + (iRow - vt).ToString) = dt_new.Rows(iRow)("Tu_ngay_luong_qua_trinh").ToString.Substring(3, 7)
                         dt_Luong_Qua_trinh.Rows(1)("cot" + (iRow - vt).ToString) = dt_new.Rows(iRow)("Ten_ngach_luong_qua_trinh").ToString + "/" + dt_new.Rows(iRow)("Bac_luong_qua_trinh").ToString
