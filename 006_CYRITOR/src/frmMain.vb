@@ -35,7 +35,7 @@ Public Class frmMain
                     tvHoSoNhanSu.Nodes(sCount).ImageIndex = iCount
                     tvHoSoNhanSu.Nodes(sCount).SelectedImageIndex = iCount
 
-                    mnuHoSoNhanSu.DropDownItems.Add(CType(mdlCommon.gobjUser.Quyen(i), Quyen).Ten_quyen, imgHosoNhanSu.Images(sCount), AddressOf mnuChuc_nang_Click)
+                    mnuHoSoNhanSu.DropDownItems.Add(CType(mdlCommon.gobjUser.Quyen(i), Quyen).Ten_quyen, imgHosoNhanSu.Images(iCount), AddressOf mnuChuc_nang_Click)
                     mnuHoSoNhanSu.DropDownItems(sCount).Tag = CType(mdlCommon.gobjUser.Quyen(i), Quyen).ID_quyen
                     ' iCount stops at the last image index, so every later node reuses the last
                     ' icon. With 3 images it runs 0, 1, 2, 2, 2 and so on.
