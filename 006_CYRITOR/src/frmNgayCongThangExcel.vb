@@ -106,7 +106,7 @@ Public Class frmNgayCongThangExcel
             End If
             ' CInt rounds a decimal entry to the nearest even whole number at .5, so 22.5 becomes
             ' 22 and 23.5 becomes 24. That rounded value is what gets stored.
-            If (txtSo_ngay_cong_thang.Text.Trim() <> "" AndAlso IsNumeric(txtSo_ngay_cong_thang.Text.Trim())) And CInt(txtSo_ngay_cong_thang.Text.Trim()) < 0 Then
+            If (txtSo_ngay_cong_thang.Text.Trim() <> "" AndAlso IsNumeric(txtSo_ngay_cong_thang.Text.Trim())) And CInt(txtSo_ngay_cong_thang.Text.Trim()) <= 0 Then
                 Thongbao("Bạn phải nhập số ngày công của tháng là một số > 0!", MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
                 Exit Sub
             End If
@@ -117,15 +117,21 @@ Public Class frmNgayCongThangExcel
             Dim dv As DataView = grdViewExcel.DataSource
             For i = 0 To dv.Count - 1
                 ' An empty code stops the loop here. Rows before it are already saved, and the
-                ' success message below is still shown.
+                ' success message below is not shown.
                 If dv(i).Item(cmbCot_ma.Text).ToString() = "" Then
+                    Me.Cursor = Cursors.Default
                     Thongbao("Tồn tại cán bộ không có mã trên file excel!", MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
-                    Exit For
+                    Exit Sub
                 End If
 
                 Dim ID_can_bo As Integer = 0
                 Dim ID_ngay_cong_thang As Integer = 0
                 ID_can_bo = getID_can_bo(dv(i).Item(cmbCot_ma.Text).ToString())
+                If ID_can_bo = 0 Then
+                    Me.Cursor = Cursors.Default
+                    Thongbao("Không tìm thấy cán bộ có mã " & dv(i).Item(cmbCot_ma.Text).ToString() & " trong hồ sơ!", MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
+                    Exit Sub
+                End If
                 ID_ngay_cong_thang = CInt(objNgayCongThang_BLL.CheckExist_NgayCongThang(ID_can_bo, CInt(cmbThang.Text), CInt(cmbNam.Text)))
 
                 Dim objNgayCongThang As NgayCongThang = New NgayCongThang
@@ -155,13 +161,14 @@ Public Class frmNgayCongThangExcel
             Me.Cursor = Cursors.Default
             Thongbao("Nhập dữ liệu ngày công theo tháng thành công!", MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
         Catch ex As Exception
+            Me.Cursor = Cursors.Default
             Thongbao(ex.Message, MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
         End Try
     End Sub
 
     ''' <summary>
-    ''' Returns 0 when no staff record has this code. If the lookup throws, the message is shown and
-    ''' the function also returns 0.
+    ''' Returns 0 when no staff record has this code. If the lookup throws, the exception is passed
+    ''' on to the caller.
     ''' </summary>
     Private Function getID_can_bo(ByVal Ma_can_bo As String) As Integer
         Try
@@ -173,7 +180,7 @@ Public Class frmNgayCongThangExcel
             End If
             Return ID
         Catch ex As Exception
-            Thongbao(ex.Message, MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
+            Throw
         End Try
     End Function 'getID_can_bo
 
