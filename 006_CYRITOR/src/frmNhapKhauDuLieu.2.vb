@@ -98,27 +98,27 @@ Partial Public Class frmNhapKhauDuLieu
                     If dtSrc.Columns.Contains("Trinh_do_giao_duc_pho_thong") Then DetailEntity.Trinh_do_giao_duc_pho_thong = r("Trinh_do_giao_duc_pho_thong").ToString
                     If dtSrc.Columns.Contains("Ngay_bo_nhiem_chuc_danh") Then If IsDate(r("Ngay_bo_nhiem_chuc_danh")) = True Then If r("Ngay_bo_nhiem_chuc_danh").ToString <> "" Then DetailEntity.Ngay_bo_nhiem_chuc_danh = CDate(r("Ngay_bo_nhiem_chuc_danh"))
                     If dtSrc.Columns.Contains("Hang_vien_chuc") Then
-                        If r("Hang_vien_chuc").ToString.ToUpper.Contains("Hạng I") Or r("Hang_vien_chuc").ToString.ToUpper.Contains("Hạng 1") Or _
-                            r("Hang_vien_chuc").ToString.ToUpper.Contains("I") Or r("Hang_vien_chuc").ToString.ToUpper.Contains("1") Then
-                            DetailEntity.Trinh_do_giao_duc_pho_thong = "Hạng I và tương đương"
-                        ElseIf r("Hang_vien_chuc").ToString.ToUpper.Contains("Hạng II") Or r("Hang_vien_chuc").ToString.ToUpper.Contains("Hạng 2") Or _
-                        r("Hang_vien_chuc").ToString.ToUpper.Contains("II") Or r("Hang_vien_chuc").ToString.ToUpper.Contains("2") Then
-                            DetailEntity.Trinh_do_giao_duc_pho_thong = "Hạng II và tương đương"
+                        If r("Hang_vien_chuc").ToString.ToUpper.Contains("Hạng IV") Or r("Hang_vien_chuc").ToString.ToUpper.Contains("Hạng 4") Or _
+                           r("Hang_vien_chuc").ToString.ToUpper.Contains("IV") Or r("Hang_vien_chuc").ToString.ToUpper.Contains("4") Then
+                            DetailEntity.Hang_vien_chuc = "Hạng IV và tương đương"
                         ElseIf r("Hang_vien_chuc").ToString.ToUpper.Contains("Hạng III") Or r("Hang_vien_chuc").ToString.ToUpper.Contains("Hạng 3") Or _
                          r("Hang_vien_chuc").ToString.ToUpper.Contains("III") Or r("Hang_vien_chuc").ToString.ToUpper.Contains("3") Then
-                            DetailEntity.Trinh_do_giao_duc_pho_thong = "Hạng III và tương đương"
-                        ElseIf r("Hang_vien_chuc").ToString.ToUpper.Contains("Hạng IV") Or r("Hang_vien_chuc").ToString.ToUpper.Contains("Hạng 4") Or _
-                           r("Hang_vien_chuc").ToString.ToUpper.Contains("IV") Or r("Hang_vien_chuc").ToString.ToUpper.Contains("4") Then
-                            DetailEntity.Trinh_do_giao_duc_pho_thong = "Hạng IV và tương đương"
+                            DetailEntity.Hang_vien_chuc = "Hạng III và tương đương"
+                        ElseIf r("Hang_vien_chuc").ToString.ToUpper.Contains("Hạng II") Or r("Hang_vien_chuc").ToString.ToUpper.Contains("Hạng 2") Or _
+                        r("Hang_vien_chuc").ToString.ToUpper.Contains("II") Or r("Hang_vien_chuc").ToString.ToUpper.Contains("2") Then
+                            DetailEntity.Hang_vien_chuc = "Hạng II và tương đương"
+                        ElseIf r("Hang_vien_chuc").ToString.ToUpper.Contains("Hạng I") Or r("Hang_vien_chuc").ToString.ToUpper.Contains("Hạng 1") Or _
+                            r("Hang_vien_chuc").ToString.ToUpper.Contains("I") Or r("Hang_vien_chuc").ToString.ToUpper.Contains("1") Then
+                            DetailEntity.Hang_vien_chuc = "Hạng I và tương đương"
                         End If
 
                     End If
-                    If dtSrc.Columns.Contains("Linh_vuc_cong_tac") Then DetailEntity.Trinh_do_giao_duc_pho_thong = r("Linh_vuc_cong_tac").ToString
-                    If dtSrc.Columns.Contains("Trinh_do_ly_luan_chinh_tri") Then DetailEntity.Trinh_do_giao_duc_pho_thong = r("Trinh_do_ly_luan_chinh_tri").ToString
-                    If dtSrc.Columns.Contains("Trinh_do_quan_ly_nha_nuoc") Then DetailEntity.Trinh_do_giao_duc_pho_thong = r("Trinh_do_quan_ly_nha_nuoc").ToString
-                    If dtSrc.Columns.Contains("Trinh_do_ngoai_ngu") Then DetailEntity.Trinh_do_giao_duc_pho_thong = r("Trinh_do_ngoai_ngu").ToString
-                    If dtSrc.Columns.Contains("Trinh_do_tin_hoc") Then DetailEntity.Trinh_do_giao_duc_pho_thong = r("Trinh_do_tin_hoc").ToString
-                    If dtSrc.Columns.Contains("Tieng_dan_toc") Then DetailEntity.Trinh_do_giao_duc_pho_thong = r("Tieng_dan_toc").ToString
+                    If dtSrc.Columns.Contains("Linh_vuc_cong_tac") Then DetailEntity.Linh_vuc_cong_tac = r("Linh_vuc_cong_tac").ToString
+                    If dtSrc.Columns.Contains("Trinh_do_ly_luan_chinh_tri") Then DetailEntity.Trinh_do_ly_luan_chinh_tri = r("Trinh_do_ly_luan_chinh_tri").ToString
+                    If dtSrc.Columns.Contains("Trinh_do_quan_ly_nha_nuoc") Then DetailEntity.Trinh_do_quan_ly_nha_nuoc = r("Trinh_do_quan_ly_nha_nuoc").ToString
+                    If dtSrc.Columns.Contains("Trinh_do_ngoai_ngu") Then DetailEntity.Trinh_do_ngoai_ngu = r("Trinh_do_ngoai_ngu").ToString
+                    If dtSrc.Columns.Contains("Trinh_do_tin_hoc") Then DetailEntity.Trinh_do_tin_hoc = r("Trinh_do_tin_hoc").ToString
+                    If dtSrc.Columns.Contains("Tieng_dan_toc") Then DetailEntity.Tieng_dan_toc = r("Tieng_dan_toc").ToString
 
                     ' In add mode an existing profile for the employee is listed with a reason and
                     ' is not written. In update mode the only check is that the employee code
@@ -274,7 +274,7 @@ Partial Public Class frmNhapKhauDuLieu
                     If dtSrc.Columns.Contains("Ngay_bat_dau_lam_viec") Then If IsDate(r("Ngay_bat_dau_lam_viec")) = True Then If r("Ngay_bat_dau_lam_viec").ToString <> "" Then DetailEntity.Ngay_bat_dau_lam_viec = CDate(r("Ngay_bat_dau_lam_viec"))
                     If dtSrc.Columns.Contains("Ngay_vao_nganh") Then If IsDate(r("Ngay_vao_nganh")) = True Then If r("Ngay_vao_nganh").ToString <> "" Then DetailEntity.Ngay_vao_nganh = CDate(r("Ngay_vao_nganh"))
                     If dtSrc.Columns.Contains("Noi_o_hien_nay_gia_dinh") Then DetailEntity.Ngay_vao_nganh = CDate(r("Noi_o_hien_nay_gia_dinh").ToString)
-                    If dtSrc.Columns.Contains("Noi_o_hien_nay_gia_dinh") Then DetailEntity.Nghe_nghiep_tuyen_dung = r("Noi_o_hien_nay_gia_dinh").ToString
+                    If dtSrc.Columns.Contains("Nghe_nghiep_tuyen_dung") Then DetailEntity.Nghe_nghiep_tuyen_dung = r("Nghe_nghiep_tuyen_dung").ToString
                     If Add Then
                         ' An existing recruitment record in add mode is skipped silently. Unlike
                         ' the political profile import, it does not reach the grid with a reason.
