@@ -44,10 +44,10 @@ Partial Public Class frmNhapKhauDuLieu
                         objBieucheHopdong.Ghi_chu_hop_dong = r("Ghi_chu_hop_dong").ToString
                     End If
                     If dtSrc.Columns.Contains("Hieu_luc_hop_dong") Then
-                        ' Matched after ToUpper with no Trim, so a value with surrounding spaces
-                        ' counts as not in effect. Any value other than these four, including an
+                        ' Matched after Trim and ToUpper, so surrounding spaces are ignored.
+                        ' Any value other than these four, including an
                         ' empty cell, gives False.
-                        If r("Hieu_luc_hop_dong").ToString.ToUpper = "CÓ" Or r("Hieu_luc_hop_dong").ToString.ToUpper = "CÒN HIỆU LỰC" Or r("Hieu_luc_hop_dong").ToString.ToUpper = "CÓ HIỆU LỰC" Or r("Hieu_luc_hop_dong").ToString.ToUpper = "1" Then
+                        If r("Hieu_luc_hop_dong").ToString.Trim.ToUpper = "CÓ" Or r("Hieu_luc_hop_dong").ToString.Trim.ToUpper = "CÒN HIỆU LỰC" Or r("Hieu_luc_hop_dong").ToString.Trim.ToUpper = "CÓ HIỆU LỰC" Or r("Hieu_luc_hop_dong").ToString.Trim.ToUpper = "1" Then
                             objBieucheHopdong.Hieu_luc_hop_dong = True
                         Else : objBieucheHopdong.Hieu_luc_hop_dong = False
                         End If
@@ -97,7 +97,7 @@ Partial Public Class frmNhapKhauDuLieu
                     ' row matching an existing contract is skipped without notice. A match means
                     ' the same contract type, employee, start date and decision number.
                     If Add = True Then
-                        If objBusiness.CheckExist_hrBienCheHopDong(objBieucheHopdong.ID_loai_hop_dong, _
+                        If objBieucheHopdong.ID_can_bo > 0 And objBieucheHopdong.ID_loai_hop_dong > 0 AndAlso objBusiness.CheckExist_hrBienCheHopDong(objBieucheHopdong.ID_loai_hop_dong, _
                             objBieucheHopdong.ID_can_bo, objBieucheHopdong.Ngay_bat_dau_hop_dong, _
                             objBieucheHopdong.So_quyet_dinh_hop_dong) = False Then
                             objBusiness.Insert_BienCheHopDong(objBieucheHopdong)
@@ -225,7 +225,7 @@ Partial Public Class frmNhapKhauDuLieu
                         ObjbonhiemChucVu.ID_phong_ban_chuc_vu = Tim_Id_danh_muc("hrPhongBan", r("ID_phong_ban_chuc_vu").ToString.Trim)
                     End If
                     If dtSrc.Columns.Contains("Trang_thai_hieu_luc") Then
-                        ' Same accepted values as the contract import, but here the text is
+                        ' Same accepted values as the contract import, and here too the text is
                         ' trimmed before comparing.
                         If r("Trang_thai_hieu_luc").ToString.Trim.ToUpper = "CÓ" Or r("Trang_thai_hieu_luc").ToString.Trim.ToUpper = "CÒN HIỆU LỰC" Or r("Trang_thai_hieu_luc").ToString.Trim.ToUpper = "CÓ HIỆU LỰC" Or r("Trang_thai_hieu_luc").ToString.Trim.ToUpper = "1" Then
                             ObjbonhiemChucVu.Trang_thai_hieu_luc = True
@@ -233,10 +233,10 @@ Partial Public Class frmNhapKhauDuLieu
                         End If
                     End If
                     If Add = True Then
-                        ' Only a matched position is required, and no existence check is made
-                        ' before inserting. Rows without a position are neither inserted nor
-                        ' listed.
-                        If ObjbonhiemChucVu.ID_chuc_vu > 0 Then
+                        ' A matched employee and a matched position are required, and a decision
+                        ' number the employee already has is not inserted again. Other rows are
+                        ' neither inserted nor listed.
+                        If CType(ObjbonhiemChucVu, HoSoChinh).ID_can_bo > 0 And ObjbonhiemChucVu.ID_chuc_vu > 0 AndAlso objBusiness.CheckExist_hrBoNhiemChucVu(ObjbonhiemChucVu.So_quyet_dinh_bo_nhiem, CType(ObjbonhiemChucVu, HoSoChinh).ID_can_bo) = False Then
                             objBusiness.Insert_BoNhiemChucVu(ObjbonhiemChucVu)
                         End If
                     Else
