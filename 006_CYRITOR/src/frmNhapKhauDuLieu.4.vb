@@ -18,7 +18,7 @@ Partial Public Class frmNhapKhauDuLieu
             If Not dtNotImport.Columns.Contains("Ly_do") Then dtNotImport.Columns.Add("Ly_do")
             Dim i As Integer = 0
             ' This is declared outside the loop and only reassigned when the Ma_can_bo column
-            ' exists. Without that column it stays 0 and every row is skipped.
+            ' exists. Without that column it stays 0 and every row is listed as failed.
             Dim ID_can_bo As Integer = 0
             For Each dr As DataRow In dtSrc.Rows
                 ' Skips index 0, so the first row of dtSrc is never imported.
@@ -76,8 +76,7 @@ Partial Public Class frmNhapKhauDuLieu
                         Else
                             obj.Tu_ngay_phu_cap_qua_trinh = Nothing
                         End If
-                        ' Only the update branch adds rows to dtNotImport. In Add mode a row is
-                        ' never listed as failed.
+                        ' Only the update branch lists rows whose allowance type is not found.
                         If Add Then
                             ' Insert is called with no existence check here, unlike the other
                             ' three imports.
@@ -97,6 +96,11 @@ Partial Public Class frmNhapKhauDuLieu
                                 dtNotImport.Rows.Add(newRow)
                             End If
                         End If
+                    Else
+                        Dim newRow As DataRow = dtNotImport.NewRow
+                        newRow.ItemArray = dr.ItemArray
+                        newRow("Ly_do") = "Không có mã cán bộ"
+                        dtNotImport.Rows.Add(newRow)
                     End If
 
                 End If
@@ -171,8 +175,8 @@ Partial Public Class frmNhapKhauDuLieu
                             obj.Dien_giai_bao_hiem = dr("Dien_giai_bao_hiem").ToString
                         End If
 
-                        If dtSrc.Columns.Contains("So_tien_dong_bao_hiem") Then
-                            ' CInt on an empty cell throws. Fractions are rounded to the nearest
+                        If dtSrc.Columns.Contains("So_tien_dong_bao_hiem") AndAlso dr("So_tien_dong_bao_hiem").ToString <> "" Then
+                            ' An empty cell keeps the default. Fractions are rounded to the nearest
                             ' even value, so "2.5" gives 2 and "3.5" gives 4.
                             obj.So_tien_dong_bao_hiem = CInt(dr("So_tien_dong_bao_hiem").ToString)
                         End If
@@ -182,28 +186,33 @@ Partial Public Class frmNhapKhauDuLieu
                             obj.Dong_tai_don_vi = IIf(dr("Dong_tai_don_vi").ToString <> "", 1, 0)
                         End If
 
-                        If dtSrc.Columns.Contains("Ty_le_dong_BHXH") Then
+                        If dtSrc.Columns.Contains("Ty_le_dong_BHXH") AndAlso dr("Ty_le_dong_BHXH").ToString <> "" Then
                             ' CDbl uses the current culture's decimal separator, so "0.5" and
                             ' "0,5" are not read the same way everywhere.
                             obj.Ty_le_dong_BHXH = CDbl(dr("Ty_le_dong_BHXH").ToString)
                         End If
 
-                        If dtSrc.Columns.Contains("Ty_le_dong_BHYT") Then
+                        If dtSrc.Columns.Contains("Ty_le_dong_BHYT") AndAlso dr("Ty_le_dong_BHYT").ToString <> "" Then
                             obj.Ty_le_dong_BHYT = CDbl(dr("Ty_le_dong_BHYT").ToString)
                         End If
 
                         obj.CreateUserName = gobjUser.UserName
                         obj.ModifyUserName = gobjUser.UserName
 
-                        If dtSrc.Columns.Contains("So_thang_dong_bao_hiem") Then
+                        If dtSrc.Columns.Contains("So_thang_dong_bao_hiem") AndAlso dr("So_thang_dong_bao_hiem").ToString <> "" Then
                             obj.So_thang_dong_bao_hiem = CInt(dr("So_thang_dong_bao_hiem").ToString)
                         End If
                         If Add Then
                             ' And evaluates every operand, so CheckExist runs even when the IDs
-                            ' are 0. A row matching an existing record is skipped without being
-                            ' listed.
+                            ' are 0. A row matching an existing record is listed as not
+                            ' imported.
                             If Not objBLL.CheckExist_BaoHiemQuanTrinh_LoaiPhatSinh(obj) And obj.ID_can_bo > 0 And obj.ID_loai_phat_sinh > 0 Then
                                 objBLL.Insert_BaoHiemQuanTrinh(obj)
+                            Else
+                                Dim newRow As DataRow = dtNotImport.NewRow
+                                newRow.ItemArray = dr.ItemArray
+                                newRow("Ly_do") = "Đã có dữ liệu, hoặc không có loại phát sinh"
+                                dtNotImport.Rows.Add(newRow)
                             End If
                         Else
                             If obj.ID_can_bo > 0 And obj.ID_loai_phat_sinh > 0 Then
@@ -378,9 +387,9 @@ Partial Public Class frmNhapKhauDuLieu
 
                         ' The ToString test keeps DBNull out, since DBNull.ToString is empty.
                         If dr("ID_quoc_gia_cong_tac_NN").ToString <> "" Then
-                            ' Trim is late-bound on the cell value, so it only works when the cell
-                            ' holds a String. A numeric cell throws and ends the import.
-                            obj.ID_quoc_gia_cong_tac_NN = Tim_Id_danh_muc("hrQuocGia", dr("ID_quoc_gia_cong_tac_NN").Trim)
+                            ' The cell value is turned into text before Trim, so numeric cells
+                            ' are read as well.
+                            obj.ID_quoc_gia_cong_tac_NN = Tim_Id_danh_muc("hrQuocGia", dr("ID_quoc_gia_cong_tac_NN").ToString.Trim)
                         End If
 
 
