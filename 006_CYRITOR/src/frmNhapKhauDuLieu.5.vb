@@ -34,8 +34,8 @@ Partial Public Class frmNhapKhauDuLieu
                         id_can_bo_cu = getID_can_bo(dr("Ma_can_bo").ToString)
                         objlqtt.ID_can_bo = id_can_bo_cu
                     End If
-                    ' A staff code that does not resolve gives 0, and the row is dropped in both
-                    ' modes. Without a Ma_can_bo column the id stays 0 for every row, so nothing
+                    ' A staff code that does not resolve gives 0, and the row goes to the rejection
+                    ' list in both modes. Without a Ma_can_bo column the id stays 0 for every row, so nothing
                     ' is imported.
                     If id_can_bo_cu > 0 Then
 
@@ -91,6 +91,11 @@ Partial Public Class frmNhapKhauDuLieu
                                 dtNotImport.Rows.Add(dr1)
                             End If
                         End If
+                    Else
+                        Dim dr1 As DataRow = dtNotImport.NewRow()
+                        dr1.ItemArray = dr.ItemArray
+                        dr1("Ly_do") = "Không có mã cán bộ"
+                        dtNotImport.Rows.Add(dr1)
                     End If
 
                 End If
@@ -151,12 +156,16 @@ Partial Public Class frmNhapKhauDuLieu
                     If dtSrc.Columns.Contains("Ghi_chu_dao_tao") Then objNN.Ghi_chu_dao_tao = dr("Ghi_chu_dao_tao").ToString
 
                     If Add Then
-                        ' A row is inserted only when the training level resolved and no equal
-                        ' record exists.
-                        If bllcm.CheckExist_DaoTaoChuyenMon(objNN) = False And objNN.ID_trinh_do_dao_tao > 0 Then
+                        ' A row is inserted only when the staff code and training level resolved
+                        ' and no equal record exists.
+                        If bllcm.CheckExist_DaoTaoChuyenMon(objNN) = False And objNN.ID_trinh_do_dao_tao > 0 And objNN.ID_can_bo > 0 Then
                             bllcm.Insert_DaoTaoChuyenMon(objNN)
                         Else
                             Dim k As Boolean = False
+                            Dim dr1 As DataRow = dtNotImport.NewRow()
+                            dr1.ItemArray = dr.ItemArray
+                            dr1("Ly_do") = "Không có mã cán bộ, hoặc không có trình độ đào tạo, hoặc đã tồn tại"
+                            dtNotImport.Rows.Add(dr1)
                         End If
                     Else
                         ' In update mode the row is sent whenever the staff code resolved. An
@@ -220,9 +229,16 @@ Partial Public Class frmNhapKhauDuLieu
                     If dtSrc.Columns.Contains("Ghi_chu_boi_duong") Then objNN.Ghi_chu_boi_duong = dr("Ghi_chu_boi_duong").ToString
 
                     If Add Then
-                        ' Add mode inserts every data row as read, with no existence or id check
-                        ' here.
-                        blldt.Insert_DaoTaoBoiDuong(objNN)
+                        ' Add mode inserts every data row whose staff code resolved, with no
+                        ' existence check here.
+                        If objNN.ID_can_bo > 0 Then
+                            blldt.Insert_DaoTaoBoiDuong(objNN)
+                        Else
+                            Dim dr1 As DataRow = dtNotImport.NewRow()
+                            dr1.ItemArray = dr.ItemArray
+                            dr1("Ly_do") = "Không có mã cán bộ"
+                            dtNotImport.Rows.Add(dr1)
+                        End If
                     Else
                         If objNN.ID_can_bo > 0 Then
                             blldt.Update_DaoTaoBoiDuong(objNN)
@@ -317,7 +333,12 @@ Partial Public Class frmNhapKhauDuLieu
                     If Add Then
                         ' A duplicate is a record with the same decision number for the same staff
                         ' member.
-                        If bllQt.CheckExist_hrKhenThuong(objQT.So_QD_khen_thuong, objQT.ID_can_bo) = False And objQT.So_QD_khen_thuong.ToString <> "" Then
+                        If objQT.ID_can_bo <= 0 Then
+                            Dim dr1 As DataRow = dtNotImport.NewRow()
+                            dr1.ItemArray = dr.ItemArray
+                            dr1("Ly_do") = "Không có mã cán bộ"
+                            dtNotImport.Rows.Add(dr1)
+                        ElseIf bllQt.CheckExist_hrKhenThuong(objQT.So_QD_khen_thuong, objQT.ID_can_bo) = False And objQT.So_QD_khen_thuong.ToString <> "" Then
                             bllQt.Insert_KhenThuong(objQT)
                         End If
                     Else
@@ -405,7 +426,12 @@ Partial Public Class frmNhapKhauDuLieu
                         If (objQT.ID_hinh_thuc_ky_luat > 0 And objQT.ID_cap_ky_luat > 0) Then
                             ' A duplicate is the same decision number for the same staff member.
                             ' Such rows are skipped without being listed.
-                            If bllQt.CheckExist_hrKyLuat(objQT.So_QD_ky_luat, objQT.ID_can_bo) = False And objQT.So_QD_ky_luat.ToString.Trim <> "" Then
+                            If objQT.ID_can_bo <= 0 Then
+                                Dim dr1 As DataRow = dtNotImport.NewRow()
+                                dr1.ItemArray = dr.ItemArray
+                                dr1("Ly_do") = "Không có mã cán bộ"
+                                dtNotImport.Rows.Add(dr1)
+                            ElseIf bllQt.CheckExist_hrKyLuat(objQT.So_QD_ky_luat, objQT.ID_can_bo) = False And objQT.So_QD_ky_luat.ToString.Trim <> "" Then
                                 bllQt.Insert_KyLuat(objQT)
                             End If
                         Else
