@@ -60,8 +60,9 @@ Partial Public Class frmNhapKhauDuLieu
                             Value = "Nữ"
                         End If
                     End If
-                    Dim row_filter As String = "1=1 and " & strName_ID & " like '%" & Value.Trim & "%'"
+                    Dim row_filter As String = "1=1 and " & strName_ID & " = '" & Value.Trim.Replace("'", "''") & "'"
                     dtb.DefaultView.RowFilter = row_filter
+                    If dtb.DefaultView.Count = 0 Then dtb.DefaultView.RowFilter = "1=1 and " & strName_ID & " like '%" & Value.Trim.Replace("'", "''") & "%'"
                     If dtb.DefaultView.Count > 0 Then lngId = dtb.DefaultView(0)(0)
                 End If
             End If
@@ -74,7 +75,7 @@ Partial Public Class frmNhapKhauDuLieu
                     End If
                 Next
                 If strMaID <> "" Then
-                    Dim row_filter As String = "1=1 and " & strMaID & " = '" & Value & "'"
+                    Dim row_filter As String = "1=1 and " & strMaID & " = '" & Value.Replace("'", "''") & "'"
                     dtb.DefaultView.RowFilter = row_filter
                     If dtb.DefaultView.Count > 0 Then lngId = dtb.DefaultView(0)(0)
                 End If
@@ -86,7 +87,7 @@ Partial Public Class frmNhapKhauDuLieu
                 Dim dtb1 As DataTable
                 dtb1 = oBo.DanhMuc_Load(TableName)
                 If dtb1.Rows.Count > 0 Then
-                    dtb1.DefaultView.RowFilter = "Trinh_do_dao_tao='" & Value & "'"
+                    dtb1.DefaultView.RowFilter = "Trinh_do_dao_tao='" & Value.Replace("'", "''") & "'"
                     If dtb1.DefaultView.Count > 0 Then lngId = dtb1.DefaultView(0)("ID_trinh_do_dao_tao")
                 End If
             End If
@@ -97,7 +98,7 @@ Partial Public Class frmNhapKhauDuLieu
                 Dim dtb1 As DataTable
                 dtb1 = oBo.DanhMuc_Load(TableName)
                 If dtb1.Rows.Count > 0 Then
-                    dtb1.DefaultView.RowFilter = "Ten_chuc_vu='" & Value & "'"
+                    dtb1.DefaultView.RowFilter = "Ten_chuc_vu='" & Value.Replace("'", "''") & "'"
                     If dtb1.DefaultView.Count > 0 Then lngId = dtb1.DefaultView(0)("ID_chuc_vu")
                 End If
             End If
@@ -108,7 +109,7 @@ Partial Public Class frmNhapKhauDuLieu
                 Dim dtb1 As DataTable
                 dtb1 = oBo.DanhMuc_Load(TableName)
                 If dtb1.Rows.Count > 0 Then
-                    dtb1.DefaultView.RowFilter = "Ten_ngach_luong='" & Value & "'"
+                    dtb1.DefaultView.RowFilter = "Ten_ngach_luong='" & Value.Replace("'", "''") & "'"
                     If dtb1.DefaultView.Count > 0 Then lngId = dtb1.DefaultView(0)("ID_ngach_luong")
                 End If
             End If
@@ -119,7 +120,7 @@ Partial Public Class frmNhapKhauDuLieu
                 Dim dtb1 As DataTable
                 dtb1 = oBo.DanhMuc_Load(TableName)
                 If dtb1.Rows.Count > 0 Then
-                    dtb1.DefaultView.RowFilter = "Loai_boi_duong='" & Value & "'"
+                    dtb1.DefaultView.RowFilter = "Loai_boi_duong='" & Value.Replace("'", "''") & "'"
                     If dtb1.DefaultView.Count > 0 Then lngId = dtb1.DefaultView(0)("ID_loai_boi_duong")
                 End If
             End If
@@ -134,14 +135,14 @@ Partial Public Class frmNhapKhauDuLieu
                 Dim dtb1 As DataTable
                 dtb1 = oBo.DanhMuc_Load(TableName)
                 If dtb1.Rows.Count > 0 Then
-                    dtb1.DefaultView.RowFilter = "Ten_loai_van_bang='" & Value & "'"
-                    If dtb1.DefaultView.Count > 0 Then lngId = dtb1.DefaultView(0)("ID_loai_boi_duong")
+                    dtb1.DefaultView.RowFilter = "Ten_loai_van_bang='" & Value.Replace("'", "''") & "'"
+                    If dtb1.DefaultView.Count > 0 Then lngId = dtb1.DefaultView(0)(0)
                 End If
             End If
 
             Return lngId
         Catch ex As Exception
-            Thongbao(ex.Message, MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
+            Throw
         End Try
     End Function
 #End Region
