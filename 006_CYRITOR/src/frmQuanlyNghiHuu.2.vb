@@ -54,10 +54,9 @@ Partial Public Class frmQuanlyNghiHuu
                 objXNH.ID_chuc_vu_truoc_khi_xet_nghi_huu = CInt(drXetNghiHuu("ID_chuc_vu_truoc_khi_xet_nghi_huu").ToString)
             End If
             If drXetNghiHuu("So_nam_dong_BHXH").ToString <> "" Then
-                ' The stored value stays text, but it passes through CInt first. "15" stays "15",
-                ' "15.6" becomes "16", and text that is not a number throws. In Converting_NghiHuu
-                ' the same column is copied without this check.
-                objXNH.So_nam_dong_BHXH = CStr(CInt(drXetNghiHuu("So_nam_dong_BHXH").ToString))
+                ' The stored value stays text and is copied as is, so "15.5" stays "15.5". In
+                ' Converting_NghiHuu the same column is copied the same way.
+                objXNH.So_nam_dong_BHXH = drXetNghiHuu("So_nam_dong_BHXH").ToString
             End If
 
             ' User names are copied as text, so a null field gives an empty string rather than
