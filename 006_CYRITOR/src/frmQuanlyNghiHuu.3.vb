@@ -42,9 +42,9 @@ Partial Public Class frmQuanlyNghiHuu
             Dim dv2 As DataView = CType(grdDanhSachDaXet.DataSource, DataView)
 
             If Not dv2 Is Nothing Then
-                ' Count already reflects the current RowFilter. Once a filter leaves no rows, this
-                ' block is skipped and that filter stays in place.
-                If dv2.Count > 0 Then
+                ' The table's row count ignores the current RowFilter, so the block runs whenever
+                ' reviewed rows are loaded.
+                If dv2.Table.Rows.Count > 0 Then
                     Dim StrFilter As String = "1=1"
                     If txtHo_ten.Text <> "" Then
                         StrFilter = StrFilter & " And Ho_ten like '%" & txtHo_ten.Text & "%'"
@@ -59,23 +59,23 @@ Partial Public Class frmQuanlyNghiHuu
                     End If
 
                     If Not cmbNam_xet.Text = "" Then
-                        StrFilter = StrFilter & " And Nam_xet=" & cmbNam_xet.Text
+                        StrFilter = StrFilter & " And Nam_xet_nghi_huu=" & cmbNam_xet.Text
                     End If
 
                     If Not cmbThang_xet.Text = "" Then
-                        StrFilter = StrFilter & " And Thang_xet=" & cmbThang_xet.Text
+                        StrFilter = StrFilter & " And Thang_xet_nghi_huu=" & cmbThang_xet.Text
                     End If
 
                     If Not cmbDot_xet.Text = "" Then
-                        StrFilter = StrFilter & " And Dot_xet=" & cmbDot_xet.Text
+                        StrFilter = StrFilter & " And Dot_xet_nghi_huu=" & cmbDot_xet.Text
                     End If
 
                     dv2.RowFilter = StrFilter
                     grdDanhSachDaXet.DataSource = dv2
 
-                    ' When this runs, the shared summary ends up showing the reviewed list's
-                    ' counts, not the candidate list's.
-                    ThongKeNamNu2.ThongKe(dv2)
+                    ' The shared summary is taken from the candidate list, so it keeps showing
+                    ' that list's counts.
+                    If Not dv Is Nothing Then ThongKeNamNu2.ThongKe(dv)
                 End If
             End If
         Catch ex As Exception
