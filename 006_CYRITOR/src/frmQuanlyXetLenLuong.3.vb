@@ -37,9 +37,9 @@ Partial Public Class frmQuanlyXetLenLuong
             ' If the scale ID has no row, the object comes back unchanged. If an exception is
             ' caught, the function ends without a Return and gives Nothing to the caller.
             If dt.DefaultView.Count > 0 Then
-                ' A raise happens only while old grade + 1 is below So_bac_luong. Example: with 8
+                ' A raise happens only while old grade + 1 is at most So_bac_luong. Example: with 8
                 ' grades, old grade 3 becomes 4. Otherwise the else branch keeps the old grade.
-                If objXetLenLuong.Bac_luong_cu + 1 < dt.DefaultView(0).Item("So_bac_luong") Then
+                If objXetLenLuong.Bac_luong_cu + 1 <= dt.DefaultView(0).Item("So_bac_luong") Then
                     objXetLenLuong.Bac_luong_moi = objXetLenLuong.Bac_luong_cu + 1
                     dtBacLuong.DefaultView.RowFilter = "ID_ngach_luong=" & objXetLenLuong.ID_ngach_luong & " and Bac_luong=" & objXetLenLuong.Bac_luong_moi
                     If dtBacLuong.DefaultView.Count > 0 Then
@@ -59,7 +59,7 @@ Partial Public Class frmQuanlyXetLenLuong
                     ' Years until the next review come from the new grade's So_nam_nang_bac row.
                     ' They count from Ngay_huong_luong_moi, which must already be set on the
                     ' object passed in.
-                    objXetLenLuong.Ngay_xet_len_luong_moi = objXetLenLuong.Ngay_huong_luong_moi.AddYears(dtBacLuong.DefaultView(0).Item("So_nam_nang_bac"))
+                    If dtBacLuong.DefaultView.Count > 0 Then objXetLenLuong.Ngay_xet_len_luong_moi = objXetLenLuong.Ngay_huong_luong_moi.AddYears(dtBacLuong.DefaultView(0).Item("So_nam_nang_bac"))
                 Else ''Đã hết bậc lương
                     objXetLenLuong.Bac_luong_moi = objXetLenLuong.Bac_luong_cu
                     objXetLenLuong.He_so_luong_moi = objXetLenLuong.He_so_luong_cu
