@@ -93,6 +93,13 @@ Partial Public Class frmQuanlyXetLenLuong
                     ' The database delete runs before the row leaves the view. If it throws, that
                     ' row stays listed, but rows already handled in this loop stay deleted.
                     mXetLenLuong_BLL.Delete_XetLenLuong(mXetLenLuong)
+                    ' A filtered list is a copy, so the matching row is also removed from the
+                    ' stored table that later filters start from.
+                    If mdtXetLenLuong IsNot Nothing AndAlso mdv.Table IsNot mdtXetLenLuong Then
+                        For Each mRow As DataRow In mdtXetLenLuong.Select("ID_can_bo=" & mdv(idx)("ID_can_bo").ToString & " And Nam_xet=" & mdv(idx)("Nam_xet").ToString & " And Thang_xet=" & mdv(idx)("Thang_xet").ToString & " And Dot_xet=" & mdv(idx)("Dot_xet").ToString)
+                            If mRow("ID_ngach_luong").Equals(mdv(idx)("ID_ngach_luong")) Then mRow.Delete()
+                        Next
+                    End If
                     mdv(idx).Delete()
                     mchk = True
                 End If
