@@ -129,8 +129,8 @@ Module mdlBaoCaoTongHop
         ' Assigning to Integer rounds the Double quotient half to even, so the columns can end
         ' slightly past or short of 8445. For example, 12 columns give 8445 / 12 = 703.75, stored
         ' as 704, so they end at 4800 + 12 * 704 = 13248 instead of 13245. With no rows in any of
-        ' the three tables the quotient is infinite and the conversion throws OverflowException.
-        intsoluong = 8445 / tongsoluong
+        ' the three tables no columns are drawn, so the split is skipped.
+        If tongsoluong > 0 Then intsoluong = 8445 / tongsoluong
         inpCol2M = 4800
         inpLeft = 4800
         ' Tạo Hàng ngạch lương
@@ -586,8 +586,8 @@ Module mdlBaoCaoTongHop
         Dim tongsoluong As Integer = dtLoaiPhuCap.Rows.Count
         ' This is the same split for allowances. For example, 4 types give 4410 / 4 = 1102.5,
         ' which rounds to even as 1102, so the columns end at 10785 + 4 * 1102 = 15193. An empty
-        ' dtLoaiPhuCap makes the quotient infinite and the conversion throw OverflowException.
-        intsoluong = 4410 / tongsoluong
+        ' dtLoaiPhuCap draws no columns, so the split is skipped.
+        If tongsoluong > 0 Then intsoluong = 4410 / tongsoluong
         inpCol2M = 10785
         inpLeft = 10785
         ' Tạo Hàng Phụ Cấp
