@@ -137,12 +137,13 @@ Public EncodeVNI() As String ' Dung mang de khoi tao bien Public nay
         Do While Not EOF(CInt(FileHandle))
             ' Have to read into variable, not widget.
             FData = LineInput(CInt(FileHandle))
-            ' EncodeVNI is resized from index 0 and never cleared. A shorter file leaves entries
-            ' from an earlier, longer load at the end. A missing file leaves the array as it was.
+            ' EncodeVNI is resized from index 0 and trimmed to the lines read once the loop ends.
+            ' A missing file leaves the array as it was.
             ReDim Preserve EncodeVNI(i)
             EncodeVNI(i) = FData
             i = i + 1
         Loop
+        ReDim Preserve EncodeVNI(i - 1)
         FileClose(CInt(FileHandle))
     End Sub
     Private Function StringToString(ByVal Vowel1 As String, ByVal Vowel2 As String, ByVal Str As String) As String
@@ -187,7 +188,7 @@ Public EncodeVNI() As String ' Dung mang de khoi tao bien Public nay
         Dim TestTo = New Object
 
         StrBuff = Str
-        For i = 0 To EncodeVNI.Length - 1
+        For i = 0 To If(EncodeVNI Is Nothing, -1, EncodeVNI.Length - 1)
             TestFrom = EncodeVNI(i)
             ' Each map line holds the source sequence in its first three characters, padded with
             ' spaces that RTrim removes, and a three-digit index in its last three. Lines are
