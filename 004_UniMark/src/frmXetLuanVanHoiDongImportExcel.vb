@@ -137,6 +137,7 @@ Public Class frmXetLuanVanHoiDongImportExcel
                         ' The order of these checks sets the role code. A title holding both "THƯ"
                         ' and "VIÊN" maps to 5, because "THƯ" is tested before "VIÊN". "PHẢN"
                         ' needs a "1" or "2" to map to 2 or 3.
+                        Loai_cv = 0
                         If Chuc_vu.ToUpper().Contains("CHỦ") Then
                             Loai_cv = 1
                         ElseIf Chuc_vu.ToUpper().Contains("PHẢN") AndAlso Chuc_vu.ToUpper().Contains("1") Then
@@ -174,6 +175,8 @@ Public Class frmXetLuanVanHoiDongImportExcel
             End If
         Catch ex As Exception
             Thongbao(ex.Message, MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
+        Finally
+            Me.Cursor = Cursors.Default
         End Try
     End Sub
 
