@@ -27,7 +27,7 @@ Public Class frmXetNgungHocThoiHocNganh2
         SetUpDataGridView(grdViewSinhVienNganh2)
 
         ' Called after the view index is set in load, so the enabling handler has already run.
-        ' Changing the view later re-enables items by index alone.
+        ' Changing the view later enables items by index and then applies the same rights again.
         SetQuyenTruyCap(Nothing, Nothing, cmdHocTiepNganh2, cmdThoiHocNganh2)
         SetQuyenTruyCap(Nothing, cmdNgungNganh2, Nothing, Nothing)
     End Sub
@@ -100,6 +100,8 @@ Public Class frmXetNgungHocThoiHocNganh2
                 cmdThoiHocNganh2.Enabled = False
                 cmdHocTiepNganh2.Enabled = True
         End Select
+        SetQuyenTruyCap(Nothing, Nothing, cmdHocTiepNganh2, cmdThoiHocNganh2)
+        SetQuyenTruyCap(Nothing, cmdNgungNganh2, Nothing, Nothing)
     End Sub
 
     Private Sub optAll_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles chkAll.CheckedChanged
