@@ -170,7 +170,7 @@ Partial Public Class frmXetTotNghiep
                     If gNganh_xet_tot_nghiep = 1 Then
                         vSQL = "Xét tốt nghiệp ngành 1 đợt xét " & cmbLan_thu.Text & " năm học " & cmbNam_hoc.Text & " " & HeKhoaKhoaLop1.Tieu_de
                     Else
-                        vSQL = "Xét tốt nghiệp ngành 2 đợt xét " & cmbLan_thu.Text & " năm học " & cmbNam_hoc.Text & " " & HeKhoaKhoaLop1.Tieu_de
+                        vSQL = "Xét tốt nghiệp ngành 2 đợt xét " & cmbLan_thu.Text & " năm học " & cmbNam_hoc.Text & " " & HeKhoaKhoaNganh21.Tieu_de
                     End If
                     ' The log entry is written only if XetTotNghiepRaTruong returns without
                     ' throwing. If it fails, the catch shows the error and nothing is logged.
