@@ -229,7 +229,7 @@ Partial Public Class frmXetTotNghiep
             Dim Xs As Integer = 0, Gioi As Integer = 0, Kha As Integer = 0, TBK As Integer = 0, TB As Integer = 0
             Dim PTXs As Double = 0, PTGioi As Double = 0, PTKha As Double = 0, PTTBK As Double = 0, PTTB As Double = 0
             If dtPrint.Rows.Count > 0 Then
-                Dim dtTemp As DataTable = dtPrint.Copy()
+                Dim dtTemp As DataTable = dtPrint.DefaultView.ToTable()
 
                 ' A row matches if either its code or its text label matches. OR counts it once
                 ' even when both match.
@@ -346,7 +346,7 @@ Partial Public Class frmXetTotNghiep
             Dim Xs As Integer = 0, Gioi As Integer = 0, Kha As Integer = 0, TBK As Integer = 0, TB As Integer = 0
             Dim PTXs As Double = 0, PTGioi As Double = 0, PTKha As Double = 0, PTTBK As Double = 0, PTTB As Double = 0
             If dtPrint.Rows.Count > 0 Then
-                Dim dtTemp As DataTable = dtPrint.Copy()
+                Dim dtTemp As DataTable = dtPrint.DefaultView.ToTable()
 
                 dtTemp.DefaultView.RowFilter = "Ma_xep_loai='XS' OR Xep_loai_tot_nghiep='Xuất sắc'"
                 If dtTemp.DefaultView.Count > 0 Then
