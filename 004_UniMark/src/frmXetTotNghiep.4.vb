@@ -95,7 +95,7 @@ Partial Public Class frmXetTotNghiep
                 If gNganh_xet_tot_nghiep = 1 Then
                     strNoi_dung = "Lập số bằng ngành 1 đợt xét " + cmbLan_thu.Text + " năm học " + cmbNam_hoc.Text + " " + HeKhoaKhoaLop1.Tieu_de
                 Else
-                    strNoi_dung = "Lập số bằng ngành 2 đợt xét " + cmbLan_thu.Text + " năm học " + cmbNam_hoc.Text + " " + HeKhoaKhoaLop1.Tieu_de
+                    strNoi_dung = "Lập số bằng ngành 2 đợt xét " + cmbLan_thu.Text + " năm học " + cmbNam_hoc.Text + " " + HeKhoaKhoaNganh21.Tieu_de
                 End If
 
                 ' An empty view does nothing and shows no message. A grid with no DataSource
@@ -127,7 +127,7 @@ Partial Public Class frmXetTotNghiep
                 If gNganh_xet_tot_nghiep = 1 Then
                     strNoi_dung = "Lập số vào sổ ngành 1 đợt xét " + cmbLan_thu.Text + " năm học " + cmbNam_hoc.Text + " " + HeKhoaKhoaLop1.Tieu_de
                 Else
-                    strNoi_dung = "Lập số vào sổ ngành 2 đợt xét " + cmbLan_thu.Text + " năm học " + cmbNam_hoc.Text + " " + HeKhoaKhoaLop1.Tieu_de
+                    strNoi_dung = "Lập số vào sổ ngành 2 đợt xét " + cmbLan_thu.Text + " năm học " + cmbNam_hoc.Text + " " + HeKhoaKhoaNganh21.Tieu_de
                 End If
 
                 If dt.Count > 0 Then
