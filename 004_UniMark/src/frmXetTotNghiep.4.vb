@@ -131,8 +131,8 @@ Partial Public Class frmXetTotNghiep
                 End If
 
                 If dt.Count > 0 Then
-                    SaveLog(LoaiSuKien.Sua, strNoi_dung)
                     clsDSXetTN.UpdateSoVaoSo_DanhSachTotNghiep(dt, CType(txtTu_so_vao_so.Text, Integer), txtDau_so_vao_so.Text, txtDuoi_so_vao_so.Text, CType(txtSo_ky_tu_vao_so.Text, Integer), dtpNgay_vao_so.Value, gNganh_xet_tot_nghiep)
+                    SaveLog(LoaiSuKien.Sua, strNoi_dung)
                     Thongbao("Đã cập nhật số vào sổ thành công !", MsgBoxStyle.Information, "Thông báo")
 
                 End If
