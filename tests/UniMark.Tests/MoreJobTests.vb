@@ -674,6 +674,33 @@ Public Class MoreJobTests
         Assert.Contains("Đã xét học tiếp 1 sinh viên thành công !", msgs)
         Assert.Equal(0, Dem("SELECT Ngung_hoc FROM svDanhSachNganh2 WHERE ID_sv=@S", Db.P("@S", d.ID_sv(1))))
     End Sub
+
+    <Fact>
+    Public Sub SecondMajorStandingOffersNoActionTheUserHasNoRightTo()
+        ' A user whose role opens Xét ngừng học thôi học (3810) with no right to add, edit or delete.
+        Dim u As Integer = Dem("INSERT INTO htUsers (UserName, FullName) VALUES ('xnq1', 'Chỉ xem') RETURNING UserID")
+        Dim r As Integer = Dem("INSERT INTO htVaiTro (Ten_vai_tro) VALUES ('Chỉ xem xét ngừng học') RETURNING ID_vai_tro")
+        Db.Exec("INSERT INTO htVaiTroQuyen (ID_vai_tro, ID_quyen, Them, Sua, Xoa) VALUES (@R, 3810, 0, 0, 0)", Db.P("@R", r))
+        Db.Exec("INSERT INTO htUsersVaiTro (UserID, ID_vai_tro) VALUES (@U, @R)", Db.P("@U", u), Db.P("@R", r))
+        ' The main window first (its start logs admin in), then this user.
+        Dim main As frmMain = UniMarkApp.Main
+        Ui.Run(Sub() Assert.True(mdlCommon.AutoLogin("xnq1")))
+        Dim f As frmXetNgungHocThoiHocNganh2 = UniMarkApp.Mo(Of frmXetNgungHocThoiHocNganh2)("3810")
+        ' Each view in turn: Ngừng học, Thôi học, Học tiếp.
+        Dim bat As List(Of String) = Ui.Run(Function()
+                                                Dim kq As New List(Of String)
+                                                For i As Integer = 0 To 2
+                                                    f.cmbHien_thi.SelectedIndex = i
+                                                    For Each b As ToolStripItem In {f.cmdNgungNganh2, f.cmdThoiHocNganh2, f.cmdHocTiepNganh2}
+                                                        If b.Enabled Then kq.Add(i & ":" & b.Name)
+                                                    Next
+                                                Next
+                                                Return kq
+                                            End Function)
+        UniMarkApp.Dong(f)
+        MarkEntryTests.DangNhap()
+        Assert.Empty(bat)
+    End Sub
 #End Region
 
 #Region "Standing"
