@@ -55,6 +55,35 @@ Public Class GraduationReviewTests
         Assert.Contains("Nợ 1 học phần", ctn.Rows(0)("Ly_do").ToString())
         Assert.Contains("Chưa đạt 1 học phần bắt buộc", ctn.Rows(1)("Ly_do").ToString())
     End Sub
+
+    <Fact>
+    Public Sub GraduationListPrintedForOneFoundStudentCountsHimAlone()
+        MarkEntryTests.DangNhap()
+        Dim d As New MarkData("TNL", 2, 3, 2)
+        For Each sv As Integer In d.ID_sv
+            d.Nhap_diem(d.ID_mon(0), sv, 8, 8, 8)
+            d.Nhap_diem(d.ID_mon(1), sv, 8, 8, 8)
+        Next
+        ' The list of both graduates printed, then the list of the one found by his code.
+        Dim kq() As Object = PrintTests.In_ra(Sub()
+                                                   gNganh_xet_tot_nghiep = 1
+                                                   Dim f As New frmXetTotNghiep
+                                                   f.Show()
+                                                   TranscriptTests.Chon_lop(f.HeKhoaKhoaLop1, d)
+                                                   f.cmbNam_hoc.Text = "2027-2028"
+                                                   f.cmbLan_thu.SelectedIndex = 0
+                                                   f.cmdXet_tot_nghiep.PerformClick()
+                                                   f.cmdPrintDSTN_Mau1.PerformClick()
+                                                   f.txtMa_ho_ten.Text = "TNL02"
+                                                   f.cmdPrintDSTN_Mau1.PerformClick()
+                                                   f.Close()
+                                               End Sub)
+        Dim rows As DataView = kq(1)
+        Assert.True(rows IsNot Nothing AndAlso rows.Count = 1, CStr(kq(3)))
+        ' Both graduate "Giỏi": the list printed shows one of them, 100 %.
+        Assert.Equal("1", rows(0)("Gioi").ToString())
+        Assert.Equal("100", rows(0)("PTGioi").ToString())
+    End Sub
 End Class
 
 ''' <summary>The internship eligibility review (frmXetDienKienThucTap) from the whole-course summary.</summary>
