@@ -210,6 +210,51 @@ Public Class ThesisCommitteeTests
         Assert.True(ds.Contains(ten & "|Nguyễn Văn Chủ"), String.Join("; ", msgs) & " | " & String.Join(", ", ds))
         Assert.Equal("P.201", Db.Scalar("SELECT Dia_diem_bao_ve FROM svHoiDongBaoVeLuanVanTotNghiep WHERE Ten_hoi_dong=@T", Db.P("@T", ten)).ToString())
     End Sub
+
+    <Fact>
+    Public Sub ImportedMemberWithAnUnknownTitleTakesNoOtherMembersSeat()
+        MarkEntryTests.DangNhap()
+        Dim d As New MarkData("HDX", 1, 3)
+        ' The committee's sheet (header on row 3): its chair, then a member whose title names no seat.
+        Dim tep As String = IO.Path.Combine(IO.Path.GetTempPath(), "hoidong_" & Guid.NewGuid().ToString("N") & ".xlsx")
+        Using wb As New ClosedXML.Excel.XLWorkbook()
+            Dim ws = wb.Worksheets.Add("HoiDong")
+            Dim o() As String = {"Ma_sv", "Ho_ten", "Ma_cb", "Ho_ten_cb", "Chuc_danh", "Don_vi_cong_tac"}
+            Dim r1() As String = {"HDX01", "Học viên HDX", "", "Nguyễn Văn An", "Chủ tịch", "Khoa A"}
+            Dim r2() As String = {"HDX01", "Học viên HDX", "", "Trần Văn Bình", "Phản biện", "Khoa B"}
+            For c As Integer = 0 To 5
+                ws.Cell(3, c + 1).Value = o(c) : ws.Cell(4, c + 1).Value = r1(c) : ws.Cell(5, c + 1).Value = r2(c)
+            Next
+            wb.SaveAs(tep)
+        End Using
+        Dim msgs As List(Of String) = Ui.Run(Function()
+                                                 Using dc As New DialogCloser()
+                                                     dc.OnForm = Function(x As Form)
+                                                                     Dim a As frmXetLuanVanHoiDongImportExcel = TryCast(x, frmXetLuanVanHoiDongImportExcel)
+                                                                     If a Is Nothing Then Return False
+                                                                     a.BeginInvoke(New Action(Sub()
+                                                                                                  ' The workbook as chosen in the open dialog, then its sheet.
+                                                                                                  a.GetType().GetField("xlsFileName", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(a, tep)
+                                                                                                  FillCombo(a.cmbChonFile, New GarviLin.UniLibrary.ExportToExcel().GetSheetNameTable(tep).DefaultView, "SheetName", "SheetName1")
+                                                                                                  a.cmbChonFile.SelectedIndex = 0
+                                                                                                  a.cmdSave.PerformClick()
+                                                                                                  a.Close()
+                                                                                              End Sub))
+                                                                     Return True
+                                                                 End Function
+                                                     Dim f As New frmXetLuanVanHoiDongList
+                                                     f.Show()
+                                                     f.cmdImportExcel.PerformClick()
+                                                     f.Close()
+                                                     Return dc.Messages
+                                                 End Using
+                                             End Function)
+        IO.File.Delete(tep)
+        Dim h As DataTable = Db.Table("SELECT Ho_ten_thanh_vien1, Vai_tro_thanh_vien1 FROM svHoiDongBaoVeLuanVanTotNghiep WHERE Ten_hoi_dong LIKE '%(HDX01)'")
+        Assert.True(h.Rows.Count = 1, String.Join("; ", msgs))
+        Assert.Equal("Nguyễn Văn An", h.Rows(0)("Ho_ten_thanh_vien1").ToString())
+        Assert.Equal("Chủ tịch", h.Rows(0)("Vai_tro_thanh_vien1").ToString())
+    End Sub
 End Class
 
 ''' <summary>The thesis and graduation-exam review (frmXetLuanVan): the best go to a thesis, the others to the exam, those in debt to neither.</summary>
