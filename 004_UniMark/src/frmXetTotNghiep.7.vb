@@ -218,8 +218,8 @@ Partial Public Class frmXetTotNghiep
                         If Don_vi_su_dung.ToUpper <> "SELSANOR" Then
                             vViewBangDiemSinhVien.RowFilter = vViewBangDiemSinhVien.RowFilter & " AND Ghi_chu_hp<>'HU'"
                         End If
-                        ' STT is numbered under the filter from 182. For the three units below,
-                        ' that filter is narrowed afterwards at 198.
+                        ' STT is numbered under this filter. The three units below narrow it and
+                        ' number the rows again.
                         For j As Integer = 0 To vMonTotNghiep.Count - 1
                             vMonTotNghiep(j)("STT") = j + 1
                         Next
@@ -229,6 +229,9 @@ Partial Public Class frmXetTotNghiep
                             tableKhoaLuan = vViewBangDiemSinhVien.Table.Clone
                             vDiemSinhVien.TachBangDiem(vViewBangDiemSinhVien, tableTotNghiep.DefaultView, tableKhoaLuan.DefaultView)
                             vMonTotNghiep.RowFilter = "(Mon_tot_nghiep=1 OR Mon_khoa_luan=1) AND Khong_tinh_TBCHT=0"
+                            For j As Integer = 0 To vMonTotNghiep.Count - 1
+                                vMonTotNghiep(j)("STT") = j + 1
+                            Next
                             tableTotNghiep.DefaultView.RowFilter = "Mon_tot_nghiep=0 AND Mon_khoa_luan=0"
                             tableKhoaLuan.DefaultView.RowFilter = "Mon_tot_nghiep=0 AND Mon_khoa_luan=0"
                             vFrmReportView.InBangDiemTotNghiep("BangDiemTotNghiepNienCheMau2", vViewBangDiemSinhVien, "BangDiemTotNghiepNienCheMau2_Sub1", tableTotNghiep.DefaultView, "BangDiemTotNghiepNienCheMau2_Sub2", tableKhoaLuan.DefaultView, "BangDiemTotNghiepNienCheMau2_Sub3", vMonTotNghiep, Ten_khoa_nganh_chuyen_vien, "", "", "", chkPrint.Checked, 1)
@@ -328,7 +331,12 @@ Partial Public Class frmXetTotNghiep
             For i As Integer = 0 To vProfileTotNghiep.Count - 1
                 If vProfileTotNghiep(i)("Chon").ToString = "" OrElse Not CBool(vProfileTotNghiep(i)("Chon")) Then Continue For
                 Dim vDiemSinhVien As New TBC.DiemSinhVien(pID_he, vProfileTotNghiep(i)("ID_sv").ToString, vProfileTotNghiep(i)("ID_dt").ToString)
-                Dim vViewBangDiemSinhVien As DataView = vDiemSinhVien.Load_BangDiemSinhVienTotNghiep()
+                Dim vViewBangDiemSinhVien As DataView
+                If (gNganh_xet_tot_nghiep = 1) Then
+                    vViewBangDiemSinhVien = vDiemSinhVien.Load_BangDiemSinhVienTotNghiep()
+                Else
+                    vViewBangDiemSinhVien = vDiemSinhVien.Load_BangDiemSinhVienTotNghiepNganh2()
+                End If
                 Dim vFrmReportView As New frmReportView()
                 Dim Ten_khoa_nganh_chuyen_vien As String = ""
                 Dim Ma_sv As String = vProfileTotNghiep(i)("Ma_sv")
@@ -388,10 +396,10 @@ Partial Public Class frmXetTotNghiep
                 If grdViewTotNghiepCapPhat.DataSource IsNot Nothing Then
 
                     ' DataSource is typed Object, so Count is late-bound, and + with a string
-                    ' converts the text to a number. For example, 25 rows and "1001" give "1026".
+                    ' converts the text to a number. For example, 25 rows and "1001" give "1025".
                     ' Count covers every row in the view, ticked or not. IsNumeric above keeps the
                     ' conversion from throwing.
-                    txtDen_so.Text = grdViewTotNghiepCapPhat.DataSource.Count + txtTu_so.Text
+                    txtDen_so.Text = grdViewTotNghiepCapPhat.DataSource.Count + txtTu_so.Text - 1
                 End If
             End If
         Catch ex As Exception
