@@ -25,9 +25,8 @@ Partial Public Class frmXetTotNghiep
             End If
             For i = 0 To vobjDanhSach.Count - 1
 
-                ' A blank Chon cell makes this cast throw. The Catch below shows the message, and
-                ' later rows are not printed.
-                If CType(vobjDanhSach(i)("Chon"), Boolean) = True Then
+                ' A blank Chon cell is skipped before the cast, which would throw on it.
+                If vobjDanhSach(i)("Chon").ToString <> "" AndAlso CType(vobjDanhSach(i)("Chon"), Boolean) = True Then
                     drBangDiem = vobjDanhSach(i).Row
                     dtPrint = TaoDuLieuInBang(vobjDanhSach.Table, drBangDiem)
                     ' The same report form is shown modally once per selected row, so students are
