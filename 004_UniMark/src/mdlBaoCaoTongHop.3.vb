@@ -12,8 +12,8 @@ Partial Module mdlBaoCaoTongHop
         TaoBaoCaoMau(c1r, ReportName, DataReport, Tieu_de1, Tieu_de2, Tieu_de3, "")
 
 
-        ' Counts the cells of all subjects so the Do_rong width can be split evenly. Per subject
-        ' this is the base column, "_thi", "_thi_TH" and each checked component present in
+        ' Counts the cells of the subjects drawn below, those with a base column, so the Do_rong
+        ' width can be split evenly. Per subject this is the base column, "_thi", "_thi_TH" and each checked component present in
         ' dtDiemTH. Example: 2 subjects, each with 2 checked components and an exam, give 4 cells
         ' each, so 8 in total and 7440 / 8 = 930 per cell.
         Dim iSTT As Double = 0
@@ -26,20 +26,20 @@ Partial Module mdlBaoCaoTongHop
             Dim tukhoa As String = "M" & c.ID_mon.ToString & "_" & c.So_hoc_trinh.ToString
             If dtDiemTH.Columns.Contains(tukhoa) Then
                 iSTT = iSTT + 1
-            End If
-            If dtDiemTH.Columns.Contains(tukhoa & "_thi") Then
-                iSTT = iSTT + 1
-            End If
-            If dtDiemTH.Columns.Contains(tukhoa & "_thi_TH") Then
-                iSTT = iSTT + 1
-            End If
-            For d As Integer = 0 To clsDiem.ThanhPhanDiem.Count - 1
-                If clsDiem.ThanhPhanDiem(d).Checked = True Then
-                    If dtDiemTH.Columns.Contains(tukhoa & "_" & clsDiem.ThanhPhanDiem(d).ID_thanh_phan.ToString) Then
-                        iSTT = iSTT + 1
-                    End If
+                If dtDiemTH.Columns.Contains(tukhoa & "_thi") Then
+                    iSTT = iSTT + 1
                 End If
-            Next
+                If dtDiemTH.Columns.Contains(tukhoa & "_thi_TH") Then
+                    iSTT = iSTT + 1
+                End If
+                For d As Integer = 0 To clsDiem.ThanhPhanDiem.Count - 1
+                    If clsDiem.ThanhPhanDiem(d).Checked = True Then
+                        If dtDiemTH.Columns.Contains(tukhoa & "_" & clsDiem.ThanhPhanDiem(d).ID_thanh_phan.ToString) Then
+                            iSTT = iSTT + 1
+                        End If
+                    End If
+                Next
+            End If
             c = Nothing
         Next
         If clsDiem.MonHoc.Count > 0 And iSTT > 0 Then

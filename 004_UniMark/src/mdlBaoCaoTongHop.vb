@@ -46,13 +46,12 @@ Partial Module mdlBaoCaoTongHop
         SoMon = 0
         TongTP = 0
         ' This counting pass must use the same range and the same column-name tests as the layout
-        ' loop, so that TongTP equals the number of columns drawn. Components are counted even for
-        ' a course with no M column, and the layout skips that course. The widths fill the band
-        ' only when every course with T_ columns also has an M column.
+        ' loop, so that TongTP equals the number of columns drawn. A course with no M column is
+        ' skipped by the layout, so its components are not counted.
         For i As Integer = Tu_mon + 1 To So_mon - 1
             With clsDiem.MonHoc.ChuongTrinhDaoTaoChiTiet(i)
                 For j As Integer = 0 To clsDiem.ThanhPhanDiem.Count - 1
-                    If dtDiemTH.Columns.Contains("T_" & .ID_mon.ToString() & "_" & clsDiem.ThanhPhanDiem.ThanhPhanDiem(j).ID_thanh_phan.ToString()) Then
+                    If dtDiemTH.Columns.Contains("T_" & .ID_mon.ToString() & "_" & clsDiem.ThanhPhanDiem.ThanhPhanDiem(j).ID_thanh_phan.ToString()) And dtDiemTH.Columns.Contains("M" & .ID_mon.ToString()) Then
                         TongSoTP += 1
                     End If
                 Next
@@ -330,7 +329,7 @@ Partial Module mdlBaoCaoTongHop
         For i As Integer = Tu_mon To So_mon
             With clsDiem.MonHoc.ChuongTrinhDaoTaoChiTiet(i)
                 For j As Integer = 0 To clsDiem.ThanhPhanDiem.Count - 1
-                    If dtDiemTH.Columns.Contains("T_" & .ID_mon.ToString() & "_" & clsDiem.ThanhPhanDiem.ThanhPhanDiem(j).ID_thanh_phan.ToString()) Then
+                    If dtDiemTH.Columns.Contains("T_" & .ID_mon.ToString() & "_" & clsDiem.ThanhPhanDiem.ThanhPhanDiem(j).ID_thanh_phan.ToString()) And dtDiemTH.Columns.Contains("M" & .ID_mon.ToString()) Then
                         TongSoTP += 1
                     End If
                 Next
