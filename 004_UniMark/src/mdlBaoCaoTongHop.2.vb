@@ -49,8 +49,9 @@ Partial Module mdlBaoCaoTongHop
         ' Footer note starts with this heading, and the second loop appends one "Ky_hieu: Ten_mon"
         ' line per drawn subject.
         GhiChuTenHocPhan = "Ghi chú tên học phần: " & vbCrLf
-        ' With no subjects, no columns are added, but the footer is still filled below.
-        If clsDiem.MonHoc.Count > 0 Then
+        ' With no subjects or no column counted, no columns are added, but the footer is still
+        ' filled below.
+        If clsDiem.MonHoc.Count > 0 And SoCot > 0 Then
             Dim Ngay_begin As Double
             Dim Do_rong As Integer
             Dim TopRong As Double
@@ -70,8 +71,7 @@ Partial Module mdlBaoCaoTongHop
                 Rong_cot_ngay = 2100
             End If
             ' The Do_rong marker's Width is the whole score area, shared equally, e.g. 15765 / 9
-            ' columns = 1751.67 per column. SoCot must be nonzero here, since a zero count makes
-            ' the quotient infinite and the Integer conversion below throws OverflowException.
+            ' columns = 1751.67 per column.
             If c1r.Fields.Contains("Do_rong") Then
                 Rong_o_diem = c1r.Fields("Do_rong").Width / SoCot
                 TopRong = c1r.Fields("Do_rong").Top + 5

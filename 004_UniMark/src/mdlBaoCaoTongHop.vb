@@ -65,11 +65,10 @@ Partial Module mdlBaoCaoTongHop
         ' components each give 8 + 4 × 3 = 20 columns.
         TongTP += TongSoTP + (SoMon * 3)
 
-        If clsDiem.MonHoc.Count > 0 Then
+        If clsDiem.MonHoc.Count > 0 And TongTP > 0 Then
             ' Header and detail columns share one width, 15765 / TongTP rounded by CInt, so each
             ' label sits over its data. With 20 columns, 788.25 rounds to 788, and 20 × 788 =
-            ' 15760. A TongTP of 0 makes the division give Infinity, and CInt then throws
-            ' OverflowException.
+            ' 15760.
             Dim max_TT_1 As Integer
             Dim max_TT_3 As Integer
 
@@ -342,7 +341,7 @@ Partial Module mdlBaoCaoTongHop
         ' Same count as above: the components plus three fixed columns per course.
         TongTP += TongSoTP + (SoMon * 3)
 
-        If clsDiem.MonHoc.Count > 0 Then
+        If clsDiem.MonHoc.Count > 0 And TongTP > 0 Then
             Dim max_TT_1 As Integer
             Dim max_TT_3 As Integer
 
