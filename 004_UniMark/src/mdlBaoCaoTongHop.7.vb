@@ -274,7 +274,7 @@ Partial Module mdlBaoCaoTongHop
                         f1.LineWidth = 20
                         f1.BorderStyle = C1.C1Report.BorderStyleEnum.Solid
                         f1.BorderColor = Color.Black
-                        le_trai_nhom = le_trai_nhom + pre_nhom_gia_tri
+                        le_trai_nhom = le_trai_nhom + pre_nhom_gt
                         pre_nhom_gt = do_rong_tp
                         If iTP = dtTP.Rows.Count - 1 Then
                             pre_nhom = dtTP.Rows(iTP).Item("Nhom_thanh_phan")
@@ -363,7 +363,6 @@ Partial Module mdlBaoCaoTongHop
             Dim top_TP As Double
             Dim top_nhom As Double
             Dim top_line As Double
-            Dim ik As Boolean = False
             If c1r.Fields.Contains("Le_trai") Then
                 le_trai = c1r.Fields("Le_trai").Left
                 le_trai_nhom = c1r.Fields("Le_trai").Left
@@ -416,24 +415,16 @@ Partial Module mdlBaoCaoTongHop
                         f1.LineWidth = 20
                         f1.BorderStyle = C1.C1Report.BorderStyleEnum.Solid
                         f1.BorderColor = Color.Black
-                        le_trai_nhom = le_trai_nhom + pre_nhom_gia_tri
-                        pre_nhom_gt = do_rong_tp
-                        ' Records that a group change happened at the third row or later. This
-                        ' flag only affects where the final heading is placed.
-                        If iTP >= 2 Then
-                            ik = True
-                        End If
+                        le_trai_nhom = le_trai_nhom + pre_nhom_gt
+                        pre_nhom_gt = 0
                     End If
                     If iTP = dtTP.Rows.Count - 1 Then
                         pre_nhom = dtTP.Rows(iTP).Item("Nhom_thanh_phan")
                         If .Fields.Contains("Ten_nhom" & pre_nhom.ToString) Then
                             pre_ten_nhom = .Fields("Ten_nhom" & pre_nhom.ToString).Text
                         End If
-                        ' When such a change was seen, the final group heading starts one more
-                        ' column width to the right.
-                        If ik = True Then
-                            le_trai_nhom = le_trai_nhom + do_rong_tp
-                        End If
+                        ' The last row's own width is not yet counted in pre_nhom_gt.
+                        pre_nhom_gt = pre_nhom_gt + do_rong_tp
                         f1 = .Fields.Add("NhanNhom" & pre_nhom.ToString, pre_ten_nhom, le_trai_nhom, 0, pre_nhom_gt, top_nhom)
                         f1.Align = C1.C1Report.FieldAlignEnum.CenterMiddle
                         f1.Font.Name = "Times New Roman"
