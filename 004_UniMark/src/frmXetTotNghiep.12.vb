@@ -114,9 +114,8 @@ Partial Public Class frmXetTotNghiep
             End If
 
             If dtbTotNghiep.Rows(i)("Ngay_sinh").ToString() <> "" Then
-                ' Month names come from the current culture, so the "English" date follows the
-                ' machine's language.
-                dtbTotNghiep.Rows(i)("Ngay_sinh_en") = CDate(dtbTotNghiep.Rows(i)("Ngay_sinh")).Day.ToString + " " + System.Globalization.CultureInfo.CurrentCulture.DateTimeFormat.MonthNames(CDate(dtbTotNghiep.Rows(i)("Ngay_sinh")).Month - 1).ToString() + " " + CDate(dtbTotNghiep.Rows(i)("Ngay_sinh")).Year.ToString()
+                ' English month names, for example "5 July 1990".
+                dtbTotNghiep.Rows(i)("Ngay_sinh_en") = CDate(dtbTotNghiep.Rows(i)("Ngay_sinh")).Day.ToString + " " + System.Globalization.CultureInfo.InvariantCulture.DateTimeFormat.MonthNames(CDate(dtbTotNghiep.Rows(i)("Ngay_sinh")).Month - 1).ToString() + " " + CDate(dtbTotNghiep.Rows(i)("Ngay_sinh")).Year.ToString()
             Else
                 dtbTotNghiep.Rows(i)("Ngay_sinh_en") = ""
             End If
