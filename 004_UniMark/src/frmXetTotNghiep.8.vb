@@ -113,7 +113,7 @@ Partial Public Class frmXetTotNghiep
             ' identified by the ID_sv argument.
             vrowTotNghiep = New Entity.Entity.DanhSachTotNghiep
             For i = 0 To vobjDanhSachTotNghiep.Count - 1
-                If CType(vobjDanhSachTotNghiep(i)("Chon"), Boolean) = False Then Continue For
+                If vobjDanhSachTotNghiep(i)("Chon").ToString = "" OrElse CType(vobjDanhSachTotNghiep(i)("Chon"), Boolean) = False Then Continue For
 
                 vrowTotNghiep.Locked = True
                 ' gNganh_xet_tot_nghiep is passed through so the lock is written for the same
@@ -142,7 +142,7 @@ Partial Public Class frmXetTotNghiep
             vrowTotNghiep = New Entity.Entity.DanhSachTotNghiep
             chkAllTN.Focus()
             For i = 0 To vobjDanhSachTotNghiep.Count - 1
-                If CType(vobjDanhSachTotNghiep(i)("Chon"), Boolean) = False Then Continue For
+                If vobjDanhSachTotNghiep(i)("Chon").ToString = "" OrElse CType(vobjDanhSachTotNghiep(i)("Chon"), Boolean) = False Then Continue For
 
                 vrowTotNghiep.Locked = False
                 clsDSXetTN.Update_DanhSachTotNghiep_Locked(vrowTotNghiep, CType(vobjDanhSachTotNghiep(i)("ID_sv"), Integer), gNganh_xet_tot_nghiep)
