@@ -28,7 +28,12 @@ Partial Public Class frmXetTotNghiep
                     ' ID_sv and ID_dt go through ToString before CInt, so an empty value throws
                     ' here.
                     Dim DiemSV As New DiemSinhVien(Id_he, CInt(dtView(i)("ID_sv").ToString()), CInt(dtView(i)("ID_dt").ToString()))
-                    Dim dtView1 = DiemSV.Load_BangDiemSinhVienTotNghiep()
+                    Dim dtView1 As DataView
+                    If gNganh_xet_tot_nghiep = 1 Then
+                        dtView1 = DiemSV.Load_BangDiemSinhVienTotNghiep()
+                    Else
+                        dtView1 = DiemSV.Load_BangDiemSinhVienTotNghiepNganh2()
+                    End If
                     Dim frmRp As New frmReportView
                     Dim Ten_nganh = ""
                     Dim Ma_sv As String = dtView(i)("Ma_sv")
