@@ -175,6 +175,28 @@ Public Class GraduationTests
         ' The review date was left unticked: none is stored.
         Assert.Equal("", dt.Rows(0)("Ngay_tham_tra").ToString())
     End Sub
+
+    <Fact>
+    Public Sub DiplomaRangeEndsAtTheLastGraduatesNumber()
+        Dim d As MarkData = Lop_tot_nghiep("VBD", 92)
+        ThamSo(92, "TBC_tot_nghiep", "1.8")
+        Dim kq() As String = Ui.Run(Function()
+                                        Using dc As New DialogCloser()
+                                            Dim f As frmXetTotNghiep = Mo(Of frmXetTotNghiep)(357, 1)
+                                            Chon_lop(f.HeKhoaKhoaLop1, d)
+                                            Xet_tot_nghiep(f, d)
+                                            f.TabControl1.SelectedTab = f.TabCapPhatVanBang
+                                            Dim n As Integer = CType(f.grdViewTotNghiepCapPhat.DataSource, DataView).Count
+                                            f.txtTu_so.Text = "12"
+                                            Dim den As String = f.txtDen_so.Text
+                                            f.Close()
+                                            Return {n.ToString, den, String.Join("; ", dc.Messages)}
+                                        End Using
+                                    End Function)
+        ' Both graduates, numbered from 12: the last number is 13.
+        Assert.True(kq(0) = "2", kq(2))
+        Assert.Equal("13", kq(1))
+    End Sub
     <Fact>
     Public Sub ThesisReviewAndDefenceCommittee()
         Dim d As MarkData = Lop_tot_nghiep("KLV", 93)

@@ -47,9 +47,11 @@ Public Class PrintTests
                                        f.cmbNam_hoc.SelectedIndex = f.cmbNam_hoc.FindStringExact(d.Nam_hoc)
                                        f.cmbLan_thu.SelectedIndex = 0
                                        f.cmdXet_tot_nghiep.PerformClick()
-                                       ' The diploma tab: the school's name, then the graduate's row and its preview.
+                                       ' The diploma tab: the school's name, signed in Hanoi on 3 June 2026, then the graduate's row and its preview.
                                        f.TabControl1.SelectedTab = f.TabInVanBang
                                        f.txtTen_truong.Text = "Trường INB"
+                                       f.txtNoi_ky_en.Text = "Hanoi"
+                                       f.dtpNgay_ky.Value = New Date(2026, 6, 3)
                                        Dim g As DataGridView = f.grdViewTotNghiepInBang
                                        g.CurrentCell = g.Rows(0).Cells(g.Columns.Cast(Of DataGridViewColumn).First(Function(c) c.Visible).Index)
                                        f.btXemMauBang.PerformClick()
@@ -61,6 +63,8 @@ Public Class PrintTests
         Assert.Equal("Sinh viên INB 1", rows(0)("Ho_ten_vn").ToString)
         Assert.Equal("01-01-2005", rows(0)("Ngay_sinh_vn").ToString)
         Assert.Equal("Trường INB", rows(0)("Ten_truong").ToString)
+        Assert.Equal("1 January 2005", rows(0)("Ngay_sinh_en").ToString)
+        Assert.Equal("Hanoi, 3 June 2026", rows(0)("Noi_ky_en").ToString)
     End Sub
 
     <Fact>
@@ -121,6 +125,24 @@ Public Class PrintTests
         Assert.True(CStr(kq(0)) = "TongHopKetQuaDiemTheoHocKyA4Ngang", CStr(kq(3)))
         Assert.True(CBool(kq(1)))
         Assert.NotEqual("", CStr(kq(2)))
+    End Sub
+
+    <Fact>
+    Public Sub TermSummaryWithComponentMarksIsPrinted()
+        MarkEntryTests.DangNhap()
+        Dim d As New MarkData("ITC", 2, 2.5)
+        For Each sv As Integer In d.ID_sv
+            d.Nhap_diem(d.ID_mon(0), sv, 8, 8, 8)
+        Next
+        Dim kq() As Object = In_ra(Sub()
+                                       Dim f As New frmTongHopHocKy
+                                       f.Show()
+                                       f.AutoTest(d.ID_he, d.ID_khoa, d.Khoa_hoc, d.dsID_lop, 1, d.Nam_hoc, 1)
+                                       f.chkHien_thi_diem_TP.Checked = True
+                                       f.cmdInBangDiemChiTiet.PerformClick()
+                                       f.Close()
+                                   End Sub)
+        Assert.True(CStr(kq(0)) = "TongHopKetQuaDiemTheoHocKyA4Ngang_HienThiDiem_QuaTrinh", CStr(kq(3)))
     End Sub
 
     <Fact>
