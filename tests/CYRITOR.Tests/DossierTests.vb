@@ -116,6 +116,33 @@ Public Class DossierTests
         Assert.Equal({"Nguyễn Văn HS6A01 1/2", "Nguyễn Văn HS6A02 2", "Nguyễn Văn HS6A02 2", "Nguyễn Văn HS6A01 1"}, names.ToArray())
     End Sub
 
+    ''' <summary>A Party post of one person clicked, then the next person, who has none, shown by Tiếp: Sửa finds no row, and a post picked and Lưu move no post to him.</summary>
+    <Fact>
+    Public Sub NextPersonIsGivenNoPostOfThePrevious()
+        Dim idA As Integer = HrTestData.CanBo("DD6N01", "Trịnh Văn Trước", New Date(1981, 1, 1), 0)
+        HrTestData.CanBo("DD6N02", "Trịnh Văn Sau", New Date(1982, 2, 2), 0)
+        Db.Exec("INSERT INTO hrChucVuDangDoan (ID_can_bo, ID_chuc_vu_dang, Tu_ngay_dang_doan, Den_ngay_dang_doan, Loai_dam_nhiem_dang_doan, Co_quan_don_vi_dang_doan) " & _
+                "VALUES (@ID, 1, '2010-01-01', '2015-01-01', 1, 'Chi bộ 6n')", Db.P("@ID", idA))
+        Dim msgs = Run(Sub(d)
+                           Dim dv As DataView = New HoSoChinh_BLL().Load_HoSoChinh_List(HrTestData.ID_phong_ban.ToString).DefaultView
+                           dv.RowFilter = "Ma_can_bo IN ('DD6N01', 'DD6N02')"
+                           dv.Sort = "Ma_can_bo"
+                           Dim frm As New frmHoSoNhanSu(dv, idA)
+                           frm.Show()
+                           Dim tab As TabPage = frm.Tab2ChucVuDangDoan
+                           UserInput.ClickTab(frm.TabNhanSu, CType(tab.Parent.Parent, TabPage))
+                           UserInput.ClickTab(CType(tab.Parent, TabControl), tab)
+                           UserInput.ClickCell(frm.QuaTrinhDangDoan.grdViewQuaTrinhDangDoan, "Co_quan_don_vi_dang_doan", "Chi bộ 6n")
+                           frm.cmdNext.PerformClick()
+                           frm.QuaTrinhDangDoan.cmdEdit.PerformClick()
+                           frm.QuaTrinhDangDoan.cmbChuc_vu_dang_doan.SelectedValue = 1
+                           If frm.QuaTrinhDangDoan.cmdSave.Visible Then frm.QuaTrinhDangDoan.cmdSave.PerformClick()
+                           frm.Close()
+                       End Sub)
+        Assert.Equal("Bạn chưa có thông tin nào để sửa", String.Join("|", msgs))
+        Assert.Equal(idA, CInt(Db.Scalar("SELECT ID_can_bo FROM hrChucVuDangDoan WHERE Co_quan_don_vi_dang_doan = 'Chi bộ 6n'")))
+    End Sub
+
     ''' <summary>
     ''' The CV in both templates: the dossier, its lists and the photo are gathered for the report
     ''' without an error, and its preview opens (CvPrintTests reads what it shows).

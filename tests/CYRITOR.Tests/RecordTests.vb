@@ -216,6 +216,33 @@ Public Class RecordTests
         Assert.Equal(New Date(2020, 7, 1), CDate(bn("Tu_ngay_bo_nhiem")).Date)
     End Sub
 
+    ''' <summary>An old main post made active by Sửa, Lưu, its decision number unchanged, while another main post is active, is
+    ''' refused; the active main post, beside an active concurrent one, is edited.</summary>
+    <Fact>
+    Public Sub SecondActiveMainPostIsRefused()
+        Dim id As Integer = HrTestData.CanBo("CV6N01", "Mai Văn Chính", New Date(1975, 4, 4), 0)
+        Db.Exec("INSERT INTO hrBoNhiemChucVu (ID_can_bo, ID_chuc_vu, ID_hinh_thuc_bo_nhiem, Tu_ngay_bo_nhiem, So_quyet_dinh_bo_nhiem, Trang_thai_hieu_luc, Kiem_nhiem) VALUES " & _
+                "(@ID, 1, 2, '2015-01-01', 'BN-6N/1', 0, 0), (@ID, 1, 2, '2020-01-01', 'BN-6N/2', 1, 0), (@ID, 1, 2, '2021-01-01', 'BN-6N/3', 1, 1)", Db.P("@ID", id))
+        Dim msgs = DossierTests.Run(Sub(d)
+                                        Dim frm = StaffRecordTests.Dossier(id, Function(f) f.Tab2ChuVuHanhChinh)
+                                        With frm.QuaTrinhChucVu
+                                            UserInput.ClickCell(.grdViewQuaTrinhChucVu, "So_quyet_dinh_bo_nhiem", "BN-6N/1")
+                                            .cmdEdit.PerformClick()
+                                            .chkTrang_thai_hieu_luc.Checked = True
+                                            .cmdSave.PerformClick()
+                                            .cmdCancel.PerformClick()
+                                            UserInput.ClickCell(.grdViewQuaTrinhChucVu, "So_quyet_dinh_bo_nhiem", "BN-6N/2")
+                                            .cmdEdit.PerformClick()
+                                            .txtGhi_chu_chuc_vu.Text = "Sửa 6n"
+                                            .cmdSave.PerformClick()
+                                        End With
+                                        frm.Close()
+                                    End Sub)
+        Assert.Equal("Đã tồn tại chức vụ chính đang còn hiệu lực bạn không thể sửa thông tin!|Bạn đã chỉnh sửa thành công!", String.Join("|", msgs))
+        Assert.Equal("BN-6N/2", Db.Scalar("SELECT string_agg(So_quyet_dinh_bo_nhiem, '|') FROM hrBoNhiemChucVu WHERE ID_can_bo = @ID AND Trang_thai_hieu_luc = 1 AND Kiem_nhiem = 0", Db.P("@ID", id)).ToString)
+        Assert.Equal("Sửa 6n", Db.Scalar("SELECT Ghi_chu_chuc_vu FROM hrBoNhiemChucVu WHERE ID_can_bo = @ID AND So_quyet_dinh_bo_nhiem = 'BN-6N/2'", Db.P("@ID", id)).ToString)
+    End Sub
+
     ''' <summary>The political data and a yearly evaluation kept from their dossier tabs.</summary>
     <Fact>
     Public Sub PoliticalDataAndEvaluationAreKept()
@@ -324,6 +351,31 @@ Public Class RecordTests
         For Each t As String In {"hrDaoTaoChuyenMon", "hrCongTacNuocNgoai", "hrDeTaiNghienCuuKhoaHoc", "hrCongTrinhKhoaHoc", "hrDaiBieuQHHDND", "hrChucVuDangDoan", "hrCongTacSauDaiHoc"}
             Assert.True(CLng(Db.Scalar("SELECT COUNT(*) FROM " & t & " WHERE ID_can_bo = @ID", Db.P("@ID", id))) >= 1, t)
         Next
+    End Sub
+
+    ''' <summary>A stay abroad added after another one was clicked, then Sửa, its country picked, Lưu: the other one keeps its data.</summary>
+    <Fact>
+    Public Sub StayAbroadAddedThenEditedLeavesTheOtherOne()
+        Dim id As Integer = HrTestData.CanBo("NN6N01", "Lý Văn Xuất", New Date(1983, 3, 3), 0)
+        Db.Exec("INSERT INTO hrCongTacNuocNgoai (ID_can_bo, ID_quoc_gia_cong_tac_NN, Tu_ngay_cong_tac_NN, Den_ngay_cong_tac_NN, Ly_do_cong_tac_NN) VALUES (@ID, 1, '2018-05-01', '2018-05-10', 'Hội thảo cũ')", Db.P("@ID", id))
+        Dim msgs = DossierTests.Run(Sub(d)
+                                        Dim frm = StaffRecordTests.Dossier(id, Function(f) f.Tab2CongTacNuocNgoai)
+                                        With frm.QuaTrinhCongTacNuocNgoai
+                                            UserInput.ClickCell(.grdViewQuaTrinhCongTacNuocNgoai, "Ly_do_cong_tac_NN", "Hội thảo cũ")
+                                            .cmdAdd.PerformClick()
+                                            .cmbQuoc_gia_cong_tac_NN.SelectedValue = 1
+                                            .dtpTu_ngay_cong_tac_NN.Value = New Date(2019, 3, 1) : .dtpTu_ngay_cong_tac_NN.Checked = True
+                                            .dtpDen_ngay_cong_tac_NN.Value = New Date(2019, 3, 20) : .dtpDen_ngay_cong_tac_NN.Checked = True
+                                            .txtLy_do_cong_tac_NN.Text = "Hội thảo mới"
+                                            .cmdSave.PerformClick()
+                                            .cmdEdit.PerformClick()
+                                            .cmbQuoc_gia_cong_tac_NN.SelectedValue = 1
+                                            If .cmdSave.Visible Then .cmdSave.PerformClick()
+                                        End With
+                                        frm.Close()
+                                    End Sub)
+        Assert.Equal("Bạn đã thêm mới thành công!|Bạn chưa có thông tin nào để sửa", String.Join("|", msgs))
+        Assert.Equal("Hội thảo cũ|Hội thảo mới", Db.Scalar("SELECT string_agg(Ly_do_cong_tac_NN, '|' ORDER BY Tu_ngay_cong_tac_NN) FROM hrCongTacNuocNgoai WHERE ID_can_bo = @ID", Db.P("@ID", id)).ToString)
     End Sub
 
     ''' <summary>

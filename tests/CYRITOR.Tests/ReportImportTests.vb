@@ -232,6 +232,34 @@ Public Class ReportImportTests
         Assert.Equal({"Phòng ban,Số cán bộ", "Phòng ban,Tổng số,Nữ,Đảng viên", "Độ tuổi,Số lượng"}, headers.ToArray())
     End Sub
 
+    ''' <summary>The dashboard's coming raises: a person whose next raise falls within 30 days, not one after them nor one without a date.</summary>
+    <Fact>
+    Public Sub DashboardListsComingRaises()
+        Dept(609, "Phòng Lên lương C")
+        Staff(6091, "C6L1", "Đỗ Văn Sắp Lên", 609, 0, New Date(1980, 1, 1))
+        Staff(6092, "C6L2", "Đỗ Văn Còn Xa", 609, 0, New Date(1980, 1, 1))
+        Staff(6093, "C6L3", "Đỗ Văn Chưa Xét", 609, 0, New Date(1980, 1, 1))
+        Db.Exec("INSERT INTO hrLuong (ID_can_bo, Ngay_xet_luong_lan_sau) VALUES (6091, @S), (6092, @X), (6093, NULL)", Db.P("@S", Today.AddDays(10)), Db.P("@X", Today.AddDays(100)))
+        Dim names As New List(Of String)
+        Dim msgs As New List(Of String)
+        Ui.Run(Sub()
+                   mdlCommon.AutoLogin("admin")
+                   Using d As New DialogCloser()
+                       Dim frm As New frmBangDieuKhien
+                       frm.Show()
+                       Application.DoEvents()
+                       For Each r As DataGridViewRow In frm.BangDieuKhienMain.BangDieuKhien2_SapLenLuong.grdViewDanhSachCanBo.Rows
+                           names.Add(r.Cells(0).FormattedValue.ToString & " " & r.Cells("Ngay_huong_luong_moi").FormattedValue.ToString)
+                       Next
+                       frm.Close()
+                       msgs.AddRange(d.Messages)
+                   End Using
+               End Sub)
+        Assert.Equal("", String.Join("|", msgs))
+        Assert.Contains(names, Function(n) n.StartsWith("Đỗ Văn Sắp Lên " & Today.AddDays(10).ToString("dd/MM/yyyy")))
+        Assert.DoesNotContain(names, Function(n) n.StartsWith("Đỗ Văn Còn Xa") OrElse n.StartsWith("Đỗ Văn Chưa Xét"))
+    End Sub
+
     <Fact>
     Public Sub ImportUpdatesStaffFromExcel()
         Dept(604, "Phòng Nhập khẩu C")
