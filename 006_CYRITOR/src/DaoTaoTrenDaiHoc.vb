@@ -33,6 +33,7 @@ Public Class DaoTaoTrenDaiHoc
 
             SetUpDataGridView(grdViewDaoTaoTrenDaiHoc)
 
+            If ID_can_bo <> mID_can_bo Then mID_cong_tac_SDH = 0
             mID_can_bo = ID_can_bo
 
             tbData = _BantinNoiBo.Load_CongTacSauDaiHoc_List(ID_can_bo)

@@ -20,6 +20,7 @@ Public Class DeTaiKhoaHoc
             Dim m_DeTaiNghienCuuKhoaHoc_BLL As New DeTaiNghienCuuKhoaHoc_BLL
             Dim dtData As DataTable = m_DeTaiNghienCuuKhoaHoc_BLL.Load_DeTaiNghienCuuKhoaHoc_List(ID_can_bo)
             SetUpDataGridView(grdViewDeTaiKhoaHoc)
+            If ID_can_bo <> mID_can_bo Then mID_de_tai = 0
             grdViewDeTaiKhoaHoc.DataSource = dtData.DefaultView
             lblTong_so.Text = dtData.DefaultView.Count
             lblThong_tin_nhan_su.Text = gThong_tin_nhan_su

@@ -46,6 +46,7 @@ Public Class HopDong
             view = dtBienCheHopDong.DefaultView
             ' view(0) below is the first row in this order, not the first row the query returned.
             view.Sort = "Ngay_ket_thuc_hop_dong"
+            If ID_can_bo <> mID_can_bo Then mID_bien_che_hop_dong = 0
             ' Binding raises DataSourceChanged, so the grid handler can fill the fields here,
             ' before the clear below runs.
             grdViewHopDong.DataSource = view

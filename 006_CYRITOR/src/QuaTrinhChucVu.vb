@@ -26,6 +26,7 @@ Public Class QuaTrinhChucVu
             Call Enable_control(Me.GroupBox1, False)
 
             Call SetUpDataGridView(grdViewQuaTrinhChucVu)
+            If ID_can_bo <> mID_can_bo Then mID_bo_nhiem_chuc_vu = 0
             mID_can_bo = ID_can_bo
             ' Lists are filled before the grid is bound. Binding raises DataSourceChanged, and the
             ' row handler then sets SelectedValue on these combos.

@@ -32,6 +32,7 @@ Public Class QuaTrinhDBQHHDND
             ' Details stay read-only outside add and edit.
             Enable_control(GroupBox1, False)
             SetUpDataGridView(grdViewQuaTrinhDBQHHDND)
+            If ID_can_bo <> mID_can_bo Then mID_dai_bieu_QH = 0
             mID_can_bo = ID_can_bo
 
             objTable = objBLL.Load_DaiBieuQHHDND_List(ID_can_bo)

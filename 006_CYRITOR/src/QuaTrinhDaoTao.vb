@@ -42,6 +42,7 @@ Public Class QuaTrinhDaoTao
             Dim objDaoTaoChuyenMon As New DaoTaoChuyenMon_BLL
             Enable_control(GroupBox1, False)
             SetUpDataGridView(grdViewQuaTrinhDaoTaoChuyenMon)
+            If ID_can_bo <> mID_can_bo Then mID_dao_tao_chuyen_mon = 0
             mID_can_bo = ID_can_bo
 
             Load_danh_muc()

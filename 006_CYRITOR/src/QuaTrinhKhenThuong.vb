@@ -35,6 +35,7 @@ Public Class QuaTrinhKhenThuong
             ' The details stay read-only until Add or Edit enables them.
             Enable_control(GroupBox1, False)
             SetUpDataGridView(grdViewQuaTrinhKhenThuong)
+            If ID_can_bo <> mID_can_bo Then mID_khen_thuong = 0
             mID_can_bo = ID_can_bo
             'Ham load danh muc
             Load_danh_muc()

@@ -37,6 +37,7 @@ Public Class QuaTrinhKyLuat
 
             SetUpDataGridView(grdViewQuaTrinhKyLuat)
             ' Load combles
+            If ID_can_bo <> mID_can_bo Then mID_ky_luat = 0
             mID_can_bo = ID_can_bo
             Load_danh_muc()
 

@@ -18,6 +18,7 @@ Public Class Quyet_Dinh
     Public Sub Load_data(ByVal ID_can_bo As Integer, ByVal Loai_quyet_dinh As Integer)
         Try
             SetUpDataGridView(grdViewQuyetDinh)
+            If ID_can_bo <> mID_can_bo Then mID_quyet_dinh = 0
             mID_can_bo = ID_can_bo
             mLoai_quyet_dinh = Loai_quyet_dinh
             If mLoai_quyet_dinh > 0 Then
