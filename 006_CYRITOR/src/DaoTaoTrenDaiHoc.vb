@@ -273,6 +273,7 @@ Public Class DaoTaoTrenDaiHoc
                     _CongTacSauDaiHoc.ModifyUserName = gobjUser.UserName
                     If Add Then
                         BL_CongTacSauDaiHoc.Insert_CongTacSauDaiHoc(_CongTacSauDaiHoc)
+                        mID_cong_tac_SDH = 0
                         Thongbao("Bạn đã thêm mới thành công!", MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
                     ElseIf Edit Then
                         ' In Edit mode the id of the row picked before Edit was pressed identifies

@@ -331,6 +331,7 @@ Public Class QuaTrinhChucVu
                             ' An empty decision number also lands in the "already exists" message.
                             If objBoNhiemChucVu.So_quyet_dinh_bo_nhiem <> "" AndAlso Not obj.CheckExist_hrBoNhiemChucVu(objBoNhiemChucVu.So_quyet_dinh_bo_nhiem, objBoNhiemChucVu.ID_can_bo) Then
                                 obj.Insert_BoNhiemChucVu(objBoNhiemChucVu)
+                                mID_bo_nhiem_chuc_vu = 0
                                 Thongbao("Bạn đã thêm mới thành công!", MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
                             Else
                                 Thongbao("Số quyết định đã tồn tại bạn phải nhập lại!", MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)

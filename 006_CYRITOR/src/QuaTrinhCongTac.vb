@@ -189,6 +189,7 @@ Public Class QuaTrinhCongTac
                     ' Save is shown only after Add or Edit, so one of these branches runs.
                     If Add = True Then
                         objCongTacTrongNuoc_BLL.Insert_CongTacTrongNuoc(objCongTacTrongNuoc)
+                        mID_cong_tac = 0
                         Thongbao("Bạn đã thêm mới thành công!", MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
                     ElseIf Edit = True Then
                         objCongTacTrongNuoc.ID_cong_tac = mID_cong_tac

@@ -335,6 +335,7 @@ Public Class QuaTrinhDBQHHDND
 
                     If Add Then
                         objBLL.Insert_DaiBieuQHHDND(objDaiBieuQHHDND)
+                        mID_dai_bieu_QH = 0
                         Thongbao("Bạn đã thêm mới thành công!", MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
                     ElseIf Edit Then
                         ' The update is keyed by the row that was shown when Edit was pressed.

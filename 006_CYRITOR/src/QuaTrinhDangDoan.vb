@@ -242,6 +242,7 @@ Public Class QuaTrinhDangDoan
                     ' Save is visible only in add or edit mode, so one of these flags is set here.
                     If Add = True Then
                         objChucVuDangDoan.Insert_ChucVuDangDoan(ChucVuDangDoan)
+                        mID_chuc_vu_dang_doan = 0
                         Thongbao("Bạn đã thêm mới thành công!", MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
                     ElseIf Edit = True Then
                         ChucVuDangDoan.ID_chuc_vu_dang_doan = mID_chuc_vu_dang_doan

@@ -294,6 +294,7 @@ Public Class QuaTrinhDaoTao
                     objDaoTaoChuyenMon.ModifyUserName = gobjUser.UserName
                     If Add = True Then
                         objDaoTaoChuyenMon_BLL.Insert_DaoTaoChuyenMon(objDaoTaoChuyenMon)
+                        mID_dao_tao_chuyen_mon = 0
                         Thongbao("Bạn đã thêm mới thành công!", MsgBoxStyle.Information, "Thông báo", System.Drawing.ContentAlignment.MiddleCenter)
                     ElseIf Edit = True Then
                         ' Updates the row last loaded into the fields, not the row currently

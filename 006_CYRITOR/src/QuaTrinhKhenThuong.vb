@@ -336,6 +336,7 @@ Public Class QuaTrinhKhenThuong
                         ' inserted.
                         If objKhenThuong_BLL.CheckExist_hrKhenThuong(objKhenThuong_Entity.So_QD_khen_thuong, objKhenThuong_Entity.ID_can_bo) = False Then
                             objKhenThuong_BLL.Insert_KhenThuong(objKhenThuong_Entity)
+                            mID_khen_thuong = 0
                             Thongbao("Bạn đã thêm mới thành công!", MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
                         Else
                             Thongbao("Số quyết định đã tồn tại bạn phải nhập lại", MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)

@@ -266,6 +266,7 @@ Public Class QuaTrinhKyLuat
                         ' yet. Numbers may repeat across employees.
                         If objKyLuatBLL.CheckExist_hrKyLuat(objKyLuat.So_QD_ky_luat, objKyLuat.ID_can_bo) = 0 Then
                             objKyLuatBLL.Insert_KyLuat(objKyLuat)
+                            mID_ky_luat = 0
                             Thongbao("Bạn đã thêm mới thành công!", MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
                         Else
                             Thongbao("Số quyết định đã tồn tại bạn phải nhập lại!", MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
