@@ -177,6 +177,7 @@ Public Class QuaTrinhKyLuatNhieuNguoi
         Else
             Call Thongbao("Không có nhân sự được thêm vào !", MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
         End If
+        frmSearch.Dispose()
     End Sub
 
     '' Xoá nhân sự
