@@ -18,6 +18,7 @@ Public Class BangDieuKhien1_1
             grdViewDanhSach.Columns("Ten_phong_ban").HeaderText = "Phòng ban"
             grdViewDanhSach.Columns("Tong_so").HeaderText = "Số cán bộ"
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation)
         End Try
     End Sub
 End Class

@@ -29,6 +29,7 @@ Public Class BangDieuKhien1_2
             grdViewDanhSach.Columns("So_luong_nu").HeaderText = "Nữ"
             grdViewDanhSach.Columns("So_luong_dang_vien").HeaderText = "Đảng viên"
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation)
         End Try
     End Sub
 End Class

@@ -24,6 +24,7 @@ Public Class BangDieuKhien1_3
             grdViewDanhSach.Columns("Do_tuoi").HeaderText = "Độ tuổi"
             grdViewDanhSach.Columns("So_luong").HeaderText = "Số lượng"
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation)
         End Try
     End Sub
 End Class

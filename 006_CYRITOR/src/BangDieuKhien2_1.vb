@@ -40,6 +40,7 @@ Public Class BangDieuKhien2_1
             grdViewDanhSach.Columns("Sinh_nhat").DefaultCellStyle.Format = "dd/MM/yyyy"
             grdViewDanhSach.DataSource = dt.DefaultView
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation)
         End Try
     End Sub
 End Class
