@@ -149,6 +149,7 @@ Public Class frmHienThiTruong
                     mdtDaChon = obj.Load_TruongHienThiMacDinh(mFieldGroup)
                 End If
             End If
+            UnCheck_All(trvFields.Nodes)
             Display_list(lsvDanh_sach, mdtDaChon, trvFields)
         Catch ex As Exception
             mdlMsg.Thongbao(ex.Message, MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
@@ -229,6 +230,13 @@ Public Class frmHienThiTruong
     Private Sub SetButton(ByVal Trangthai As Boolean)
         cmdUp.Enabled = Trangthai
         cmdDown.Enabled = Trangthai
+    End Sub
+
+    Private Sub UnCheck_All(ByVal Nodes As TreeNodeCollection)
+        For Each node As TreeNode In Nodes
+            node.Checked = False
+            UnCheck_All(node.Nodes)
+        Next
     End Sub
 
 #Region " Lấy danh sách trường "
