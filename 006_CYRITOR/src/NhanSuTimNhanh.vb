@@ -56,7 +56,7 @@ Public Class NhanSuTimNhanh
             Dim dt As DataTable = oHSC_BLL.Load_HoSoChinh_List(ID_phong_ban_list)
 
             grdViewDanhSachNhanSu.DataSource = dt.DefaultView
-            mID_phong_ban_list = CStr(cmbPhongBan.SelectedValue)
+            mID_phong_ban_list = ID_phong_ban_list
             ' On an empty result the previous employee id is kept.
             If dt.Rows.Count > 0 Then
                 mID_can_bo = CInt(dt.Rows(0)("ID_can_bo"))
