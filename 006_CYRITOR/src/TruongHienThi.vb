@@ -54,6 +54,7 @@ Public Class TruongHienThi
             If mdtDaChon.Rows.Count = 0 Then mdtDaChon = bl.Load_TruongHienThiMacDinh(mFieldGroup)
         End If
 
+        UnCheck_All(trvFields.Nodes)
         Me.Display_list(mdtDaChon, trvFields)
         If gTruong_he_thong = True And gobjUser.Supervisor = False Then
             trvFields.Enabled = False
@@ -211,6 +212,13 @@ GG:
                 nd.Expand()
             End If
             Call Checked_Node(nd.Nodes, GroupID, FieldID)
+        Next
+    End Sub
+
+    Private Sub UnCheck_All(ByVal Nodes As TreeNodeCollection)
+        For Each nd As TreeNode In Nodes
+            nd.Checked = False
+            UnCheck_All(nd.Nodes)
         Next
     End Sub
 
