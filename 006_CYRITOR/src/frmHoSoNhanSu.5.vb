@@ -326,9 +326,9 @@ Partial Public Class frmHoSoNhanSu
             Dim j As Integer = 0
             Dim mycot As Integer = 0
             ' mỗi thông tin lương có 3 cột
-            If dt_muc_luong_qua_cac_thoi_ky.Rows.Count > 11 Then
-                mycot = dt_muc_luong_qua_cac_thoi_ky.Rows.Count - 11 - 1
-                For j = mycot - 1 To dt_muc_luong_qua_cac_thoi_ky.Rows.Count - 1
+            If dt_luongqt_usprint.Rows.Count > 12 Then
+                mycot = dt_luongqt_usprint.Rows.Count - 12
+                For j = mycot To dt_luongqt_usprint.Rows.Count - 1
                     If j < dt_luongqt.Rows.Count Then
                         dt_muc_luong_qua_cac_thoi_ky.Rows(0)("cot" & (j - mycot).ToString) = dt_luongqt_usprint.Rows(j)("Tu_ngay_luong_qua_trinh").ToString.Substring(3, 7)
                         dt_muc_luong_qua_cac_thoi_ky.Rows(1)("cot" & (j - mycot).ToString) = dt_luongqt_usprint.Rows(j)("Ten_ngach_luong_qua_trinh").ToString & "/" & dt_luongqt_usprint.Rows(j)("Bac_luong_qua_trinh").ToString
