@@ -47,4 +47,36 @@ Public Class CvPrintTests
             Assert.Contains("Hệ số lương:  | 2,34 | 2,67 | 2,67", shown)
         Next
     End Sub
+
+    ''' <summary>Of a salary history of thirteen entries the CV shows the latest twelve, in each template.</summary>
+    <Fact>
+    Public Sub CvShowsTheLatestTwelveSalaryEntries()
+        Dim id As Integer = HrTestData.CanBo("CV6R02", "Trần Văn Mười Ba", New Date(1970, 1, 1), 0)
+        Db.Exec("INSERT INTO hrHoSoChinhTri (ID_can_bo) VALUES (@ID)", Db.P("@ID", id))
+        Db.Exec("INSERT INTO hrNgachLuong (ID_ngach_luong, Ma_ngach_luong, Ten_ngach_luong, So_nam_nang_bac, So_bac_luong) VALUES (9392, 'V.07.01.92', 'Chuyên viên', 3, 13) ON CONFLICT DO NOTHING")
+        For i As Integer = 1 To 13
+            Db.Exec("INSERT INTO hrLuongQuaTrinh (ID_can_bo, ID_ngach_luong_qua_trinh, Bac_luong_qua_trinh, He_so_luong_qua_trinh, Tu_ngay_luong_qua_trinh) VALUES (@ID, 9392, @B, @HS, @Tu)", _
+                    Db.P("@ID", id), Db.P("@B", i), Db.P("@HS", 1.99D + i / 100D), Db.P("@Tu", New Date(1999 + i, 1, 1)))
+        Next
+        For Each mau As String In {"0", "1"}
+            Db.Exec("UPDATE htThamSoHeThong SET Gia_tri = @V WHERE ID_tham_so = 'In_mau_ho_so_2c_Bo_noi_vu'", Db.P("@V", mau))
+            Dim shown As List(Of String) = Nothing
+            Dim msgs As List(Of String) = DossierTests.Run(Sub(d)
+                                                               d.OnForm = Function(f As Form)
+                                                                              If TypeOf f IsNot frmReportView Then Return False
+                                                                              shown = Lines(CType(f, frmReportView).C1Report1)
+                                                                              f.Close()
+                                                                              Return True
+                                                                          End Function
+                                                               Dim frm As New frmHoSoNhanSu(Nothing, id)
+                                                               frm.Show()
+                                                               frm.cmdPrint.PerformClick()
+                                                               frm.Close()
+                                                           End Sub)
+            Assert.Empty(msgs)
+            Assert.Contains("Tháng/năm:  | " & String.Join(" | ", Enumerable.Range(2001, 12).Select(Function(y) "01/" & y)), shown)
+            Assert.Contains("Hệ số lương:  | " & String.Join(" | ", Enumerable.Range(1, 12).Select(Function(b) "2," & b.ToString("00"))), shown)
+        Next
+        Db.Exec("UPDATE htThamSoHeThong SET Gia_tri = '0' WHERE ID_tham_so = 'In_mau_ho_so_2c_Bo_noi_vu'")
+    End Sub
 End Class

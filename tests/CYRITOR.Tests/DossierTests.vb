@@ -143,6 +143,25 @@ Public Class DossierTests
         Assert.Equal(idA, CInt(Db.Scalar("SELECT ID_can_bo FROM hrChucVuDangDoan WHERE Co_quan_don_vi_dang_doan = 'Chi bộ 6n'")))
     End Sub
 
+    ''' <summary>A person who is not in the list passed shows position 0 in it, and Trước goes to the list's first row.</summary>
+    <Fact>
+    Public Sub PersonOutsideTheListShowsNoPosition()
+        Dim id As Integer = Prepare()
+        Dim names As New List(Of String)
+        Dim msgs = Run(Sub(d)
+                           Dim dv As DataView = New HoSoChinh_BLL().Load_HoSoChinh_List(ID_phong_ban.ToString).DefaultView
+                           dv.RowFilter = "Ma_can_bo = 'HS6A02'"
+                           Dim frm As New frmHoSoNhanSu(dv, id)
+                           frm.Show()
+                           names.Add(frm.HoSoChinh.txtHo_ten.Text & " " & frm.PositionItem.Text & "/" & frm.counter.Text)
+                           frm.cmdPreview.PerformClick()
+                           names.Add(frm.HoSoChinh.txtHo_ten.Text & " " & frm.PositionItem.Text)
+                           frm.Close()
+                       End Sub)
+        Assert.Equal("", String.Join("|", msgs))
+        Assert.Equal({"Nguyễn Văn HS6A01 0/1", "Nguyễn Văn HS6A02 1"}, names.ToArray())
+    End Sub
+
     ''' <summary>
     ''' The CV in both templates: the dossier, its lists and the photo are gathered for the report
     ''' without an error, and its preview opens (CvPrintTests reads what it shows).

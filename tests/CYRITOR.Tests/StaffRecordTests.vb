@@ -89,6 +89,74 @@ Public Class StaffRecordTests
         Assert.Equal(2, CInt(r("ID_huyen_noi_sinh")))
     End Sub
 
+    ''' <summary>The dossier on the list of the people Ma (in that order), opened on the first of them and the inner tab Page.</summary>
+    Private Shared Function DossierOnList(ByVal Page As Func(Of frmHoSoNhanSu, TabPage), ByVal ParamArray Ma() As String) As frmHoSoNhanSu
+        Dim dv As DataView = New HoSoChinh_BLL().Load_HoSoChinh_List(HrTestData.ID_phong_ban.ToString).DefaultView
+        dv.RowFilter = "Ma_can_bo IN ('" & String.Join("', '", Ma) & "')"
+        dv.Sort = "Ma_can_bo"
+        Dim frm As New frmHoSoNhanSu(dv, CInt(dv(0)("ID_can_bo")))
+        frm.Show()
+        Dim pg As TabPage = Page(frm)
+        UserInput.ClickTab(frm.TabNhanSu, CType(pg.Parent.Parent, TabPage))
+        UserInput.ClickTab(CType(pg.Parent, TabControl), pg)
+        Return frm
+    End Function
+
+    ''' <summary>The next person of the dossier's list, who has no political record, is saved with none of the party, army and wound data of the person shown before.</summary>
+    <Fact>
+    Public Sub NextPersonKeepsNoPoliticalDataOfThePrevious()
+        Dim a As Integer = HrTestData.CanBo("CT6S01", "Lê Văn Đảng", New Date(1975, 5, 5), 0)
+        Dim b As Integer = HrTestData.CanBo("CT6S02", "Lê Thị Dân", New Date(1990, 6, 6), 1)
+        Db.Exec("INSERT INTO hrHoSoChinhTri (ID_can_bo, Dang_vien, So_the_dang_vien, Tham_gia_quan_doi, Cap_bac, Thuong_tat, Phan_tram_thuong_tat) VALUES (@ID, 1, 'DV-6S01', 1, 'Trung úy', 1, 21)", Db.P("@ID", a))
+        Dim msgs = DossierTests.Run(Sub(d)
+                                        Dim frm = DossierOnList(Function(f) f.Tab2ThongChinhTri, "CT6S01", "CT6S02")
+                                        frm.cmdNext.PerformClick()
+                                        frm.HoSoChinhTri.cmdSave.PerformClick()
+                                        frm.Close()
+                                    End Sub)
+        Assert.Equal("Bạn đã cập nhật thành công thông tin nhân sự !", String.Join("|", msgs))
+        Dim r As DataRow = Db.Table("SELECT Dang_vien, So_the_dang_vien, Tham_gia_quan_doi, Cap_bac, Thuong_tat, Phan_tram_thuong_tat FROM hrHoSoChinhTri WHERE ID_can_bo = @ID", Db.P("@ID", b)).Rows(0)
+        Assert.Equal("0||0||0|0", String.Join("|", r.ItemArray.Select(Function(x) x.ToString)))
+    End Sub
+
+    ''' <summary>On the next person of the dossier's list, who has no family entry, Sửa finds nothing to change, and the previous person's entry stays his.</summary>
+    <Fact>
+    Public Sub NextPersonWithoutFamilyCannotChangeThePreviousOnesEntry()
+        Dim a As Integer = HrTestData.CanBo("GD6S01", "Phan Văn Cha", New Date(1970, 1, 1), 0)
+        HrTestData.CanBo("GD6S02", "Phan Thị Con", New Date(1995, 2, 2), 1)
+        Db.Exec("INSERT INTO hrQuanHeGiaDinh (ID_can_bo, ID_quan_he, Ho_ten_gia_dinh, ID_gioi_tinh_gia_dinh) VALUES (@ID, 1, 'Phan Văn Ông', 0)", Db.P("@ID", a))
+        Dim msgs = DossierTests.Run(Sub(d)
+                                        Dim frm = DossierOnList(Function(f) f.Tab2GiaDinh, "GD6S01", "GD6S02")
+                                        frm.cmdNext.PerformClick()
+                                        With frm.QuanHeGiaDinh
+                                            .cmdEdit.PerformClick()
+                                            .txtHo_ten_gia_dinh.Text = "Người khác"
+                                            .cmbQuan_he.SelectedIndex = 0
+                                            .cmbGioi_tinh_gia_dinh.SelectedIndex = 0
+                                            If .cmdSave.Available Then .cmdSave.PerformClick()
+                                        End With
+                                        frm.Close()
+                                    End Sub)
+        Assert.Equal("Bạn chưa có thông tin nào để sửa", String.Join("|", msgs))
+        Assert.Equal("Phan Văn Ông", Db.Scalar("SELECT string_agg(Ho_ten_gia_dinh, ',') FROM hrQuanHeGiaDinh WHERE ID_can_bo = @ID", Db.P("@ID", a)).ToString)
+    End Sub
+
+    ''' <summary>The other data of the next person of the dossier's list, who has none stored, is saved without the previous person's.</summary>
+    <Fact>
+    Public Sub NextPersonKeepsNoOtherDataOfThePrevious()
+        HrTestData.CanBo("TK6S01", "Đinh Văn Nhà", New Date(1972, 3, 3), 0)
+        Dim b As Integer = HrTestData.CanBo("TK6S02", "Đinh Thị Đất", New Date(1992, 4, 4), 1)
+        Db.Exec("INSERT INTO hrThongTinKhac (ID_can_bo, cap_uy_hien_tai, Nha_duoc_cap) SELECT ID_can_bo, 'Đảng ủy viên', 'Nhà tập thể' FROM hrHoSoChinh WHERE Ma_can_bo = 'TK6S01'")
+        Dim msgs = DossierTests.Run(Sub(d)
+                                        Dim frm = DossierOnList(Function(f) f.Tab2ThongTinKhac, "TK6S01", "TK6S02")
+                                        frm.cmdNext.PerformClick()
+                                        frm.ThongTinHoSoKhac1.cmdSave.PerformClick()
+                                        frm.Close()
+                                    End Sub)
+        Assert.Equal("Bạn đã cập nhật thành công thông tin nhân sự !", String.Join("|", msgs))
+        Assert.Equal("|", Db.Scalar("SELECT COALESCE(cap_uy_hien_tai, '') || '|' || COALESCE(Nha_duoc_cap, '') FROM hrThongTinKhac WHERE ID_can_bo = @ID", Db.P("@ID", b)).ToString)
+    End Sub
+
     ''' <summary>Item 4: recruitment data saved, changed and saved again on one visit.</summary>
     <Fact>
     Public Sub RecruitmentSavedTwiceOnOneVisit()
