@@ -53,6 +53,7 @@ Public Class ThongTinChinh
 
     Private Sub Load_Anh(ByVal ID_can_bo As Integer)
         Try
+            Dim oldImage As Image = picAnh.Image
             Dim objRpt As New ThienAn.hrUniLibrary.Reports
             Dim sFileName As String = ""
             Dim array() As Byte = Nothing
@@ -74,6 +75,7 @@ Public Class ThongTinChinh
             Else
                 picAnh.Image = My.Resources.user_blue_big
             End If
+            If oldImage IsNot Nothing Then oldImage.Dispose()
         Catch ex As Exception
             ' A photo failure is reported here and does not stop the rest of the record from
             ' loading.
@@ -322,9 +324,10 @@ Public Class ThongTinChinh
                 objRpt.StoreFile_HoSoAnh(dlgOpenFile.FileName, mID_can_bo, gobjUser.UserName)
 
                 With picAnh
-                    ' Image.FromFile keeps the file open until the Image is disposed.
-                    .Image = Image.FromFile(dlgOpenFile.FileName)
+                    Dim oldImage As Image = .Image
+                    .Image = Image.FromStream(New MemoryStream(File.ReadAllBytes(dlgOpenFile.FileName)))
                     .SizeMode = PictureBoxSizeMode.StretchImage
+                    If oldImage IsNot Nothing Then oldImage.Dispose()
                 End With
             End If
         Catch ex As Exception
