@@ -289,9 +289,8 @@ Partial Public Class frmNhapKhauDuLieu
                         ID_can_bo = getID_can_bo(r("Ma_can_bo").ToString)
                         objluong.ID_can_bo = ID_can_bo
                     End If
-                    ' Rows whose employee code is not found are skipped in both modes and are
-                    ' never listed in dtNotImport. In update mode the list therefore only shows
-                    ' rows missing a salary scale.
+                    ' Rows whose employee code is not found are listed in dtNotImport in both
+                    ' modes.
                     If ID_can_bo > 0 Then
                         If dtSrc.Columns.Contains("Ngay_huong_luong") AndAlso IsDate(r("Ngay_huong_luong")) Then
                             If r("Ngay_huong_luong").ToString <> "" Then
@@ -360,6 +359,11 @@ Partial Public Class frmNhapKhauDuLieu
                                 dtNotImport.Rows.Add(dr)
                             End If
                         End If
+                    Else
+                        Dim dr As DataRow = dtNotImport.NewRow
+                        dr.ItemArray = r.ItemArray
+                        dr("Ly_do") = "Không có mã cán bộ"
+                        dtNotImport.Rows.Add(dr)
                     End If
 
 
@@ -400,7 +404,7 @@ Partial Public Class frmNhapKhauDuLieu
                         ID_can_bo = getID_can_bo(r("Ma_can_bo").ToString)
                         objluong.ID_can_bo = ID_can_bo
                     End If
-                    ' As with salary, an unmatched employee code drops the row silently in both
+                    ' As with salary, a row whose employee code is not found is listed in both
                     ' modes.
                     If ID_can_bo > 0 Then
 
@@ -460,6 +464,11 @@ Partial Public Class frmNhapKhauDuLieu
 
                         End If
 
+                    Else
+                        Dim dr As DataRow = dtNotImport.NewRow
+                        dr.ItemArray = r.ItemArray
+                        dr("Ly_do") = "Không có mã cán bộ"
+                        dtNotImport.Rows.Add(dr)
                     End If
 
 

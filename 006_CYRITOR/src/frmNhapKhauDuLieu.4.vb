@@ -225,6 +225,11 @@ Partial Public Class frmNhapKhauDuLieu
                             End If
                         End If
 
+                    Else
+                        Dim newRow As DataRow = dtNotImport.NewRow
+                        newRow.ItemArray = dr.ItemArray
+                        newRow("Ly_do") = "Không có mã cán bộ"
+                        dtNotImport.Rows.Add(newRow)
                     End If
 
                 End If
@@ -247,8 +252,8 @@ Partial Public Class frmNhapKhauDuLieu
     End Sub
 
     ''' <summary>
-    ''' Same flow for the domestic work-assignment table. Update mode lists a row only when its
-    ''' staff ID is 0 or less, which the outer check has already excluded.
+    ''' Same flow for the domestic work-assignment table. A row whose staff code is not found is
+    ''' listed by the outer check.
     ''' </summary>
     Private Sub Import_QuaTrinh_CongTac_TrongNuoc(ByVal Add As Boolean)
         Try
@@ -326,6 +331,11 @@ Partial Public Class frmNhapKhauDuLieu
                             End If
                         End If
 
+                    Else
+                        Dim newRow As DataRow = dtNotImport.NewRow
+                        newRow.ItemArray = dr.ItemArray
+                        newRow("Ly_do") = "Không có mã cán bộ"
+                        dtNotImport.Rows.Add(newRow)
                     End If
 
                 End If
@@ -348,8 +358,8 @@ Partial Public Class frmNhapKhauDuLieu
     End Sub
 
     ''' <summary>
-    ''' Same flow for the foreign work-assignment table. Update mode lists a row only when its staff
-    ''' ID is 0 or less, which the outer check has already excluded.
+    ''' Same flow for the foreign work-assignment table. A row whose staff code is not found is
+    ''' listed by the outer check.
     ''' </summary>
     Private Sub Import_QuaTrinh_CongTac_NuocNgoai(ByVal Add As Boolean)
         Try
@@ -429,6 +439,11 @@ Partial Public Class frmNhapKhauDuLieu
                             End If
                         End If
 
+                    Else
+                        Dim newRow As DataRow = dtNotImport.NewRow
+                        newRow.ItemArray = dr.ItemArray
+                        newRow("Ly_do") = "Không có mã cán bộ"
+                        dtNotImport.Rows.Add(newRow)
                     End If
 
                 End If
