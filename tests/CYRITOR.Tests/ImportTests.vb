@@ -47,6 +47,27 @@ Public Class ImportTests
         Assert.Equal(2, CInt(dr("ID_trang_thai_lam_viec")))
     End Sub
 
+    ''' <summary>A sheet of political data keeps the rank and the language level each in its own field.</summary>
+    <Fact>
+    Public Sub PoliticalSheetKeepsRankAndLanguageApart()
+        Dim id As Integer = HrTestData.CanBo("IM6D3", "Phan Văn Hạng", New Date(1975, 4, 4), 0)
+        Db.Exec("INSERT INTO hrHoSoChinhTri (ID_can_bo) VALUES (@ID)", Db.P("@ID", id))
+        Dim msgs = Import(1, {"Ma_can_bo", "Trinh_do_giao_duc_pho_thong", "Hang_vien_chuc", "Trinh_do_ngoai_ngu"}, {"Mã", "Phổ thông", "Hạng", "Ngoại ngữ"}, {"IM6D3", "Lớp 12", "Hạng III", "B1"})
+        Assert.Contains("Bạn đã cập nhật dữ liệu thành công", msgs.Last())
+        Dim dr As DataRow = Db.Table("SELECT Trinh_do_giao_duc_pho_thong, Hang_vien_chuc, Trinh_do_ngoai_ngu FROM hrHoSoChinhTri WHERE ID_can_bo = @ID", Db.P("@ID", id)).Rows(0)
+        Assert.Equal("Lớp 12|Hạng III và tương đương|B1", dr(0).ToString & "|" & dr(1).ToString & "|" & dr(2).ToString)
+    End Sub
+
+    ''' <summary>A department named in the sheet is the one of that very name, not a longer name that holds it.</summary>
+    <Fact>
+    Public Sub MainDataSheetFindsTheDepartmentByItsWholeName()
+        Db.Exec("INSERT INTO hrPhongBan (ID_phong_ban, Ma_phong_ban, Ten_phong_ban) VALUES (9621, 'IM6DA', 'Khoa Hóa học Ứng dụng'), (9622, 'IM6DB', 'Khoa Hóa học')")
+        Dim id As Integer = HrTestData.CanBo("IM6D4", "Hồ Văn Khoa", New Date(1970, 7, 7), 0)
+        Dim msgs = Import(0, {"Ma_can_bo", "Ho_ten", "ID_phong_ban"}, {"Mã", "Họ tên", "Phòng ban"}, {"IM6D4", "Hồ Văn Khoa", "Khoa Hóa học"})
+        Assert.Contains("Bạn đã cập nhật dữ liệu thành công", msgs.Last())
+        Assert.Equal(9622, CInt(Db.Scalar("SELECT ID_phong_ban FROM hrHoSoChinh WHERE ID_can_bo = @ID", Db.P("@ID", id))))
+    End Sub
+
     ''' <summary>A sheet of research projects (a kind the staff's tabs keep) adds each to its person; a code not found is listed.</summary>
     <Fact>
     Public Sub ResearchSheetAddsEachProjectToItsPerson()

@@ -358,6 +358,34 @@ Public Class ReportImportTests
     End Sub
 
     <Fact>
+    Public Sub WorkdaysOfAnUnknownCodeAreNotSaved()
+        Staff(6053, "C6W3", "Mai Văn Công", 0, 0, New Date(1987, 5, 6))
+        Dim file As String = Workbook("c6_ngaycong_x.xlsx", {New Object() {"Ma_can_bo", "So_ngay"}, New Object() {"C6WX", 19}, New Object() {"C6W3", 20}})
+        Dim msgs As New List(Of String)
+        Ui.Run(Sub()
+                   Dim main As frmMain = StartTests.OpenMain(msgs)
+                   Try
+                       Dim frm As frmNgayCongThangExcel = CType(OpenFunction(main, 4304), frmNgayCongThangExcel)
+                       Using d As New DialogCloser()
+                           d.OnForm = Function(f) PickFile(f, file)
+                           frm.cmdOpen.PerformClick()
+                           frm.cmbCot_ma.SelectedItem = "Ma_can_bo"
+                           frm.cmbCot_diem.SelectedItem = "So_ngay"
+                           frm.cmbThang.SelectedItem = "4"
+                           frm.cmbNam.Text = CStr(Today.Year)
+                           frm.txtSo_ngay_cong_thang.Text = "22"
+                           frm.cmdSave.PerformClick()
+                           msgs.AddRange(d.Messages)
+                       End Using
+                   Finally
+                       main.Close()
+                   End Try
+               End Sub)
+        Assert.Equal("Không tìm thấy cán bộ có mã C6WX trong hồ sơ!", msgs.Last())
+        Assert.Equal(0L, CLng(Db.Scalar("SELECT COUNT(*) FROM hrNgayCongThang WHERE COALESCE(ID_can_bo, 0) = 0")))
+    End Sub
+
+    <Fact>
     Public Sub AboutBoxNamesNoLicensee()
         Dim msgs As New List(Of String)
         Dim licensed As String = Nothing
