@@ -68,6 +68,17 @@ Public Class ImportTests
         Assert.Equal(9622, CInt(Db.Scalar("SELECT ID_phong_ban FROM hrHoSoChinh WHERE ID_can_bo = @ID", Db.P("@ID", id))))
     End Sub
 
+    ''' <summary>A sheet of insurance periods with an empty amount cell still updates the period it names.</summary>
+    <Fact>
+    Public Sub InsuranceSheetWithAnEmptyAmountUpdatesThePeriod()
+        Dim id As Integer = HrTestData.CanBo("IM6D5", "Đào Văn Bảo", New Date(1980, 8, 8), 0)
+        Db.Exec("INSERT INTO hrBaoHiemQuanTrinh (ID_can_bo, ID_loai_phat_sinh, Tu_ngay_bao_hiem, So_thang_dong_bao_hiem) VALUES (@ID, 1, '2024-01-01', 5)", Db.P("@ID", id))
+        Dim msgs = Import(9, {"Ma_can_bo", "ID_loai_phat_sinh", "Tu_ngay_bao_hiem", "So_tien_dong_bao_hiem", "So_thang_dong_bao_hiem"}, {"Mã", "Loại", "Từ ngày", "Số tiền", "Số tháng"},
+                          {"IM6D5", "Tăng mới", New Date(2024, 1, 1), "", 12})
+        Assert.Contains("Bạn đã cập nhật dữ liệu thành công", msgs.Last())
+        Assert.Equal(12, CInt(Db.Scalar("SELECT So_thang_dong_bao_hiem FROM hrBaoHiemQuanTrinh WHERE ID_can_bo = @ID", Db.P("@ID", id))))
+    End Sub
+
     ''' <summary>A sheet of research projects (a kind the staff's tabs keep) adds each to its person; a code not found is listed.</summary>
     <Fact>
     Public Sub ResearchSheetAddsEachProjectToItsPerson()
