@@ -41,19 +41,18 @@ Partial Public Class frmNhapKhauDuLieu
                     If dtSrc.Columns.Contains("Chieu_cao") Then DetailEntity.Chieu_cao = r("Chieu_cao").ToString
                     If dtSrc.Columns.Contains("Chuc_vu_quan_doi") Then DetailEntity.Chuc_vu_quan_doi = r("Chuc_vu_quan_doi").ToString
                     If dtSrc.Columns.Contains("Dang_vien") Then
-                        ' Only "CÓ", "1" or "TRUE" after upper-casing set the flag. Any other
-                        ' text, including "0", "có " with a trailing space, or a blank cell,
-                        ' leaves the property as the new entity has it, so the sheet can only
-                        ' switch the flag on.
-                        If r("Dang_vien").ToString.ToUpper = "CÓ" Or _
-                        r("Dang_vien").ToString.ToUpper = "1" Or _
-                        r("Dang_vien").ToString.ToUpper = "TRUE" Then DetailEntity.Dang_vien = True
+                        ' Only "CÓ", "1" or "TRUE" after trimming and upper-casing set the flag.
+                        ' Any other text, including "0" or a blank cell, leaves the property as
+                        ' the new entity has it, so the sheet can only switch the flag on.
+                        If r("Dang_vien").ToString.Trim.ToUpper = "CÓ" Or _
+                        r("Dang_vien").ToString.Trim.ToUpper = "1" Or _
+                        r("Dang_vien").ToString.Trim.ToUpper = "TRUE" Then DetailEntity.Dang_vien = True
                     End If
                     If dtSrc.Columns.Contains("Danh_hieu_phong_tang") Then DetailEntity.Danh_hieu_phong_tang = r("Danh_hieu_phong_tang").ToString
                     If dtSrc.Columns.Contains("Doan_vien") Then
-                        If r("Doan_vien").ToString.ToUpper = "CÓ" Or _
-                        r("Doan_vien").ToString.ToUpper = "1" Or _
-                        r("Doan_vien").ToString.ToUpper = "TRUE" Then DetailEntity.Doan_vien = True
+                        If r("Doan_vien").ToString.Trim.ToUpper = "CÓ" Or _
+                        r("Doan_vien").ToString.Trim.ToUpper = "1" Or _
+                        r("Doan_vien").ToString.Trim.ToUpper = "TRUE" Then DetailEntity.Doan_vien = True
                     End If
                     ' Catalogue values are trimmed and looked up by table name, so stray spaces in
                     ' the cell do not break the match. The lookup also runs for blank cells here.
@@ -84,15 +83,15 @@ Partial Public Class frmNhapKhauDuLieu
                     If dtSrc.Columns.Contains("So_the_dang_vien") Then DetailEntity.So_the_dang_vien = r("So_the_dang_vien").ToString
                     If dtSrc.Columns.Contains("So_truong_cong_tac") Then DetailEntity.So_truong_cong_tac = r("So_truong_cong_tac").ToString
                     If dtSrc.Columns.Contains("Tham_gia_quan_doi") Then
-                        If r("Tham_gia_quan_doi").ToString.ToUpper = "CÓ" Or _
-                       r("Tham_gia_quan_doi").ToString.ToUpper = "1" Or _
-                       r("Tham_gia_quan_doi").ToString.ToUpper = "TRUE" Then DetailEntity.Tham_gia_quan_doi = True
+                        If r("Tham_gia_quan_doi").ToString.Trim.ToUpper = "CÓ" Or _
+                       r("Tham_gia_quan_doi").ToString.Trim.ToUpper = "1" Or _
+                       r("Tham_gia_quan_doi").ToString.Trim.ToUpper = "TRUE" Then DetailEntity.Tham_gia_quan_doi = True
                     End If
                     If dtSrc.Columns.Contains("Tham_gia_to_chuc_chinh_tri_xa_hoi") Then DetailEntity.Tham_gia_to_chuc_chinh_tri_xa_hoi = r("Tham_gia_to_chuc_chinh_tri_xa_hoi").ToString
                     If dtSrc.Columns.Contains("Thuong_tat") Then
-                        If r("Thuong_tat").ToString.ToUpper = "CÓ" Or _
-                       r("Thuong_tat").ToString.ToUpper = "1" Or _
-                       r("Thuong_tat").ToString.ToUpper = "TRUE" Then DetailEntity.Thuong_tat = True
+                        If r("Thuong_tat").ToString.Trim.ToUpper = "CÓ" Or _
+                       r("Thuong_tat").ToString.Trim.ToUpper = "1" Or _
+                       r("Thuong_tat").ToString.Trim.ToUpper = "TRUE" Then DetailEntity.Thuong_tat = True
                     End If
                     If dtSrc.Columns.Contains("Tinh_trang_suc_khoe") Then DetailEntity.Tinh_trang_suc_khoe = r("Tinh_trang_suc_khoe").ToString
                     If dtSrc.Columns.Contains("Trinh_do_giao_duc_pho_thong") Then DetailEntity.Trinh_do_giao_duc_pho_thong = r("Trinh_do_giao_duc_pho_thong").ToString
@@ -193,9 +192,9 @@ Partial Public Class frmNhapKhauDuLieu
                         ' A blank cell is skipped before the "CÓ"/"1"/"TRUE" comparison, so the
                         ' property keeps its initial value.
                         If r("La_nguoi_phu_thuoc").ToString.Trim <> "" Then
-                            If r("La_nguoi_phu_thuoc").ToString.ToUpper = "CÓ" Or _
-                           r("La_nguoi_phu_thuoc").ToString.ToUpper = "1" Or _
-                           r("La_nguoi_phu_thuoc").ToString.ToUpper = "TRUE" Then DetailEntity.La_nguoi_phu_thuoc = True
+                            If r("La_nguoi_phu_thuoc").ToString.Trim.ToUpper = "CÓ" Or _
+                           r("La_nguoi_phu_thuoc").ToString.Trim.ToUpper = "1" Or _
+                           r("La_nguoi_phu_thuoc").ToString.Trim.ToUpper = "TRUE" Then DetailEntity.La_nguoi_phu_thuoc = True
                         End If
                     End If
                     If dtSrc.Columns.Contains("Nam_sinh_gia_dinh") Then DetailEntity.Nam_sinh_gia_dinh = r("Nam_sinh_gia_dinh").ToString

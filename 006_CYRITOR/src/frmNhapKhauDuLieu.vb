@@ -212,7 +212,7 @@ Partial Public Class frmNhapKhauDuLieu
                     If dtSrc.Columns.Contains("Ma_can_bo") Then ojb.Ma_can_bo = row("Ma_can_bo").ToString
                     If dtSrc.Columns.Contains("Bi_danh") Then ojb.Bi_danh = row("Bi_danh").ToString
                     If dtSrc.Columns.Contains("Chi_nhanh_ngan_hang") Then ojb.Chi_nhanh_ngan_hang = row("Chi_nhanh_ngan_hang").ToString
-                    If dtSrc.Columns.Contains("Co_so_BHXH_khong") Then If row("Co_so_BHXH_khong").ToString.ToUpper = "CÓ" Or row("Co_so_BHXH_khong").ToString.ToUpper = "1" Or row("Co_so_BHXH_khong").ToString.ToUpper = "TRUE" Then ojb.Co_so_BHXH_khong = True
+                    If dtSrc.Columns.Contains("Co_so_BHXH_khong") Then If row("Co_so_BHXH_khong").ToString.Trim.ToUpper = "CÓ" Or row("Co_so_BHXH_khong").ToString.Trim.ToUpper = "1" Or row("Co_so_BHXH_khong").ToString.Trim.ToUpper = "TRUE" Then ojb.Co_so_BHXH_khong = True
                     If dtSrc.Columns.Contains("Dia_chi_noi_o") Then ojb.Dia_chi_noi_o = row("Dia_chi_noi_o").ToString
                     If dtSrc.Columns.Contains("Dia_chi_noi_sinh") Then ojb.Dia_chi_noi_sinh = row("Dia_chi_noi_sinh").ToString
                     If dtSrc.Columns.Contains("Dia_chi_que_quan") Then ojb.Dia_chi_que_quan = row("Dia_chi_que_quan").ToString
@@ -266,7 +266,7 @@ Partial Public Class frmNhapKhauDuLieu
                     If dtSrc.Columns.Contains("So_tai_khoan_ngan_hang") Then ojb.So_tai_khoan_ngan_hang = row("So_tai_khoan_ngan_hang").ToString
                     If dtSrc.Columns.Contains("Ten_goi_khac") Then ojb.Ten_goi_khac = row("Ten_goi_khac").ToString
                     If dtSrc.Columns.Contains("Ten_ngan_hang") Then ojb.Ten_ngan_hang = row("Ten_ngan_hang").ToString
-                    If dtSrc.Columns.Contains("Tham_gia_BHXH") Then If row("Tham_gia_BHXH").ToString.ToUpper = "CÓ" Or row("Tham_gia_BHXH").ToString.ToUpper = "1" Or row("Tham_gia_BHXH").ToString.ToUpper = "TRUE" Then ojb.Tham_gia_BHXH = True
+                    If dtSrc.Columns.Contains("Tham_gia_BHXH") Then If row("Tham_gia_BHXH").ToString.Trim.ToUpper = "CÓ" Or row("Tham_gia_BHXH").ToString.Trim.ToUpper = "1" Or row("Tham_gia_BHXH").ToString.Trim.ToUpper = "TRUE" Then ojb.Tham_gia_BHXH = True
                     If Add Then
                         If oBo.Import_CheckExist_MaCanBo(ojb.Ma_can_bo) = False And ojb.Ho_ten <> "" Then
                             oBo.Insert_HoSoChinh(ojb)
