@@ -24,8 +24,8 @@ Public Class frmBackUpDataBase
             DatabaseName = objIni.ReadValue("EVRENIA_SERVER", "DatabaseName").Trim
             DatabaseFile = objIni.ReadValue("EVRENIA_SERVER", "DatabaseFile").Trim
             Dim dtmNgay As Date = clsDM.GetDateServer
-            ' The date parts are not zero-padded: month 3 and day 5 add "35" to the name.
-            txtFilename_backup.Text = DatabaseName & "_" & dtmNgay.Year & dtmNgay.Month & dtmNgay.Day
+            ' The date parts are zero-padded: month 3 and day 5 add "0305" to the name.
+            txtFilename_backup.Text = DatabaseName & "_" & dtmNgay.Year & dtmNgay.Month.ToString("00") & dtmNgay.Day.ToString("00")
         End If
     End Sub
     Private Sub frmChangePassword_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
@@ -93,20 +93,21 @@ Public Class frmBackUpDataBase
                 "Initial Catalog=" & sDatabaseName & ";" & _
                 "User Id=" & sUserName & ";" & _
                 "Password=" & sPassword
-                Dim objConnect As New SqlClient.SqlConnection(sqlConnectionString)
-                objConnect.Open()
-                objDataCommand = New SqlClient.SqlCommand
-                objDataCommand.CommandType = CommandType.Text
-                ' BACKUP DATABASE accepts variables for both the database name and the disk path,
-                ' so both values are passed as parameters.
-                objDataCommand.CommandText = "BACKUP DATABASE @DatabaseName TO DISK=@BackupFile"
-                objDataCommand.Parameters.AddWithValue("@DatabaseName", sDatabaseName)
-                ' SQL Server writes TO DISK on the server's own drive, so this folder must exist
-                ' on the server. No extension is added to the typed name.
-                objDataCommand.Parameters.AddWithValue("@BackupFile", "D:\BackUpdataBase\" & txtFilename_backup.Text)
-                objDataCommand.Connection = objConnect
-                objDataCommand.ExecuteNonQuery()
-                objConnect.Close()
+                Using objConnect As New SqlClient.SqlConnection(sqlConnectionString)
+                    objConnect.Open()
+                    objDataCommand = New SqlClient.SqlCommand
+                    objDataCommand.CommandType = CommandType.Text
+                    ' BACKUP DATABASE accepts variables for both the database name and the disk path,
+                    ' so both values are passed as parameters.
+                    objDataCommand.CommandText = "BACKUP DATABASE @DatabaseName TO DISK=@BackupFile"
+                    objDataCommand.Parameters.AddWithValue("@DatabaseName", sDatabaseName)
+                    ' SQL Server writes TO DISK on the server's own drive, so this folder must exist
+                    ' on the server. No extension is added to the typed name.
+                    objDataCommand.Parameters.AddWithValue("@BackupFile", "D:\BackUpdataBase\" & txtFilename_backup.Text)
+                    objDataCommand.Connection = objConnect
+                    objDataCommand.ExecuteNonQuery()
+                    objConnect.Close()
+                End Using
                 Thongbao("Bạn đã sao lưu thành công cơ sở dữ liệu trên máy chủ !", MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
             End If
         Catch ex As Exception
