@@ -28,7 +28,7 @@ Public Class frmDanhSachDonVi
         If ErrorProvider1 IsNot Nothing Then
             ErrorProvider1.Dispose()
         End If
-        If txtMa_dv.Text = "" Then
+        If txtMa_dv.Text.Trim = "" Then
             SetErrPro(txtMa_dv, ErrorProvider1, "Bạn hãy nhập mã đơn vị !", ErrorIconAlignment.MiddleLeft)
             If control Is Nothing Then control = txtMa_dv
         End If
@@ -89,8 +89,8 @@ Public Class frmDanhSachDonVi
 #End Region
 
     ''' <summary>
-    ''' Holds the ID of the row last made current in the grid and stays 0 until then. The exists
-    ''' check, update and delete all act on it.
+    ''' Holds the ID of the row last made current in the grid outside add or edit mode and stays
+    ''' 0 until then. Update and delete act on it.
     ''' </summary>
     Private mID_don_vi As Integer = 0
     Private Sub Load_DanhSach_DonVi()
@@ -167,19 +167,23 @@ Public Class frmDanhSachDonVi
             entityDonVi.Ten_don_vi = txtTen_dv.Text
             entityDonVi.Ten_don_vi_cap_tren = txtTen_don_vi_cap_tren.Text
             entityDonVi.Ten_don_vi_viet_tat = ""
-            ' The trim runs after ValidForm, so a code of only spaces passes validation, is empty
-            ' here, and nothing is saved, yet the form still returns to browse mode.
+            ' ValidForm already rejects a code of only spaces, so the trimmed code is not empty
+            ' here.
             entityDonVi.Ma_don_vi = txtMa_dv.Text.Trim
 
             If entityDonVi.Ma_don_vi <> "" Then
                 If add Then
-                    ' When the code already exists the insert is skipped.
-                    If Not objDonVi.CheckExist_MaDonVi(entityDonVi.Ma_don_vi, mID_don_vi) Then
+                    ' When the code already exists the insert is skipped and the user is told.
+                    If Not objDonVi.CheckExist_MaDonVi(entityDonVi.Ma_don_vi, 0) Then
                         objDonVi.Insert_DonVi(entityDonVi)
+                    Else
+                        Thongbao("Mã đơn vị đã tồn tại !", MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
+                        txtMa_dv.Focus()
+                        Exit Sub
                     End If
                 ElseIf edit Then
-                    ' Edit writes to the row whose cell was last current, not to a row found by
-                    ' code.
+                    ' Edit writes to the row that was current when editing began, not to a row
+                    ' found by code.
                     objDonVi.Update_DonVi(entityDonVi, mID_don_vi)
                 End If
                 Thongbao("Bạn đã cập nhật thành công đơn vị !", MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
@@ -201,6 +205,7 @@ Public Class frmDanhSachDonVi
 
             ' CurrentRow is Nothing when the grid has no rows.
             If grdViewDonvi.CurrentRow Is Nothing Then Exit Sub
+            If add OrElse edit Then Exit Sub
 
             Dim dataView As DataView = DirectCast(grdViewDonvi.DataSource, DataView)
             Dim index As Integer = grdViewDonvi.CurrentRow.Index
