@@ -44,6 +44,7 @@ Public Class frmSendSMS
     End Sub
     Private Sub cmdSMS_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdSMS.Click
         Try
+            Dim blnOk As Boolean = True
             If chkMessge.Checked Then
                 Dim objBLL As New Message_BLL
                 Dim objMessage As New Message
@@ -77,6 +78,7 @@ Public Class frmSendSMS
                     ' The cursor is restored on both paths. A mail error stops the remaining
                     ' e-mails, but the SMS step still runs.
                     Cursor = Cursors.Default
+                    blnOk = False
                     Thongbao(ex.Message, MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
                 End Try
             End If
@@ -94,19 +96,26 @@ Public Class frmSendSMS
                 sp = objSMS.OpenPort(port, Convert.ToInt32(baud), Convert.ToInt32(data), Convert.ToInt32(wTime), Convert.ToInt32(rTime))
                 '# Cửa Sổ đang mở hoặc kết nối thông tin thành công
                 If Not (sp Is Nothing) Then
-                    For i = 0 To mdvSinhVien.Count - 1
-                        ' Only numbers with at least 9 characters get an SMS.
-                        If mdvSinhVien(i).Item("Dienthoai_canhan").ToString <> "" AndAlso mdvSinhVien(i).Item("Dienthoai_canhan").ToString.Length >= 9 Then
-                            mdvSinhVien(i).Item("Noi_dung") = txtNoi_dung.Text.Replace("So_tien", Format(mdvSinhVien(i).Item("Thieu_thua_cuoi_cung"), "###,###"))
-                            '# Gọi hàm gửi tin
-                            objSMS.sendMsg(sp, mdvSinhVien(i).Item("Dienthoai_canhan").ToString, mdvSinhVien(i).Item("Noi_dung").ToString)
-                        End If
-                    Next
+                    Try
+                        For i = 0 To mdvSinhVien.Count - 1
+                            ' Only numbers with at least 9 characters get an SMS.
+                            If mdvSinhVien(i).Item("Dienthoai_canhan").ToString <> "" AndAlso mdvSinhVien(i).Item("Dienthoai_canhan").ToString.Length >= 9 Then
+                                mdvSinhVien(i).Item("Noi_dung") = txtNoi_dung.Text.Replace("So_tien", Format(mdvSinhVien(i).Item("Thieu_thua_cuoi_cung"), "###,###"))
+                                '# Gọi hàm gửi tin
+                                objSMS.sendMsg(sp, mdvSinhVien(i).Item("Dienthoai_canhan").ToString, mdvSinhVien(i).Item("Noi_dung").ToString)
+                            End If
+                        Next
+                    Finally
+                        sp.Close()
+                    End Try
                 Else
                     Thongbao("Không kết nối được đến modem SMS, bạn kiểm tra lại cài đặt !", MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
+                    blnOk = False
                 End If
             End If
-            Thongbao("Đã gửi đi thành công !", MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
+            If blnOk Then
+                Thongbao("Đã gửi đi thành công !", MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
+            End If
         Catch ex As Exception
             Thongbao(ex.Message, MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
         End Try
