@@ -94,6 +94,30 @@ Public Class UserTests
         Assert.Equal({DossierTests.ID_phong_ban.ToString}, codes.ToArray())
     End Sub
 
+    ''' <summary>A department with a sub-department, ticked with the mouse: both are stored.</summary>
+    <Fact>
+    Public Sub ADepartmentWithASubDepartmentIsStoredWhenTicked()
+        DossierTests.Prepare()
+        Db.Exec("INSERT INTO hrDonVi (ID_don_vi, Ma_don_vi, Ten_don_vi) VALUES (9767, 'ZZ6I', 'Đơn vị quyền 6h') ON CONFLICT DO NOTHING")
+        Db.Exec("INSERT INTO hrPhongBan (ID_phong_ban, Ma_phong_ban, Ten_phong_ban, ID_don_vi, ID_phong_ban_cha) VALUES (9786, 'ZZ6I1', 'Phòng quyền 6h', 9767, 0), " & _
+                "(9787, 'ZZ6I2', 'Tổ quyền 6h', 9767, 9786) ON CONFLICT DO NOTHING")
+        Dim name As String = "q6h" & (Now.Ticks Mod 100000).ToString
+        AddUser(name)
+        Dim msgs = DossierTests.Run(Sub(d)
+                                        Dim frm As New frmUsersGanPhongBan(name)
+                                        frm.Show()
+                                        Dim trv As TreeView = CType(frm.DonViPhongBanPhanQuyen1.Controls.Find("trvDonViPhongBan", True)(0), TreeView)
+                                        Dim dept As TreeNode = trv.Nodes.Cast(Of TreeNode)().First(Function(n) n.Text = "Đơn vị quyền 6h").Nodes(0)
+                                        dept.Checked = True
+                                        frm.DonViPhongBanPhanQuyen1.GetType().GetMethod("trvDonViPhongBan_AfterCheck", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance) _
+                                            .Invoke(frm.DonViPhongBanPhanQuyen1, New Object() {trv, New TreeViewEventArgs(dept, TreeViewAction.ByMouse)})
+                                        RecordTests.Fire(frm, "cmdSave_Click")
+                                        frm.Close()
+                                    End Sub)
+        Assert.Contains("Bạn đã cập nhật thành công !", msgs)
+        Assert.Equal({"9786", "9787"}, Db.Scalar("SELECT ID_phong_ban_access_list FROM htUsers WHERE UserName = @U", Db.P("@U", name)).ToString.Split(","c).OrderBy(Function(s) s).ToArray())
+    End Sub
+
     <Fact>
     Public Sub UsersListShowsTheLogins()
         DossierTests.Prepare()
