@@ -193,6 +193,31 @@ Public Class JobTests
         Assert.Equal("HS6A02NV", t.Rows(1)("UserName").ToString)
         Assert.Equal(10, t.Rows(0)("PassWord").ToString.Length)
     End Sub
+    ''' <summary>A one-word name gives itself as the login, and a login another department already holds gets a suffix.</summary>
+    <Fact>
+    Public Sub StaffLoginsAreNeverBlankNorTakenInAnotherDepartment()
+        DossierTests.Prepare()
+        Db.Exec("INSERT INTO hrDonVi (ID_don_vi, Ma_don_vi, Ten_don_vi) VALUES (9766, 'ZZ6H', 'Đơn vị tài khoản 6h') ON CONFLICT DO NOTHING")
+        Db.Exec("INSERT INTO hrPhongBan (ID_phong_ban, Ma_phong_ban, Ten_phong_ban, ID_don_vi, ID_phong_ban_cha) VALUES (9778, 'ZZ6H3', 'Phòng tài khoản 6h', 9766, 0), " & _
+                "(9779, 'ZZ6H4', 'Phòng tài khoản khác 6h', 9766, 0) ON CONFLICT DO NOTHING")
+        Db.Exec("DELETE FROM hrHoSoChinh WHERE Ma_can_bo IN ('TK6H1', 'TK6H2', 'TK6H3')")
+        Db.Exec("INSERT INTO hrHoSoChinh (Ma_can_bo, Ho_ten, Ngay_sinh, ID_gioi_tinh, ID_phong_ban, ID_trang_thai_lam_viec, UserName) VALUES " & _
+                "('TK6H1', 'Thuyên', '1980-05-20', 1, 9778, 1, NULL), ('TK6H2', 'Lê Văn Khoa6h', '1980-05-20', 1, 9778, 1, NULL), " & _
+                "('TK6H3', 'Lê Văn Khoa6h', '1980-05-20', 1, 9779, 1, 'Khoa6hLV')")
+        Dim msgs = DossierTests.Run(Sub(d)
+                                        Dim frm As New frmCanBoListUser
+                                        frm.Show()
+                                        frm.cmbPhong_ban.SelectedValue = 9778
+                                        frm.cmdCreateTenDangNhap.PerformClick()
+                                        frm.cmdCreateMatKhau.PerformClick()
+                                        frm.cmdLuu.PerformClick()
+                                        frm.Close()
+                                    End Sub)
+        Assert.Equal({"Cập nhật thành công!"}, msgs.ToArray())
+        Dim t As DataTable = Db.Table("SELECT UserName FROM hrHoSoChinh WHERE Ma_can_bo IN ('TK6H1', 'TK6H2') ORDER BY Ma_can_bo")
+        Assert.Equal("Thuyen", t.Rows(0)("UserName").ToString)
+        Assert.Equal("Khoa6hLV1", t.Rows(1)("UserName").ToString)
+    End Sub
     ''' <summary>The retirement window's list of the retired shows each person's code and name beside the decision.</summary>
     <Fact>
     Public Sub RetiredListShowsThePeopleAndTheirDecision()
