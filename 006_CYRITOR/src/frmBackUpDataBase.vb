@@ -79,12 +79,13 @@ Public Class frmBackUpDataBase
                 sDBFile = objIni.ReadValue("EVRENIA_SERVER", "DatabaseFile").Trim
                 clsClient = New GarviLin.Client.EvreNiaClient
                 If sServerIP <> "" Then
-                    ' The backup continues whether or not the connect call returns True; any later
-                    ' failure is reported by the Catch.
-                    If clsClient.ConnectIP(sServerIP, CInt(sPort)) = True Then
+                    ' A failed connect call stops the backup, and the Catch reports it.
+                    If clsClient.ConnectIP(sServerIP, CInt(sPort)) = False Then
+                        Throw New Exception()
                     End If
                 Else
-                    If clsClient.ConnectHostName(sHostName, CInt(sPort)) = True Then
+                    If clsClient.ConnectHostName(sHostName, CInt(sPort)) = False Then
+                        Throw New Exception()
                     End If
                 End If
                 sUserName = clsClient.UserNameDataBase()
