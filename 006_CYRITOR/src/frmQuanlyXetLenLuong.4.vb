@@ -234,7 +234,7 @@ Partial Public Class frmQuanlyXetLenLuong
                         If dvGiangoai.Count > 0 Then
                             For j As Integer = 0 To dvGiangoai.Count - 1
                                 If dvGiangoai.Item(j).Item("Khong_xet_len_luong") = True Or dvGiangoai.Item(j).Item("Khong_xet_len_luong").ToString = "1" Then
-                                    If dvGiangoai.Item(j).Item("Tu_ngay") IsNot Nothing And dvGiangoai.Item(j).Item("Den_ngay") IsNot Nothing Then
+                                    If dvGiangoai.Item(j).Item("Tu_ngay") IsNot Nothing And dvGiangoai.Item(j).Item("Den_ngay") IsNot Nothing And Not IsDBNull(dvGiangoai.Item(j).Item("Tu_ngay")) And Not IsDBNull(dvGiangoai.Item(j).Item("Den_ngay")) Then
                                         ' Only interruptions flagged Khong_xet_len_luong are
                                         ' counted, and only when their start falls inside the
                                         ' current pay period, from Ngay_huong_luong to
@@ -243,7 +243,7 @@ Partial Public Class frmQuanlyXetLenLuong
                                             CDate(dvGiangoai.Item(j).Item("Tu_ngay")) <= CDate(dt.Rows(i).Item("Ngay_xet_luong_lan_sau")) Then
                                             ' DateDiff by Month counts month boundaries crossed,
                                             ' not full months: 20/03 to 05/05 gives 2.
-                                            so_tg_gian_doan = DateDiff(DateInterval.Month, CDate(dvGiangoai.Item(j).Item("Tu_ngay")), CDate(dvGiangoai.Item(j).Item("Den_ngay")))
+                                            so_tg_gian_doan += DateDiff(DateInterval.Month, CDate(dvGiangoai.Item(j).Item("Tu_ngay")), CDate(dvGiangoai.Item(j).Item("Den_ngay")))
                                             Ghi_chu_gian_doan &= ", " & dvGiangoai.Item(j).Item("Noi_dung_gian_doan").ToString
 
                                         End If
@@ -278,7 +278,7 @@ Partial Public Class frmQuanlyXetLenLuong
                             If NgayPhaiXetLan_sau.Month = 12 Then
                                 dt.Rows(i).Item("Ngay_huong_luong_moi") = CDate("01/01/" & (NgayPhaiXetLan_sau.Year + 1).ToString)
                             Else
-                                dt.Rows(i).Item("Ngay_huong_luong_moi") = CDate("01/" & NgayPhaiXetLan_sau.Month.ToString & "/" & NgayPhaiXetLan_sau.Year.ToString)
+                                dt.Rows(i).Item("Ngay_huong_luong_moi") = New Date(NgayPhaiXetLan_sau.Year, NgayPhaiXetLan_sau.Month, 1).AddMonths(1)
                             End If
                         End If
                     Else
@@ -408,7 +408,8 @@ Partial Public Class frmQuanlyXetLenLuong
         Try
             cmdViewHoSo.Select()
             Dim dtGrid As DataView
-            Dim frmHoSo As New frmHoSoNhanSu
+            Dim frmHoSo As frmHoSoNhanSu
+            Dim ds_phong_ban As String = Me.mID_phong_ban_list
             If TabControl1.SelectedTab.Name = "TabXetLenLuong" Then
                 grdQuanlyLuongSapLen.EndEdit()
                 cmdViewHoSo.Select()
@@ -417,12 +418,13 @@ Partial Public Class frmQuanlyXetLenLuong
                     Exit Sub
                 End If
                 For i As Integer = 0 To dtGrid.Count - 1
-                    Me.mID_phong_ban_list += "," & dtGrid.Item(i).Item("ID_phong_ban")
+                    ds_phong_ban += "," & dtGrid.Item(i).Item("ID_phong_ban")
                 Next
                 frmHoSo = New frmHoSoNhanSu(dtGrid, mID_can_bo)
-                frmHoSo.ID_phong_ban_list = mID_phong_ban_list
+                frmHoSo.ID_phong_ban_list = ds_phong_ban
                 frmHoSo.StartPosition = FormStartPosition.CenterScreen
                 frmHoSo.ShowDialog()
+                frmHoSo.Dispose()
             Else
                 grdLuongDaXet.EndEdit()
                 cmdViewHoSo.Select()
@@ -431,12 +433,13 @@ Partial Public Class frmQuanlyXetLenLuong
                     Exit Sub
                 End If
                 For i As Integer = 0 To dtGrid.Count - 1
-                    Me.mID_phong_ban_list += "," & dtGrid.Item(i).Item("ID_phong_ban")
+                    ds_phong_ban += "," & dtGrid.Item(i).Item("ID_phong_ban")
                 Next
                 frmHoSo = New frmHoSoNhanSu(dtGrid, mID_can_bo1)
-                frmHoSo.ID_phong_ban_list = mID_phong_ban_list
+                frmHoSo.ID_phong_ban_list = ds_phong_ban
                 frmHoSo.StartPosition = FormStartPosition.CenterScreen
                 frmHoSo.ShowDialog()
+                frmHoSo.Dispose()
             End If
         Catch ex As Exception
             Thongbao(ex.Message, MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
