@@ -101,7 +101,7 @@ Public Class frmDanhSachKeKhaiTaiSan
             For i As Integer = 0 To dtSource.Count - 1
                 ' The commas on both sides keep one department ID from matching inside a longer
                 ' one.
-                If mID_phong_ban_list.Contains("," & dtSource(i)("ID_phong_ban") & ",") = False Then
+                If ("," & mID_phong_ban_list & ",").Contains("," & dtSource(i)("ID_phong_ban") & ",") = False Then
                     mID_phong_ban_list += "," & dtSource(i)("ID_phong_ban")
                 End If
             Next
@@ -113,6 +113,7 @@ Public Class frmDanhSachKeKhaiTaiSan
             frm.ID_phong_ban_list = mID_phong_ban
             frm.StartPosition = FormStartPosition.CenterScreen
             frm.ShowDialog()
+            frm.Dispose()
         Catch ex As Exception
             Thongbao(ex.Message, MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
         End Try
