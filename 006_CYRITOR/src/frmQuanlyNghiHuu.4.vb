@@ -105,6 +105,7 @@ Partial Public Class frmQuanlyNghiHuu
             Dim frmHoSo As New frmHoSoNhanSu(dtGrid, mID_can_bo)
             frmHoSo.StartPosition = FormStartPosition.CenterScreen
             frmHoSo.ShowDialog()
+            frmHoSo.Dispose()
         Catch ex As Exception
             Thongbao(ex.Message, MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
         End Try
