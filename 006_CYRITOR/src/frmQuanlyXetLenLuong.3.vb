@@ -154,9 +154,9 @@ Partial Public Class frmQuanlyXetLenLuong
 
             Dim dvSapLen As DataView = grdQuanlyLuongSapLen.DataSource
             If Not dvSapLen Is Nothing Then
-                ' When this list is empty, no filter is applied and the previous RowFilter stays
-                ' in place.
-                If dvSapLen.Count > 0 Then
+                ' The table's row count ignores the current RowFilter, so the block runs whenever
+                ' upcoming rows are loaded.
+                If dvSapLen.Table.Rows.Count > 0 Then
                     Dim s1 As String = "1=1"
                     If txtHo_ten.Text <> "" Then
                         ' This list matches on name only, not on staff code.
