@@ -252,6 +252,67 @@ Public Class PayTests
         Assert.Equal(New Date(2028, 7, 1), CDate(x.Rows(0)("Ngay_xet_len_luong_moi")))
     End Sub
 
+    ''' <summary>A person on grade 7 of the scale's 8 is raised to grade 8, the top one.</summary>
+    <Fact>
+    Public Sub PayRaiseToTheTopGrade()
+        HrTestData.Prepare()
+        Dim id As Integer = NguoiLenLuong("LLG1")
+        Db.Exec("INSERT INTO hrBacLuong (ID_ngach_luong, Bac_luong, He_so_luong) VALUES (9631, 7, 4.65), (9631, 8, 4.98) ON CONFLICT DO NOTHING")
+        Db.Exec("UPDATE hrLuong SET Bac_luong = 7, He_so_luong = 4.65 WHERE ID_can_bo = @ID", Db.P("@ID", id))
+        Dim msgs = HrTestData.Run(Function()
+                              Using d As New DialogCloser()
+                                  Dim frm As New frmQuanlyXetLenLuong
+                                  frm.Show()
+                                  HrTestData.ChonDonVi(frm.DonViToChuc)
+                                  frm.dtpNgay_canh_bao.Checked = True
+                                  frm.dtpNgay_canh_bao.Value = New Date(2025, 1, 1)
+                                  frm.dtpDen_ngay_canh_bao.Value = New Date(2025, 12, 31)
+                                  frm.cmdSearch.PerformClick()
+                                  HrTestData.Tick(frm.grdQuanlyLuongHienTai, "LLG1")
+                                  HrTestData.Chon(frm.cmbNamXet, 2025)
+                                  HrTestData.Chon(frm.cmbThangXet, 6)
+                                  HrTestData.Chon(frm.cmbDotXet, 1)
+                                  frm.btnAdd.PerformClick()
+                                  frm.Close()
+                                  Return d.Messages
+                              End Using
+                          End Function)
+        Assert.Equal({"Bạn đã thêm thành công danh sách sắp lên lương !"}, msgs.ToArray())
+        Dim x = Db.Table("SELECT Bac_luong_moi, He_so_luong_moi FROM hrXetLenLuong WHERE ID_can_bo = @ID", Db.P("@ID", id))
+        Assert.Equal(8, CInt(x.Rows(0)("Bac_luong_moi")))
+        Assert.Equal(4.98D, CDec(x.Rows(0)("He_so_luong_moi")))
+    End Sub
+
+    ''' <summary>
+    ''' Two interruptions of two months each in the pay period put the raise due on 15/03/2025 back to
+    ''' 15/07/2025, so the new pay starts on 01/08/2025; an interruption with no end date is left out.
+    ''' </summary>
+    <Fact>
+    Public Sub PayRaiseReviewListCountsEachInterruption()
+        HrTestData.Prepare()
+        Dim id As Integer = NguoiLenLuong("LLH1")
+        Db.Exec("UPDATE hrLuong SET Ngay_huong_luong = '2022-03-15', Ngay_xet_luong_lan_sau = '2025-03-15' WHERE ID_can_bo = @ID", Db.P("@ID", id))
+        Db.Exec("INSERT INTO hrThoiGianGianDoan (ID_can_bo, Tu_ngay, Den_ngay, Noi_dung_gian_doan, Khong_xet_len_luong) VALUES " & _
+                "(@ID, '2023-01-01', '2023-03-01', 'Nghỉ 1', 1), (@ID, '2024-01-01', '2024-03-01', 'Nghỉ 2', 1), (@ID, '2024-06-01', NULL, 'Nghỉ 3', 1)", Db.P("@ID", id))
+        Dim rows = HrTestData.Run(Function()
+                                      Using d As New DialogCloser()
+                                          Dim frm As New frmQuanlyXetLenLuong
+                                          frm.Show()
+                                          HrTestData.ChonDonVi(frm.DonViToChuc)
+                                          frm.dtpNgay_canh_bao.Checked = True
+                                          frm.dtpNgay_canh_bao.Value = New Date(2025, 1, 1)
+                                          frm.dtpDen_ngay_canh_bao.Value = New Date(2025, 12, 31)
+                                          frm.cmdSearch.PerformClick()
+                                          Dim r = HrTestData.Rows(frm.grdQuanlyLuongHienTai, "LLH")
+                                          frm.Close()
+                                          Assert.Empty(d.Messages)
+                                          Return r
+                                      End Using
+                                  End Function)
+        Assert.Equal(1, rows.Count)
+        Assert.Equal(New Date(2025, 8, 1), CDate(rows(0)("Ngay_huong_luong_moi")))
+    End Sub
+
     <Fact>
     Public Sub PayRaiseDecision()
         HrTestData.Prepare()
@@ -347,6 +408,31 @@ Public Class PayTests
                           End Function)
         Assert.Equal({"Người lên lương LLC1", "Bạn đã xóa thành công danh sách sắp lên lương !", ""}, msgs.ToArray())
         Assert.Equal(0L, CLng(Db.Scalar("SELECT COUNT(*) FROM hrXetLenLuong WHERE ID_can_bo = @ID", Db.P("@ID", id))))
+    End Sub
+
+    ''' <summary>A person taken off the list of raises to come stays off it when the month is chosen next.</summary>
+    <Fact>
+    Public Sub PayRaiseListEntryRemovedStaysOffAfterAFilter()
+        HrTestData.Prepare()
+        Dim id As Integer = NguoiLenLuong("LLI1")
+        Db.Exec("INSERT INTO hrXetLenLuong (ID_can_bo, ID_ngach_luong, Nam_xet, Thang_xet, Dot_xet, Bac_luong_cu, Bac_luong_moi, Ngay_huong_luong_moi, Ngay_xet_len_luong_moi) " & _
+                "VALUES (@ID, 9631, 2025, 6, 1, 3, 4, '2025-07-01', '2028-07-01')", Db.P("@ID", id))
+        Dim shownAfter = HrTestData.Run(Function()
+                                            Using d As New DialogCloser()
+                                                Dim frm As New frmQuanlyXetLenLuong
+                                                frm.Show()
+                                                HrTestData.ChonDonVi(frm.DonViToChuc)
+                                                frm.cmdSearch.PerformClick()
+                                                HrTestData.Chon(frm.cmbNamXet, 2025)
+                                                HrTestData.Tick(frm.grdQuanlyLuongSapLen, "LLI1")
+                                                frm.btnDelete.PerformClick()
+                                                HrTestData.Chon(frm.cmbThangXet, 6)
+                                                Dim r = Shown(frm.grdQuanlyLuongSapLen, "Ho_ten", "LLI")
+                                                frm.Close()
+                                                Return r
+                                            End Using
+                                        End Function)
+        Assert.Equal("", shownAfter)
     End Sub
 
     <Fact>

@@ -135,6 +135,34 @@ Public Class RetirementTests
         Assert.Equal(0L, CLng(Db.Scalar("SELECT COUNT(*) FROM hrNghiHuu WHERE ID_can_bo IN (@A, @B)", Db.P("@A", ids("3")), Db.P("@B", ids("4")))))
     End Sub
 
+    ''' <summary>A name that matches nobody reviewed empties the review list; once the name is cleared the list shows its people again.</summary>
+    <Fact>
+    Public Sub ReviewListComesBackWhenTheNameIsCleared()
+        Seed("NHE")
+        Dim counts = HrTestData.Run(Function()
+                                        Using d As New DialogCloser()
+                                            Dim frm As New frmQuanlyNghiHuu
+                                            frm.Show()
+                                            HrTestData.ChonDonVi(frm.DonViToChuc)
+                                            Search(frm, "60", "55", "20")
+                                            HrTestData.Chon(frm.cmbNam_xet, 2025)
+                                            HrTestData.Chon(frm.cmbThang_xet, 12)
+                                            HrTestData.Chon(frm.cmbDot_xet, 1)
+                                            HrTestData.Tick(frm.grdViewDanhSachDuKienXet, "NHE1")
+                                            frm.btnAdd.PerformClick()
+                                            d.Messages.Clear()
+                                            frm.txtHo_ten.Text = "Lê Thị"
+                                            Dim c = HrTestData.Rows(frm.grdDanhSachDaXet, "NHE").Count & "," & HrTestData.Rows(frm.grdViewDanhSachDuKienXet, "NHE").Count
+                                            frm.txtHo_ten.Text = ""
+                                            c &= "," & HrTestData.Rows(frm.grdDanhSachDaXet, "NHE").Count & "," & HrTestData.Rows(frm.grdViewDanhSachDuKienXet, "NHE").Count
+                                            frm.Close()
+                                            Assert.Empty(d.Messages)
+                                            Return c
+                                        End Using
+                                    End Function)
+        Assert.Equal("0,1,1,2", counts)
+    End Sub
+
     <Fact>
     Public Sub RetiredListSearchedPrintedAndExported()
         Dim ids = Seed("NHD")
