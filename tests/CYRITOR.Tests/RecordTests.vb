@@ -378,6 +378,26 @@ Public Class RecordTests
         Assert.Equal("Hội thảo cũ|Hội thảo mới", Db.Scalar("SELECT string_agg(Ly_do_cong_tac_NN, '|' ORDER BY Tu_ngay_cong_tac_NN) FROM hrCongTacNuocNgoai WHERE ID_can_bo = @ID", Db.P("@ID", id)).ToString)
     End Sub
 
+    ''' <summary>Once every published work in the list is deleted, Sửa is refused: there is nothing left to change.</summary>
+    <Fact>
+    Public Sub PublishedWorksAllDeletedLeaveNothingToEdit()
+        DossierTests.Prepare()
+        Dim id As Integer = DossierTests.IdOf("HS6A02")
+        Db.Exec("INSERT INTO hrCongTrinhKhoaHoc (ID_can_bo, Ten_cong_trinh_khoa_hoc) VALUES (@ID, 'Bài báo 6x')", Db.P("@ID", id))
+        Dim msgs = DossierTests.Run(Sub(d)
+                                        d.Answer = MsgBoxResult.Yes
+                                        Dim f As New Form
+                                        f.Show()
+                                        Dim ctk As New frmCongTrinhKhoaHoc : f.Controls.Add(ctk) : ctk.Load_ThongTin_CongTrinh_KhoaHoc(id)
+                                        ctk.chkAll.Checked = True
+                                        Fire(ctk, "cmdDelete_Click")
+                                        Fire(ctk, "cmdEdit_Click")
+                                        f.Close()
+                                    End Sub)
+        Assert.Equal({"Bạn có muốn xóa công trình khoa học này không ?", "Bạn đã xóa thành công !", "Bạn chưa có thông tin nào để sửa"}, msgs.ToArray())
+        Assert.Equal(0L, CLng(Db.Scalar("SELECT COUNT(*) FROM hrCongTrinhKhoaHoc WHERE ID_can_bo = @ID", Db.P("@ID", id))))
+    End Sub
+
     ''' <summary>
     ''' Rows the import stores with 0 for an item it could not read (work abroad's country, Party post, training course's
     ''' type), each clicked after a row whose item is not its list's first: the box is empty, so Sửa, Lưu (Ghi on Bồi dưỡng)
