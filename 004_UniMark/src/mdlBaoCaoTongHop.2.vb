@@ -22,10 +22,10 @@ Partial Module mdlBaoCaoTongHop
         ' match what the second loop draws, or the columns stop filling the width.
         For i As Integer = 0 To clsDiem.MonHoc.Count - 1
             Dim clsCTDT_CT As GarviLin.MarkCore.Entity.ChuongTrinhDaoTaoChiTiet = clsDiem.MonHoc.ChuongTrinhDaoTaoChiTiet(i)
-            ' Column names follow M<ID_mon>_<So_hoc_trinh>, e.g. ID_mon 12 with 3 credits gives
+            ' Column names follow M<ID_mon>_<So_hoc_trinh>, its decimal mark as "_", e.g. ID_mon 12 with 3 credits gives
             ' "M12_3". Exam, practical and component columns append "_thi", "_thi_TH" or
             ' "_<ID_thanh_phan>".
-            Dim FieldName_Ngay As String = "M" & clsCTDT_CT.ID_mon.ToString & "_" & clsCTDT_CT.So_hoc_trinh.ToString
+            Dim FieldName_Ngay As String = "M" & clsCTDT_CT.ID_mon.ToString & "_" & clsCTDT_CT.So_hoc_trinh.ToString.Replace(",", "_").Replace(".", "_")
             If dtDiemTH.Columns.Contains(FieldName_Ngay) Then
                 SoCot += 1
                 If dtDiemTH.Columns.Contains(FieldName_Ngay & "_thi") Then
@@ -103,7 +103,7 @@ Partial Module mdlBaoCaoTongHop
             Dim Do_rong_int As Integer = CType(Ngay_begin, Integer)
             For i As Integer = 0 To clsDiem.MonHoc.Count - 1
                 Dim clsCTDT_CT As GarviLin.MarkCore.Entity.ChuongTrinhDaoTaoChiTiet = clsDiem.MonHoc.ChuongTrinhDaoTaoChiTiet(i)
-                Dim FieldName_Ngay As String = "M" & clsCTDT_CT.ID_mon.ToString & "_" & clsCTDT_CT.So_hoc_trinh.ToString
+                Dim FieldName_Ngay As String = "M" & clsCTDT_CT.ID_mon.ToString & "_" & clsCTDT_CT.So_hoc_trinh.ToString.Replace(",", "_").Replace(".", "_")
                 ' A subject without its base (average) column is skipped entirely and gets no
                 ' footer note line.
                 If dtDiemTH.Columns.Contains(FieldName_Ngay) Then

@@ -20,10 +20,10 @@ Partial Module mdlBaoCaoTongHop
         Dim j As Integer = 0
         For i As Integer = 0 To clsDiem.MonHoc.Count - 1
             Dim c As GarviLin.MarkCore.Entity.ChuongTrinhDaoTaoChiTiet = clsDiem.MonHoc(i)
-            ' The column key is "M", the subject ID, "_" and the credits as ToString gives them;
+            ' The column key is "M", the subject ID, "_" and the credits, their decimal mark as "_";
             ' ID 25 with 3 credits gives "M25_3". Sub-columns append "_thi", "_thi_TH", or "_"
             ' plus the component ID.
-            Dim tukhoa As String = "M" & c.ID_mon.ToString & "_" & c.So_hoc_trinh.ToString
+            Dim tukhoa As String = "M" & c.ID_mon.ToString & "_" & c.So_hoc_trinh.ToString.Replace(",", "_").Replace(".", "_")
             If dtDiemTH.Columns.Contains(tukhoa) Then
                 iSTT = iSTT + 1
                 If dtDiemTH.Columns.Contains(tukhoa & "_thi") Then
@@ -94,7 +94,7 @@ Partial Module mdlBaoCaoTongHop
             GhichuTenHocPhan = "Ghi chú tên học phần: " & vbNewLine
             For i As Integer = 0 To clsDiem.MonHoc.Count - 1
                 Dim c As GarviLin.MarkCore.Entity.ChuongTrinhDaoTaoChiTiet = clsDiem.MonHoc(i)
-                Dim tukhoa As String = "M" & c.ID_mon.ToString & "_" & c.So_hoc_trinh.ToString
+                Dim tukhoa As String = "M" & c.ID_mon.ToString & "_" & c.So_hoc_trinh.ToString.Replace(",", "_").Replace(".", "_")
                 ' Nothing is drawn for a subject whose base column is absent from dtDiemTH.
                 If dtDiemTH.Columns.Contains(tukhoa) Then
                     ' WidthTMP sums this subject's sub-cell widths so the name and credits cells

@@ -134,15 +134,18 @@ Public Class PrintTests
         For Each sv As Integer In d.ID_sv
             d.Nhap_diem(d.ID_mon(0), sv, 8, 8, 8)
         Next
+        Dim truong As String = ""
         Dim kq() As Object = In_ra(Sub()
                                        Dim f As New frmTongHopHocKy
                                        f.Show()
                                        f.AutoTest(d.ID_he, d.ID_khoa, d.Khoa_hoc, d.dsID_lop, 1, d.Nam_hoc, 1)
                                        f.chkHien_thi_diem_TP.Checked = True
                                        f.cmdInBangDiemChiTiet.PerformClick()
+                                       truong = String.Join("|", f.C1Report1.Fields.Select(Function(t) t.Name))
                                        f.Close()
                                    End Sub)
         Assert.True(CStr(kq(0)) = "TongHopKetQuaDiemTheoHocKyA4Ngang_HienThiDiem_QuaTrinh", CStr(kq(3)))
+        Assert.Contains("M" & d.ID_mon(0) & "_2_5", truong)
     End Sub
 
     <Fact>
