@@ -21,6 +21,7 @@ Public Class frmCongTrinhKhoaHoc
             Dim ObjCongTrinhKhoaHoc_BLL As New CongTrinhKhoaHoc_BLL
             Dim dtSource As DataTable
             dtSource = ObjCongTrinhKhoaHoc_BLL.Load_CongTrinhKhoaHoc_List(ID_can_bo)
+            If ID_can_bo <> mID_can_bo Then mID_cong_trinh_khoa_hoc = 0
             SetUpDataGridView(grdViewCongTrinhKhoaHoc)
             ' Setting DataSource fires DataSourceChanged, which runs the row handler below while
             ' add and edit are still false.
