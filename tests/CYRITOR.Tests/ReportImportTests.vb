@@ -70,6 +70,7 @@ Public Class ReportImportTests
         Staff(6011, "C6R1", "Lê Thị Một", 601, 1, Today.AddYears(-35), DangVien:=1)
         Staff(6012, "C6R2", "Hà Văn Hai", 601, 0, Today.AddYears(-45), DanToc:=2)
         Staff(6013, "C6R3", "Vũ Thị Ba", 601, 1, Today.AddYears(-62), TrangThai:=2)
+        Db.Exec("UPDATE hrHoSoChinhTri SET Hang_vien_chuc = 'Hạng III và tương đương' WHERE ID_can_bo = 6011")
         Dim msgs As New List(Of String)
         Dim row As DataRowView = Nothing
         Dim title As String = ""
@@ -103,6 +104,7 @@ Public Class ReportImportTests
         Assert.Equal("1", row("So_luong_dan_toc_thieu_so").ToString)
         Assert.Equal("1", row("So_luong_tuoi_31_40").ToString)
         Assert.Equal("1", row("So_luong_tuoi_41_50").ToString)
+        Assert.Equal("1", row("Hang_vien_chuc_III").ToString)
     End Sub
 
     <Fact>

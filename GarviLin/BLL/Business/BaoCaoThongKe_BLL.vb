@@ -91,9 +91,10 @@ Namespace GarviLin.BLL.Business
         End Function
 
         Public Function BaoCao_PhongBan_SoLuong_HangVienChuc_Load_list() As DataTable
-            Dim T As String = "upper(trim(COALESCE(ct.Hang_vien_chuc, '')))"
-            Return PerDept(Cnt(T & " = 'I'", "Hang_vien_chuc_I") & ", " & Cnt(T & " = 'II'", "Hang_vien_chuc_II") & ", " & _
-                Cnt(T & " = 'III'", "Hang_vien_chuc_III") & ", " & Cnt(T & " = 'IV'", "Hang_vien_chuc_IV"))
+            ' The staff tab stores "Hạng III và tương đương", the import may store "Hạng III" or "III".
+            Dim T As String = "regexp_replace(lower(trim(COALESCE(ct.Hang_vien_chuc, ''))), '^hạng\s+(\S+).*$', '\1')"
+            Return PerDept(Cnt(T & " = 'i'", "Hang_vien_chuc_I") & ", " & Cnt(T & " = 'ii'", "Hang_vien_chuc_II") & ", " & _
+                Cnt(T & " = 'iii'", "Hang_vien_chuc_III") & ", " & Cnt(T & " = 'iv'", "Hang_vien_chuc_IV"))
         End Function
 
         ''' <summary>Each working staff member with his unit, post and current salary.</summary>
