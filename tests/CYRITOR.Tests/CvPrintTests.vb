@@ -8,6 +8,26 @@ Public Class CvPrintTests
         Return CType(m.Invoke(rpt, Nothing), List(Of C1.C1Report.ReportLine)).Select(Function(l) l.Text).ToList()
     End Function
 
+    ''' <summary>The lines of the CV of person ID printed from his dossier in template Mau (the parameter In_mau_ho_so_2c_Bo_noi_vu), with no message on the way.</summary>
+    Private Shared Function InCv(ByVal ID As Integer, ByVal Mau As String) As List(Of String)
+        Db.Exec("UPDATE htThamSoHeThong SET Gia_tri = @V WHERE ID_tham_so = 'In_mau_ho_so_2c_Bo_noi_vu'", Db.P("@V", Mau))
+        Dim shown As List(Of String) = Nothing
+        Dim msgs As List(Of String) = DossierTests.Run(Sub(d)
+                                                           d.OnForm = Function(f As Form)
+                                                                          If TypeOf f IsNot frmReportView Then Return False
+                                                                          shown = Lines(CType(f, frmReportView).C1Report1)
+                                                                          f.Close()
+                                                                          Return True
+                                                                      End Function
+                                                           Dim frm As New frmHoSoNhanSu(Nothing, ID)
+                                                           frm.Show()
+                                                           frm.cmdPrint.PerformClick()
+                                                           frm.Close()
+                                                       End Sub)
+        Assert.Empty(msgs)
+        Return shown
+    End Function
+
     ''' <summary>In each template (the parameter In_mau_ho_so_2c_Bo_noi_vu picks it): the person's data (his home town and identity card number too), then the lists (his salary history's grade, step and coefficients with decimals too).</summary>
     <Fact>
     Public Sub CvPreviewShowsThePersonAndHisWorkHistory()
@@ -23,21 +43,7 @@ Public Class CvPrintTests
                 "(@ID, 9391, 1, 2.34, '2010-01-01', '2012-12-31'), (@ID, 9391, 2, 2.67, '2013-01-01', '2015-12-31'), (@ID, 9391, 2, 2.67, '2016-01-01', NULL)", Db.P("@ID", id))
         ' The template, then how it prints the name and the birth date.
         For Each mau As String() In {New String() {"0", "TRẦN THỊ LÝ LỊCH", "15 tháng 03 năm 1982"}, New String() {"1", "Trần Thị Lý Lịch", "15/03/1982"}}
-            Db.Exec("UPDATE htThamSoHeThong SET Gia_tri = @V WHERE ID_tham_so = 'In_mau_ho_so_2c_Bo_noi_vu'", Db.P("@V", mau(0)))
-            Dim shown As List(Of String) = Nothing
-            Dim msgs As List(Of String) = DossierTests.Run(Sub(d)
-                                                               d.OnForm = Function(f As Form)
-                                                                              If TypeOf f IsNot frmReportView Then Return False
-                                                                              shown = Lines(CType(f, frmReportView).C1Report1)
-                                                                              f.Close()
-                                                                              Return True
-                                                                          End Function
-                                                               Dim frm As New frmHoSoNhanSu(Nothing, id)
-                                                               frm.Show()
-                                                               frm.cmdPrint.PerformClick()
-                                                               frm.Close()
-                                                           End Sub)
-            Assert.Empty(msgs)
+            Dim shown As List(Of String) = InCv(id, mau(0))
             Assert.Contains("Họ và tên khai sinh: " & mau(1), shown)
             Assert.Contains("Sinh ngày: " & mau(2) & "   Giới tính: Nữ", shown)
             Assert.Contains(shown, Function(l) l.Contains("Trường Đại học Thử | Giảng viên"))
@@ -59,21 +65,7 @@ Public Class CvPrintTests
                     Db.P("@ID", id), Db.P("@B", i), Db.P("@HS", 1.99D + i / 100D), Db.P("@Tu", New Date(1999 + i, 1, 1)))
         Next
         For Each mau As String In {"0", "1"}
-            Db.Exec("UPDATE htThamSoHeThong SET Gia_tri = @V WHERE ID_tham_so = 'In_mau_ho_so_2c_Bo_noi_vu'", Db.P("@V", mau))
-            Dim shown As List(Of String) = Nothing
-            Dim msgs As List(Of String) = DossierTests.Run(Sub(d)
-                                                               d.OnForm = Function(f As Form)
-                                                                              If TypeOf f IsNot frmReportView Then Return False
-                                                                              shown = Lines(CType(f, frmReportView).C1Report1)
-                                                                              f.Close()
-                                                                              Return True
-                                                                          End Function
-                                                               Dim frm As New frmHoSoNhanSu(Nothing, id)
-                                                               frm.Show()
-                                                               frm.cmdPrint.PerformClick()
-                                                               frm.Close()
-                                                           End Sub)
-            Assert.Empty(msgs)
+            Dim shown As List(Of String) = InCv(id, mau)
             Assert.Contains("Tháng/năm:  | " & String.Join(" | ", Enumerable.Range(2001, 12).Select(Function(y) "01/" & y)), shown)
             Assert.Contains("Hệ số lương:  | " & String.Join(" | ", Enumerable.Range(1, 12).Select(Function(b) "2," & b.ToString("00"))), shown)
         Next

@@ -124,14 +124,7 @@ Public Class DossierTests
         Db.Exec("INSERT INTO hrChucVuDangDoan (ID_can_bo, ID_chuc_vu_dang, Tu_ngay_dang_doan, Den_ngay_dang_doan, Loai_dam_nhiem_dang_doan, Co_quan_don_vi_dang_doan) " & _
                 "VALUES (@ID, 1, '2010-01-01', '2015-01-01', 1, 'Chi bộ 6n')", Db.P("@ID", idA))
         Dim msgs = Run(Sub(d)
-                           Dim dv As DataView = New HoSoChinh_BLL().Load_HoSoChinh_List(HrTestData.ID_phong_ban.ToString).DefaultView
-                           dv.RowFilter = "Ma_can_bo IN ('DD6N01', 'DD6N02')"
-                           dv.Sort = "Ma_can_bo"
-                           Dim frm As New frmHoSoNhanSu(dv, idA)
-                           frm.Show()
-                           Dim tab As TabPage = frm.Tab2ChucVuDangDoan
-                           UserInput.ClickTab(frm.TabNhanSu, CType(tab.Parent.Parent, TabPage))
-                           UserInput.ClickTab(CType(tab.Parent, TabControl), tab)
+                           Dim frm As frmHoSoNhanSu = StaffRecordTests.DossierOnList(Function(f) f.Tab2ChucVuDangDoan, "DD6N01", "DD6N02")
                            UserInput.ClickCell(frm.QuaTrinhDangDoan.grdViewQuaTrinhDangDoan, "Co_quan_don_vi_dang_doan", "Chi bộ 6n")
                            frm.cmdNext.PerformClick()
                            frm.QuaTrinhDangDoan.cmdEdit.PerformClick()

@@ -384,7 +384,7 @@ Public Class PayTests
         Assert.Equal("LLB/QĐ-LL|4|Bạn đã nhập ngày xét lên lương thành công !", daXet)
         Assert.Equal(New Date(2029, 7, 1), CDate(Db.Scalar("SELECT Ngay_xet_len_luong_moi FROM hrLuongDaXet WHERE ID_can_bo = @ID", Db.P("@ID", id))).Date)
     End Sub
-    ''' <summary>A person ticked on the list of raises to come is taken off it, and from the database.</summary>
+    ''' <summary>A person ticked on the list of raises to come is taken off it, and from the database, and stays off it when the month is chosen next.</summary>
     <Fact>
     Public Sub PayRaiseListEntryRemoved()
         HrTestData.Prepare()
@@ -402,37 +402,14 @@ Public Class PayTests
                                   HrTestData.Tick(frm.grdQuanlyLuongSapLen, "LLC1")
                                   frm.btnDelete.PerformClick()
                                   d.Messages.Add(Shown(frm.grdQuanlyLuongSapLen, "Ho_ten", "LLC"))
+                                  HrTestData.Chon(frm.cmbThangXet, 6)
+                                  d.Messages.Add(Shown(frm.grdQuanlyLuongSapLen, "Ho_ten", "LLC"))
                                   frm.Close()
                                   Return d.Messages
                               End Using
                           End Function)
-        Assert.Equal({"Người lên lương LLC1", "Bạn đã xóa thành công danh sách sắp lên lương !", ""}, msgs.ToArray())
+        Assert.Equal({"Người lên lương LLC1", "Bạn đã xóa thành công danh sách sắp lên lương !", "", ""}, msgs.ToArray())
         Assert.Equal(0L, CLng(Db.Scalar("SELECT COUNT(*) FROM hrXetLenLuong WHERE ID_can_bo = @ID", Db.P("@ID", id))))
-    End Sub
-
-    ''' <summary>A person taken off the list of raises to come stays off it when the month is chosen next.</summary>
-    <Fact>
-    Public Sub PayRaiseListEntryRemovedStaysOffAfterAFilter()
-        HrTestData.Prepare()
-        Dim id As Integer = NguoiLenLuong("LLI1")
-        Db.Exec("INSERT INTO hrXetLenLuong (ID_can_bo, ID_ngach_luong, Nam_xet, Thang_xet, Dot_xet, Bac_luong_cu, Bac_luong_moi, Ngay_huong_luong_moi, Ngay_xet_len_luong_moi) " & _
-                "VALUES (@ID, 9631, 2025, 6, 1, 3, 4, '2025-07-01', '2028-07-01')", Db.P("@ID", id))
-        Dim shownAfter = HrTestData.Run(Function()
-                                            Using d As New DialogCloser()
-                                                Dim frm As New frmQuanlyXetLenLuong
-                                                frm.Show()
-                                                HrTestData.ChonDonVi(frm.DonViToChuc)
-                                                frm.cmdSearch.PerformClick()
-                                                HrTestData.Chon(frm.cmbNamXet, 2025)
-                                                HrTestData.Tick(frm.grdQuanlyLuongSapLen, "LLI1")
-                                                frm.btnDelete.PerformClick()
-                                                HrTestData.Chon(frm.cmbThangXet, 6)
-                                                Dim r = Shown(frm.grdQuanlyLuongSapLen, "Ho_ten", "LLI")
-                                                frm.Close()
-                                                Return r
-                                            End Using
-                                        End Function)
-        Assert.Equal("", shownAfter)
     End Sub
 
     <Fact>

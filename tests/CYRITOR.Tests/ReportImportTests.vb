@@ -321,26 +321,19 @@ Public Class ReportImportTests
         Assert.Equal({"Hãy nhập lại các thông tin trong hộp có dấu đỏ bên cạnh"}, msgs.ToArray())
     End Sub
 
-    <Fact>
-    Public Sub WorkdaysAreReadFromExcel()
-        Staff(6051, "C6W1", "Cao Văn Công", 0, 0, New Date(1985, 1, 2))
-        Staff(6052, "C6W2", "Lý Thị Công", 0, 1, New Date(1986, 3, 4))
-        Db.Exec("INSERT INTO hrNgayCongThang (ID_can_bo, Thang, Nam, So_ngay_cong_thang, So_ngay_cong_thuc_te) VALUES (6052, 3, @Nam, 22, 1)", Db.P("@Nam", Today.Year))
-        Dim file As String = Workbook("c6_ngaycong.xlsx", {
-            New Object() {"Ma_can_bo", "Ho_ten", "So_ngay"},
-            New Object() {"C6W1", "Cao Văn Công", 21.5},
-            New Object() {"C6W2", "Lý Thị Công", 20}})
+    ''' <summary>The messages of the workdays window of the main menu, after file File is read (codes in Ma_can_bo, days in So_ngay) and saved for month Thang of this year, of 22 workdays.</summary>
+    Private Shared Function NhapNgayCong(ByVal File As String, ByVal Thang As String) As List(Of String)
         Dim msgs As New List(Of String)
         Ui.Run(Sub()
                    Dim main As frmMain = StartTests.OpenMain(msgs)
                    Try
                        Dim frm As frmNgayCongThangExcel = CType(OpenFunction(main, 4304), frmNgayCongThangExcel)
                        Using d As New DialogCloser()
-                           d.OnForm = Function(f) PickFile(f, file)
+                           d.OnForm = Function(f) PickFile(f, File)
                            frm.cmdOpen.PerformClick()
                            frm.cmbCot_ma.SelectedItem = "Ma_can_bo"
                            frm.cmbCot_diem.SelectedItem = "So_ngay"
-                           frm.cmbThang.SelectedItem = "3"
+                           frm.cmbThang.SelectedItem = Thang
                            frm.cmbNam.Text = CStr(Today.Year)
                            frm.txtSo_ngay_cong_thang.Text = "22"
                            frm.cmdSave.PerformClick()
@@ -350,6 +343,19 @@ Public Class ReportImportTests
                        main.Close()
                    End Try
                End Sub)
+        Return msgs
+    End Function
+
+    <Fact>
+    Public Sub WorkdaysAreReadFromExcel()
+        Staff(6051, "C6W1", "Cao Văn Công", 0, 0, New Date(1985, 1, 2))
+        Staff(6052, "C6W2", "Lý Thị Công", 0, 1, New Date(1986, 3, 4))
+        Db.Exec("INSERT INTO hrNgayCongThang (ID_can_bo, Thang, Nam, So_ngay_cong_thang, So_ngay_cong_thuc_te) VALUES (6052, 3, @Nam, 22, 1)", Db.P("@Nam", Today.Year))
+        Dim file As String = Workbook("c6_ngaycong.xlsx", {
+            New Object() {"Ma_can_bo", "Ho_ten", "So_ngay"},
+            New Object() {"C6W1", "Cao Văn Công", 21.5},
+            New Object() {"C6W2", "Lý Thị Công", 20}})
+        Dim msgs As List(Of String) = NhapNgayCong(file, "3")
         Assert.Equal("Nhập dữ liệu ngày công theo tháng thành công!", msgs.Last())
         Dim dt As DataTable = Db.Table("SELECT ID_can_bo, So_ngay_cong_thuc_te, So_ngay_cong_thang FROM hrNgayCongThang WHERE ID_can_bo IN (6051, 6052) AND Thang = 3 AND Nam = @Nam ORDER BY ID_can_bo", _
                                        Db.P("@Nam", Today.Year))
@@ -363,26 +369,7 @@ Public Class ReportImportTests
     Public Sub WorkdaysOfAnUnknownCodeAreNotSaved()
         Staff(6053, "C6W3", "Mai Văn Công", 0, 0, New Date(1987, 5, 6))
         Dim file As String = Workbook("c6_ngaycong_x.xlsx", {New Object() {"Ma_can_bo", "So_ngay"}, New Object() {"C6WX", 19}, New Object() {"C6W3", 20}})
-        Dim msgs As New List(Of String)
-        Ui.Run(Sub()
-                   Dim main As frmMain = StartTests.OpenMain(msgs)
-                   Try
-                       Dim frm As frmNgayCongThangExcel = CType(OpenFunction(main, 4304), frmNgayCongThangExcel)
-                       Using d As New DialogCloser()
-                           d.OnForm = Function(f) PickFile(f, file)
-                           frm.cmdOpen.PerformClick()
-                           frm.cmbCot_ma.SelectedItem = "Ma_can_bo"
-                           frm.cmbCot_diem.SelectedItem = "So_ngay"
-                           frm.cmbThang.SelectedItem = "4"
-                           frm.cmbNam.Text = CStr(Today.Year)
-                           frm.txtSo_ngay_cong_thang.Text = "22"
-                           frm.cmdSave.PerformClick()
-                           msgs.AddRange(d.Messages)
-                       End Using
-                   Finally
-                       main.Close()
-                   End Try
-               End Sub)
+        Dim msgs As List(Of String) = NhapNgayCong(file, "4")
         Assert.Equal("Không tìm thấy cán bộ có mã C6WX trong hồ sơ!", msgs.Last())
         Assert.Equal(0L, CLng(Db.Scalar("SELECT COUNT(*) FROM hrNgayCongThang WHERE COALESCE(ID_can_bo, 0) = 0")))
     End Sub

@@ -1,8 +1,8 @@
 ''' <summary>Staff records kept through the dossier and the record windows of the staff menu.</summary>
 Public Class StaffRecordTests
-    ''' <summary>Opens the dossier of person ID on an inner tab, its outer tab and then itself clicked as a user does.</summary>
-    Friend Shared Function Dossier(ByVal ID As Integer, ByVal Page As Func(Of frmHoSoNhanSu, TabPage)) As frmHoSoNhanSu
-        Dim frm As New frmHoSoNhanSu(Nothing, ID)
+    ''' <summary>Opens the dossier of person ID (on List, if given) on an inner tab, its outer tab and then itself clicked as a user does.</summary>
+    Friend Shared Function Dossier(ByVal ID As Integer, ByVal Page As Func(Of frmHoSoNhanSu, TabPage), Optional ByVal List As DataView = Nothing) As frmHoSoNhanSu
+        Dim frm As New frmHoSoNhanSu(List, ID)
         frm.Show()
         Dim pg As TabPage = Page(frm)
         UserInput.ClickTab(frm.TabNhanSu, CType(pg.Parent.Parent, TabPage))
@@ -90,16 +90,11 @@ Public Class StaffRecordTests
     End Sub
 
     ''' <summary>The dossier on the list of the people Ma (in that order), opened on the first of them and the inner tab Page.</summary>
-    Private Shared Function DossierOnList(ByVal Page As Func(Of frmHoSoNhanSu, TabPage), ByVal ParamArray Ma() As String) As frmHoSoNhanSu
+    Friend Shared Function DossierOnList(ByVal Page As Func(Of frmHoSoNhanSu, TabPage), ByVal ParamArray Ma() As String) As frmHoSoNhanSu
         Dim dv As DataView = New HoSoChinh_BLL().Load_HoSoChinh_List(HrTestData.ID_phong_ban.ToString).DefaultView
         dv.RowFilter = "Ma_can_bo IN ('" & String.Join("', '", Ma) & "')"
         dv.Sort = "Ma_can_bo"
-        Dim frm As New frmHoSoNhanSu(dv, CInt(dv(0)("ID_can_bo")))
-        frm.Show()
-        Dim pg As TabPage = Page(frm)
-        UserInput.ClickTab(frm.TabNhanSu, CType(pg.Parent.Parent, TabPage))
-        UserInput.ClickTab(CType(pg.Parent, TabControl), pg)
-        Return frm
+        Return Dossier(CInt(dv(0)("ID_can_bo")), Page, dv)
     End Function
 
     ''' <summary>The next person of the dossier's list, who has no political record, is saved with none of the party, army and wound data of the person shown before.</summary>
