@@ -208,6 +208,24 @@ Public Class PayTests
         Return String.Join(";", grd.Rows.Cast(Of DataGridViewRow).Where(Function(r) r.Cells(ma.Index).FormattedValue.ToString.StartsWith(Prefix)).Select(Function(r) r.Cells(col.Index).FormattedValue.ToString))
     End Function
 
+    ''' <summary>The unit chosen and the people whose raise falls due in 2025 searched for, as a user does on the raise window.</summary>
+    Private Shared Sub TimTrongNam2025(ByVal frm As frmQuanlyXetLenLuong)
+        HrTestData.ChonDonVi(frm.DonViToChuc)
+        frm.dtpNgay_canh_bao.Checked = True
+        frm.dtpNgay_canh_bao.Value = New Date(2025, 1, 1)
+        frm.dtpDen_ngay_canh_bao.Value = New Date(2025, 12, 31)
+        frm.cmdSearch.PerformClick()
+    End Sub
+
+    ''' <summary>Person Ma ticked on the search's list and added to the raises to come of June 2025, round 1.</summary>
+    Private Shared Sub ThemVaoSapLen(ByVal frm As frmQuanlyXetLenLuong, ByVal Ma As String)
+        HrTestData.Tick(frm.grdQuanlyLuongHienTai, Ma)
+        HrTestData.Chon(frm.cmbNamXet, 2025)
+        HrTestData.Chon(frm.cmbThangXet, 6)
+        HrTestData.Chon(frm.cmbDotXet, 1)
+        frm.btnAdd.PerformClick()
+    End Sub
+
     <Fact>
     Public Sub PayRaiseReviewList()
         HrTestData.Prepare()
@@ -216,12 +234,8 @@ Public Class PayTests
                               Using d As New DialogCloser()
                                   Dim frm As New frmQuanlyXetLenLuong
                                   frm.Show()
-                                  HrTestData.ChonDonVi(frm.DonViToChuc)
                                   frm.TabControl1.SelectedTab = frm.TabXetLenLuong
-                                  frm.dtpNgay_canh_bao.Checked = True
-                                  frm.dtpNgay_canh_bao.Value = New Date(2025, 1, 1)
-                                  frm.dtpDen_ngay_canh_bao.Value = New Date(2025, 12, 31)
-                                  frm.cmdSearch.PerformClick()
+                                  TimTrongNam2025(frm)
                                   Dim rows = HrTestData.Rows(frm.grdQuanlyLuongHienTai, "LLA")
                                   Assert.True(rows.Count = 1, String.Join(";", d.Messages))
                                   ' The grid shows the person in its columns: code, name, new pay start.
@@ -230,11 +244,7 @@ Public Class PayTests
                                   ' The next review comes So_nam_nang_bac (3) years after the new pay starts.
                                   Assert.Equal(New Date(2025, 7, 1), CDate(rows(0)("Ngay_huong_luong_moi")))
                                   Assert.Equal(New Date(2028, 7, 1), CDate(rows(0)("Ngay_xet_luong_moi")))
-                                  HrTestData.Tick(frm.grdQuanlyLuongHienTai, "LLA1")
-                                  HrTestData.Chon(frm.cmbNamXet, 2025)
-                                  HrTestData.Chon(frm.cmbThangXet, 6)
-                                  HrTestData.Chon(frm.cmbDotXet, 1)
-                                  frm.btnAdd.PerformClick()
+                                  ThemVaoSapLen(frm, "LLA1")
                                   Dim sapLen = HrTestData.Rows(frm.grdQuanlyLuongSapLen, "LLA")
                                   d.Messages.Add("saplen=" & sapLen.Count)
                                   d.Messages.Add("bac moi=" & Shown(frm.grdQuanlyLuongSapLen, "Bac_luong_moi", "LLA"))
@@ -263,16 +273,8 @@ Public Class PayTests
                               Using d As New DialogCloser()
                                   Dim frm As New frmQuanlyXetLenLuong
                                   frm.Show()
-                                  HrTestData.ChonDonVi(frm.DonViToChuc)
-                                  frm.dtpNgay_canh_bao.Checked = True
-                                  frm.dtpNgay_canh_bao.Value = New Date(2025, 1, 1)
-                                  frm.dtpDen_ngay_canh_bao.Value = New Date(2025, 12, 31)
-                                  frm.cmdSearch.PerformClick()
-                                  HrTestData.Tick(frm.grdQuanlyLuongHienTai, "LLG1")
-                                  HrTestData.Chon(frm.cmbNamXet, 2025)
-                                  HrTestData.Chon(frm.cmbThangXet, 6)
-                                  HrTestData.Chon(frm.cmbDotXet, 1)
-                                  frm.btnAdd.PerformClick()
+                                  TimTrongNam2025(frm)
+                                  ThemVaoSapLen(frm, "LLG1")
                                   frm.Close()
                                   Return d.Messages
                               End Using
@@ -298,11 +300,7 @@ Public Class PayTests
                                       Using d As New DialogCloser()
                                           Dim frm As New frmQuanlyXetLenLuong
                                           frm.Show()
-                                          HrTestData.ChonDonVi(frm.DonViToChuc)
-                                          frm.dtpNgay_canh_bao.Checked = True
-                                          frm.dtpNgay_canh_bao.Value = New Date(2025, 1, 1)
-                                          frm.dtpDen_ngay_canh_bao.Value = New Date(2025, 12, 31)
-                                          frm.cmdSearch.PerformClick()
+                                          TimTrongNam2025(frm)
                                           Dim r = HrTestData.Rows(frm.grdQuanlyLuongHienTai, "LLH")
                                           frm.Close()
                                           Assert.Empty(d.Messages)
