@@ -72,10 +72,6 @@ Partial Public Class frmQuanlyNghiHuu
 
                     dv2.RowFilter = StrFilter
                     grdDanhSachDaXet.DataSource = dv2
-
-                    ' The shared summary is taken from the candidate list, so it keeps showing
-                    ' that list's counts.
-                    If Not dv Is Nothing Then ThongKeNamNu2.ThongKe(dv)
                 End If
             End If
         Catch ex As Exception
