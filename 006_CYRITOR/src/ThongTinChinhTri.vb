@@ -67,11 +67,7 @@ Public Class ThongTinChinhTri
         txtNoi_ket_nap_dang.Text = oHoSoChinhTri.Noi_ket_nap_dang
         Enable_control(GroupBox_DangVien, True)
       Else
-        chkDang_vien.Checked = False
-        txtSo_the_dang_vien.Text = ""
-        dtpNgay_vao_dang.Checked = False
-        dtpNgay_vao_dang_chinh_thuc.Checked = False
-        txtNoi_ket_nap_dang.Text = ""
+        Clear_value_control(GroupBox_DangVien)
         ' chkDang_vien sits inside GroupBox_DangVien, so it is turned back on after the group is
         ' disabled; otherwise the user could not reopen the section.
         Enable_control(GroupBox_DangVien, False)
@@ -89,9 +85,7 @@ Public Class ThongTinChinhTri
         End If
         Enable_control(GroupBox_Doan_vien, True)
       Else
-        chkDoan_vien.Checked = False
-        txtNoi_vao_doan.Text = ""
-        dtpNgay_vao_doan.Checked = False
+        Clear_value_control(GroupBox_Doan_vien)
         Enable_control(GroupBox_Doan_vien, False)
         ' chkDoan_vien sits inside GroupBox_Doan_vien, so it is turned back on for the same
         ' reason.

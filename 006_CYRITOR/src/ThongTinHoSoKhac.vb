@@ -38,18 +38,8 @@ Public Class ThongTinHoSoKhac
                 txtDatSanXuatKinhDoanh.Text = dtThongtinKhac.Rows(0)("Dat_san_xuat_kinh_doanh").ToString
                 txtLuongGiaDinh.Text = dtThongtinKhac.Rows(0)("Luong_gia_dinh").ToString
             Else
-                txtCapUyHienTai.Text = ""
-                txtCapUyKiem.Text = ""
-                txtCongViecDaLamLauNhat.Text = ""
-                txtCacNguonThuKhac.Text = ""
-                txtNhaDuocCap.Text = ""
-                txtDienTichNhaDuocCap.Text = ""
-                txtDienTichDatDuocCap.Text = ""
-                txtNhaMua.Text = ""
-                txtDienTichNhaMua.Text = ""
-                txtDienTichDatMua.Text = ""
-                txtDatSanXuatKinhDoanh.Text = ""
-                txtLuongGiaDinh.Text = ""
+                Clear_value_control(GroupThongTinCaNhan)
+                Clear_value_control(GroupBox1)
             End If
 
             mID_can_bo = ID_can_bo
