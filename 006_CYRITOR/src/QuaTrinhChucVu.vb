@@ -346,36 +346,17 @@ Public Class QuaTrinhChucVu
                     ElseIf Edit Then
                         ' Uniqueness of the decision number is checked only when the decision
                         ' number differs from the row's loaded one. The single active main
-                        ' position is checked in both cases.
-                        If objBoNhiemChucVu.So_quyet_dinh_bo_nhiem <> "" And mSo_quyet_dinh_bo_nhiem <> objBoNhiemChucVu.So_quyet_dinh_bo_nhiem Then
-                            If obj.CheckExist_hrBoNhiemChucVu(objBoNhiemChucVu.So_quyet_dinh_bo_nhiem, objBoNhiemChucVu.ID_can_bo) = False Then
-                                objBoNhiemChucVu.ID_bo_nhiem_chuc_vu = mID_bo_nhiem_chuc_vu
-                                ' Only an active record that is not a concurrent post needs the
-                                ' active-main-position check.
-                                If objBoNhiemChucVu.Trang_thai_hieu_luc = True And objBoNhiemChucVu.Kiem_nhiem = False Then
-                                    If obj.CheckExist_BoNhiemChucVu_HieuLuc(objBoNhiemChucVu.ID_can_bo, mID_bo_nhiem_chuc_vu) = False Then
-                                        obj.Update_BoNhiemChucVu(objBoNhiemChucVu, mID_bo_nhiem_chuc_vu)
-                                        Thongbao("Bạn đã chỉnh sửa thành công!", MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
-                                    Else
-                                        'Đã có chức vụ đang còn hiệu lực
-                                        Thongbao("Đã tồn tại chức vụ chính đang còn hiệu lực bạn không thể sửa thông tin!", MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
-                                    End If
-                                Else
-                                    obj.Update_BoNhiemChucVu(objBoNhiemChucVu, mID_bo_nhiem_chuc_vu)
-                                    Thongbao("Bạn đã chỉnh sửa thành công!", MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
-                                End If
-                            Else
-                                Thongbao("Số quyết định đã tồn tại bạn phải nhập lại!", MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
-                            End If
+                        ' position is checked in both cases, only for an active record that is
+                        ' not a concurrent post.
+                        objBoNhiemChucVu.ID_bo_nhiem_chuc_vu = mID_bo_nhiem_chuc_vu
+                        If objBoNhiemChucVu.So_quyet_dinh_bo_nhiem <> "" And mSo_quyet_dinh_bo_nhiem <> objBoNhiemChucVu.So_quyet_dinh_bo_nhiem AndAlso obj.CheckExist_hrBoNhiemChucVu(objBoNhiemChucVu.So_quyet_dinh_bo_nhiem, objBoNhiemChucVu.ID_can_bo) Then
+                            Thongbao("Số quyết định đã tồn tại bạn phải nhập lại!", MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
+                        ElseIf (objBoNhiemChucVu.Trang_thai_hieu_luc = True And objBoNhiemChucVu.Kiem_nhiem = False) AndAlso obj.CheckExist_BoNhiemChucVu_HieuLuc(objBoNhiemChucVu.ID_can_bo, mID_bo_nhiem_chuc_vu) Then
+                            'Đã có chức vụ đang còn hiệu lực
+                            Thongbao("Đã tồn tại chức vụ chính đang còn hiệu lực bạn không thể sửa thông tin!", MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
                         Else
-                            objBoNhiemChucVu.ID_bo_nhiem_chuc_vu = mID_bo_nhiem_chuc_vu
-                            If (objBoNhiemChucVu.Trang_thai_hieu_luc = True And objBoNhiemChucVu.Kiem_nhiem = False) AndAlso obj.CheckExist_BoNhiemChucVu_HieuLuc(objBoNhiemChucVu.ID_can_bo, mID_bo_nhiem_chuc_vu) Then
-                                'Đã có chức vụ đang còn hiệu lực
-                                Thongbao("Đã tồn tại chức vụ chính đang còn hiệu lực bạn không thể sửa thông tin!", MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
-                            Else
-                                obj.Update_BoNhiemChucVu(objBoNhiemChucVu, mID_bo_nhiem_chuc_vu)
-                                Thongbao("Bạn đã chỉnh sửa thành công!", MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
-                            End If
+                            obj.Update_BoNhiemChucVu(objBoNhiemChucVu, mID_bo_nhiem_chuc_vu)
+                            Thongbao("Bạn đã chỉnh sửa thành công!", MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
                         End If
 
                     End If
