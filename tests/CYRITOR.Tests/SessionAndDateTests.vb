@@ -1,5 +1,5 @@
 ''' <summary>
-''' Issue 23, items 3-5: stored dates kept by the tick-box date pickers of the dossier's tabs, and
+''' Stored dates kept by the tick-box date pickers of the dossier's tabs, and
 ''' the session (who is logged in, which departments he sees) kept while windows are used.
 ''' </summary>
 Public Class SessionAndDateTests
@@ -8,7 +8,7 @@ Public Class SessionAndDateTests
         UserInput.Click(dtp, New Point(10, dtp.Height \ 2))
     End Sub
 
-    ''' <summary>Item 3: the date of joining the Party, saved, is kept when the tab is opened again and saved unchanged.</summary>
+    ''' <summary>The date of joining the Party, saved, is kept when the tab is opened again and saved unchanged.</summary>
     <Fact>
     Public Sub PartyDateStaysWhenThePoliticalTabIsSavedAgain()
         Dim id As Integer = HrTestData.CanBo("DV6T01", "Lê Văn Đảng", New Date(1978, 3, 3), 0)
@@ -31,7 +31,7 @@ Public Class SessionAndDateTests
         Assert.Equal(New Date(2005, 5, 19), CDate(Db.Scalar("SELECT Ngay_vao_dang FROM hrHoSoChinhTri WHERE ID_can_bo = @ID", Db.P("@ID", id))).Date)
     End Sub
 
-    ''' <summary>Item 4: a department added from CYRITOR's menu (Danh sách phòng ban) leaves the admin seeing every department: Kê khai tài sản still lists the unit's people.</summary>
+    ''' <summary>A department added from CYRITOR's menu (Danh sách phòng ban) leaves the admin seeing every department: Kê khai tài sản still lists the unit's people.</summary>
     <Fact>
     Public Sub AdminSeesEveryDepartmentAfterAddingOne()
         HrTestData.CanBo("PB6T01", "Ngô Văn Tài", New Date(1983, 3, 3), 0)
@@ -69,7 +69,7 @@ Public Class SessionAndDateTests
         Assert.Equal("", list)
     End Sub
 
-    ''' <summary>Item 5: opening the recruitment tab of a person never recruited leaves the admin logged in; a decision saved next is his.</summary>
+    ''' <summary>Opening the recruitment tab of a person never recruited leaves the admin logged in; a decision saved next is his.</summary>
     <Fact>
     Public Sub RecruitmentTabLeavesTheUserLoggedIn()
         Dim id As Integer = HrTestData.CanBo("TD6T01", "Phan Văn Mới", New Date(1990, 9, 9), 0)

@@ -10,7 +10,7 @@ Public Class StaffRecordTests
         Return frm
     End Function
 
-    ''' <summary>Item 1: a foreign-language course entered on the short-course tab, printed for a person with no political record.</summary>
+    ''' <summary>A foreign-language course entered on the short-course tab, printed for a person with no political record.</summary>
     <Fact>
     Public Sub CvPrintsACourseEnteredInTheDossier()
         Dim id As Integer = HrTestData.CanBo("CV6S01", "Phạm Văn Khóa", New Date(1985, 6, 1), 0)
@@ -29,7 +29,7 @@ Public Class StaffRecordTests
         Assert.Equal("Bạn đã cập nhật thành công !|frmReportView", String.Join("|", msgs))
     End Sub
 
-    ''' <summary>Item 2: a period of the person's history saved on the history tab shows in its list.</summary>
+    ''' <summary>A period of the person's history saved on the history tab shows in its list.</summary>
     <Fact>
     Public Sub HistorySavedShowsInTheList()
         Dim id As Integer = HrTestData.CanBo("LS6S01", "Đỗ Thị Lịch", New Date(1984, 2, 2), 1)
@@ -49,7 +49,7 @@ Public Class StaffRecordTests
         Assert.Equal("Sinh viên Trường Đại học Thử", shown)
     End Sub
 
-    ''' <summary>Issue 27 item 5: Ghi on a history row left empty stores nothing.</summary>
+    ''' <summary>Ghi on a history row left empty stores nothing.</summary>
     <Fact>
     Public Sub HistoryRowLeftEmptyIsNotSaved()
         Dim id As Integer = HrTestData.CanBo("LS6S02", "Đỗ Văn Trống", New Date(1985, 3, 3), 0)
@@ -63,7 +63,7 @@ Public Class StaffRecordTests
         Assert.Equal(0L, CLng(Db.Scalar("SELECT COUNT(*) FROM hrLichSuBanThan WHERE ID_can_bo = @ID", Db.P("@ID", id))))
     End Sub
 
-    ''' <summary>Item 3: the main data of a person saved as loaded keeps the birth date and the ID card's date; picked in Danh sách nhân sự (4203) after another person, and saved, it keeps its birthplace district.</summary>
+    ''' <summary>The main data of a person saved as loaded keeps the birth date and the ID card's date; picked in Danh sách nhân sự (4203) after another person, and saved, it keeps its birthplace district.</summary>
     <Fact>
     Public Sub MainDataSavedAsLoadedKeepsItsDates()
         Dim id As Integer = HrTestData.CanBo("TC6S01", "Vũ Văn Chính", New Date(1979, 11, 30), 0)
@@ -152,7 +152,7 @@ Public Class StaffRecordTests
         Assert.Equal("|", Db.Scalar("SELECT COALESCE(cap_uy_hien_tai, '') || '|' || COALESCE(Nha_duoc_cap, '') FROM hrThongTinKhac WHERE ID_can_bo = @ID", Db.P("@ID", b)).ToString)
     End Sub
 
-    ''' <summary>Item 4: recruitment data saved, changed and saved again on one visit.</summary>
+    ''' <summary>Recruitment data saved, changed and saved again on one visit.</summary>
     <Fact>
     Public Sub RecruitmentSavedTwiceOnOneVisit()
         Dim id As Integer = HrTestData.CanBo("TD6S01", "Hoàng Văn Tuyển", New Date(1988, 8, 8), 0)
@@ -175,7 +175,7 @@ Public Class StaffRecordTests
         Assert.Equal(New Date(2012, 9, 1), CDate(t.Rows(0)("Ngay_tuyen_dung")).Date)
     End Sub
 
-    ''' <summary>Item 6: a name typed into the quick search stays in its box and narrows the list.</summary>
+    ''' <summary>A name typed into the quick search stays in its box and narrows the list.</summary>
     <Fact>
     Public Sub QuickSearchKeepsTheKeyboard()
         HrTestData.CanBo("TN6S01", "Trần Binh", New Date(1980, 1, 1), 1)
@@ -200,7 +200,7 @@ Public Class StaffRecordTests
         UserInput.ClickCell(frm.DonViCanBo1.grdViewDanhSachNhanSu, "Ho_ten", dv.Cast(Of DataRowView).ToList().FindIndex(Function(r) r("Ma_can_bo").ToString = Ma))
     End Sub
 
-    ''' <summary>Item 7: the reward decision of the person picked in the rewards window (4211) is given to one more person.</summary>
+    ''' <summary>The reward decision of the person picked in the rewards window (4211) is given to one more person.</summary>
     <Fact>
     Public Sub RewardOfThePersonPickedIsGivenToMorePeople()
         Dim id As Integer = HrTestData.CanBo("KN6S01", "Mai Văn Thưởng", New Date(1980, 4, 4), 0)
@@ -234,7 +234,7 @@ Public Class StaffRecordTests
         Assert.Equal(3L, CLng(Db.Scalar("SELECT COUNT(*) FROM hrKhenThuong WHERE So_QD_khen_thuong = 'KN6/QĐ' AND Ly_do_khen_thuong = 'Giỏi'")))
     End Sub
 
-    ''' <summary>Item 7: the decision picked in the decisions window (4215) is edited for everyone it names.</summary>
+    ''' <summary>The decision picked in the decisions window (4215) is edited for everyone it names.</summary>
     <Fact>
     Public Sub DecisionPickedIsEditedForEveryoneItNames()
         For i As Integer = 1 To 2
@@ -264,7 +264,7 @@ Public Class StaffRecordTests
         Assert.Equal(2L, CLng(Db.Scalar("SELECT COUNT(*) FROM hrQuyetDinh WHERE So_quyet_dinh = 'QN6/QĐ' AND Nguoi_ky_quyet_dinh = 'Hiệu trưởng'")))
     End Sub
 
-    ''' <summary>Item 8: once logged in, the main window shows the dashboard.</summary>
+    ''' <summary>Once logged in, the main window shows the dashboard.</summary>
     <Fact>
     Public Sub DashboardOpensOnceLoggedIn()
         Dim msgs As New List(Of String)
@@ -278,7 +278,7 @@ Public Class StaffRecordTests
         Assert.Equal("frmBangDieuKhien", shown)
     End Sub
 
-    ''' <summary>Item 9: after a department is added from CYRITOR, the advanced search still shows the unit tree and searches.</summary>
+    ''' <summary>After a department is added from CYRITOR, the advanced search still shows the unit tree and searches.</summary>
     <Fact>
     Public Sub UnitTreeStaysAfterADepartmentIsAdded()
         HrTestData.CanBo("PB6S01", "Đinh Văn Phòng", New Date(1982, 2, 2), 0)
@@ -308,7 +308,7 @@ Public Class StaffRecordTests
         Assert.Contains("PB6S01", ma)
     End Sub
 
-    ''' <summary>Issue 27 item 2: the person clicked in the asset declarations list (4217) shows with the sex and contract type.</summary>
+    ''' <summary>The person clicked in the asset declarations list (4217) shows with the sex and contract type.</summary>
     <Fact>
     Public Sub AssetListShowsTheSexAndContractOfThePersonClicked()
         Dim id As Integer = HrTestData.CanBo("KK6S01", "Lý Thị Kê", New Date(1983, 3, 3), 1)
