@@ -123,8 +123,7 @@ namespace ServiceHoadon
                 // network call.
                 TokenRes token = services.LayToken(new AuthUser() { password = PassWorld, userName = UserName });
 
-                ResultInvoice resultInvoice = services.TaoHoaDon(token.data.token, taohoadon);
-                return resultInvoice;
+                return services.TaoHoaDon(token.data.token, taohoadon);
 
             }
             catch (Exception ex)
