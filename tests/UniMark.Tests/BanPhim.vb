@@ -18,7 +18,7 @@ Friend Module BanPhim
     ''' <summary>Types the text into the control; "›" stands for the Right arrow key.</summary>
     Friend Sub Danh(ByVal c As Control, ByVal Text As String)
         For Each ch As Char In Text
-            Dim k As Integer = If(ch = "›"c, &H27, AscW(Char.ToUpper(ch)))
+            Dim k As Integer = If(ch = "›"c, Keys.Right, AscW(Char.ToUpper(ch)))
             Gui(c, &H100, k, 0)
             If ch <> "›"c Then Gui(c, &H102, AscW(ch), 0)
             Gui(c, &H101, k, 0)
