@@ -1,4 +1,4 @@
--- 006_CYRITOR (personnel), helper A: the tables of the staff dossier's records, contracts, posts,
+-- 006_CYRITOR (personnel), part A: the tables of the staff dossier's records, contracts, posts,
 -- training, rewards, discipline and salary; the field chooser; the rights that build CYRITOR's menus.
 -- Tables another file may also create are made with CREATE TABLE IF NOT EXISTS + ADD COLUMN IF NOT EXISTS.
 
