@@ -18,10 +18,10 @@ Partial Public Class frmXetTotNghiep
             ' Moves focus off the grid before Chon is read, so the latest checkbox click is taken.
             cmbNam_hoc.Focus()
             For i As Integer = 0 To dtView.Count - 1
-                Dim blnCheck As Boolean = 0
+                Dim blnCheck As Boolean = False
                 ' An empty or DBNull Chon is treated as unchecked rather than passed to CBool.
                 If dtView(i)("Chon").ToString() <> "" AndAlso CBool(dtView(i)("Chon")) = True Then
-                    blnCheck = 1
+                    blnCheck = True
                 End If
                 If blnCheck Then
 
