@@ -23,8 +23,8 @@ Partial Public Class frmXetTotNghiep
             ' The round number in the title is the combo's index plus one, not its text. The
             ' not-yet-qualified lists use cmbLan_thu.Text instead.
             Tieu_de = "DANH SÁCH SINH VIÊN ĐỦ ĐIỀU KIỆN TỐT NGHIỆP ĐỢT " & (Me.cmbLan_thu.SelectedIndex + 1).ToString & " NĂM HỌC " & Me.cmbNam_hoc.Text
-            Dim Ten_truong As String = Me.HeKhoaKhoaLop1.Tieu_de.ToUpper() ' Lấy dữ liệu
-            Dim Tu_ngay As String = "Kỳ thi ngày ..... tháng ...... năm ......."
+            Dim Tieu_de1 As String = Me.HeKhoaKhoaLop1.Tieu_de.ToUpper() ' Lấy dữ liệu
+            Dim Ky_thi As String = "Kỳ thi ngày ..... tháng ...... năm ......."
 
             Dim nam As String, thang As String, ngay As String
             Dim Kem_theo_quyet_dinh As String = ""
@@ -123,7 +123,7 @@ Partial Public Class frmXetTotNghiep
             dv = dt.DefaultView
             ' The sort is set on dt.DefaultView, so it stays on that view after printing.
             dv.Sort = "Ma_sv ASC, Ten ASC, Ho ASC"
-            f.ShowDialog("DanhSachTotNghiep_LT", dv, Tieu_de, Ten_truong, Tu_ngay, Kem_theo_quyet_dinh, False)
+            f.ShowDialog("DanhSachTotNghiep_LT", dv, Tieu_de, Tieu_de1, Ky_thi, Kem_theo_quyet_dinh, False)
 
             ' The summary columns are removed only after the modal report closes, because the
             ' report reads them from this table. They are added again on the next print.
@@ -152,8 +152,8 @@ Partial Public Class frmXetTotNghiep
             End If
             Dim Tieu_de As String
             Tieu_de = "DANH SÁCH SINH VIÊN ĐỦ ĐIỀU KIỆN TỐT NGHIỆP ĐỢT " & (Me.cmbLan_thu.SelectedIndex + 1).ToString & " NĂM HỌC " & Me.cmbNam_hoc.Text
-            Dim Ten_truong As String = Me.HeKhoaKhoaLop1.Tieu_de.ToUpper() ' Lấy dữ liệu
-            Dim Tu_ngay As String = "Kỳ thi ngày ..... tháng ...... năm ......."
+            Dim Tieu_de1 As String = Me.HeKhoaKhoaLop1.Tieu_de.ToUpper() ' Lấy dữ liệu
+            Dim Ky_thi As String = "Kỳ thi ngày ..... tháng ...... năm ......."
 
             Dim nam As String, thang As String, ngay As String
             Dim Kem_theo_quyet_dinh As String = ""
@@ -241,7 +241,7 @@ Partial Public Class frmXetTotNghiep
             Dim dv As DataView
             dv = dt.DefaultView
             dv.Sort = "Ma_sv ASC, Ten ASC, Ho ASC"
-            f.ShowDialog("DanhSachTotNghiep_LT_TC", dv, Tieu_de, Ten_truong, Tu_ngay, Kem_theo_quyet_dinh, False)
+            f.ShowDialog("DanhSachTotNghiep_LT_TC", dv, Tieu_de, Tieu_de1, Ky_thi, Kem_theo_quyet_dinh, False)
 
             dt.Columns.Remove("Xs")
             dt.Columns.Remove("PTXs")

@@ -214,8 +214,8 @@ Partial Public Class frmXetTotNghiep
             ' DataSource is late-bound here and must expose a Table property, such as a DataView.
             Dim dtPrint As DataTable = grdViewTotNghiep.DataSource.Table
             If dtPrint.Rows.Count = 0 Then Exit Sub
-            Dim Camon As String = "DANH SÁCH SINH VIÊN ĐỦ ĐIỀU KIỆN TỐT NGHIỆP ĐỢT " & (cmbLan_thu.SelectedIndex + 1).ToString & " NĂM HỌC " & cmbNam_hoc.Text
-            Dim CoSa As String = HeKhoaKhoaLop1.Tieu_de.ToUpper
+            Dim Tieu_de As String = "DANH SÁCH SINH VIÊN ĐỦ ĐIỀU KIỆN TỐT NGHIỆP ĐỢT " & (cmbLan_thu.SelectedIndex + 1).ToString & " NĂM HỌC " & cmbNam_hoc.Text
+            Dim Tieu_de1 As String = HeKhoaKhoaLop1.Tieu_de.ToUpper
             Dim Ky_thi As String = "Kỳ thi ngày ..... tháng ...... năm ......."
             Dim Ngay_QD, Thang_QD, Nam_QD, Qua_QD As String
             Ngay_QD = "" : Thang_QD = "" : Nam_QD = "" : Qua_QD = ""
@@ -308,7 +308,7 @@ Partial Public Class frmXetTotNghiep
             ' closes.
             DataView.Sort = "Ma_sv ASC, Ten ASC, Ho ASC"
 
-            frmRp.ShowDialog("DanhSachTotNghiep25", DataView, Camon, CoSa, Ky_thi, Qua_QD, False)
+            frmRp.ShowDialog("DanhSachTotNghiep25", DataView, Tieu_de, Tieu_de1, Ky_thi, Qua_QD, False)
             ' Removal runs only after the modal report closes. The next print adds the same names
             ' again, and Columns.Add throws on a name already present.
             dtPrint.Columns.Remove("Xs")
@@ -335,8 +335,8 @@ Partial Public Class frmXetTotNghiep
         Try
             Dim dtPrint As DataTable = grdViewTotNghiep.DataSource.Table
             If dtPrint.Rows.Count = 0 Then Exit Sub
-            Dim Camon As String = "DANH SÁCH SINH VIÊN ĐỦ ĐIỀU KIỆN TỐT NGHIỆP ĐỢT " & (cmbLan_thu.SelectedIndex + 1).ToString & " NĂM HỌC " & cmbNam_hoc.Text
-            Dim CoSa As String = HeKhoaKhoaLop1.Tieu_de.ToUpper
+            Dim Tieu_de As String = "DANH SÁCH SINH VIÊN ĐỦ ĐIỀU KIỆN TỐT NGHIỆP ĐỢT " & (cmbLan_thu.SelectedIndex + 1).ToString & " NĂM HỌC " & cmbNam_hoc.Text
+            Dim Tieu_de1 As String = HeKhoaKhoaLop1.Tieu_de.ToUpper
             Dim Ky_thi As String = "Kỳ thi ngày ..... tháng ...... năm ......."
             Dim Ngay_QD, Thang_QD, Nam_QD, Qua_QD As String
             Ngay_QD = "" : Thang_QD = "" : Nam_QD = "" : Qua_QD = ""
@@ -409,7 +409,7 @@ Partial Public Class frmXetTotNghiep
 
             Dim DataView As DataView = dtPrint.DefaultView
             DataView.Sort = "Ma_sv ASC, Ten ASC, Ho ASC"
-            frmRp.ShowDialog("DanhSachTotNghiep40", DataView, Camon, CoSa, Ky_thi, Qua_QD, False)
+            frmRp.ShowDialog("DanhSachTotNghiep40", DataView, Tieu_de, Tieu_de1, Ky_thi, Qua_QD, False)
             dtPrint.Columns.Remove("Xs")
             dtPrint.Columns.Remove("PTXs")
 
