@@ -421,14 +421,14 @@ Partial Public Class frmXetTotNghiep
             ' Moving focus off the grid commits a pending edit in the Chon checkbox column, so the
             ' last tick counts in the loop below.
             Me.cmbNam_hoc.Focus()
-            Dim XepLoaisinhVien_BLL As New GarviLin.BLL.Business.LoaiChungChiDanhSachMon_BLL
+            Dim bllChungChi As New GarviLin.BLL.Business.LoaiChungChiDanhSachMon_BLL
             For i As Integer = 0 To dv.Count - 1
 
                 ' Rows whose Chon is empty (DBNull) are skipped before CBool, which would
                 ' otherwise throw.
                 If Not dv(i)("Chon").ToString = "" AndAlso CBool(dv(i)("Chon")) = True Then
                     Dim diemSinhVienBC As New DiemSinhVien(ID_he, CInt(dv(i)("ID_sv").ToString), CInt(dv(i)("ID_dt").ToString))
-                    Dim dtChungChi As DataView = XepLoaisinhVien_BLL.Load_danhsach_chungchi_ID_sv(CInt(dv(i)("ID_sv").ToString)).DefaultView
+                    Dim dtChungChi As DataView = bllChungChi.Load_danhsach_chungchi_ID_sv(CInt(dv(i)("ID_sv").ToString)).DefaultView
                     Dim print As New frmReportView
 
                     Dim loai_bao_cao As String = ""
