@@ -314,19 +314,19 @@ Partial Public Class frmXetTotNghiep
                         dvBangDiem.RowFilter = dvBangDiem.RowFilter & " AND Ghi_chu_hp<>'HU'"
                     End If
                     If Don_vi_su_dung.ToUpper = "RALVILIO" Or Don_vi_su_dung.ToUpper = "OBVIRIO" Then
-                        Dim tableCP As New DataTable                                        'Bang diem cap phat bang
-                        Dim tableThuongCoHon As New DataTable                                        'Bang diem cap phat bang
+                        Dim tableNuaDau As New DataTable                                        'Bang diem cap phat bang
+                        Dim tableNuaSau As New DataTable                                        'Bang diem cap phat bang
                         ' Clone gives empty tables with the same columns as the score table. Their
                         ' views are handed to TachBangDiem with the filtered scores.
-                        tableCP = dvBangDiem.Table.Clone
-                        tableThuongCoHon = dvBangDiem.Table.Clone
-                        clsDiem.TachBangDiem(dvBangDiem, tableCP.DefaultView, tableThuongCoHon.DefaultView)
+                        tableNuaDau = dvBangDiem.Table.Clone
+                        tableNuaSau = dvBangDiem.Table.Clone
+                        clsDiem.TachBangDiem(dvBangDiem, tableNuaDau.DefaultView, tableNuaSau.DefaultView)
                         ' For the split layout, the graduation part is narrowed to Mon_tot_nghiep
                         ' or Mon_khoa_luan rows with Khong_tinh_TBCHT=0. Mon_dk_tn rows are
                         ' dropped from it.
                         dvDiemBangDiem.RowFilter = "(Mon_tot_nghiep=1 OR Mon_khoa_luan=1) AND Khong_tinh_TBCHT=0"
                         ' No PDF path is passed on this call, so StrFile is not used on this path.
-                        rpv.InBangDiemTotNghiep(Tenbang, dvBangDiem, TenbangPhuMau2, tableCP.DefaultView, TenbangPhuMau3, tableThuongCoHon.DefaultView, TenbangPhuTNBang2Phan, dvDiemBangDiem, vstrNganhhoc, "", "", "", chkPrint.Checked, 1)
+                        rpv.InBangDiemTotNghiep(Tenbang, dvBangDiem, TenbangPhuMau2, tableNuaDau.DefaultView, TenbangPhuMau3, tableNuaSau.DefaultView, TenbangPhuTNBang2Phan, dvDiemBangDiem, vstrNganhhoc, "", "", "", chkPrint.Checked, 1)
                     Else
                         ' StrFile stays "" when PDF export is off, so the call then gets an empty
                         ' path.
@@ -441,14 +441,14 @@ Partial Public Class frmXetTotNghiep
                         TaoCotDiem3MonTotNghiepTHPT(dvBangDiem, dvDiemBangDiem)
                     End If
                     If Don_vi_su_dung.ToUpper = "RALVILIO" Then
-                        Dim tableCP As New DataTable                                        'Bang diem cap phat bang
-                        Dim tableThuongCoHon As New DataTable                                        'Bang diem cap phat bang
-                        tableCP = dvBangDiem.Table.Clone
-                        tableThuongCoHon = dvBangDiem.Table.Clone
-                        clsDiem.TachBangDiem(dvBangDiem, tableCP.DefaultView, tableThuongCoHon.DefaultView)
+                        Dim tableNuaDau As New DataTable                                        'Bang diem cap phat bang
+                        Dim tableNuaSau As New DataTable                                        'Bang diem cap phat bang
+                        tableNuaDau = dvBangDiem.Table.Clone
+                        tableNuaSau = dvBangDiem.Table.Clone
+                        clsDiem.TachBangDiem(dvBangDiem, tableNuaDau.DefaultView, tableNuaSau.DefaultView)
                         dvDiemBangDiem.RowFilter = "(Mon_tot_nghiep=1 OR Mon_khoa_luan=1) AND Khong_tinh_TBCHT=0"
                         ' Unlike the supplement handler, only RALVILIO uses the split layout here.
-                        rpv.InBangDiemTotNghiep("BangDiemTotNghiepTinChi", dvBangDiem, "BangDiemTotNghiepTinChi_Sub1", tableCP.DefaultView, "BangDiemTotNghiepTinChi_Sub2", tableThuongCoHon.DefaultView, "BangDiemTotNghiepTinChi_Sub3", dvDiemBangDiem, vstrNganhhoc, "", "", "", chkPrint.Checked, 1)
+                        rpv.InBangDiemTotNghiep("BangDiemTotNghiepTinChi", dvBangDiem, "BangDiemTotNghiepTinChi_Sub1", tableNuaDau.DefaultView, "BangDiemTotNghiepTinChi_Sub2", tableNuaSau.DefaultView, "BangDiemTotNghiepTinChi_Sub3", dvDiemBangDiem, vstrNganhhoc, "", "", "", chkPrint.Checked, 1)
                     Else
                         rpv.ShowDialog("BangDiemTotNghiepTinChi", dvBangDiem, "BangDiemTotNghiepTinChi_Sub", dvDiemBangDiem, "", Nothing, "ReportSub", "", vstrNganhhoc, "", "", "", chkPrint.Checked, 1, StrFile)
                     End If

@@ -474,18 +474,18 @@ Partial Public Class frmXetTotNghiep
                         If Don_vi_su_dung.ToUpper = "DHDAINAM" Then
                             ' Tách riêng bảng điểm
 
-                            Dim dtTheoHe As New DataTable
-                            Dim dtKhongTheoHe As New DataTable
+                            Dim dtNuaDau As New DataTable
+                            Dim dtNuaSau As New DataTable
                             ' Both tables are clones of dtssv's schema with no rows. TachBangDiem
                             ' is given their default views to fill.
-                            dtTheoHe = dtssv.Table.Clone()
-                            dtKhongTheoHe = dtssv.Table.Clone
-                            diemSinhVienBC.TachBangDiem(dtssv, dtTheoHe.DefaultView, dtKhongTheoHe.DefaultView)
+                            dtNuaDau = dtssv.Table.Clone()
+                            dtNuaSau = dtssv.Table.Clone
+                            diemSinhVienBC.TachBangDiem(dtssv, dtNuaDau.DefaultView, dtNuaSau.DefaultView)
                             ' For this unit the graduation part keeps graduation and thesis
                             ' subjects only, and only those counted in TBCHT. Mon_dk_tn subjects
                             ' are dropped from it.
                             dv_tot_nghiep.RowFilter = "(Mon_tot_nghiep=1 OR Mon_khoa_luan=1) AND Khong_tinh_TBCHT=0"
-                            print.InBangDiemTotNghiep("BangDiemTotNghiepTinChiChuaTN", dtssv, "BangDiemTotNghiepTinChiChuaTN_Sub1", dtTheoHe.DefaultView, "BangDiemTotNghiepTinChiChuaTN_Sub2", dtKhongTheoHe.DefaultView, "BangDiemTotNghiepTinChiChuaTN_Sub3", dv_tot_nghiep, loai_bao_cao, "", "", "", Me.chkPrint.Checked, 1)
+                            print.InBangDiemTotNghiep("BangDiemTotNghiepTinChiChuaTN", dtssv, "BangDiemTotNghiepTinChiChuaTN_Sub1", dtNuaDau.DefaultView, "BangDiemTotNghiepTinChiChuaTN_Sub2", dtNuaSau.DefaultView, "BangDiemTotNghiepTinChiChuaTN_Sub3", dv_tot_nghiep, loai_bao_cao, "", "", "", Me.chkPrint.Checked, 1)
                         Else
                             print.ShowDialog("BangDiemTotNghiepTinChiChuaTN", dtssv, "BangDiemTotNghiepTinChiChuaTN_Sub", dv_tot_nghiep, "", Nothing, "ReportSub", "", loai_bao_cao, "", "", "", Me.chkPrint.Checked, 1, "")
                         End If

@@ -338,19 +338,19 @@ Partial Public Class frmXetTotNghiep
                                 dt.RowFilter &= " AND Ghi_chu_hp<>'HU'"
                             End If
                             If Don_vi_su_dung.ToUpper = "DHDAINAM" Then
-                                Dim dtTienSy As DataTable = New DataTable
-                                Dim dtThacSy As DataTable = New DataTable
+                                Dim dtNuaDau As DataTable = New DataTable
+                                Dim dtNuaSau As DataTable = New DataTable
                                 ' Clone copies columns only, giving empty tables with dt's layout
                                 ' to pass to TachBangDiem.
-                                dtTienSy = dt.Table.Clone
-                                dtThacSy = dt.Table.Clone
-                                clsDiemSV.TachBangDiem(dt, dtTienSy.DefaultView, dtThacSy.DefaultView)
-                                dtTienSy.DefaultView.RowFilter = "Mon_tot_nghiep=0 AND Mon_khoa_luan=0"
-                                dtThacSy.DefaultView.RowFilter = "Mon_tot_nghiep=0 AND Mon_khoa_luan=0"
+                                dtNuaDau = dt.Table.Clone
+                                dtNuaSau = dt.Table.Clone
+                                clsDiemSV.TachBangDiem(dt, dtNuaDau.DefaultView, dtNuaSau.DefaultView)
+                                dtNuaDau.DefaultView.RowFilter = "Mon_tot_nghiep=0 AND Mon_khoa_luan=0"
+                                dtNuaSau.DefaultView.RowFilter = "Mon_tot_nghiep=0 AND Mon_khoa_luan=0"
                                 ' Here the sub-report also requires Khong_tinh_TBCHT=0 and no
                                 ' longer takes Mon_dk_tn rows.
                                 dtTemp.RowFilter = "(Mon_tot_nghiep=1 OR Mon_khoa_luan=1) AND Khong_tinh_TBCHT=0"
-                                grp1.InBangDiemTotNghiep("BangDiemTotNghiepNienChe", dt, "BangDiemTotNghiepNienChe_Sub1", dtTienSy.DefaultView, "BangDiemTotNghiepNienChe_Sub2", dtThacSy.DefaultView, "BangDiemTotNghiepNienChe_Sub3", dtTemp, Ten_bao_cao, "", "", "", chkPrint.Checked, 1)
+                                grp1.InBangDiemTotNghiep("BangDiemTotNghiepNienChe", dt, "BangDiemTotNghiepNienChe_Sub1", dtNuaDau.DefaultView, "BangDiemTotNghiepNienChe_Sub2", dtNuaSau.DefaultView, "BangDiemTotNghiepNienChe_Sub3", dtTemp, Ten_bao_cao, "", "", "", chkPrint.Checked, 1)
                             Else
                                 XuLyCotSTT(dt)
                                 grp1.ShowDialog("BangDiemTotNghiepNienChe", dt, "BangDiemTotNghiepNienChe_Sub", dtTemp, "", Nothing, "ReportSub", "", Ten_bao_cao, "", "", "", chkPrint.Checked, 1, Ten_file_PDF)

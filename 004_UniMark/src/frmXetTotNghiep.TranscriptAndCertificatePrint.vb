@@ -99,14 +99,14 @@ Partial Public Class frmXetTotNghiep
                             vViewBangDiemSinhVien.RowFilter = vViewBangDiemSinhVien.RowFilter & " AND Ghi_chu_hp<>'HU'"
                         End If
                         If Don_vi_su_dung.ToUpper = "RALVILIO" Then
-                            Dim tableTotNghiep, tableKhoaLuan As New DataTable
+                            Dim tableNuaDau, tableNuaSau As New DataTable
                             ' Clone copies the columns only, so both tables start empty with the
                             ' same schema as the loaded one.
-                            tableTotNghiep = vViewBangDiemSinhVien.Table.Clone
-                            tableKhoaLuan = vViewBangDiemSinhVien.Table.Clone
-                            vDiemSinhVien.TachBangDiem(vViewBangDiemSinhVien, tableTotNghiep.DefaultView, tableKhoaLuan.DefaultView)
-                            tableTotNghiep.DefaultView.RowFilter = "Mon_tot_nghiep=0 AND Mon_khoa_luan=0"
-                            tableKhoaLuan.DefaultView.RowFilter = "Mon_tot_nghiep=0 AND Mon_khoa_luan=0"
+                            tableNuaDau = vViewBangDiemSinhVien.Table.Clone
+                            tableNuaSau = vViewBangDiemSinhVien.Table.Clone
+                            vDiemSinhVien.TachBangDiem(vViewBangDiemSinhVien, tableNuaDau.DefaultView, tableNuaSau.DefaultView)
+                            tableNuaDau.DefaultView.RowFilter = "Mon_tot_nghiep=0 AND Mon_khoa_luan=0"
+                            tableNuaSau.DefaultView.RowFilter = "Mon_tot_nghiep=0 AND Mon_khoa_luan=0"
                             ' For RALVILIO, the sub-report keeps only graduation and thesis
                             ' subjects whose Khong_tinh_TBCHT is 0. Mon_dk_tn rows drop out.
                             vMonTotNghiep.RowFilter = "(Mon_tot_nghiep=1 OR Mon_khoa_luan=1) AND Khong_tinh_TBCHT=0"
@@ -116,7 +116,7 @@ Partial Public Class frmXetTotNghiep
                             For j As Integer = 0 To vMonTotNghiep.Count - 1
                                 vMonTotNghiep(j)("STT") = j + 1
                             Next
-                            vFrmReportView.InBangDiemTotNghiep("BangDiemTotNghiepNienChe2", vViewBangDiemSinhVien, "BangDiemTotNghiepNienChe2_Sub1", tableTotNghiep.DefaultView, "BangDiemTotNghiepNienChe2_Sub2", tableKhoaLuan.DefaultView, "BangDiemTotNghiepNienChe2_Sub3", vMonTotNghiep, Ten_khoa_nganh_chuyen_vien, "", "", "", chkPrint.Checked, 1)
+                            vFrmReportView.InBangDiemTotNghiep("BangDiemTotNghiepNienChe2", vViewBangDiemSinhVien, "BangDiemTotNghiepNienChe2_Sub1", tableNuaDau.DefaultView, "BangDiemTotNghiepNienChe2_Sub2", tableNuaSau.DefaultView, "BangDiemTotNghiepNienChe2_Sub3", vMonTotNghiep, Ten_khoa_nganh_chuyen_vien, "", "", "", chkPrint.Checked, 1)
                         Else
                             XuLyCotSTT(vViewBangDiemSinhVien)
                             ' Only this call receives pdfFile. The other report calls in this loop
@@ -224,17 +224,17 @@ Partial Public Class frmXetTotNghiep
                             vMonTotNghiep(j)("STT") = j + 1
                         Next
                         If Don_vi_su_dung.ToUpper = "RALVILIO" Or Don_vi_su_dung.ToUpper = "BRIDELIN" Or Don_vi_su_dung.ToUpper = "ZENNONIX" Then
-                            Dim tableTotNghiep, tableKhoaLuan As New DataTable
-                            tableTotNghiep = vViewBangDiemSinhVien.Table.Clone
-                            tableKhoaLuan = vViewBangDiemSinhVien.Table.Clone
-                            vDiemSinhVien.TachBangDiem(vViewBangDiemSinhVien, tableTotNghiep.DefaultView, tableKhoaLuan.DefaultView)
+                            Dim tableNuaDau, tableNuaSau As New DataTable
+                            tableNuaDau = vViewBangDiemSinhVien.Table.Clone
+                            tableNuaSau = vViewBangDiemSinhVien.Table.Clone
+                            vDiemSinhVien.TachBangDiem(vViewBangDiemSinhVien, tableNuaDau.DefaultView, tableNuaSau.DefaultView)
                             vMonTotNghiep.RowFilter = "(Mon_tot_nghiep=1 OR Mon_khoa_luan=1) AND Khong_tinh_TBCHT=0"
                             For j As Integer = 0 To vMonTotNghiep.Count - 1
                                 vMonTotNghiep(j)("STT") = j + 1
                             Next
-                            tableTotNghiep.DefaultView.RowFilter = "Mon_tot_nghiep=0 AND Mon_khoa_luan=0"
-                            tableKhoaLuan.DefaultView.RowFilter = "Mon_tot_nghiep=0 AND Mon_khoa_luan=0"
-                            vFrmReportView.InBangDiemTotNghiep("BangDiemTotNghiepNienCheMau2", vViewBangDiemSinhVien, "BangDiemTotNghiepNienCheMau2_Sub1", tableTotNghiep.DefaultView, "BangDiemTotNghiepNienCheMau2_Sub2", tableKhoaLuan.DefaultView, "BangDiemTotNghiepNienCheMau2_Sub3", vMonTotNghiep, Ten_khoa_nganh_chuyen_vien, "", "", "", chkPrint.Checked, 1)
+                            tableNuaDau.DefaultView.RowFilter = "Mon_tot_nghiep=0 AND Mon_khoa_luan=0"
+                            tableNuaSau.DefaultView.RowFilter = "Mon_tot_nghiep=0 AND Mon_khoa_luan=0"
+                            vFrmReportView.InBangDiemTotNghiep("BangDiemTotNghiepNienCheMau2", vViewBangDiemSinhVien, "BangDiemTotNghiepNienCheMau2_Sub1", tableNuaDau.DefaultView, "BangDiemTotNghiepNienCheMau2_Sub2", tableNuaSau.DefaultView, "BangDiemTotNghiepNienCheMau2_Sub3", vMonTotNghiep, Ten_khoa_nganh_chuyen_vien, "", "", "", chkPrint.Checked, 1)
                         Else
                             XuLyCotSTT(vViewBangDiemSinhVien)
                             vFrmReportView.ShowDialog("BangDiemTotNghiepNienCheMau2", vViewBangDiemSinhVien, "BangDiemTotNghiepNienCheMau2_Sub", vMonTotNghiep, "", Nothing, "ReportSub", "", Ten_khoa_nganh_chuyen_vien, "", "", "", chkPrint.Checked, 1, pdfFile)
