@@ -286,7 +286,7 @@ Partial Public Class frmXetTotNghiep
                         ' A non-numeric ID ends the whole batch in the outer Catch; transcripts
                         ' already shown stay printed.
                         clsDiemSV = New GarviLin.MarkCore.Business.DiemSinhVien(ID_he, CInt(dv.Item(i)("ID_sv").ToString), CInt(dv.Item(i)("ID_dt").ToString))
-                        Dim grp1 As frmReportView = New frmReportView
+                        Dim frmRp As frmReportView = New frmReportView
                         Dim Ma_SV, Ten_bao_cao As String
                         Ten_bao_cao = ""
                         Ma_SV = CStr(dv.Item(i)("Ma_sv"))
@@ -350,10 +350,10 @@ Partial Public Class frmXetTotNghiep
                                 ' Here the sub-report also requires Khong_tinh_TBCHT=0 and no
                                 ' longer takes Mon_dk_tn rows.
                                 dtTemp.RowFilter = "(Mon_tot_nghiep=1 OR Mon_khoa_luan=1) AND Khong_tinh_TBCHT=0"
-                                grp1.InBangDiemTotNghiep("BangDiemTotNghiepNienChe", dt, "BangDiemTotNghiepNienChe_Sub1", dtNuaDau.DefaultView, "BangDiemTotNghiepNienChe_Sub2", dtNuaSau.DefaultView, "BangDiemTotNghiepNienChe_Sub3", dtTemp, Ten_bao_cao, "", "", "", chkPrint.Checked, 1)
+                                frmRp.InBangDiemTotNghiep("BangDiemTotNghiepNienChe", dt, "BangDiemTotNghiepNienChe_Sub1", dtNuaDau.DefaultView, "BangDiemTotNghiepNienChe_Sub2", dtNuaSau.DefaultView, "BangDiemTotNghiepNienChe_Sub3", dtTemp, Ten_bao_cao, "", "", "", chkPrint.Checked, 1)
                             Else
                                 XuLyCotSTT(dt)
-                                grp1.ShowDialog("BangDiemTotNghiepNienChe", dt, "BangDiemTotNghiepNienChe_Sub", dtTemp, "", Nothing, "ReportSub", "", Ten_bao_cao, "", "", "", chkPrint.Checked, 1, Ten_file_PDF)
+                                frmRp.ShowDialog("BangDiemTotNghiepNienChe", dt, "BangDiemTotNghiepNienChe_Sub", dtTemp, "", Nothing, "ReportSub", "", Ten_bao_cao, "", "", "", chkPrint.Checked, 1, Ten_file_PDF)
                             End If
                         Else
                             If clsDiemSV.QuyChe.Khong_in_mon_chung_chi_bang_diem_tot_nghiep = "1" Then
@@ -371,7 +371,7 @@ Partial Public Class frmXetTotNghiep
                                 End If
                             End If
                             XuLyCotSTT(dt)
-                            grp1.ShowDialog("BangDiemTotNghiepNienChe", dt, Ten_bao_cao, "", "", "", chkPrint.Checked)
+                            frmRp.ShowDialog("BangDiemTotNghiepNienChe", dt, Ten_bao_cao, "", "", "", chkPrint.Checked)
                         End If
                     End If
                 Next
