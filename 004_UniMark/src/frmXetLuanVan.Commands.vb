@@ -47,8 +47,7 @@ Partial Public Class frmXetLuanVan
                 Load_DanhSachSinhVien_LuanVanThiNoTotNghiep()
                 Fillter_DanhSachSinhVien_LuanVanThiNoTotNghiep()
 
-                Dim strMsg As String = "Xét điều kiện khóa luận và thi tốt nghiệp đợt xét " & Me.cmbLan_thu.Text & " năm học " & Me.cmbNam_hoc.Text & HeKhoaKhoaLop1.Tieu_de
-                SaveLog(LoaiSuKien.Sua, strMsg)
+                SaveLog(LoaiSuKien.Sua, "Xét điều kiện khóa luận và thi tốt nghiệp đợt xét " & Me.cmbLan_thu.Text & " năm học " & Me.cmbNam_hoc.Text & HeKhoaKhoaLop1.Tieu_de)
                 Me.Cursor = Cursors.Default
                 Thongbao("Đã xét đồ án/khóa luận và thi tốt nghiệp thành công !", MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
             Else

@@ -417,8 +417,7 @@ Partial Public Class frmXetTotNghiep
             Dim vProfile As DataView = DirectCast(grdViewTotNghiepInBang.DataSource, DataView)
             If grdViewTotNghiepInBang.CurrentCell.RowIndex >= 0 Then
                 Dim ProfileRow As TD.DataRow = vProfile(grdViewTotNghiepInBang.CurrentCell.RowIndex).Row
-                Dim vData As DataTable = TaoDuLieuInBang(vProfile.Table, ProfileRow)
-                FrmReportDesigner.ShowDialog("BangTotNghiep", vData, "", "", "", "", "")
+                FrmReportDesigner.ShowDialog("BangTotNghiep", TaoDuLieuInBang(vProfile.Table, ProfileRow), "", "", "", "", "")
             Else
                 mdlMsg.Thongbao("Không có bản ghi nào được chọn !", MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
             End If
@@ -443,10 +442,9 @@ Partial Public Class frmXetTotNghiep
             ' The grid's row index is used directly as an index into the bound view.
             If grdViewTotNghiepInBang.CurrentCell.RowIndex >= 0 Then
                 Dim vprofilerow As TD.DataRow = vProfile(grdViewTotNghiepInBang.CurrentCell.RowIndex).Row
-                Dim vdata As TD.DataTable = TaoDuLieuInBang(vProfile.Table, vprofilerow)
                 ' The print flag is always False here, so a preview never prints directly,
                 ' whatever chkPrint says.
-                pFrmReportView.ShowDialog(TenBang, vdata, "", "", "", "", False)
+                pFrmReportView.ShowDialog(TenBang, TaoDuLieuInBang(vProfile.Table, vprofilerow), "", "", "", "", False)
             Else
                 mdlMsg.Thongbao("Không có bản ghi nào được chọn !", MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
             End If
