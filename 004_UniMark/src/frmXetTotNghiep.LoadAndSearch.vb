@@ -158,7 +158,7 @@ Partial Public Class frmXetTotNghiep
     End Sub
 
     Private Sub cmdXet_tot_nghiep_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdXet_tot_nghiep.Click
-        Dim vSQL As String
+        Dim strNoi_dung As String
         Try
             If cmbNam_hoc.Text.Trim <> "" And cmbLan_thu.Text.Trim <> "" Then
                 ' The review needs ID_he, ID_khoa and Khoa_hoc all above zero on at least one
@@ -168,13 +168,13 @@ Partial Public Class frmXetTotNghiep
                     XetTotNghiepRaTruong()
                     Me.Cursor = Cursors.Default
                     If gNganh_xet_tot_nghiep = 1 Then
-                        vSQL = "Xét tốt nghiệp ngành 1 đợt xét " & cmbLan_thu.Text & " năm học " & cmbNam_hoc.Text & " " & HeKhoaKhoaLop1.Tieu_de
+                        strNoi_dung = "Xét tốt nghiệp ngành 1 đợt xét " & cmbLan_thu.Text & " năm học " & cmbNam_hoc.Text & " " & HeKhoaKhoaLop1.Tieu_de
                     Else
-                        vSQL = "Xét tốt nghiệp ngành 2 đợt xét " & cmbLan_thu.Text & " năm học " & cmbNam_hoc.Text & " " & HeKhoaKhoaNganh21.Tieu_de
+                        strNoi_dung = "Xét tốt nghiệp ngành 2 đợt xét " & cmbLan_thu.Text & " năm học " & cmbNam_hoc.Text & " " & HeKhoaKhoaNganh21.Tieu_de
                     End If
                     ' The log entry is written only if XetTotNghiepRaTruong returns without
                     ' throwing. If it fails, the catch shows the error and nothing is logged.
-                    Call SaveLog(LoaiSuKien.Them, vSQL)
+                    Call SaveLog(LoaiSuKien.Them, strNoi_dung)
                     Thongbao("Đã xét tốt nghiệp thành công !", MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
                 Else
                     Thongbao("Bạn phải chọn hệ, khoa và khóa học để xét !", MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
