@@ -215,8 +215,8 @@ Partial Public Class frmXetTotNghiep
         vobjDanhSachTotNghiep = CType(grdViewTotNghiepCapPhat.DataSource, DataView)
 
         Dim Tenbang As String = "PhuLucVanBangTotNghiep"
-        Dim TenbangPhuMau2 As String = "PhuLucVanBangTotNghiep_Sub1"
-        Dim TenbangPhuMau3 As String = "PhuLucVanBangTotNghiep_Sub2"
+        Dim TenbangPhuNuaDau As String = "PhuLucVanBangTotNghiep_Sub1"
+        Dim TenbangPhuNuaSau As String = "PhuLucVanBangTotNghiep_Sub2"
         Dim TenbangPhuTNBang2Phan As String = "PhuLucVanBangTotNghiep_Sub3"
 
         Dim sosinhvien As Integer = 0
@@ -227,13 +227,13 @@ Partial Public Class frmXetTotNghiep
         Select Case CType(sender, ToolStripMenuItem).Name
             Case "cmdPrintPhulucVanbangMau2"
                 Tenbang = "PhuLucVanBangTotNghiepMau2"
-                TenbangPhuMau2 = "PhuLucVanBangTotNghiepMau2_Sub1"
-                TenbangPhuMau3 = "PhuLucVanBangTotNghiepMau2_Sub2"
+                TenbangPhuNuaDau = "PhuLucVanBangTotNghiepMau2_Sub1"
+                TenbangPhuNuaSau = "PhuLucVanBangTotNghiepMau2_Sub2"
                 TenbangPhuTNBang2Phan = "PhuLucVanBangTotNghiepMau2_Sub3"
             Case "cmdPrintPhulucVanbangMau3"
                 Tenbang = "PhuLucVanBangTotNghiepMau3"
-                TenbangPhuMau2 = "PhuLucVanBangTotNghiepMau3_Sub1"
-                TenbangPhuMau3 = "PhuLucVanBangTotNghiepMau3_Sub2"
+                TenbangPhuNuaDau = "PhuLucVanBangTotNghiepMau3_Sub1"
+                TenbangPhuNuaSau = "PhuLucVanBangTotNghiepMau3_Sub2"
                 TenbangPhuTNBang2Phan = "PhuLucVanBangTotNghiepMau3_Sub3"
         End Select
         ' The same gNganh_xet_tot_nghiep flag chooses the picker control here and the score loader
@@ -326,7 +326,7 @@ Partial Public Class frmXetTotNghiep
                         ' dropped from it.
                         dvDiemBangDiem.RowFilter = "(Mon_tot_nghiep=1 OR Mon_khoa_luan=1) AND Khong_tinh_TBCHT=0"
                         ' No PDF path is passed on this call, so StrFile is not used on this path.
-                        rpv.InBangDiemTotNghiep(Tenbang, dvBangDiem, TenbangPhuMau2, tableNuaDau.DefaultView, TenbangPhuMau3, tableNuaSau.DefaultView, TenbangPhuTNBang2Phan, dvDiemBangDiem, vstrNganhhoc, "", "", "", chkPrint.Checked, 1)
+                        rpv.InBangDiemTotNghiep(Tenbang, dvBangDiem, TenbangPhuNuaDau, tableNuaDau.DefaultView, TenbangPhuNuaSau, tableNuaSau.DefaultView, TenbangPhuTNBang2Phan, dvDiemBangDiem, vstrNganhhoc, "", "", "", chkPrint.Checked, 1)
                     Else
                         ' StrFile stays "" when PDF export is off, so the call then gets an empty
                         ' path.
