@@ -256,18 +256,17 @@ Partial Public Class frmToChucThiList
                         ' untouched.
                         If gDon_vi_su_dung = "DHSPHN" Then
                             For i As Integer = 0 To dvDanhSachSV.Count - 1
-                                Dim expr As Integer
+                                Dim numericFlag As Integer
                                 If (dvDanhSachSV(i)("So_bao_danh").ToString() <> "") Then
                                     If (IsNumeric(dvDanhSachSV(i)("So_bao_danh").ToString())) Then
-                                        expr = 1
+                                        numericFlag = 1
                                     Else
-                                        expr = 0
+                                        numericFlag = 0
                                     End If
                                 Else
-                                    expr = 0
+                                    numericFlag = 0
                                 End If
-                                Dim bIsNumeric As Boolean = (expr = 1)
-                                If bIsNumeric Then
+                                If numericFlag = 1 Then
                                     dvDanhSachSV(i)("So_bao_danh_excel") = CInt(dvDanhSachSV(i)("So_bao_danh").ToString())
                                 End If
                             Next
