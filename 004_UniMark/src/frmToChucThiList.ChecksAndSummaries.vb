@@ -165,9 +165,9 @@ Partial Public Class frmToChucThiList
         Me.Cursor = Cursors.Default
         ' HIỂN THỊ VÀ XEM KẾT QUẢ
         If dtResult.Rows.Count > 0 Then
-            Dim dlgShowMark As New frmToChucThiListTrungSinhVien
-            dlgShowMark.dtSVTrung = dtResult
-            dlgShowMark.ShowDialog()
+            Dim dlgTrungSinhVien As New frmToChucThiListTrungSinhVien
+            dlgTrungSinhVien.dtSVTrung = dtResult
+            dlgTrungSinhVien.ShowDialog()
         Else
             Thongbao("Không có sinh viên trùng lịch thi !", MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
         End If
@@ -177,19 +177,19 @@ Partial Public Class frmToChucThiList
         Dim objDataView As DataView = CType(grdViewDanhSachPhongThi.DataSource, DataView)
         If objDataView Is Nothing Then Exit Sub
         Dim i, k As Integer
-        Dim Per_Column_check, tu_ngay As String
-        Dim dt, dtSort As DataTable
+        Dim ds_phong_trung, nam_hoc As String
+        Dim dt, dtPhongTrung As DataTable
         Dim hoc_ky, lan_thi, intDot_thi, id_thi, id_phong_thi, id_mon, id_khoa As Integer
         Dim Ten_khoa, Ten_mon, Ten_phong As String
-        Per_Column_check = ""
+        ds_phong_trung = ""
         ' An empty copy of the room list's schema, so the clash rows have the same columns as the
         ' grid.
-        dtSort = objDataView.Table.Clone
+        dtPhongTrung = objDataView.Table.Clone
         If objDataView.Count > 0 Then
             Me.Cursor = Cursors.WaitCursor
             For i = 0 To objDataView.Count - 1
                 hoc_ky = cmbHoc_ky.SelectedIndex + 1
-                tu_ngay = cmbNam_hoc.Text
+                nam_hoc = cmbNam_hoc.Text
                 id_mon = objDataView.Item(i)("ID_mon")
                 lan_thi = objDataView.Item(i)("Lan_thi")
                 intDot_thi = objDataView.Item(i)("Dot_thi")
@@ -206,23 +206,23 @@ Partial Public Class frmToChucThiList
                                                                    objDataView.Item(i)("Ngay_thi"),
                                                                    objDataView.Item(i)("ID_phong"))
                 If dt.Rows.Count > 0 Then
-                    If Per_Column_check.Trim = "" Then
-                        Per_Column_check = dt.Rows(0).Item("So_phong").ToString + " Môn: " + dt.Rows(0).Item("Ten_mon").ToString + " " & dt.Rows(0).Item("Ngay_thi")
+                    If ds_phong_trung.Trim = "" Then
+                        ds_phong_trung = dt.Rows(0).Item("So_phong").ToString + " Môn: " + dt.Rows(0).Item("Ten_mon").ToString + " " & dt.Rows(0).Item("Ngay_thi")
                     Else
-                        Per_Column_check += ", " + dt.Rows(0).Item("So_phong").ToString + " Môn: " + dt.Rows(0).Item("Ten_mon").ToString + " " & dt.Rows(0).Item("Ngay_thi")
+                        ds_phong_trung += ", " + dt.Rows(0).Item("So_phong").ToString + " Môn: " + dt.Rows(0).Item("Ten_mon").ToString + " " & dt.Rows(0).Item("Ngay_thi")
                     End If
                     For k = 0 To dt.Rows.Count - 1
                         Dim chk_Exist As Boolean = False
                         ' Deduplicates by ID_phong_thi, so a room session returned by several
                         ' checks appears once. The linear scan makes this quadratic in the number
                         ' of clash rows.
-                        For m As Integer = 0 To dtSort.Rows.Count - 1
-                            If dtSort.Rows(m).Item("ID_phong_thi") = dt.Rows(k).Item("ID_phong_thi") Then
+                        For m As Integer = 0 To dtPhongTrung.Rows.Count - 1
+                            If dtPhongTrung.Rows(m).Item("ID_phong_thi") = dt.Rows(k).Item("ID_phong_thi") Then
                                 chk_Exist = True
                             End If
                         Next
                         If Not chk_Exist Then
-                            Dim dr As DataRow = dtSort.NewRow
+                            Dim dr As DataRow = dtPhongTrung.NewRow
                             ' Clash rows start unticked.
                             dr("Chon") = False
                             dr("ID_thi") = dt.Rows(k).Item("ID_thi")
@@ -253,10 +253,10 @@ Partial Public Class frmToChucThiList
                             dr("Ten_giam_thi1") = dt.Rows(k).Item("Ten_giam_thi1")
                             dr("Ten_giam_thi2") = dt.Rows(k).Item("Ten_giam_thi2")
                             dr("Ten_giam_thi3") = dt.Rows(k).Item("Ten_giam_thi3")
-                            dtSort.Rows.Add(dr)
+                            dtPhongTrung.Rows.Add(dr)
                             ' Each added row is marked Unchanged before the dialog receives the
                             ' table.
-                            dtSort.AcceptChanges()
+                            dtPhongTrung.AcceptChanges()
                         End If
                     Next
                 End If
@@ -264,9 +264,9 @@ Partial Public Class frmToChucThiList
             Me.Cursor = Cursors.Default
         End If
         ' HIỂN THỊ VÀ XEM KẾT QUẢ
-        If dtSort.Rows.Count > 0 Then
+        If dtPhongTrung.Rows.Count > 0 Then
             Dim dlg As New frmToChucThiListTrungPhong
-            dlg.dtPhongTrung = dtSort
+            dlg.dtPhongTrung = dtPhongTrung
             dlg.ShowDialog()
         Else
             Thongbao("Không có phòng học trùng lịch thi !", MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
