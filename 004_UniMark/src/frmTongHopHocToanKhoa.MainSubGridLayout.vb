@@ -161,7 +161,7 @@ Partial Public Class frmTongHopHocToanKhoa
 
         Dim dt As DataTable = fgTongHopToanKhoa.DataSource.Table
         ''''''Môn học
-        Dim dd As Integer = 0
+        Dim So_hoc_phan As Integer = 0
         ' Subject columns are named "M" plus ID_mon. A subject without such a column, or with
         ' Khong_tinh_TBCHT set, stays hidden and is not counted. For example, 6 subjects with 1
         ' excluded and 1 missing give 4.
@@ -169,7 +169,7 @@ Partial Public Class frmTongHopHocToanKhoa
             Dim course As ChuongTrinhDaoTaoChiTiet = clsDiemCore.MonHoc(i)
             If fg.Cols.Contains("M" & course.ID_mon.ToString) Then
                 If course.Khong_tinh_TBCHT = False Then
-                    dd += 1
+                    So_hoc_phan += 1
                     fg.Cols("M" & course.ID_mon.ToString).Visible = True
                     fg(0, "M" & course.ID_mon.ToString) = course.Ten_mon
                     fg(1, "M" & course.ID_mon.ToString) = "KL"
@@ -184,7 +184,7 @@ Partial Public Class frmTongHopHocToanKhoa
             course = Nothing
         Next
         ' The count is converted to text implicitly.
-        lblSo_hoc_phan.Text = dd
+        lblSo_hoc_phan.Text = So_hoc_phan
 
         ' Only the last assignment lasts, so 11 columns stay frozen while scrolling.
         fg.Cols.Frozen = 0
