@@ -104,7 +104,7 @@ Partial Public Class frmTongHopHocToanKhoa
 
                 Dim frm As New frmReportView
 
-                With CType(_Tong_hop.DefaultView, System.Data.DataView)
+                With _Tong_hop.DefaultView
                     ' The sort is set on the copy's view before that view is handed to the viewer.
                     ' Rows come out by Ten_lop, then Ma_sv.
                     .Sort = "Ten_lop, Ma_sv"
