@@ -138,7 +138,7 @@ Partial Module mdlBaoCaoTongHop
                                 ' A 15-wide field with a forward slant is used as the vertical
                                 ' rule after the column.
                                 f = s1.Fields.Add("M" & ID_mon.ToString, "", Ngay_begin, TopRong, 15, Do_assign_KNang_DDuc)
-                                f.LineSlant = LineSlantEnum.Forward
+                                f.LineSlant = LineSlantEnum.Up
                                 f.LineWidth = 15
                                 f.BorderStyle = BorderStyleEnum.Solid
                                 f.BorderColor = Color.Black
@@ -159,7 +159,7 @@ Partial Module mdlBaoCaoTongHop
                         Rong_O += Rong_o_diem
 
                         f = s1.Fields.Add("M" & ID_mon.ToString & "_thi", "", Ngay_begin + Rong_o_diem, TopRong, 15, Do_assign_KNang_DDuc)
-                        f.LineSlant = LineSlantEnum.Forward
+                        f.LineSlant = LineSlantEnum.Up
                         f.LineWidth = 15
                         f.BorderStyle = BorderStyleEnum.Solid
                         f.BorderColor = Color.Black
@@ -179,7 +179,7 @@ Partial Module mdlBaoCaoTongHop
                         Rong_O += Rong_o_diem
 
                         f = s1.Fields.Add("M" & ID_mon.ToString & "_thi_TH", "", Ngay_begin + Rong_o_diem, TopRong, 15, Do_assign_KNang_DDuc)
-                        f.LineSlant = LineSlantEnum.Forward
+                        f.LineSlant = LineSlantEnum.Up
                         f.LineWidth = 15
                         f.BorderStyle = BorderStyleEnum.Solid
                         f.BorderColor = Color.Black
@@ -218,7 +218,7 @@ Partial Module mdlBaoCaoTongHop
 
                     ' Full-height rule closing the subject group on its right edge.
                     f = s1.Fields.Add("M" & ID_mon.ToString, "", Ngay_begin + Rong_o_diem, 0, 15, Rong_cot_ngay)
-                    f.LineSlant = LineSlantEnum.Forward
+                    f.LineSlant = LineSlantEnum.Up
                     f.LineWidth = 15
                     f.BorderStyle = BorderStyleEnum.Solid
                     f.BorderColor = Color.Black
@@ -237,7 +237,7 @@ Partial Module mdlBaoCaoTongHop
                     End If
 
                     f = s1.Fields.Add("M" & ID_mon.ToString, "", Ngay_begin + Rong_o_diem, 0, 15, Cao_o_so_hoc_trinh)
-                    f.LineSlant = LineSlantEnum.Forward
+                    f.LineSlant = LineSlantEnum.Up
                     f.LineWidth = 15
                     f.BorderStyle = BorderStyleEnum.Solid
                     f.BorderColor = Color.Black
@@ -265,7 +265,7 @@ Partial Module mdlBaoCaoTongHop
                                 End If
                                 Do_rong += Rong_O_Ngay
                                 f = s.Fields.Add("M" & ID_mon.ToString, "", Do_rong, 0, 15, s.Height)
-                                f.LineSlant = LineSlantEnum.Forward
+                                f.LineSlant = LineSlantEnum.Up
                                 f.LineWidth = 15
                                 f.BorderStyle = BorderStyleEnum.Solid
                                 f.BorderColor = Color.Black
@@ -286,7 +286,7 @@ Partial Module mdlBaoCaoTongHop
                         End If
                         Do_rong += Rong_O_Ngay
                         f = s.Fields.Add(FieldName_Ngay & "_thi", "", Do_rong, 0, 15, s.Height)
-                        f.LineSlant = LineSlantEnum.Forward
+                        f.LineSlant = LineSlantEnum.Up
                         f.BorderStyle = BorderStyleEnum.Solid
                         f.LineWidth = 15
                         f.BorderColor = Color.Black
@@ -304,7 +304,7 @@ Partial Module mdlBaoCaoTongHop
                         End If
                         Do_rong += Rong_O_Ngay
                         f = s.Fields.Add(FieldName_Ngay & "_thi_TH", "", Do_rong, 0, 15, s.Height)
-                        f.LineSlant = LineSlantEnum.Forward
+                        f.LineSlant = LineSlantEnum.Up
                         f.BorderStyle = BorderStyleEnum.Solid
                         f.LineWidth = 15
                         f.BorderColor = Color.Black
@@ -323,7 +323,7 @@ Partial Module mdlBaoCaoTongHop
                     End If
                     ' Rule is placed before the cursor moves, hence Do_rong + Rong_O_Ngay.
                     f = s.Fields.Add(Ten_mon, "", Do_rong + Rong_O_Ngay, 0, 15, s.Height)
-                    f.LineSlant = LineSlantEnum.Forward
+                    f.LineSlant = LineSlantEnum.Up
                     f.BorderStyle = BorderStyleEnum.Solid
                     f.LineWidth = 15
                     f.BorderColor = Color.Black

@@ -114,7 +114,7 @@ Partial Module mdlBaoCaoTongHop
                                 ' Header row 2 gets one cell per checked component, captioned with
                                 ' the component's Ky_hieu.
                                 objField = objsec.Fields.Add(tenfield, clsDiem.ThanhPhanDiem(j).Ky_hieu, dbllefthinhthoi, dblTopThanhPhanDiem, dblWidth_session, dblRow_Height_T2)
-                                objField.Align = C1.C1Report.FieldAlignEnum.CenterCenter
+                                objField.Align = C1.C1Report.FieldAlignEnum.CenterMiddle
                                 objField.Font.Name = "Times New Roman"
                                 objField.Font.Size = 7
                                 objField.Font.Bold = True
@@ -133,7 +133,7 @@ Partial Module mdlBaoCaoTongHop
                                 objField = objsec.Fields.Add("M" & idmon.ToString, "", dbllefthinhthoi, dblTopThanhPhanDiem, 15, dblRow_Height_T2)
                                 objField.LineSlant = C1.C1Report.LineSlantEnum.BackwardOblique
                                 objField.LineWidth = 15
-                                objField.BorderStyle = C1.C1Report.BorderStyleEnum.FixedSingle
+                                objField.BorderStyle = C1.C1Report.BorderStyleEnum.Solid
                                 objField.BorderColor = System.Drawing.Color.Black
                             End If
 
@@ -141,7 +141,7 @@ Partial Module mdlBaoCaoTongHop
                     Next
                     If dtDiemTH.Columns.Contains(tukhoa & "_thi") Then
                         objField = objsec.Fields.Add("2M" & idmon.ToString & "_thi", "Đ.thi", dbllefthinhthoi, dblTopThanhPhanDiem, dblWidth_session, dblRow_Height_T2)
-                        objField.Align = C1.C1Report.FieldAlignEnum.CenterCenter
+                        objField.Align = C1.C1Report.FieldAlignEnum.CenterMiddle
                         objField.Font.Name = "Times New Roman"
                         objField.Font.Size = 7
                         objField.Font.Bold = True
@@ -154,13 +154,13 @@ Partial Module mdlBaoCaoTongHop
                         objField = objsec.Fields.Add("M" & idmon.ToString & "_thi", "", dbllefthinhthoi + dblWidth_session, dblTopThanhPhanDiem, 15, dblRow_Height_T2)
                         objField.LineSlant = C1.C1Report.LineSlantEnum.BackwardOblique
                         objField.LineWidth = 15
-                        objField.BorderStyle = C1.C1Report.BorderStyleEnum.FixedSingle
+                        objField.BorderStyle = C1.C1Report.BorderStyleEnum.Solid
                         objField.BorderColor = System.Drawing.Color.Black
                         dbllefthinhthoi = dbllefthinhthoi + dblWidth_session
                     End If
                     If dtDiemTH.Columns.Contains(tukhoa & "_thi_TH") Then
                         objField = objsec.Fields.Add("2M" & idmon.ToString & "_thi_TH", "Đ.TH", dbllefthinhthoi, dblTopThanhPhanDiem, dblWidth_session, dblRow_Height_T2)
-                        objField.Align = C1.C1Report.FieldAlignEnum.CenterCenter
+                        objField.Align = C1.C1Report.FieldAlignEnum.CenterMiddle
                         objField.Font.Name = "Times New Roman"
                         objField.Font.Size = 7
                         objField.Font.Bold = True
@@ -173,14 +173,14 @@ Partial Module mdlBaoCaoTongHop
                         objField = objsec.Fields.Add("M" & idmon.ToString & "_thi_TH", "", dbllefthinhthoi + dblWidth_session, dblTopThanhPhanDiem, 15, dblRow_Height_T2)
                         objField.LineSlant = C1.C1Report.LineSlantEnum.BackwardOblique
                         objField.LineWidth = 15
-                        objField.BorderStyle = C1.C1Report.BorderStyleEnum.FixedSingle
+                        objField.BorderStyle = C1.C1Report.BorderStyleEnum.Solid
                         objField.BorderColor = System.Drawing.Color.Black
                         dbllefthinhthoi = dbllefthinhthoi + dblWidth_session
                     End If
                     ' TBC is always the last sub-cell of a subject. It is drawn even when the
                     ' subject has no component or exam column.
                     objField = objsec.Fields.Add("2M" & idmon.ToString, "TBC", dbllefthinhthoi, dblTopThanhPhanDiem, dblWidth_session, dblRow_Height_T2)
-                    objField.Align = C1.C1Report.FieldAlignEnum.CenterCenter
+                    objField.Align = C1.C1Report.FieldAlignEnum.CenterMiddle
                     objField.Font.Name = "Times New Roman"
                     objField.Font.Size = 7
                     objField.Font.Bold = True
@@ -194,7 +194,7 @@ Partial Module mdlBaoCaoTongHop
                     ' The subject name on row 1 starts at the subject's left edge and spans all
                     ' its sub-cells. CanGrow lets a long name take more height.
                     objField = objsec.Fields.Add("2M" & idmon.ToString, tenmon, iLeftsession, 0, WidthTMP, dblRow_Height_T1)
-                    objField.Align = C1.C1Report.FieldAlignEnum.CenterCenter
+                    objField.Align = C1.C1Report.FieldAlignEnum.CenterMiddle
                     objField.Font.Name = "Times New Roman"
                     objField.Font.Size = 7
                     objField.Font.Bold = True
@@ -212,13 +212,13 @@ Partial Module mdlBaoCaoTongHop
                     objField = objsec.Fields.Add("M" & idmon.ToString, "", dbllefthinhthoi + dblWidth_session, 0, 15, dblRow_Height_Total)
                     objField.LineSlant = C1.C1Report.LineSlantEnum.BackwardOblique
                     objField.LineWidth = 15
-                    objField.BorderStyle = C1.C1Report.BorderStyleEnum.FixedSingle
+                    objField.BorderStyle = C1.C1Report.BorderStyleEnum.Solid
                     objField.BorderColor = System.Drawing.Color.Black
 
                     ' The credits cell on the bottom row spans the same width as the name cell
                     ' above.
                     objField = objsec.Fields.Add("3M" & idmon.ToString, SoHocTrinh, iLeftsession, dblRow_Height_Total - dblRow_Height_T3, WidthTMP, dblRow_Height_T3)
-                    objField.Align = C1.C1Report.FieldAlignEnum.CenterCenter
+                    objField.Align = C1.C1Report.FieldAlignEnum.CenterMiddle
                     objField.Font.Name = "Times New Roman"
                     objField.Font.Size = 7
                     objField.Font.Bold = True
@@ -230,7 +230,7 @@ Partial Module mdlBaoCaoTongHop
                     objField = objsec.Fields.Add("M" & idmon.ToString, "", dbllefthinhthoi + dblWidth_session, 0, 15, dblRow_Height_T3)
                     objField.LineSlant = C1.C1Report.LineSlantEnum.BackwardOblique
                     objField.LineWidth = 15
-                    objField.BorderStyle = C1.C1Report.BorderStyleEnum.FixedSingle
+                    objField.BorderStyle = C1.C1Report.BorderStyleEnum.Solid
                     objField.BorderColor = System.Drawing.Color.Black
 
                     dbllefthinhthoi = dbllefthinhthoi + dblWidth_session
@@ -250,7 +250,7 @@ Partial Module mdlBaoCaoTongHop
                                 ' student's value. The +30 keeps the value clear of the divider on
                                 ' its left.
                                 objField = det.Fields.Add(tenfield, tenfield, iLeftHeader + 30, 0, iWidthSession, det.Height)
-                                objField.Align = C1.C1Report.FieldAlignEnum.CenterCenter
+                                objField.Align = C1.C1Report.FieldAlignEnum.CenterMiddle
                                 objField.Font.Name = "Times New Roman"
                                 objField.Font.Size = 7
                                 objField.Calculated = True
@@ -266,7 +266,7 @@ Partial Module mdlBaoCaoTongHop
                                 objField = det.Fields.Add("M" & idmon.ToString, "", iLeftHeader, 0, 15, det.Height)
                                 objField.LineSlant = C1.C1Report.LineSlantEnum.BackwardOblique
                                 objField.LineWidth = 15
-                                objField.BorderStyle = C1.C1Report.BorderStyleEnum.FixedSingle
+                                objField.BorderStyle = C1.C1Report.BorderStyleEnum.Solid
                                 objField.BorderColor = System.Drawing.Color.Black
                             End If
                         End If
@@ -274,7 +274,7 @@ Partial Module mdlBaoCaoTongHop
                     If dtDiemTH.Columns.Contains(tukhoa & "_thi") = True Then
                         objField = det.Fields.Add("1" & tukhoa, tukhoa & "_thi", iLeftHeader + 30, 0, iWidthSession, det.Height)
                         objField.Calculated = True
-                        objField.Align = C1.C1Report.FieldAlignEnum.CenterCenter
+                        objField.Align = C1.C1Report.FieldAlignEnum.CenterMiddle
                         objField.Font.Name = "Times New Roman"
                         objField.Font.Size = 7
                         If c1r.Fields.Contains("Ma_sv") = True Then
@@ -285,14 +285,14 @@ Partial Module mdlBaoCaoTongHop
                         iLeftHeader = iLeftHeader + iWidthSession
                         objField = det.Fields.Add(tukhoa & "_thi", "", iLeftHeader, 0, 15, det.Height)
                         objField.LineSlant = C1.C1Report.LineSlantEnum.BackwardOblique
-                        objField.BorderStyle = C1.C1Report.BorderStyleEnum.FixedSingle
+                        objField.BorderStyle = C1.C1Report.BorderStyleEnum.Solid
                         objField.LineWidth = 15
                         objField.BorderColor = System.Drawing.Color.Black
                     End If
                     If dtDiemTH.Columns.Contains(tukhoa & "_thi_TH") = True Then
                         objField = det.Fields.Add("1" & tukhoa, tukhoa & "_thi_TH", iLeftHeader + 30, 0, iWidthSession, det.Height)
                         objField.Calculated = True
-                        objField.Align = C1.C1Report.FieldAlignEnum.CenterCenter
+                        objField.Align = C1.C1Report.FieldAlignEnum.CenterMiddle
                         objField.Font.Name = "Times New Roman"
                         objField.Font.Size = 7
                         If c1r.Fields.Contains("Ma_sv") = True Then
@@ -303,14 +303,14 @@ Partial Module mdlBaoCaoTongHop
                         iLeftHeader = iLeftHeader + iWidthSession
                         objField = det.Fields.Add(tukhoa & "_thi_TH", "", iLeftHeader, 0, 15, det.Height)
                         objField.LineSlant = C1.C1Report.LineSlantEnum.BackwardOblique
-                        objField.BorderStyle = C1.C1Report.BorderStyleEnum.FixedSingle
+                        objField.BorderStyle = C1.C1Report.BorderStyleEnum.Solid
                         objField.LineWidth = 15
                         objField.BorderColor = System.Drawing.Color.Black
                     End If
                     ' The base column value goes last, under the TBC caption.
                     objField = det.Fields.Add("1" & tukhoa, tukhoa, iLeftHeader + 30, 0, iWidthSession, det.Height)
                     objField.Calculated = True
-                    objField.Align = C1.C1Report.FieldAlignEnum.CenterCenter
+                    objField.Align = C1.C1Report.FieldAlignEnum.CenterMiddle
                     objField.Font.Name = "Times New Roman"
                     objField.Font.Size = 7
                     objField.Font.Bold = False
@@ -321,7 +321,7 @@ Partial Module mdlBaoCaoTongHop
                     End If
                     objField = det.Fields.Add(tenmon, "", iLeftHeader + iWidthSession, 0, 15, det.Height)
                     objField.LineSlant = C1.C1Report.LineSlantEnum.BackwardOblique
-                    objField.BorderStyle = C1.C1Report.BorderStyleEnum.FixedSingle
+                    objField.BorderStyle = C1.C1Report.BorderStyleEnum.Solid
                     objField.LineWidth = 15
                     objField.BorderColor = System.Drawing.Color.Black
                     iLeftHeader = iLeftHeader + iWidthSession
@@ -419,10 +419,10 @@ Partial Module mdlBaoCaoTongHop
                             ' the detail cell. This keeps them apart from each other and from the
                             ' header divider named cot.
                             objField = objsec.Fields.Add("2" & cot, dtMonHoc.Rows(j).Item("Ten_mon"), dblLeftDetail + 15, 0, dblWidthDetail, dblRowHeight1)
-                            objField.Align = C1.C1Report.FieldAlignEnum.CenterCenter
+                            objField.Align = C1.C1Report.FieldAlignEnum.CenterMiddle
                         Else
                             objField = objsec.Fields.Add("2" & cot, dtMonHoc.Rows(j).Item("Ky_hieu"), dblLeftDetail + 15, 0, dblWidthDetail, dblRowHeight1)
-                            objField.Align = C1.C1Report.FieldAlignEnum.CenterCenter
+                            objField.Align = C1.C1Report.FieldAlignEnum.CenterMiddle
                         End If
 
                         If c1r.Fields.Contains("Ten_mon") = True Then
@@ -439,7 +439,7 @@ Partial Module mdlBaoCaoTongHop
                         ' Credits sit below the name row, from dblTop to the bottom of the header
                         ' block.
                         objField = objsec.Fields.Add("3" & cot, dtMonHoc.Rows(j).Item("So_hoc_trinh"), dblLeftDetail + 15, dblTop, dblWidthDetail, dblRowHeight2)
-                        objField.Align = C1.C1Report.FieldAlignEnum.CenterCenter
+                        objField.Align = C1.C1Report.FieldAlignEnum.CenterMiddle
                         If c1r.Fields.Contains("Ten_mon") = True Then
                             objField.Font.Name = c1r.Fields("Ten_mon").Font.Name
                             objField.Font.Size = c1r.Fields("Ten_mon").Font.Size
@@ -455,7 +455,7 @@ Partial Module mdlBaoCaoTongHop
                         objField = objsec.Fields.Add(cot, "", dblLeftDetail + dblWidthDetail, 0, 15, dblRowHeight_Total)
                         objField.LineSlant = C1.C1Report.LineSlantEnum.BackwardOblique
                         objField.LineWidth = 15
-                        objField.BorderStyle = C1.C1Report.BorderStyleEnum.FixedSingle
+                        objField.BorderStyle = C1.C1Report.BorderStyleEnum.Solid
                         objField.BorderColor = System.Drawing.Color.Black
 
 
@@ -467,7 +467,7 @@ Partial Module mdlBaoCaoTongHop
                         ' in that column.
                         objField = det.Fields.Add("1" & cot, cot, dblLeftDetail + 15, 0, dblWidthDetail, det.Height)
                         objField.Calculated = True
-                        objField.Align = C1.C1Report.FieldAlignEnum.CenterCenter
+                        objField.Align = C1.C1Report.FieldAlignEnum.CenterMiddle
                         If c1r.Fields.Contains("Ma_sv") = True Then
                             objField.Font.Name = c1r.Fields("Ma_sv").Font.Name
                             objField.Font.Size = c1r.Fields("Ma_sv").Font.Size
@@ -477,7 +477,7 @@ Partial Module mdlBaoCaoTongHop
                         End If
                         objField = det.Fields.Add(dtMonHoc.Rows(j).Item("Ten_mon"), "", dblLeftDetail + dblWidthDetail, 0, 15, det.Height)
                         objField.LineSlant = C1.C1Report.LineSlantEnum.BackwardOblique
-                        objField.BorderStyle = C1.C1Report.BorderStyleEnum.FixedSingle
+                        objField.BorderStyle = C1.C1Report.BorderStyleEnum.Solid
                         objField.LineWidth = 15
                         objField.BorderColor = System.Drawing.Color.Black
                         det = Nothing

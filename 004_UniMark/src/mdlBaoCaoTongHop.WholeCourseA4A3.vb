@@ -118,7 +118,7 @@ Partial Module mdlBaoCaoTongHop
                     ' A forward slant in a 15-twip-wide field draws a near-vertical rule at the
                     ' column's right edge, over the full header height.
                     f = .Fields.Add(Ky_hieu, "", le_trai + width, 0, 15, .Height)
-                    f.LineSlant = C1.C1Report.LineSlantEnum.Forward
+                    f.LineSlant = C1.C1Report.LineSlantEnum.Up
                     f.LineWidth = 15
                     f.BorderStyle = C1.C1Report.BorderStyleEnum.Solid
                     f.BorderColor = System.Drawing.Color.Black
@@ -141,7 +141,7 @@ Partial Module mdlBaoCaoTongHop
                     End If
 
                     f = .Fields.Add(dtMonHoc.Rows(i_mon).Item("Ten_mon"), "", le_trai + width, 0, 15, .Height)
-                    f.LineSlant = C1.C1Report.LineSlantEnum.Forward
+                    f.LineSlant = C1.C1Report.LineSlantEnum.Up
                     f.BorderStyle = C1.C1Report.BorderStyleEnum.Solid
                     f.LineWidth = 15
                     f.BorderColor = System.Drawing.Color.Black
@@ -254,7 +254,7 @@ Partial Module mdlBaoCaoTongHop
                     End If
 
                     f = .Fields.Add(Ky_hieu, "", le_trai + width, 0, 5, .Height)
-                    f.LineSlant = C1.C1Report.LineSlantEnum.Forward
+                    f.LineSlant = C1.C1Report.LineSlantEnum.Up
                     f.LineWidth = 5
                     f.BorderStyle = C1.C1Report.BorderStyleEnum.Solid
                     f.BorderColor = System.Drawing.Color.Black
@@ -272,7 +272,7 @@ Partial Module mdlBaoCaoTongHop
                     End If
 
                     f = .Fields.Add(dtMonHoc.Rows(i_mon).Item("Ten_mon"), "", le_trai + width, 0, 5, .Height)
-                    f.LineSlant = C1.C1Report.LineSlantEnum.Forward
+                    f.LineSlant = C1.C1Report.LineSlantEnum.Up
                     f.BorderStyle = C1.C1Report.BorderStyleEnum.Solid
                     f.BorderColor = System.Drawing.Color.Black
                 End With
@@ -397,7 +397,7 @@ Partial Module mdlBaoCaoTongHop
                             ' The header rule here is cao high, which is the Le_trai height or
                             ' 1335, not the section height. The detail rule is a fixed 340.
                             f = .Fields.Add(ma_mon, "", le_trai + width, 0, 15, cao)
-                            f.LineSlant = C1.C1Report.LineSlantEnum.Forward
+                            f.LineSlant = C1.C1Report.LineSlantEnum.Up
                             f.LineWidth = 15
                             f.BorderStyle = C1.C1Report.BorderStyleEnum.Solid
                             f.BorderColor = System.Drawing.Color.Black
@@ -415,7 +415,7 @@ Partial Module mdlBaoCaoTongHop
                             End If
 
                             f = .Fields.Add(dtMonHoc.Rows(i_mon).Item("Ten_mon"), "", le_trai + width, 0, 15, 340)
-                            f.LineSlant = C1.C1Report.LineSlantEnum.Forward
+                            f.LineSlant = C1.C1Report.LineSlantEnum.Up
                             f.BorderStyle = C1.C1Report.BorderStyleEnum.Solid
                             f.LineWidth = 15
                             f.BorderColor = System.Drawing.Color.Black

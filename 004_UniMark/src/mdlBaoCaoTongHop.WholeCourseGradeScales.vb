@@ -97,10 +97,10 @@ Partial Module mdlBaoCaoTongHop
                                 ' Otherwise it shows the short symbol, which is explained in the
                                 ' footer note.
                                 row = .Fields.Add("2" & ky_hieu_mon, dtMonHoc.Rows(col)("Ten_mon"), leftLan1, 0, left, tubar)
-                                row.Align = C1.C1Report.FieldAlignEnum.CenterCenter
+                                row.Align = C1.C1Report.FieldAlignEnum.CenterMiddle
                             Else
                                 row = .Fields.Add("2" & ky_hieu_mon, dtMonHoc.Rows(col)("Ky_hieu"), leftLan1, 0, left, tubar)
-                                row.Align = C1.C1Report.FieldAlignEnum.CenterCenter
+                                row.Align = C1.C1Report.FieldAlignEnum.CenterMiddle
                             End If
                             ' Fonts follow the template's Ten_mon field when it exists, so the
                             ' added headers match the designed layout.
@@ -118,20 +118,20 @@ Partial Module mdlBaoCaoTongHop
 
                             If Don_vi_su_dung = "ZALRELIO" Then
                                 row = .Fields.Add("3TBCHP1", "TBCHP1", leftTemp, tubar + 465, leftChangeWidth, 465)
-                                row.Align = C1.C1Report.FieldAlignEnum.CenterCenter
+                                row.Align = C1.C1Report.FieldAlignEnum.CenterMiddle
                                 row.Font.Name = "Times New Roman"
                                 row.Font.Size = 9.5
                                 row.Font.Bold = True
                                 leftTemp = leftTemp + leftChangeWidth
                                 row = .Fields.Add("M", "", leftTemp, tubar + 465, 15, 465)
-                                row.LineSlant = C1.C1Report.LineSlantEnum.Forward
+                                row.LineSlant = C1.C1Report.LineSlantEnum.Up
                                 row.LineWidth = 15
                                 row.BorderStyle = C1.C1Report.BorderStyleEnum.Solid
                                 row.BorderColor = Color.Black
                             End If
 
                             row = .Fields.Add("3Thang10", "TBCHP", leftTemp, tubar + 465, leftChangeWidth, 465)
-                            row.Align = C1.C1Report.FieldAlignEnum.CenterCenter
+                            row.Align = C1.C1Report.FieldAlignEnum.CenterMiddle
                             row.Font.Name = "Times New Roman"
                             row.Font.Size = 9.5
                             row.Font.Bold = True
@@ -139,26 +139,26 @@ Partial Module mdlBaoCaoTongHop
                             ' A 15-wide field with a forward slant draws the vertical separator at
                             ' the current leftTemp, the boundary just passed.
                             row = .Fields.Add("M", "", leftTemp, tubar + 465, 15, 465)
-                            row.LineSlant = C1.C1Report.LineSlantEnum.Forward
+                            row.LineSlant = C1.C1Report.LineSlantEnum.Up
                             row.LineWidth = 15
                             row.BorderStyle = C1.C1Report.BorderStyleEnum.Solid
                             row.BorderColor = Color.Black
 
 
                             row = .Fields.Add("3Thang4", "Thang 4", leftTemp, tubar + 465, leftChangeWidth, 465)
-                            row.Align = C1.C1Report.FieldAlignEnum.CenterCenter
+                            row.Align = C1.C1Report.FieldAlignEnum.CenterMiddle
                             row.Font.Name = "Times New Roman"
                             row.Font.Size = 9.5
                             row.Font.Bold = True
                             leftTemp = leftTemp + leftChangeWidth
                             row = .Fields.Add("M", "", leftTemp, tubar + 465, 15, 465)
-                            row.LineSlant = C1.C1Report.LineSlantEnum.Forward
+                            row.LineSlant = C1.C1Report.LineSlantEnum.Up
                             row.LineWidth = 15
                             row.BorderStyle = C1.C1Report.BorderStyleEnum.Solid
                             row.BorderColor = Color.Black
 
                             row = .Fields.Add("3Thangchu", "Điểm chữ", leftTemp, tubar + 465, leftChangeWidth, 465)
-                            row.Align = C1.C1Report.FieldAlignEnum.CenterCenter
+                            row.Align = C1.C1Report.FieldAlignEnum.CenterMiddle
                             row.Font.Name = "Times New Roman"
                             row.Font.Size = 9.5
                             row.Font.Bold = True
@@ -167,7 +167,7 @@ Partial Module mdlBaoCaoTongHop
                             ' The credits row spans the whole course width. It shows So_hoc_trinh
                             ' as stored, not in the underscore form used for the column name.
                             row = .Fields.Add("3" & ky_hieu_mon, dtMonHoc.Rows(col)("So_hoc_trinh"), leftLan1, tubar, left, 360)
-                            row.Align = C1.C1Report.FieldAlignEnum.CenterCenter
+                            row.Align = C1.C1Report.FieldAlignEnum.CenterMiddle
                             '-------------------------------------------------------------------------------
                             If c1r.Fields.Contains("Ten_mon") Then
                                 row.Font.Name = c1r.Fields("Ten_mon").Font.Name
@@ -183,7 +183,7 @@ Partial Module mdlBaoCaoTongHop
                             '-------------------------------------------------------------------------------
                             'vẽ đường chéo vào tiêu đề
                             row = .Fields.Add(ky_hieu_mon, "", leftLan1 + left, 0, 15, .Height)
-                            row.LineSlant = C1.C1Report.LineSlantEnum.Forward
+                            row.LineSlant = C1.C1Report.LineSlantEnum.Up
                             row.LineWidth = 15
                             row.BorderStyle = C1.C1Report.BorderStyleEnum.Solid
                             row.BorderColor = Color.Black
@@ -197,7 +197,7 @@ Partial Module mdlBaoCaoTongHop
                                 ' under the TBCHP1 header.
                                 row = .Fields.Add("1M", ky_hieu_mon & "Lan1", leftTemp, 0, leftChangeWidth, 340)
                                 row.Calculated = True
-                                row.Align = C1.C1Report.FieldAlignEnum.CenterCenter
+                                row.Align = C1.C1Report.FieldAlignEnum.CenterMiddle
                                 If c1r.Fields.Contains("Ma_sv") Then
                                     row.Font.Name = c1r.Fields("Ma_sv").Font.Name
                                     row.Font.Size = c1r.Fields("Ma_sv").Font.Size
@@ -214,7 +214,7 @@ Partial Module mdlBaoCaoTongHop
                             ' shows that column's value for the student.
                             row = .Fields.Add("1M", ky_hieu_mon, leftTemp, 0, leftChangeWidth, 340)
                             row.Calculated = True
-                            row.Align = C1.C1Report.FieldAlignEnum.CenterCenter
+                            row.Align = C1.C1Report.FieldAlignEnum.CenterMiddle
                             If c1r.Fields.Contains("Ma_sv") Then
                                 row.Font.Name = c1r.Fields("Ma_sv").Font.Name
                                 row.Font.Size = c1r.Fields("Ma_sv").Font.Size
@@ -225,14 +225,14 @@ Partial Module mdlBaoCaoTongHop
                             leftTemp = leftTemp + leftChangeWidth
                             ' Closes each detail cell with a vertical separator at its right edge.
                             row = .Fields.Add(dtMonHoc.Rows(col)("Ten_mon"), "", leftTemp, 0, 15, 340)
-                            row.LineSlant = C1.C1Report.LineSlantEnum.Forward
+                            row.LineSlant = C1.C1Report.LineSlantEnum.Up
                             row.BorderStyle = C1.C1Report.BorderStyleEnum.Solid
                             row.LineWidth = 15
                             row.BorderColor = Color.Black
 
                             row = .Fields.Add("1M", ky_hieu_mon & "_4", leftTemp, 0, leftChangeWidth, 340)
                             row.Calculated = True
-                            row.Align = C1.C1Report.FieldAlignEnum.CenterCenter
+                            row.Align = C1.C1Report.FieldAlignEnum.CenterMiddle
                             If c1r.Fields.Contains("Ma_sv") Then
                                 row.Font.Name = c1r.Fields("Ma_sv").Font.Name
                                 row.Font.Size = c1r.Fields("Ma_sv").Font.Size
@@ -242,14 +242,14 @@ Partial Module mdlBaoCaoTongHop
                             End If
                             leftTemp = leftTemp + leftChangeWidth
                             row = .Fields.Add(dtMonHoc.Rows(col)("Ten_mon"), "", leftTemp, 0, 15, 340)
-                            row.LineSlant = C1.C1Report.LineSlantEnum.Forward
+                            row.LineSlant = C1.C1Report.LineSlantEnum.Up
                             row.BorderStyle = C1.C1Report.BorderStyleEnum.Solid
                             row.LineWidth = 15
                             row.BorderColor = Color.Black
 
                             row = .Fields.Add("1M", ky_hieu_mon & "_C", leftTemp, 0, leftChangeWidth, 340)
                             row.Calculated = True
-                            row.Align = C1.C1Report.FieldAlignEnum.CenterCenter
+                            row.Align = C1.C1Report.FieldAlignEnum.CenterMiddle
                             If c1r.Fields.Contains("Ma_sv") Then
                                 row.Font.Name = c1r.Fields("Ma_sv").Font.Name
                                 row.Font.Size = c1r.Fields("Ma_sv").Font.Size
@@ -259,7 +259,7 @@ Partial Module mdlBaoCaoTongHop
                             End If
                             leftTemp = leftTemp + leftChangeWidth
                             row = .Fields.Add(dtMonHoc.Rows(col)("Ten_mon"), "", leftTemp, 0, 15, 340)
-                            row.LineSlant = C1.C1Report.LineSlantEnum.Forward
+                            row.LineSlant = C1.C1Report.LineSlantEnum.Up
                             row.BorderStyle = C1.C1Report.BorderStyleEnum.Solid
                             row.LineWidth = 15
                             row.BorderColor = Color.Black
@@ -351,10 +351,10 @@ Partial Module mdlBaoCaoTongHop
 
                             If Hien_thi_ten_hp Then
                                 row = .Fields.Add("2" & ky_hieu_mon, dtMonHoc.Rows(col)("Ten_mon"), leftLan1, 0, left, tubar)
-                                row.Align = C1.C1Report.FieldAlignEnum.CenterCenter
+                                row.Align = C1.C1Report.FieldAlignEnum.CenterMiddle
                             Else
                                 row = .Fields.Add("2" & ky_hieu_mon, dtMonHoc.Rows(col)("Ky_hieu"), leftLan1, 0, left, tubar)
-                                row.Align = C1.C1Report.FieldAlignEnum.CenterCenter
+                                row.Align = C1.C1Report.FieldAlignEnum.CenterMiddle
                             End If
                             If c1r.Fields.Contains("Ten_mon") Then
                                 row.Font.Name = c1r.Fields("Ten_mon").Font.Name
@@ -369,44 +369,44 @@ Partial Module mdlBaoCaoTongHop
                             End If
                             '--------------------------------------------------------------------------------------------
                             row = .Fields.Add("3TBCHP1", "Lần 1", leftTemp, tubar, leftChangeWidth, 450)
-                            row.Align = C1.C1Report.FieldAlignEnum.CenterCenter
+                            row.Align = C1.C1Report.FieldAlignEnum.CenterMiddle
                             row.Font.Name = "Times New Roman"
                             row.Font.Size = 6
                             row.Font.Bold = True
                             leftTemp = leftTemp + leftChangeWidth
                             row = .Fields.Add("M", "", leftTemp, tubar, 15, 450)
-                            row.LineSlant = C1.C1Report.LineSlantEnum.Forward
+                            row.LineSlant = C1.C1Report.LineSlantEnum.Up
                             row.LineWidth = 15
                             row.BorderStyle = C1.C1Report.BorderStyleEnum.Solid
                             row.BorderColor = Color.Black
 
                             row = .Fields.Add("3Thang10", "Lần 2", leftTemp, tubar, leftChangeWidth, 450)
-                            row.Align = C1.C1Report.FieldAlignEnum.CenterCenter
+                            row.Align = C1.C1Report.FieldAlignEnum.CenterMiddle
                             row.Font.Name = "Times New Roman"
                             row.Font.Size = 6
                             row.Font.Bold = True
                             leftTemp = leftTemp + leftChangeWidth
                             row = .Fields.Add("M", "", leftTemp, tubar, 15, 450)
-                            row.LineSlant = C1.C1Report.LineSlantEnum.Forward
+                            row.LineSlant = C1.C1Report.LineSlantEnum.Up
                             row.LineWidth = 15
                             row.BorderStyle = C1.C1Report.BorderStyleEnum.Solid
                             row.BorderColor = Color.Black
 
 
                             row = .Fields.Add("3Thangchu", "Chữ", leftTemp, tubar, leftChangeWidth, 450)
-                            row.Align = C1.C1Report.FieldAlignEnum.CenterCenter
+                            row.Align = C1.C1Report.FieldAlignEnum.CenterMiddle
                             row.Font.Name = "Times New Roman"
                             row.Font.Size = 6
                             row.Font.Bold = True
                             leftTemp = leftTemp + leftChangeWidth
                             row = .Fields.Add("M", "", leftTemp, tubar, 15, 450)
-                            row.LineSlant = C1.C1Report.LineSlantEnum.Forward
+                            row.LineSlant = C1.C1Report.LineSlantEnum.Up
                             row.LineWidth = 15
                             row.BorderStyle = C1.C1Report.BorderStyleEnum.Solid
                             row.BorderColor = Color.Black
                             '-----------------------------------------------------------------------------------------------------
                             row = .Fields.Add("3Thang4", "TC", leftTemp, tubar, leftChangeWidth, 450)
-                            row.Align = C1.C1Report.FieldAlignEnum.CenterCenter
+                            row.Align = C1.C1Report.FieldAlignEnum.CenterMiddle
                             row.Font.Name = "Times New Roman"
                             row.Font.Size = 6
                             row.Font.Bold = True
@@ -415,7 +415,7 @@ Partial Module mdlBaoCaoTongHop
                             ' The credits cell copies its font from the template's So_hoc_trinh
                             ' field when that field exists.
                             row = .Fields.Add("3" & ky_hieu_mon, dtMonHoc.Rows(col)("So_hoc_trinh"), leftLan1, tubar + 360, left, 500)
-                            row.Align = C1.C1Report.FieldAlignEnum.CenterCenter
+                            row.Align = C1.C1Report.FieldAlignEnum.CenterMiddle
                             '-------------------------------------------------------------------------------
                             If c1r.Fields.Contains("So_hoc_trinh") Then
                                 row.Font.Name = c1r.Fields("So_hoc_trinh").Font.Name
@@ -431,7 +431,7 @@ Partial Module mdlBaoCaoTongHop
                             '-------------------------------------------------------------------------------
                             'vẽ đường chéo vào tiêu đề
                             row = .Fields.Add(ky_hieu_mon, "", leftLan1 + left, 0, 15, .Height)
-                            row.LineSlant = C1.C1Report.LineSlantEnum.Forward
+                            row.LineSlant = C1.C1Report.LineSlantEnum.Up
                             row.LineWidth = 15
                             row.BorderStyle = C1.C1Report.BorderStyleEnum.Solid
                             row.BorderColor = Color.Black
@@ -445,7 +445,7 @@ Partial Module mdlBaoCaoTongHop
                             ' 2 from the base column, Chữ from "_C", TC from "_4".
                             row = .Fields.Add("1M", ky_hieu_mon & "Lan1", leftTemp, 0, leftChangeWidth, 340)
                             row.Calculated = True
-                            row.Align = C1.C1Report.FieldAlignEnum.CenterCenter
+                            row.Align = C1.C1Report.FieldAlignEnum.CenterMiddle
                             If c1r.Fields.Contains("Ma_sv") Then
                                 row.Font.Name = c1r.Fields("Ma_sv").Font.Name
                                 row.Font.Size = c1r.Fields("Ma_sv").Font.Size
@@ -456,14 +456,14 @@ Partial Module mdlBaoCaoTongHop
                             leftTemp = leftTemp + leftChangeWidth
 
                             row = .Fields.Add(dtMonHoc.Rows(col)("Ten_mon"), "", leftTemp, 0, 15, 340)
-                            row.LineSlant = C1.C1Report.LineSlantEnum.Forward
+                            row.LineSlant = C1.C1Report.LineSlantEnum.Up
                             row.BorderStyle = C1.C1Report.BorderStyleEnum.Solid
                             row.LineWidth = 15
                             row.BorderColor = Color.Black
 
                             row = .Fields.Add("1M", ky_hieu_mon, leftTemp, 0, leftChangeWidth, 340)
                             row.Calculated = True
-                            row.Align = C1.C1Report.FieldAlignEnum.CenterCenter
+                            row.Align = C1.C1Report.FieldAlignEnum.CenterMiddle
                             If c1r.Fields.Contains("Ma_sv") Then
                                 row.Font.Name = c1r.Fields("Ma_sv").Font.Name
                                 row.Font.Size = c1r.Fields("Ma_sv").Font.Size
@@ -473,14 +473,14 @@ Partial Module mdlBaoCaoTongHop
                             End If
                             leftTemp = leftTemp + leftChangeWidth
                             row = .Fields.Add(dtMonHoc.Rows(col)("Ten_mon"), "", leftTemp, 0, 15, 340)
-                            row.LineSlant = C1.C1Report.LineSlantEnum.Forward
+                            row.LineSlant = C1.C1Report.LineSlantEnum.Up
                             row.BorderStyle = C1.C1Report.BorderStyleEnum.Solid
                             row.LineWidth = 15
                             row.BorderColor = Color.Black
 
                             row = .Fields.Add("1M", ky_hieu_mon & "_C", leftTemp, 0, leftChangeWidth, 340)
                             row.Calculated = True
-                            row.Align = C1.C1Report.FieldAlignEnum.CenterCenter
+                            row.Align = C1.C1Report.FieldAlignEnum.CenterMiddle
                             If c1r.Fields.Contains("Ma_sv") Then
                                 row.Font.Name = c1r.Fields("Ma_sv").Font.Name
                                 row.Font.Size = c1r.Fields("Ma_sv").Font.Size
@@ -490,14 +490,14 @@ Partial Module mdlBaoCaoTongHop
                             End If
                             leftTemp = leftTemp + leftChangeWidth
                             row = .Fields.Add(dtMonHoc.Rows(col)("Ten_mon"), "", leftTemp, 0, 15, 340)
-                            row.LineSlant = C1.C1Report.LineSlantEnum.Forward
+                            row.LineSlant = C1.C1Report.LineSlantEnum.Up
                             row.BorderStyle = C1.C1Report.BorderStyleEnum.Solid
                             row.LineWidth = 15
                             row.BorderColor = Color.Black
 
                             row = .Fields.Add("1M", ky_hieu_mon & "_4", leftTemp, 0, leftChangeWidth, 340)
                             row.Calculated = True
-                            row.Align = C1.C1Report.FieldAlignEnum.CenterCenter
+                            row.Align = C1.C1Report.FieldAlignEnum.CenterMiddle
                             If c1r.Fields.Contains("Ma_sv") Then
                                 row.Font.Name = c1r.Fields("Ma_sv").Font.Name
                                 row.Font.Size = c1r.Fields("Ma_sv").Font.Size
@@ -507,7 +507,7 @@ Partial Module mdlBaoCaoTongHop
                             End If
                             leftTemp = leftTemp + leftChangeWidth
                             row = .Fields.Add(dtMonHoc.Rows(col)("Ten_mon"), "", leftTemp, 0, 15, 340)
-                            row.LineSlant = C1.C1Report.LineSlantEnum.Forward
+                            row.LineSlant = C1.C1Report.LineSlantEnum.Up
                             row.BorderStyle = C1.C1Report.BorderStyleEnum.Solid
                             row.LineWidth = 15
                             row.BorderColor = Color.Black

@@ -130,7 +130,7 @@ Partial Module mdlBaoCaoTongHop
 
                                 'Gạch chéo
                                 f = s.Fields.Add("M" & IDMon.ToString(), "", LeftPos_1 + max_TT_1, 0.75 * 1540, 15, 0.5 * 1050)
-                                f.LineSlant = LineSlantEnum.Forward
+                                f.LineSlant = LineSlantEnum.Up
                                 f.LineWidth = 15
                                 f.BorderStyle = BorderStyleEnum.Solid
                                 f.BorderColor = Color.Black
@@ -149,7 +149,7 @@ Partial Module mdlBaoCaoTongHop
 
                         'Gạch chéo
                         f = s.Fields.Add("M" & IDMon.ToString(), "", LeftPos_1 + max_TT_1, 0.75 * 1540, 15, 0.5 * 1050)
-                        f.LineSlant = LineSlantEnum.Forward
+                        f.LineSlant = LineSlantEnum.Up
                         f.LineWidth = 15
                         f.BorderStyle = BorderStyleEnum.Solid
                         f.BorderColor = Color.Black
@@ -164,7 +164,7 @@ Partial Module mdlBaoCaoTongHop
 
                         'Gạch chéo
                         f = s.Fields.Add("M" & IDMon.ToString(), "", LeftPos_1 + max_TT_1, 0.75 * 1540, 15, 0.5 * 1050)
-                        f.LineSlant = LineSlantEnum.Forward
+                        f.LineSlant = LineSlantEnum.Up
                         f.LineWidth = 15
                         f.BorderStyle = BorderStyleEnum.Solid
                         f.BorderColor = Color.Black
@@ -191,7 +191,7 @@ Partial Module mdlBaoCaoTongHop
 
                         'Gạch chéo - Tên môn học
                         f = s.Fields.Add("M" & IDMon.ToString(), "", LeftPos_1 + max_TT_1, 0, 15, 2100)
-                        f.LineSlant = LineSlantEnum.Forward
+                        f.LineSlant = LineSlantEnum.Up
                         f.LineWidth = 15
                         f.BorderStyle = BorderStyleEnum.Solid
                         f.BorderColor = Color.Black
@@ -204,7 +204,7 @@ Partial Module mdlBaoCaoTongHop
 
                         'Gạch chéo - So tin chi
                         f = s.Fields.Add("M" & IDMon.ToString(), "", LeftPos_1 + max_TT_1, 0, 15, 0.75 * 1560)
-                        f.LineSlant = LineSlantEnum.Forward
+                        f.LineSlant = LineSlantEnum.Up
                         f.LineWidth = 15
                         f.BorderStyle = BorderStyleEnum.Solid
                         f.BorderColor = Color.Black
@@ -232,7 +232,7 @@ Partial Module mdlBaoCaoTongHop
 
                                 'Gạch chéo
                                 f = sd.Fields.Add(TenMon_Chu, "", LeftPos_3, 0, 15, 340)
-                                f.LineSlant = LineSlantEnum.Forward
+                                f.LineSlant = LineSlantEnum.Up
                                 f.BorderStyle = BorderStyleEnum.Solid
                                 f.LineWidth = 15
                                 f.BorderColor = Color.Black
@@ -250,7 +250,7 @@ Partial Module mdlBaoCaoTongHop
 
                         'Gạch chéo - THI
                         f = sd.Fields.Add(TenMon_Chu, "", LeftPos_3, 0, 15, 340)
-                        f.LineSlant = LineSlantEnum.Forward
+                        f.LineSlant = LineSlantEnum.Up
                         f.BorderStyle = BorderStyleEnum.Solid
                         f.LineWidth = 15
                         f.BorderColor = Color.Black
@@ -264,7 +264,7 @@ Partial Module mdlBaoCaoTongHop
 
                         'Gạch chéo - TBM
                         f = sd.Fields.Add(TenMon_Chu, "", LeftPos_3, 0, 15, 340)
-                        f.LineSlant = LineSlantEnum.Forward
+                        f.LineSlant = LineSlantEnum.Up
                         f.BorderStyle = BorderStyleEnum.Solid
                         f.LineWidth = 15
                         f.BorderColor = Color.Black
@@ -278,7 +278,7 @@ Partial Module mdlBaoCaoTongHop
 
                         'Gạch chéo
                         f = sd.Fields.Add(TenMon_Chu, "", LeftPos_3 + max_TT_3, 0, 15, 340)
-                        f.LineSlant = LineSlantEnum.Forward
+                        f.LineSlant = LineSlantEnum.Up
                         f.BorderStyle = BorderStyleEnum.Solid
                         f.LineWidth = 15
                         f.BorderColor = Color.Black
@@ -391,7 +391,7 @@ Partial Module mdlBaoCaoTongHop
 
                                 'Gạch chéo
                                 f = s.Fields.Add("M" & IDMon.ToString(), "", LeftPos_1 + max_TT_1, 0.75 * 1540, 15, 0.5 * 1050)
-                                f.LineSlant = LineSlantEnum.Forward
+                                f.LineSlant = LineSlantEnum.Up
                                 f.LineWidth = 15
                                 f.BorderStyle = BorderStyleEnum.Solid
                                 f.BorderColor = Color.Black
@@ -408,7 +408,7 @@ Partial Module mdlBaoCaoTongHop
 
                         'Gạch chéo
                         f = s.Fields.Add("M" & IDMon.ToString(), "", LeftPos_1 + max_TT_1, 0.75 * 1540, 15, 0.5 * 1050)
-                        f.LineSlant = LineSlantEnum.Forward
+                        f.LineSlant = LineSlantEnum.Up
                         f.LineWidth = 15
                         f.BorderStyle = BorderStyleEnum.Solid
                         f.BorderColor = Color.Black
@@ -423,7 +423,7 @@ Partial Module mdlBaoCaoTongHop
 
                         'Gạch chéo
                         f = s.Fields.Add("M" & IDMon.ToString(), "", LeftPos_1 + max_TT_1, 0.75 * 1540, 15, 0.5 * 1050)
-                        f.LineSlant = LineSlantEnum.Forward
+                        f.LineSlant = LineSlantEnum.Up
                         f.LineWidth = 15
                         f.BorderStyle = BorderStyleEnum.Solid
                         f.BorderColor = Color.Black
@@ -445,7 +445,7 @@ Partial Module mdlBaoCaoTongHop
 
                         'Gạch chéo - Tên môn học
                         f = s.Fields.Add("M" & IDMon.ToString(), "", LeftPos_1 + max_TT_1, 0, 15, 2100)
-                        f.LineSlant = LineSlantEnum.Forward
+                        f.LineSlant = LineSlantEnum.Up
                         f.LineWidth = 15
                         f.BorderStyle = BorderStyleEnum.Solid
                         f.BorderColor = Color.Black
@@ -458,7 +458,7 @@ Partial Module mdlBaoCaoTongHop
 
                         'Gạch chéo - So tin chi
                         f = s.Fields.Add("M" & IDMon.ToString(), "", LeftPos_1 + max_TT_1, 0, 15, 0.75 * 1560)
-                        f.LineSlant = LineSlantEnum.Forward
+                        f.LineSlant = LineSlantEnum.Up
                         f.LineWidth = 15
                         f.BorderStyle = BorderStyleEnum.Solid
                         f.BorderColor = Color.Black
@@ -482,7 +482,7 @@ Partial Module mdlBaoCaoTongHop
 
                                 'Gạch chéo
                                 f = sd.Fields.Add(TenMon_Chu, "", LeftPos_3, 0, 15, 340)
-                                f.LineSlant = LineSlantEnum.Forward
+                                f.LineSlant = LineSlantEnum.Up
                                 f.BorderStyle = BorderStyleEnum.Solid
                                 f.LineWidth = 15
                                 f.BorderColor = Color.Black
@@ -499,7 +499,7 @@ Partial Module mdlBaoCaoTongHop
 
                         'Gạch chéo - THI
                         f = sd.Fields.Add(TenMon_Chu, "", LeftPos_3, 0, 15, 340)
-                        f.LineSlant = LineSlantEnum.Forward
+                        f.LineSlant = LineSlantEnum.Up
                         f.BorderStyle = BorderStyleEnum.Solid
                         f.LineWidth = 15
                         f.BorderColor = Color.Black
@@ -513,7 +513,7 @@ Partial Module mdlBaoCaoTongHop
 
                         'Gạch chéo - TBM
                         f = sd.Fields.Add(TenMon_Chu, "", LeftPos_3, 0, 15, 340)
-                        f.LineSlant = LineSlantEnum.Forward
+                        f.LineSlant = LineSlantEnum.Up
                         f.BorderStyle = BorderStyleEnum.Solid
                         f.LineWidth = 15
                         f.BorderColor = Color.Black
@@ -527,7 +527,7 @@ Partial Module mdlBaoCaoTongHop
 
                         'Gạch chéo
                         f = sd.Fields.Add(TenMon_Chu, "", LeftPos_3 + max_TT_3, 0, 15, 340)
-                        f.LineSlant = LineSlantEnum.Forward
+                        f.LineSlant = LineSlantEnum.Up
                         f.BorderStyle = BorderStyleEnum.Solid
                         f.LineWidth = 15
                         f.BorderColor = Color.Black
