@@ -15,7 +15,7 @@ Partial Module mdlBaoCaoTongHop
         ' This must run first, because the marker fields read below (Le_trai, Do_rong, Do_rong1,
         ' Ten_mon, Ma_sv) are looked up on c1r only after this call.
         TaoBaoCaoMau(c1r, ReportName, DataReport, Tieu_de1, Tieu_de2, Tieu_de3, "")
-        Dim Rong_cot_ngay As Double
+        Dim Cao_dau_trang As Double
         Dim GhiChuTenHocPhan As String = ""
         Dim SoCot As Double = 0
         ' First pass only counts columns, so the score area can be split evenly. The count must
@@ -25,18 +25,18 @@ Partial Module mdlBaoCaoTongHop
             ' Column names follow M<ID_mon>_<So_hoc_trinh>, its decimal mark as "_", e.g. ID_mon 12 with 3 credits gives
             ' "M12_3". Exam, practical and component columns append "_thi", "_thi_TH" or
             ' "_<ID_thanh_phan>".
-            Dim FieldName_Ngay As String = "M" & clsCTDT_CT.ID_mon.ToString & "_" & clsCTDT_CT.So_hoc_trinh.ToString.Replace(",", "_").Replace(".", "_")
-            If dtDiemTH.Columns.Contains(FieldName_Ngay) Then
+            Dim FieldName_Mon As String = "M" & clsCTDT_CT.ID_mon.ToString & "_" & clsCTDT_CT.So_hoc_trinh.ToString.Replace(",", "_").Replace(".", "_")
+            If dtDiemTH.Columns.Contains(FieldName_Mon) Then
                 SoCot += 1
-                If dtDiemTH.Columns.Contains(FieldName_Ngay & "_thi") Then
+                If dtDiemTH.Columns.Contains(FieldName_Mon & "_thi") Then
                     SoCot += 1
                 End If
-                If dtDiemTH.Columns.Contains(FieldName_Ngay & "_thi_TH") Then
+                If dtDiemTH.Columns.Contains(FieldName_Mon & "_thi_TH") Then
                     SoCot += 1
                 End If
                 For k As Integer = 0 To clsDiem.ThanhPhanDiem.Count - 1
                     If clsDiem.ThanhPhanDiem.ThanhPhanDiem(k).Checked Then
-                        If dtDiemTH.Columns.Contains(FieldName_Ngay & "_" & clsDiem.ThanhPhanDiem.ThanhPhanDiem(k).ID_thanh_phan.ToString) Then
+                        If dtDiemTH.Columns.Contains(FieldName_Mon & "_" & clsDiem.ThanhPhanDiem.ThanhPhanDiem(k).ID_thanh_phan.ToString) Then
                             SoCot += 1
                         End If
                     End If
@@ -52,23 +52,23 @@ Partial Module mdlBaoCaoTongHop
         ' With no subjects or no column counted, no columns are added, but the footer is still
         ' filled below.
         If clsDiem.MonHoc.Count > 0 And SoCot > 0 Then
-            Dim Ngay_begin As Double
+            Dim LeftHeader As Double
             Dim Do_rong As Integer
             Dim TopRong As Double
             Dim top As Double
             Dim Rong_o_diem As Double
-            Dim Do_assign_KNang_DDuc As Double
+            Dim Cao_o_thanh_phan As Double
             Dim Cao_o_so_hoc_trinh As Double
             ' Le_trai is a layout marker: its Left is where the first score column starts and its
             ' Height is the full header height.
             If c1r.Fields.Contains("Le_trai") Then
-                Ngay_begin = c1r.Fields("Le_trai").Left
+                LeftHeader = c1r.Fields("Le_trai").Left
                 Do_rong = CInt(c1r.Fields("Le_trai").Left)
-                Rong_cot_ngay = c1r.Fields("Le_trai").Height
+                Cao_dau_trang = c1r.Fields("Le_trai").Height
             Else
-                Ngay_begin = 7178
+                LeftHeader = 7178
                 Do_rong = 7178
-                Rong_cot_ngay = 2100
+                Cao_dau_trang = 2100
             End If
             ' The Do_rong marker's Width is the whole score area, shared equally, e.g. 15765 / 9
             ' columns = 1751.67 per column.
@@ -84,9 +84,9 @@ Partial Module mdlBaoCaoTongHop
             ' Component header row height is the vertical gap between the Do_rong and Do_rong1
             ' markers.
             If c1r.Fields.Contains("Do_rong") And c1r.Fields.Contains("Do_rong1") Then
-                Do_assign_KNang_DDuc = c1r.Fields("Do_rong1").Top - c1r.Fields("Do_rong").Top
+                Cao_o_thanh_phan = c1r.Fields("Do_rong1").Top - c1r.Fields("Do_rong").Top
             Else
-                Do_assign_KNang_DDuc = 450
+                Cao_o_thanh_phan = 450
             End If
             ' Credits row fills the header from Do_rong1's top to Le_trai's bottom.
             If c1r.Fields.Contains("Do_rong1") And c1r.Fields.Contains("Le_trai") Then
@@ -97,16 +97,16 @@ Partial Module mdlBaoCaoTongHop
             ' Detail cells use this rounded width while header cells use the exact Double. With
             ' 1751.67 per column, each detail cell is 0.33 wider, so after 9 columns the rows sit
             ' 3 units right of the header.
-            Dim Rong_O_Ngay As Integer = CType(Rong_o_diem, Integer)
-            ' Three cursors move right independently: Ngay_begin for header cells, Do_rong_int for
+            Dim Rong_o_diem_int As Integer = CType(Rong_o_diem, Integer)
+            ' Three cursors move right independently: LeftHeader for header cells, Do_rong_int for
             ' the subject-wide header blocks, and Do_rong for detail cells.
-            Dim Do_rong_int As Integer = CType(Ngay_begin, Integer)
+            Dim Do_rong_int As Integer = CType(LeftHeader, Integer)
             For i As Integer = 0 To clsDiem.MonHoc.Count - 1
                 Dim clsCTDT_CT As GarviLin.MarkCore.Entity.ChuongTrinhDaoTaoChiTiet = clsDiem.MonHoc.ChuongTrinhDaoTaoChiTiet(i)
-                Dim FieldName_Ngay As String = "M" & clsCTDT_CT.ID_mon.ToString & "_" & clsCTDT_CT.So_hoc_trinh.ToString.Replace(",", "_").Replace(".", "_")
+                Dim FieldName_Mon As String = "M" & clsCTDT_CT.ID_mon.ToString & "_" & clsCTDT_CT.So_hoc_trinh.ToString.Replace(",", "_").Replace(".", "_")
                 ' A subject without its base (average) column is skipped entirely and gets no
                 ' footer note line.
-                If dtDiemTH.Columns.Contains(FieldName_Ngay) Then
+                If dtDiemTH.Columns.Contains(FieldName_Mon) Then
                     Dim Rong_O As Integer = 0
                     GhiChuTenHocPhan &= clsCTDT_CT.Ky_hieu & ": " & clsCTDT_CT.Ten_mon & vbCrLf
                     Dim ID_mon As Integer = clsCTDT_CT.ID_mon
@@ -116,9 +116,9 @@ Partial Module mdlBaoCaoTongHop
                     Dim s1 As Section = c1r.Sections.Item(SectionTypeEnum.PageHeader)
                     For k As Integer = 0 To clsDiem.ThanhPhanDiem.Count - 1
                         If clsDiem.ThanhPhanDiem.ThanhPhanDiem(k).Checked Then
-                            Dim FieldName_ThanhPhanDiem As String = FieldName_Ngay & "_" & clsDiem.ThanhPhanDiem.ThanhPhanDiem(k).ID_thanh_phan.ToString
-                            If dtDiemTH.Columns.Contains(FieldName_Ngay & "_" & clsDiem.ThanhPhanDiem.ThanhPhanDiem(k).ID_thanh_phan.ToString) Then
-                                f = s1.Fields.Add(FieldName_ThanhPhanDiem, clsDiem.ThanhPhanDiem.ThanhPhanDiem(k).Ky_hieu, Ngay_begin, TopRong, Rong_o_diem, Do_assign_KNang_DDuc)
+                            Dim FieldName_ThanhPhanDiem As String = FieldName_Mon & "_" & clsDiem.ThanhPhanDiem.ThanhPhanDiem(k).ID_thanh_phan.ToString
+                            If dtDiemTH.Columns.Contains(FieldName_Mon & "_" & clsDiem.ThanhPhanDiem.ThanhPhanDiem(k).ID_thanh_phan.ToString) Then
+                                f = s1.Fields.Add(FieldName_ThanhPhanDiem, clsDiem.ThanhPhanDiem.ThanhPhanDiem(k).Ky_hieu, LeftHeader, TopRong, Rong_o_diem, Cao_o_thanh_phan)
                                 f.Align = FieldAlignEnum.RightMiddle
                                 f.Font.Name = "Times New Roman"
                                 f.Font.Size = 7
@@ -131,13 +131,13 @@ Partial Module mdlBaoCaoTongHop
                                 ' Cursor advances before the rule is drawn, so here the rule sits
                                 ' at the new position. The exam and practical blocks draw first
                                 ' and add Rong_o_diem instead, and that order must be kept.
-                                Ngay_begin += Rong_o_diem
+                                LeftHeader += Rong_o_diem
                                 ' Rong_O is Integer, so each Double added is rounded and the
                                 ' subject width is the sum of rounded steps.
                                 Rong_O += Rong_o_diem
                                 ' A 15-wide field with a forward slant is used as the vertical
                                 ' rule after the column.
-                                f = s1.Fields.Add("M" & ID_mon.ToString, "", Ngay_begin, TopRong, 15, Do_assign_KNang_DDuc)
+                                f = s1.Fields.Add("M" & ID_mon.ToString, "", LeftHeader, TopRong, 15, Cao_o_thanh_phan)
                                 f.LineSlant = LineSlantEnum.Up
                                 f.LineWidth = 15
                                 f.BorderStyle = BorderStyleEnum.Solid
@@ -145,8 +145,8 @@ Partial Module mdlBaoCaoTongHop
                             End If
                         End If
                     Next
-                    If dtDiemTH.Columns.Contains(FieldName_Ngay & "_thi") Then
-                        f = s1.Fields.Add("2M" & ID_mon.ToString & "_thi", "Đ.thi", Ngay_begin, TopRong, Rong_o_diem, Do_assign_KNang_DDuc)
+                    If dtDiemTH.Columns.Contains(FieldName_Mon & "_thi") Then
+                        f = s1.Fields.Add("2M" & ID_mon.ToString & "_thi", "Đ.thi", LeftHeader, TopRong, Rong_o_diem, Cao_o_thanh_phan)
                         f.Align = FieldAlignEnum.RightMiddle
                         f.Font.Name = "Times New Roman"
                         f.Font.Size = 7
@@ -158,15 +158,15 @@ Partial Module mdlBaoCaoTongHop
                         End If
                         Rong_O += Rong_o_diem
 
-                        f = s1.Fields.Add("M" & ID_mon.ToString & "_thi", "", Ngay_begin + Rong_o_diem, TopRong, 15, Do_assign_KNang_DDuc)
+                        f = s1.Fields.Add("M" & ID_mon.ToString & "_thi", "", LeftHeader + Rong_o_diem, TopRong, 15, Cao_o_thanh_phan)
                         f.LineSlant = LineSlantEnum.Up
                         f.LineWidth = 15
                         f.BorderStyle = BorderStyleEnum.Solid
                         f.BorderColor = Color.Black
-                        Ngay_begin += Rong_o_diem
+                        LeftHeader += Rong_o_diem
                     End If
-                    If dtDiemTH.Columns.Contains(FieldName_Ngay & "_thi_TH") Then
-                        f = s1.Fields.Add("2M" & ID_mon.ToString & "_thi_TH", "Đ.TH", Ngay_begin, TopRong, Rong_o_diem, Do_assign_KNang_DDuc)
+                    If dtDiemTH.Columns.Contains(FieldName_Mon & "_thi_TH") Then
+                        f = s1.Fields.Add("2M" & ID_mon.ToString & "_thi_TH", "Đ.TH", LeftHeader, TopRong, Rong_o_diem, Cao_o_thanh_phan)
                         f.Align = FieldAlignEnum.RightMiddle
                         f.Font.Name = "Times New Roman"
                         f.Font.Size = 7
@@ -178,17 +178,17 @@ Partial Module mdlBaoCaoTongHop
                         End If
                         Rong_O += Rong_o_diem
 
-                        f = s1.Fields.Add("M" & ID_mon.ToString & "_thi_TH", "", Ngay_begin + Rong_o_diem, TopRong, 15, Do_assign_KNang_DDuc)
+                        f = s1.Fields.Add("M" & ID_mon.ToString & "_thi_TH", "", LeftHeader + Rong_o_diem, TopRong, 15, Cao_o_thanh_phan)
                         f.LineSlant = LineSlantEnum.Up
                         f.LineWidth = 15
                         f.BorderStyle = BorderStyleEnum.Solid
                         f.BorderColor = Color.Black
-                        Ngay_begin += Rong_o_diem
+                        LeftHeader += Rong_o_diem
                     End If
-                    ' Average header does not advance Ngay_begin yet. The rules below rely on that
+                    ' Average header does not advance LeftHeader yet. The rules below rely on that
                     ' and add Rong_o_diem themselves, and the cursor moves on after the subject
                     ' block.
-                    f = s1.Fields.Add("2M" & ID_mon.ToString, "TBC", Ngay_begin, TopRong, Rong_o_diem, Do_assign_KNang_DDuc)
+                    f = s1.Fields.Add("2M" & ID_mon.ToString, "TBC", LeftHeader, TopRong, Rong_o_diem, Cao_o_thanh_phan)
                     f.Align = FieldAlignEnum.RightMiddle
                     f.Font.Name = "Times New Roman"
                     f.Font.Size = 7
@@ -217,7 +217,7 @@ Partial Module mdlBaoCaoTongHop
                     End If
 
                     ' Full-height rule closing the subject group on its right edge.
-                    f = s1.Fields.Add("M" & ID_mon.ToString, "", Ngay_begin + Rong_o_diem, 0, 15, Rong_cot_ngay)
+                    f = s1.Fields.Add("M" & ID_mon.ToString, "", LeftHeader + Rong_o_diem, 0, 15, Cao_dau_trang)
                     f.LineSlant = LineSlantEnum.Up
                     f.LineWidth = 15
                     f.BorderStyle = BorderStyleEnum.Solid
@@ -225,7 +225,7 @@ Partial Module mdlBaoCaoTongHop
 
                     ' Credits sit at the bottom of the header: with defaults, y = 2100 - 450 =
                     ' 1650 and height 450, ending at 2100.
-                    f = s1.Fields.Add("3M" & ID_mon.ToString, So_hoc_trinh, Do_rong_int, Rong_cot_ngay - Cao_o_so_hoc_trinh, Rong_O, Cao_o_so_hoc_trinh)
+                    f = s1.Fields.Add("3M" & ID_mon.ToString, So_hoc_trinh, Do_rong_int, Cao_dau_trang - Cao_o_so_hoc_trinh, Rong_O, Cao_o_so_hoc_trinh)
                     f.Align = FieldAlignEnum.RightMiddle
                     f.Font.Name = "Times New Roman"
                     f.Font.Size = 7
@@ -236,24 +236,24 @@ Partial Module mdlBaoCaoTongHop
                         f.Font.Bold = c1r.Fields("Ten_mon").Font.Bold
                     End If
 
-                    f = s1.Fields.Add("M" & ID_mon.ToString, "", Ngay_begin + Rong_o_diem, 0, 15, Cao_o_so_hoc_trinh)
+                    f = s1.Fields.Add("M" & ID_mon.ToString, "", LeftHeader + Rong_o_diem, 0, 15, Cao_o_so_hoc_trinh)
                     f.LineSlant = LineSlantEnum.Up
                     f.LineWidth = 15
                     f.BorderStyle = BorderStyleEnum.Solid
                     f.BorderColor = Color.Black
-                    Ngay_begin += Rong_o_diem
+                    LeftHeader += Rong_o_diem
                     ' Next subject's spanning blocks start where this one ended.
                     Do_rong_int += Rong_O
                     s1 = Nothing
                     Dim s As Section = c1r.Sections.Item(SectionTypeEnum.Detail)
                     For k As Integer = 0 To clsDiem.ThanhPhanDiem.Count - 1
                         If clsDiem.ThanhPhanDiem.ThanhPhanDiem(k).Checked Then
-                            Dim FieldName_ThanhPhanDiem As String = FieldName_Ngay & "_" & clsDiem.ThanhPhanDiem.ThanhPhanDiem(k).ID_thanh_phan.ToString
+                            Dim FieldName_ThanhPhanDiem As String = FieldName_Mon & "_" & clsDiem.ThanhPhanDiem.ThanhPhanDiem(k).ID_thanh_phan.ToString
                             If dtDiemTH.Columns.Contains(FieldName_ThanhPhanDiem) Then
                                 ' Text holds the column name and Calculated makes it an
                                 ' expression, so each row prints that column's value. The 30
                                 ' offset keeps the digits clear of the left rule.
-                                f = s.Fields.Add(FieldName_ThanhPhanDiem, FieldName_ThanhPhanDiem, Do_rong + 30, 0, Rong_O_Ngay, s.Height)
+                                f = s.Fields.Add(FieldName_ThanhPhanDiem, FieldName_ThanhPhanDiem, Do_rong + 30, 0, Rong_o_diem_int, s.Height)
                                 f.Align = FieldAlignEnum.RightMiddle
                                 f.Font.Name = "Times New Roman"
                                 f.Font.Size = 7
@@ -263,7 +263,7 @@ Partial Module mdlBaoCaoTongHop
                                     f.Font.Size = c1r.Fields("Ma_sv").Font.Size
                                     f.Font.Bold = c1r.Fields("Ma_sv").Font.Bold
                                 End If
-                                Do_rong += Rong_O_Ngay
+                                Do_rong += Rong_o_diem_int
                                 f = s.Fields.Add("M" & ID_mon.ToString, "", Do_rong, 0, 15, s.Height)
                                 f.LineSlant = LineSlantEnum.Up
                                 f.LineWidth = 15
@@ -273,8 +273,8 @@ Partial Module mdlBaoCaoTongHop
                         End If
                     Next
 
-                    If dtDiemTH.Columns.Contains(FieldName_Ngay & "_thi") Then
-                        f = s.Fields.Add("1" & FieldName_Ngay, FieldName_Ngay & "_thi", Do_rong + 30, 0, Rong_O_Ngay, s.Height)
+                    If dtDiemTH.Columns.Contains(FieldName_Mon & "_thi") Then
+                        f = s.Fields.Add("1" & FieldName_Mon, FieldName_Mon & "_thi", Do_rong + 30, 0, Rong_o_diem_int, s.Height)
                         f.Calculated = True
                         f.Align = FieldAlignEnum.RightMiddle
                         f.Font.Name = "Times New Roman"
@@ -284,15 +284,15 @@ Partial Module mdlBaoCaoTongHop
                             f.Font.Size = c1r.Fields("Ma_sv").Font.Size
                             f.Font.Bold = c1r.Fields("Ma_sv").Font.Bold
                         End If
-                        Do_rong += Rong_O_Ngay
-                        f = s.Fields.Add(FieldName_Ngay & "_thi", "", Do_rong, 0, 15, s.Height)
+                        Do_rong += Rong_o_diem_int
+                        f = s.Fields.Add(FieldName_Mon & "_thi", "", Do_rong, 0, 15, s.Height)
                         f.LineSlant = LineSlantEnum.Up
                         f.BorderStyle = BorderStyleEnum.Solid
                         f.LineWidth = 15
                         f.BorderColor = Color.Black
                     End If
-                    If dtDiemTH.Columns.Contains(FieldName_Ngay & "_thi_TH") Then
-                        f = s.Fields.Add("1" & FieldName_Ngay, FieldName_Ngay & "_thi_TH", Do_rong + 30, 0, Rong_O_Ngay, s.Height)
+                    If dtDiemTH.Columns.Contains(FieldName_Mon & "_thi_TH") Then
+                        f = s.Fields.Add("1" & FieldName_Mon, FieldName_Mon & "_thi_TH", Do_rong + 30, 0, Rong_o_diem_int, s.Height)
                         f.Calculated = True
                         f.Align = FieldAlignEnum.RightMiddle
                         f.Font.Name = "Times New Roman"
@@ -302,15 +302,15 @@ Partial Module mdlBaoCaoTongHop
                             f.Font.Size = c1r.Fields("Ma_sv").Font.Size
                             f.Font.Bold = c1r.Fields("Ma_sv").Font.Bold
                         End If
-                        Do_rong += Rong_O_Ngay
-                        f = s.Fields.Add(FieldName_Ngay & "_thi_TH", "", Do_rong, 0, 15, s.Height)
+                        Do_rong += Rong_o_diem_int
+                        f = s.Fields.Add(FieldName_Mon & "_thi_TH", "", Do_rong, 0, 15, s.Height)
                         f.LineSlant = LineSlantEnum.Up
                         f.BorderStyle = BorderStyleEnum.Solid
                         f.LineWidth = 15
                         f.BorderColor = Color.Black
                     End If
                     ' Average column is always drawn last in the group, matching the TBC header.
-                    f = s.Fields.Add("1" & FieldName_Ngay, FieldName_Ngay, Do_rong + 30, 0, Rong_O_Ngay, s.Height)
+                    f = s.Fields.Add("1" & FieldName_Mon, FieldName_Mon, Do_rong + 30, 0, Rong_o_diem_int, s.Height)
                     f.Calculated = True
                     f.Align = FieldAlignEnum.RightMiddle
                     f.Font.Name = "Times New Roman"
@@ -321,13 +321,13 @@ Partial Module mdlBaoCaoTongHop
                         f.Font.Size = c1r.Fields("Ma_sv").Font.Size
                         f.Font.Bold = c1r.Fields("Ma_sv").Font.Bold
                     End If
-                    ' Rule is placed before the cursor moves, hence Do_rong + Rong_O_Ngay.
-                    f = s.Fields.Add(Ten_mon, "", Do_rong + Rong_O_Ngay, 0, 15, s.Height)
+                    ' Rule is placed before the cursor moves, hence Do_rong + Rong_o_diem_int.
+                    f = s.Fields.Add(Ten_mon, "", Do_rong + Rong_o_diem_int, 0, 15, s.Height)
                     f.LineSlant = LineSlantEnum.Up
                     f.BorderStyle = BorderStyleEnum.Solid
                     f.LineWidth = 15
                     f.BorderColor = Color.Black
-                    Do_rong += Rong_O_Ngay
+                    Do_rong += Rong_o_diem_int
 
                     s = Nothing
                 End If
