@@ -16,7 +16,7 @@ Partial Module mdlBaoCaoTongHop
         ' width can be split evenly. Per subject this is the base column, "_thi", "_thi_TH" and each checked component present in
         ' dtDiemTH. Example: 2 subjects, each with 2 checked components and an exam, give 4 cells
         ' each, so 8 in total and 7440 / 8 = 930 per cell.
-        Dim iSTT As Double = 0
+        Dim SoCot As Double = 0
         Dim j As Integer = 0
         For i As Integer = 0 To clsDiem.MonHoc.Count - 1
             Dim c As GarviLin.MarkCore.Entity.ChuongTrinhDaoTaoChiTiet = clsDiem.MonHoc(i)
@@ -25,53 +25,53 @@ Partial Module mdlBaoCaoTongHop
             ' plus the component ID.
             Dim tukhoa As String = "M" & c.ID_mon.ToString & "_" & c.So_hoc_trinh.ToString.Replace(",", "_").Replace(".", "_")
             If dtDiemTH.Columns.Contains(tukhoa) Then
-                iSTT = iSTT + 1
+                SoCot = SoCot + 1
                 If dtDiemTH.Columns.Contains(tukhoa & "_thi") Then
-                    iSTT = iSTT + 1
+                    SoCot = SoCot + 1
                 End If
                 If dtDiemTH.Columns.Contains(tukhoa & "_thi_TH") Then
-                    iSTT = iSTT + 1
+                    SoCot = SoCot + 1
                 End If
                 For d As Integer = 0 To clsDiem.ThanhPhanDiem.Count - 1
                     If clsDiem.ThanhPhanDiem(d).Checked = True Then
                         If dtDiemTH.Columns.Contains(tukhoa & "_" & clsDiem.ThanhPhanDiem(d).ID_thanh_phan.ToString) Then
-                            iSTT = iSTT + 1
+                            SoCot = SoCot + 1
                         End If
                     End If
                 Next
             End If
             c = Nothing
         Next
-        If clsDiem.MonHoc.Count > 0 And iSTT > 0 Then
+        If clsDiem.MonHoc.Count > 0 And SoCot > 0 Then
             Dim objField As C1.C1Report.Field
             Dim dblRow_Height_Total As Double
             Dim dblRow_Height_T3 As Double
             Dim dblRow_Height_T2 As Double
             Dim dblRow_Height_T1 As Double
-            Dim dblWidth_session As Double
+            Dim dblWidthCell As Double
             Dim dblTopThanhPhanDiem As Double
-            Dim dbllefthinhthoi As Double
-            Dim iLeftHeader As Integer
+            Dim dblLeftHeader As Double
+            Dim iLeftDetail As Integer
             ' Le_trai in the template marks where subject columns start and how tall the header
             ' block is. The literals apply only when the template has no such field.
             If c1r.Fields.Contains("Le_trai") = True Then
-                dbllefthinhthoi = c1r.Fields("Le_trai").Left
-                iLeftHeader = CInt(c1r.Fields("Le_trai").Left)
+                dblLeftHeader = c1r.Fields("Le_trai").Left
+                iLeftDetail = CInt(c1r.Fields("Le_trai").Left)
                 dblRow_Height_Total = c1r.Fields("Le_trai").Height
             Else
-                dbllefthinhthoi = 8659.279411764706
-                iLeftHeader = 8659
+                dblLeftHeader = 8659.279411764706
+                iLeftDetail = 8659
                 dblRow_Height_Total = 2100
             End If
             ' Do_rong's width is the space shared by all cells. Its top is where the subject-name
             ' row ends and the sub-column row begins.
             If c1r.Fields.Contains("Do_rong") = True Then
-                dblWidth_session = c1r.Fields("Do_rong").Width / iSTT
+                dblWidthCell = c1r.Fields("Do_rong").Width / SoCot
                 dblTopThanhPhanDiem = c1r.Fields("Do_rong").Top + 5
                 dblRow_Height_T1 = c1r.Fields("Do_rong").Top
             Else
                 dblTopThanhPhanDiem = 1155
-                dblWidth_session = 7440 / iSTT
+                dblWidthCell = 7440 / SoCot
                 dblRow_Height_T1 = 885
             End If
             ' Row 2 height is the gap between the Do_rong and Do_rong1 tops. Row 3 runs from
@@ -88,8 +88,8 @@ Partial Module mdlBaoCaoTongHop
             End If
             ' Detail cells are placed with these Integer copies, while header sub-cells use the
             ' Double width. CInt rounds, e.g. 7440 / 9 = 826.67 becomes 827.
-            Dim iWidthSession As Integer = CInt(dblWidth_session)
-            Dim iLeftsession As Integer = CInt(dbllefthinhthoi)
+            Dim iWidthCell As Integer = CInt(dblWidthCell)
+            Dim iLeftSubject As Integer = CInt(dblLeftHeader)
             Dim GhichuTenHocPhan As String = ""
             GhichuTenHocPhan = "Ghi chú tên học phần: " & vbNewLine
             For i As Integer = 0 To clsDiem.MonHoc.Count - 1
@@ -113,7 +113,7 @@ Partial Module mdlBaoCaoTongHop
                             If dtDiemTH.Columns.Contains(tukhoa & "_" & clsDiem.ThanhPhanDiem(j).ID_thanh_phan.ToString) Then
                                 ' Header row 2 gets one cell per checked component, captioned with
                                 ' the component's Ky_hieu.
-                                objField = objsec.Fields.Add(tenfield, clsDiem.ThanhPhanDiem(j).Ky_hieu, dbllefthinhthoi, dblTopThanhPhanDiem, dblWidth_session, dblRow_Height_T2)
+                                objField = objsec.Fields.Add(tenfield, clsDiem.ThanhPhanDiem(j).Ky_hieu, dblLeftHeader, dblTopThanhPhanDiem, dblWidthCell, dblRow_Height_T2)
                                 objField.Align = C1.C1Report.FieldAlignEnum.CenterMiddle
                                 objField.Font.Name = "Times New Roman"
                                 objField.Font.Size = 7
@@ -126,11 +126,11 @@ Partial Module mdlBaoCaoTongHop
                                     objField.Font.Size = c1r.Fields("Ten_mon").Font.Size
                                     objField.Font.Bold = c1r.Fields("Ten_mon").Font.Bold
                                 End If
-                                dbllefthinhthoi = dbllefthinhthoi + dblWidth_session
-                                WidthTMP = WidthTMP + dblWidth_session
+                                dblLeftHeader = dblLeftHeader + dblWidthCell
+                                WidthTMP = WidthTMP + dblWidthCell
                                 ' A 15-wide field with a slanted line and a border acts as the
                                 ' vertical divider at the cell's right edge.
-                                objField = objsec.Fields.Add("M" & idmon.ToString, "", dbllefthinhthoi, dblTopThanhPhanDiem, 15, dblRow_Height_T2)
+                                objField = objsec.Fields.Add("M" & idmon.ToString, "", dblLeftHeader, dblTopThanhPhanDiem, 15, dblRow_Height_T2)
                                 objField.LineSlant = C1.C1Report.LineSlantEnum.BackwardOblique
                                 objField.LineWidth = 15
                                 objField.BorderStyle = C1.C1Report.BorderStyleEnum.Solid
@@ -140,7 +140,7 @@ Partial Module mdlBaoCaoTongHop
                         End If
                     Next
                     If dtDiemTH.Columns.Contains(tukhoa & "_thi") Then
-                        objField = objsec.Fields.Add("2M" & idmon.ToString & "_thi", "Đ.thi", dbllefthinhthoi, dblTopThanhPhanDiem, dblWidth_session, dblRow_Height_T2)
+                        objField = objsec.Fields.Add("2M" & idmon.ToString & "_thi", "Đ.thi", dblLeftHeader, dblTopThanhPhanDiem, dblWidthCell, dblRow_Height_T2)
                         objField.Align = C1.C1Report.FieldAlignEnum.CenterMiddle
                         objField.Font.Name = "Times New Roman"
                         objField.Font.Size = 7
@@ -150,16 +150,16 @@ Partial Module mdlBaoCaoTongHop
                             objField.Font.Size = c1r.Fields("Ten_mon").Font.Size
                             objField.Font.Bold = c1r.Fields("Ten_mon").Font.Bold
                         End If
-                        WidthTMP = WidthTMP + dblWidth_session
-                        objField = objsec.Fields.Add("M" & idmon.ToString & "_thi", "", dbllefthinhthoi + dblWidth_session, dblTopThanhPhanDiem, 15, dblRow_Height_T2)
+                        WidthTMP = WidthTMP + dblWidthCell
+                        objField = objsec.Fields.Add("M" & idmon.ToString & "_thi", "", dblLeftHeader + dblWidthCell, dblTopThanhPhanDiem, 15, dblRow_Height_T2)
                         objField.LineSlant = C1.C1Report.LineSlantEnum.BackwardOblique
                         objField.LineWidth = 15
                         objField.BorderStyle = C1.C1Report.BorderStyleEnum.Solid
                         objField.BorderColor = System.Drawing.Color.Black
-                        dbllefthinhthoi = dbllefthinhthoi + dblWidth_session
+                        dblLeftHeader = dblLeftHeader + dblWidthCell
                     End If
                     If dtDiemTH.Columns.Contains(tukhoa & "_thi_TH") Then
-                        objField = objsec.Fields.Add("2M" & idmon.ToString & "_thi_TH", "Đ.TH", dbllefthinhthoi, dblTopThanhPhanDiem, dblWidth_session, dblRow_Height_T2)
+                        objField = objsec.Fields.Add("2M" & idmon.ToString & "_thi_TH", "Đ.TH", dblLeftHeader, dblTopThanhPhanDiem, dblWidthCell, dblRow_Height_T2)
                         objField.Align = C1.C1Report.FieldAlignEnum.CenterMiddle
                         objField.Font.Name = "Times New Roman"
                         objField.Font.Size = 7
@@ -169,17 +169,17 @@ Partial Module mdlBaoCaoTongHop
                             objField.Font.Size = c1r.Fields("Ten_mon").Font.Size
                             objField.Font.Bold = c1r.Fields("Ten_mon").Font.Bold
                         End If
-                        WidthTMP = WidthTMP + dblWidth_session
-                        objField = objsec.Fields.Add("M" & idmon.ToString & "_thi_TH", "", dbllefthinhthoi + dblWidth_session, dblTopThanhPhanDiem, 15, dblRow_Height_T2)
+                        WidthTMP = WidthTMP + dblWidthCell
+                        objField = objsec.Fields.Add("M" & idmon.ToString & "_thi_TH", "", dblLeftHeader + dblWidthCell, dblTopThanhPhanDiem, 15, dblRow_Height_T2)
                         objField.LineSlant = C1.C1Report.LineSlantEnum.BackwardOblique
                         objField.LineWidth = 15
                         objField.BorderStyle = C1.C1Report.BorderStyleEnum.Solid
                         objField.BorderColor = System.Drawing.Color.Black
-                        dbllefthinhthoi = dbllefthinhthoi + dblWidth_session
+                        dblLeftHeader = dblLeftHeader + dblWidthCell
                     End If
                     ' TBC is always the last sub-cell of a subject. It is drawn even when the
                     ' subject has no component or exam column.
-                    objField = objsec.Fields.Add("2M" & idmon.ToString, "TBC", dbllefthinhthoi, dblTopThanhPhanDiem, dblWidth_session, dblRow_Height_T2)
+                    objField = objsec.Fields.Add("2M" & idmon.ToString, "TBC", dblLeftHeader, dblTopThanhPhanDiem, dblWidthCell, dblRow_Height_T2)
                     objField.Align = C1.C1Report.FieldAlignEnum.CenterMiddle
                     objField.Font.Name = "Times New Roman"
                     objField.Font.Size = 7
@@ -190,10 +190,10 @@ Partial Module mdlBaoCaoTongHop
                         objField.Font.Size = c1r.Fields("Ten_mon").Font.Size
                         objField.Font.Bold = c1r.Fields("Ten_mon").Font.Bold
                     End If
-                    WidthTMP = WidthTMP + dblWidth_session
+                    WidthTMP = WidthTMP + dblWidthCell
                     ' The subject name on row 1 starts at the subject's left edge and spans all
                     ' its sub-cells. CanGrow lets a long name take more height.
-                    objField = objsec.Fields.Add("2M" & idmon.ToString, tenmon, iLeftsession, 0, WidthTMP, dblRow_Height_T1)
+                    objField = objsec.Fields.Add("2M" & idmon.ToString, tenmon, iLeftSubject, 0, WidthTMP, dblRow_Height_T1)
                     objField.Align = C1.C1Report.FieldAlignEnum.CenterMiddle
                     objField.Font.Name = "Times New Roman"
                     objField.Font.Size = 7
@@ -209,7 +209,7 @@ Partial Module mdlBaoCaoTongHop
 
                     ' This divider right of the TBC cell runs the full header height and closes
                     ' the subject group.
-                    objField = objsec.Fields.Add("M" & idmon.ToString, "", dbllefthinhthoi + dblWidth_session, 0, 15, dblRow_Height_Total)
+                    objField = objsec.Fields.Add("M" & idmon.ToString, "", dblLeftHeader + dblWidthCell, 0, 15, dblRow_Height_Total)
                     objField.LineSlant = C1.C1Report.LineSlantEnum.BackwardOblique
                     objField.LineWidth = 15
                     objField.BorderStyle = C1.C1Report.BorderStyleEnum.Solid
@@ -217,7 +217,7 @@ Partial Module mdlBaoCaoTongHop
 
                     ' The credits cell on the bottom row spans the same width as the name cell
                     ' above.
-                    objField = objsec.Fields.Add("3M" & idmon.ToString, SoHocTrinh, iLeftsession, dblRow_Height_Total - dblRow_Height_T3, WidthTMP, dblRow_Height_T3)
+                    objField = objsec.Fields.Add("3M" & idmon.ToString, SoHocTrinh, iLeftSubject, dblRow_Height_Total - dblRow_Height_T3, WidthTMP, dblRow_Height_T3)
                     objField.Align = C1.C1Report.FieldAlignEnum.CenterMiddle
                     objField.Font.Name = "Times New Roman"
                     objField.Font.Size = 7
@@ -227,15 +227,15 @@ Partial Module mdlBaoCaoTongHop
                         objField.Font.Size = c1r.Fields("Ten_mon").Font.Size
                         objField.Font.Bold = c1r.Fields("Ten_mon").Font.Bold
                     End If
-                    objField = objsec.Fields.Add("M" & idmon.ToString, "", dbllefthinhthoi + dblWidth_session, 0, 15, dblRow_Height_T3)
+                    objField = objsec.Fields.Add("M" & idmon.ToString, "", dblLeftHeader + dblWidthCell, 0, 15, dblRow_Height_T3)
                     objField.LineSlant = C1.C1Report.LineSlantEnum.BackwardOblique
                     objField.LineWidth = 15
                     objField.BorderStyle = C1.C1Report.BorderStyleEnum.Solid
                     objField.BorderColor = System.Drawing.Color.Black
 
-                    dbllefthinhthoi = dbllefthinhthoi + dblWidth_session
+                    dblLeftHeader = dblLeftHeader + dblWidthCell
                     ' After this step both header cursors stand at the next subject's left edge.
-                    iLeftsession = iLeftsession + WidthTMP
+                    iLeftSubject = iLeftSubject + WidthTMP
                     objsec = Nothing
 
                     Dim det As C1.C1Report.Section
@@ -249,7 +249,7 @@ Partial Module mdlBaoCaoTongHop
                                 ' record. The text is the data column name, so each row shows that
                                 ' student's value. The +30 keeps the value clear of the divider on
                                 ' its left.
-                                objField = det.Fields.Add(tenfield, tenfield, iLeftHeader + 30, 0, iWidthSession, det.Height)
+                                objField = det.Fields.Add(tenfield, tenfield, iLeftDetail + 30, 0, iWidthCell, det.Height)
                                 objField.Align = C1.C1Report.FieldAlignEnum.CenterMiddle
                                 objField.Font.Name = "Times New Roman"
                                 objField.Font.Size = 7
@@ -259,11 +259,11 @@ Partial Module mdlBaoCaoTongHop
                                     objField.Font.Size = c1r.Fields("Ma_sv").Font.Size
                                     objField.Font.Bold = c1r.Fields("Ma_sv").Font.Bold
                                 End If
-                                ' iLeftHeader is the detail cursor. It steps one rounded width per
+                                ' iLeftDetail is the detail cursor. It steps one rounded width per
                                 ' cell, in the same order as the header sub-cells, so each value
                                 ' sits under its caption.
-                                iLeftHeader = iLeftHeader + iWidthSession
-                                objField = det.Fields.Add("M" & idmon.ToString, "", iLeftHeader, 0, 15, det.Height)
+                                iLeftDetail = iLeftDetail + iWidthCell
+                                objField = det.Fields.Add("M" & idmon.ToString, "", iLeftDetail, 0, 15, det.Height)
                                 objField.LineSlant = C1.C1Report.LineSlantEnum.BackwardOblique
                                 objField.LineWidth = 15
                                 objField.BorderStyle = C1.C1Report.BorderStyleEnum.Solid
@@ -272,7 +272,7 @@ Partial Module mdlBaoCaoTongHop
                         End If
                     Next
                     If dtDiemTH.Columns.Contains(tukhoa & "_thi") = True Then
-                        objField = det.Fields.Add("1" & tukhoa, tukhoa & "_thi", iLeftHeader + 30, 0, iWidthSession, det.Height)
+                        objField = det.Fields.Add("1" & tukhoa, tukhoa & "_thi", iLeftDetail + 30, 0, iWidthCell, det.Height)
                         objField.Calculated = True
                         objField.Align = C1.C1Report.FieldAlignEnum.CenterMiddle
                         objField.Font.Name = "Times New Roman"
@@ -282,15 +282,15 @@ Partial Module mdlBaoCaoTongHop
                             objField.Font.Size = c1r.Fields("Ma_sv").Font.Size
                             objField.Font.Bold = c1r.Fields("Ma_sv").Font.Bold
                         End If
-                        iLeftHeader = iLeftHeader + iWidthSession
-                        objField = det.Fields.Add(tukhoa & "_thi", "", iLeftHeader, 0, 15, det.Height)
+                        iLeftDetail = iLeftDetail + iWidthCell
+                        objField = det.Fields.Add(tukhoa & "_thi", "", iLeftDetail, 0, 15, det.Height)
                         objField.LineSlant = C1.C1Report.LineSlantEnum.BackwardOblique
                         objField.BorderStyle = C1.C1Report.BorderStyleEnum.Solid
                         objField.LineWidth = 15
                         objField.BorderColor = System.Drawing.Color.Black
                     End If
                     If dtDiemTH.Columns.Contains(tukhoa & "_thi_TH") = True Then
-                        objField = det.Fields.Add("1" & tukhoa, tukhoa & "_thi_TH", iLeftHeader + 30, 0, iWidthSession, det.Height)
+                        objField = det.Fields.Add("1" & tukhoa, tukhoa & "_thi_TH", iLeftDetail + 30, 0, iWidthCell, det.Height)
                         objField.Calculated = True
                         objField.Align = C1.C1Report.FieldAlignEnum.CenterMiddle
                         objField.Font.Name = "Times New Roman"
@@ -300,15 +300,15 @@ Partial Module mdlBaoCaoTongHop
                             objField.Font.Size = c1r.Fields("Ma_sv").Font.Size
                             objField.Font.Bold = c1r.Fields("Ma_sv").Font.Bold
                         End If
-                        iLeftHeader = iLeftHeader + iWidthSession
-                        objField = det.Fields.Add(tukhoa & "_thi_TH", "", iLeftHeader, 0, 15, det.Height)
+                        iLeftDetail = iLeftDetail + iWidthCell
+                        objField = det.Fields.Add(tukhoa & "_thi_TH", "", iLeftDetail, 0, 15, det.Height)
                         objField.LineSlant = C1.C1Report.LineSlantEnum.BackwardOblique
                         objField.BorderStyle = C1.C1Report.BorderStyleEnum.Solid
                         objField.LineWidth = 15
                         objField.BorderColor = System.Drawing.Color.Black
                     End If
                     ' The base column value goes last, under the TBC caption.
-                    objField = det.Fields.Add("1" & tukhoa, tukhoa, iLeftHeader + 30, 0, iWidthSession, det.Height)
+                    objField = det.Fields.Add("1" & tukhoa, tukhoa, iLeftDetail + 30, 0, iWidthCell, det.Height)
                     objField.Calculated = True
                     objField.Align = C1.C1Report.FieldAlignEnum.CenterMiddle
                     objField.Font.Name = "Times New Roman"
@@ -319,12 +319,12 @@ Partial Module mdlBaoCaoTongHop
                         objField.Font.Size = c1r.Fields("Ma_sv").Font.Size
                         objField.Font.Bold = c1r.Fields("Ma_sv").Font.Bold
                     End If
-                    objField = det.Fields.Add(tenmon, "", iLeftHeader + iWidthSession, 0, 15, det.Height)
+                    objField = det.Fields.Add(tenmon, "", iLeftDetail + iWidthCell, 0, 15, det.Height)
                     objField.LineSlant = C1.C1Report.LineSlantEnum.BackwardOblique
                     objField.BorderStyle = C1.C1Report.BorderStyleEnum.Solid
                     objField.LineWidth = 15
                     objField.BorderColor = System.Drawing.Color.Black
-                    iLeftHeader = iLeftHeader + iWidthSession
+                    iLeftDetail = iLeftDetail + iWidthCell
                     det = Nothing
 
                 End If
