@@ -14,10 +14,10 @@ Partial Module mdlBaoCaoTongHop
 
         Dim Ky_hieu As String = ""
         Dim f As C1.C1Report.Field
-        Dim do_rong_f, le_trai, cao, do_rong, width As Double
+        Dim cao_ten_mon, le_trai, cao, top_so_hoc_trinh, width As Double
 
         Dim str_ghi_chu_ten_hoc_phan As String
-        Dim toc_do_pt, pt_l As Double
+        Dim so_hoc_trinh, cao_so_hoc_trinh As Double
         Dim i_mon As Integer
 
         ' With no subject rows, no columns are added and the footer keeps its template text.
@@ -35,22 +35,22 @@ Partial Module mdlBaoCaoTongHop
                 ' it also ends the loop that indexes dtMonHoc.
                 width = c1r.Fields("Do_rong").Width / So_mon
                 ' The credit row starts 5 twips below the bottom of the name row, which is
-                ' do_rong_f.
-                do_rong = c1r.Fields("Do_rong").Top + 5
-                do_rong_f = c1r.Fields("Do_rong").Top
+                ' cao_ten_mon.
+                top_so_hoc_trinh = c1r.Fields("Do_rong").Top + 5
+                cao_ten_mon = c1r.Fields("Do_rong").Top
                 If c1r.Fields.Contains("Le_trai") Then
                     ' The credit row fills what remains of the Le_trai height below the name row,
                     ' for example 1335 - 885 = 450 twips. A negative result is clamped to zero.
-                    pt_l = c1r.Fields("Le_trai").Height - c1r.Fields("Do_rong").Top
-                    If pt_l < 0 Then pt_l = 0
+                    cao_so_hoc_trinh = c1r.Fields("Le_trai").Height - c1r.Fields("Do_rong").Top
+                    If cao_so_hoc_trinh < 0 Then cao_so_hoc_trinh = 0
                 Else
-                    pt_l = c1r.Fields("Do_rong").Top
+                    cao_so_hoc_trinh = c1r.Fields("Do_rong").Top
                 End If
             Else
-                do_rong = 915
-                pt_l = 360
+                top_so_hoc_trinh = 915
+                cao_so_hoc_trinh = 360
                 width = 10495 / So_mon
-                do_rong_f = 885
+                cao_ten_mon = 885
             End If
 
             str_ghi_chu_ten_hoc_phan = ""
@@ -66,12 +66,12 @@ Partial Module mdlBaoCaoTongHop
             ' count from Tu_mon.
             For i_mon = Tu_mon To So_mon - 1
 
-                toc_do_pt = dtMonHoc.Rows(i_mon).Item("So_hoc_trinh")
+                so_hoc_trinh = dtMonHoc.Rows(i_mon).Item("So_hoc_trinh")
                 ' The key must match a grade column name in the report data, because the detail
                 ' field below evaluates it as an expression. Decimal separators become
                 ' underscores, so every culture gives the same name: ID_mon 12 with 2.5 credits
                 ' gives "M12_2_5", and with 3 credits gives "M12_3".
-                Ky_hieu = "M" & dtMonHoc.Rows(i_mon).Item("ID_mon").ToString & "_" & toc_do_pt.ToString.Replace(",", "_").Replace(".", "_")
+                Ky_hieu = "M" & dtMonHoc.Rows(i_mon).Item("ID_mon").ToString & "_" & so_hoc_trinh.ToString.Replace(",", "_").Replace(".", "_")
 
                 With c1r.Sections(C1.C1Report.SectionTypeEnum.PageHeader)
                     If Hien_thi_ten_hp Then
@@ -79,10 +79,10 @@ Partial Module mdlBaoCaoTongHop
                         ' name, credit, grade and rule fields distinct names. Text starts 15 twips
                         ' right of le_trai to clear the 15-twip rule at the previous column's
                         ' edge.
-                        f = .Fields.Add("2" & Ky_hieu, dtMonHoc.Rows(i_mon).Item("Ten_mon"), le_trai + 15, 0, width, do_rong_f)
+                        f = .Fields.Add("2" & Ky_hieu, dtMonHoc.Rows(i_mon).Item("Ten_mon"), le_trai + 15, 0, width, cao_ten_mon)
                         f.Align = C1.C1Report.FieldAlignEnum.RightMiddle
                     Else
-                        f = .Fields.Add("2" & Ky_hieu, dtMonHoc.Rows(i_mon).Item("Ky_hieu"), le_trai + 15, 0, width, do_rong_f)
+                        f = .Fields.Add("2" & Ky_hieu, dtMonHoc.Rows(i_mon).Item("Ky_hieu"), le_trai + 15, 0, width, cao_ten_mon)
                         f.Align = C1.C1Report.FieldAlignEnum.RightMiddle
                     End If
                     If c1r.Fields.Contains("Ten_mon") Then
@@ -99,7 +99,7 @@ Partial Module mdlBaoCaoTongHop
                         f.Font.Bold = True
                     End If
 
-                    f = .Fields.Add("3" & Ky_hieu, dtMonHoc.Rows(i_mon).Item("So_hoc_trinh"), le_trai + 15, do_rong, width, pt_l)
+                    f = .Fields.Add("3" & Ky_hieu, dtMonHoc.Rows(i_mon).Item("So_hoc_trinh"), le_trai + 15, top_so_hoc_trinh, width, cao_so_hoc_trinh)
                     f.Align = C1.C1Report.FieldAlignEnum.RightMiddle
 
                     If c1r.Fields.Contains("Ten_mon") Then
@@ -170,10 +170,10 @@ Partial Module mdlBaoCaoTongHop
         Call TaoBaoCaoMau(c1r, ReportName, DataReport, Tieu_de1, Tieu_de2, Tieu_de3, "")
         Dim Ky_hieu As String = ""
         Dim f As C1.C1Report.Field
-        Dim do_rong_f, le_trai, cao, do_rong, width As Double
+        Dim cao_ten_mon, le_trai, cao, top_so_hoc_trinh, width As Double
 
         Dim str_ghi_chu_ten_hoc_phan As String
-        Dim toc_do_pt, pt_l As Double
+        Dim so_hoc_trinh, cao_so_hoc_trinh As Double
         Dim i_mon As Integer
 
         ' A value of 0 binds Xep_loai to Xep_loai10, and any other value binds it to Xep_loai4.
@@ -198,34 +198,34 @@ Partial Module mdlBaoCaoTongHop
             End If
             If c1r.Fields.Contains("Do_rong") Then
                 width = c1r.Fields("Do_rong").Width / So_mon
-                do_rong = c1r.Fields("Do_rong").Top + 5
-                do_rong_f = c1r.Fields("Do_rong").Top
+                top_so_hoc_trinh = c1r.Fields("Do_rong").Top + 5
+                cao_ten_mon = c1r.Fields("Do_rong").Top
                 If c1r.Fields.Contains("Le_trai") Then
                     ' This result is not clamped, so the template must keep Do_rong.Top within the
                     ' Le_trai height.
-                    pt_l = c1r.Fields("Le_trai").Height - c1r.Fields("Do_rong").Top
+                    cao_so_hoc_trinh = c1r.Fields("Le_trai").Height - c1r.Fields("Do_rong").Top
                 Else
-                    pt_l = c1r.Fields("Do_rong").Top
+                    cao_so_hoc_trinh = c1r.Fields("Do_rong").Top
                 End If
             Else
-                do_rong = 915
-                pt_l = 450
+                top_so_hoc_trinh = 915
+                cao_so_hoc_trinh = 450
                 width = 13380 / So_mon
-                do_rong_f = 885
+                cao_ten_mon = 885
             End If
             str_ghi_chu_ten_hoc_phan = "Ghi chú tên học phần: " & vbCrLf
             ' This loop runs to the last subject row, not to So_mon, but the widths are still a
             ' share of So_mon.
             For i_mon = Tu_mon To dtMonHoc.Rows.Count - 1
                 str_ghi_chu_ten_hoc_phan += dtMonHoc.Rows(i_mon).Item("Ky_hieu") & ": " & dtMonHoc.Rows(i_mon).Item("Ten_mon") & vbCrLf
-                toc_do_pt = dtMonHoc.Rows(i_mon).Item("So_hoc_trinh")
-                Ky_hieu = "M" & dtMonHoc.Rows(i_mon).Item("ID_mon").ToString & "_" & toc_do_pt.ToString.Replace(",", "_").Replace(".", "_")
+                so_hoc_trinh = dtMonHoc.Rows(i_mon).Item("So_hoc_trinh")
+                Ky_hieu = "M" & dtMonHoc.Rows(i_mon).Item("ID_mon").ToString & "_" & so_hoc_trinh.ToString.Replace(",", "_").Replace(".", "_")
                 With c1r.Sections(C1.C1Report.SectionTypeEnum.PageHeader)
                     If Hien_thi_ten_hp Then
-                        f = .Fields.Add("2" & Ky_hieu, dtMonHoc.Rows(i_mon).Item("Ten_mon"), le_trai + 15, 0, width, do_rong_f)
+                        f = .Fields.Add("2" & Ky_hieu, dtMonHoc.Rows(i_mon).Item("Ten_mon"), le_trai + 15, 0, width, cao_ten_mon)
                         f.Align = C1.C1Report.FieldAlignEnum.RightMiddle
                     Else
-                        f = .Fields.Add("2" & Ky_hieu, dtMonHoc.Rows(i_mon).Item("Ky_hieu"), le_trai + 15, 0, width, do_rong_f)
+                        f = .Fields.Add("2" & Ky_hieu, dtMonHoc.Rows(i_mon).Item("Ky_hieu"), le_trai + 15, 0, width, cao_ten_mon)
                         f.Align = C1.C1Report.FieldAlignEnum.RightMiddle
                     End If
                     If c1r.Fields.Contains("Ten_mon") Then
@@ -239,7 +239,7 @@ Partial Module mdlBaoCaoTongHop
                         f.Font.Bold = True
                         f.TextDirection = TextDirectionEnum.Down
                     End If
-                    f = .Fields.Add("3" & Ky_hieu, dtMonHoc.Rows(i_mon).Item("So_hoc_trinh"), le_trai + 15, do_rong, width, pt_l)
+                    f = .Fields.Add("3" & Ky_hieu, dtMonHoc.Rows(i_mon).Item("So_hoc_trinh"), le_trai + 15, top_so_hoc_trinh, width, cao_so_hoc_trinh)
                     f.Align = C1.C1Report.FieldAlignEnum.RightMiddle
 
                     If c1r.Fields.Contains("Ten_mon") Then
@@ -288,11 +288,11 @@ Partial Module mdlBaoCaoTongHop
         Dim dt_table As DataTable = DataReport.Table.Copy
         Call TaoBaoCaoMau(c1r, ReportName, DataReport, Tieu_de1, Tieu_de2, Tieu_de3, "")
         Dim f As C1.C1Report.Field
-        Dim do_rong_f, le_trai, cao, do_rong, width As Double
+        Dim cao_ten_mon, le_trai, cao, top_so_hoc_trinh, width As Double
         Dim So_mon As Integer
         Dim ma_mon As String
         Dim str_ghi_chu_ten_hoc_phan As String
-        Dim toc_do_pt, pt_l As Double
+        Dim so_hoc_trinh, cao_so_hoc_trinh As Double
         Dim i_mon As Integer
 
         ' A value of 0 selects TBCHT10, TBCHTTK and Xep_loai10. Any other value selects TBCHT4,
@@ -333,26 +333,26 @@ Partial Module mdlBaoCaoTongHop
                 ' skipped subjects leave unused space at the right of the band. For example, 14895
                 ' over 9 subjects gives 1655 twips each.
                 width = c1r.Fields("Do_rong").Width / So_mon
-                do_rong = c1r.Fields("Do_rong").Top + 5
-                do_rong_f = c1r.Fields("Do_rong").Top
+                top_so_hoc_trinh = c1r.Fields("Do_rong").Top + 5
+                cao_ten_mon = c1r.Fields("Do_rong").Top
                 If c1r.Fields.Contains("Le_trai") Then
-                    pt_l = c1r.Fields("Le_trai").Height - c1r.Fields("Do_rong").Top
+                    cao_so_hoc_trinh = c1r.Fields("Le_trai").Height - c1r.Fields("Do_rong").Top
                 Else
-                    pt_l = c1r.Fields("Do_rong").Top
+                    cao_so_hoc_trinh = c1r.Fields("Do_rong").Top
                 End If
             Else
-                do_rong = 915
-                pt_l = 450
+                top_so_hoc_trinh = 915
+                cao_so_hoc_trinh = 450
                 width = 14895 / So_mon
-                do_rong_f = 885
+                cao_ten_mon = 885
             End If
             str_ghi_chu_ten_hoc_phan = ""
             ma_mon = ""
             str_ghi_chu_ten_hoc_phan = "Ghi chú tên học phần: " & vbCrLf
             For i_mon = 0 To dtMonHoc.Rows.Count - 1
 
-                toc_do_pt = dtMonHoc.Rows(i_mon).Item("So_hoc_trinh")
-                ma_mon = "M" & dtMonHoc.Rows(i_mon).Item("ID_mon").ToString & "_" & toc_do_pt.ToString.Replace(",", "_").Replace(".", "_")
+                so_hoc_trinh = dtMonHoc.Rows(i_mon).Item("So_hoc_trinh")
+                ma_mon = "M" & dtMonHoc.Rows(i_mon).Item("ID_mon").ToString & "_" & so_hoc_trinh.ToString.Replace(",", "_").Replace(".", "_")
                 If DataReport.Table.Columns.Contains(ma_mon) Then
                     ' Filtering a copy leaves the rows of the bound DataReport untouched. A
                     ' subject whose column is empty for every student gets no column, and le_trai
@@ -364,10 +364,10 @@ Partial Module mdlBaoCaoTongHop
                             If Hien_thi_ten_hp Then
                                 ' On A3 the text starts at le_trai itself, without the 15-twip
                                 ' offset used on A4.
-                                f = .Fields.Add("2" & ma_mon, dtMonHoc.Rows(i_mon).Item("Ten_mon"), le_trai, 0, width, do_rong_f)
+                                f = .Fields.Add("2" & ma_mon, dtMonHoc.Rows(i_mon).Item("Ten_mon"), le_trai, 0, width, cao_ten_mon)
                                 f.Align = C1.C1Report.FieldAlignEnum.RightMiddle
                             Else
-                                f = .Fields.Add("2" & ma_mon, dtMonHoc.Rows(i_mon).Item("Ky_hieu"), le_trai, 0, width, do_rong_f)
+                                f = .Fields.Add("2" & ma_mon, dtMonHoc.Rows(i_mon).Item("Ky_hieu"), le_trai, 0, width, cao_ten_mon)
                                 f.Align = C1.C1Report.FieldAlignEnum.RightMiddle
                             End If
                             If c1r.Fields.Contains("Ten_mon") Then
@@ -380,7 +380,7 @@ Partial Module mdlBaoCaoTongHop
                                 f.Font.Size = 11
                                 f.Font.Bold = True
                             End If
-                            f = .Fields.Add("3" & ma_mon, dtMonHoc.Rows(i_mon).Item("So_hoc_trinh"), le_trai, do_rong, width, pt_l)
+                            f = .Fields.Add("3" & ma_mon, dtMonHoc.Rows(i_mon).Item("So_hoc_trinh"), le_trai, top_so_hoc_trinh, width, cao_so_hoc_trinh)
                             f.Align = C1.C1Report.FieldAlignEnum.RightMiddle
 
                             If c1r.Fields.Contains("Ten_mon") Then
