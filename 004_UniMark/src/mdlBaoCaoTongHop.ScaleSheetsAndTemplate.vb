@@ -75,11 +75,11 @@ Partial Module mdlBaoCaoTongHop
             If end_mon > dtMonHoc.Rows.Count Then end_mon = dtMonHoc.Rows.Count
 
             For i = Tu_mon To end_mon - 1
-                Dim id_field As Double = dtMonHoc.Rows(i)("So_hoc_trinh")
+                Dim so_hoc_trinh As Double = dtMonHoc.Rows(i)("So_hoc_trinh")
                 ' Both "," and "." become "_", so the key is the same whichever decimal separator
                 ' the culture uses. For example, ID_mon 12 with 2.5 credits gives M12_2_5, and 3
                 ' credits gives M12_3. Data columns must be named to match.
-                KY_HIEU = "M" & dtMonHoc.Rows(i)("ID_mon").ToString & "_" & id_field.ToString.Replace(",", "_").Replace(".", "_")
+                KY_HIEU = "M" & dtMonHoc.Rows(i)("ID_mon").ToString & "_" & so_hoc_trinh.ToString.Replace(",", "_").Replace(".", "_")
 
                 With c1r.Sections(C1.C1Report.SectionTypeEnum.PageHeader)
                     'Kiem tra hien thi ten mon hoc
@@ -322,10 +322,10 @@ Partial Module mdlBaoCaoTongHop
             If end_mon > dtMonHoc.Rows.Count Then end_mon = dtMonHoc.Rows.Count
 
             For i = Tu_mon To end_mon - 1
-                Dim id_field As Double = dtMonHoc.Rows(i)("So_hoc_trinh")
+                Dim so_hoc_trinh As Double = dtMonHoc.Rows(i)("So_hoc_trinh")
                 ' Keys are built the same way as in the four-scale report. For example, ID_mon 12
                 ' with 2.5 credits gives M12_2_5.
-                KY_HIEU = "M" & dtMonHoc.Rows(i)("ID_mon").ToString & "_" & id_field.ToString.Replace(",", "_").Replace(".", "_")
+                KY_HIEU = "M" & dtMonHoc.Rows(i)("ID_mon").ToString & "_" & so_hoc_trinh.ToString.Replace(",", "_").Replace(".", "_")
 
                 With c1r.Sections(C1.C1Report.SectionTypeEnum.PageHeader)
                     'Kiem tra hien thi ten mon hoc
