@@ -154,7 +154,7 @@ Module mdlCommon
             ComboBoxName.DataSource = Nothing
             ComboBoxName.Items.Clear()
             For i = 1 To 2
-                arrList.Add(New cboData(CType(i, Object), "0" & CStr(i)))
+                arrList.Add(New cboData(i, "0" & CStr(i)))
             Next
             With ComboBoxName
                 .DataSource = arrList
@@ -177,7 +177,7 @@ Module mdlCommon
             ComboBoxName.DataSource = Nothing
             ComboBoxName.Items.Clear()
             For i = 1 To 5
-                arrList.Add(New cboData(CType(i, Object), "0" & CStr(i)))
+                arrList.Add(New cboData(i, "0" & CStr(i)))
             Next
             With ComboBoxName
                 .DataSource = arrList
@@ -199,7 +199,7 @@ Module mdlCommon
             ComboBoxName.DataSource = Nothing
             ComboBoxName.Items.Clear()
             For i = 1 To So_diem_thi + 1
-                arrList.Add(New cboData(CType(i, Object), "0" & CStr(i)))
+                arrList.Add(New cboData(i, "0" & CStr(i)))
             Next
             With ComboBoxName
                 .DataSource = arrList
@@ -236,7 +236,7 @@ Module mdlCommon
                 ComboBoxName.Items.Clear()
             End If
             For i = nam - 5 To nam + 5
-                arrList.Add(New cboData(CType(i, Object), CStr(i) & "-" & CStr(i + 1)))
+                arrList.Add(New cboData(i, CStr(i) & "-" & CStr(i + 1)))
             Next
             With ComboBoxName
                 .DataSource = arrList
@@ -261,7 +261,7 @@ Module mdlCommon
             ComboBoxName.DataSource = Nothing
             ComboBoxName.Items.Clear()
             For i = nam - 10 To nam + 5
-                arrList.Add(New cboData(CType(i, Object), i.ToString()))
+                arrList.Add(New cboData(i, i.ToString()))
             Next
             With ComboBoxName
                 .DataSource = arrList
@@ -281,7 +281,7 @@ Module mdlCommon
             ComboBoxName.DataSource = Nothing
             ComboBoxName.Items.Clear()
             For i = nam - 10 To nam + 10
-                arrList.Add(New cboData(CType(i, Object), i.ToString()))
+                arrList.Add(New cboData(i, i.ToString()))
             Next
             With ComboBoxName
                 .DataSource = arrList
