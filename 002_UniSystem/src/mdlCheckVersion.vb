@@ -68,9 +68,8 @@ Module mdlCheckVersion
                 ' The "0" prefix makes an empty version count as 0, e.g. "" gives 0 and "12" gives
                 ' 12; non-numeric text throws and falls to the Catch.
                 If CInt("0" & UpdatedVer) > CInt("0" & VersionID) Then
-                    ' Style 1 is AppWinStyle.NormalFocus; Shell does not wait for the updater to
-                    ' exit.
-                    Shell(AppDomain.CurrentDomain.BaseDirectory.ToString + "UUpdater.exe", 1)
+                    ' Shell does not wait for the updater to exit.
+                    Shell(AppDomain.CurrentDomain.BaseDirectory.ToString + "UUpdater.exe", AppWinStyle.NormalFocus)
                     Return 1
                 Else
                     Return UpdatedVer
