@@ -52,7 +52,7 @@ Partial Public Class LuongVaPhuCap
             Else
                 txtSo_tien_luong_qua_trinh.Text = IIf(dtvLuongQuaTrinh(intRow)("So_tien_luong_qua_trinh").ToString() = "", 0, dtvLuongQuaTrinh(intRow)("So_tien_luong_qua_trinh").ToString())
             End If
-            txtGhi_chu_luong_qua_trinh.Text = CStr(dtvLuongQuaTrinh(intRow)("Ghi_chu_luong_qua_trinh").ToString())
+            txtGhi_chu_luong_qua_trinh.Text = dtvLuongQuaTrinh(intRow)("Ghi_chu_luong_qua_trinh").ToString()
             If dtvLuongQuaTrinh(intRow)("Phan_tram_vuot_khung_qua_trinh").ToString() = "" Then
                 txtPhan_tram_vuot_khung_qua_trinh.Text = "0"
             Else
