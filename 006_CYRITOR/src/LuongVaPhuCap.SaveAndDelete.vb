@@ -410,13 +410,13 @@ Partial Public Class LuongVaPhuCap
             Dim dtvLuong As DataView = CType(grdViewLuongQuaTrinh.DataSource, DataView)
             If dtvLuong Is Nothing Then Exit Sub
             Dim objLuong_BLL As New LuongQuaTrinh_BLL
-            Dim intPhuCap As Integer
+            Dim intLuong As Integer
             If Thongbao("Bạn có muốn xóa lương quá trình của cán bộ không ?", MsgBoxStyle.YesNo + MsgBoxStyle.OkOnly, "Thông báo", ContentAlignment.MiddleCenter) = MsgBoxResult.No Then
                 Exit Sub
             End If
             Dim RowChon As Object = False
-            For intPhuCap = 0 To dtvLuong.Count - 1
-                If CType(dtvLuong(intPhuCap)("Chon"), Boolean) = True Then
+            For intLuong = 0 To dtvLuong.Count - 1
+                If CType(dtvLuong(intLuong)("Chon"), Boolean) = True Then
                     RowChon = True
                 End If
             Next
@@ -424,10 +424,10 @@ Partial Public Class LuongVaPhuCap
                 Thongbao("Bạn phải tích chọn một dòng lương quá trình trước khi xóa!", MsgBoxStyle.Information + MsgBoxStyle.OkOnly, "Thông báo", ContentAlignment.MiddleCenter)
                 Exit Sub
             End If
-            For intPhuCap = dtvLuong.Count - 1 To 0 Step -1
-                If CType(dtvLuong(intPhuCap)("Chon"), Boolean) = True Then
-                    objLuong_BLL.Delete_LuongQuaTrinh(CType(dtvLuong(intPhuCap)("ID_luong_qua_trinh"), Integer))
-                    dtvLuong(intPhuCap).Delete()
+            For intLuong = dtvLuong.Count - 1 To 0 Step -1
+                If CType(dtvLuong(intLuong)("Chon"), Boolean) = True Then
+                    objLuong_BLL.Delete_LuongQuaTrinh(CType(dtvLuong(intLuong)("ID_luong_qua_trinh"), Integer))
+                    dtvLuong(intLuong).Delete()
                 End If
             Next
             Thongbao("Bạn đã thành công lương quá trình của cán bộ !", MsgBoxStyle.Information + MsgBoxStyle.OkOnly, "Thông báo", ContentAlignment.MiddleCenter)
