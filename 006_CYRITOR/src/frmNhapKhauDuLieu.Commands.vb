@@ -68,8 +68,7 @@ Partial Public Class frmNhapKhauDuLieu
                 Me.grdView.DataSource = Nothing
                 Dim ld As New GarviLin.UniLibrary.ExportToExcel
                 dtSrc = ld.GetDataTable(xlsFileName, cmbChonSheet.Text, 1)
-                Dim dt As DataTable = dtSrc
-                Me.grdView.DataSource = dt
+                Me.grdView.DataSource = dtSrc
                 Loader = True
             Catch ex As Exception
                 ' Restored on failure too; otherwise every later sheet choice would be ignored.
