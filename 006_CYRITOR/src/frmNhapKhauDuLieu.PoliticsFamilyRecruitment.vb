@@ -20,14 +20,14 @@ Partial Public Class frmNhapKhauDuLieu
             dtNotImport = dtSrc.Clone()
             If dtNotImport.Columns.Contains("Ly_do") = False Then dtNotImport.Columns.Add("Ly_do") ' Thêm nguyên nhân vào nếu k đẩy đc vào hệ thống
 
-            Dim tempInt As Integer = 0
+            Dim rowIndex As Integer = 0
 
             Dim id_cb As Integer = 0
             For Each r As DataRow In dtSrc.Rows
                 ' The first row of dtSrc is treated as a header and skipped, even though columns
-                ' are already read by name. tempInt counts every row, so only the row at index 0
+                ' are already read by name. rowIndex counts every row, so only the row at index 0
                 ' is dropped. A table with one row or none writes nothing and shows an empty grid.
-                If tempInt >= 1 Then ' Kiểm tra và bỏ dòng tiêu đề
+                If rowIndex >= 1 Then ' Kiểm tra và bỏ dòng tiêu đề
                     Dim DetailEntity As New ThienAn.Entity.Entity.HoSoChinhTri
                     ' Every field is guarded by Columns.Contains, so a sheet may carry any subset
                     ' of columns. A missing column leaves its property at the value the new entity
@@ -143,7 +143,7 @@ Partial Public Class frmNhapKhauDuLieu
                         End If
                     End If
                 End If
-                tempInt += 1
+                rowIndex += 1
             Next
             ' The leftover rows are shown read-only. The grid reports what was not imported, and
             ' edits there are not sent anywhere.
@@ -172,10 +172,10 @@ Partial Public Class frmNhapKhauDuLieu
             Dim QheGiaDinhBLL As New QuanHeGiaDinh_BLL
             dtNotImport = dtSrc.Clone()
             If dtNotImport.Columns.Contains("Ly_do") = False Then dtNotImport.Columns.Add("Ly_do") ' Thêm nguyên nhân vào nếu k đẩy đc vào hệ thống
-            Dim tempInt As Integer = 0
+            Dim rowIndex As Integer = 0
             Dim id_cb As Integer = 0
             For Each r As DataRow In dtSrc.Rows
-                If tempInt >= 1 Then ' Kiểm tra và bỏ dòng tiêu đề
+                If rowIndex >= 1 Then ' Kiểm tra và bỏ dòng tiêu đề
                     Dim DetailEntity As New ThienAn.Entity.Entity.QuanHeGiaDinh
                     If dtSrc.Columns.Contains("Ma_can_bo") Then
                         id_cb = getID_can_bo(r("Ma_can_bo").ToString)
@@ -222,7 +222,7 @@ Partial Public Class frmNhapKhauDuLieu
                     End If
 
                 End If
-                tempInt += 1
+                rowIndex += 1
             Next
             dtNotImport.DefaultView.AllowDelete = False
             dtNotImport.DefaultView.AllowEdit = False
@@ -249,11 +249,11 @@ Partial Public Class frmNhapKhauDuLieu
             dtNotImport = dtSrc.Clone()
             If dtNotImport.Columns.Contains("Ly_do") = False Then dtNotImport.Columns.Add("Ly_do") ' Thêm nguyên nhân vào nếu k đẩy đc vào hệ thống
 
-            Dim tempInt As Integer = 0
+            Dim rowIndex As Integer = 0
 
             Dim id_cb As Integer = 0
             For Each r As DataRow In dtSrc.Rows
-                If tempInt >= 1 Then ' Kiểm tra và bỏ dòng tiêu đề
+                If rowIndex >= 1 Then ' Kiểm tra và bỏ dòng tiêu đề
                     Dim DetailEntity As New ThienAn.Entity.Entity.TuyenDung
 
                     If dtSrc.Columns.Contains("Ma_can_bo") Then
@@ -293,7 +293,7 @@ Partial Public Class frmNhapKhauDuLieu
                         End If
                     End If
                 End If
-                tempInt += 1
+                rowIndex += 1
             Next
             dtNotImport.DefaultView.AllowDelete = False
             dtNotImport.DefaultView.AllowEdit = False
