@@ -630,18 +630,18 @@ Partial Public Class frmHoSoNhanSu
                 Next
             End If
 
-            Dim iChuc_vu As DataTable
+            Dim dtChuc_vu As DataTable
             Dim object_cv_BLL As New BoNhiemChucVu_BLL
-            iChuc_vu = object_cv_BLL.Load_BoNhiemChucVu_List(ID_can_bo)
+            dtChuc_vu = object_cv_BLL.Load_BoNhiemChucVu_List(ID_can_bo)
             ' Both position fields start as "" so they print empty when there is no active
             ' appointment.
             mdtHS.Rows(0).Item("Ten_chuc_vu1") = ""
             mdtHS.Rows(0).Item("Phu_cap_chuc_vu1") = ""
-            If iChuc_vu.Rows.Count > 0 Then
-                Dim dv_vs As DataView = iChuc_vu.DefaultView
+            If dtChuc_vu.Rows.Count > 0 Then
+                Dim dv_vs As DataView = dtChuc_vu.DefaultView
                 ' The first appointment in list order with Trang_thai_hieu_luc = 1 is taken as the
                 ' current position. Setting RowFilter on DefaultView also changes the default view
-                ' of iChuc_vu itself.
+                ' of dtChuc_vu itself.
                 dv_vs.RowFilter = "Trang_thai_hieu_luc = 1"
                 If dv_vs.Count > 0 Then
                     mdtHS.Rows(0).Item("Ten_chuc_vu1") = dv_vs(0)("Ten_chuc_vu").ToString
