@@ -86,8 +86,8 @@ Partial Public Class frmHoSoNhanSu
             mdtTTK = objTTK_BLL.Load_ThongTinKhac(ID_can_bo)
             ' The photo column is typed Byte() so the report's image field has a column to bind
             ' even when no photo exists.
-            Dim th_columnExists = mdtHS.Columns.Contains("Anh")
-            If Not th_columnExists Then
+            Dim col_Anh = mdtHS.Columns.Contains("Anh")
+            If Not col_Anh Then
                 mdtHS.Columns.Add("Anh", GetType(System.Byte()))
             End If
 
@@ -103,8 +103,8 @@ Partial Public Class frmHoSoNhanSu
                 ' exception ends in the message box and no report opens.
                 mdtHS.Rows(0).Item("Anh") = Anh
             End If
-            Dim th_columnExists_like = mdtHS.Columns.Contains("Anh")
-            If Not th_columnExists_like Then
+            Dim col_Anh2 = mdtHS.Columns.Contains("Anh")
+            If Not col_Anh2 Then
                 mdtHS.Columns.Add("Anh", GetType(System.Byte()))
             End If
             ' Each field the report template reads is guaranteed to exist here. An existing column
