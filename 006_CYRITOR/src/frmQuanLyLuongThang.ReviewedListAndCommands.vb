@@ -16,8 +16,7 @@ Partial Public Class frmQuanLyLuongThang
 
         'xử lý nhảy data khi bằng không
         Dim k As Integer
-        Dim iCount_luong = dtLuongDaXet.Rows.Count - 1
-        For k = 0 To iCount_luong
+        For k = 0 To dtLuongDaXet.Rows.Count - 1
             ' A zero is replaced by DBNull so the grid shows a blank cell instead of 0. Every
             ' column named here must exist in the returned table, or Item throws and the whole
             ' load fails.
@@ -146,8 +145,7 @@ Partial Public Class frmQuanLyLuongThang
             Dim LuongThang_DAL As New ThienAn.BLL.Business.LuongThang_BLL
 
             ' With zero rows the loop does not run, but the success message is still shown.
-            Dim iCount As Integer = dt.Count - 1
-            For i As Integer = 0 To iCount
+            For i As Integer = 0 To dt.Count - 1
                 Dim objLuongThang As New ThienAn.Entity.Entity.LuongThang
                 ' These two IDs have no empty check, so a null in either throws and stops the save
                 ' at this row.
