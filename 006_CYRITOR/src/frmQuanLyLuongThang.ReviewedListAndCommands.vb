@@ -142,7 +142,7 @@ Partial Public Class frmQuanLyLuongThang
             ' catch shows the error. With nothing bound, the method exits without any message.
             Dim dt As DataView = CType(grdDanhSachChuaXet.DataSource, DataView)
             If dt Is Nothing Then Exit Sub
-            Dim LuongThang_DAL As New ThienAn.BLL.Business.LuongThang_BLL
+            Dim objLuongThang_BLL As New ThienAn.BLL.Business.LuongThang_BLL
 
             ' With zero rows the loop does not run, but the success message is still shown.
             For i As Integer = 0 To dt.Count - 1
@@ -209,10 +209,10 @@ Partial Public Class frmQuanLyLuongThang
                 ' Each staff member keeps one record per month and year. An existing record is
                 ' overwritten, otherwise a new one is inserted. Rows are written one at a time, so
                 ' after a failure the earlier rows stay saved and the later ones are skipped.
-                If LuongThang_DAL.CheckExist_hrLuongThang(objLuongThang.ID_can_bo, objLuongThang.Thang_tinh_luong, objLuongThang.Nam_tinh_luong) = False Then
-                    LuongThang_DAL.Insert_LuongThang(objLuongThang)
+                If objLuongThang_BLL.CheckExist_hrLuongThang(objLuongThang.ID_can_bo, objLuongThang.Thang_tinh_luong, objLuongThang.Nam_tinh_luong) = False Then
+                    objLuongThang_BLL.Insert_LuongThang(objLuongThang)
                 Else
-                    LuongThang_DAL.Update_LuongThang(objLuongThang)
+                    objLuongThang_BLL.Update_LuongThang(objLuongThang)
                 End If
             Next
 
