@@ -229,16 +229,16 @@ Partial Public Class frmQuanLyLuongThang
             Dim frm As New frmReportView
             Dim dvDanhSachChuaXet As DataView = CType(grdDanhSachChuaXet.DataSource, DataView)
 
-            Dim tu_ngay As String
+            Dim tieu_de1 As String
             ' The report title carries the chosen month and year, and the department names come
             ' from the DonViPhongBan control.
-            tu_ngay = "DANH SÁCH LƯƠNG THÁNG " & Me.cmbThang.Text & " - NĂM " & Me.cmbNam.Text
+            tieu_de1 = "DANH SÁCH LƯƠNG THÁNG " & Me.cmbThang.Text & " - NĂM " & Me.cmbNam.Text
 
-            Dim Tube As String
-            Tube = Me.DonViPhongBan.Ten_phong_ban_list
+            Dim ten_phong_ban As String
+            ten_phong_ban = Me.DonViPhongBan.Ten_phong_ban_list
 
             Dim den_ngay As String = ""
-            frm.ShowDialog("rpDanhSachLuongThangMoi", dvDanhSachChuaXet, tu_ngay, Tube, den_ngay, "", False)
+            frm.ShowDialog("rpDanhSachLuongThangMoi", dvDanhSachChuaXet, tieu_de1, ten_phong_ban, den_ngay, "", False)
         Catch ex As Exception
             Thongbao(ex.Message, MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
         End Try
@@ -247,16 +247,16 @@ Partial Public Class frmQuanLyLuongThang
     Private Sub cmdPrintLuongDaXet_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdPrintLuongDaXet.Click
         Try
             Dim frm As New frmReportView
-            Dim dvDanhSachChuaXet As DataView = CType(grdDanhSachLuongDaXet.DataSource, DataView)
+            Dim dvDanhSachDaXet As DataView = CType(grdDanhSachLuongDaXet.DataSource, DataView)
 
-            Dim tu_ngay As String
-            tu_ngay = "DANH SÁCH LƯƠNG THÁNG " & Me.cmbThang.Text & " - NĂM " & Me.cmbNam.Text
+            Dim tieu_de1 As String
+            tieu_de1 = "DANH SÁCH LƯƠNG THÁNG " & Me.cmbThang.Text & " - NĂM " & Me.cmbNam.Text
 
-            Dim Tube As String
-            Tube = Me.DonViPhongBan.Ten_phong_ban_list
+            Dim ten_phong_ban As String
+            ten_phong_ban = Me.DonViPhongBan.Ten_phong_ban_list
 
             Dim den_ngay As String = ""
-            frm.ShowDialog("rpDanhSachLuongThangDaXet", dvDanhSachChuaXet, tu_ngay, Tube, den_ngay, "", False)
+            frm.ShowDialog("rpDanhSachLuongThangDaXet", dvDanhSachDaXet, tieu_de1, ten_phong_ban, den_ngay, "", False)
         Catch ex As Exception
             Thongbao(ex.Message, MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
         End Try
