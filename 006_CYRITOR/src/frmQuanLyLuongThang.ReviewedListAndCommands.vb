@@ -237,8 +237,7 @@ Partial Public Class frmQuanLyLuongThang
             Dim ten_phong_ban As String
             ten_phong_ban = Me.DonViPhongBan.Ten_phong_ban_list
 
-            Dim den_ngay As String = ""
-            frm.ShowDialog("rpDanhSachLuongThangMoi", dvDanhSachChuaXet, tieu_de1, ten_phong_ban, den_ngay, "", False)
+            frm.ShowDialog("rpDanhSachLuongThangMoi", dvDanhSachChuaXet, tieu_de1, ten_phong_ban, "", "", False)
         Catch ex As Exception
             Thongbao(ex.Message, MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
         End Try
@@ -255,8 +254,7 @@ Partial Public Class frmQuanLyLuongThang
             Dim ten_phong_ban As String
             ten_phong_ban = Me.DonViPhongBan.Ten_phong_ban_list
 
-            Dim den_ngay As String = ""
-            frm.ShowDialog("rpDanhSachLuongThangDaXet", dvDanhSachDaXet, tieu_de1, ten_phong_ban, den_ngay, "", False)
+            frm.ShowDialog("rpDanhSachLuongThangDaXet", dvDanhSachDaXet, tieu_de1, ten_phong_ban, "", "", False)
         Catch ex As Exception
             Thongbao(ex.Message, MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
         End Try
