@@ -294,14 +294,14 @@ Partial Public Class frmQuanlyXetLenLuong
                     tbCopy = tbNgachList.Copy
                     tbNgachList.DefaultView.RowFilter = "ID_ngach_luong=" & dt.Rows(i).Item("ID_ngach_luong").ToString
                     If tbNgachList.DefaultView.Count > 0 Then
-                        Dim VuotKhung As Integer = tbNgachList.DefaultView(0).Item("So_nam_nang_bac")
+                        Dim so_nam_nang_bac As Integer = tbNgachList.DefaultView(0).Item("So_nam_nang_bac")
                         ' Below the grade's top step (So_bac_luong) the person still has a normal
                         ' step. Vuot_khung becomes 1 and the next review is So_nam_nang_bac years
                         ' after the due date, e.g. due 01/04/2024 with 3 years gives 01/04/2027.
                         If CInt(dt.Rows(i).Item("Bac_luong")) < tbNgachList.DefaultView(0).Item("So_bac_luong") Then
                             dt.Rows(i).Item("Vuot_khung") = 1
-                            dt.Rows(i).Item("Ngay_xet_luong_moi") = NgayPhaiXetLan_sau.AddYears(VuotKhung)
-                            Dim ngay_Nang_bac_luong As Date = NgayPhaiXetLan_sau.AddYears(VuotKhung)
+                            dt.Rows(i).Item("Ngay_xet_luong_moi") = NgayPhaiXetLan_sau.AddYears(so_nam_nang_bac)
+                            Dim ngay_Nang_bac_luong As Date = NgayPhaiXetLan_sau.AddYears(so_nam_nang_bac)
                             ' An empty or zero existing percent is turned into DBNull so the grid
                             ' shows a blank rather than 0.
                             If dt.Rows(i).Item("Phan_tram_vuot_khung").ToString = "" Or dt.Rows(i).Item("Phan_tram_vuot_khung").ToString = "0" Then
@@ -330,17 +330,17 @@ Partial Public Class frmQuanlyXetLenLuong
                                     ' If the due date plus So_nam_nang_bac years is not before the
                                     ' start picker's value, no percent is set yet and the review
                                     ' date is that later date.
-                                    If Not (NgayPhaiXetLan_sau.Date.AddYears(VuotKhung) < dtpNgay_canh_bao.Value) Then
+                                    If Not (NgayPhaiXetLan_sau.Date.AddYears(so_nam_nang_bac) < dtpNgay_canh_bao.Value) Then
                                         dt.Rows(i).Item("Phan_tram_vuot_khung_moi") = DBNull.Value
-                                        dt.Rows(i).Item("Ngay_xet_luong_moi") = NgayPhaiXetLan_sau.AddYears(VuotKhung).Date
-                                        ngay_huong_luong_tiep_theo = NgayPhaiXetLan_sau.AddYears(VuotKhung).Date
+                                        dt.Rows(i).Item("Ngay_xet_luong_moi") = NgayPhaiXetLan_sau.AddYears(so_nam_nang_bac).Date
+                                        ngay_huong_luong_tiep_theo = NgayPhaiXetLan_sau.AddYears(so_nam_nang_bac).Date
                                     Else
                                         ' Temp is the number of calendar years between the due
                                         ' year and the end year, less the step interval. Example:
                                         ' end 2026, due 2023, interval 3 gives 0, so 5 percent is
                                         ' set with review one year after the due date. A negative
                                         ' Temp leaves both new columns untouched.
-                                        Dim Temp As Integer = dtpDen_ngay_canh_bao.Value.Date.Year - NgayPhaiXetLan_sau.Date.Year - VuotKhung
+                                        Dim Temp As Integer = dtpDen_ngay_canh_bao.Value.Date.Year - NgayPhaiXetLan_sau.Date.Year - so_nam_nang_bac
                                         If Temp >= 0 Then
                                             dt.Rows(i).Item("Phan_tram_vuot_khung_moi") = 5
                                             dt.Rows(i).Item("Ngay_xet_luong_moi") = NgayPhaiXetLan_sau.AddYears(1)
