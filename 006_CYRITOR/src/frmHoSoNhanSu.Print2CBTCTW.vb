@@ -86,8 +86,7 @@ Partial Public Class frmHoSoNhanSu
             mdtTTK = objTTK_BLL.Load_ThongTinKhac(ID_can_bo)
             ' The photo column is typed Byte() so the report's image field has a column to bind
             ' even when no photo exists.
-            Dim col_Anh = mdtHS.Columns.Contains("Anh")
-            If Not col_Anh Then
+            If Not mdtHS.Columns.Contains("Anh") Then
                 mdtHS.Columns.Add("Anh", GetType(System.Byte()))
             End If
 
@@ -103,260 +102,201 @@ Partial Public Class frmHoSoNhanSu
                 ' exception ends in the message box and no report opens.
                 mdtHS.Rows(0).Item("Anh") = Anh
             End If
-            Dim col_Anh2 = mdtHS.Columns.Contains("Anh")
-            If Not col_Anh2 Then
+            If Not mdtHS.Columns.Contains("Anh") Then
                 mdtHS.Columns.Add("Anh", GetType(System.Byte()))
             End If
             ' Each field the report template reads is guaranteed to exist here. An existing column
             ' keeps its type and value; an added one holds DBNull until it is set below.
-            Dim col_Ten_goi_khac = mdtHS.Columns.Contains("Ten_goi_khac")
-            If Not col_Ten_goi_khac Then
+            If Not mdtHS.Columns.Contains("Ten_goi_khac") Then
                 mdtHS.Columns.Add("Ten_goi_khac", GetType(System.String))
             End If
-            Dim col_cap_uy_hien_tai = mdtHS.Columns.Contains("cap_uy_hien_tai")
-            If Not col_cap_uy_hien_tai Then
+            If Not mdtHS.Columns.Contains("cap_uy_hien_tai") Then
                 mdtHS.Columns.Add("cap_uy_hien_tai", GetType(System.String))
             End If
-            Dim col_cap_uy_kiem = mdtHS.Columns.Contains("cap_uy_kiem")
-            If Not col_cap_uy_kiem Then
+            If Not mdtHS.Columns.Contains("cap_uy_kiem") Then
                 mdtHS.Columns.Add("cap_uy_kiem", GetType(System.String))
             End If
-            Dim col_Ten_chuc_vu1 = mdtHS.Columns.Contains("Ten_chuc_vu1")
-            If Not col_Ten_chuc_vu1 Then
+            If Not mdtHS.Columns.Contains("Ten_chuc_vu1") Then
                 mdtHS.Columns.Add("Ten_chuc_vu1", GetType(System.String))
             End If
-            Dim col_Phu_cap_chuc_vu1 = mdtHS.Columns.Contains("Phu_cap_chuc_vu1")
-            If Not col_Phu_cap_chuc_vu1 Then
+            If Not mdtHS.Columns.Contains("Phu_cap_chuc_vu1") Then
                 mdtHS.Columns.Add("Phu_cap_chuc_vu1", GetType(System.String))
             End If
-            Dim col_Ngay_sinh = mdtHS.Columns.Contains("Ngay_sinh ")
-            If Not col_Ngay_sinh Then
+            If Not mdtHS.Columns.Contains("Ngay_sinh ") Then
                 mdtHS.Columns.Add("Ngay_sinh ", GetType(System.DateTime))
             End If
-            Dim col_Dia_chi_noi_sinh = mdtHS.Columns.Contains("Dia_chi_noi_sinh")
-            If Not col_Dia_chi_noi_sinh Then
+            If Not mdtHS.Columns.Contains("Dia_chi_noi_sinh") Then
                 mdtHS.Columns.Add("Dia_chi_noi_sinh", GetType(System.String))
             End If
-            Dim col_Dia_chi_que_quan = mdtHS.Columns.Contains("Dia_chi_que_quan")
-            If Not col_Dia_chi_que_quan Then
+            If Not mdtHS.Columns.Contains("Dia_chi_que_quan") Then
                 mdtHS.Columns.Add("Dia_chi_que_quan", GetType(System.String))
             End If
-            Dim col_Ten_huyen_que_quan = mdtHS.Columns.Contains("Ten_huyen_que_quan")
-            If Not col_Ten_huyen_que_quan Then
+            If Not mdtHS.Columns.Contains("Ten_huyen_que_quan") Then
                 mdtHS.Columns.Add("Ten_huyen_que_quan", GetType(System.String))
             End If
-            Dim col_Ten_tinh_que_quan = mdtHS.Columns.Contains("Ten_tinh_que_quan")
-            If Not col_Ten_tinh_que_quan Then
+            If Not mdtHS.Columns.Contains("Ten_tinh_que_quan") Then
                 mdtHS.Columns.Add("Ten_tinh_que_quan", GetType(System.String))
             End If
-            Dim col_Dia_chi_noi_o = mdtHS.Columns.Contains("Dia_chi_noi_o")
-            If Not col_Dia_chi_noi_o Then
+            If Not mdtHS.Columns.Contains("Dia_chi_noi_o") Then
                 mdtHS.Columns.Add("Dia_chi_noi_o", GetType(System.String))
             End If
-            Dim col_Dien_thoai_di_dong = mdtHS.Columns.Contains("Dien_thoai_di_dong")
-            If Not col_Dien_thoai_di_dong Then
+            If Not mdtHS.Columns.Contains("Dien_thoai_di_dong") Then
                 mdtHS.Columns.Add("Dien_thoai_di_dong", GetType(System.String))
             End If
-            Dim col_Dia_chi_thuong_tru = mdtHS.Columns.Contains("Dia_chi_thuong_tru ")
-            If Not col_Dia_chi_thuong_tru Then
+            If Not mdtHS.Columns.Contains("Dia_chi_thuong_tru ") Then
                 mdtHS.Columns.Add("Dia_chi_thuong_tru ", GetType(System.String))
             End If
-            Dim col_Ten_dan_toc = mdtHS.Columns.Contains("Ten_dan_toc")
-            If Not col_Ten_dan_toc Then
+            If Not mdtHS.Columns.Contains("Ten_dan_toc") Then
                 mdtHS.Columns.Add("Ten_dan_toc", GetType(System.String))
             End If
-            Dim col_Ton_giao = mdtHS.Columns.Contains("Ton_giao")
-            If Not col_Ton_giao Then
+            If Not mdtHS.Columns.Contains("Ton_giao") Then
                 mdtHS.Columns.Add("Ton_giao", GetType(System.String))
             End If
-            Dim col_Thanh_phan_gia_dinh = mdtHS.Columns.Contains("Thanh_phan_gia_dinh")
-            If Not col_Thanh_phan_gia_dinh Then
+            If Not mdtHS.Columns.Contains("Thanh_phan_gia_dinh") Then
                 mdtHS.Columns.Add("Thanh_phan_gia_dinh", GetType(System.String))
             End If
-            Dim col_Nghe_nghiep_tuyen_dung = mdtHS.Columns.Contains("Nghe_nghiep_tuyen_dung")
-            If Not col_Nghe_nghiep_tuyen_dung Then
+            If Not mdtHS.Columns.Contains("Nghe_nghiep_tuyen_dung") Then
                 mdtHS.Columns.Add("Nghe_nghiep_tuyen_dung", GetType(System.String))
             End If
-            Dim col_Ngay_tuyen_dung = mdtHS.Columns.Contains("Ngay_tuyen_dung")
-            If Not col_Ngay_tuyen_dung Then
+            If Not mdtHS.Columns.Contains("Ngay_tuyen_dung") Then
                 mdtHS.Columns.Add("Ngay_tuyen_dung", GetType(System.String))
             End If
-            Dim col_Don_vi_tuyen_dung = mdtHS.Columns.Contains("Don_vi_tuyen_dung")
-            If Not col_Don_vi_tuyen_dung Then
+            If Not mdtHS.Columns.Contains("Don_vi_tuyen_dung") Then
                 mdtHS.Columns.Add("Don_vi_tuyen_dung", GetType(System.String))
             End If
-            Dim col_Ngay_bat_dau_lam_viec = mdtHS.Columns.Contains("Ngay_bat_dau_lam_viec")
-            If Not col_Ngay_bat_dau_lam_viec Then
+            If Not mdtHS.Columns.Contains("Ngay_bat_dau_lam_viec") Then
                 mdtHS.Columns.Add("Ngay_bat_dau_lam_viec", GetType(System.DateTime))
             End If
-            Dim col_Ngay_tham_gia_CM = mdtHS.Columns.Contains("Ngay_tham_gia_CM")
-            If Not col_Ngay_tham_gia_CM Then
+            If Not mdtHS.Columns.Contains("Ngay_tham_gia_CM") Then
                 mdtHS.Columns.Add("Ngay_tham_gia_CM", GetType(System.DateTime))
             End If
-            Dim col_Ngay_vao_dang = mdtHS.Columns.Contains("Ngay_vao_dang")
-            If Not col_Ngay_vao_dang Then
+            If Not mdtHS.Columns.Contains("Ngay_vao_dang") Then
                 mdtHS.Columns.Add("Ngay_vao_dang", GetType(System.DateTime))
             End If
-            Dim col_Ngay_vao_dang_chinh_thuc = mdtHS.Columns.Contains("Ngay_vao_dang_chinh_thuc")
-            If Not col_Ngay_vao_dang_chinh_thuc Then
+            If Not mdtHS.Columns.Contains("Ngay_vao_dang_chinh_thuc") Then
                 mdtHS.Columns.Add("Ngay_vao_dang_chinh_thuc", GetType(System.DateTime))
             End If
-            Dim col_Tham_gia_to_chuc_chinh_tri_xa_hoi = mdtHS.Columns.Contains("Tham_gia_to_chuc_chinh_tri_xa_hoi")
-            If Not col_Tham_gia_to_chuc_chinh_tri_xa_hoi Then
+            If Not mdtHS.Columns.Contains("Tham_gia_to_chuc_chinh_tri_xa_hoi") Then
                 mdtHS.Columns.Add("Tham_gia_to_chuc_chinh_tri_xa_hoi", GetType(System.String))
             End If
-            Dim col_Ngay_nhap_ngu = mdtHS.Columns.Contains("Ngay_nhap_ngu")
-            If Not col_Ngay_nhap_ngu Then
+            If Not mdtHS.Columns.Contains("Ngay_nhap_ngu") Then
                 mdtHS.Columns.Add("Ngay_nhap_ngu", GetType(System.DateTime))
             End If
-            Dim col_Ngay_xuat_ngu = mdtHS.Columns.Contains("Ngay_xuat_ngu")
-            If Not col_Ngay_xuat_ngu Then
+            If Not mdtHS.Columns.Contains("Ngay_xuat_ngu") Then
                 mdtHS.Columns.Add("Ngay_xuat_ngu", GetType(System.String))
             End If
-            Dim col_Cap_bac = mdtHS.Columns.Contains("Cap_bac")
-            If Not col_Cap_bac Then
+            If Not mdtHS.Columns.Contains("Cap_bac") Then
                 mdtHS.Columns.Add("Cap_bac", GetType(System.String))
             End If
-            Dim col_Trinh_do_giao_duc_pho_thong = mdtHS.Columns.Contains("Trinh_do_giao_duc_pho_thong")
-            If Not col_Trinh_do_giao_duc_pho_thong Then
+            If Not mdtHS.Columns.Contains("Trinh_do_giao_duc_pho_thong") Then
                 mdtHS.Columns.Add("Trinh_do_giao_duc_pho_thong", GetType(System.String))
             End If
-            Dim col_Ten_trinh_do_dao_tao = mdtHS.Columns.Contains("Ten_trinh_do_dao_tao")
-            If Not col_Ten_trinh_do_dao_tao Then
+            If Not mdtHS.Columns.Contains("Ten_trinh_do_dao_tao") Then
                 mdtHS.Columns.Add("Ten_trinh_do_dao_tao", GetType(System.String))
             End If
-            Dim col_Ten_loai_van_bang_ll_chinh_tri = mdtHS.Columns.Contains("Ten_loai_van_bang_ll_chinh_tri")
-            If Not col_Ten_loai_van_bang_ll_chinh_tri Then
+            If Not mdtHS.Columns.Contains("Ten_loai_van_bang_ll_chinh_tri") Then
                 mdtHS.Columns.Add("Ten_loai_van_bang_ll_chinh_tri", GetType(System.String))
             End If
-            Dim col_Ngoai_ngu = mdtHS.Columns.Contains("Ngoai_ngu")
-            If Not col_Ngoai_ngu Then
+            If Not mdtHS.Columns.Contains("Ngoai_ngu") Then
                 mdtHS.Columns.Add("Ngoai_ngu", GetType(System.String))
             End If
-            Dim col_Cong_viec_duoc_giao = mdtHS.Columns.Contains("Cong_viec_duoc_giao")
-            If Not col_Cong_viec_duoc_giao Then
+            If Not mdtHS.Columns.Contains("Cong_viec_duoc_giao") Then
                 mdtHS.Columns.Add("Cong_viec_duoc_giao", GetType(System.String))
             End If
-            Dim col_Ten_ngach_luong = mdtHS.Columns.Contains("Ten_ngach_luong")
-            If Not col_Ten_ngach_luong Then
+            If Not mdtHS.Columns.Contains("Ten_ngach_luong") Then
                 mdtHS.Columns.Add("Ten_ngach_luong", GetType(System.String))
             End If
-            Dim col_Ma_ngach_luong = mdtHS.Columns.Contains("Ma_ngach_luong")
-            If Not col_Ma_ngach_luong Then
+            If Not mdtHS.Columns.Contains("Ma_ngach_luong") Then
                 mdtHS.Columns.Add("Ma_ngach_luong", GetType(System.String))
             End If
-            Dim col_He_so_luong = mdtHS.Columns.Contains("He_so_luong")
-            If Not col_He_so_luong Then
+            If Not mdtHS.Columns.Contains("He_so_luong") Then
                 mdtHS.Columns.Add("He_so_luong", GetType(System.String))
             End If
-            Dim col_Ngay_huong_luong = mdtHS.Columns.Contains("Ngay_huong_luong")
-            If Not col_Ngay_huong_luong Then
+            If Not mdtHS.Columns.Contains("Ngay_huong_luong") Then
                 mdtHS.Columns.Add("Ngay_huong_luong", GetType(System.String))
             End If
-            Dim col_Danh_hieu_phong_tang = mdtHS.Columns.Contains("Danh_hieu_phong_tang")
-            If Not col_Danh_hieu_phong_tang Then
+            If Not mdtHS.Columns.Contains("Danh_hieu_phong_tang") Then
                 mdtHS.Columns.Add("Danh_hieu_phong_tang", GetType(System.String))
             End If
-            Dim col_So_truong_cong_tac = mdtHS.Columns.Contains("So_truong_cong_tac")
-            If Not col_So_truong_cong_tac Then
+            If Not mdtHS.Columns.Contains("So_truong_cong_tac") Then
                 mdtHS.Columns.Add("So_truong_cong_tac", GetType(System.String))
             End If
-            Dim col_cong_viec_da_lam_lau_nhat = mdtHS.Columns.Contains("cong_viec_da_lam_lau_nhat")
-            If Not col_cong_viec_da_lam_lau_nhat Then
+            If Not mdtHS.Columns.Contains("cong_viec_da_lam_lau_nhat") Then
                 mdtHS.Columns.Add("cong_viec_da_lam_lau_nhat", GetType(System.String))
             End If
-            Dim col_khen_thuong = mdtHS.Columns.Contains("khen_thuong")
-            If Not col_khen_thuong Then
+            If Not mdtHS.Columns.Contains("khen_thuong") Then
                 mdtHS.Columns.Add("khen_thuong", GetType(System.String))
             End If
 
-            Dim col_Tinh_trang_suc_khoe = mdtHS.Columns.Contains("Tinh_trang_suc_khoe")
-            If Not col_Tinh_trang_suc_khoe Then
+            If Not mdtHS.Columns.Contains("Tinh_trang_suc_khoe") Then
                 mdtHS.Columns.Add("Tinh_trang_suc_khoe", GetType(System.String))
             End If
 
-            Dim col_Chieu_cao = mdtHS.Columns.Contains("Chieu_cao")
-            If Not col_Chieu_cao Then
+            If Not mdtHS.Columns.Contains("Chieu_cao") Then
                 mdtHS.Columns.Add("Chieu_cao", GetType(System.String))
             End If
 
-            Dim col_Can_nang = mdtHS.Columns.Contains("Can_nang")
-            If Not col_Can_nang Then
+            If Not mdtHS.Columns.Contains("Can_nang") Then
                 mdtHS.Columns.Add("Can_nang", GetType(System.String))
             End If
 
-            Dim col_Nhom_mau = mdtHS.Columns.Contains("Nhom_mau")
-            If Not col_Nhom_mau Then
+            If Not mdtHS.Columns.Contains("Nhom_mau") Then
                 mdtHS.Columns.Add("Nhom_mau", GetType(System.String))
             End If
 
-            Dim col_so_CMND = mdtHS.Columns.Contains("So_CMND")
-            If Not col_so_CMND Then
+            If Not mdtHS.Columns.Contains("So_CMND") Then
                 mdtHS.Columns.Add("So_CMND", GetType(System.String))
             End If
 
-            Dim col_Muc_do_thuong_tat = mdtHS.Columns.Contains("Muc_do_thuong_tat")
-            If Not col_Muc_do_thuong_tat Then
+            If Not mdtHS.Columns.Contains("Muc_do_thuong_tat") Then
                 mdtHS.Columns.Add("Muc_do_thuong_tat", GetType(System.String))
             End If
 
-            Dim col_Thanh_phan_gia_dinh2 = mdtHS.Columns.Contains("Thanh_phan_gia_dinh")
-            If Not col_Thanh_phan_gia_dinh2 Then
+            If Not mdtHS.Columns.Contains("Thanh_phan_gia_dinh") Then
                 mdtHS.Columns.Add("Thanh_phan_gia_dinh", GetType(System.String))
             End If
 
-            Dim col_Ten_gia_dinh_liet_si = mdtHS.Columns.Contains("Ten_gia_dinh_liet_si")
-            If Not col_Ten_gia_dinh_liet_si Then
+            If Not mdtHS.Columns.Contains("Ten_gia_dinh_liet_si") Then
                 mdtHS.Columns.Add("Ten_gia_dinh_liet_si", GetType(System.String))
             End If
 
-            Dim col_cap_uy_hien_tai2 = mdtHS.Columns.Contains("cap_uy_hien_tai")
-            If Not col_cap_uy_hien_tai2 Then
+            If Not mdtHS.Columns.Contains("cap_uy_hien_tai") Then
                 mdtHS.Columns.Add("cap_uy_hien_tai", GetType(System.String))
             End If
 
-            Dim col_cap_uy_kiem2 = mdtHS.Columns.Contains("cap_uy_kiem")
-            If Not col_cap_uy_kiem2 Then
+            If Not mdtHS.Columns.Contains("cap_uy_kiem") Then
                 mdtHS.Columns.Add("cap_uy_kiem", GetType(System.String))
             End If
 
-            Dim col_cong_viec_da_lam_lau_nhat2 = mdtHS.Columns.Contains("cong_viec_da_lam_lau_nhat")
-            If Not col_cong_viec_da_lam_lau_nhat2 Then
+            If Not mdtHS.Columns.Contains("cong_viec_da_lam_lau_nhat") Then
                 mdtHS.Columns.Add("cong_viec_da_lam_lau_nhat", GetType(System.String))
             End If
 
-            Dim col_Cac_nguon_thu_khac = mdtHS.Columns.Contains("Cac_nguon_thu_khac")
-            If Not col_Cac_nguon_thu_khac Then
+            If Not mdtHS.Columns.Contains("Cac_nguon_thu_khac") Then
                 mdtHS.Columns.Add("Cac_nguon_thu_khac", GetType(System.String))
             End If
 
-            Dim col_Nha_duoc_cap = mdtHS.Columns.Contains("Nha_duoc_cap")
-            If Not col_Nha_duoc_cap Then
+            If Not mdtHS.Columns.Contains("Nha_duoc_cap") Then
                 mdtHS.Columns.Add("Nha_duoc_cap", GetType(System.String))
             End If
 
-            Dim col_Dien_tich_dat_duoc_cap = mdtHS.Columns.Contains("Dien_tich_dat_duoc_cap")
-            If Not col_Dien_tich_dat_duoc_cap Then
+            If Not mdtHS.Columns.Contains("Dien_tich_dat_duoc_cap") Then
                 mdtHS.Columns.Add("Dien_tich_dat_duoc_cap", GetType(System.String))
             End If
 
-            Dim col_nha_mua = mdtHS.Columns.Contains("Nha_mua")
-            If Not col_nha_mua Then
+            If Not mdtHS.Columns.Contains("Nha_mua") Then
                 mdtHS.Columns.Add("Nha_mua", GetType(System.String))
             End If
 
-            Dim col_Dien_tich_nha_mua = mdtHS.Columns.Contains("Dien_tich_nha_mua")
-            If Not col_Dien_tich_nha_mua Then
+            If Not mdtHS.Columns.Contains("Dien_tich_nha_mua") Then
                 mdtHS.Columns.Add("Dien_tich_nha_mua", GetType(System.String))
             End If
 
-            Dim col_Dat_san_xuat_kinh_doanh = mdtHS.Columns.Contains("Dat_san_xuat_kinh_doanh")
-            If Not col_Dat_san_xuat_kinh_doanh Then
+            If Not mdtHS.Columns.Contains("Dat_san_xuat_kinh_doanh") Then
                 mdtHS.Columns.Add("Dat_san_xuat_kinh_doanh", GetType(System.String))
             End If
 
-            Dim col_luong_gia_dinh = mdtHS.Columns.Contains("Luong_gia_dinh")
-            If Not col_luong_gia_dinh Then
+            If Not mdtHS.Columns.Contains("Luong_gia_dinh") Then
                 mdtHS.Columns.Add("Luong_gia_dinh", GetType(System.String))
             End If
 
