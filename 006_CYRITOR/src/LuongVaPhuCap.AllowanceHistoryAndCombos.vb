@@ -56,8 +56,7 @@ Partial Public Class LuongVaPhuCap
             End If
             ' Reload from the store after saving so the grid shows the saved values rather than
             ' what was typed.
-            Dim Dt As DataTable = pobjPhuCapQuaTrinh_bll.Load_PhuCapQuaTrinh(mID_can_bo)
-            grdViewPhuCapQuaTrinh.DataSource = Dt.DefaultView
+            grdViewPhuCapQuaTrinh.DataSource = pobjPhuCapQuaTrinh_bll.Load_PhuCapQuaTrinh(mID_can_bo).DefaultView
         Catch ex As Exception
             ' Errors are only shown, never rethrown, so a failed save leaves the form as it was.
             Thongbao(ex.Message, MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)

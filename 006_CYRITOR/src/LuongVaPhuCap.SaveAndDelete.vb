@@ -394,8 +394,7 @@ Partial Public Class LuongVaPhuCap
             End If
 
             'lam moi giao dien
-            Dim tblLuongQuaTrinh As DataTable = objLuongQuaTrinh_BLL.Load_LuongQuaTrinh(mID_can_bo)
-            grdViewLuongQuaTrinh.DataSource = tblLuongQuaTrinh.DefaultView
+            grdViewLuongQuaTrinh.DataSource = objLuongQuaTrinh_BLL.Load_LuongQuaTrinh(mID_can_bo).DefaultView
         Catch ex As Exception
             Thongbao(ex.Message, MsgBoxStyle.Information + MsgBoxStyle.OkOnly, "Thông báo", ContentAlignment.MiddleCenter)
         End Try
