@@ -242,16 +242,14 @@ Partial Public Class LuongVaPhuCap
             grdViewPhuCap.DataSource = dtPhuCap.DefaultView
             '------------------------------------------------------------------------------
             Dim objLuongQuaTrinh As New LuongQuaTrinh_BLL
-            Dim dtLuongQuaTrinh As DataTable = objLuongQuaTrinh.Load_LuongQuaTrinh(ID_can_bo)
-            Dim dvLuongQuaTrinh As DataView = dtLuongQuaTrinh.DefaultView
+            Dim dvLuongQuaTrinh As DataView = objLuongQuaTrinh.Load_LuongQuaTrinh(ID_can_bo).DefaultView
             ' The history is shown oldest first by start date.
             dvLuongQuaTrinh.Sort = "Tu_ngay_luong_qua_trinh"
             Dim LuongQuaTrinh As New Entity.LuongQuaTrinh
             grdViewLuongQuaTrinh.DataSource = dvLuongQuaTrinh
             '------------------------------------------------------------------------------
             Dim objPhuCapQuaTrinh As New PhuCapQuaTrinh_BLL
-            Dim dtPhuCapQuaTrinh As DataTable = objPhuCapQuaTrinh.Load_PhuCapQuaTrinh(ID_can_bo)
-            Dim dvPhuCapQuaTrinh As DataView = dtPhuCapQuaTrinh.DefaultView
+            Dim dvPhuCapQuaTrinh As DataView = objPhuCapQuaTrinh.Load_PhuCapQuaTrinh(ID_can_bo).DefaultView
             dvPhuCapQuaTrinh.Sort = "Tu_ngay_phu_cap_qua_trinh"
 
             Dim PhuCapQuaTrinh As New Entity.PhuCapQuaTrinh
