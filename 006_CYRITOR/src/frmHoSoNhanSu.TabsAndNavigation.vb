@@ -16,8 +16,7 @@ Partial Public Class frmHoSoNhanSu
     ''' same employee.
     ''' </summary>
     Private Sub TabNhanSu_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles TabNhanSu.Click
-        Dim T As TabControl = CType(sender, TabControl)
-        Select Case T.SelectedTab.Name.ToString
+        Select Case CType(sender, TabControl).SelectedTab.Name.ToString
             Case "Tab1HoSoNhanSu"
                 ' Each section control keeps in its Tag the employee it last loaded, as "1-"
                 ' followed by the ID, e.g. "1-57". A section reloads only when that differs from
@@ -100,8 +99,7 @@ Partial Public Class frmHoSoNhanSu
     ''' </summary>
     Private Sub Tab1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles TabCongTac.Click, TabChucVu.Click, TabDaoTaoBoiDuong.Click, TabKhoaHoc.Click, TabKhenThuongKL.Click, TabLuongBH.Click, TabThongTin.Click, TabTuyenDungHopDong.Click
         Try
-            Dim T As TabControl = CType(sender, TabControl)
-            Select Case T.SelectedTab.Name.ToString
+            Select Case CType(sender, TabControl).SelectedTab.Name.ToString
                 Case "Tab2ThongTinChinh"
                     If HoSoChinh.Tag <> "1" + "-" + mID_can_bo.ToString Then
                         HoSoChinh.Load_ThongTinChinh(mID_can_bo)
@@ -376,8 +374,7 @@ Partial Public Class frmHoSoNhanSu
     Private Function Add_row_trang(ByVal dt As DataTable) As DataTable
         Try
             If dt.Rows.Count <= 0 Then
-                Dim dr As DataRow = dt.NewRow
-                dt.Rows.Add(dr)
+                dt.Rows.Add(dt.NewRow)
             End If
             Return dt
         Catch ex As Exception
