@@ -15,8 +15,7 @@ Partial Public Class frmNhapKhauDuLieu
             If dlgOpenFile.ShowDialog() <> Windows.Forms.DialogResult.OK Then Exit Sub
             xlsFileName = dlgOpenFile.FileName
             Loader = False
-            Dim dtSheet As DataTable = New GarviLin.UniLibrary.ExportToExcel().GetSheetNameTable(xlsFileName)
-            FillCombo(cmbChonSheet, dtSheet.DefaultView, "SheetName", "SheetName1")
+            FillCombo(cmbChonSheet, New GarviLin.UniLibrary.ExportToExcel().GetSheetNameTable(xlsFileName).DefaultView, "SheetName", "SheetName1")
             Loader = True
             If cmbChonSheet.Items.Count > 0 Then cmbChonSheet.SelectedIndex = 0
         Catch ex As Exception

@@ -60,8 +60,7 @@ Partial Public Class frmNhapKhauDuLieu
                             Value = "Nữ"
                         End If
                     End If
-                    Dim row_filter As String = "1=1 and " & strName_ID & " = '" & Value.Trim.Replace("'", "''") & "'"
-                    dtb.DefaultView.RowFilter = row_filter
+                    dtb.DefaultView.RowFilter = "1=1 and " & strName_ID & " = '" & Value.Trim.Replace("'", "''") & "'"
                     If dtb.DefaultView.Count = 0 Then dtb.DefaultView.RowFilter = "1=1 and " & strName_ID & " like '%" & Value.Trim.Replace("'", "''") & "%'"
                     If dtb.DefaultView.Count > 0 Then lngId = dtb.DefaultView(0)(0)
                 End If
@@ -75,8 +74,7 @@ Partial Public Class frmNhapKhauDuLieu
                     End If
                 Next
                 If strMaID <> "" Then
-                    Dim row_filter As String = "1=1 and " & strMaID & " = '" & Value.Replace("'", "''") & "'"
-                    dtb.DefaultView.RowFilter = row_filter
+                    dtb.DefaultView.RowFilter = "1=1 and " & strMaID & " = '" & Value.Replace("'", "''") & "'"
                     If dtb.DefaultView.Count > 0 Then lngId = dtb.DefaultView(0)(0)
                 End If
             End If
