@@ -288,8 +288,7 @@ Partial Public Class frmQuanlyNghiHuu
 
                 ' The reviewed list is reloaded from the database for the same departments. Its
                 ' filter uses the _nghi_huu column names.
-                Dim dtXetNghiHuu_DaXet As DataTable = ObjCommon.Load_XetNghiHuu_DanhSachDaXet_List(DonViToChuc.ID_phong_ban_list)
-                Dim dv2 As DataView = dtXetNghiHuu_DaXet.DefaultView
+                Dim dv2 As DataView = ObjCommon.Load_XetNghiHuu_DanhSachDaXet_List(DonViToChuc.ID_phong_ban_list).DefaultView
 
                 If Not dv2 Is Nothing Then
                     Dim FilterStr As String = "1 = 1"
