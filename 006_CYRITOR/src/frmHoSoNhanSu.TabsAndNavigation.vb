@@ -383,7 +383,7 @@ Partial Public Class frmHoSoNhanSu
     End Function
 
     Private Sub cmdPrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdPrint.Click
-        Dim ts As New ThamSoHeThong_BLL(4)
+        Dim ts As New ThamSoHeThong_BLL(gID_ph)
         ' Only a setting of exactly 1 prints through Print_2C_BNV. Any other value prints through
         ' Print_2C_BTCTW with the template name set on the next line.
         Dim in_2c_BNV As Integer = ts.Doc_tham_so("In_mau_ho_so_2c_Bo_noi_vu")
