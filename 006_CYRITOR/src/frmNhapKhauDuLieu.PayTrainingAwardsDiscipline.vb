@@ -22,7 +22,7 @@ Partial Public Class frmNhapKhauDuLieu
             dtNotImport = dtSrc.Clone
             If Not dtNotImport.Columns.Contains("Ly_do") Then dtNotImport.Columns.Add("Ly_do")
             Dim n As Integer = 0
-            Dim id_can_bo_cu As Integer = 0
+            Dim ID_can_bo As Integer = 0
 
             For Each dr As DataRow In dtSrc.Rows
                 ' n counts every row read, including the first. Only rows from index 1 on are
@@ -31,13 +31,13 @@ Partial Public Class frmNhapKhauDuLieu
                     objlqtt = New LuongQuaTrinh()
 
                     If dtSrc.Columns.Contains("Ma_can_bo") Then
-                        id_can_bo_cu = getID_can_bo(dr("Ma_can_bo").ToString)
-                        objlqtt.ID_can_bo = id_can_bo_cu
+                        ID_can_bo = getID_can_bo(dr("Ma_can_bo").ToString)
+                        objlqtt.ID_can_bo = ID_can_bo
                     End If
                     ' A staff code that does not resolve gives 0, and the row goes to the rejection
                     ' list in both modes. Without a Ma_can_bo column the id stays 0 for every row, so nothing
                     ' is imported.
-                    If id_can_bo_cu > 0 Then
+                    If ID_can_bo > 0 Then
 
                         ' IIf evaluates both branches and returns Object. An empty cell becomes 0.
                         ' Other text is converted when assigned, and text that does not convert
@@ -136,14 +136,14 @@ Partial Public Class frmNhapKhauDuLieu
             If Not dtNotImport.Columns.Contains("Ly_do") Then dtNotImport.Columns.Add("Ly_do")
 
             Dim n As Integer = 0
-            Dim id_can_bo_cu As Integer = 0
+            Dim ID_can_bo As Integer = 0
             For Each dr As DataRow In dtSrc.Rows
                 If n >= 1 Then
 
                     objNN = New DaoTaoChuyenMon()
                     If dtSrc.Columns.Contains("Ma_can_bo") Then
-                        id_can_bo_cu = getID_can_bo(dr("Ma_can_bo").ToString)
-                        objNN.ID_can_bo = id_can_bo_cu
+                        ID_can_bo = getID_can_bo(dr("Ma_can_bo").ToString)
+                        objNN.ID_can_bo = ID_can_bo
                     End If
                     ' Month and year values are kept as text, as written in the sheet.
                     If dtSrc.Columns.Contains("Tu_thang_nam_dao_tao") Then objNN.Tu_thang_nam_dao_tao = dr("Tu_thang_nam_dao_tao").ToString
@@ -211,14 +211,14 @@ Partial Public Class frmNhapKhauDuLieu
             If Not dtNotImport.Columns.Contains("Ly_do") Then dtNotImport.Columns.Add("Ly_do")
 
             Dim n As Integer = 0
-            Dim id_can_bo_cu As Integer = 0
+            Dim ID_can_bo As Integer = 0
             For Each dr As DataRow In dtSrc.Rows
                 If n >= 1 Then
 
                     objNN = New DaoTaoBoiDuong()
                     If dtSrc.Columns.Contains("Ma_can_bo") Then
-                        id_can_bo_cu = getID_can_bo(dr("Ma_can_bo").ToString)
-                        objNN.ID_can_bo = id_can_bo_cu
+                        ID_can_bo = getID_can_bo(dr("Ma_can_bo").ToString)
+                        objNN.ID_can_bo = ID_can_bo
                     End If
                     If dtSrc.Columns.Contains("Tu_thang_nam_boi_duong") Then objNN.Tu_thang_nam_boi_duong = dr("Tu_thang_nam_boi_duong").ToString
                     If dtSrc.Columns.Contains("Den_thang_nam_boi_duong") Then objNN.Den_thang_nam_boi_duong = dr("Den_thang_nam_boi_duong").ToString
@@ -282,14 +282,14 @@ Partial Public Class frmNhapKhauDuLieu
             If Not dtNotImport.Columns.Contains("Ly_do") Then dtNotImport.Columns.Add("Ly_do")
 
             Dim n As Integer = 0
-            Dim id_can_bo_cu As Integer = 0
+            Dim ID_can_bo As Integer = 0
             For Each dr As DataRow In dtSrc.Rows
                 If n >= 1 Then
 
                     objQT = New KhenThuong()
                     If dtSrc.Columns.Contains("Ma_can_bo") Then
-                        id_can_bo_cu = getID_can_bo(dr("Ma_can_bo").ToString)
-                        objQT.ID_can_bo = id_can_bo_cu
+                        ID_can_bo = getID_can_bo(dr("Ma_can_bo").ToString)
+                        objQT.ID_can_bo = ID_can_bo
                     End If
                     ' The column is read with no Contains check, so a sheet without it throws here
                     ' and the Catch ends the import. A blank number is stored as a single space,
@@ -385,14 +385,14 @@ Partial Public Class frmNhapKhauDuLieu
             If Not dtNotImport.Columns.Contains("Ly_do") Then dtNotImport.Columns.Add("Ly_do")
 
             Dim n As Integer = 0
-            Dim id_can_bo_cu As Integer = 0
+            Dim ID_can_bo As Integer = 0
             For Each dr As DataRow In dtSrc.Rows
                 If n >= 1 Then
 
                     objQT = New KyLuat()
                     If dtSrc.Columns.Contains("Ma_can_bo") Then
-                        id_can_bo_cu = getID_can_bo(dr("Ma_can_bo").ToString)
-                        objQT.ID_can_bo = id_can_bo_cu
+                        ID_can_bo = getID_can_bo(dr("Ma_can_bo").ToString)
+                        objQT.ID_can_bo = ID_can_bo
                     End If
                     If dtSrc.Columns.Contains("So_QD_ky_luat") Then objQT.So_QD_ky_luat = dr("So_QD_ky_luat").ToString.Trim
                     If dtSrc.Columns.Contains("Ngay_QD_ky_luat") Then
