@@ -120,8 +120,8 @@ Public Class frmHuyKetQuaDiem
             If frmSearch.Tag = 1 Then
                 ' Setting the text raises TextChanged, which looks up the student and loads the
                 ' grades.
-                txtMa_sv.Text = CType(frmSearch.objSinhVien, GarviLin.Entity.Entity.DanhSachSinhVien).Ma_sv
-                Dim ID_sv As Integer = CType(frmSearch.objSinhVien, GarviLin.Entity.Entity.DanhSachSinhVien).ID_sv
+                txtMa_sv.Text = frmSearch.objSinhVien.Ma_sv
+                Dim ID_sv As Integer = frmSearch.objSinhVien.ID_sv
             Else
                 Thongbao("Không tìm thấy sinh viên này, nhập lại mã khác", MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
             End If

@@ -793,12 +793,12 @@ Public Class frmNhapDiemThanhPhanNganh2
                                     ' cmbHoc_ky_TP listing term 1 first. Only components that have
                                     ' a value in the grid are deleted. Attendance is always
                                     ' deleted for the row.
-                                    clsDiemCore.Delete_DiemThanhPhan(CInt(mID_diem), CInt(mID_tp), cmbLan_kiem_tra.SelectedValue, cmbLan_hoc.SelectedValue, cmbHoc_ky_TP.SelectedIndex + 1, cmbNam_hoc_TP.Text, gobjUser.UserName)
+                                    clsDiemCore.Delete_DiemThanhPhan(mID_diem, mID_tp, cmbLan_kiem_tra.SelectedValue, cmbLan_hoc.SelectedValue, cmbHoc_ky_TP.SelectedIndex + 1, cmbNam_hoc_TP.Text, gobjUser.UserName)
                                     dt.Rows(i)("TP" & mID_tp.ToString()) = DBNull.Value : mDelete = True
                                 End If
                             End If
                         Next
-                        clsDiemCore.Delete_DiemDanh(CInt(mID_diem), cmbLan_hoc.SelectedValue, cmbHoc_ky_TP.SelectedIndex + 1, cmbNam_hoc_TP.Text)
+                        clsDiemCore.Delete_DiemDanh(mID_diem, cmbLan_hoc.SelectedValue, cmbHoc_ky_TP.SelectedIndex + 1, cmbNam_hoc_TP.Text)
                         dt.Rows(i)("So_tiet_nghi") = DBNull.Value
                         dt.Rows(i)("Thieu_bai_thuc_hanh") = False : dt.Rows(i)("Khong_thi_lan") = False : dt.Rows(i)("Ghi_chu") = DBNull.Value
                         mNoi_dung = mNoi_dung & dt.Rows(i)("Ma_sv").ToString() & "; "

@@ -91,11 +91,11 @@ Public Class FrmNhapDiemThiLopTinChiImportExcel
             ' are pending on the table.
             dv.Table.AcceptChanges()
             For intLoop = 0 To dtDiemExcel.Rows.Count - 1
-                If dtDiemExcel.Rows(intLoop)(CStr(cmbCot_SBD.Text)).ToString <> "" Then
+                If dtDiemExcel.Rows(intLoop)(cmbCot_SBD.Text).ToString <> "" Then
                     ' Single quotes are doubled so a code containing ' still forms a valid filter
                     ' literal. An empty code filters on Ma_sv='' and so reaches only grid rows
                     ' whose code is an empty string.
-                    dv.RowFilter = "Ma_sv='" & dtDiemExcel.Rows(intLoop)(CStr(cmbCot_SBD.Text)).ToString.Replace("'", "''") & "'"
+                    dv.RowFilter = "Ma_sv='" & dtDiemExcel.Rows(intLoop)(cmbCot_SBD.Text).ToString.Replace("'", "''") & "'"
                 Else : dv.RowFilter = "Ma_sv=''"
                 End If
                 ' When several grid rows share a code, only the first in the current sort order
@@ -106,15 +106,15 @@ Public Class FrmNhapDiemThiLopTinChiImportExcel
                     ' checked in grdViewDiem_CellEndEdit does not apply here, because the value
                     ' goes straight into the DataView row. Rows and scores locked as in
                     ' KhoaDuLieu are skipped.
-                    If dtDiemExcel.Rows(intLoop)(CStr(cmbCot_diem.Text)).ToString <> "" AndAlso IsNumeric(dtDiemExcel.Rows(intLoop)(CStr(cmbCot_diem.Text)).ToString) Then
+                    If dtDiemExcel.Rows(intLoop)(cmbCot_diem.Text).ToString <> "" AndAlso IsNumeric(dtDiemExcel.Rows(intLoop)(cmbCot_diem.Text).ToString) Then
                         If radThiLT.Checked Then
                             If Not (LaDaKhoa(dv(0)("Locked")) OrElse LaDaKhoa(dv(0)("Locked_diem_thi"))) Then
-                                dv(0)("Diem_thi") = dtDiemExcel.Rows(intLoop)(CStr(cmbCot_diem.Text))
+                                dv(0)("Diem_thi") = dtDiemExcel.Rows(intLoop)(cmbCot_diem.Text)
                             End If
                         Else
                             If Not (LaDaKhoa(dv(0)("Locked")) OrElse LaDaKhoa(dv(0)("Locked_diem_thuc_hanh")) _
                                 OrElse (Not clsDiemCore.Mon_ly_thuyet_thuc_hanh AndAlso LaDaKhoa(dv(0)("Locked_diem_thi")))) Then
-                                dv(0)("Diem_thuc_hanh") = dtDiemExcel.Rows(intLoop)(CStr(cmbCot_diem.Text))
+                                dv(0)("Diem_thuc_hanh") = dtDiemExcel.Rows(intLoop)(cmbCot_diem.Text)
                             End If
                         End If
                     End If
@@ -933,11 +933,11 @@ Public Class FrmNhapDiemThiLopTinChiImportExcel
     ''' </summary>
     Private Sub grdViewDiem_CellEndEdit(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles grdViewDiem.CellEndEdit
         If e.ColumnIndex = grdViewDiem.Columns("Diem_thi").Index Then
-            If CStr(grdViewDiem.CurrentCell.Value.ToString) <> "" AndAlso Not IsNumeric(grdViewDiem.CurrentCell.Value) Then
+            If grdViewDiem.CurrentCell.Value.ToString <> "" AndAlso Not IsNumeric(grdViewDiem.CurrentCell.Value) Then
                 Thongbao("Bạn phải nhập điểm là số !", MsgBoxStyle.Information, "Thông báo")
                 grdViewDiem.CurrentCell.Value = DBNull.Value
             End If
-            If CStr(grdViewDiem.CurrentCell.Value.ToString) <> "" AndAlso (grdViewDiem.CurrentCell.Value < 0 _
+            If grdViewDiem.CurrentCell.Value.ToString <> "" AndAlso (grdViewDiem.CurrentCell.Value < 0 _
                 Or grdViewDiem.CurrentCell.Value > Thang_nhap_diem) = True Then
                 Thongbao("Bạn phải nhập điểm là số từ 0 đến " & Thang_nhap_diem.ToString & " !", MsgBoxStyle.Information, "Thông báo")
                 grdViewDiem.CurrentCell.Value = DBNull.Value

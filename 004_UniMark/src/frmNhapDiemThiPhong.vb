@@ -888,7 +888,7 @@ Public Class frmNhapDiemThiPhong
                     mLan_hoc = CInt(cmbLan_hoc.SelectedValue)
                     mLan_thi = trvPhongThi.Lan_thi
                     mID_thi = trvPhongThi.ID_thi
-                    mID_phong_thi = CInt(trvPhongThi.ID_phong_thi)
+                    mID_phong_thi = trvPhongThi.ID_phong_thi
                     Dim dt As New DataTable
                     clsTCThi = New GarviLin.BLL.Business.TochucThi_BLL(mID_thi, False, mID_phong_thi)
                     If mID_phong_thi > 0 Then

@@ -61,7 +61,7 @@ Public Class frmToChucThiDongTuiTheoQuyTac
         Try
             ' Guards against selection events that fire before Load has finished.
             If Loader = True Then
-                mID_phong_thi = CType(trvPhongThi.ID_phong_thi, Integer)
+                mID_phong_thi = trvPhongThi.ID_phong_thi
                 mID_thi = trvPhongThi.ID_thi
                 mLan_thi = trvPhongThi.Lan_thi
                 mHoc_ky = trvPhongThi.Hoc_ky

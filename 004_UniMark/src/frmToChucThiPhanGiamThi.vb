@@ -396,7 +396,7 @@ Public Class frmToChucThiPhanGiamThi
                 ' DayOfWeek.ToString gives the English enum name whatever the culture, so
                 ' GetWeekDay never returns -1 here. For example, a Wednesday gives "Wednesday",
                 ' which maps to 4.
-                Dim weekday As Integer = GetWeekDay(CType(mNgay_thi.DayOfWeek, DayOfWeek).ToString)
+                Dim weekday As Integer = GetWeekDay(mNgay_thi.DayOfWeek.ToString)
                 If mclsThi.ValidateTrungGiaoVienLichHoc(ID_cb, mNgay_thi, weekday, mCa_thi, mTu_tiet, mTu_tiet) Then
                     Thongbao("Giáo viên này đã dạy tại thời điểm này, nên không phân được lịch coi thi nữa !", MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
                     Return

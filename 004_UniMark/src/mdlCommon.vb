@@ -808,7 +808,7 @@ Module mdlCommon
                 Result = Result + Chr(10)
                 I = I + 1
             ElseIf TempChar <> "|" Then
-                Result = Result + CStr(TempChar)
+                Result = Result + TempChar
                 I = I + 1
             Else
                 ' Val reads the three characters after "|". Zero, which includes text with no
@@ -818,7 +818,7 @@ Module mdlCommon
                 ' followed by digits is decoded the same way.
                 Temp = Val(Mid(TempStr, I + 1, 3))
                 If Temp = 0 Then
-                    Result = Result + CStr(TempChar)
+                    Result = Result + TempChar
                     I = I + 1
                 Else
                     Result = Result + UVowels.Substring(Temp + 1, 1)
