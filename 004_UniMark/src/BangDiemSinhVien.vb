@@ -160,7 +160,7 @@ Public Class BangDiemSinhVien
             ' The number and letter grades for the first attempt and the best attempt appear only
             ' under these three Quy_che values. Under the others only the TBCMH columns are shown.
             ' Columns appear in the order they are added.
-            If (clsDiemCore.QuyChe.Quy_che = 43 Or clsDiemCore.QuyChe.Quy_che = 91 Or clsDiemCore.QuyChe.Quy_che = 81) Then
+            If (clsDiemCore.QuyChe.Quy_che = DiemQuyChe.QuyTheTinChi Or clsDiemCore.QuyChe.Quy_che = EnumQuyChe.QuyChe91 Or clsDiemCore.QuyChe.Quy_che = EnumQuyChe.QuyChe81) Then
                 Dim colDiem_so_lan1 As New DataGridViewTextBoxColumn
                 With colDiem_so_lan1
                     .Name = "Diem_so_lan1"

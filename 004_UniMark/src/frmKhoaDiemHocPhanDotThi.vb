@@ -317,7 +317,7 @@ Public Class frmKhoaDiemHocPhanDotThi
 
             ' The letter-grade and point columns exist only for these three rule codes. Any code
             ' that looks up "Diem_chu" or "Diem_so" must allow for their absence.
-            If clsDiemCore.QuyChe.Quy_che = 43 Or clsDiemCore.QuyChe.Quy_che = 91 Or clsDiemCore.QuyChe.Quy_che = 81 Then
+            If clsDiemCore.QuyChe.Quy_che = DiemQuyChe.QuyTheTinChi Or clsDiemCore.QuyChe.Quy_che = EnumQuyChe.QuyChe91 Or clsDiemCore.QuyChe.Quy_che = EnumQuyChe.QuyChe81 Then
                 'Diem chu, diem so
                 Dim Diem_chu As New DataGridViewTextBoxColumn
                 With Diem_chu

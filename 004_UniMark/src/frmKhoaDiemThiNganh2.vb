@@ -344,7 +344,7 @@ Public Class frmKhoaDiemThiNganh2
             grdViewDiem.Columns.Add(colTBCMH)
 
             'Diem chu
-            If clsDiemCore.QuyChe.Quy_che = 43 Or clsDiemCore.QuyChe.Quy_che = 91 Or clsDiemCore.QuyChe.Quy_che = 81 Then
+            If clsDiemCore.QuyChe.Quy_che = DiemQuyChe.QuyTheTinChi Or clsDiemCore.QuyChe.Quy_che = EnumQuyChe.QuyChe91 Or clsDiemCore.QuyChe.Quy_che = EnumQuyChe.QuyChe81 Then
                 Dim colDiemChu As New DataGridViewTextBoxColumn
                 With colDiemChu
                     .Name = "Diem_chu"

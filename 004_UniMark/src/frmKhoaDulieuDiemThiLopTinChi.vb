@@ -373,7 +373,7 @@ Public Class frmKhoaDulieuDiemThiLopTinChi
             grdViewDiem.Columns.Add(colDiemTrungBinh)
             ' The letter-grade and point columns are added only for these Quy_che values. For any
             ' other regulation, no column with these names exists.
-            If clsDiemCore.QuyChe.Quy_che = 43 Or clsDiemCore.QuyChe.Quy_che = 91 Or clsDiemCore.QuyChe.Quy_che = 81 Then
+            If clsDiemCore.QuyChe.Quy_che = DiemQuyChe.QuyTheTinChi Or clsDiemCore.QuyChe.Quy_che = EnumQuyChe.QuyChe91 Or clsDiemCore.QuyChe.Quy_che = EnumQuyChe.QuyChe81 Then
                 colDiem_so = New DataGridViewTextBoxColumn()
                 With colDiem_so
                     .Name = "Diem_chu"

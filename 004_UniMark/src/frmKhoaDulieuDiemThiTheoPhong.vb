@@ -290,8 +290,8 @@ Public Class frmKhoaDulieuDiemThiTheoPhong
 
             ' Letter and numeric grade columns exist only for these Quy_che values. Code that
             ' reads Diem_chu or Diem_so cells by name must allow for their absence.
-            If clsDiemCore.QuyChe.Quy_che = 43 Or clsDiemCore.QuyChe.Quy_che = 91 _
-                Or clsDiemCore.QuyChe.Quy_che = 81 Then
+            If clsDiemCore.QuyChe.Quy_che = DiemQuyChe.QuyTheTinChi Or clsDiemCore.QuyChe.Quy_che = EnumQuyChe.QuyChe91 _
+                Or clsDiemCore.QuyChe.Quy_che = EnumQuyChe.QuyChe81 Then
                 Dim DiemChu As New DataGridViewTextBoxColumn
                 With DiemChu
                     .Name = "Diem_chu"

@@ -319,7 +319,7 @@ Public Class frmNhapDiemExcel
             End With
             grdViewDiem.Columns.Add(colTBCMH)
 
-            If clsDiemCore.QuyChe.Quy_che = 43 Or clsDiemCore.QuyChe.Quy_che = 91 Or clsDiemCore.QuyChe.Quy_che = 81 Then
+            If clsDiemCore.QuyChe.Quy_che = DiemQuyChe.QuyTheTinChi Or clsDiemCore.QuyChe.Quy_che = EnumQuyChe.QuyChe91 Or clsDiemCore.QuyChe.Quy_che = EnumQuyChe.QuyChe81 Then
                 Dim colDiem_chu As DataGridViewTextBoxColumn = New DataGridViewTextBoxColumn()
                 With colDiem_chu
                     .Name = "Diem_chu"

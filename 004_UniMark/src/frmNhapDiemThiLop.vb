@@ -408,7 +408,7 @@ Public Class frmNhapDiemThiLop
             End With
             grdViewDiem.Columns.Add(colTBCMH)
 
-            If clsDiemCore.QuyChe.Quy_che = 43 Or clsDiemCore.QuyChe.Quy_che = 91 Or clsDiemCore.QuyChe.Quy_che = 81 Then ' Hệ thống tín chỉ
+            If clsDiemCore.QuyChe.Quy_che = DiemQuyChe.QuyTheTinChi Or clsDiemCore.QuyChe.Quy_che = EnumQuyChe.QuyChe91 Or clsDiemCore.QuyChe.Quy_che = EnumQuyChe.QuyChe81 Then ' Hệ thống tín chỉ
                 Dim colDiem_chu As New DataGridViewTextBoxColumn
                 With colDiem_chu
                     .Name = "Diem_chu"

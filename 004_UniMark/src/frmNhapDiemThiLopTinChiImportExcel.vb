@@ -391,7 +391,7 @@ Public Class FrmNhapDiemThiLopTinChiImportExcel
 
             ' Only these three Quy_che values get Diem_chu and Diem_so. Code that reads either
             ' column by name has to allow for its absence.
-            If clsDiemCore.QuyChe.Quy_che = 43 Or clsDiemCore.QuyChe.Quy_che = 91 Or clsDiemCore.QuyChe.Quy_che = 81 Then
+            If clsDiemCore.QuyChe.Quy_che = DiemQuyChe.QuyTheTinChi Or clsDiemCore.QuyChe.Quy_che = EnumQuyChe.QuyChe91 Or clsDiemCore.QuyChe.Quy_che = EnumQuyChe.QuyChe81 Then
                 'Khai bao cot điểm TBCMH Chữ
                 COL_Diem_chu = New DataGridViewTextBoxColumn
                 With COL_Diem_chu

@@ -388,7 +388,7 @@ Public Class frmNhapDiemThiNganh2
 
             ' Letter-grade and grade-point columns exist only for these three Quy_che values.
             ' Nothing else in this class reads them.
-            If clsDiemCore.QuyChe.Quy_che = 43 Or clsDiemCore.QuyChe.Quy_che = 91 Or clsDiemCore.QuyChe.Quy_che = 81 Then
+            If clsDiemCore.QuyChe.Quy_che = DiemQuyChe.QuyTheTinChi Or clsDiemCore.QuyChe.Quy_che = EnumQuyChe.QuyChe91 Or clsDiemCore.QuyChe.Quy_che = EnumQuyChe.QuyChe81 Then
                 ' Them TextBox Column Diem_chu
                 Dim Diem_chu_Column As New DataGridViewTextBoxColumn
                 With Diem_chu_Column

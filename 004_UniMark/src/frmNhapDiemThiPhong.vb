@@ -328,7 +328,7 @@ Public Class frmNhapDiemThiPhong
 
             ' Diem_chu and Diem_so exist only for these Quy_che values. Code reading those columns
             ' must allow for them being absent.
-            If clsDiemCore.QuyChe.Quy_che = 43 Or clsDiemCore.QuyChe.Quy_che = 91 Or clsDiemCore.QuyChe.Quy_che = 81 Then
+            If clsDiemCore.QuyChe.Quy_che = DiemQuyChe.QuyTheTinChi Or clsDiemCore.QuyChe.Quy_che = EnumQuyChe.QuyChe91 Or clsDiemCore.QuyChe.Quy_che = EnumQuyChe.QuyChe81 Then
                 Dim Diem_chu As New DataGridViewTextBoxColumn
                 With Diem_chu
                     .Name = "Diem_chu"

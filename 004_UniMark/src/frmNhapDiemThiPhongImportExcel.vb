@@ -297,7 +297,7 @@ Public Class frmNhapDiemThiPhongImportExcel
 
             ' The letter and point grade columns exist only under these regulation codes, so code
             ' reading Diem_chu or Diem_so cells must first check that the column exists.
-            If clsDiemCore.QuyChe.Quy_che = 43 Or clsDiemCore.QuyChe.Quy_che = 91 Or clsDiemCore.QuyChe.Quy_che = 81 Then
+            If clsDiemCore.QuyChe.Quy_che = DiemQuyChe.QuyTheTinChi Or clsDiemCore.QuyChe.Quy_che = EnumQuyChe.QuyChe91 Or clsDiemCore.QuyChe.Quy_che = EnumQuyChe.QuyChe81 Then
                 Dim cols_Diem_chu As New DataGridViewTextBoxColumn
                 With cols_Diem_chu
                     .Name = "Diem_chu"

@@ -329,7 +329,7 @@ Public Class frmNhapDiemTuiThi
 
             ' The letter-grade and grade-point columns exist only for these Quy_che values. Any
             ' code reading Diem_chu or Diem_so by name must allow for their absence.
-            If clsDiemCore.QuyChe.Quy_che = 43 Or clsDiemCore.QuyChe.Quy_che = 91 Or clsDiemCore.QuyChe.Quy_che = 81 Then
+            If clsDiemCore.QuyChe.Quy_che = DiemQuyChe.QuyTheTinChi Or clsDiemCore.QuyChe.Quy_che = EnumQuyChe.QuyChe91 Or clsDiemCore.QuyChe.Quy_che = EnumQuyChe.QuyChe81 Then
                 ' Cột diểm chữ
                 Dim Diem_chu As New DataGridViewTextBoxColumn
                 With Diem_chu

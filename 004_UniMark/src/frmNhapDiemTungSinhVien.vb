@@ -331,7 +331,7 @@ Public Class frmNhapDiemTungSinhVien
             grdViewDiem.Columns.Add(TBCMH)
             ' The letter-grade and grade-point columns exist only when Quy_che is 43, 91 or 81.
             ' Any code that looks up Diem_chu or Diem_so by name must allow for them being absent.
-            If clsDiemCore.QuyChe.Quy_che = 43 Or clsDiemCore.QuyChe.Quy_che = 91 Or clsDiemCore.QuyChe.Quy_che = 81 Then
+            If clsDiemCore.QuyChe.Quy_che = DiemQuyChe.QuyTheTinChi Or clsDiemCore.QuyChe.Quy_che = EnumQuyChe.QuyChe91 Or clsDiemCore.QuyChe.Quy_che = EnumQuyChe.QuyChe81 Then
                 '----- Diem_chu -----------------------------------
                 Dim colDiem_chu As New DataGridViewTextBoxColumn
                 With colDiem_chu

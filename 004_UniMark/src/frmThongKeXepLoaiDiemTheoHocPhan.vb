@@ -195,7 +195,7 @@ Public Class frmThongKeXepLoaiDiemTheoHocPhan
         ' This instance is created only to read QuyChe. Regulations 43, 91 and 81 default the
         ' scale to index 1, all others to index 0.
         clsDiemCore = New DiemHocPhanThongke(mID_he, CType(cmbThangDiem.SelectedIndex, DiemHocPhanThongke.ThangDiem))
-        If clsDiemCore.QuyChe.Quy_che = 43 Or clsDiemCore.QuyChe.Quy_che = 91 Or clsDiemCore.QuyChe.Quy_che = 81 Then
+        If clsDiemCore.QuyChe.Quy_che = DiemQuyChe.QuyTheTinChi Or clsDiemCore.QuyChe.Quy_che = EnumQuyChe.QuyChe91 Or clsDiemCore.QuyChe.Quy_che = EnumQuyChe.QuyChe81 Then
             cmbThangDiem.SelectedIndex = 1
         Else
             cmbThangDiem.SelectedIndex = 0

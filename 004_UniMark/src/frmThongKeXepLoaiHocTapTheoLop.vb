@@ -221,7 +221,7 @@ Public Class frmThongKeXepLoaiHocTapTheoLop
         ' system passed in.
         clsDiemCore = New DiemThongke(mID_he)
         'Chọn thang điểm
-        If clsDiemCore.QuyChe.Quy_che = 43 Or clsDiemCore.QuyChe.Quy_che = 91 Or clsDiemCore.QuyChe.Quy_che = 81 Then
+        If clsDiemCore.QuyChe.Quy_che = DiemQuyChe.QuyTheTinChi Or clsDiemCore.QuyChe.Quy_che = EnumQuyChe.QuyChe91 Or clsDiemCore.QuyChe.Quy_che = EnumQuyChe.QuyChe81 Then
             Me.cmbThangDiem.SelectedIndex = 1
         Else
             Me.cmbThangDiem.SelectedIndex = 0

@@ -155,7 +155,7 @@ Public Class frmTongHopHocKy
             fg.Cols("Ten_lop").Width = 100
             fg.Cols("Ten_lop").AllowMerging = True
             ''
-            If clsDiemCore.QuyChe.Quy_che = 43 Or (clsDiemCore.Don_vi_su_dung = "MIVITEC" And clsDiemCore.QuyChe.Quy_che = 92 Or clsDiemCore.QuyChe.Quy_che = 91 Or clsDiemCore.QuyChe.Quy_che = 81) Then
+            If clsDiemCore.QuyChe.Quy_che = DiemQuyChe.QuyTheTinChi Or (clsDiemCore.Don_vi_su_dung = "MIVITEC" And clsDiemCore.QuyChe.Quy_che = EnumQuyChe.QuyChe92 Or clsDiemCore.QuyChe.Quy_che = EnumQuyChe.QuyChe91 Or clsDiemCore.QuyChe.Quy_che = EnumQuyChe.QuyChe81) Then
                 fg.Cols("TBCHT4").Visible = True
             Else
                 fg.Cols("TBCHT4").Visible = False
@@ -170,7 +170,7 @@ Public Class frmTongHopHocKy
             fg.Cols("TBCHT4").AllowMerging = True
 
             '''''''''''''''''''''''''
-            If clsDiemCore.QuyChe.Quy_che = 43 Or (clsDiemCore.Don_vi_su_dung = "MIVITEC" And clsDiemCore.QuyChe.Quy_che = 92 Or clsDiemCore.QuyChe.Quy_che = 91 Or clsDiemCore.QuyChe.Quy_che = 81) Then
+            If clsDiemCore.QuyChe.Quy_che = DiemQuyChe.QuyTheTinChi Or (clsDiemCore.Don_vi_su_dung = "MIVITEC" And clsDiemCore.QuyChe.Quy_che = EnumQuyChe.QuyChe92 Or clsDiemCore.QuyChe.Quy_che = EnumQuyChe.QuyChe91 Or clsDiemCore.QuyChe.Quy_che = EnumQuyChe.QuyChe81) Then
                 fg.Cols("Xep_loai4").Visible = True
             Else
                 fg.Cols("Xep_loai4").Visible = False
@@ -208,7 +208,7 @@ Public Class frmTongHopHocKy
 
             'so_tin_chi_no
             fg.Cols("So_tin_chi_no").Visible = True
-            If clsDiemCore.QuyChe.Quy_che = 43 Or clsDiemCore.QuyChe.Quy_che = 91 Or clsDiemCore.QuyChe.Quy_che = 81 Then
+            If clsDiemCore.QuyChe.Quy_che = DiemQuyChe.QuyTheTinChi Or clsDiemCore.QuyChe.Quy_che = EnumQuyChe.QuyChe91 Or clsDiemCore.QuyChe.Quy_che = EnumQuyChe.QuyChe81 Then
                 fg(0, "So_tin_chi_no") = My.Resources.So_tin_chi_no
                 fg(1, "So_tin_chi_no") = My.Resources.So_tin_chi_no
             Else
@@ -383,7 +383,7 @@ Public Class frmTongHopHocKy
             fg.Cols("Ten_lop").Width = 100
             fg.Cols("Ten_lop").AllowMerging = True
             ''
-            If clsDiemCore.QuyChe.Quy_che = 43 Or (clsDiemCore.Don_vi_su_dung = "MIVITEC" And clsDiemCore.QuyChe.Quy_che = 92 Or clsDiemCore.QuyChe.Quy_che = 91 Or clsDiemCore.QuyChe.Quy_che = 81) Then
+            If clsDiemCore.QuyChe.Quy_che = DiemQuyChe.QuyTheTinChi Or (clsDiemCore.Don_vi_su_dung = "MIVITEC" And clsDiemCore.QuyChe.Quy_che = EnumQuyChe.QuyChe92 Or clsDiemCore.QuyChe.Quy_che = EnumQuyChe.QuyChe91 Or clsDiemCore.QuyChe.Quy_che = EnumQuyChe.QuyChe81) Then
                 fg.Cols("TBCHT4").Visible = True
             Else
                 fg.Cols("TBCHT4").Visible = False
@@ -399,7 +399,7 @@ Public Class frmTongHopHocKy
             fg.Cols("TBCHT4").AllowMerging = True
 
             '''''''''''''''''''''''''
-            If clsDiemCore.QuyChe.Quy_che = 43 Or (clsDiemCore.Don_vi_su_dung = "MIVITEC" And clsDiemCore.QuyChe.Quy_che = 92 Or clsDiemCore.QuyChe.Quy_che = 91 Or clsDiemCore.QuyChe.Quy_che = 81) Then
+            If clsDiemCore.QuyChe.Quy_che = DiemQuyChe.QuyTheTinChi Or (clsDiemCore.Don_vi_su_dung = "MIVITEC" And clsDiemCore.QuyChe.Quy_che = EnumQuyChe.QuyChe92 Or clsDiemCore.QuyChe.Quy_che = EnumQuyChe.QuyChe91 Or clsDiemCore.QuyChe.Quy_che = EnumQuyChe.QuyChe81) Then
                 fg.Cols("Xep_loai4").Visible = True
             Else
                 fg.Cols("Xep_loai4").Visible = False
@@ -441,7 +441,7 @@ Public Class frmTongHopHocKy
 
             'so_tin_chi_no
             fg.Cols("So_tin_chi_no").Visible = True
-            If clsDiemCore.QuyChe.Quy_che = 43 Or clsDiemCore.QuyChe.Quy_che = 91 Or clsDiemCore.QuyChe.Quy_che = 81 Then
+            If clsDiemCore.QuyChe.Quy_che = DiemQuyChe.QuyTheTinChi Or clsDiemCore.QuyChe.Quy_che = EnumQuyChe.QuyChe91 Or clsDiemCore.QuyChe.Quy_che = EnumQuyChe.QuyChe81 Then
                 fg(0, "So_tin_chi_no") = My.Resources.So_tin_chi_no
                 fg(1, "So_tin_chi_no") = My.Resources.So_tin_chi_no
                 fg(2, "So_tin_chi_no") = My.Resources.So_tin_chi_no
@@ -637,7 +637,7 @@ Public Class frmTongHopHocKy
             fg.Cols("Ten_lop").Width = 100
             fg.Cols("Ten_lop").AllowMerging = True
             ''
-            If clsDiemCore.QuyChe.Quy_che = 43 Or (clsDiemCore.Don_vi_su_dung = "MIVITEC" And clsDiemCore.QuyChe.Quy_che = 92 Or clsDiemCore.QuyChe.Quy_che = 91 Or clsDiemCore.QuyChe.Quy_che = 81) Then
+            If clsDiemCore.QuyChe.Quy_che = DiemQuyChe.QuyTheTinChi Or (clsDiemCore.Don_vi_su_dung = "MIVITEC" And clsDiemCore.QuyChe.Quy_che = EnumQuyChe.QuyChe92 Or clsDiemCore.QuyChe.Quy_che = EnumQuyChe.QuyChe91 Or clsDiemCore.QuyChe.Quy_che = EnumQuyChe.QuyChe81) Then
                 fg.Cols("TBCHT4").Visible = True
             Else
                 fg.Cols("TBCHT4").Visible = False
@@ -653,7 +653,7 @@ Public Class frmTongHopHocKy
             fg.Cols("TBCHT4").AllowMerging = True
 
             '''''''''''''''''''''''''
-            If clsDiemCore.QuyChe.Quy_che = 43 Or (clsDiemCore.Don_vi_su_dung = "MIVITEC" And clsDiemCore.QuyChe.Quy_che = 92 Or clsDiemCore.QuyChe.Quy_che = 91 Or clsDiemCore.QuyChe.Quy_che = 81) Then
+            If clsDiemCore.QuyChe.Quy_che = DiemQuyChe.QuyTheTinChi Or (clsDiemCore.Don_vi_su_dung = "MIVITEC" And clsDiemCore.QuyChe.Quy_che = EnumQuyChe.QuyChe92 Or clsDiemCore.QuyChe.Quy_che = EnumQuyChe.QuyChe91 Or clsDiemCore.QuyChe.Quy_che = EnumQuyChe.QuyChe81) Then
                 fg.Cols("Xep_loai4").Visible = True
             Else
                 fg.Cols("Xep_loai4").Visible = False
@@ -695,7 +695,7 @@ Public Class frmTongHopHocKy
 
             'so_tin_chi_no
             fg.Cols("So_tin_chi_no").Visible = True
-            If clsDiemCore.QuyChe.Quy_che = 43 Or clsDiemCore.QuyChe.Quy_che = 91 Or clsDiemCore.QuyChe.Quy_che = 81 Then
+            If clsDiemCore.QuyChe.Quy_che = DiemQuyChe.QuyTheTinChi Or clsDiemCore.QuyChe.Quy_che = EnumQuyChe.QuyChe91 Or clsDiemCore.QuyChe.Quy_che = EnumQuyChe.QuyChe81 Then
                 fg(0, "So_tin_chi_no") = My.Resources.So_tin_chi_no
                 fg(1, "So_tin_chi_no") = My.Resources.So_tin_chi_no
                 fg(2, "So_tin_chi_no") = My.Resources.So_tin_chi_no

@@ -136,7 +136,7 @@ Public Class frmTongHopNamHoc
             .Cols("Ten_lop").Width = 100
 
             'TBC
-            If clsDiemCore.QuyChe.Quy_che = 43 Or clsDiemCore.Don_vi_su_dung = "MIVITEC" And (clsDiemCore.QuyChe.Quy_che = 92 Or clsDiemCore.QuyChe.Quy_che = 91 Or clsDiemCore.QuyChe.Quy_che = 81) Then
+            If clsDiemCore.QuyChe.Quy_che = DiemQuyChe.QuyTheTinChi Or clsDiemCore.Don_vi_su_dung = "MIVITEC" And (clsDiemCore.QuyChe.Quy_che = EnumQuyChe.QuyChe92 Or clsDiemCore.QuyChe.Quy_che = EnumQuyChe.QuyChe91 Or clsDiemCore.QuyChe.Quy_che = EnumQuyChe.QuyChe81) Then
                 .Cols("TBCHT4").Visible = True
             Else
                 .Cols("TBCHT4").Visible = False
@@ -149,7 +149,7 @@ Public Class frmTongHopNamHoc
             .Cols("TBCHT4").AllowMerging = True
 
             'Xếp loại
-            If clsDiemCore.QuyChe.Quy_che = 43 Or clsDiemCore.Don_vi_su_dung = "MIVITEC" And (clsDiemCore.QuyChe.Quy_che = 92 Or clsDiemCore.QuyChe.Quy_che = 91 Or clsDiemCore.QuyChe.Quy_che = 81) Then
+            If clsDiemCore.QuyChe.Quy_che = DiemQuyChe.QuyTheTinChi Or clsDiemCore.Don_vi_su_dung = "MIVITEC" And (clsDiemCore.QuyChe.Quy_che = EnumQuyChe.QuyChe92 Or clsDiemCore.QuyChe.Quy_che = EnumQuyChe.QuyChe91 Or clsDiemCore.QuyChe.Quy_che = EnumQuyChe.QuyChe81) Then
                 .Cols("Xep_loai4").Visible = True
             Else
                 .Cols("Xep_loai4").Visible = False
@@ -186,7 +186,7 @@ Public Class frmTongHopNamHoc
 
             'Số học phần nợ
             .Cols("So_tin_chi_no").Visible = True
-            If clsDiemCore.QuyChe.Quy_che = 43 Or clsDiemCore.QuyChe.Quy_che = 91 Or clsDiemCore.QuyChe.Quy_che = 81 Then
+            If clsDiemCore.QuyChe.Quy_che = DiemQuyChe.QuyTheTinChi Or clsDiemCore.QuyChe.Quy_che = EnumQuyChe.QuyChe91 Or clsDiemCore.QuyChe.Quy_che = EnumQuyChe.QuyChe81 Then
                 .Item(0, "So_tin_chi_no") = My.Resources.So_tin_chi_no
                 .Item(1, "So_tin_chi_no") = My.Resources.So_tin_chi_no
             Else
@@ -360,7 +360,7 @@ Public Class frmTongHopNamHoc
             .Cols("Ten_lop").AllowMerging = True
 
             'TBC
-            If clsDiemCore.QuyChe.Quy_che = 43 Or clsDiemCore.Don_vi_su_dung = "MIVITEC" And (clsDiemCore.QuyChe.Quy_che = 92 Or clsDiemCore.QuyChe.Quy_che = 91 Or clsDiemCore.QuyChe.Quy_che = 81) Then
+            If clsDiemCore.QuyChe.Quy_che = DiemQuyChe.QuyTheTinChi Or clsDiemCore.Don_vi_su_dung = "MIVITEC" And (clsDiemCore.QuyChe.Quy_che = EnumQuyChe.QuyChe92 Or clsDiemCore.QuyChe.Quy_che = EnumQuyChe.QuyChe91 Or clsDiemCore.QuyChe.Quy_che = EnumQuyChe.QuyChe81) Then
                 .Cols("TBCHT4").Visible = True
             Else
                 .Cols("TBCHT4").Visible = False
@@ -375,7 +375,7 @@ Public Class frmTongHopNamHoc
             .Cols("TBCHT4").AllowMerging = True
 
             'Xếp loại
-            If clsDiemCore.QuyChe.Quy_che = 43 Or clsDiemCore.Don_vi_su_dung = "MIVITEC" And (clsDiemCore.QuyChe.Quy_che = 92 Or clsDiemCore.QuyChe.Quy_che = 91 Or clsDiemCore.QuyChe.Quy_che = 81) Then
+            If clsDiemCore.QuyChe.Quy_che = DiemQuyChe.QuyTheTinChi Or clsDiemCore.Don_vi_su_dung = "MIVITEC" And (clsDiemCore.QuyChe.Quy_che = EnumQuyChe.QuyChe92 Or clsDiemCore.QuyChe.Quy_che = EnumQuyChe.QuyChe91 Or clsDiemCore.QuyChe.Quy_che = EnumQuyChe.QuyChe81) Then
                 .Cols("Xep_loai4").Visible = True
             Else
                 .Cols("Xep_loai4").Visible = False
@@ -418,7 +418,7 @@ Public Class frmTongHopNamHoc
 
             'Số học phần nợ
             .Cols("So_tin_chi_no").Visible = True
-            If clsDiemCore.QuyChe.Quy_che = 43 Or clsDiemCore.QuyChe.Quy_che = 91 Or clsDiemCore.QuyChe.Quy_che = 81 Then
+            If clsDiemCore.QuyChe.Quy_che = DiemQuyChe.QuyTheTinChi Or clsDiemCore.QuyChe.Quy_che = EnumQuyChe.QuyChe91 Or clsDiemCore.QuyChe.Quy_che = EnumQuyChe.QuyChe81 Then
                 .Item(0, "So_tin_chi_no") = My.Resources.So_tin_chi_no
                 .Item(1, "So_tin_chi_no") = My.Resources.So_tin_chi_no
                 .Item(2, "So_tin_chi_no") = My.Resources.So_tin_chi_no
