@@ -135,7 +135,7 @@ Public Class frmLogin
 
     Private Sub txtPassWord_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtPassWord.KeyPress
         ' Enter in the password box submits the login directly.
-        If Asc(e.KeyChar) = 13 Then
+        If Asc(e.KeyChar) = Keys.Enter Then
             cmdDangNhap_Click(cmdDangNhap, e)
         End If
     End Sub

@@ -649,7 +649,7 @@ Module mdlCommon
     Public Function HandleNumberKey(ByVal eKeyChar As Char, Optional ByVal Str As String = "") As Boolean
         Try
             HandleNumberKey = False
-            If Asc(eKeyChar) = 8 Then
+            If Asc(eKeyChar) = Keys.Back Then
                 Return False
             End If
             If Str <> "" Then
