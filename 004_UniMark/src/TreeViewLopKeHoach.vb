@@ -81,9 +81,9 @@ Public Class TreeViewLopKeHoach
                 mdsID_lop = "0"
                 mdsTen_lop = "0"
                 If e.Node.Nodes.Count > 0 Then
-                    For Each no As TreeNode In e.Node.Nodes
-                        Me.mdsID_lop = Me.mdsID_lop & "," & CType(no.Tag, LopKeHoach).ID_lop.ToString
-                        Me.mdsTen_lop = Me.mdsTen_lop & "," & CType(no.Tag, LopKeHoach).Ten_lop.ToString
+                    For Each child As TreeNode In e.Node.Nodes
+                        Me.mdsID_lop = Me.mdsID_lop & "," & CType(child.Tag, LopKeHoach).ID_lop.ToString
+                        Me.mdsTen_lop = Me.mdsTen_lop & "," & CType(child.Tag, LopKeHoach).Ten_lop.ToString
                     Next
                 Else
                     mdsID_lop = ""
@@ -159,7 +159,7 @@ Public Class TreeViewLopKeHoach
         trvLop.Nodes.Clear()
 
         ' Lop
-        Dim no As DataRow
+        Dim dr As DataRow
         Dim dvLop As DataView
 
         Dim IDhe As Integer = -1
@@ -186,13 +186,13 @@ Public Class TreeViewLopKeHoach
 
         ' Rows are walked in sorted order, so each key change opens a new node and the k1 to k5
         ' counters always index the node most recently added at each level.
-        For Each no In dvLop.ToTable().Rows
-            If no("ID_he") <> IDhe Then
+        For Each dr In dvLop.ToTable().Rows
+            If dr("ID_he") <> IDhe Then
                 k1 += 1
                 Lop_kehoach = New LopKeHoach
-                Lop_kehoach.ID_he = no("ID_he")
+                Lop_kehoach.ID_he = dr("ID_he")
 
-                trvLop.Nodes.Add(My.Resources.He + no("Ten_he").ToString)
+                trvLop.Nodes.Add(My.Resources.He + dr("Ten_he").ToString)
                 trvLop.Nodes(k1).Tag = Lop_kehoach
                 trvLop.Nodes(k1).ImageIndex = 0
                 trvLop.Nodes(k1).SelectedImageIndex = 0
@@ -204,12 +204,12 @@ Public Class TreeViewLopKeHoach
                 IDkhoa = 0
             End If
 
-            If no("ID_khoa") <> IDkhoa Then
+            If dr("ID_khoa") <> IDkhoa Then
                 k2 += 1
                 Lop_kehoach = New LopKeHoach
-                Lop_kehoach.ID_he = no("ID_he")
-                Lop_kehoach.ID_khoa = no("ID_khoa")
-                trvLop.Nodes(k1).Nodes.Add(My.Resources.Khoa + no("Ten_khoa").ToString)
+                Lop_kehoach.ID_he = dr("ID_he")
+                Lop_kehoach.ID_khoa = dr("ID_khoa")
+                trvLop.Nodes(k1).Nodes.Add(My.Resources.Khoa + dr("Ten_khoa").ToString)
                 trvLop.Nodes(k1).Nodes(k2).Tag = Lop_kehoach
                 trvLop.Nodes(k1).Nodes(k2).ImageIndex = 1
                 trvLop.Nodes(k1).Nodes(k2).SelectedImageIndex = 1
@@ -217,13 +217,13 @@ Public Class TreeViewLopKeHoach
                 Khoahoc = 0
             End If
 
-            If no("Khoa_hoc") <> Khoahoc Then
+            If dr("Khoa_hoc") <> Khoahoc Then
                 k3 += 1
                 Lop_kehoach = New LopKeHoach
-                Lop_kehoach.ID_he = no("ID_he")
-                Lop_kehoach.ID_khoa = no("ID_khoa")
-                Lop_kehoach.Khoa_hoc = no("Khoa_hoc")
-                trvLop.Nodes(k1).Nodes(k2).Nodes.Add(My.Resources.Khoa_hoc + no("Khoa_hoc").ToString)
+                Lop_kehoach.ID_he = dr("ID_he")
+                Lop_kehoach.ID_khoa = dr("ID_khoa")
+                Lop_kehoach.Khoa_hoc = dr("Khoa_hoc")
+                trvLop.Nodes(k1).Nodes(k2).Nodes.Add(My.Resources.Khoa_hoc + dr("Khoa_hoc").ToString)
                 trvLop.Nodes(k1).Nodes(k2).Nodes(k3).Tag = Lop_kehoach
                 trvLop.Nodes(k1).Nodes(k2).Nodes(k3).ImageIndex = 2
                 trvLop.Nodes(k1).Nodes(k2).Nodes(k3).SelectedImageIndex = 2
@@ -233,14 +233,14 @@ Public Class TreeViewLopKeHoach
                 ID_lop = 0
             End If
 
-            If no("ID_lop") <> ID_lop Then
+            If dr("ID_lop") <> ID_lop Then
                 k4 += 1
                 Lop_kehoach = New LopKeHoach
-                Lop_kehoach.ID_he = no("ID_he")
-                Lop_kehoach.ID_khoa = no("ID_khoa")
-                Lop_kehoach.Khoa_hoc = no("Khoa_hoc")
-                Lop_kehoach.ID_lop = no("ID_lop")
-                trvLop.Nodes(k1).Nodes(k2).Nodes(k3).Nodes.Add(My.Resources.Ten_lop + no("Ten_lop").ToString)
+                Lop_kehoach.ID_he = dr("ID_he")
+                Lop_kehoach.ID_khoa = dr("ID_khoa")
+                Lop_kehoach.Khoa_hoc = dr("Khoa_hoc")
+                Lop_kehoach.ID_lop = dr("ID_lop")
+                trvLop.Nodes(k1).Nodes(k2).Nodes(k3).Nodes.Add(My.Resources.Ten_lop + dr("Ten_lop").ToString)
                 trvLop.Nodes(k1).Nodes(k2).Nodes(k3).Nodes(k4).Tag = Lop_kehoach
                 trvLop.Nodes(k1).Nodes(k2).Nodes(k3).Nodes(k4).ImageIndex = 3
                 trvLop.Nodes(k1).Nodes(k2).Nodes(k3).Nodes(k4).SelectedImageIndex = 3
@@ -250,22 +250,22 @@ Public Class TreeViewLopKeHoach
             End If
 
             Lop_kehoach = New LopKeHoach
-            Lop_kehoach.ID_he = no("ID_he")
-            Lop_kehoach.ID_khoa = no("ID_khoa")
-            Lop_kehoach.Khoa_hoc = no("Khoa_hoc")
-            Lop_kehoach.ID_lop = no("ID_lop")
-            Lop_kehoach.ID_mon = no("ID_mon")
+            Lop_kehoach.ID_he = dr("ID_he")
+            Lop_kehoach.ID_khoa = dr("ID_khoa")
+            Lop_kehoach.Khoa_hoc = dr("Khoa_hoc")
+            Lop_kehoach.ID_lop = dr("ID_lop")
+            Lop_kehoach.ID_mon = dr("ID_mon")
 
-            trvLop.Nodes(k1).Nodes(k2).Nodes(k3).Nodes(k4).Nodes.Add(no("Ten_mon").ToString)
+            trvLop.Nodes(k1).Nodes(k2).Nodes(k3).Nodes(k4).Nodes.Add(dr("Ten_mon").ToString)
             trvLop.Nodes(k1).Nodes(k2).Nodes(k3).Nodes(k4).Nodes(k5).Tag = Lop_kehoach
             trvLop.Nodes(k1).Nodes(k2).Nodes(k3).Nodes(k4).Nodes(k5).ImageIndex = 4
             trvLop.Nodes(k1).Nodes(k2).Nodes(k3).Nodes(k4).Nodes(k5).SelectedImageIndex = 4
             k5 += 1
 
-            IDhe = no("ID_he")
-            IDkhoa = no("ID_khoa")
-            Khoahoc = no("khoa_hoc")
-            ID_lop = no("ID_lop")
+            IDhe = dr("ID_he")
+            IDkhoa = dr("ID_khoa")
+            Khoahoc = dr("khoa_hoc")
+            ID_lop = dr("ID_lop")
         Next
     End Sub
 

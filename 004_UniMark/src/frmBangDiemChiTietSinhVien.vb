@@ -758,9 +758,9 @@ Public Class frmBangDiemChiTietSinhVien
         Try
             ' Exports the marks grid of CtrBangDiem, not the student list.
             If CtrBangDiem.grdViewDiem.DataSource Is Nothing = False Then
-                Dim unknow As New ExportToExcel
+                Dim objExport As New ExportToExcel
                 Dim cTitle As String = ""
-                unknow.ExportFromDataGridViewToExcel(CtrBangDiem.grdViewDiem, Nothing, 1, 1, "Times New Roman", 12)
+                objExport.ExportFromDataGridViewToExcel(CtrBangDiem.grdViewDiem, Nothing, 1, 1, "Times New Roman", 12)
             Else
                 Call Thongbao("Chưa có dữ liệu !", MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
             End If

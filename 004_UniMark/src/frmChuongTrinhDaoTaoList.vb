@@ -895,7 +895,7 @@ Public Class frmChuongTrinhDaoTaoList
     Private Sub cmdPrint_Ky_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdPrint_Ky.Click
         Try
             Dim dv As DataView = CType(Me.grdViewCTDTChiTiet.DataSource, DataView)
-            Dim dvH66 As DataView = CType(Me.grdViewCTDT.DataSource, DataView)
+            Dim dvCTDT As DataView = CType(Me.grdViewCTDT.DataSource, DataView)
 
             Dim dt As DataTable
             ' Copying the table passes all course rows to the report, including those hidden by
@@ -903,7 +903,7 @@ Public Class frmChuongTrinhDaoTaoList
             dt = dv.Table.Copy
             Dim strTitle As String = "CHƯƠNG TRÌNH ĐÀO TẠO CHI TIẾT"
             ' The subtitle is taken from the selected programme, so a current row is required.
-            Dim strSubTitle As String = "Hệ: " & dvH66(grdViewCTDT.CurrentRow.Index)("Ten_he").ToString & " - Khóa: " & dvH66(grdViewCTDT.CurrentRow.Index)("Khoa_hoc").ToString & " - Chuyên ngành: " & dvH66(grdViewCTDT.CurrentRow.Index)("Ten_chuyen_nganh").ToString
+            Dim strSubTitle As String = "Hệ: " & dvCTDT(grdViewCTDT.CurrentRow.Index)("Ten_he").ToString & " - Khóa: " & dvCTDT(grdViewCTDT.CurrentRow.Index)("Khoa_hoc").ToString & " - Chuyên ngành: " & dvCTDT(grdViewCTDT.CurrentRow.Index)("Ten_chuyen_nganh").ToString
 
             'Goi report
             Dim obj As New frmReportView
@@ -915,11 +915,11 @@ Public Class frmChuongTrinhDaoTaoList
     Private Sub cmdPrint_KThuc_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdPrint_KThuc.Click
         Try
             Dim dv As DataView = CType(Me.grdViewCTDTChiTiet.DataSource, DataView)
-            Dim dvH66 As DataView = CType(Me.grdViewCTDT.DataSource, DataView)
+            Dim dvCTDT As DataView = CType(Me.grdViewCTDT.DataSource, DataView)
             Dim dt As DataTable
             dt = dv.Table.Copy
             Dim strTitle As String = "CHƯƠNG TRÌNH ĐÀO TẠO CHI TIẾT"
-            Dim strSubTitle As String = "Hệ: " & dvH66(grdViewCTDT.CurrentRow.Index)("Ten_he").ToString & " - Khóa: " & dvH66(grdViewCTDT.CurrentRow.Index)("Khoa_hoc").ToString & " - Chuyên ngành: " & dvH66(grdViewCTDT.CurrentRow.Index)("Ten_chuyen_nganh").ToString
+            Dim strSubTitle As String = "Hệ: " & dvCTDT(grdViewCTDT.CurrentRow.Index)("Ten_he").ToString & " - Khóa: " & dvCTDT(grdViewCTDT.CurrentRow.Index)("Khoa_hoc").ToString & " - Chuyên ngành: " & dvCTDT(grdViewCTDT.CurrentRow.Index)("Ten_chuyen_nganh").ToString
 
             'Goi report
             Dim obj As New frmReportView
@@ -957,10 +957,10 @@ Public Class frmChuongTrinhDaoTaoList
                 ' ID from the dialog. It passes the course table currently shown.
                 grdViewCTDT.Rows(grdViewCTDT.Rows.Count - 1).Selected = True
 
-                Dim dfTest As New frmChuongTrinhDaoTaoChonMon
+                Dim frmChonMon As New frmChuongTrinhDaoTaoChonMon
                 Dim dtMonHoc As DataTable = Me.grdViewCTDTChiTiet.DataSource.Table
-                dfTest.ShowDialog(clsCTDT, frmDlg.ID_he, frmDlg.ID_dt_new, dtMonHoc)
-                If dfTest.Tag = "1" Then
+                frmChonMon.ShowDialog(clsCTDT, frmDlg.ID_he, frmDlg.ID_dt_new, dtMonHoc)
+                If frmChonMon.Tag = "1" Then
                     Me.grdViewCTDTChiTiet.DataSource = clsCTDT.DanhSachChuongTrinhDaoTaoChiTiet(frmDlg.ID_dt_new).DefaultView
                     Me.txtTong_so_mon.Text = Me.grdViewCTDTChiTiet.DataSource.Count
                 End If
@@ -1039,7 +1039,7 @@ Public Class frmChuongTrinhDaoTaoList
             ' The source keys and So come from the selected row. On success the combos are moved
             ' to the target chosen in the dialog, in the same dependency order as in mnuAdd_Click.
             If grdViewCTDT.CurrentRow.Index >= 0 Then
-                Dim dfTest As New frmChuongTrinhDaotaoSaoChep()
+                Dim frmSaoChep As New frmChuongTrinhDaotaoSaoChep()
                 Dim dvv As DataView
                 Dim ID_dt, ID_he, ID_khoa, Khoa_hoc, ID_chuyen_nganh, So As Integer
                 dvv = CType(Me.grdViewCTDT.DataSource, DataView)
@@ -1051,14 +1051,14 @@ Public Class frmChuongTrinhDaoTaoList
                 ID_dt = dvv.Item(grdViewCTDT.CurrentRow.Index)("ID_dt")
                 So = dvv.Item(grdViewCTDT.CurrentRow.Index)("So")
 
-                dfTest.ShowDialog(clsCTDT, ID_he, ID_khoa, Khoa_hoc, ID_chuyen_nganh, ID_dt, So)
+                frmSaoChep.ShowDialog(clsCTDT, ID_he, ID_khoa, Khoa_hoc, ID_chuyen_nganh, ID_dt, So)
 
-                If dfTest.Tag = "1" Then
+                If frmSaoChep.Tag = "1" Then
                     grdViewCTDT.DataSource = clsCTDT.Load_ChuongTrinhDaoTao_List(gobjUser.dsID_dt).DefaultView
-                    Me.cmbID_he.SelectedValue = dfTest.cmbID_he1.SelectedValue
-                    Me.cmbID_khoa.SelectedValue = dfTest.cmbID_khoa1.SelectedValue
-                    Me.cmbKhoa_hoc.SelectedValue = dfTest.cmbKhoa_hoc1.SelectedValue
-                    Me.cmbID_chuyen_nganh.SelectedValue = dfTest.cmbID_chuyen_nganh1.SelectedValue
+                    Me.cmbID_he.SelectedValue = frmSaoChep.cmbID_he1.SelectedValue
+                    Me.cmbID_khoa.SelectedValue = frmSaoChep.cmbID_khoa1.SelectedValue
+                    Me.cmbKhoa_hoc.SelectedValue = frmSaoChep.cmbKhoa_hoc1.SelectedValue
+                    Me.cmbID_chuyen_nganh.SelectedValue = frmSaoChep.cmbID_chuyen_nganh1.SelectedValue
                     Thongbao("Đã sao chép thành công chương trình đào tạo", MsgBoxStyle.Information, "Thông báo", System.Drawing.ContentAlignment.MiddleCenter)
                 End If
             Else

@@ -421,7 +421,7 @@ Public Class frmKhoaDiemHocPhanDotThi
     ''' </summary>
     Private Sub KhoaDuLieu()
         Try
-            Dim widgets As DataView = grdViewDiem.DataSource
+            Dim dv As DataView = grdViewDiem.DataSource
             Dim SoKhoa As Integer = 0
             For i As Integer = 0 To grdViewDiem.RowCount - 1
                 If grdViewDiem.Rows(i).Cells("Locked").Value = True Then
@@ -434,10 +434,10 @@ Public Class frmKhoaDiemHocPhanDotThi
                     Lock.ImageLayout = DataGridViewImageCellLayout.Normal
                     grdViewDiem.Rows(i).Cells("imgLock").Value = Lock.Value
                 Else
-                    ' widgets(i) is read by grid row index. This relies on grid row i being view
+                    ' dv(i) is read by grid row index. This relies on grid row i being view
                     ' row i, which holds because the grid is bound to this same DataView and
                     ' user-added rows are disabled.
-                    If clsDiemCore.Mon_ly_thuyet_thuc_hanh = False And widgets(i)("Locked_diem_thi") = True Then
+                    If clsDiemCore.Mon_ly_thuyet_thuc_hanh = False And dv(i)("Locked_diem_thi") = True Then
                         SoKhoa += 1
                         grdViewDiem.Rows(i).Cells("Diem_thi").ReadOnly = True
                         grdViewDiem.Rows(i).Cells("Diem_thuc_hanh").ReadOnly = True
@@ -446,7 +446,7 @@ Public Class frmKhoaDiemHocPhanDotThi
                         Lock.Value = My.Resources.Locked
                         Lock.ImageLayout = DataGridViewImageCellLayout.Normal
                         grdViewDiem.Rows(i).Cells("imgLock").Value = Lock.Value
-                    ElseIf clsDiemCore.Mon_ly_thuyet_thuc_hanh = True And widgets(i)("Locked_diem_thi") = True And widgets(i)("Locked_diem_thuc_hanh") = True Then
+                    ElseIf clsDiemCore.Mon_ly_thuyet_thuc_hanh = True And dv(i)("Locked_diem_thi") = True And dv(i)("Locked_diem_thuc_hanh") = True Then
                         SoKhoa += 1
                         grdViewDiem.Rows(i).Cells("Diem_thi").ReadOnly = True
                         grdViewDiem.Rows(i).Cells("Diem_thuc_hanh").ReadOnly = True
@@ -456,10 +456,10 @@ Public Class frmKhoaDiemHocPhanDotThi
                         Lock.ImageLayout = DataGridViewImageCellLayout.Normal
                         grdViewDiem.Rows(i).Cells("imgLock").Value = Lock.Value
                     Else
-                        If widgets(i)("Locked_diem_thi") = True Then
+                        If dv(i)("Locked_diem_thi") = True Then
                             grdViewDiem.Rows(i).Cells("Diem_thi").ReadOnly = True
                         End If
-                        If widgets(i)("Locked_diem_thuc_hanh") = True Then
+                        If dv(i)("Locked_diem_thuc_hanh") = True Then
                             grdViewDiem.Rows(i).Cells("Diem_thuc_hanh").ReadOnly = True
                         End If
 

@@ -417,10 +417,10 @@ Public Class frmNhapDiemExcel
     Private Sub KhoaDuLieuThi()
         Try
             Dim dv = CType(grdViewDiem.DataSource, DataView)
-            Dim _abc As Integer = 0
+            Dim SoKhoa As Integer = 0
             For i As Integer = 0 To grdViewDiem.RowCount - 1
                 If Convert.ToString(grdViewDiem.Rows(i).Cells("Locked").Value) <> "" AndAlso grdViewDiem.Rows(i).Cells("Locked").Value = True Then
-                    _abc += 1
+                    SoKhoa += 1
                     grdViewDiem.Rows(i).Cells("Diem_thi").ReadOnly = True
                     grdViewDiem.Rows(i).Cells("Diem_thuc_hanh").ReadOnly = True
                     grdViewDiem.Rows(i).Cells("Ghi_chu").ReadOnly = True
@@ -430,7 +430,7 @@ Public Class frmNhapDiemExcel
                     grdViewDiem.Rows(i).Cells("imgLock").Value = cell.Value
                 Else
                     If (Not clsDiemCore.Mon_ly_thuyet_thuc_hanh) And dv(i)("Locked_diem_thi") = True Then
-                        _abc += 1
+                        SoKhoa += 1
                         grdViewDiem.Rows(i).Cells("Diem_thi").ReadOnly = True
                         grdViewDiem.Rows(i).Cells("Diem_thuc_hanh").ReadOnly = True
                         grdViewDiem.Rows(i).Cells("Ghi_chu").ReadOnly = True
@@ -440,7 +440,7 @@ Public Class frmNhapDiemExcel
                         grdViewDiem.Rows(i).Cells("imgLock").Value = cell.Value
                     Else
                         If clsDiemCore.Mon_ly_thuyet_thuc_hanh And dv(i)("Locked_diem_thi") = True And dv(i)("Locked_diem_thuc_hanh") = True Then
-                            _abc += 1
+                            SoKhoa += 1
                             grdViewDiem.Rows(i).Cells("Diem_thi").ReadOnly = True
                             grdViewDiem.Rows(i).Cells("Diem_thuc_hanh").ReadOnly = True
                             grdViewDiem.Rows(i).Cells("Ghi_chu").ReadOnly = True
@@ -479,12 +479,12 @@ Public Class frmNhapDiemExcel
     Private Sub KhoaDuLieuThanhPhan()
         Try
             Dim dv = CType(grdViewDiem.DataSource, DataView)
-            Dim _abc As Integer = 0
+            Dim SoKhoa As Integer = 0
             Dim _akb As Boolean = False
             For i As Integer = 0 To grdViewDiem.RowCount - 1
 
                 If (grdViewDiem.Rows(i).Cells("Locked").Value.ToString() <> "" AndAlso grdViewDiem.Rows(i).Cells("Locked").Value = True) Or (dv(i)("Locked_diem_TP").ToString <> "" AndAlso dv(i)("Locked_diem_TP") = True) Then
-                    _abc += 1
+                    SoKhoa += 1
                     For j As Integer = 0 To clsDiemCore.ThanhPhanDiem.Count - 1
                         If clsDiemCore.ThanhPhanDiem(j).Checked = True Then
                             If grdViewDiem.Columns.Contains("TP" & clsDiemCore.ThanhPhanDiem(j).ID_thanh_phan.ToString()) = True Then

@@ -1430,8 +1430,8 @@ Public Class frmNhapDiemThiLop
         grdViewDiem.Rows(Me.mouseLocation.RowIndex).Cells(Me.mouseLocation.ColumnIndex).Style.BackColor = Color.Red
         Dim Cong_thuc_tinh_diem As String = grdViewDiem.Rows(Me.mouseLocation.RowIndex).Cells(grdViewDiem.Columns("Cong_thuc_tinh_diem").Index).Value.ToString
         Dim Du_lieu_tinh_diem As String = grdViewDiem.Rows(Me.mouseLocation.RowIndex).Cells(grdViewDiem.Columns("Du_lieu_tinh_diem").Index).Value.ToString
-        Dim fmi As New frmCongThucTinhDiemTBCHP
-        fmi.ShowDialog(Cong_thuc_tinh_diem, Du_lieu_tinh_diem)
+        Dim frmCongThuc As New frmCongThucTinhDiemTBCHP
+        frmCongThuc.ShowDialog(Cong_thuc_tinh_diem, Du_lieu_tinh_diem)
     End Sub
     ''' <summary>
     ''' Records every cell entered, header cells included, where RowIndex is -1.

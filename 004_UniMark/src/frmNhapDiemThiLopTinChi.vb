@@ -74,15 +74,15 @@ Public Class frmNhapDiemThiLopTinChi
             grdViewDiem.AllowUserToOrderColumns = True
             grdViewDiem.Columns.Clear()
 
-            Dim columnDraf As New DataGridViewImageColumn
-            With columnDraf
+            Dim colImgLock As New DataGridViewImageColumn
+            With colImgLock
                 .Name = "imgLock"
                 .HeaderText = My.Resources.imgLock
                 .Width = 45
                 .ReadOnly = True
                 .SortMode = DataGridViewColumnSortMode.NotSortable
             End With
-            grdViewDiem.Columns.Add(columnDraf)
+            grdViewDiem.Columns.Add(colImgLock)
 
             Dim col11 As New DataGridViewTextBoxColumn
             With col11

@@ -588,8 +588,8 @@ Public Class frmNhapDiemThiPhong
         grdViewDiem.Rows(mouseLocation.RowIndex).Cells(mouseLocation.ColumnIndex).Style.BackColor = Color.Red
         Dim Cong_thuc As String = grdViewDiem.Rows(mouseLocation.RowIndex).Cells(grdViewDiem.Columns("Cong_thuc_tinh_diem").Index).Value.ToString
         Dim Dulieu As String = grdViewDiem.Rows(mouseLocation.RowIndex).Cells(grdViewDiem.Columns("Du_lieu_tinh_diem").Index).Value.ToString
-        Dim fff As New frmCongThucTinhDiemTBCHP()
-        fff.ShowDialog(Cong_thuc, Dulieu)
+        Dim frmCongThuc As New frmCongThucTinhDiemTBCHP()
+        frmCongThuc.ShowDialog(Cong_thuc, Dulieu)
     End Sub
 
     ''' <summary>

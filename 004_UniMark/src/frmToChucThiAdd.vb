@@ -190,12 +190,12 @@ Public Class frmToChucThiAdd
     End Sub
 
     Private Sub frmToChucThiAdd_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
-        Dim _Black As Brush
-        Dim _Grad As Rectangle = New Rectangle(0, 0, Me.Width, Me.Height)
+        Dim gradientBrush As Brush
+        Dim rect As Rectangle = New Rectangle(0, 0, Me.Width, Me.Height)
         ' A 90-degree angle draws the gradient from top to bottom across the whole form.
-        _Black = New LinearGradientBrush(_Grad, gBgColor1, gBgColor2, 90.0F)
-        e.Graphics.FillRectangle(_Black, 0, 0, Me.Width, Me.Height)
-        _Black.Dispose()
+        gradientBrush = New LinearGradientBrush(rect, gBgColor1, gBgColor2, 90.0F)
+        e.Graphics.FillRectangle(gradientBrush, 0, 0, Me.Width, Me.Height)
+        gradientBrush.Dispose()
     End Sub
 
     Private Sub frmToChucThiAdd_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown

@@ -1052,9 +1052,9 @@ Public Class frmTongHopNamHoc
         ' F5 reports the timings of the last clsDiemCore run. Before any run they come from the
         ' instance created with the form.
         If e.KeyCode = Keys.F5 Then
-            Dim sABC As String() = {"Tổng thời gian xử lý là: ", clsDiemCore.TotalSeconds.ToString, " giây - Trong đó Truy vấn dữ liệu: ", _
+            Dim timingParts As String() = {"Tổng thời gian xử lý là: ", clsDiemCore.TotalSeconds.ToString, " giây - Trong đó Truy vấn dữ liệu: ", _
                                    clsDiemCore.TotalSeconds_Database.ToString, " giây; Xử lý nghiệp vụ: ", clsDiemCore.TotalSeconds_Process.ToString, " giây"}
-            mdlMsg.Thongbao(String.Concat(sABC), MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
+            mdlMsg.Thongbao(String.Concat(timingParts), MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
         End If
     End Sub
 
@@ -1218,10 +1218,10 @@ Public Class frmTongHopNamHoc
                     tongket = clsDiemCore.get_TongHopPhanLoaiKetQuaKiem_Thang4(dv_KQHT)
                 End If
                 mdlBaoCaoTongHop.TaoBaoCaoTongHopDiem_Hoc_Ky(Me.C1Report1, "TongHopKetQuaDiemTheoNamHocA4Ngang", dv_KQHT, dtDSMonHoc, chkMonhoc.Checked, tongket, tieu_de, tieu_de_lop_khoa, " ", " ", cmbThangDiem.SelectedIndex)
-                Dim frm_hsthuyenchuyen_xetbuoc2 As New frmReportView
-                frm_hsthuyenchuyen_xetbuoc2.mReportName = "TongHopKetQuaDiemTheoNamHocA4Ngang"
-                frm_hsthuyenchuyen_xetbuoc2.mdtData = dv_KQHT
-                frm_hsthuyenchuyen_xetbuoc2.ShowDialog(Me.C1Report1, False)
+                Dim frmReport As New frmReportView
+                frmReport.mReportName = "TongHopKetQuaDiemTheoNamHocA4Ngang"
+                frmReport.mdtData = dv_KQHT
+                frmReport.ShowDialog(Me.C1Report1, False)
             Else
                 mdlMsg.Thongbao("Không có dữ liệu, Bạn phải tổng hợp dữ liệu điểm trước", MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
             End If
@@ -1262,10 +1262,10 @@ Public Class frmTongHopNamHoc
 
                     Next
 
-                    Dim frm_hsthuyenchuyen_xetbuoc2 As New frmReportView
+                    Dim frmReport As New frmReportView
                     ' The printed order is always class, then Ma_sv, whatever cmbOrder holds.
                     dt_main.DefaultView.Sort = "Ten_lop, Ma_sv"
-                    frm_hsthuyenchuyen_xetbuoc2.ShowDialog("TongHopKetQuaTongHopTheoHocKy", dt_main.DefaultView, tieu_de, tieu_de_lop_khoa, "", "", False)
+                    frmReport.ShowDialog("TongHopKetQuaTongHopTheoHocKy", dt_main.DefaultView, tieu_de, tieu_de_lop_khoa, "", "", False)
                 Else
                     mdlMsg.Thongbao("Bạn hãy chọn khoa để in tổng hợp", MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
                 End If
@@ -1347,7 +1347,7 @@ Public Class frmTongHopNamHoc
             ' The summary text uses the 10-point breakdown for every scale.
             tongket = clsDiemCore.get_TongHopPhanLoaiKetQuaKiem_Thang10(dv_KQHT)
 
-            Dim frm_hsthuyenchuyen_xetbuoc2 As New frmReportView
+            Dim frmReport As New frmReportView
             ' Scale index 3 prints the multi-scale A3 layout. For the Don_vi_su_dung value tested
             ' here, the 4ThangDiem variant is used, matching the extra "Lan1" column in
             ' FormatFlexGridThangDiem.
@@ -1357,14 +1357,14 @@ Public Class frmTongHopNamHoc
                 Else
                     mdlBaoCaoTongHop.TaoBaoCaoTongHopDiem_Toan_Khoa_A3_3ThangDiem(Me.C1Report1, "TongHopKetQuaDiemTheoToanKhoaA3_CacDauDiem", dv_KQHT, dtDSMonHoc, chkMonhoc.Checked, tongket, tieu_de, tieu_de_lop_khoa, "", 0, "")
                 End If
-                frm_hsthuyenchuyen_xetbuoc2.mReportName = "TongHopKetQuaDiemTheoToanKhoaA3_CacDauDiem"
+                frmReport.mReportName = "TongHopKetQuaDiemTheoToanKhoaA3_CacDauDiem"
             Else
                 mdlBaoCaoTongHop.TaoBaoCaoTongHopDiem_Toan_Khoa_A3(Me.C1Report1, "TongHopKetQuaDiemTheoToanKhoaA3", dv_KQHT, dtDSMonHoc, chkMonhoc.Checked, tongket, tieu_de, tieu_de_lop_khoa, "", 0)
-                frm_hsthuyenchuyen_xetbuoc2.mReportName = "TongHopKetQuaDiemTheoToanKhoaA3"
+                frmReport.mReportName = "TongHopKetQuaDiemTheoToanKhoaA3"
             End If
 
-            frm_hsthuyenchuyen_xetbuoc2.mdtData = dv_KQHT
-            frm_hsthuyenchuyen_xetbuoc2.ShowDialog(Me.C1Report1, False)
+            frmReport.mdtData = dv_KQHT
+            frmReport.ShowDialog(Me.C1Report1, False)
         Catch ex As Exception
             gError = True
             mdlMsg.Thongbao(ex.Message, MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
