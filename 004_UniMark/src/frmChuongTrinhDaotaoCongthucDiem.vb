@@ -43,8 +43,7 @@ Public Class frmChuongTrinhDaotaoCongthucDiem
             ' The business object is rebuilt for the chosen training system. Save and Delete go
             ' through this same instance, so they act under the system that was last loaded.
             clsDiemCore = New GarviLin.MarkCore.Business.DiemCongThuc_BLL(CInt(cmbID_he.SelectedValue))
-            Dim dtv As DataView = clsDiemCore.Load_HocPhan_CTDT_CongThuc
-            grdViewCTDTChiTiet.DataSource = dtv
+            grdViewCTDTChiTiet.DataSource = clsDiemCore.Load_HocPhan_CTDT_CongThuc
         Else
             grdViewCTDTChiTiet.DataSource = Nothing
         End If

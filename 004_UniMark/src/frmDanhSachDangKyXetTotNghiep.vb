@@ -14,8 +14,7 @@ Public Class frmDanhSachDangKyXetTotNghiep
     Private Sub Load_danh_sach_dang_ky_xet_tot_nghiep()
         Try
             Dim objBo As New GarviLin.BLL.Business.DanhSachTotNghiep_BLL
-            Dim dv As DataView = objBo.DanhSachSinhVienDangKyXetTotNghiep(cmbNam_hoc.Text, HeKhoaKhoaLop1.objLop1).DefaultView
-            grdViewDangKyXetTotNghiep.DataSource = dv
+            grdViewDangKyXetTotNghiep.DataSource = objBo.DanhSachSinhVienDangKyXetTotNghiep(cmbNam_hoc.Text, HeKhoaKhoaLop1.objLop1).DefaultView
             ' Reapplies the current round, status and keyword filter to the new view and refreshes
             ' the count. It must run after DataSource is set, because the handler reads the view
             ' from the grid.

@@ -141,8 +141,7 @@ Public Class frmDanhSachSinhVienNganh2
             Dim clsCTDT As New DanhSachNganh2_BLL
             ' A fresh view carries no RowFilter or Sort, so the current filter is reapplied right
             ' after binding.
-            Dim mdv As DataView = clsCTDT.Load_DanhSachSinhVienNganh2_List_All.DefaultView
-            grdViewSinhVienNganh2.DataSource = mdv
+            grdViewSinhVienNganh2.DataSource = clsCTDT.Load_DanhSachSinhVienNganh2_List_All.DefaultView
             cmbHoc_ky_SelectedIndexChanged(Nothing, Nothing)
         Catch ex As Exception
             Thongbao(ex.Message, MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)

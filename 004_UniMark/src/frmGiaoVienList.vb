@@ -23,11 +23,9 @@ Public Class frmGiaoVienList
 #Region "Dinh nghia ham"
     Private Sub FillComboBox()
         Dim objBll As New DanhMuc_BLL
-        Dim dtKhoa As DataTable = objBll.LoadDanhMuc("Select ID_khoa, Ten_khoa from svKhoa")
-        FillCombo(Me.cmbKhoa, dtKhoa)
+        FillCombo(Me.cmbKhoa, objBll.LoadDanhMuc("Select ID_khoa, Ten_khoa from svKhoa"))
         Dim objBoMon_bll As New BoMon_BLL()
-        Dim dtBoMon As DataTable = objBoMon_bll.DanhMucBoMon()
-        FillCombo(Me.cmbBoMon, dtBoMon)
+        FillCombo(Me.cmbBoMon, objBoMon_bll.DanhMucBoMon())
     End Sub
 
     ''' <summary>

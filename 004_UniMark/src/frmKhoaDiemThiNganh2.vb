@@ -734,8 +734,7 @@ Public Class frmKhoaDiemThiNganh2
         Try
             If Not Loader Or cmbLan_thi.SelectedIndex < 0 Then Exit Sub
             Dim tblDiem As New DataTable
-            Dim Thi_lan As Integer = cmbLan_thi.SelectedIndex + 1
-            grdViewDiem.DataSource = clsDiemCore.Load_DanhSachDiemThi(Thi_lan)
+            grdViewDiem.DataSource = clsDiemCore.Load_DanhSachDiemThi(cmbLan_thi.SelectedIndex + 1)
 
             cmbHien_thi_SelectedIndexChanged(Nothing, Nothing)
         Catch ex As Exception

@@ -144,8 +144,7 @@ Public Class frmLapDanhSachThiCaiThienDiem
                     ' "Chon" cell must hold a Boolean, because CBool of DBNull throws, and rows
                     ' processed before that stay inserted.
                     For iRow = 0 To dtDangKy.Count - 1
-                        Dim bChon As Boolean = CBool(dtDangKy(iRow)("Chon"))
-                        If bChon Then
+                        If CBool(dtDangKy(iRow)("Chon")) Then
                             Dim clsTCTThiLai As New ToChucThiDangKyCaiThienDiem
                             clsTCTThiLai.ID_sv = CInt(dtDangKy(iRow)("ID_sv"))
                             ' Hoc_ky_thi and Nam_hoc_thi keep the term and year from the
@@ -199,8 +198,7 @@ Public Class frmLapDanhSachThiCaiThienDiem
                     ' The delete key takes term and year from each selected row, not from the
                     ' combos, so the values set just above are overwritten for every selected row.
                     For iRow = 0 To dtDangKyThi.Count - 1
-                        Dim bChon As Boolean = CBool(dtDangKyThi(iRow)("Chon"))
-                        If bChon Then
+                        If CBool(dtDangKyThi(iRow)("Chon")) Then
                             Hoc_ky_thi = CInt(dtDangKyThi(iRow)("Hoc_ky"))
                             Nam_hoc_thi = CStr(dtDangKyThi(iRow)("Nam_hoc"))
                             clsTCTDangKyThiCaiThien.Delete_ToChucThiDangKyCaiThienDiem(CInt(dtDangKyThi(iRow)("ID_sv")), Hoc_ky_thi, Nam_hoc_thi, CInt(dtDangKyThi(iRow)("ID_mon")))
@@ -305,8 +303,7 @@ Public Class frmLapDanhSachThiCaiThienDiem
                 ' Approval passes the term and year from the combo boxes for every row, not the
                 ' values stored in the row, and records the current user as approver.
                 For iRow = 0 To dtDangKyThi.Count - 1
-                    Dim bChon As Boolean = CBool(dtDangKyThi(iRow)("Chon"))
-                    If bChon Then
+                    If CBool(dtDangKyThi(iRow)("Chon")) Then
                         clsTCTDangKyThiCaiThien.Duyet_ToChucThiDangKyCaiThienDiem(CInt(dtDangKyThi(iRow)("ID_sv")), Hoc_ky_thi, Nam_hoc_thi, CInt(dtDangKyThi(iRow)("ID_mon")), gobjUser.UserName, True)
                         bFlag = True
                     End If
@@ -337,8 +334,7 @@ Public Class frmLapDanhSachThiCaiThienDiem
                 ' Same call as approval with False, so it uses the same combo term and year and
                 ' the current user name.
                 For iRow = 0 To dtDangKyThi.Count - 1
-                    Dim bChon As Boolean = CBool(dtDangKyThi(iRow)("Chon"))
-                    If bChon Then
+                    If CBool(dtDangKyThi(iRow)("Chon")) Then
                         clsTCTDangKyThiCaiThien.Duyet_ToChucThiDangKyCaiThienDiem(CInt(dtDangKyThi(iRow)("ID_sv")), Hoc_ky_thi, Nam_hoc_thi, CInt(dtDangKyThi(iRow)("ID_mon")), gobjUser.UserName, False)
                         bFlag = True
                     End If

@@ -1034,8 +1034,7 @@ Public Class frmNhapDiemThiNganh2
     Private Sub cmbLan_thi_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbLan_thi.SelectedIndexChanged
         Try
             If Loader And cmbLan_thi.SelectedIndex >= 0 Then
-                Dim Lan_thi As Integer = cmbLan_thi.SelectedIndex + 1
-                grdViewDiem.DataSource = clsDiemCore.Load_DanhSachDiemThi(Lan_thi)
+                grdViewDiem.DataSource = clsDiemCore.Load_DanhSachDiemThi(cmbLan_thi.SelectedIndex + 1)
                 cmbHien_thi_SelectedIndexChanged(Nothing, Nothing)
             End If
         Catch ex As Exception

@@ -473,8 +473,7 @@ Public Class frmNhapDiemThiPhong
                         ' The icon then shows Edit when status_edit is set and Add otherwise.
                         If dtv(i)("Locked_diem_thi") = True Then grdViewDiem.Rows(i).Cells("Diem_thi").ReadOnly = True
                         If dtv(i)("Locked_diem_thuc_hanh") = True Then grdViewDiem.Rows(i).Cells("Diem_thuc_hanh").ReadOnly = True
-                        Dim status As Boolean = CBool(grdViewDiem.Rows(i).Cells("status_edit").Value)
-                        If status Then
+                        If CBool(grdViewDiem.Rows(i).Cells("status_edit").Value) Then
                             Dim imgT As New DataGridViewImageCell()
                             imgT.Value = My.Resources.Edit
                             imgT.ImageLayout = DataGridViewImageCellLayout.Normal

@@ -77,8 +77,7 @@ Public Class frmToChucThiDongTuiTheoQuyTac
                 mdtSinhVien.DefaultView.Sort = "Tui_so"
                 grdViewDanhSach.DataSource = mdtSinhVien.DefaultView
                 txtSo_sv.Text = mdtSinhVien.DefaultView.Count
-                Dim dt As DataTable = clsTCThi.DanhSachTuiThi(mID_thi, 0)
-                mdlCommon.FillCombo(cmbTui_thi, dt)
+                mdlCommon.FillCombo(cmbTui_thi, clsTCThi.DanhSachTuiThi(mID_thi, 0))
                 ' Clearing the selection also raises SelectedIndexChanged when it changes, and
                 ' that reloads the grid with bag 0.
                 If cmbTui_thi.Items.Count > 0 Then cmbTui_thi.SelectedIndex = -1
