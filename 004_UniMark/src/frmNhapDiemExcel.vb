@@ -66,8 +66,7 @@ Public Class frmNhapDiemExcel
             Dim dtDanh_sach_sinh_vien = clsDanhSach.Danh_sach_sinh_vien()
             clsDiemCore = New GarviLin.MarkCore.Business.DiemMonHoc(mID_he, cmbLan_hoc.SelectedIndex + 1, cmbHoc_ky_Thi.SelectedIndex + 1, cmbNam_hoc_Thi.Text, cmbID_mon.SelectedValue, ID_lop_list, dtDanh_sach_sinh_vien, False)
             grdViewDiem.DataSource = clsDiemCore.Load_DanhSachDiemThi(cmbLan_thi.SelectedIndex + 1)
-            Dim dtKyHieuDiem As DataTable = clsDiemCore.Load_DiemKyHieu_List()
-            FormatDataView(dtKyHieuDiem)
+            FormatDataView(clsDiemCore.Load_DiemKyHieu_List())
             If radDiemThi.Checked = True Then
                 KhoaDuLieuThi()
             Else

@@ -905,8 +905,7 @@ Public Class frmNhapDiemThiLop
                 clsDiemCore.Cap_nhat_diem_hoc_phan = True
                 clsDiemCore.Save_DiemThiLyThuyetVaThucHanh()
                 grdViewDiem.DataSource = clsDiemCore.Load_DanhSachDiemThi(mLan_thi)
-                Dim dtKyHieuDiem As DataTable = clsDiemCore.Load_DiemKyHieu_List()
-                FormatDataView(dtKyHieuDiem)
+                FormatDataView(clsDiemCore.Load_DiemKyHieu_List())
                 SaveLog(LoaiSuKien.Xoa, slog)
                 cmbMonHoc_SelectedIndexChanged(Nothing, Nothing)
                 Thongbao("Đã xoá điểm thành công", MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)

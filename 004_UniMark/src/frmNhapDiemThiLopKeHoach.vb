@@ -888,8 +888,7 @@ Public Class frmNhapDiemThiLopKeHoach
                 clsDiemCore.Save_DiemThiLyThuyetVaThucHanh()
                 'Load danh sach diem sau khi da delete
                 grdViewDiem.DataSource = clsDiemCore.Load_DanhSachDiemThi(Me.mLan_thi)
-                Dim dtKyHieuDiem As DataTable = clsDiemCore.Load_DiemKyHieu_List()
-                FormatDataView(dtKyHieuDiem)
+                FormatDataView(clsDiemCore.Load_DiemKyHieu_List())
                 SaveLog(LoaiSuKien.Xoa, Str)
                 Me.cmbLan_hoc_SelectedIndexChanged(Nothing, Nothing)
                 ThongBao("Đã xoá điểm thành công", MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)

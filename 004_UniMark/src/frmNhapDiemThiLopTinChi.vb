@@ -764,8 +764,7 @@ Public Class frmNhapDiemThiLopTinChi
 
                 grdViewDiem.DataSource = clsDiemCore.Load_DanhSachDiemThi(mLan_thi)
 
-                Dim dtKyHieuDiem As DataTable = clsDiemCore.Load_DiemKyHieu_List
-                Call FormatDataView(dtKyHieuDiem)
+                Call FormatDataView(clsDiemCore.Load_DiemKyHieu_List)
 
 
                 SaveLog(LoaiSuKien.Xoa, mess)

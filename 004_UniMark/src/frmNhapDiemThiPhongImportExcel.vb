@@ -789,8 +789,7 @@ Public Class frmNhapDiemThiPhongImportExcel
                 clsDiemCore.Save_DiemThiLyThuyetVaThucHanh()
 
                 grdViewDiem.DataSource = clsDiemCore.Load_DanhSachDiemThi(mLan_thi)
-                Dim dtKyHieuDiem As DataTable = clsDiemCore.Load_DiemKyHieu_List()
-                FormatDataView(dtKyHieuDiem)
+                FormatDataView(clsDiemCore.Load_DiemKyHieu_List())
 
                 cmbLan_hoc_SelectedIndexChanged(Nothing, Nothing)
 
