@@ -137,12 +137,12 @@ Public Class frmHuyKetQuaDiem
     Private Sub grdViewDiem_DataSourceChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdViewDiem.DataSourceChanged, grdViewDiem.Click, grdViewDiem.SelectionChanged
         Try
             Dim ID_diem As Integer
-            Dim Stb As DataView
+            Dim dv As DataView
             If grdViewDiem.CurrentRow IsNot Nothing Then
-                Stb = grdViewDiem.DataSource
+                dv = grdViewDiem.DataSource
                 ' Grid rows follow the bound DataView's order, so the current row index is used
                 ' directly as the view index to read ID_diem.
-                ID_diem = Stb.Item(grdViewDiem.CurrentRow.Index).Item("ID_diem")
+                ID_diem = dv.Item(grdViewDiem.CurrentRow.Index).Item("ID_diem")
                 Call LoadBangDiemThanhPhan(ID_diem)
                 Call LoadBangDiemThi(ID_diem)
             End If
@@ -154,10 +154,10 @@ Public Class frmHuyKetQuaDiem
     Private Sub grdViewDiemXoa_DataSourceChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles grdViewDiemXoa.DataSourceChanged, grdViewDiemXoa.Click, grdViewDiemXoa.SelectionChanged
         Try
             Dim ID_diem As Integer
-            Dim Stb As DataView
+            Dim dv As DataView
             If grdViewDiemXoa.CurrentRow IsNot Nothing Then
-                Stb = grdViewDiemXoa.DataSource
-                ID_diem = Stb.Item(grdViewDiemXoa.CurrentRow.Index).Item("ID_diem")
+                dv = grdViewDiemXoa.DataSource
+                ID_diem = dv.Item(grdViewDiemXoa.CurrentRow.Index).Item("ID_diem")
                 Call LoadBangDiemThanhPhanXoa(ID_diem)
                 Call LoadBangDiemThiXoa(ID_diem)
             End If

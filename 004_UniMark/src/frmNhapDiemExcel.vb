@@ -81,14 +81,14 @@ Public Class frmNhapDiemExcel
             grdViewDiem.AllowUserToOrderColumns = True
             grdViewDiem.Columns.Clear()
 
-            Dim col1 As DataGridViewImageColumn = New DataGridViewImageColumn()
-            With col1
+            Dim colImgLock As DataGridViewImageColumn = New DataGridViewImageColumn()
+            With colImgLock
                 .Name = "imgLock"
                 .HeaderText = "Khóa"
                 .Width = 45
                 .ReadOnly = True
             End With
-            grdViewDiem.Columns.Add(col1)
+            grdViewDiem.Columns.Add(colImgLock)
 
 
             Dim colMa_sv As DataGridViewTextBoxColumn = New DataGridViewTextBoxColumn()

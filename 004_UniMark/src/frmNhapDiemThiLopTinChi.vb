@@ -84,44 +84,44 @@ Public Class frmNhapDiemThiLopTinChi
             End With
             grdViewDiem.Columns.Add(colImgLock)
 
-            Dim col11 As New DataGridViewTextBoxColumn
-            With col11
+            Dim colMa_sv As New DataGridViewTextBoxColumn
+            With colMa_sv
                 .Name = "Ma_sv" : .DataPropertyName = "Ma_sv" : .HeaderText = My.Resources.Ma_sv : .Width = 100
 
                 .DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleCenter
                 .DefaultCellStyle.NullValue = "" : .ReadOnly = True : .SortMode = DataGridViewColumnSortMode.NotSortable
             End With
-            grdViewDiem.Columns.Add(col11)
+            grdViewDiem.Columns.Add(colMa_sv)
 
-            Dim col12 As New DataGridViewTextBoxColumn
-            With col12
+            Dim colHo_ten As New DataGridViewTextBoxColumn
+            With colHo_ten
                 .Name = "Ho_ten" : .DataPropertyName = "Ho_ten" : .HeaderText = My.Resources.Ho_ten : .Width = 150
                 .DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .DefaultCellStyle.NullValue = ""
                 .ReadOnly = True : .SortMode = DataGridViewColumnSortMode.NotSortable
             End With
-            grdViewDiem.Columns.Add(col12)
+            grdViewDiem.Columns.Add(colHo_ten)
 
-            Dim col12_1 As New DataGridViewTextBoxColumn
-            With col12_1
+            Dim colNgay_sinh As New DataGridViewTextBoxColumn
+            With colNgay_sinh
                 .Name = "Ngay_sinh" : .DataPropertyName = "Ngay_sinh" : .HeaderText = My.Resources.Ngay_sinh : .Width = 80
                 .DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleLeft
                 .DefaultCellStyle.NullValue = ""
                 .ReadOnly = True : .SortMode = DataGridViewColumnSortMode.NotSortable
             End With
-            grdViewDiem.Columns.Add(col12_1)
+            grdViewDiem.Columns.Add(colNgay_sinh)
 
 
             If clsDiemCore.Don_vi_su_dung = "CDDLHN" Then
-                Dim col121 As New DataGridViewTextBoxColumn
-                With col121
+                Dim colTen_lop As New DataGridViewTextBoxColumn
+                With colTen_lop
                     .Name = "Ten_lop" : .DataPropertyName = "Ten_lop" : .HeaderText = My.Resources.Ten_lop : .Width = 70
 
                     .DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleCenter
                     .DefaultCellStyle.NullValue = ""
                     .ReadOnly = True : .SortMode = DataGridViewColumnSortMode.NotSortable
                 End With
-                grdViewDiem.Columns.Add(col121)
+                grdViewDiem.Columns.Add(colTen_lop)
             End If
 
             Dim colKhongDuDKThi As New DataGridViewTextBoxColumn
@@ -138,12 +138,12 @@ Public Class frmNhapDiemThiLopTinChi
             ' Thêm các cột điểm trung bình kết thúc cho từng phần
             For i As Integer = 0 To clsDiemCore.ThanhPhanDiem.Count - 1
                 If clsDiemCore.ThanhPhanDiem(i).Checked Then
-                    Dim col3 As New DataGridViewTextBoxColumn
+                    Dim colTP As New DataGridViewTextBoxColumn
                     Dim TPDiem As ThanhPhanDiem = clsDiemCore.ThanhPhanDiem(i)
                     ' A component column is named "TP" plus the component ID and must match a data
                     ' column with the same name. Only checked components get a column.
-                    col3.Name = "TP" & TPDiem.ID_thanh_phan.ToString
-                    col3.DataPropertyName = "TP" & TPDiem.ID_thanh_phan.ToString
+                    colTP.Name = "TP" & TPDiem.ID_thanh_phan.ToString
+                    colTP.DataPropertyName = "TP" & TPDiem.ID_thanh_phan.ToString
 
                     ' When a course formula is set, the header shows only the symbol. Otherwise
                     ' the weight is appended: the group weight when regulation is not by component
@@ -152,9 +152,9 @@ Public Class frmNhapDiemThiLopTinChi
                     If clsDiemCore.QuyChe.Tinh_theo_ty_le_thanh_phan = 0 Then
 
                         If Not (clsDiemCore.Cong_thuc_tinh_diem_TBCHP = "") Then
-                            col3.HeaderText = TPDiem.Ky_hieu
+                            colTP.HeaderText = TPDiem.Ky_hieu
                         Else
-                            col3.HeaderText = TPDiem.Ky_hieu & " (" & TPDiem.Ty_le_nhom.ToString & ")"
+                            colTP.HeaderText = TPDiem.Ky_hieu & " (" & TPDiem.Ty_le_nhom.ToString & ")"
                         End If
 
                         If Not TPDiem.Thuc_hanh Then
@@ -162,38 +162,38 @@ Public Class frmNhapDiemThiLopTinChi
                                 span += TPDiem.Ty_le_nhom
                             End If
                             temp = TPDiem.Nhom_thanh_phan
-                            col3.ToolTipText = TPDiem.Ten_thanh_phan
+                            colTP.ToolTipText = TPDiem.Ten_thanh_phan
                         ElseIf TPDiem.Thuc_hanh And (Not clsDiemCore.Mon_ly_thuyet_thuc_hanh) Then
                             If Not temp = TPDiem.Nhom_thanh_phan Then
                                 span += TPDiem.Ty_le_nhom
                             End If
                             temp = TPDiem.Nhom_thanh_phan
-                            col3.ToolTipText = TPDiem.Ten_thanh_phan
+                            colTP.ToolTipText = TPDiem.Ten_thanh_phan
 
                         Else
-                            col3.ToolTipText = TPDiem.Ten_thanh_phan
+                            colTP.ToolTipText = TPDiem.Ten_thanh_phan
                         End If
                     Else
 
                         If Not (clsDiemCore.Cong_thuc_tinh_diem_TBCHP = "") Then
-                            col3.HeaderText = TPDiem.Ky_hieu
+                            colTP.HeaderText = TPDiem.Ky_hieu
                         Else
-                            col3.HeaderText = TPDiem.Ky_hieu & " (" & TPDiem.Ty_le.ToString & ")"
+                            colTP.HeaderText = TPDiem.Ky_hieu & " (" & TPDiem.Ty_le.ToString & ")"
                         End If
 
                         If TPDiem.Thuc_hanh = False Then
                             span += TPDiem.Ty_le
                         End If
                     End If
-                    col3.ToolTipText = TPDiem.Ten_thanh_phan
-                    col3.DefaultCellStyle.WrapMode = DataGridViewTriState.True
-                    col3.Width = 40
+                    colTP.ToolTipText = TPDiem.Ten_thanh_phan
+                    colTP.DefaultCellStyle.WrapMode = DataGridViewTriState.True
+                    colTP.Width = 40
                     ' The rounding setting is display-only. With ThanhPhan_lam_tron = 1 the format
                     ' is "N1", so 7.26 shows as 7.3 while the stored value is unchanged.
-                    col3.DefaultCellStyle.Format = "N" & clsDiemCore.QuyChe.ThanhPhan_lam_tron.ToString
-                    col3.DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleCenter
-                    col3.DefaultCellStyle.NullValue = "" : col3.ReadOnly = True : col3.SortMode = DataGridViewColumnSortMode.NotSortable
-                    grdViewDiem.Columns.Add(col3)
+                    colTP.DefaultCellStyle.Format = "N" & clsDiemCore.QuyChe.ThanhPhan_lam_tron.ToString
+                    colTP.DefaultCellStyle.Alignment = DataGridViewContentAlignment.MiddleCenter
+                    colTP.DefaultCellStyle.NullValue = "" : colTP.ReadOnly = True : colTP.SortMode = DataGridViewColumnSortMode.NotSortable
+                    grdViewDiem.Columns.Add(colTP)
                 End If
             Next
 
@@ -355,45 +355,45 @@ Public Class frmNhapDiemThiLopTinChi
 
             ' The hidden columns must stay in the grid. KhoaDuLieu reads Locked and status_edit
             ' from grid cells, and the context menu reads the formula and its data.
-            Dim col1 As New DataGridViewTextBoxColumn
-            With col1
+            Dim colLocked As New DataGridViewTextBoxColumn
+            With colLocked
                 .Name = "Locked"
                 .DataPropertyName = "Locked"
                 .HeaderText = ""
                 .Visible = False
                 .SortMode = DataGridViewColumnSortMode.NotSortable
             End With
-            grdViewDiem.Columns.Add(col1)
+            grdViewDiem.Columns.Add(colLocked)
 
-            Dim col100 As New DataGridViewTextBoxColumn
-            With col100
+            Dim colStatus_edit As New DataGridViewTextBoxColumn
+            With colStatus_edit
                 .Name = "status_edit"
                 .DataPropertyName = "status_edit"
                 .HeaderText = ""
                 .Visible = False
                 .SortMode = DataGridViewColumnSortMode.NotSortable
             End With
-            grdViewDiem.Columns.Add(col100)
+            grdViewDiem.Columns.Add(colStatus_edit)
 
-            Dim col99 As New DataGridViewTextBoxColumn
-            With col99
+            Dim colCong_thuc_tinh_diem As New DataGridViewTextBoxColumn
+            With colCong_thuc_tinh_diem
                 .Name = "Cong_thuc_tinh_diem"
                 .DataPropertyName = "Cong_thuc_tinh_diem"
                 .HeaderText = ""
                 .Visible = False
                 .SortMode = DataGridViewColumnSortMode.NotSortable
             End With
-            grdViewDiem.Columns.Add(col99)
+            grdViewDiem.Columns.Add(colCong_thuc_tinh_diem)
 
-            Dim col98 As New DataGridViewTextBoxColumn
-            With col98
+            Dim colDu_lieu_tinh_diem As New DataGridViewTextBoxColumn
+            With colDu_lieu_tinh_diem
                 .Name = "Du_lieu_tinh_diem"
                 .DataPropertyName = "Du_lieu_tinh_diem"
                 .HeaderText = ""
                 .Visible = False
                 .SortMode = DataGridViewColumnSortMode.NotSortable
             End With
-            grdViewDiem.Columns.Add(col98)
+            grdViewDiem.Columns.Add(colDu_lieu_tinh_diem)
 
 
             '' THEM CONG THUC TINH TBCHP
@@ -785,15 +785,15 @@ Public Class frmNhapDiemThiLopTinChi
         Try
 
             Dim clsExportExcel As New GarviLin.UniLibrary.ExportToExcel
-            Dim objandWhere As New ArrayList
-            objandWhere.Add(New Xls_title("A1", "A1", "BẢNG ĐIỂM THI KẾT THÚC HỌC PHẦN", New Font("Times New Roman", 14, FontStyle.Bold), Color.Black))
+            Dim arrTitle As New ArrayList
+            arrTitle.Add(New Xls_title("A1", "A1", "BẢNG ĐIỂM THI KẾT THÚC HỌC PHẦN", New Font("Times New Roman", 14, FontStyle.Bold), Color.Black))
             ' The title cells fill A1 to A4. The grid export is passed 5 and 1, which places it
             ' below them.
-            objandWhere.Add(New Xls_title("A2", "A2", "Lần thi:" & cmbLan_thi.Text & "Học kỳ : " & mHoc_ky.ToString & " Năm học : " & mNam_hoc, New Font("Times New Roman", 12, FontStyle.Regular), Color.Black))
-            objandWhere.Add(New Xls_title("A3", "A3", "Lớp tín chỉ: " & trvLopTinChi.Ten_lop_tc, New Font("Times New Roman", 12, FontStyle.Regular), Color.Black))
-            objandWhere.Add(New Xls_title("A4", "A4", "Học phần: " & trvLopTinChi.Ten_mon, New Font("Times New Roman", 12, FontStyle.Regular), Color.Black))
+            arrTitle.Add(New Xls_title("A2", "A2", "Lần thi:" & cmbLan_thi.Text & "Học kỳ : " & mHoc_ky.ToString & " Năm học : " & mNam_hoc, New Font("Times New Roman", 12, FontStyle.Regular), Color.Black))
+            arrTitle.Add(New Xls_title("A3", "A3", "Lớp tín chỉ: " & trvLopTinChi.Ten_lop_tc, New Font("Times New Roman", 12, FontStyle.Regular), Color.Black))
+            arrTitle.Add(New Xls_title("A4", "A4", "Học phần: " & trvLopTinChi.Ten_mon, New Font("Times New Roman", 12, FontStyle.Regular), Color.Black))
 
-            clsExportExcel.ExportFromDataGridViewToExcel(grdViewDiem, objandWhere, 5, 1, "Times New Roman", 12)
+            clsExportExcel.ExportFromDataGridViewToExcel(grdViewDiem, arrTitle, 5, 1, "Times New Roman", 12)
         Catch ex As Exception
             ThongBao(ex.Message, MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
         End Try
