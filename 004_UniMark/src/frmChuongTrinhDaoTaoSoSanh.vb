@@ -562,8 +562,7 @@ Public Class frmChuongTrinhDaoTaoSoSanh
             If Loader Then
                 Loader = False
                 ' The majors and intake years offered depend on the selected system and faculty.
-                Dim dv As DataView = clsLop.Chuyen_nganh_dao_tao(cmbID_he.SelectedValue, cmbID_khoa.SelectedValue, 0).DefaultView
-                FillCombo(cmbID_chuyen_nganh, dv, "ID_chuyen_nganh", "Ten_chuyen_nganh")
+                FillCombo(cmbID_chuyen_nganh, clsLop.Chuyen_nganh_dao_tao(cmbID_he.SelectedValue, cmbID_khoa.SelectedValue, 0).DefaultView, "ID_chuyen_nganh", "Ten_chuyen_nganh")
 
                 Dim dv1 As DataView = clsLop.Khoa_hoc1(cmbID_he.SelectedValue, cmbID_khoa.SelectedValue).DefaultView
 
@@ -942,8 +941,7 @@ Public Class frmChuongTrinhDaoTaoSoSanh
         Try
             If Loader Then
                 Loader = False
-                Dim dv As DataView = clsLop.Chuyen_nganh_dao_tao(cmbID_he2.SelectedValue, cmbID_khoa2.SelectedValue, 0).DefaultView
-                FillCombo(cmbID_chuyen_nganh2, dv, "ID_chuyen_nganh", "Ten_chuyen_nganh")
+                FillCombo(cmbID_chuyen_nganh2, clsLop.Chuyen_nganh_dao_tao(cmbID_he2.SelectedValue, cmbID_khoa2.SelectedValue, 0).DefaultView, "ID_chuyen_nganh", "Ten_chuyen_nganh")
 
                 Dim dv1 As DataView = clsLop.Khoa_hoc1(cmbID_he2.SelectedValue, cmbID_khoa2.SelectedValue).DefaultView
                 dv1.Sort = "Khoa_hoc desc"

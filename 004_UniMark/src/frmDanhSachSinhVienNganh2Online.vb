@@ -14,8 +14,7 @@ Public Class frmDanhSachSinhVienNganh2Online
             Add_Namhoc(Me.cmbNam_hoc)
             ' Only classes with Ra_truong=0 are listed, newest Khoa_hoc first. The column is
             ' selected twice so FillCombo receives two columns.
-            Dim dt As DataTable = objBll.DanhMuc_Load("Select distinct Khoa_hoc, Khoa_hoc AS Khoa_hoc1 from svLop where Ra_truong=0 order by Khoa_hoc DESC")
-            FillCombo(cmbKhoa_hoc2, dt)
+            FillCombo(cmbKhoa_hoc2, objBll.DanhMuc_Load("Select distinct Khoa_hoc, Khoa_hoc AS Khoa_hoc1 from svLop where Ra_truong=0 order by Khoa_hoc DESC"))
         Catch ex As Exception
             Thongbao(ex.Message, MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
         End Try

@@ -306,8 +306,7 @@ Public Class frmDiemThuongToanKhoa
 #Region "Load điểm thưởng học tập"
     Private Sub Load_DiemThuongHocTap()
         Try
-            Dim dvView As DataView = Load_DiemTHT()
-            grdDanhSachSinhVien.DataSource = dvView
+            grdDanhSachSinhVien.DataSource = Load_DiemTHT()
 
             Dim Lock_diem As Boolean : Lock_diem = False
             KhoaDuLieu(Lock_diem)

@@ -77,8 +77,7 @@ Public Class frmGiaoVienList
     Private Sub Load_MonHoc()
         Try
             Dim oMon_BLL As New MonHoc_BLL
-            Dim dt As DataTable = oMon_BLL.DanhSachHocPhan
-            Me.dgMonHoc.DataSource = dt.DefaultView
+            Me.dgMonHoc.DataSource = oMon_BLL.DanhSachHocPhan.DefaultView
         Catch ex As Exception
             Thongbao(ex.Message, MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
         End Try

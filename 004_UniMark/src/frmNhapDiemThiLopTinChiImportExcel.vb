@@ -1122,8 +1122,7 @@ Public Class FrmNhapDiemThiLopTinChiImportExcel
             xlsFileName = dlgOpenFile.FileName
             Try
                 Dim objExcel As New GarviLin.UniLibrary.ExportToExcel
-                Dim table As DataTable = objExcel.GetSheetNameTable(xlsFileName)
-                FillCombo(cmbChonFile, table.DefaultView, "SheetName", "SheetName1")
+                FillCombo(cmbChonFile, objExcel.GetSheetNameTable(xlsFileName).DefaultView, "SheetName", "SheetName1")
                 cmbChonFile.SelectedIndex = 0
                 Loader = True
             Catch ex As Exception

@@ -34,8 +34,7 @@ Public Class frmPhongHocList
     End Sub
 
     Private Sub Reload()
-        Dim dt As DataTable = mBLL.DanhMuc_Load_Sort("svPhongHoc", "Ten_phong")
-        grdViewPhongHoc.DataSource = dt.DefaultView
+        grdViewPhongHoc.DataSource = mBLL.DanhMuc_Load_Sort("svPhongHoc", "Ten_phong").DefaultView
     End Sub
 
     Private Sub cmdSave_Click(ByVal sender As Object, ByVal e As EventArgs) Handles cmdSave.Click

@@ -38,8 +38,7 @@ Public Class frmThietLapHienThiBaoCao
 
     Private Sub frmThietLapHienThiBaoCao_Load(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Load
         SetQuyenTruyCap(cmdSave)
-        Dim dt As DataTable = New DanhMuc_BLL().DanhMuc_Load("htQuyen", "ID_quyen", "Ten_quyen")
-        FillCombo(cmbID_chuc_nang, dt, "ID_quyen", "Ten_quyen")
+        FillCombo(cmbID_chuc_nang, New DanhMuc_BLL().DanhMuc_Load("htQuyen", "ID_quyen", "Ten_quyen"), "ID_quyen", "Ten_quyen")
     End Sub
 
     Private Sub cmbID_chuc_nang_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs) Handles cmbID_chuc_nang.SelectedIndexChanged

@@ -426,8 +426,7 @@ Public Class frmXetDienKienThucTap
         Try
             ' mLoader keeps this from running while the form is still loading.
             If mLoader = True AndAlso HeKhoaKhoaLop1.ID_chuyen_nganh > 0 And cmbMonThucTap.SelectedIndex >= 0 Then
-                Dim dt As DataTable = mclsDSTT.Load_DanhSachXetThucTap(HeKhoaKhoaLop1.ID_lop_list, cmbMonThucTap.SelectedValue)
-                Me.grdViewThucTap.DataSource = dt.DefaultView
+                Me.grdViewThucTap.DataSource = mclsDSTT.Load_DanhSachXetThucTap(HeKhoaKhoaLop1.ID_lop_list, cmbMonThucTap.SelectedValue).DefaultView
                 Call Fillter2()
 
 

@@ -70,8 +70,7 @@ Partial Public Class frmXetMonChungChi
             Dim objBLL As New DanhMuc_BLL
             ' Certificate types come from svLoaiChungChi, with ID_chung_chi as the value and
             ' Loai_chung_chi as the text.
-            Dim dt As DataTable = objBLL.DanhMuc_Load("svLoaiChungChi", "ID_chung_chi", "Loai_chung_chi")
-            FillCombo(cmbID_chung_chi, dt.DefaultView)
+            FillCombo(cmbID_chung_chi, objBLL.DanhMuc_Load("svLoaiChungChi", "ID_chung_chi", "Loai_chung_chi").DefaultView)
             ' An empty catalogue leaves no selection, which the later checks treat as missing.
             If cmbID_chung_chi.Items.Count > 0 Then cmbID_chung_chi.SelectedIndex = 0
             Add_Namhoc(cmbNam_hoc)
