@@ -119,8 +119,7 @@ Public Class frmToChucThiDongTuiTheoQuyTac
             ' A second bag in the combo means the exam is already bagged. The run continues only
             ' when Thongbao returns 0.
             If cmbTui_thi.Items.Count > 1 Then
-                Dim mkq = Thongbao("Bạn đã đóng túi rồi, vui lòng xóa Túi trước khi đóng lại?", MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
-                If mkq <> 0 Then Exit Sub
+                If Thongbao("Bạn đã đóng túi rồi, vui lòng xóa Túi trước khi đóng lại?", MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter) <> 0 Then Exit Sub
             End If
 
             ' Both lists are read for the whole exam, every room, before any change is made.
