@@ -251,7 +251,7 @@ Public Class frmDanhSachDangKyXetTotNghiep
                 Thongbao("Không có dữ liệu !", MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
             Else
                 Dim objExport As New ExportToExcel
-                objExport.ExportFromDataGridViewToExcel(grdViewDangKyXetTotNghiep, CType(Nothing, ArrayList), 1, 1, "Times New Roman", 12)
+                objExport.ExportFromDataGridViewToExcel(grdViewDangKyXetTotNghiep, Nothing, 1, 1, "Times New Roman", 12)
             End If
         Catch ex As Exception
             Thongbao(ex.Message, MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
