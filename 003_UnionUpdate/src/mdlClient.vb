@@ -1,7 +1,7 @@
 Imports GarviLin.Client
 
 ''' <summary>
-''' The licence-server client that the server check in 002's mdlCommon.vb (linked here for its
+''' The licence-server client that the server check in 002's mdlCheckVersion.vb (linked here for its
 ''' IniFile) sets; the updater itself never connects.
 ''' </summary>
 Module mdlClient
