@@ -316,7 +316,7 @@ Public Class frmTongHopHocToanKhoaNganh2
         ' Counts rows in the view, so it reflects any filter active when the grid is formatted.
         lblSo_sv.Text = dtv.Count
         ' Xep_loai4
-        If clsDiemCore.QuyChe.Quy_che = 43 Or clsDiemCore.QuyChe.Quy_che = 91 Or clsDiemCore.QuyChe.Quy_che = 81 Then
+        If clsDiemCore.QuyChe.Quy_che = DiemQuyChe.QuyTheTinChi Or clsDiemCore.QuyChe.Quy_che = EnumQuyChe.QuyChe91 Or clsDiemCore.QuyChe.Quy_che = EnumQuyChe.QuyChe81 Then
             fg.Cols("TBCHT4").Visible = True
         Else
             fg.Cols("TBCHT4").Visible = False
@@ -344,7 +344,7 @@ Public Class frmTongHopHocToanKhoaNganh2
 
         '
         'Xết Xếp loại -- thang 4
-        If clsDiemCore.QuyChe.Quy_che = 43 Or clsDiemCore.QuyChe.Quy_che = 91 Or clsDiemCore.QuyChe.Quy_che = 81 Then
+        If clsDiemCore.QuyChe.Quy_che = DiemQuyChe.QuyTheTinChi Or clsDiemCore.QuyChe.Quy_che = EnumQuyChe.QuyChe91 Or clsDiemCore.QuyChe.Quy_che = EnumQuyChe.QuyChe81 Then
 
             fg.Cols("Xep_loai4").Visible = True
         Else

@@ -484,7 +484,7 @@ Partial Public Class frmXetTotNghiep
                 Next
                 ' Under regulation 43, 91 or 81 no Trung_binh_kha column is added and the TBK
                 ' count is not written. PTTBK is added but left empty.
-                If clsDiemCore.QuyChe.Quy_che = 43 Or clsDiemCore.QuyChe.Quy_che = 91 Or clsDiemCore.QuyChe.Quy_che = 81 Then
+                If clsDiemCore.QuyChe.Quy_che = DiemQuyChe.QuyTheTinChi Or clsDiemCore.QuyChe.Quy_che = EnumQuyChe.QuyChe91 Or clsDiemCore.QuyChe.Quy_che = EnumQuyChe.QuyChe81 Then
                     If Not dt.Table.Columns.Contains("Xuat_sac") Then
                         dt.Table.Columns.Add("Xuat_sac")
                         dt.Table.Columns.Add("PTXs")

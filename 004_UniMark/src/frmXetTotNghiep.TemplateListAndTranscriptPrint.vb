@@ -83,7 +83,7 @@ Partial Public Class frmXetTotNghiep
                 End If
                 ' Under these three regulation codes no Trung_binh_kha column is added, so the TBK
                 ' count is not written.
-                If clsDiemCore.QuyChe.Quy_che = 43 Or clsDiemCore.QuyChe.Quy_che = 91 Or clsDiemCore.QuyChe.Quy_che = 81 Then
+                If clsDiemCore.QuyChe.Quy_che = DiemQuyChe.QuyTheTinChi Or clsDiemCore.QuyChe.Quy_che = EnumQuyChe.QuyChe91 Or clsDiemCore.QuyChe.Quy_che = EnumQuyChe.QuyChe81 Then
                     ' Columns and totals are added only the first time a table is printed; later
                     ' prints of the same table reuse the values stored then.
                     If Not dv.Table.Columns.Contains("Xuat_sac") Then
