@@ -174,7 +174,7 @@ Public Class ThongTinGiaDinh
             If dt Is Nothing Then Exit Sub
             ' Writes a Boolean into every row, including rows hidden by a filter on the view.
             For i = dt.Count - 1 To 0 Step -1
-                dt(i)("Chon") = CType(chkAll.Checked, Boolean)
+                dt(i)("Chon") = chkAll.Checked
             Next
         Catch ex As Exception
             Thongbao(ex.Message, MsgBoxStyle.Information, "Thông báo")

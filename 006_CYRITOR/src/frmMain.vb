@@ -27,16 +27,16 @@ Public Class frmMain
 
         ' Group 2 fills the staff-record tree and menu.
         For i As Integer = 0 To mdlCommon.gobjUser.Quyen.Count - 1
-            If CType(mdlCommon.gobjUser.Quyen(i), Quyen).ID_ph = 4 Then
-                If CType(mdlCommon.gobjUser.Quyen(i), Quyen).ID_nhom_quyen = 2 Then
+            If mdlCommon.gobjUser.Quyen(i).ID_ph = 4 Then
+                If mdlCommon.gobjUser.Quyen(i).ID_nhom_quyen = 2 Then
 
-                    tvHoSoNhanSu.Nodes.Add(New TreeNode(CType(mdlCommon.gobjUser.Quyen(i), Quyen).Ten_quyen, 1, 1))
-                    tvHoSoNhanSu.Nodes(sCount).Tag = CType(mdlCommon.gobjUser.Quyen(i), Quyen).ID_quyen
+                    tvHoSoNhanSu.Nodes.Add(New TreeNode(mdlCommon.gobjUser.Quyen(i).Ten_quyen, 1, 1))
+                    tvHoSoNhanSu.Nodes(sCount).Tag = mdlCommon.gobjUser.Quyen(i).ID_quyen
                     tvHoSoNhanSu.Nodes(sCount).ImageIndex = iCount
                     tvHoSoNhanSu.Nodes(sCount).SelectedImageIndex = iCount
 
-                    mnuHoSoNhanSu.DropDownItems.Add(CType(mdlCommon.gobjUser.Quyen(i), Quyen).Ten_quyen, imgHosoNhanSu.Images(iCount), AddressOf mnuChuc_nang_Click)
-                    mnuHoSoNhanSu.DropDownItems(sCount).Tag = CType(mdlCommon.gobjUser.Quyen(i), Quyen).ID_quyen
+                    mnuHoSoNhanSu.DropDownItems.Add(mdlCommon.gobjUser.Quyen(i).Ten_quyen, imgHosoNhanSu.Images(iCount), AddressOf mnuChuc_nang_Click)
+                    mnuHoSoNhanSu.DropDownItems(sCount).Tag = mdlCommon.gobjUser.Quyen(i).ID_quyen
                     ' iCount stops at the last image index, so every later node reuses the last
                     ' icon. With 3 images it runs 0, 1, 2, 2, 2 and so on.
                     If iCount < imgHosoNhanSu.Images.Count - 1 Then iCount = iCount + 1
@@ -51,10 +51,10 @@ Public Class frmMain
         iCount = 0
         ' Group 3 fills the pay tree and menu.
         For i As Integer = 0 To mdlCommon.gobjUser.Quyen.Count - 1
-            If CType(mdlCommon.gobjUser.Quyen(i), Quyen).ID_ph = 4 Then
-                If CType(mdlCommon.gobjUser.Quyen(i), Quyen).ID_nhom_quyen = 3 Then
-                    tvLuongPhuCap.Nodes.Add(New TreeNode(CType(mdlCommon.gobjUser.Quyen(i), Quyen).Ten_quyen, 1, 1))
-                    tvLuongPhuCap.Nodes(sCount).Tag = CType(mdlCommon.gobjUser.Quyen(i), Quyen).ID_quyen
+            If mdlCommon.gobjUser.Quyen(i).ID_ph = 4 Then
+                If mdlCommon.gobjUser.Quyen(i).ID_nhom_quyen = 3 Then
+                    tvLuongPhuCap.Nodes.Add(New TreeNode(mdlCommon.gobjUser.Quyen(i).Ten_quyen, 1, 1))
+                    tvLuongPhuCap.Nodes(sCount).Tag = mdlCommon.gobjUser.Quyen(i).ID_quyen
                     tvLuongPhuCap.Nodes(sCount).ImageIndex = iCount
                     tvLuongPhuCap.Nodes(sCount).SelectedImageIndex = iCount
 
@@ -62,14 +62,14 @@ Public Class frmMain
                     ' iCount stays at its cap, and every further item uses the icon at iCount.
                     ' imgTienLuong has 3 images, so the fourth and later items all share image 2.
                     If iCount < 2 Then
-                        mnuLuongPhuCap.DropDownItems.Add(CType(mdlCommon.gobjUser.Quyen(i), Quyen).Ten_quyen, imgTienLuong.Images(sCount), AddressOf mnuChuc_nang_Click)
-                        mnuLuongPhuCap.DropDownItems(sCount).Tag = CType(mdlCommon.gobjUser.Quyen(i), Quyen).ID_quyen
+                        mnuLuongPhuCap.DropDownItems.Add(mdlCommon.gobjUser.Quyen(i).Ten_quyen, imgTienLuong.Images(sCount), AddressOf mnuChuc_nang_Click)
+                        mnuLuongPhuCap.DropDownItems(sCount).Tag = mdlCommon.gobjUser.Quyen(i).ID_quyen
 
                         If iCount < imgTienLuong.Images.Count - 1 Then iCount = iCount + 1
                         sCount = sCount + 1
                     Else
-                        mnuLuongPhuCap.DropDownItems.Add(CType(mdlCommon.gobjUser.Quyen(i), Quyen).Ten_quyen, imgTienLuong.Images(iCount), AddressOf mnuChuc_nang_Click)
-                        mnuLuongPhuCap.DropDownItems(sCount).Tag = CType(mdlCommon.gobjUser.Quyen(i), Quyen).ID_quyen
+                        mnuLuongPhuCap.DropDownItems.Add(mdlCommon.gobjUser.Quyen(i).Ten_quyen, imgTienLuong.Images(iCount), AddressOf mnuChuc_nang_Click)
+                        mnuLuongPhuCap.DropDownItems(sCount).Tag = mdlCommon.gobjUser.Quyen(i).ID_quyen
                         sCount = sCount + 1
                     End If
                 End If
@@ -80,15 +80,15 @@ Public Class frmMain
         iCount = 0
         ' Group 6 fills the search and report tree (tvTimKiemBaoCao) and menu.
         For i As Integer = 0 To mdlCommon.gobjUser.Quyen.Count - 1
-            If CType(mdlCommon.gobjUser.Quyen(i), Quyen).ID_ph = 4 Then
-                If CType(mdlCommon.gobjUser.Quyen(i), Quyen).ID_nhom_quyen = 6 Then
-                    tvTimKiemBaoCao.Nodes.Add(New TreeNode(CType(mdlCommon.gobjUser.Quyen(i), Quyen).Ten_quyen, 1, 1))
-                    tvTimKiemBaoCao.Nodes(sCount).Tag = CType(mdlCommon.gobjUser.Quyen(i), Quyen).ID_quyen
+            If mdlCommon.gobjUser.Quyen(i).ID_ph = 4 Then
+                If mdlCommon.gobjUser.Quyen(i).ID_nhom_quyen = 6 Then
+                    tvTimKiemBaoCao.Nodes.Add(New TreeNode(mdlCommon.gobjUser.Quyen(i).Ten_quyen, 1, 1))
+                    tvTimKiemBaoCao.Nodes(sCount).Tag = mdlCommon.gobjUser.Quyen(i).ID_quyen
                     tvTimKiemBaoCao.Nodes(sCount).ImageIndex = iCount
                     tvTimKiemBaoCao.Nodes(sCount).SelectedImageIndex = iCount
 
-                    mnuTimKiemThongKeBaoCao.DropDownItems.Add(CType(mdlCommon.gobjUser.Quyen(i), Quyen).Ten_quyen, imgTimKiemThongKe.Images(iCount), AddressOf mnuChuc_nang_Click)
-                    mnuTimKiemThongKeBaoCao.DropDownItems(sCount).Tag = CType(mdlCommon.gobjUser.Quyen(i), Quyen).ID_quyen
+                    mnuTimKiemThongKeBaoCao.DropDownItems.Add(mdlCommon.gobjUser.Quyen(i).Ten_quyen, imgTimKiemThongKe.Images(iCount), AddressOf mnuChuc_nang_Click)
+                    mnuTimKiemThongKeBaoCao.DropDownItems(sCount).Tag = mdlCommon.gobjUser.Quyen(i).ID_quyen
 
 
                     If iCount < imgTimKiemThongKe.Images.Count - 1 Then iCount = iCount + 1
@@ -102,14 +102,14 @@ Public Class frmMain
         iCount = 0
         ' Group 7 fills the system tree and menu.
         For i As Integer = 0 To mdlCommon.gobjUser.Quyen.Count - 1
-            If CType(mdlCommon.gobjUser.Quyen(i), Quyen).ID_ph = 4 Then
-                If CType(mdlCommon.gobjUser.Quyen(i), Quyen).ID_nhom_quyen = 7 Then
-                    tvHeThong.Nodes.Add(New TreeNode(CType(mdlCommon.gobjUser.Quyen(i), Quyen).Ten_quyen, 1, 1))
-                    tvHeThong.Nodes(sCount).Tag = CType(mdlCommon.gobjUser.Quyen(i), Quyen).ID_quyen
+            If mdlCommon.gobjUser.Quyen(i).ID_ph = 4 Then
+                If mdlCommon.gobjUser.Quyen(i).ID_nhom_quyen = 7 Then
+                    tvHeThong.Nodes.Add(New TreeNode(mdlCommon.gobjUser.Quyen(i).Ten_quyen, 1, 1))
+                    tvHeThong.Nodes(sCount).Tag = mdlCommon.gobjUser.Quyen(i).ID_quyen
                     tvHeThong.Nodes(sCount).ImageIndex = iCount
                     tvHeThong.Nodes(sCount).SelectedImageIndex = iCount
-                    mnuHeThong.DropDownItems.Add(CType(mdlCommon.gobjUser.Quyen(i), Quyen).Ten_quyen, imgSystem.Images(iCount), AddressOf mnuChuc_nang_Click)
-                    mnuHeThong.DropDownItems(sCount).Tag = CType(mdlCommon.gobjUser.Quyen(i), Quyen).ID_quyen
+                    mnuHeThong.DropDownItems.Add(mdlCommon.gobjUser.Quyen(i).Ten_quyen, imgSystem.Images(iCount), AddressOf mnuChuc_nang_Click)
+                    mnuHeThong.DropDownItems(sCount).Tag = mdlCommon.gobjUser.Quyen(i).ID_quyen
 
                     If iCount < imgSystem.Images.Count - 1 Then iCount = iCount + 1
                     sCount = sCount + 1
@@ -122,14 +122,14 @@ Public Class frmMain
 
         ' Group 8 fills the catalogue tree and menu.
         For i As Integer = 0 To mdlCommon.gobjUser.Quyen.Count - 1
-            If CType(mdlCommon.gobjUser.Quyen(i), Quyen).ID_ph = 4 Then
-                If CType(mdlCommon.gobjUser.Quyen(i), Quyen).ID_nhom_quyen = 8 Then
-                    trvDanhMuc.Nodes.Add(New TreeNode(CType(mdlCommon.gobjUser.Quyen(i), Quyen).Ten_quyen, 1, 1))
-                    trvDanhMuc.Nodes(sCount).Tag = CType(mdlCommon.gobjUser.Quyen(i), Quyen).ID_quyen
+            If mdlCommon.gobjUser.Quyen(i).ID_ph = 4 Then
+                If mdlCommon.gobjUser.Quyen(i).ID_nhom_quyen = 8 Then
+                    trvDanhMuc.Nodes.Add(New TreeNode(mdlCommon.gobjUser.Quyen(i).Ten_quyen, 1, 1))
+                    trvDanhMuc.Nodes(sCount).Tag = mdlCommon.gobjUser.Quyen(i).ID_quyen
                     trvDanhMuc.Nodes(sCount).ImageIndex = iCount
                     trvDanhMuc.Nodes(sCount).SelectedImageIndex = iCount
-                    mnuDanhMuc.DropDownItems.Add(CType(mdlCommon.gobjUser.Quyen(i), Quyen).Ten_quyen, imgCategory.Images(iCount), AddressOf mnuChuc_nang_Click)
-                    mnuDanhMuc.DropDownItems(sCount).Tag = CType(mdlCommon.gobjUser.Quyen(i), Quyen).ID_quyen
+                    mnuDanhMuc.DropDownItems.Add(mdlCommon.gobjUser.Quyen(i).Ten_quyen, imgCategory.Images(iCount), AddressOf mnuChuc_nang_Click)
+                    mnuDanhMuc.DropDownItems(sCount).Tag = mdlCommon.gobjUser.Quyen(i).ID_quyen
                     If iCount < imgCategory.Images.Count - 1 Then iCount = iCount + 1
                     sCount = sCount + 1
 
