@@ -13,7 +13,7 @@ Public Class TruongHienThi
             Dim dtTruong As New DataTable
             Dim bl As New GarviLin.BLL.Business.HienThiTruong_BLL
 
-            dtTruong = bl.Load_NhomTruongHienThi(4, mFieldGroup_List)
+            dtTruong = bl.Load_NhomTruongHienThi(gID_ph, mFieldGroup_List)
             dtTruong.AcceptChanges()
             Me.Fields_list(trvFields, dtTruong)
 

@@ -25,7 +25,7 @@ Public Class frmHienThiTruong
             LsvFields(lsvDanh_sach)
             Dim dt As New DataTable
             Dim obj As New GarviLin.BLL.Business.HienThiTruong_BLL
-            dt = obj.Load_NhomTruongHienThi(4, mFieldGroup_List)
+            dt = obj.Load_NhomTruongHienThi(gID_ph, mFieldGroup_List)
             dt.AcceptChanges()
             Fields_list(trvFields, dt)
 

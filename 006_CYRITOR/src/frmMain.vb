@@ -27,7 +27,7 @@ Public Class frmMain
 
         ' Group 2 fills the staff-record tree and menu.
         For i As Integer = 0 To mdlCommon.gobjUser.Quyen.Count - 1
-            If mdlCommon.gobjUser.Quyen(i).ID_ph = 4 Then
+            If mdlCommon.gobjUser.Quyen(i).ID_ph = gID_ph Then
                 If mdlCommon.gobjUser.Quyen(i).ID_nhom_quyen = 2 Then
 
                     tvHoSoNhanSu.Nodes.Add(New TreeNode(mdlCommon.gobjUser.Quyen(i).Ten_quyen, 1, 1))
@@ -51,7 +51,7 @@ Public Class frmMain
         iCount = 0
         ' Group 3 fills the pay tree and menu.
         For i As Integer = 0 To mdlCommon.gobjUser.Quyen.Count - 1
-            If mdlCommon.gobjUser.Quyen(i).ID_ph = 4 Then
+            If mdlCommon.gobjUser.Quyen(i).ID_ph = gID_ph Then
                 If mdlCommon.gobjUser.Quyen(i).ID_nhom_quyen = 3 Then
                     tvLuongPhuCap.Nodes.Add(New TreeNode(mdlCommon.gobjUser.Quyen(i).Ten_quyen, 1, 1))
                     tvLuongPhuCap.Nodes(sCount).Tag = mdlCommon.gobjUser.Quyen(i).ID_quyen
@@ -80,7 +80,7 @@ Public Class frmMain
         iCount = 0
         ' Group 6 fills the search and report tree (tvTimKiemBaoCao) and menu.
         For i As Integer = 0 To mdlCommon.gobjUser.Quyen.Count - 1
-            If mdlCommon.gobjUser.Quyen(i).ID_ph = 4 Then
+            If mdlCommon.gobjUser.Quyen(i).ID_ph = gID_ph Then
                 If mdlCommon.gobjUser.Quyen(i).ID_nhom_quyen = 6 Then
                     tvTimKiemBaoCao.Nodes.Add(New TreeNode(mdlCommon.gobjUser.Quyen(i).Ten_quyen, 1, 1))
                     tvTimKiemBaoCao.Nodes(sCount).Tag = mdlCommon.gobjUser.Quyen(i).ID_quyen
@@ -102,7 +102,7 @@ Public Class frmMain
         iCount = 0
         ' Group 7 fills the system tree and menu.
         For i As Integer = 0 To mdlCommon.gobjUser.Quyen.Count - 1
-            If mdlCommon.gobjUser.Quyen(i).ID_ph = 4 Then
+            If mdlCommon.gobjUser.Quyen(i).ID_ph = gID_ph Then
                 If mdlCommon.gobjUser.Quyen(i).ID_nhom_quyen = 7 Then
                     tvHeThong.Nodes.Add(New TreeNode(mdlCommon.gobjUser.Quyen(i).Ten_quyen, 1, 1))
                     tvHeThong.Nodes(sCount).Tag = mdlCommon.gobjUser.Quyen(i).ID_quyen
@@ -122,7 +122,7 @@ Public Class frmMain
 
         ' Group 8 fills the catalogue tree and menu.
         For i As Integer = 0 To mdlCommon.gobjUser.Quyen.Count - 1
-            If mdlCommon.gobjUser.Quyen(i).ID_ph = 4 Then
+            If mdlCommon.gobjUser.Quyen(i).ID_ph = gID_ph Then
                 If mdlCommon.gobjUser.Quyen(i).ID_nhom_quyen = 8 Then
                     trvDanhMuc.Nodes.Add(New TreeNode(mdlCommon.gobjUser.Quyen(i).Ten_quyen, 1, 1))
                     trvDanhMuc.Nodes(sCount).Tag = mdlCommon.gobjUser.Quyen(i).ID_quyen
