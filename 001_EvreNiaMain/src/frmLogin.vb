@@ -107,7 +107,7 @@ Public Class frmLogin
     End Sub
 
     Private Sub txtPassWord_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtPassWord.KeyPress
-        If Asc(e.KeyChar) = 13 Then
+        If Asc(e.KeyChar) = Keys.Enter Then
             ' With KeyPreview on, the form's KeyDown handler has already run HandleNextTAB for
             ' this Enter before the login starts.
             cmdDangNhap_Click(cmdDangNhap, e)

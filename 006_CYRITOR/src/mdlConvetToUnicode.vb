@@ -159,10 +159,10 @@ Public EncodeVNI() As String ' Dung mang de khoi tao bien Public nay
         StrBuff = Str
         For i = 0 To StrBuff.Length - 1
             Ch = StrBuff.Substring(i, 1)
-            If Ch = Chr(13) Then
-                NewStr = NewStr & Chr(13)
-            ElseIf Ch = Chr(10) Then
-                NewStr = NewStr & Chr(10)
+            If Ch = ControlChars.Cr Then
+                NewStr = NewStr & ControlChars.Cr
+            ElseIf Ch = ControlChars.Lf Then
+                NewStr = NewStr & ControlChars.Lf
             Else
                 Ix = InStr(Vowel1, Ch)
                 If Ix > 0 Then
@@ -204,11 +204,11 @@ Public EncodeVNI() As String ' Dung mang de khoi tao bien Public nay
         Dim StrLength As Object = Len(StrBuff)
         Do While i <= StrLength
             Ch = Mid(StrBuff, i, 1)
-            If Ch = Chr(13) Then
-                NewStr = NewStr & Chr(13)
+            If Ch = ControlChars.Cr Then
+                NewStr = NewStr & ControlChars.Cr
                 i = i + 1
-            ElseIf Ch = Chr(10) Then
-                NewStr = NewStr & Chr(10)
+            ElseIf Ch = ControlChars.Lf Then
+                NewStr = NewStr & ControlChars.Lf
                 i = i + 1
             Else
                 If Ch <> "|" Then
