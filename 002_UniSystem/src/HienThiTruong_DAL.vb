@@ -12,8 +12,7 @@ Public Class HienThiTruong_DAL
             End If
             ' WHERE 1=2 returns no rows; only the column schema of the view is wanted.
             Dim strSQL As String = "SELECT * FROM " & ViewName & " WHERE 1=2"
-            Dim dt As DataTable = UDB.SelectTable(strSQL)
-            Return dt
+            Return UDB.SelectTable(strSQL)
         Catch ex As Exception
             Throw ex
         End Try

@@ -9,8 +9,7 @@ Public Class TimKiemTruong_DAL
         Try
             ' WHERE 1=2 matches no rows, so only the column layout comes back. The name is placed
             ' into the SQL text as given, so it must be a valid table or view name.
-            Dim tb = GarviLin.Machine.UDB.SelectTable("SELECT * FROM " & TableName & " WHERE 1=2")
-            Return tb
+            Return GarviLin.Machine.UDB.SelectTable("SELECT * FROM " & TableName & " WHERE 1=2")
         Catch ex As Exception
             Throw ex
         End Try
