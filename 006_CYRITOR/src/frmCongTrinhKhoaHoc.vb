@@ -90,18 +90,18 @@ Public Class frmCongTrinhKhoaHoc
     ''' </summary>
     Private Function Converting(ByVal drCongTrinhKhoaHoc As DataRow) As CongTrinhKhoaHoc
         Try
-            Dim cfeSource As New CongTrinhKhoaHoc
+            Dim objCongTrinhKhoaHoc As New CongTrinhKhoaHoc
 
-            If drCongTrinhKhoaHoc("ID_can_bo").ToString <> "" Then cfeSource.ID_can_bo = drCongTrinhKhoaHoc("ID_can_bo").ToString
-            If drCongTrinhKhoaHoc("ID_cong_trinh_khoa_hoc").ToString <> "" Then cfeSource.ID_cong_trinh_khoa_hoc = drCongTrinhKhoaHoc("ID_cong_trinh_khoa_hoc").ToString
-            cfeSource.Ten_cong_trinh_khoa_hoc = drCongTrinhKhoaHoc("Ten_cong_trinh_khoa_hoc").ToString
-            cfeSource.Noi_cong_bo = drCongTrinhKhoaHoc("Noi_cong_bo").ToString
-            If drCongTrinhKhoaHoc("Ngay_cong_bo").ToString <> "" Then cfeSource.Ngay_cong_bo = drCongTrinhKhoaHoc("Ngay_cong_bo").ToString
-            cfeSource.Nam_thuc_hien = drCongTrinhKhoaHoc("Nam_thuc_hien").ToString
-            cfeSource.Can_bo_tham_gia = drCongTrinhKhoaHoc("Can_bo_tham_gia").ToString
-            cfeSource.Ghi_chu_ct_khoa_hoc = drCongTrinhKhoaHoc("Ghi_chu").ToString
+            If drCongTrinhKhoaHoc("ID_can_bo").ToString <> "" Then objCongTrinhKhoaHoc.ID_can_bo = drCongTrinhKhoaHoc("ID_can_bo").ToString
+            If drCongTrinhKhoaHoc("ID_cong_trinh_khoa_hoc").ToString <> "" Then objCongTrinhKhoaHoc.ID_cong_trinh_khoa_hoc = drCongTrinhKhoaHoc("ID_cong_trinh_khoa_hoc").ToString
+            objCongTrinhKhoaHoc.Ten_cong_trinh_khoa_hoc = drCongTrinhKhoaHoc("Ten_cong_trinh_khoa_hoc").ToString
+            objCongTrinhKhoaHoc.Noi_cong_bo = drCongTrinhKhoaHoc("Noi_cong_bo").ToString
+            If drCongTrinhKhoaHoc("Ngay_cong_bo").ToString <> "" Then objCongTrinhKhoaHoc.Ngay_cong_bo = drCongTrinhKhoaHoc("Ngay_cong_bo").ToString
+            objCongTrinhKhoaHoc.Nam_thuc_hien = drCongTrinhKhoaHoc("Nam_thuc_hien").ToString
+            objCongTrinhKhoaHoc.Can_bo_tham_gia = drCongTrinhKhoaHoc("Can_bo_tham_gia").ToString
+            objCongTrinhKhoaHoc.Ghi_chu_ct_khoa_hoc = drCongTrinhKhoaHoc("Ghi_chu").ToString
 
-            Return cfeSource
+            Return objCongTrinhKhoaHoc
         Catch ex As Exception
             Throw ex
         End Try
@@ -141,22 +141,22 @@ Public Class frmCongTrinhKhoaHoc
                     ' The grid row index is used directly as an index into the bound DataView.
                     i = grdViewCongTrinhKhoaHoc.CurrentRow.Index
                     If i >= 0 Then
-                        Dim cfeSource As New CongTrinhKhoaHoc
-                        cfeSource = Me.Converting(dv(i).Row)
-                        txtTen_cong_trinh_khoa_hoc.Text = cfeSource.Ten_cong_trinh_khoa_hoc
-                        txtNoi_cong_bo.Text = cfeSource.Noi_cong_bo
+                        Dim objCongTrinhKhoaHoc As New CongTrinhKhoaHoc
+                        objCongTrinhKhoaHoc = Me.Converting(dv(i).Row)
+                        txtTen_cong_trinh_khoa_hoc.Text = objCongTrinhKhoaHoc.Ten_cong_trinh_khoa_hoc
+                        txtNoi_cong_bo.Text = objCongTrinhKhoaHoc.Noi_cong_bo
                         ' No stored date leaves the picker unchecked. Today's date is only a
                         ' placeholder and is not saved.
-                        If cfeSource.Ngay_cong_bo = Nothing Then
+                        If objCongTrinhKhoaHoc.Ngay_cong_bo = Nothing Then
                             dtpNgay_cong_bo.Checked = False
                             dtpNgay_cong_bo.Value = Date.Now
                         Else
                             dtpNgay_cong_bo.Checked = True
-                            dtpNgay_cong_bo.Value = cfeSource.Ngay_cong_bo
+                            dtpNgay_cong_bo.Value = objCongTrinhKhoaHoc.Ngay_cong_bo
                         End If
-                        txtNam_thuc_hien.Text = cfeSource.Nam_thuc_hien
-                        txtCan_bo_tham_gia.Text = cfeSource.Can_bo_tham_gia
-                        txtGhi_chu__ct_khoa_hoc.Text = cfeSource.Ghi_chu_ct_khoa_hoc
+                        txtNam_thuc_hien.Text = objCongTrinhKhoaHoc.Nam_thuc_hien
+                        txtCan_bo_tham_gia.Text = objCongTrinhKhoaHoc.Can_bo_tham_gia
+                        txtGhi_chu__ct_khoa_hoc.Text = objCongTrinhKhoaHoc.Ghi_chu_ct_khoa_hoc
                         ' Edit needs this id to be above zero, and Save passes it to the update.
                         mID_cong_trinh_khoa_hoc = dv(i)("ID_cong_trinh_khoa_hoc")
                     End If
@@ -196,27 +196,27 @@ Public Class frmCongTrinhKhoaHoc
         Try
             If Not ValidForm() Then Exit Sub
             Dim ObjCongTrinhKhoaHoc_BLL As New CongTrinhKhoaHoc_BLL
-            Dim cfeSource As New CongTrinhKhoaHoc
-            cfeSource.Ten_cong_trinh_khoa_hoc = txtTen_cong_trinh_khoa_hoc.Text
-            cfeSource.Noi_cong_bo = txtNoi_cong_bo.Text
+            Dim objCongTrinhKhoaHoc As New CongTrinhKhoaHoc
+            objCongTrinhKhoaHoc.Ten_cong_trinh_khoa_hoc = txtTen_cong_trinh_khoa_hoc.Text
+            objCongTrinhKhoaHoc.Noi_cong_bo = txtNoi_cong_bo.Text
             ' An unchecked picker saves no date. Only the date part of the value is kept.
             If dtpNgay_cong_bo.Checked Then
-                cfeSource.Ngay_cong_bo = dtpNgay_cong_bo.Value.Date
+                objCongTrinhKhoaHoc.Ngay_cong_bo = dtpNgay_cong_bo.Value.Date
             Else
-                cfeSource.Ngay_cong_bo = Nothing
+                objCongTrinhKhoaHoc.Ngay_cong_bo = Nothing
             End If
-            cfeSource.Nam_thuc_hien = txtNam_thuc_hien.Text
-            cfeSource.Can_bo_tham_gia = txtCan_bo_tham_gia.Text
-            cfeSource.Ghi_chu_ct_khoa_hoc = txtGhi_chu__ct_khoa_hoc.Text
-            cfeSource.ID_can_bo = Me.mID_can_bo
-            cfeSource.ID_cong_trinh_khoa_hoc = Me.mID_cong_trinh_khoa_hoc
-            cfeSource.ID_can_bo = Me.mID_can_bo
+            objCongTrinhKhoaHoc.Nam_thuc_hien = txtNam_thuc_hien.Text
+            objCongTrinhKhoaHoc.Can_bo_tham_gia = txtCan_bo_tham_gia.Text
+            objCongTrinhKhoaHoc.Ghi_chu_ct_khoa_hoc = txtGhi_chu__ct_khoa_hoc.Text
+            objCongTrinhKhoaHoc.ID_can_bo = Me.mID_can_bo
+            objCongTrinhKhoaHoc.ID_cong_trinh_khoa_hoc = Me.mID_cong_trinh_khoa_hoc
+            objCongTrinhKhoaHoc.ID_can_bo = Me.mID_can_bo
 
             ' Save is only visible in entry mode, so one of these flags is set here.
             If add Then
-                ObjCongTrinhKhoaHoc_BLL.Insert_CongTrinhKhoaHoc(cfeSource)
+                ObjCongTrinhKhoaHoc_BLL.Insert_CongTrinhKhoaHoc(objCongTrinhKhoaHoc)
             ElseIf edit Then
-                ObjCongTrinhKhoaHoc_BLL.Update_CongTrinhKhoaHoc(cfeSource, Me.mID_can_bo, mID_cong_trinh_khoa_hoc)
+                ObjCongTrinhKhoaHoc_BLL.Update_CongTrinhKhoaHoc(objCongTrinhKhoaHoc, Me.mID_can_bo, mID_cong_trinh_khoa_hoc)
             End If
             Thongbao("Bạn đã cập nhật thành công thông tin công trình khoa học !", MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
             VisibleCmd(True)

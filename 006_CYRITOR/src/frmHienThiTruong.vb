@@ -482,8 +482,8 @@ Public Class frmHienThiTruong
     Private Sub MoveUp(ByVal Indx As Integer)
         Try
             If Indx <= 0 Or Indx >= mdtDaChon.Rows.Count Then : Exit Sub : End If
-            Dim test_drr() As Object
-            test_drr = mdtDaChon.Rows(Indx).ItemArray
+            Dim itemp() As Object
+            itemp = mdtDaChon.Rows(Indx).ItemArray
             ' Swapping ItemArray moves the whole row, STT included. Each row then takes back the
             ' position number of its slot. Example: index 2 holds STT 3 and index 1 holds STT 2.
             ' After the swap, index 2 holds STT 2, and +1 restores it to 3.
@@ -491,7 +491,7 @@ Public Class frmHienThiTruong
             With mdtDaChon.Rows(Indx)
                 .Item("STT") += 1
             End With
-            mdtDaChon.Rows(Indx - 1).ItemArray = test_drr
+            mdtDaChon.Rows(Indx - 1).ItemArray = itemp
             With mdtDaChon.Rows(Indx - 1)
                 .Item("STT") -= 1
 
@@ -507,8 +507,8 @@ Public Class frmHienThiTruong
     Private Sub MoveDown(ByVal Indx As Integer)
         Try
             If Indx < 0 Or Indx >= mdtDaChon.Rows.Count - 1 Then : Exit Sub : End If
-            Dim test_drr() As Object
-            test_drr = mdtDaChon.Rows(Indx).ItemArray
+            Dim itemp() As Object
+            itemp = mdtDaChon.Rows(Indx).ItemArray
             ' Same swap as MoveUp, in the other direction. The row moved up takes STT - 1 and the
             ' row moved down takes STT + 1.
             mdtDaChon.Rows(Indx).ItemArray = mdtDaChon.Rows(Indx + 1).ItemArray
@@ -516,7 +516,7 @@ Public Class frmHienThiTruong
                 .Item("STT") -= 1
 
             End With
-            mdtDaChon.Rows(Indx + 1).ItemArray = test_drr
+            mdtDaChon.Rows(Indx + 1).ItemArray = itemp
             With mdtDaChon.Rows(Indx + 1)
                 .Item("STT") += 1
 
