@@ -28,7 +28,7 @@ Public Class DaoTaoTrenDaiHoc
 
             SetQuyenTruyCap(cmdSave, cmdAdd, cmdEdit, cmdDelete)
             Dim tbData As DataTable
-            Dim _BantinNoiBo As New CongTacSauDaiHoc_BLL
+            Dim BL_CongTacSauDaiHoc As New CongTacSauDaiHoc_BLL
             Enable_control(GroupBox1, False)
 
             SetUpDataGridView(grdViewDaoTaoTrenDaiHoc)
@@ -36,7 +36,7 @@ Public Class DaoTaoTrenDaiHoc
             If ID_can_bo <> mID_can_bo Then mID_cong_tac_SDH = 0
             mID_can_bo = ID_can_bo
 
-            tbData = _BantinNoiBo.Load_CongTacSauDaiHoc_List(ID_can_bo)
+            tbData = BL_CongTacSauDaiHoc.Load_CongTacSauDaiHoc_List(ID_can_bo)
 
             grdViewDaoTaoTrenDaiHoc.DataSource = tbData.DefaultView
             ' The count comes from the view, so it matches the rows the grid shows.

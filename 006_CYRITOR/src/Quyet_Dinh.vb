@@ -133,28 +133,28 @@ Public Class Quyet_Dinh
     ''' </summary>
     Private Function Converting(ByVal drQuyetDinh As DataRow) As QuyetDinh
         Try
-            Dim objQui_trinh_cong_tac As New QuyetDinh
-            If drQuyetDinh("ID_quyet_dinh").ToString <> "" Then objQui_trinh_cong_tac.ID_quyet_dinh = drQuyetDinh("ID_quyet_dinh").ToString
-            If drQuyetDinh("ID_can_bo").ToString <> "" Then objQui_trinh_cong_tac.ID_can_bo = drQuyetDinh("ID_can_bo").ToString
-            If drQuyetDinh("Loai_quyet_dinh").ToString <> "" Then objQui_trinh_cong_tac.Loai_quyet_dinh = drQuyetDinh("Loai_quyet_dinh").ToString
-            objQui_trinh_cong_tac.So_quyet_dinh = drQuyetDinh("So_quyet_dinh").ToString
-            If drQuyetDinh("Ngay_quyet_dinh").ToString <> "" Then objQui_trinh_cong_tac.Ngay_quyet_dinh = drQuyetDinh("Ngay_quyet_dinh").ToString
-            objQui_trinh_cong_tac.Nguoi_ky_quyet_dinh = drQuyetDinh("Nguoi_ky_quyet_dinh").ToString
-            objQui_trinh_cong_tac.Don_vi_quyet_dinh = drQuyetDinh("Don_vi_quyet_dinh").ToString
-            objQui_trinh_cong_tac.Noi_dung_quyet_dinh = drQuyetDinh("Noi_dung_quyet_dinh").ToString
-            If drQuyetDinh("Tu_ngay").ToString <> "" Then objQui_trinh_cong_tac.Tu_ngay = drQuyetDinh("Tu_ngay").ToString
-            If drQuyetDinh("Den_ngay").ToString <> "" Then objQui_trinh_cong_tac.Den_ngay = drQuyetDinh("Den_ngay").ToString
-            If drQuyetDinh("ID_phong_ban_cu").ToString <> "" Then objQui_trinh_cong_tac.ID_phong_ban_cu = drQuyetDinh("ID_phong_ban_cu").ToString
-            If drQuyetDinh("ID_phong_ban_moi").ToString <> "" Then objQui_trinh_cong_tac.ID_phong_ban_moi = drQuyetDinh("ID_phong_ban_moi").ToString
-            If drQuyetDinh("ID_trang_thai_lam_viec_cu").ToString <> "" Then objQui_trinh_cong_tac.ID_trang_thai_lam_viec_cu = drQuyetDinh("ID_trang_thai_lam_viec_cu").ToString
-            If drQuyetDinh("ID_trang_thai_lam_viec_moi").ToString <> "" Then objQui_trinh_cong_tac.ID_trang_thai_lam_viec_moi = drQuyetDinh("ID_trang_thai_lam_viec_moi").ToString
-            objQui_trinh_cong_tac.Ghi_chu = drQuyetDinh("Ghi_chu").ToString
-            objQui_trinh_cong_tac.CreateUserName = drQuyetDinh("CreateUserName").ToString
-            objQui_trinh_cong_tac.ModifyUserName = drQuyetDinh("ModifyUserName").ToString
-            If drQuyetDinh("CreateDate").ToString <> "" Then objQui_trinh_cong_tac.CreateDate = drQuyetDinh("CreateDate").ToString
-            If drQuyetDinh("ModifyDate").ToString <> "" Then objQui_trinh_cong_tac.ModifyDate = drQuyetDinh("ModifyDate").ToString
+            Dim objQuyetDinh As New QuyetDinh
+            If drQuyetDinh("ID_quyet_dinh").ToString <> "" Then objQuyetDinh.ID_quyet_dinh = drQuyetDinh("ID_quyet_dinh").ToString
+            If drQuyetDinh("ID_can_bo").ToString <> "" Then objQuyetDinh.ID_can_bo = drQuyetDinh("ID_can_bo").ToString
+            If drQuyetDinh("Loai_quyet_dinh").ToString <> "" Then objQuyetDinh.Loai_quyet_dinh = drQuyetDinh("Loai_quyet_dinh").ToString
+            objQuyetDinh.So_quyet_dinh = drQuyetDinh("So_quyet_dinh").ToString
+            If drQuyetDinh("Ngay_quyet_dinh").ToString <> "" Then objQuyetDinh.Ngay_quyet_dinh = drQuyetDinh("Ngay_quyet_dinh").ToString
+            objQuyetDinh.Nguoi_ky_quyet_dinh = drQuyetDinh("Nguoi_ky_quyet_dinh").ToString
+            objQuyetDinh.Don_vi_quyet_dinh = drQuyetDinh("Don_vi_quyet_dinh").ToString
+            objQuyetDinh.Noi_dung_quyet_dinh = drQuyetDinh("Noi_dung_quyet_dinh").ToString
+            If drQuyetDinh("Tu_ngay").ToString <> "" Then objQuyetDinh.Tu_ngay = drQuyetDinh("Tu_ngay").ToString
+            If drQuyetDinh("Den_ngay").ToString <> "" Then objQuyetDinh.Den_ngay = drQuyetDinh("Den_ngay").ToString
+            If drQuyetDinh("ID_phong_ban_cu").ToString <> "" Then objQuyetDinh.ID_phong_ban_cu = drQuyetDinh("ID_phong_ban_cu").ToString
+            If drQuyetDinh("ID_phong_ban_moi").ToString <> "" Then objQuyetDinh.ID_phong_ban_moi = drQuyetDinh("ID_phong_ban_moi").ToString
+            If drQuyetDinh("ID_trang_thai_lam_viec_cu").ToString <> "" Then objQuyetDinh.ID_trang_thai_lam_viec_cu = drQuyetDinh("ID_trang_thai_lam_viec_cu").ToString
+            If drQuyetDinh("ID_trang_thai_lam_viec_moi").ToString <> "" Then objQuyetDinh.ID_trang_thai_lam_viec_moi = drQuyetDinh("ID_trang_thai_lam_viec_moi").ToString
+            objQuyetDinh.Ghi_chu = drQuyetDinh("Ghi_chu").ToString
+            objQuyetDinh.CreateUserName = drQuyetDinh("CreateUserName").ToString
+            objQuyetDinh.ModifyUserName = drQuyetDinh("ModifyUserName").ToString
+            If drQuyetDinh("CreateDate").ToString <> "" Then objQuyetDinh.CreateDate = drQuyetDinh("CreateDate").ToString
+            If drQuyetDinh("ModifyDate").ToString <> "" Then objQuyetDinh.ModifyDate = drQuyetDinh("ModifyDate").ToString
 
-            Return objQui_trinh_cong_tac
+            Return objQuyetDinh
         Catch ex As Exception
             Throw ex
         End Try
@@ -207,7 +207,7 @@ Public Class Quyet_Dinh
             Enable_control(GroupBox1, False)
 
             Dim dv As DataView = CType(grdViewQuyetDinh.DataSource, DataView)
-            Dim objQuaTrinhCongTac As New QuyetDinh_BLL
+            Dim objQuyetDinh_BLL As New QuyetDinh_BLL
             Dim Delete_Finish As Integer = 0
             ' Walks backwards so that removing view rows does not shift the rows not yet visited.
             For i As Integer = dv.Count - 1 To 0 Step -1
@@ -220,7 +220,7 @@ Public Class Quyet_Dinh
                     ' The record is deleted in the database before its view row. If a call throws,
                     ' that record stays on screen, and rows removed earlier in the loop stay
                     ' removed.
-                    objQuaTrinhCongTac.Delete_QuyetDinh(iID_quyet_dinh)
+                    objQuyetDinh_BLL.Delete_QuyetDinh(iID_quyet_dinh)
                     dv.Item(i).Delete()
                 End If
             Next i

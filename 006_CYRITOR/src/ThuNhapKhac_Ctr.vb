@@ -49,21 +49,21 @@ Public Class ThuNhapKhac_Ctr
     ''' at their default. Non-numeric id text makes CInt throw, and that error goes to the caller's
     ''' handler.
     ''' </summary>
-    Private Function Converting(ByVal drhrBaoHiemQuanTrinh As DataRow) As Entity.ThuNhapKhac
+    Private Function Converting(ByVal drThuNhapKhac As DataRow) As Entity.ThuNhapKhac
         Try
-            Dim hrBaoHiemQuanTrinh As New Entity.ThuNhapKhac
-            If drhrBaoHiemQuanTrinh("id_thu_nhap_khac").ToString <> "" Then hrBaoHiemQuanTrinh.id_thu_nhap_khac = CInt(drhrBaoHiemQuanTrinh("id_thu_nhap_khac").ToString)
-            If drhrBaoHiemQuanTrinh("ID_can_bo").ToString <> "" Then hrBaoHiemQuanTrinh.ID_can_bo = CInt(drhrBaoHiemQuanTrinh("ID_can_bo").ToString)
-            hrBaoHiemQuanTrinh.cac_nguon_khac = drhrBaoHiemQuanTrinh("cac_nguon_khac").ToString
-            hrBaoHiemQuanTrinh.nha_duoc_cap = drhrBaoHiemQuanTrinh("nha_duoc_cap").ToString
-            hrBaoHiemQuanTrinh.nha_duoc_cap_dien_tich = drhrBaoHiemQuanTrinh("nha_duoc_cap_dien_tich").ToString
-            hrBaoHiemQuanTrinh.nha_mua = drhrBaoHiemQuanTrinh("nha_mua").ToString
-            hrBaoHiemQuanTrinh.nha_mua_dien_tich = drhrBaoHiemQuanTrinh("nha_mua_dien_tich").ToString
-            hrBaoHiemQuanTrinh.dat_duoc_cap_dien_tich = drhrBaoHiemQuanTrinh("dat_duoc_cap_dien_tich").ToString
-            hrBaoHiemQuanTrinh.dat_mua_dien_tich = drhrBaoHiemQuanTrinh("dat_mua_dien_tich").ToString
-            hrBaoHiemQuanTrinh.dat_san_xuat_kinh_doanh = drhrBaoHiemQuanTrinh("dat_san_xuat_kinh_doanh").ToString
-            hrBaoHiemQuanTrinh.luong_gia_dinh = drhrBaoHiemQuanTrinh("luong_gia_dinh").ToString
-            Return hrBaoHiemQuanTrinh
+            Dim thunhapkhacEntity As New Entity.ThuNhapKhac
+            If drThuNhapKhac("id_thu_nhap_khac").ToString <> "" Then thunhapkhacEntity.id_thu_nhap_khac = CInt(drThuNhapKhac("id_thu_nhap_khac").ToString)
+            If drThuNhapKhac("ID_can_bo").ToString <> "" Then thunhapkhacEntity.ID_can_bo = CInt(drThuNhapKhac("ID_can_bo").ToString)
+            thunhapkhacEntity.cac_nguon_khac = drThuNhapKhac("cac_nguon_khac").ToString
+            thunhapkhacEntity.nha_duoc_cap = drThuNhapKhac("nha_duoc_cap").ToString
+            thunhapkhacEntity.nha_duoc_cap_dien_tich = drThuNhapKhac("nha_duoc_cap_dien_tich").ToString
+            thunhapkhacEntity.nha_mua = drThuNhapKhac("nha_mua").ToString
+            thunhapkhacEntity.nha_mua_dien_tich = drThuNhapKhac("nha_mua_dien_tich").ToString
+            thunhapkhacEntity.dat_duoc_cap_dien_tich = drThuNhapKhac("dat_duoc_cap_dien_tich").ToString
+            thunhapkhacEntity.dat_mua_dien_tich = drThuNhapKhac("dat_mua_dien_tich").ToString
+            thunhapkhacEntity.dat_san_xuat_kinh_doanh = drThuNhapKhac("dat_san_xuat_kinh_doanh").ToString
+            thunhapkhacEntity.luong_gia_dinh = drThuNhapKhac("luong_gia_dinh").ToString
+            Return thunhapkhacEntity
         Catch ex As Exception
             Throw ex
         End Try
