@@ -906,7 +906,7 @@ Public Class frmKhoaDulieuDiemThiLopHC
     Private Sub cmbHien_thi_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmbHien_thi.SelectedIndexChanged
         Try
             If Loader And Not grdViewDiem.DataSource Is Nothing Then
-                Dim day As DataView = CType(grdViewDiem.DataSource, DataView)
+                Dim dv As DataView = CType(grdViewDiem.DataSource, DataView)
                 Dim strfilter As String = ""
                 If cmbHien_thi.SelectedIndex = 1 Then strfilter = "Hoc_lai=1"
 
@@ -920,7 +920,7 @@ Public Class frmKhoaDulieuDiemThiLopHC
                     End If
                 End If
 
-                day.RowFilter = strfilter
+                dv.RowFilter = strfilter
                 Call KhoaDuLieu()
             End If
         Catch ex As Exception

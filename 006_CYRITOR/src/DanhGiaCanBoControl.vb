@@ -237,11 +237,11 @@ Public Class DanhGiaCanBoControl
             rowIndex = grdViewDanhGiaCanBo.CurrentRow.Index
             If rowIndex < 0 Then Return
 
-            Dim DataView_thue_nha As DataView
-            DataView_thue_nha = grdViewDanhGiaCanBo.DataSource
+            Dim dvDanhGiaCanBo As DataView
+            dvDanhGiaCanBo = grdViewDanhGiaCanBo.DataSource
 
             Dim obDanhGiaCanBo As New DanhGiaCanBo
-            obDanhGiaCanBo = Converting(DataView_thue_nha(rowIndex).Row())
+            obDanhGiaCanBo = Converting(dvDanhGiaCanBo(rowIndex).Row())
 
             cmbNamDanhGia.SelectedValue = obDanhGiaCanBo.Nam_danh_gia
             cmbKet_qua_danh_gia.SelectedValue = obDanhGiaCanBo.ID_ket_qua_danh_gia
@@ -324,11 +324,11 @@ Public Class DanhGiaCanBoControl
         rowIndex = grdViewDanhGiaCanBo.CurrentRow.Index
         If rowIndex < 0 Then Return
 
-        Dim DataView_thue_nha As DataView
-        DataView_thue_nha = grdViewDanhGiaCanBo.DataSource
+        Dim dvDanhGiaCanBo As DataView
+        dvDanhGiaCanBo = grdViewDanhGiaCanBo.DataSource
 
         Dim obDanhGiaCanBo As New DanhGiaCanBo
-        obDanhGiaCanBo = Converting(DataView_thue_nha(rowIndex).Row())
+        obDanhGiaCanBo = Converting(dvDanhGiaCanBo(rowIndex).Row())
 
         cmbNamDanhGia.SelectedValue = obDanhGiaCanBo.Nam_danh_gia
         cmbKet_qua_danh_gia.SelectedValue = obDanhGiaCanBo.ID_ket_qua_danh_gia
@@ -351,11 +351,11 @@ Public Class DanhGiaCanBoControl
         rowIndex = grdViewDanhGiaCanBo.CurrentRow.Index
         If rowIndex < 0 Then Return
 
-        Dim DataView_thue_nha As DataView
-        DataView_thue_nha = grdViewDanhGiaCanBo.DataSource
+        Dim dvDanhGiaCanBo As DataView
+        dvDanhGiaCanBo = grdViewDanhGiaCanBo.DataSource
 
         Dim obDanhGiaCanBo As New DanhGiaCanBo
-        obDanhGiaCanBo = Converting(DataView_thue_nha(rowIndex).Row())
+        obDanhGiaCanBo = Converting(dvDanhGiaCanBo(rowIndex).Row())
 
         cmbNamDanhGia.SelectedValue = obDanhGiaCanBo.Nam_danh_gia
         cmbKet_qua_danh_gia.SelectedValue = obDanhGiaCanBo.ID_ket_qua_danh_gia
