@@ -166,8 +166,7 @@ Public Class frmMainEvreNiaERP
     Private Sub trvChuc_nang_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles ListView1.DoubleClick
         If ListView1.SelectedItems.Count > 0 Then
             ' Only the first selected tile is used.
-            Dim item As ListViewItem = ListView1.SelectedItems(0)
-            Call Show_form(item.Index)
+            Call Show_form(ListView1.SelectedItems(0).Index)
         End If
     End Sub
 

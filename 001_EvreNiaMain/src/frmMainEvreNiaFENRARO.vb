@@ -122,8 +122,7 @@ Public Class frmMainEvreNiaFENRARO
     Private Sub trvChuc_nang_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles ListView1.DoubleClick
         ' Only the first selected tile is opened.
         If (ListView1.SelectedItems.Count > 0) Then
-            Dim tmp As ListViewItem = ListView1.SelectedItems(0)
-            Show_form(tmp.Index)
+            Show_form(ListView1.SelectedItems(0).Index)
         End If
     End Sub
 End Class

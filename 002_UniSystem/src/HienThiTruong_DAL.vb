@@ -77,9 +77,8 @@ Public Class HienThiTruong_DAL
         Try
             Dim arrParam(0) As SqlParameter
             arrParam(0) = New SqlParameter("@FieldID", FieldID)
-            Dim dt As DataTable = UDB.SelectTableSP("sp_htHienThiTruong_CheckExist", arrParam)
             ' Any returned row means the field exists; its contents are not read.
-            If dt.Rows.Count > 0 Then Return True
+            If UDB.SelectTableSP("sp_htHienThiTruong_CheckExist", arrParam).Rows.Count > 0 Then Return True
             Return False
         Catch ex As Exception
             Throw ex

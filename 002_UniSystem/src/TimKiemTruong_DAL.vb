@@ -80,8 +80,7 @@ Public Class TimKiemTruong_DAL
             Dim prams(0) As SqlParameter
             prams(0) = New SqlParameter("@FieldID", FieldID)
 
-            Dim tb As DataTable = GarviLin.Machine.UDB.SelectTableSP("sp_htTimKiemTruong_CheckExist", prams)
-            If tb.Rows.Count > 0 Then
+            If GarviLin.Machine.UDB.SelectTableSP("sp_htTimKiemTruong_CheckExist", prams).Rows.Count > 0 Then
                 Return True
             Else
                 Return False

@@ -81,10 +81,9 @@ Public Class frmDanhSachDonVi
     End Sub
     Private Sub Load_DanhSach_DonVi()
         Dim cls As New DonVi_BLL
-        Dim _Table As DataTable = cls.Load_DonVi_List()
         ' The grid must stay bound to a DataView, because CurrentCellChanged casts DataSource back
         ' to one.
-        Me.grdViewDonvi.DataSource = _Table.DefaultView
+        Me.grdViewDonvi.DataSource = cls.Load_DonVi_List().DefaultView
     End Sub
     Private Sub frmDM_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         Try

@@ -56,8 +56,7 @@ Public Class frmDanhSachGiangVienImportExcel
             xlsFileName = dlgOpenFile.FileName
             Try
                 Dim xls As New ExportToExcel
-                Dim dt As DataTable = xls.GetSheetNameTable(xlsFileName)
-                FillCombo(Me.cmbChonFile, dt.DefaultView, "SheetName", "SheetName1")
+                FillCombo(Me.cmbChonFile, xls.GetSheetNameTable(xlsFileName).DefaultView, "SheetName", "SheetName1")
                 ' Selecting the first sheet raises SelectedIndexChanged, which loads that sheet
                 ' into the grid. If the workbook lists no sheets, this throws and the error is
                 ' shown by the Catch below.

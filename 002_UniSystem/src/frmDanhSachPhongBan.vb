@@ -79,8 +79,7 @@ Public Class frmDanhSachPhongBan
         Dim blThaoTac As New PhongBan_BLL
         ' The grid must stay bound to a DataView, since the cell-change handler casts DataSource
         ' back to DataView to read the ID and other hidden fields.
-        Dim dt As DataTable = blThaoTac.Load_DonViPhongBan_List()
-        grdViewPhongban.DataSource = dt.DefaultView
+        grdViewPhongban.DataSource = blThaoTac.Load_DonViPhongBan_List().DefaultView
     End Sub
 
 
@@ -223,9 +222,8 @@ Public Class frmDanhSachPhongBan
             ' Only an explicit No cancels the delete.
             If mdlMsg.Thongbao("Bạn có muốn xóa phòng ban không ?", MsgBoxStyle.YesNo, "Thông báo", ContentAlignment.MiddleCenter) = MsgBoxResult.No Then Exit Sub
             Dim blThaoTac As New PhongBan_BLL()
-            Dim result As Integer = blThaoTac.Delete_PhongBan(mID_phong_ban)
             ' A result of zero or less means no row was removed.
-            If result <= 0 Then
+            If blThaoTac.Delete_PhongBan(mID_phong_ban) <= 0 Then
                 mdlMsg.Thongbao("Bạn không thể xóa đơn vị !", MsgBoxStyle.Information + MsgBoxStyle.OkOnly, "Thông báo", ContentAlignment.MiddleCenter)
                 Exit Sub
             End If

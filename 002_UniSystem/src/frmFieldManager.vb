@@ -10,10 +10,9 @@ Public Class frmFieldManager
     Private Sub Load_TruongHienThi_List(ByVal FieldGroup As Integer)
         Try
             Dim objReport As New Reports
-            Dim dt As DataTable = objReport.Load_TruongHienThi_List(FieldGroup)
             ' The grid is bound to a DataView and not the table. The tick-all, filter, save and
             ' delete handlers all cast DataSource back to DataView and rely on this.
-            grdViewTruongHienThi.DataSource = dt.DefaultView
+            grdViewTruongHienThi.DataSource = objReport.Load_TruongHienThi_List(FieldGroup).DefaultView
         Catch ex As Exception
             Thongbao(ex.Message, MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
         End Try
@@ -22,8 +21,7 @@ Public Class frmFieldManager
     Private Sub Load_TruongTimKiem_List(ByVal FieldGroup As Integer)
         Try
             Dim objReport As New Reports
-            Dim dt As DataTable = objReport.Load_TruongTimKiem_List(FieldGroup)
-            grdViewTruongTimKiem.DataSource = dt.DefaultView
+            grdViewTruongTimKiem.DataSource = objReport.Load_TruongTimKiem_List(FieldGroup).DefaultView
 
         Catch ex As Exception
             Thongbao(ex.Message, MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)

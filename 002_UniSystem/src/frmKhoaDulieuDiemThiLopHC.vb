@@ -970,8 +970,7 @@ Public Class frmKhoaDulieuDiemThiLopHC
                     clsCTDT = New GarviLin.BLL.Business.ChuongTrinhDaoTao_BLL
                     Call Add_MonHoc()
                 End If
-                Dim clsDSSV = New GarviLin.BLL.Business.DanhSachSinhVien_BLL(dsID_lop, False)
-                mdtDanhSachSinhVien = clsDSSV.Danh_sach_sinh_vien()
+                mdtDanhSachSinhVien = New GarviLin.BLL.Business.DanhSachSinhVien_BLL(dsID_lop, False).Danh_sach_sinh_vien()
                 Call cmbMonHoc_SelectedIndexChanged(Nothing, Nothing)
             End If
         End If

@@ -22,8 +22,7 @@ Public Class frmMoodleUserGiangVien
     End Sub
     Private Sub FillComboBox()
         Dim clsDM As New DanhMuc_BLL
-        Dim dt As DataTable = clsDM.DanhMuc_Load("SELECT ID_khoa, Ten_khoa FROM svKhoa")
-        FillCombo(cmbKhoa, dt)
+        FillCombo(cmbKhoa, clsDM.DanhMuc_Load("SELECT ID_khoa, Ten_khoa FROM svKhoa"))
     End Sub
 
     Private Sub frmUserSinhVien_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load

@@ -20,8 +20,7 @@ Public Class frmMoodleUserTeacherRegisterCourse
     Dim clsMoodle As New MoodleIntegrationUser()
 
     Private Sub FillComboBox()
-        Dim dtKhoa As DataTable = (New DanhMuc_BLL()).DanhMuc_Load("SELECT ID_khoa, Ten_khoa FROM svKhoa")
-        FillCombo(cmbKhoa, dtKhoa)
+        FillCombo(cmbKhoa, (New DanhMuc_BLL()).DanhMuc_Load("SELECT ID_khoa, Ten_khoa FROM svKhoa"))
         Dim dt As DataTable = clsMoodleCourse.core_course_get_categories(urlHost, token)
         If Not (cmbCategories Is Nothing) Then FillCombo(cmbCategories, dt.DefaultView, "id", "name")
 

@@ -7,8 +7,7 @@ Public Class frmThamSoQuyChe
     Private Sub frmThamSoQuyChe_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         mdlCommon.SetUpDataGridView(Me.grdThamSoQC)
         Dim clsDM As New DanhMuc_BLL
-        Dim ldsBang As DataTable = clsDM.DanhMuc_Load("Select distinct Quy_che,Quy_che from svHe order by svHe.Quy_che DESC")
-        FillCombo(Me.cmbQuy_che, ldsBang)
+        FillCombo(Me.cmbQuy_che, clsDM.DanhMuc_Load("Select distinct Quy_che,Quy_che from svHe order by svHe.Quy_che DESC"))
         ' Needs at least one regulation from the query, or setting index 0 throws.
         Me.cmbQuy_che.SelectedIndex = 0
         Me.cmbNhom.SelectedIndex = 0
