@@ -63,8 +63,7 @@ Public Class PhuCapThamNienNghe
     Private Sub Load_PhuCap_ThamNienQuaTrinh()
         Try
             Dim clsPhuCapThamNien As New PhuCapThamNienHienTai_BLL
-            Dim dtQuaTrinh As DataTable = clsPhuCapThamNien.Load_PhuCapThamNienQuaTrinh(mID_can_bo)
-            Dim dvQuaTrinh As DataView = dtQuaTrinh.DefaultView
+            Dim dvQuaTrinh As DataView = clsPhuCapThamNien.Load_PhuCapThamNienQuaTrinh(mID_can_bo).DefaultView
             ' Rows are shown in start-date order. Deletion and row selection index into this same
             ' view.
             dvQuaTrinh.Sort = "Tu_ngay_phu_cap_tham_nien_qua_trinh"

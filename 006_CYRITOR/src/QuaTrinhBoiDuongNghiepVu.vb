@@ -41,8 +41,7 @@ Public Class QuaTrinhBoiDuongNghiepVu
             If cmbLoai_boi_duong.DataSource Is Nothing Then Danh_muc(cmbLoai_boi_duong, "hrLoaiBoiDuong", "ID_loai_boi_duong", "Loai_boi_duong")
             SetUpDataGridView(grdViewBoiDuong)
             grdViewBoiDuong.AutoGenerateColumns = True
-            Dim dt As DataTable = New DaoTaoBoiDuong_BLL().Load_DaoTaoBoiDuong_List(ID_can_bo)
-            grdViewBoiDuong.DataSource = dt.DefaultView
+            grdViewBoiDuong.DataSource = New DaoTaoBoiDuong_BLL().Load_DaoTaoBoiDuong_List(ID_can_bo).DefaultView
             Dim tieu_de As New Dictionary(Of String, String) From {{"Den_thang_nam_boi_duong", "Đến tháng/năm"}, {"Ghi_chu_boi_duong", "Ghi chú"}, {"Nguon_kinh_phi_boi_duong", "Kinh phí"}, _
                 {"Ten_don_vi_boi_duong", "Đơn vị bồi dưỡng"}, {"Tu_thang_nam_boi_duong", "Từ tháng/năm"}, {"Ten_loai_boi_duong", "Loại bồi dưỡng"}}
             For Each c As DataGridViewColumn In grdViewBoiDuong.Columns

@@ -48,8 +48,7 @@ Public Class QuaTrinhDaoTao
             Load_danh_muc()
 
             dtDaoTaoChuyenMon = objDaoTaoChuyenMon.Load_DaoTaoChuyenMon_List(ID_can_bo)
-            Dim dtvData As DataView = dtDaoTaoChuyenMon.DefaultView
-            grdViewQuaTrinhDaoTaoChuyenMon.DataSource = dtvData
+            grdViewQuaTrinhDaoTaoChuyenMon.DataSource = dtDaoTaoChuyenMon.DefaultView
             lblTong_so.Text = dtDaoTaoChuyenMon.DefaultView.Count
             lblThong_tin_nhan_su.Text = gThong_tin_nhan_su
             FileUploadDocument1.mUpLoad_Hoso = True

@@ -218,10 +218,9 @@ Public Class frmBaoCaoThongKe
                 Dim frmView = New frmReportView
                 ' Only the lookup tables' views were filtered above. dt's own DefaultView has no
                 ' RowFilter, so every department row reaches the report.
-                Dim dv As DataView = dt.DefaultView
                 ' This report is shown by name, with the filled view. The second report instead
                 ' fills C1Report1 first and passes the component.
-                frmView.ShowDialog("rptBM01_VC_BNV", dv, "", "", "", "", False)
+                frmView.ShowDialog("rptBM01_VC_BNV", dt.DefaultView, "", "", "", "", False)
             ElseIf rdDanhSachVaTienLuong.Checked Then
                 Report_Name = "BaoCaoDanhSachVaTienLuongCongChuc"
                 dt = bctkBLL.BaoCao_DanhSach_Va_TienLuong_CongChuc_Load_list()

@@ -95,9 +95,8 @@ Public Class frmDanhSachDonVi
     Private mID_don_vi As Integer = 0
     Private Sub Load_DanhSach_DonVi()
         Dim objDonViBLL As New DonVi_BLL
-        Dim dtDonVi As DataTable = objDonViBLL.Load_DonVi_List
         ' The DefaultView is bound so that the selection handler can cast DataSource to DataView.
-        grdViewDonvi.DataSource = dtDonVi.DefaultView
+        grdViewDonvi.DataSource = objDonViBLL.Load_DonVi_List.DefaultView
     End Sub
 
     Private Sub frmDM_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load

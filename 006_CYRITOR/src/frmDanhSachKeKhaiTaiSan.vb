@@ -84,8 +84,7 @@ Public Class frmDanhSachKeKhaiTaiSan
     Dim l_HoSoChinh_BLL As New HoSoChinh_BLL
     ' Each search reloads the whole department list and then applies the filter on the client
     ' side.
-    Dim dtsource As DataTable = l_HoSoChinh_BLL.Load_HoSoChinh_BoNhiemChucVu_List(DonViPhongBan.ID_phong_ban_list)
-    grdViewDanhSachCanBo.DataSource = dtsource.DefaultView
+    grdViewDanhSachCanBo.DataSource = l_HoSoChinh_BLL.Load_HoSoChinh_BoNhiemChucVu_List(DonViPhongBan.ID_phong_ban_list).DefaultView
     Seach()
     ' View and row click do nothing until this flag is set by a first load.
     Loader = True

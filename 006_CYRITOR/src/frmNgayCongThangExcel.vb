@@ -28,8 +28,7 @@ Public Class frmNgayCongThangExcel
 
             Try
                 Dim objcls_ExportToExcel As ExportToExcel = New ExportToExcel
-                Dim dtSheet As DataTable = objcls_ExportToExcel.GetSheetNameTable(xlsFileName)
-                FillCombo(cmbChonFile, dtSheet.DefaultView, "SheetName", "SheetName1")
+                FillCombo(cmbChonFile, objcls_ExportToExcel.GetSheetNameTable(xlsFileName).DefaultView, "SheetName", "SheetName1")
                 cmbChonFile.SelectedIndex = 0
                 Loader = True
             Catch ex As Exception

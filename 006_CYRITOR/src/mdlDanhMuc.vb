@@ -7,19 +7,16 @@ Imports GarviLin
 Module mdlDanhMuc
     Public Sub Danh_muc_tinh(ByVal cmbTinh As ComboBox)
         Dim objDanhMuc As New BLL.Business.DanhMuc_BLL
-        Dim tb As DataTable = objDanhMuc.DanhMuc_Load("hrTinh")
-        FillCombo(cmbTinh, tb, "ID_tinh", "Ten_tinh")
+        FillCombo(cmbTinh, objDanhMuc.DanhMuc_Load("hrTinh"), "ID_tinh", "Ten_tinh")
     End Sub
     Public Sub Danh_muc_trang_thai_lam_viec(ByVal combobox As ComboBox)
         Dim objDanhMuc As New BLL.Business.DanhMuc_BLL
-        Dim tb As DataTable = objDanhMuc.DanhMuc_Load("hrTrangThaiLamViec")
-        FillCombo(combobox, tb, "ID_trang_thai_lam_viec", "Trang_thai_lam_viec")
+        FillCombo(combobox, objDanhMuc.DanhMuc_Load("hrTrangThaiLamViec"), "ID_trang_thai_lam_viec", "Trang_thai_lam_viec")
     End Sub
     Public Sub Danh_muc(ByVal combobox As ComboBox,
                         ByVal TableName As String, ByVal FieldID As String, ByVal FiledName As String)
         Dim objDanhMuc As New BLL.Business.DanhMuc_BLL
-        Dim tb As DataTable = objDanhMuc.DanhMuc_Load_Sort(TableName, FiledName)
-        FillCombo(combobox, tb, FieldID, FiledName)
+        FillCombo(combobox, objDanhMuc.DanhMuc_Load_Sort(TableName, FiledName), FieldID, FiledName)
         combobox.SelectedIndex = -1
         ' Type-ahead suggests matches from the items already loaded in the list.
         combobox.AutoCompleteMode = AutoCompleteMode.Suggest
