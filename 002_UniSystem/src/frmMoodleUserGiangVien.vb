@@ -33,7 +33,7 @@ Public Class frmMoodleUserGiangVien
         LoadDanhSachGiaoVien()
         Dim clsTS As New ThamSoHeThong_BLL
         Dim clsQC As New QuyCheDaoTao
-        Dim dv As DataView = clsTS.Load_ThamSoHeThong(9).DefaultView
+        Dim dv As DataView = clsTS.Load_ThamSoHeThong(gID_ph).DefaultView
         urlHost = clsTS.Doc_tham_so(dv, "Moodle_urlHost")
         token = clsTS.Doc_tham_so(dv, "Moodle_Token")
         Loader = True

@@ -20,7 +20,7 @@ Public Class frmMoodleUserSinhVien
         '-- Moodle
         Dim objTSHT As New ThamSoHeThong_BLL()
         Dim objQuyChe As New QuyCheDaoTao
-        Dim dvTSHT As DataView = objTSHT.Load_ThamSoHeThong(9).DefaultView
+        Dim dvTSHT As DataView = objTSHT.Load_ThamSoHeThong(gID_ph).DefaultView
         urlHost = objTSHT.Doc_tham_so(dvTSHT, "Moodle_urlHost")
         token = objTSHT.Doc_tham_so(dvTSHT, "Moodle_Token")
         Loader = True

@@ -136,7 +136,7 @@ Public Class frmMoodleUserStudentReportGrades
         Dim tsht As New ThamSoHeThong_BLL, qct As New QuyCheDaoTao
         ' The URL and token must be read before any web call, and every call below depends on
         ' them.
-        Dim _view_tsht As DataView = tsht.Load_ThamSoHeThong(9).DefaultView
+        Dim _view_tsht As DataView = tsht.Load_ThamSoHeThong(gID_ph).DefaultView
         urlHost = tsht.Doc_tham_so(_view_tsht, "Moodle_urlHost")
         token = tsht.Doc_tham_so(_view_tsht, "Moodle_Token")
 

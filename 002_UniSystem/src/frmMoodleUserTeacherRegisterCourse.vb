@@ -31,7 +31,7 @@ Public Class frmMoodleUserTeacherRegisterCourse
         SetUpDataGridView(grdViewUserMoodle)
         Dim thamso_BLL As New ThamSoHeThong_BLL()
         Dim quyche_BLL As New QuyCheDaoTao()
-        Dim thamsoDV As DataView = thamso_BLL.Load_ThamSoHeThong(9).DefaultView
+        Dim thamsoDV As DataView = thamso_BLL.Load_ThamSoHeThong(gID_ph).DefaultView
         urlHost = thamso_BLL.Doc_tham_so(thamsoDV, "Moodle_urlHost")
         token = thamso_BLL.Doc_tham_so(thamsoDV, "Moodle_Token")
         FillComboBox()

@@ -10,7 +10,7 @@ Public Class frmThamSoHeThong
     Private Sub Load_PhanHe()
         Dim objBll As New VaiTro_BLL
         FillCombo(cmbPhan_he, objBll.Load_PhanHe_List(gobjUser.UserID, gobjUser.UserGroup))
-        cmbPhan_he.SelectedValue = CByte(9)
+        cmbPhan_he.SelectedValue = gID_ph
     End Sub
 
 #End Region

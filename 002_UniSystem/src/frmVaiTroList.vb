@@ -4,7 +4,7 @@ Imports GarviLin.BLL.Business
 
 Public Class frmVaiTroList
     Dim clsVaiTro As New VaiTro_BLL
-    Dim ClsUsers As New Users_BLL(9, gobjUser.UserName, False)
+    Dim ClsUsers As New Users_BLL(gID_ph, gobjUser.UserName, False)
 
     Private Sub frmVaiTroList_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         SetUpDataGridView(grdViewVaiTro)
