@@ -249,8 +249,8 @@ Public Class frmDanhSachPhongBan
                 mdlMsg.Thongbao("Không có dữ liệu !", MsgBoxStyle.Information + MsgBoxStyle.OkOnly, "Thông báo", ContentAlignment.MiddleCenter)
                 Exit Sub
             End If
-            Dim exportSQL As GarviLin.UniLibrary.ExportToExcel = New GarviLin.UniLibrary.ExportToExcel()
-            exportSQL.ExportFromDataGridViewToExcel(Me.grdViewPhongban, Nothing, 1, 1, "Times New Roman", 12)
+            Dim objExportToExcel As GarviLin.UniLibrary.ExportToExcel = New GarviLin.UniLibrary.ExportToExcel()
+            objExportToExcel.ExportFromDataGridViewToExcel(Me.grdViewPhongban, Nothing, 1, 1, "Times New Roman", 12)
         Catch ex As Exception
             mdlMsg.Thongbao(ex.Message, MsgBoxStyle.Information + MsgBoxStyle.OkOnly, "Thông báo", ContentAlignment.MiddleCenter)
         End Try

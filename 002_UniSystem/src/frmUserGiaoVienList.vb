@@ -420,8 +420,8 @@ Public Class frmUserGiaoVienList
                 mdlMsg.Thongbao("Không có dữ liệu !", MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
                 Exit Sub
             End If
-            Dim objExcelAcess As New GarviLin.UniLibrary.ExportToExcel
-            objExcelAcess.ExportFromDataGridViewToExcel(grdViewGiangVien, Nothing, 1, 1, "Times New Roman", 12)
+            Dim objExportToExcel As New GarviLin.UniLibrary.ExportToExcel
+            objExportToExcel.ExportFromDataGridViewToExcel(grdViewGiangVien, Nothing, 1, 1, "Times New Roman", 12)
         Catch ex As Exception
             mdlMsg.Thongbao(ex.Message(), MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
         End Try

@@ -278,8 +278,8 @@ Public Class frmCongTrinhKhoaHoc
                 Thongbao("Không có dữ liệu !", MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
                 Exit Sub
             End If
-            Dim tlbExportToExcel As ExportToExcel = New ExportToExcel
-            tlbExportToExcel.ExportFromDataGridViewToExcel(grdViewCongTrinhKhoaHoc, Nothing, 1, 1, "Times New Roman", 12)
+            Dim objExportToExcel As ExportToExcel = New ExportToExcel
+            objExportToExcel.ExportFromDataGridViewToExcel(grdViewCongTrinhKhoaHoc, Nothing, 1, 1, "Times New Roman", 12)
         Catch ex As Exception
             Thongbao(ex.Message, MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
         End Try
