@@ -31,7 +31,7 @@ Public Class frmThongKeXepLoaiDiemTheoHocPhan
     ''' classification name, and row 2 the unit.
     ''' </summary>
     Private Sub FormatFlexGrid_ThongKeXepLoai(ByVal clsDiemCore As DiemHocPhanThongke, ByVal dtThongKe As DataTable)
-        fgKetQuaThongKe.AllowMergingFixed = C1.Win.C1FlexGrid.AllowMergingEnum.Fixed
+        fgKetQuaThongKe.AllowMergingFixed = C1.Win.C1FlexGrid.AllowMergingEnum.FixedOnly
         fgKetQuaThongKe.Cols.Fixed = 1
         fgKetQuaThongKe.Rows.Fixed = 3
         fgKetQuaThongKe.Rows.DefaultSize = 20

@@ -47,7 +47,7 @@ Partial Module mdlBaoCaoTongHop
                     ' The separator sits on the column's right edge. Because the field is only 5
                     ' wide, its slanted line draws as a near-vertical rule.
                     f1 = .Fields.Add(dtTP.Rows(iTP).Item("Ky_hieu"), "", le_trai + do_rong_tp, top_TP, 5, top_line)
-                    f1.LineSlant = C1.C1Report.LineSlantEnum.BackSlant
+                    f1.LineSlant = C1.C1Report.LineSlantEnum.Down
                     f1.LineWidth = 5
                     f1.BorderStyle = C1.C1Report.BorderStyleEnum.Solid
                     f1.BorderColor = Color.Black
@@ -62,7 +62,7 @@ Partial Module mdlBaoCaoTongHop
                     f1.Font.Name = "Times New Roman"
                     f1.Font.Size = 12
                     f1 = .Fields.Add(dtTP.Rows(iTP).Item("Ten_thanh_phan"), "", le_trai + do_rong_tp, 0, 5, .Height)
-                    f1.LineSlant = C1.C1Report.LineSlantEnum.BackSlant
+                    f1.LineSlant = C1.C1Report.LineSlantEnum.Down
                     f1.BorderStyle = C1.C1Report.BorderStyleEnum.Solid
                     f1.BorderColor = Color.Black
                 End With
@@ -141,7 +141,7 @@ Partial Module mdlBaoCaoTongHop
                         f1.Font.Bold = True
 
                         f1 = .Fields.Add("DuongNhom" & pre_nhom.ToString, "", le_trai_nhom + pre_nhom_gt, 0, 20, top_nhom)
-                        f1.LineSlant = C1.C1Report.LineSlantEnum.BackSlant
+                        f1.LineSlant = C1.C1Report.LineSlantEnum.Down
                         f1.LineWidth = 20
                         f1.BorderStyle = C1.C1Report.BorderStyleEnum.Solid
                         f1.BorderColor = Color.Black
@@ -165,7 +165,7 @@ Partial Module mdlBaoCaoTongHop
                         f1.Font.Bold = True
 
                         f1 = .Fields.Add("DuongNhom" & pre_nhom.ToString, "", le_trai_nhom + pre_nhom_gt, 0, 20, top_nhom)
-                        f1.LineSlant = C1.C1Report.LineSlantEnum.BackSlant
+                        f1.LineSlant = C1.C1Report.LineSlantEnum.Down
                         f1.LineWidth = 20
                         f1.BorderStyle = C1.C1Report.BorderStyleEnum.Solid
                         f1.BorderColor = Color.Black
@@ -178,7 +178,7 @@ Partial Module mdlBaoCaoTongHop
                     f1.Font.Size = 11
                     f1.Font.Bold = True
                     f1 = .Fields.Add(dtTP.Rows(iTP).Item("Ky_hieu"), "", le_trai + do_rong_tp, top_TP, 5, top_line)
-                    f1.LineSlant = C1.C1Report.LineSlantEnum.BackSlant
+                    f1.LineSlant = C1.C1Report.LineSlantEnum.Down
                     f1.LineWidth = 5
                     f1.BorderStyle = C1.C1Report.BorderStyleEnum.Solid
                     f1.BorderColor = Color.Black
@@ -191,7 +191,7 @@ Partial Module mdlBaoCaoTongHop
                     f1.Font.Name = "Times New Roman"
                     f1.Font.Size = 11
                     f1 = .Fields.Add(dtTP.Rows(iTP).Item("Ten_thanh_phan"), "", le_trai + do_rong_tp, 0, 5, .Height)
-                    f1.LineSlant = C1.C1Report.LineSlantEnum.BackSlant
+                    f1.LineSlant = C1.C1Report.LineSlantEnum.Down
                     f1.BorderStyle = C1.C1Report.BorderStyleEnum.Solid
                     f1.BorderColor = Color.Black
                 End With
@@ -270,7 +270,7 @@ Partial Module mdlBaoCaoTongHop
                         f1.Font.Bold = True
 
                         f1 = .Fields.Add("DuongNhom" & pre_nhom.ToString, "", le_trai_nhom + pre_nhom_gt, 0, 20, top_nhom)
-                        f1.LineSlant = C1.C1Report.LineSlantEnum.BackSlant
+                        f1.LineSlant = C1.C1Report.LineSlantEnum.Down
                         f1.LineWidth = 20
                         f1.BorderStyle = C1.C1Report.BorderStyleEnum.Solid
                         f1.BorderColor = Color.Black
@@ -287,7 +287,7 @@ Partial Module mdlBaoCaoTongHop
                             f1.Font.Size = 11
                             f1.Font.Bold = True
                             f1 = .Fields.Add("DuongNhom" & pre_nhom.ToString, "", le_trai_nhom + pre_nhom_gt, 0, 20, top_nhom)
-                            f1.LineSlant = C1.C1Report.LineSlantEnum.BackSlant
+                            f1.LineSlant = C1.C1Report.LineSlantEnum.Down
                             f1.LineWidth = 20
                             f1.BorderStyle = C1.C1Report.BorderStyleEnum.Solid
                             f1.BorderColor = Color.Black
@@ -303,7 +303,7 @@ Partial Module mdlBaoCaoTongHop
                             f1.Font.Size = 11
                             f1.Font.Bold = True
                             f1 = .Fields.Add("DuongNhom" & pre_nhom.ToString, "", le_trai_nhom + pre_nhom_gt + do_rong_tp, 0, 20, top_nhom)
-                            f1.LineSlant = C1.C1Report.LineSlantEnum.BackSlant
+                            f1.LineSlant = C1.C1Report.LineSlantEnum.Down
                             f1.LineWidth = 20
                             f1.BorderStyle = C1.C1Report.BorderStyleEnum.Solid
                             f1.BorderColor = Color.Black
@@ -320,7 +320,7 @@ Partial Module mdlBaoCaoTongHop
                     f1.Font.Size = 11
                     f1.Font.Bold = True
                     f1 = .Fields.Add(dtTP.Rows(iTP).Item("Ky_hieu"), "", le_trai + do_rong_tp, top_TP, 20, top_line)
-                    f1.LineSlant = C1.C1Report.LineSlantEnum.BackSlant
+                    f1.LineSlant = C1.C1Report.LineSlantEnum.Down
                     f1.LineWidth = 20
                     f1.BorderStyle = C1.C1Report.BorderStyleEnum.Solid
                     f1.BorderColor = Color.Black
@@ -334,7 +334,7 @@ Partial Module mdlBaoCaoTongHop
                     f1.Font.Size = 11
                     f1 = .Fields.Add(dtTP.Rows(iTP).Item("Ten_thanh_phan"), "", le_trai + do_rong_tp, 0, 20, .Height)
                     f1.LineWidth = 20
-                    f1.LineSlant = C1.C1Report.LineSlantEnum.BackSlant
+                    f1.LineSlant = C1.C1Report.LineSlantEnum.Down
                     f1.BorderStyle = C1.C1Report.BorderStyleEnum.Solid
                     f1.BorderColor = Color.Black
                 End With
@@ -411,7 +411,7 @@ Partial Module mdlBaoCaoTongHop
                         f1.Font.Bold = True
 
                         f1 = .Fields.Add("DuongNhom" & pre_nhom.ToString, "", le_trai_nhom + pre_nhom_gt, 0, 20, top_nhom)
-                        f1.LineSlant = C1.C1Report.LineSlantEnum.BackSlant
+                        f1.LineSlant = C1.C1Report.LineSlantEnum.Down
                         f1.LineWidth = 20
                         f1.BorderStyle = C1.C1Report.BorderStyleEnum.Solid
                         f1.BorderColor = Color.Black
@@ -432,7 +432,7 @@ Partial Module mdlBaoCaoTongHop
                         f1.Font.Bold = True
 
                         f1 = .Fields.Add("DuongNhom" & pre_nhom.ToString, "", le_trai_nhom + pre_nhom_gt, 0, 20, top_nhom)
-                        f1.LineSlant = C1.C1Report.LineSlantEnum.BackSlant
+                        f1.LineSlant = C1.C1Report.LineSlantEnum.Down
                         f1.LineWidth = 20
                         f1.BorderStyle = C1.C1Report.BorderStyleEnum.Solid
                         f1.BorderColor = Color.Black
@@ -443,7 +443,7 @@ Partial Module mdlBaoCaoTongHop
                     f1.Font.Size = 11
                     f1.Font.Bold = True
                     f1 = .Fields.Add(dtTP.Rows(iTP).Item("Ky_hieu"), "", le_trai + do_rong_tp, top_TP, 20, top_line)
-                    f1.LineSlant = C1.C1Report.LineSlantEnum.BackSlant
+                    f1.LineSlant = C1.C1Report.LineSlantEnum.Down
                     f1.LineWidth = 20
                     f1.BorderStyle = C1.C1Report.BorderStyleEnum.Solid
                     f1.BorderColor = Color.Black
@@ -456,7 +456,7 @@ Partial Module mdlBaoCaoTongHop
                     f1.Font.Size = 11
                     f1 = .Fields.Add(dtTP.Rows(iTP).Item("Ten_thanh_phan"), "", le_trai + do_rong_tp, 0, 20, .Height)
                     f1.LineWidth = 20
-                    f1.LineSlant = C1.C1Report.LineSlantEnum.BackSlant
+                    f1.LineSlant = C1.C1Report.LineSlantEnum.Down
                     f1.BorderStyle = C1.C1Report.BorderStyleEnum.Solid
                     f1.BorderColor = Color.Black
                 End With
@@ -507,7 +507,7 @@ Partial Module mdlBaoCaoTongHop
                     f1.Font.Size = 12
                     f1.Font.Bold = True
                     f1 = .Fields.Add(dtTP.Rows(iTP).Item("Ky_hieu"), "", le_trai + do_rong_tp, top_TP, 5, top_line)
-                    f1.LineSlant = C1.C1Report.LineSlantEnum.BackSlant
+                    f1.LineSlant = C1.C1Report.LineSlantEnum.Down
                     f1.LineWidth = 5
                     f1.BorderStyle = C1.C1Report.BorderStyleEnum.Solid
                     f1.BorderColor = Color.Black
@@ -519,7 +519,7 @@ Partial Module mdlBaoCaoTongHop
                     f1.Font.Name = "Times New Roman"
                     f1.Font.Size = 12
                     f1 = .Fields.Add(dtTP.Rows(iTP).Item("Ten_thanh_phan"), "", le_trai + do_rong_tp, 0, 5, .Height)
-                    f1.LineSlant = C1.C1Report.LineSlantEnum.BackSlant
+                    f1.LineSlant = C1.C1Report.LineSlantEnum.Down
                     f1.BorderStyle = C1.C1Report.BorderStyleEnum.Solid
                     f1.BorderColor = Color.Black
                 End With

@@ -120,7 +120,7 @@ Partial Module mdlBaoCaoTongHop
                     leftHP += dl_ct_width
                     ' A 15-wide field with a slant draws a near-vertical rule between sub-columns.
                     fld = .Fields.Add("M", "", leftHP, top_temp, 15, 450)
-                    fld.LineSlant = C1.C1Report.LineSlantEnum.BackSlant
+                    fld.LineSlant = C1.C1Report.LineSlantEnum.Down
                     fld.LineWidth = 15
                     fld.BorderStyle = C1.C1Report.BorderStyleEnum.Solid
                     fld.BorderColor = Color.Black
@@ -134,7 +134,7 @@ Partial Module mdlBaoCaoTongHop
 
                     leftHP += dl_ct_width
                     fld = .Fields.Add("M", "", leftHP, top_temp, 15, 450)
-                    fld.LineSlant = C1.C1Report.LineSlantEnum.BackSlant
+                    fld.LineSlant = C1.C1Report.LineSlantEnum.Down
                     fld.LineWidth = 15
                     fld.BorderStyle = C1.C1Report.BorderStyleEnum.Solid
                     fld.BorderColor = Color.Black
@@ -148,7 +148,7 @@ Partial Module mdlBaoCaoTongHop
 
                     leftHP += dl_ct_width
                     fld = .Fields.Add("M", "", leftHP, top_temp, 15, 450)
-                    fld.LineSlant = C1.C1Report.LineSlantEnum.BackSlant
+                    fld.LineSlant = C1.C1Report.LineSlantEnum.Down
                     fld.LineWidth = 15
                     fld.BorderStyle = C1.C1Report.BorderStyleEnum.Solid
                     fld.BorderColor = Color.Black
@@ -177,7 +177,7 @@ Partial Module mdlBaoCaoTongHop
 
                     'Phần ngăn cách các môn học
                     fld = .Fields.Add(KY_HIEU, "", leftTong + MonWidth, 0, 15, .Height)
-                    fld.LineSlant = C1.C1Report.LineSlantEnum.BackSlant
+                    fld.LineSlant = C1.C1Report.LineSlantEnum.Down
                     fld.LineWidth = 15
                     fld.BorderStyle = C1.C1Report.BorderStyleEnum.Solid
                     fld.BorderColor = Color.Black
@@ -203,7 +203,7 @@ Partial Module mdlBaoCaoTongHop
 
                     leftHP += dl_ct_width
                     fld = .Fields.Add(CType(dtMonHoc.Rows(i)("Ten_mon"), String), "", leftHP, 0, 15, 340)
-                    fld.LineSlant = C1.C1Report.LineSlantEnum.BackSlant
+                    fld.LineSlant = C1.C1Report.LineSlantEnum.Down
                     fld.BorderStyle = C1.C1Report.BorderStyleEnum.Solid
                     fld.LineWidth = 15
                     fld.BorderColor = Color.Black
@@ -221,7 +221,7 @@ Partial Module mdlBaoCaoTongHop
 
                     leftHP += dl_ct_width
                     fld = .Fields.Add(CType(dtMonHoc.Rows(i)("Ten_mon"), String), "", leftHP, 0, 15, 340)
-                    fld.LineSlant = C1.C1Report.LineSlantEnum.BackSlant
+                    fld.LineSlant = C1.C1Report.LineSlantEnum.Down
                     fld.BorderStyle = C1.C1Report.BorderStyleEnum.Solid
                     fld.LineWidth = 15
                     fld.BorderColor = Color.Black
@@ -239,7 +239,7 @@ Partial Module mdlBaoCaoTongHop
 
                     leftHP += dl_ct_width
                     fld = .Fields.Add(CType(dtMonHoc.Rows(i)("Ten_mon"), String), "", leftHP, 0, 15, 340)
-                    fld.LineSlant = C1.C1Report.LineSlantEnum.BackSlant
+                    fld.LineSlant = C1.C1Report.LineSlantEnum.Down
                     fld.BorderStyle = C1.C1Report.BorderStyleEnum.Solid
                     fld.LineWidth = 15
                     fld.BorderColor = Color.Black
@@ -258,7 +258,7 @@ Partial Module mdlBaoCaoTongHop
 
                     leftHP += dl_ct_width
                     fld = .Fields.Add(CType(dtMonHoc.Rows(i)("Ten_mon"), String), "", leftHP, 0, 15, 340)
-                    fld.LineSlant = C1.C1Report.LineSlantEnum.BackSlant
+                    fld.LineSlant = C1.C1Report.LineSlantEnum.Down
                     fld.BorderStyle = C1.C1Report.BorderStyleEnum.Solid
                     fld.LineWidth = 15
                     fld.BorderColor = Color.Black
@@ -359,7 +359,7 @@ Partial Module mdlBaoCaoTongHop
                     ' the same amount.
                     leftHP += dl_ct_width
                     fld = .Fields.Add("M", "", leftHP, top_temp, 15, 450)
-                    fld.LineSlant = C1.C1Report.LineSlantEnum.BackSlant
+                    fld.LineSlant = C1.C1Report.LineSlantEnum.Down
                     fld.LineWidth = 15
                     fld.BorderStyle = C1.C1Report.BorderStyleEnum.Solid
                     fld.BorderColor = Color.Black
@@ -373,7 +373,7 @@ Partial Module mdlBaoCaoTongHop
 
                     leftHP += dl_ct_width
                     fld = .Fields.Add("M", "", leftHP, top_temp, 15, 450)
-                    fld.LineSlant = C1.C1Report.LineSlantEnum.BackSlant
+                    fld.LineSlant = C1.C1Report.LineSlantEnum.Down
                     fld.LineWidth = 15
                     fld.BorderStyle = C1.C1Report.BorderStyleEnum.Solid
                     fld.BorderColor = Color.Black
@@ -403,7 +403,7 @@ Partial Module mdlBaoCaoTongHop
 
                     'Phần ngăn cách các môn học
                     fld = .Fields.Add(KY_HIEU, "", leftTong + MonWidth, 0, 15, .Height)
-                    fld.LineSlant = C1.C1Report.LineSlantEnum.BackSlant
+                    fld.LineSlant = C1.C1Report.LineSlantEnum.Down
                     fld.LineWidth = 15
                     fld.BorderStyle = C1.C1Report.BorderStyleEnum.Solid
                     fld.BorderColor = Color.Black
@@ -427,7 +427,7 @@ Partial Module mdlBaoCaoTongHop
                     leftHP += dl_ct_width
 
                     fld = .Fields.Add(CType(dtMonHoc.Rows(i)("Ten_mon"), String), "", leftHP, 0, 15, 340)
-                    fld.LineSlant = C1.C1Report.LineSlantEnum.BackSlant
+                    fld.LineSlant = C1.C1Report.LineSlantEnum.Down
                     fld.BorderStyle = C1.C1Report.BorderStyleEnum.Solid
                     fld.LineWidth = 15
                     fld.BorderColor = Color.Black
@@ -445,7 +445,7 @@ Partial Module mdlBaoCaoTongHop
                     leftHP += dl_ct_width
 
                     fld = .Fields.Add(CType(dtMonHoc.Rows(i)("Ten_mon"), String), "", leftHP, 0, 15, 340)
-                    fld.LineSlant = C1.C1Report.LineSlantEnum.BackSlant
+                    fld.LineSlant = C1.C1Report.LineSlantEnum.Down
                     fld.BorderStyle = C1.C1Report.BorderStyleEnum.Solid
                     fld.LineWidth = 15
                     fld.BorderColor = Color.Black
@@ -464,7 +464,7 @@ Partial Module mdlBaoCaoTongHop
                     leftHP += dl_ct_width
 
                     fld = .Fields.Add(CType(dtMonHoc.Rows(i)("Ten_mon"), String), "", leftHP, 0, 15, 340)
-                    fld.LineSlant = C1.C1Report.LineSlantEnum.BackSlant
+                    fld.LineSlant = C1.C1Report.LineSlantEnum.Down
                     fld.BorderStyle = C1.C1Report.BorderStyleEnum.Solid
                     fld.LineWidth = 15
                     fld.BorderColor = Color.Black
@@ -606,7 +606,7 @@ Partial Module mdlBaoCaoTongHop
                     ' A 5-wide slanted field draws the rule at this column's right edge, where the
                     ' next column begins.
                     fld = .Fields.Add(CType(dtTP.Rows(i).Item("Ky_hieu"), String), "", leftTong + widthTong, topTong, 5, heightTong)
-                    fld.LineSlant = C1.C1Report.LineSlantEnum.BackSlant
+                    fld.LineSlant = C1.C1Report.LineSlantEnum.Down
                     fld.LineWidth = 5
                     fld.BorderStyle = C1.C1Report.BorderStyleEnum.Solid
                     fld.BorderColor = Color.Black
@@ -622,7 +622,7 @@ Partial Module mdlBaoCaoTongHop
                     fld.Font.Size = 12
 
                     fld = .Fields.Add(CType(dtTP.Rows(i).Item("Ten_thanh_phan"), String), "", leftTong + widthTong, 0, 5, .Height)
-                    fld.LineSlant = C1.C1Report.LineSlantEnum.BackSlant
+                    fld.LineSlant = C1.C1Report.LineSlantEnum.Down
                     fld.BorderStyle = C1.C1Report.BorderStyleEnum.Solid
                     fld.BorderColor = Color.Black
                 End With

@@ -131,7 +131,7 @@ Partial Module mdlBaoCaoTongHop
                                 ' A 15-wide field with a slanted line and a border acts as the
                                 ' vertical divider at the cell's right edge.
                                 objField = objsec.Fields.Add("M" & idmon.ToString, "", dblLeftHeader, dblTopThanhPhanDiem, 15, dblRow_Height_T2)
-                                objField.LineSlant = C1.C1Report.LineSlantEnum.BackwardOblique
+                                objField.LineSlant = C1.C1Report.LineSlantEnum.Down
                                 objField.LineWidth = 15
                                 objField.BorderStyle = C1.C1Report.BorderStyleEnum.Solid
                                 objField.BorderColor = System.Drawing.Color.Black
@@ -152,7 +152,7 @@ Partial Module mdlBaoCaoTongHop
                         End If
                         WidthTMP = WidthTMP + dblWidthCell
                         objField = objsec.Fields.Add("M" & idmon.ToString & "_thi", "", dblLeftHeader + dblWidthCell, dblTopThanhPhanDiem, 15, dblRow_Height_T2)
-                        objField.LineSlant = C1.C1Report.LineSlantEnum.BackwardOblique
+                        objField.LineSlant = C1.C1Report.LineSlantEnum.Down
                         objField.LineWidth = 15
                         objField.BorderStyle = C1.C1Report.BorderStyleEnum.Solid
                         objField.BorderColor = System.Drawing.Color.Black
@@ -171,7 +171,7 @@ Partial Module mdlBaoCaoTongHop
                         End If
                         WidthTMP = WidthTMP + dblWidthCell
                         objField = objsec.Fields.Add("M" & idmon.ToString & "_thi_TH", "", dblLeftHeader + dblWidthCell, dblTopThanhPhanDiem, 15, dblRow_Height_T2)
-                        objField.LineSlant = C1.C1Report.LineSlantEnum.BackwardOblique
+                        objField.LineSlant = C1.C1Report.LineSlantEnum.Down
                         objField.LineWidth = 15
                         objField.BorderStyle = C1.C1Report.BorderStyleEnum.Solid
                         objField.BorderColor = System.Drawing.Color.Black
@@ -210,7 +210,7 @@ Partial Module mdlBaoCaoTongHop
                     ' This divider right of the TBC cell runs the full header height and closes
                     ' the subject group.
                     objField = objsec.Fields.Add("M" & idmon.ToString, "", dblLeftHeader + dblWidthCell, 0, 15, dblRow_Height_Total)
-                    objField.LineSlant = C1.C1Report.LineSlantEnum.BackwardOblique
+                    objField.LineSlant = C1.C1Report.LineSlantEnum.Down
                     objField.LineWidth = 15
                     objField.BorderStyle = C1.C1Report.BorderStyleEnum.Solid
                     objField.BorderColor = System.Drawing.Color.Black
@@ -228,7 +228,7 @@ Partial Module mdlBaoCaoTongHop
                         objField.Font.Bold = c1r.Fields("Ten_mon").Font.Bold
                     End If
                     objField = objsec.Fields.Add("M" & idmon.ToString, "", dblLeftHeader + dblWidthCell, 0, 15, dblRow_Height_T3)
-                    objField.LineSlant = C1.C1Report.LineSlantEnum.BackwardOblique
+                    objField.LineSlant = C1.C1Report.LineSlantEnum.Down
                     objField.LineWidth = 15
                     objField.BorderStyle = C1.C1Report.BorderStyleEnum.Solid
                     objField.BorderColor = System.Drawing.Color.Black
@@ -264,7 +264,7 @@ Partial Module mdlBaoCaoTongHop
                                 ' sits under its caption.
                                 iLeftDetail = iLeftDetail + iWidthCell
                                 objField = det.Fields.Add("M" & idmon.ToString, "", iLeftDetail, 0, 15, det.Height)
-                                objField.LineSlant = C1.C1Report.LineSlantEnum.BackwardOblique
+                                objField.LineSlant = C1.C1Report.LineSlantEnum.Down
                                 objField.LineWidth = 15
                                 objField.BorderStyle = C1.C1Report.BorderStyleEnum.Solid
                                 objField.BorderColor = System.Drawing.Color.Black
@@ -284,7 +284,7 @@ Partial Module mdlBaoCaoTongHop
                         End If
                         iLeftDetail = iLeftDetail + iWidthCell
                         objField = det.Fields.Add(tukhoa & "_thi", "", iLeftDetail, 0, 15, det.Height)
-                        objField.LineSlant = C1.C1Report.LineSlantEnum.BackwardOblique
+                        objField.LineSlant = C1.C1Report.LineSlantEnum.Down
                         objField.BorderStyle = C1.C1Report.BorderStyleEnum.Solid
                         objField.LineWidth = 15
                         objField.BorderColor = System.Drawing.Color.Black
@@ -302,7 +302,7 @@ Partial Module mdlBaoCaoTongHop
                         End If
                         iLeftDetail = iLeftDetail + iWidthCell
                         objField = det.Fields.Add(tukhoa & "_thi_TH", "", iLeftDetail, 0, 15, det.Height)
-                        objField.LineSlant = C1.C1Report.LineSlantEnum.BackwardOblique
+                        objField.LineSlant = C1.C1Report.LineSlantEnum.Down
                         objField.BorderStyle = C1.C1Report.BorderStyleEnum.Solid
                         objField.LineWidth = 15
                         objField.BorderColor = System.Drawing.Color.Black
@@ -320,7 +320,7 @@ Partial Module mdlBaoCaoTongHop
                         objField.Font.Bold = c1r.Fields("Ma_sv").Font.Bold
                     End If
                     objField = det.Fields.Add(tenmon, "", iLeftDetail + iWidthCell, 0, 15, det.Height)
-                    objField.LineSlant = C1.C1Report.LineSlantEnum.BackwardOblique
+                    objField.LineSlant = C1.C1Report.LineSlantEnum.Down
                     objField.BorderStyle = C1.C1Report.BorderStyleEnum.Solid
                     objField.LineWidth = 15
                     objField.BorderColor = System.Drawing.Color.Black
@@ -453,7 +453,7 @@ Partial Module mdlBaoCaoTongHop
                         ' The divider spans the full header height at the column's right edge.
                         ' Cells start 15 in so they clear the divider on their left.
                         objField = objsec.Fields.Add(cot, "", dblLeftDetail + dblWidthDetail, 0, 15, dblRowHeight_Total)
-                        objField.LineSlant = C1.C1Report.LineSlantEnum.BackwardOblique
+                        objField.LineSlant = C1.C1Report.LineSlantEnum.Down
                         objField.LineWidth = 15
                         objField.BorderStyle = C1.C1Report.BorderStyleEnum.Solid
                         objField.BorderColor = System.Drawing.Color.Black
@@ -476,7 +476,7 @@ Partial Module mdlBaoCaoTongHop
                             objField.Font.Size = 12
                         End If
                         objField = det.Fields.Add(dtMonHoc.Rows(j).Item("Ten_mon"), "", dblLeftDetail + dblWidthDetail, 0, 15, det.Height)
-                        objField.LineSlant = C1.C1Report.LineSlantEnum.BackwardOblique
+                        objField.LineSlant = C1.C1Report.LineSlantEnum.Down
                         objField.BorderStyle = C1.C1Report.BorderStyleEnum.Solid
                         objField.LineWidth = 15
                         objField.BorderColor = System.Drawing.Color.Black

@@ -89,7 +89,7 @@ Partial Class frmDanhSachKeKhaiTaiSan
     Me.UiPanelManager1.PanelPadding.Top = 0
     Me.UiPanelManager1.TabbedMdi = True
     Me.UiPanelManager1.TabbedMdiSettings.GroupOrientation = Janus.Windows.UI.Dock.MdiGroupOrientation.Vertical
-    Me.UiPanelManager1.VisualStyle = Janus.Windows.UI.Dock.PanelVisualStyle.VisualStudio2005
+    Me.UiPanelManager1.VisualStyle = Janus.Windows.UI.Dock.PanelVisualStyle.VS2005
     Me.uiPanelDonViPhongBan.Id = New System.Guid("3034349a-680b-4c9e-9685-218f678e961d")
     Me.UiPanelManager1.Panels.Add(Me.uiPanelDonViPhongBan)
     Me.uiPanelTruongHienThi.Id = New System.Guid("919ec899-6ba9-4254-9e2c-7b6b9c1fed17")

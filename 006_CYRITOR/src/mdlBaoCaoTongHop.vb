@@ -158,7 +158,7 @@ Module mdlBaoCaoTongHop
             ' A 15-wide field with a forward slant draws a vertical divider at the column's right
             ' edge. The detail section repeats it at the same X so the lines join up.
             objField = objSec.Fields.Add("M" & dtLoaiNgachLuong.Rows(i)("ID_loai_ngach_luong").ToString(), "", inpLeft + intsoluong, 885, 15, 2415)
-            objField.LineSlant = LineSlantEnum.Forward
+            objField.LineSlant = LineSlantEnum.Up
             objField.LineWidth = 15
             objField.BorderStyle = BorderStyleEnum.Solid
             objField.BorderColor = Color.Black
@@ -175,7 +175,7 @@ Module mdlBaoCaoTongHop
             objField.Font.Size = 10
             objField.Font.Bold = False
             objField = objSec.Fields.Add(dtLoaiNgachLuong.Rows(i)("ID_loai_ngach_luong").ToString(), "", inpLeft + intsoluong, 0, 15, 495)
-            objField.LineSlant = LineSlantEnum.Forward
+            objField.LineSlant = LineSlantEnum.Up
             objField.BorderStyle = BorderStyleEnum.Solid
             objField.LineWidth = 15
             objField.BorderColor = Color.Black
@@ -197,7 +197,7 @@ Module mdlBaoCaoTongHop
                 ' This is placed at inpLeft after it has already moved on, so it closes the title
                 ' band at the group's right edge.
                 objField = objSec.Fields.Add("M" & dtLoaiNgachLuong.Rows(i)("ID_loai_ngach_luong").ToString(), "", inpLeft, 0, 15, 885)
-                objField.LineSlant = LineSlantEnum.Forward
+                objField.LineSlant = LineSlantEnum.Up
                 objField.LineWidth = 15
                 objField.BorderStyle = BorderStyleEnum.Solid
                 objField.BorderColor = Color.Black
@@ -219,7 +219,7 @@ Module mdlBaoCaoTongHop
             objField.Font.Bold = False
             objField.TextDirection = TextDirectionEnum.Down
             objField = objSec.Fields.Add("M" & dtTrinhDoChuyenMon.Rows(i)("ID_trinh_do_dao_tao").ToString(), "", inpLeft + intsoluong, 885, 15, 2415)
-            objField.LineSlant = LineSlantEnum.Forward
+            objField.LineSlant = LineSlantEnum.Up
             objField.LineWidth = 15
             objField.BorderStyle = BorderStyleEnum.Solid
             objField.BorderColor = Color.Black
@@ -234,7 +234,7 @@ Module mdlBaoCaoTongHop
             objField.Font.Size = 10
             objField.Font.Bold = False
             objField = objSec.Fields.Add(dtTrinhDoChuyenMon.Rows(i)("ID_trinh_do_dao_tao").ToString(), "", inpLeft + intsoluong, 0, 15, 495)
-            objField.LineSlant = LineSlantEnum.Forward
+            objField.LineSlant = LineSlantEnum.Up
             objField.BorderStyle = BorderStyleEnum.Solid
             objField.LineWidth = 15
             objField.BorderColor = Color.Black
@@ -251,7 +251,7 @@ Module mdlBaoCaoTongHop
                 objField.Font.Size = 10
                 objField.Font.Bold = False
                 objField = objSec.Fields.Add("M" & dtTrinhDoChuyenMon.Rows(i)("ID_trinh_do_dao_tao").ToString(), "", inpLeft, 0, 15, 885)
-                objField.LineSlant = LineSlantEnum.Forward
+                objField.LineSlant = LineSlantEnum.Up
                 objField.LineWidth = 15
                 objField.BorderStyle = BorderStyleEnum.Solid
                 objField.BorderColor = Color.Black
@@ -286,7 +286,7 @@ Module mdlBaoCaoTongHop
                 objField.Font.Bold = False
                 objField.TextDirection = TextDirectionEnum.Down
                 objField = objSec.Fields.Add("M" & dtLoaiVanBangDaoTaoBoiDuong.DefaultView(i)("ID_loai_van_bang").ToString(), "", inpLeft + intsoluong, 885, 15, 2415)
-                objField.LineSlant = LineSlantEnum.Forward
+                objField.LineSlant = LineSlantEnum.Up
                 objField.LineWidth = 15
                 objField.BorderStyle = BorderStyleEnum.Solid
                 objField.BorderColor = Color.Black
@@ -303,7 +303,7 @@ Module mdlBaoCaoTongHop
                 objField.Font.Size = 10
                 objField.Font.Bold = False
                 objField = objSec.Fields.Add(dtLoaiVanBangDaoTaoBoiDuong.DefaultView(i)("ID_loai_van_bang").ToString(), "", inpLeft + intsoluong, 0, 15, 495)
-                objField.LineSlant = LineSlantEnum.Forward
+                objField.LineSlant = LineSlantEnum.Up
                 objField.BorderStyle = BorderStyleEnum.Solid
                 objField.LineWidth = 15
                 objField.BorderColor = Color.Black
@@ -320,7 +320,7 @@ Module mdlBaoCaoTongHop
                     objField.Font.Size = 10
                     objField.Font.Bold = False
                     objField = objSec.Fields.Add("M" & dtLoaiVanBangDaoTaoBoiDuong.DefaultView(i)("ID_loai_van_bang").ToString(), "", inpLeft, 0, 15, 885)
-                    objField.LineSlant = LineSlantEnum.Forward
+                    objField.LineSlant = LineSlantEnum.Up
                     objField.LineWidth = 15
                     objField.BorderStyle = BorderStyleEnum.Solid
                     objField.BorderColor = Color.Black
@@ -348,7 +348,7 @@ Module mdlBaoCaoTongHop
                 objField.Font.Bold = False
                 objField.TextDirection = TextDirectionEnum.Down
                 objField = objSec.Fields.Add("M" & dtLoaiVanBangDaoTaoBoiDuong.DefaultView(i)("ID_loai_van_bang").ToString(), "", inpLeft + intsoluong, 885, 15, 2415)
-                objField.LineSlant = LineSlantEnum.Forward
+                objField.LineSlant = LineSlantEnum.Up
                 objField.LineWidth = 15
                 objField.BorderStyle = BorderStyleEnum.Solid
                 objField.BorderColor = Color.Black
@@ -362,7 +362,7 @@ Module mdlBaoCaoTongHop
                 objField.Font.Size = 10
                 objField.Font.Bold = False
                 objField = objSec.Fields.Add(dtLoaiVanBangDaoTaoBoiDuong.DefaultView(i)("ID_loai_van_bang").ToString(), "", inpLeft + intsoluong, 0, 15, 495)
-                objField.LineSlant = LineSlantEnum.Forward
+                objField.LineSlant = LineSlantEnum.Up
                 objField.BorderStyle = BorderStyleEnum.Solid
                 objField.LineWidth = 15
                 objField.BorderColor = Color.Black
@@ -377,7 +377,7 @@ Module mdlBaoCaoTongHop
                     objField.Font.Size = 10
                     objField.Font.Bold = False
                     objField = objSec.Fields.Add("M" & dtLoaiVanBangDaoTaoBoiDuong.DefaultView(i)("ID_loai_van_bang").ToString(), "", inpLeft, 0, 15, 885)
-                    objField.LineSlant = LineSlantEnum.Forward
+                    objField.LineSlant = LineSlantEnum.Up
                     objField.LineWidth = 15
                     objField.BorderStyle = BorderStyleEnum.Solid
                     objField.BorderColor = Color.Black
@@ -405,7 +405,7 @@ Module mdlBaoCaoTongHop
                 objField.Font.Bold = False
                 objField.TextDirection = TextDirectionEnum.Down
                 objField = objSec.Fields.Add("M" & dtLoaiVanBangDaoTaoBoiDuong.DefaultView(i)("ID_loai_van_bang").ToString(), "", inpLeft + intsoluong, 885, 15, 2415)
-                objField.LineSlant = LineSlantEnum.Forward
+                objField.LineSlant = LineSlantEnum.Up
                 objField.LineWidth = 15
                 objField.BorderStyle = BorderStyleEnum.Solid
                 objField.BorderColor = Color.Black
@@ -419,7 +419,7 @@ Module mdlBaoCaoTongHop
                 objField.Font.Size = 10
                 objField.Font.Bold = False
                 objField = objSec.Fields.Add(dtLoaiVanBangDaoTaoBoiDuong.DefaultView(i)("ID_loai_van_bang").ToString(), "", inpLeft + intsoluong, 0, 15, 495)
-                objField.LineSlant = LineSlantEnum.Forward
+                objField.LineSlant = LineSlantEnum.Up
                 objField.BorderStyle = BorderStyleEnum.Solid
                 objField.LineWidth = 15
                 objField.BorderColor = Color.Black
@@ -434,7 +434,7 @@ Module mdlBaoCaoTongHop
                     objField.Font.Size = 10
                     objField.Font.Bold = False
                     objField = objSec.Fields.Add("M" & dtLoaiVanBangDaoTaoBoiDuong.DefaultView(i)("ID_loai_van_bang").ToString(), "", inpLeft, 0, 15, 885)
-                    objField.LineSlant = LineSlantEnum.Forward
+                    objField.LineSlant = LineSlantEnum.Up
                     objField.LineWidth = 15
                     objField.BorderStyle = BorderStyleEnum.Solid
                     objField.BorderColor = Color.Black
@@ -461,7 +461,7 @@ Module mdlBaoCaoTongHop
                 objField.Font.Bold = False
                 objField.TextDirection = TextDirectionEnum.Down
                 objField = objSec.Fields.Add("M" & dtLoaiVanBangDaoTaoBoiDuong.DefaultView(i)("ID_loai_van_bang").ToString(), "", inpLeft + intsoluong, 885, 15, 2415)
-                objField.LineSlant = LineSlantEnum.Forward
+                objField.LineSlant = LineSlantEnum.Up
                 objField.LineWidth = 15
                 objField.BorderStyle = BorderStyleEnum.Solid
                 objField.BorderColor = Color.Black
@@ -475,7 +475,7 @@ Module mdlBaoCaoTongHop
                 objField.Font.Size = 10
                 objField.Font.Bold = False
                 objField = objSec.Fields.Add(dtLoaiVanBangDaoTaoBoiDuong.DefaultView(i)("ID_loai_van_bang").ToString(), "", inpLeft + intsoluong, 0, 15, 495)
-                objField.LineSlant = LineSlantEnum.Forward
+                objField.LineSlant = LineSlantEnum.Up
                 objField.BorderStyle = BorderStyleEnum.Solid
                 objField.LineWidth = 15
                 objField.BorderColor = Color.Black
@@ -490,7 +490,7 @@ Module mdlBaoCaoTongHop
                     objField.Font.Size = 10
                     objField.Font.Bold = False
                     objField = objSec.Fields.Add("M" & dtLoaiVanBangDaoTaoBoiDuong.DefaultView(i)("ID_loai_van_bang").ToString(), "", inpLeft, 0, 15, 885)
-                    objField.LineSlant = LineSlantEnum.Forward
+                    objField.LineSlant = LineSlantEnum.Up
                     objField.LineWidth = 15
                     objField.BorderStyle = BorderStyleEnum.Solid
                     objField.BorderColor = Color.Black
@@ -519,7 +519,7 @@ Module mdlBaoCaoTongHop
                 objField.Font.Bold = False
                 objField.TextDirection = TextDirectionEnum.Down
                 objField = objSec.Fields.Add("M" & dtLoaiVanBangDaoTaoBoiDuong.DefaultView(i)("ID_loai_van_bang").ToString(), "", inpLeft + intsoluong, 885, 15, 2415)
-                objField.LineSlant = LineSlantEnum.Forward
+                objField.LineSlant = LineSlantEnum.Up
                 objField.LineWidth = 15
                 objField.BorderStyle = BorderStyleEnum.Solid
                 objField.BorderColor = Color.Black
@@ -533,7 +533,7 @@ Module mdlBaoCaoTongHop
                 objField.Font.Size = 10
                 objField.Font.Bold = False
                 objField = objSec.Fields.Add(dtLoaiVanBangDaoTaoBoiDuong.DefaultView(i)("ID_loai_van_bang").ToString(), "", inpLeft + intsoluong, 0, 15, 495)
-                objField.LineSlant = LineSlantEnum.Forward
+                objField.LineSlant = LineSlantEnum.Up
                 objField.BorderStyle = BorderStyleEnum.Solid
                 objField.LineWidth = 15
                 objField.BorderColor = Color.Black
@@ -548,7 +548,7 @@ Module mdlBaoCaoTongHop
                     objField.Font.Size = 10
                     objField.Font.Bold = False
                     objField = objSec.Fields.Add("M" & dtLoaiVanBangDaoTaoBoiDuong.DefaultView(i)("ID_loai_van_bang").ToString(), "", inpLeft, 0, 15, 885)
-                    objField.LineSlant = LineSlantEnum.Forward
+                    objField.LineSlant = LineSlantEnum.Up
                     objField.LineWidth = 15
                     objField.BorderStyle = BorderStyleEnum.Solid
                     objField.BorderColor = Color.Black
@@ -602,7 +602,7 @@ Module mdlBaoCaoTongHop
             objField.Font.Bold = False
             objField.TextDirection = TextDirectionEnum.Down
             objField = objSec.Fields.Add("M" & dtLoaiPhuCap.Rows(i)("ID_loai_phu_cap").ToString(), "", inpLeft + intsoluong, 645, 15, 2655)
-            objField.LineSlant = LineSlantEnum.Forward
+            objField.LineSlant = LineSlantEnum.Up
             objField.LineWidth = 15
             objField.BorderStyle = BorderStyleEnum.Solid
             objField.BorderColor = Color.Black
@@ -618,7 +618,7 @@ Module mdlBaoCaoTongHop
             objField.Font.Size = 10
             objField.Font.Bold = False
             objField = objSec.Fields.Add(dtLoaiPhuCap.Rows(i)("ID_loai_phu_cap").ToString(), "", inpLeft + intsoluong, 0, 15, 495)
-            objField.LineSlant = LineSlantEnum.Forward
+            objField.LineSlant = LineSlantEnum.Up
             objField.BorderStyle = BorderStyleEnum.Solid
             objField.LineWidth = 15
             objField.BorderColor = Color.Black

@@ -21,7 +21,6 @@ Namespace C1.Win.C1FlexGrid
         None
         Free
         FixedOnly
-        Fixed
         Custom
     End Enum
 

@@ -24,7 +24,6 @@ Namespace C1.C1Report
         RightBottom
         JustBottom
         General
-        CenterCenter
     End Enum
 
     Public Enum BorderStyleEnum
@@ -34,17 +33,12 @@ Namespace C1.C1Report
         Dot
         DashDot
         DashDotDot
-        FixedSingle
-        Flat
     End Enum
 
     Public Enum LineSlantEnum
         NoSlant
-        Forward
-        Backward
-        BackSlant
-        BackwardOblique
         Up
+        Down
     End Enum
 
     Public Enum TextDirectionEnum

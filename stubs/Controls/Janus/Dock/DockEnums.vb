@@ -3,7 +3,7 @@ Namespace Janus.Windows.UI.Dock
 
     Public Enum PanelVisualStyle
         Standard
-        VisualStudio2005
+        VS2005
         Office2003
         Office2007
     End Enum
