@@ -25,7 +25,7 @@ Public Class frmMain
         Dim objThamSoHeThong_BLL As New ThamSoHeThong_BLL
         Dim mDataView As DataView
 
-        mDataView = objThamSoHeThong_BLL.Load_ThamSoHeThong(3).DefaultView
+        mDataView = objThamSoHeThong_BLL.Load_ThamSoHeThong(gID_ph).DefaultView
 
         gDon_vi_su_dung = objThamSoHeThong_BLL.Doc_tham_so(mDataView, "Don_vi_su_dung")
         gTen_truong = objThamSoHeThong_BLL.Doc_tham_so(mDataView, "Ten_truong")

@@ -22,7 +22,7 @@ Public Class PhuCapThamNienNghe
 
     Private Sub Load_PhuCap_ThamNien()
         Try
-            Dim objClsThamSo As New ThamSoHeThong_BLL(4)
+            Dim objClsThamSo As New ThamSoHeThong_BLL(gID_ph)
             Dim Don_vi_su_dung As String = objClsThamSo.Doc_tham_so("Don_vi_su_dung")
             If Don_vi_su_dung = "ZALNOVO" Then
                 ' Only the label wording changes with this setting. The amount calculation below
