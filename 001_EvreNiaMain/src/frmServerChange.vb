@@ -100,6 +100,7 @@ Public Class frmServerChange
             ' When the main file is missing nothing is written, so no new setup file is created
             ' here.
             Thongbao("Không có file thiết lập cấu hình EvreniaSetup.ini", MsgBoxStyle.Critical, "Thông báo", ContentAlignment.MiddleCenter)
+            Exit Sub
         End If
         Thongbao("Đã lưu lại thiết lập cấu hình cài đặt !", MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
         Me.Close()

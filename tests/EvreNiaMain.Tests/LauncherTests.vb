@@ -106,6 +106,28 @@ Public Class LauncherTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub ServerSettingsSaveWithoutSetupFileStaysOpen()
+        Try
+            File.Delete(IniPath)
+            Dim shown As Boolean = False
+            Dim msgs = Ui.Run(Function()
+                                  Using d As New DialogCloser()
+                                      Dim frm As New frmServerChange
+                                      frm.Show()
+                                      frm.cmdSave.PerformClick()
+                                      shown = frm.Visible
+                                      frm.Dispose()
+                                      Return d.Messages
+                                  End Using
+                              End Function)
+            Assert.Equal({"Không có file thiết lập cấu hình EvreniaSetup.ini"}, msgs)
+            Assert.True(shown)
+        Finally
+            TestEnv.WriteIni(IniPath)
+        End Try
+    End Sub
+
     ''' <summary>Opens the main window, logging in through the dialog its Load shows.</summary>
     Private Shared Function OpenMain(ByVal d As DialogCloser) As frmMainEvreNiaFENRARO
         d.OnForm = Function(f)
