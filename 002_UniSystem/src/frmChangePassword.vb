@@ -18,7 +18,8 @@ Public Class frmChangePassword
             txtUserName.Text = mUserName
             txtPassWord.Text = mPassWord
         Else
-            txtUserName.Text = gobjUser.UserName
+            mUserName = gobjUser.UserName
+            txtUserName.Text = mUserName
             txtPassWord.Text = gobjUser.PassWord
         End If
     End Sub
@@ -72,15 +73,15 @@ Public Class frmChangePassword
             iUsersID = gobjUser.UserID
             sPassWord = txtNewPassword.Text.Trim()
             Dim objUserBLL = New GarviLin.BLL.Business.Users_BLL()
-            objUserBLL.ChangePassword(txtUserName.Text, sPassWord)
+            objUserBLL.ChangePassword(mUserName, sPassWord)
             'Save Logs
-            sMoTa = "Thay đổi mật khẩu tài khoản người dùng " + txtUserName.Text
+            sMoTa = "Thay đổi mật khẩu tài khoản người dùng " + mUserName
             SaveLog(LoaiSuKien.Sua, sMoTa)
             Thongbao("Bạn đã thay đổi mật khẩu thành công !", MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
             If (chkSendEmail.Checked) Then
                 If (chkSendEmail.Checked AndAlso mEmail <> "" AndAlso mEmail.Contains("@") AndAlso mEmail.Contains(".")) Then
                     Dim objFunc = New PushNotification()
-                    objFunc.SendEmailToUser(mFullName, mEmail, txtUserName.Text, sPassWord)
+                    objFunc.SendEmailToUser(mFullName, mEmail, mUserName, sPassWord)
                 End If
             End If
             Me.Close()

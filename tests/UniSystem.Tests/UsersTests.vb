@@ -137,6 +137,28 @@ Public Class UsersTests
         Assert.Contains("User này đã được gán lớp rồi không xóa được", msgs)
     End Sub
 
+    ''' <summary>Đổi mật khẩu changes the logged-in user's password, whatever name is typed in its user box.</summary>
+    <Fact>
+    Public Sub OwnPasswordChangeStaysWithTheLoggedInUser()
+        StandIns.Admin()
+        Db.Exec("INSERT INTO htUsers (UserName, FullName, PassWord) VALUES ('nv_tu', 'Nhân viên A', 'x'), ('nv_khac', 'Nhân viên B', 'y')")
+        Dim msgs As List(Of String) = Ui.Run(Function()
+            Using d As New DialogCloser()
+                Assert.True(mdlCommon.AutoLogin("nv_tu"))
+                Dim ch As New frmChangePassword
+                ch.Show()
+                ch.txtUserName.Text = "nv_khac"
+                ch.txtNewPassword.Text = "Moi2026a"
+                ch.txtNewPasswordTry.Text = "Moi2026a"
+                StandIns.Click(ch.cmdSave)
+                Return d.Messages
+            End Using
+        End Function)
+        Assert.Contains("Bạn đã thay đổi mật khẩu thành công !", msgs)
+        Assert.Equal("y", CStr(Db.Scalar("SELECT PassWord FROM htUsers WHERE UserName = 'nv_khac'")))
+        Assert.Equal(Users_BLL.HashPassword("Moi2026a"), CStr(Db.Scalar("SELECT PassWord FROM htUsers WHERE UserName = 'nv_tu'")))
+    End Sub
+
     <Fact>
     Public Sub PasswordRuleGeneratedPasswordMailedAndLdapRefusal()
         StandIns.Admin()
