@@ -240,6 +240,7 @@ Public Class frmBoMonList
             Dim dtv As DataView
             Dim count As Integer
             dtv = DirectCast(grdViewBoMonGiangVien.DataSource, DataView)
+            If dtv Is Nothing Then Exit Sub
             count = 0
             For i As Integer = 0 To dtv.Count - 1
                 If CBool(dtv.Item(i)("Chon")) Then
@@ -339,6 +340,8 @@ Public Class frmBoMonList
 
     Private Sub txtMa_mon_hoc_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtMa_mon_hoc.TextChanged
         Dim dV As DataView = DirectCast(grdViewMonHoc.DataSource, DataView)
+        ' The candidate lists are bound only once a department row has been clicked.
+        If dV Is Nothing Then Exit Sub
         ' Starting with "1 = 1" lets every condition be appended with " And ". For example, code
         ' "TH" with an empty name gives "1 = 1 And Ky_hieu like '%TH%' ".
         Dim Search As String = "1 = 1"
@@ -359,6 +362,7 @@ Public Class frmBoMonList
     End Sub
     Private Sub txtTen_mon_hoc_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtTen_mon_hoc.TextChanged
         Dim dV As DataView = DirectCast(grdViewMonHoc.DataSource, DataView)
+        If dV Is Nothing Then Exit Sub
         Dim Search As String = "1 = 1"
         If txtMa_mon_hoc.Text <> "" Then
             Search += " And Ky_hieu like '%" & txtMa_mon_hoc.Text.Replace("'", "''") & "%' "
@@ -373,6 +377,7 @@ Public Class frmBoMonList
     End Sub
     Private Sub txtMa_giao_vien_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtMa_giao_vien.TextChanged
         Dim dV As DataView = DirectCast(grdViewGiangVien.DataSource, DataView)
+        If dV Is Nothing Then Exit Sub
         Dim Search As String = "1 = 1"
         ' This builds the same combined filter as the subject search, here over Ma_cb and Ho_ten
         ' of the lecturer candidates.
@@ -390,6 +395,7 @@ Public Class frmBoMonList
 
     Private Sub txtTen_giao_vien_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtTen_giao_vien.TextChanged
         Dim dV As DataView = DirectCast(grdViewGiangVien.DataSource, DataView)
+        If dV Is Nothing Then Exit Sub
         Dim Search As String = "1 = 1"
         If txtMa_giao_vien.Text <> "" Then
             Search += " And Ma_cb like '%" & txtMa_giao_vien.Text.Replace("'", "''") & "%' "

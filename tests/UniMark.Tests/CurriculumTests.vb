@@ -61,6 +61,19 @@ Public Class CurriculumTests
     End Sub
 
     <Fact>
+    Public Sub SearchAndRemoveBeforeADepartmentIsClicked()
+        Dim f As frmBoMonList = UniMarkApp.Mo(Of frmBoMonList)("3794")
+        Ui.Run(Sub()
+                   Using dc As New DialogCloser(MsgBoxResult.Yes)
+                       f.txtMa_mon_hoc.Text = "TH"
+                       f.txtTen_giao_vien.Text = "Nguyễn"
+                       f.btnXoaGV.PerformClick()
+                   End Using
+               End Sub)
+        UniMarkApp.Dong(f)
+    End Sub
+
+    <Fact>
     Public Sub ProgrammeIsAddedWithItsSubjects()
         Dim d As New CurriculumData("CTDT", 2)
         d.ChuongTrinh(1, d.ID_mon(0))
