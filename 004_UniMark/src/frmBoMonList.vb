@@ -85,6 +85,7 @@ Public Class frmBoMonList
                     If Not objBm_bll.CheckExist_Bomon(objBm.Ma_bo_mon) Then
                         objBm_bll.Insert_BoMon(objBm)
                         Thongbao("Đã cập nhật thành công !", MsgBoxStyle.OkOnly, "Thông báo", ContentAlignment.MiddleCenter)
+                        grdViewBoMon.DataSource = objBm_bll.DanhSachBoMon.DefaultView
                         Reload()
                         Exit While
                     Else
@@ -153,10 +154,11 @@ Public Class frmBoMonList
             If Thongbao("Bạn có muốn xóa không ?", _
                          MsgBoxStyle.YesNo, "Thông báo", ContentAlignment.MiddleCenter) = MsgBoxResult.Yes Then
                 ' Any count other than 1 is reported as the department being in use. The grids
-                ' reload either way.
+                ' reload either way; after a delete the department list is bound again first.
                 count = objBm_bll.Delete_BoMon(mID_bm)
                 If count = 1 Then
                     Thongbao("Đã cập nhật thành công !", MsgBoxStyle.OkOnly, "Thông báo", ContentAlignment.MiddleCenter)
+                    grdViewBoMon.DataSource = objBm_bll.DanhSachBoMon.DefaultView
                 Else
                     Thongbao("Bộ môn không xóa được vì đã được sử dụng !", MsgBoxStyle.OkOnly, "Thông báo", ContentAlignment.MiddleCenter)
                 End If

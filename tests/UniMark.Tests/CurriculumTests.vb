@@ -41,6 +41,7 @@ Public Class CurriculumTests
                           End Function)
         Assert.Contains("Đã cập nhật thành công !", msgs)
         Dim ID_bm As Integer = UniMarkApp.Dem("SELECT ID_bm FROM tkbBoMon WHERE Ma_bo_mon = 'CTBM1' AND Bo_mon = 'Bộ môn Toán' AND ID_khoa = @K", Db.P("@K", d.ID_khoa))
+        Assert.True(Ui.Run(Function() f.grdViewBoMon.Rows.Cast(Of DataGridViewRow)().Any(Function(r) CInt(r.Cells("ID_bm").Value) = ID_bm)), "the list shows the department added")
         ' Opened again, the list holds it; its page lists the subjects no department owns, and the one ticked is given to it.
         UniMarkApp.Dong(f)
         f = UniMarkApp.Mo(Of frmBoMonList)("3794")
@@ -58,6 +59,24 @@ Public Class CurriculumTests
                End Sub)
         UniMarkApp.Dong(f)
         Assert.Equal(ID_bm, UniMarkApp.Dem("SELECT ID_bm FROM svMonHoc WHERE ID_mon = @M", Db.P("@M", d.ID_mon(0))))
+    End Sub
+
+    <Fact>
+    Public Sub DeletedDepartmentLeavesTheList()
+        Dim ID_bm As Integer = CInt(Db.Scalar("INSERT INTO tkbBoMon (Ma_bo_mon, Bo_mon) VALUES ('CTBMD', 'Bộ môn xóa') RETURNING ID_bm"))
+        Dim f As frmBoMonList = UniMarkApp.Mo(Of frmBoMonList)("3794")
+        Dim con As Integer = Ui.Run(Function()
+                                        Using dc As New DialogCloser(MsgBoxResult.Yes)
+                                            For Each r As DataGridViewRow In f.grdViewBoMon.Rows
+                                                If CInt(r.Cells("ID_bm").Value) = ID_bm Then f.grdViewBoMon.CurrentCell = r.Cells("Ma_bm")
+                                            Next
+                                            f.cmdDelete.PerformClick()
+                                            Return f.grdViewBoMon.Rows.Cast(Of DataGridViewRow)().Count(Function(r) CInt(r.Cells("ID_bm").Value) = ID_bm)
+                                        End Using
+                                    End Function)
+        UniMarkApp.Dong(f)
+        Assert.Equal(0, UniMarkApp.Dem("SELECT COUNT(*) FROM tkbBoMon WHERE ID_bm = @B", Db.P("@B", ID_bm)))
+        Assert.Equal(0, con)
     End Sub
 
     <Fact>
