@@ -195,7 +195,7 @@ Public Class frmMonHocList
             strfilter &= " AND ID_he = " & cmbID_he.SelectedValue
         End If
         If cmbID_nhom.Text.Trim <> "" Then
-            strfilter &= " AND ID_nhom_hp =" & cmbID_nhom.SelectedValue
+            strfilter &= " AND ID_mon =" & cmbID_nhom.SelectedValue
         End If
         dv.RowFilter = strfilter
     End Sub

@@ -138,6 +138,19 @@ Public Class CurriculumTests
     End Sub
 
     <Fact>
+    Public Sub GroupComboShowsTheSubjectPicked()
+        Dim d As New CurriculumData("CTNH", 2)
+        Dim f As frmMonHocList = UniMarkApp.Mo(Of frmMonHocList)("311")
+        Dim ids As String = Ui.Run(Function()
+                                       f.cmbID_nhom.SelectedValue = d.ID_mon(1)
+                                       Dim dv As DataView = f.grdDanhsachHocPhan.DataSource
+                                       Return String.Join(",", Enumerable.Range(0, dv.Count).Select(Function(i) dv(i)("ID_mon").ToString()))
+                                   End Function)
+        UniMarkApp.Dong(f)
+        Assert.Equal(d.ID_mon(1).ToString(), ids)
+    End Sub
+
+    <Fact>
     Public Sub ElectiveIsTicked()
         Dim d As New CurriculumData("CTTC", 1)
         Dim ID_dt As Integer = d.ChuongTrinh(1, d.ID_mon(0))
