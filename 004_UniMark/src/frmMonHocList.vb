@@ -93,11 +93,13 @@ Public Class frmMonHocList
         Try
             Dim objMonHoc_enti As New MonHoc
             Dim ky_hieu As String = ""
+            Dim id_he As Integer = 0
             Dim frm As New frmMonHoc
             Dim strOldValue As String = ""
             If CheckSelectedGridView() = True Then
                 objMonHoc_enti = objMonHoc_bll.GetMonHoc(mID_mon)
                 ky_hieu = objMonHoc_enti.Ky_hieu
+                id_he = objMonHoc_enti.ID_he
             Else
                 Exit Sub
             End If
@@ -110,9 +112,9 @@ Public Class frmMonHocList
                 l_con = Not frm.Thoat
                 If l_con Then
                     objMonHoc_enti = frm.getValueFromUI()
-                    ' An unchanged code skips the duplicate check, which would otherwise find this
-                    ' same record.
-                    If objMonHoc_enti.Ky_hieu = ky_hieu Then
+                    ' An unchanged code and level skip the duplicate check, which would otherwise find
+                    ' this same record.
+                    If objMonHoc_enti.Ky_hieu = ky_hieu And objMonHoc_enti.ID_he = id_he Then
                         objMonHoc_bll.Update_MonHoc(objMonHoc_enti, mID_mon)
                         Thongbao("Đã cập nhật thành công !", MsgBoxStyle.OkOnly, "Thông báo", ContentAlignment.MiddleCenter)
                         Reload()

@@ -151,6 +151,31 @@ Public Class CurriculumTests
     End Sub
 
     <Fact>
+    Public Sub SubjectMovedToALevelHoldingItsCodeIsRefused()
+        Dim d As New CurriculumData("CTHA", 1)
+        Dim d2 As New CurriculumData("CTHB", 0)
+        Db.Exec("INSERT INTO svMonHoc (Ky_hieu, Ten_mon, ID_he) VALUES ('CTHAM1', 'Môn trùng', @H)", Db.P("@H", d2.ID_he))
+        Dim f As frmMonHocList = UniMarkApp.Mo(Of frmMonHocList)("311")
+        Dim msgs = Ui.Run(Function()
+                              Using dc = UniMarkApp.Khi(Of frmMonHoc)(Sub(m)
+                                                                          ' Shown again after a refusal, the dialog is left.
+                                                                          AddHandler m.VisibleChanged, Sub() If m.Visible Then m.BeginInvoke(New MethodInvoker(Sub() m.cmdClose.PerformClick()))
+                                                                          m.cmbID_he.SelectedValue = d2.ID_he
+                                                                          m.cmdSave.PerformClick()
+                                                                      End Sub)
+                                  For Each r As DataGridViewRow In f.grdDanhsachHocPhan.Rows
+                                      If CInt(r.Cells("ID_mon").Value) = d.ID_mon(0) Then f.grdDanhsachHocPhan.CurrentCell = r.Cells("Ky_hieu")
+                                  Next
+                                  f.cmdEdit.PerformClick()
+                                  Return dc.Messages
+                              End Using
+                          End Function)
+        UniMarkApp.Dong(f)
+        Assert.Contains("Mã môn học trong hệ đã tồn tại !", msgs)
+        Assert.Equal(1, UniMarkApp.Dem("SELECT COUNT(*) FROM svMonHoc WHERE Ky_hieu = 'CTHAM1' AND ID_he = @H", Db.P("@H", d2.ID_he)))
+    End Sub
+
+    <Fact>
     Public Sub ElectiveIsTicked()
         Dim d As New CurriculumData("CTTC", 1)
         Dim ID_dt As Integer = d.ChuongTrinh(1, d.ID_mon(0))
