@@ -60,7 +60,7 @@ Public Class TreeViewLopKeHoach
             e.Node.BackColor = Color.FromArgb(100, 0, 102, 204)
 
             ' Every node's Tag is a LopKeHoach set in TreeView_Lop; upper levels leave the lower
-            ' ids at their defaults.
+            ' ids and names at their defaults.
             Dim lkh As LopKeHoach = e.Node.Tag
 
             Me.ID_he = lkh.ID_he
@@ -209,6 +209,7 @@ Public Class TreeViewLopKeHoach
                 Lop_kehoach = New LopKeHoach
                 Lop_kehoach.ID_he = dr("ID_he")
                 Lop_kehoach.ID_khoa = dr("ID_khoa")
+                Lop_kehoach.Ten_khoa = dr("Ten_khoa").ToString
                 trvLop.Nodes(k1).Nodes.Add(My.Resources.Khoa + dr("Ten_khoa").ToString)
                 trvLop.Nodes(k1).Nodes(k2).Tag = Lop_kehoach
                 trvLop.Nodes(k1).Nodes(k2).ImageIndex = 1
@@ -223,6 +224,7 @@ Public Class TreeViewLopKeHoach
                 Lop_kehoach.ID_he = dr("ID_he")
                 Lop_kehoach.ID_khoa = dr("ID_khoa")
                 Lop_kehoach.Khoa_hoc = dr("Khoa_hoc")
+                Lop_kehoach.Ten_khoa = dr("Ten_khoa").ToString
                 trvLop.Nodes(k1).Nodes(k2).Nodes.Add(My.Resources.Khoa_hoc + dr("Khoa_hoc").ToString)
                 trvLop.Nodes(k1).Nodes(k2).Nodes(k3).Tag = Lop_kehoach
                 trvLop.Nodes(k1).Nodes(k2).Nodes(k3).ImageIndex = 2
@@ -240,6 +242,8 @@ Public Class TreeViewLopKeHoach
                 Lop_kehoach.ID_khoa = dr("ID_khoa")
                 Lop_kehoach.Khoa_hoc = dr("Khoa_hoc")
                 Lop_kehoach.ID_lop = dr("ID_lop")
+                Lop_kehoach.Ten_khoa = dr("Ten_khoa").ToString
+                Lop_kehoach.Ten_lop = dr("Ten_lop").ToString
                 trvLop.Nodes(k1).Nodes(k2).Nodes(k3).Nodes.Add(My.Resources.Ten_lop + dr("Ten_lop").ToString)
                 trvLop.Nodes(k1).Nodes(k2).Nodes(k3).Nodes(k4).Tag = Lop_kehoach
                 trvLop.Nodes(k1).Nodes(k2).Nodes(k3).Nodes(k4).ImageIndex = 3
@@ -255,6 +259,11 @@ Public Class TreeViewLopKeHoach
             Lop_kehoach.Khoa_hoc = dr("Khoa_hoc")
             Lop_kehoach.ID_lop = dr("ID_lop")
             Lop_kehoach.ID_mon = dr("ID_mon")
+            Lop_kehoach.Ten_khoa = dr("Ten_khoa").ToString
+            Lop_kehoach.Ten_lop = dr("Ten_lop").ToString
+            Lop_kehoach.Ten_mon = dr("Ten_mon").ToString
+            Lop_kehoach.Ten_phong = dr("Ten_phong").ToString
+            Lop_kehoach.So_tin_chi = dr("So_tin_chi")
 
             trvLop.Nodes(k1).Nodes(k2).Nodes(k3).Nodes(k4).Nodes.Add(dr("Ten_mon").ToString)
             trvLop.Nodes(k1).Nodes(k2).Nodes(k3).Nodes(k4).Nodes(k5).Tag = Lop_kehoach

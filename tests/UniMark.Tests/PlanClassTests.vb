@@ -47,5 +47,7 @@ Public Class PlanClassTests
         UniMarkApp.Dong(f)
         Assert.True(kq(0) = "7.4 8.0 8.6", kq(0) & " | " & kq(1))
         Assert.Equal(3L, CLng(Db.Scalar("SELECT COUNT(*) FROM svDiemHocPhan h JOIN svDiem d ON d.ID_diem=h.ID_diem WHERE d.ID_mon=@M AND h.TBCHP>=7.4", Db.P("@M", d.ID_mon(0)))))
+        ' Both windows log the saves under the name of the subject picked in the tree.
+        Assert.Equal(2, UniMarkApp.Dem("SELECT COUNT(*) FROM htSuKienNguoiDung WHERE Noi_dung LIKE '%hoc phần ' || (SELECT Ten_mon FROM svMonHoc WHERE ID_mon=@M) || ' gồm%'", Db.P("@M", d.ID_mon(0))))
     End Sub
 End Class
