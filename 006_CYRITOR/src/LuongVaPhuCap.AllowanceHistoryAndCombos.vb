@@ -42,8 +42,8 @@ Partial Public Class LuongVaPhuCap
                 pobjPhuCapQuaTrinh.Den_ngay_phu_cap_qua_trinh = Nothing
             End If
             ' The record is matched on employee, allowance type, coefficient and percentage only.
-            ' A match updates the row whose id is held in mID_phu_cap_qua_trinh, not necessarily
-            ' the matched row; no match inserts a new row.
+            ' A match updates the matched row (the picked row when it is one); no match inserts a
+            ' new row.
             If Not pobjPhuCapQuaTrinh_bll.CheckExist_hrPhuCapQuaTrinh(mID_can_bo, pobjPhuCapQuaTrinh.ID_loai_phu_cap, pobjPhuCapQuaTrinh.He_so_phu_cap_qua_trinh, pobjPhuCapQuaTrinh.Phan_tram_huong_phu_cap_qua_trinh) Then
                 'Insert
                 pobjPhuCapQuaTrinh_bll.Insert_PhuCapQuaTrinh(pobjPhuCapQuaTrinh)
@@ -51,6 +51,8 @@ Partial Public Class LuongVaPhuCap
             Else
                 'Update
                 pobjPhuCapQuaTrinh.ID_phu_cap_qua_trinh = mID_phu_cap_qua_trinh
+                Dim dvCungPhuCapQT As New DataView(CType(grdViewPhuCapQuaTrinh.DataSource, DataView).Table, String.Format(Globalization.CultureInfo.InvariantCulture, "ID_loai_phu_cap = {0} AND He_so_phu_cap_qua_trinh = {1} AND Phan_tram_huong_phu_cap_qua_trinh = {2}", pobjPhuCapQuaTrinh.ID_loai_phu_cap, pobjPhuCapQuaTrinh.He_so_phu_cap_qua_trinh, pobjPhuCapQuaTrinh.Phan_tram_huong_phu_cap_qua_trinh), "ID_phu_cap_qua_trinh", DataViewRowState.CurrentRows)
+                If dvCungPhuCapQT.Count > 0 AndAlso dvCungPhuCapQT.Find(mID_phu_cap_qua_trinh) < 0 Then pobjPhuCapQuaTrinh.ID_phu_cap_qua_trinh = dvCungPhuCapQT(0)("ID_phu_cap_qua_trinh")
                 pobjPhuCapQuaTrinh_bll.Update_PhuCapQuaTrinh(pobjPhuCapQuaTrinh, pobjPhuCapQuaTrinh.ID_phu_cap_qua_trinh)
                 Thongbao("Bạn đã sửa thông tin phụ cấp quá trình thành công !", MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
             End If

@@ -385,10 +385,11 @@ Partial Public Class LuongVaPhuCap
                 objLuongQuaTrinh_BLL.Insert_LuongQuaTrinh(objLuongQuaTrinh)
                 Thongbao("Bạn đã thêm thông tin phụ cấp hiện tại thành công !", MsgBoxStyle.Information + MsgBoxStyle.OkOnly, "Thông báo", ContentAlignment.MiddleCenter)
             Else
-                ' The update goes to the history row last loaded into the editor by the grid
-                ' handler. Select a row before saving here, or the ID from an earlier selection is
-                ' used.
+                ' The update goes to the matched history row: the one last loaded into the editor
+                ' by the grid handler when it is one, else the first listed.
                 objLuongQuaTrinh.ID_luong_qua_trinh = mID_luong_qua_trinh
+                Dim dvCungLuongQT As New DataView(CType(grdViewLuongQuaTrinh.DataSource, DataView).Table, String.Format(Globalization.CultureInfo.InvariantCulture, "ID_ngach_luong_qua_trinh = {0} AND Bac_luong_qua_trinh = {1} AND Phan_tram_huong_luong_qua_trinh = {2} AND He_so_luong_qua_trinh = {3} AND Phan_tram_vuot_khung_qua_trinh = {4}", objLuongQuaTrinh.ID_ngach_luong_qua_trinh, objLuongQuaTrinh.Bac_luong_qua_trinh, CInt(objLuongQuaTrinh.Phan_tram_huong_luong_qua_trinh), objLuongQuaTrinh.He_so_luong_qua_trinh, objLuongQuaTrinh.Phan_tram_vuot_khung_qua_trinh), "ID_luong_qua_trinh", DataViewRowState.CurrentRows)
+                If dvCungLuongQT.Count > 0 AndAlso dvCungLuongQT.Find(mID_luong_qua_trinh) < 0 Then objLuongQuaTrinh.ID_luong_qua_trinh = dvCungLuongQT(0)("ID_luong_qua_trinh")
                 objLuongQuaTrinh_BLL.Update_LuongQuaTrinh(objLuongQuaTrinh, objLuongQuaTrinh.ID_luong_qua_trinh)
                 Thongbao("Bạn đã sửa thông tin phụ cấp hiện tại thành công !", MsgBoxStyle.Information + MsgBoxStyle.OkOnly, "Thông báo", ContentAlignment.MiddleCenter)
             End If

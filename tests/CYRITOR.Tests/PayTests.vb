@@ -144,6 +144,44 @@ Public Class PayTests
         Assert.Equal({"0,5|0,5|1.170.000"}, msgs.ToArray())
     End Sub
 
+    ''' <summary>A history row saved with the type, coefficient and percentage of another row changes that row, not the row picked.</summary>
+    <Fact>
+    Public Sub HistorySavedOverAnotherRowKeepsThePickedOne()
+        NgachLuong()
+        Dim id As Integer = HrTestData.CanBo("PCE1", "Người phụ cấp PCE1", New Date(1982, 1, 1), 0)
+        Db.Exec("INSERT INTO hrLoaiPhuCap (ID_loai_phu_cap, Ma_phu_cap, Ten_phu_cap, He_so_phu_cap) VALUES (9661, 'TN6E', 'Trách nhiệm 6e', 0.5), (9662, 'KV6E', 'Khu vực 6e', 0.3) ON CONFLICT DO NOTHING")
+        Db.Exec("INSERT INTO hrPhuCapQuaTrinh (ID_can_bo, ID_loai_phu_cap, He_so_phu_cap_qua_trinh, Phan_tram_huong_phu_cap_qua_trinh, Thanh_tien_phu_cap_qua_trinh, Tu_ngay_phu_cap_qua_trinh) " & _
+                "VALUES (@ID, 9661, 0.5, 100, 1170000, '2020-01-01'), (@ID, 9662, 0.3, 100, 702000, '2021-01-01')", Db.P("@ID", id))
+        Db.Exec("INSERT INTO hrLuongQuaTrinh (ID_can_bo, ID_ngach_luong_qua_trinh, Bac_luong_qua_trinh, He_so_luong_qua_trinh, Phan_tram_huong_luong_qua_trinh, Tu_ngay_luong_qua_trinh, Den_ngay_luong_qua_trinh) " & _
+                "VALUES (@ID, 9631, 3, 3.0, 100, '2019-01-01', '2021-12-31'), (@ID, 9631, 4, 3.33, 100, '2022-01-01', '2024-12-31')", Db.P("@ID", id))
+        HrTestData.Run(Function()
+                           Using d As New DialogCloser()
+                               Dim frm As New Form
+                               Dim ctl As New LuongVaPhuCap
+                               frm.Controls.Add(ctl)
+                               frm.Show()
+                               ctl.Load_ThongLuongPhuCapHienTai(id)
+                               ' The area allowance is picked, then the responsibility allowance entered again from 2024.
+                               UserInput.ClickCell(ctl.grdViewPhuCapQuaTrinh, "Ten_loai_phu_cap_qua_trinh", "Khu vực 6e")
+                               ctl.cmbLoai_phu_cap_qua_trinh.SelectedValue = 9661
+                               ctl.dtpTu_ngay_phu_cap_qua_trinh.Value = New Date(2024, 1, 1)
+                               ctl.btnThemPhuCapQuaTrinh.PerformClick()
+                               ' Grade 4 is picked, then grade 3 entered again for 2016 to 2018.
+                               UserInput.ClickCell(ctl.grdViewLuongQuaTrinh, "Bac_luong_qua_trinh", "4")
+                               ctl.cmbBac_luong_qua_trinh.SelectedValue = 3
+                               ctl.dtpTu_ngay_luong_qua_trinh.Value = New Date(2016, 1, 1)
+                               ctl.dtpDen_ngay_luong_qua_trinh.Value = New Date(2018, 12, 31)
+                               ctl.btnThemLuongQuaTrinh.PerformClick()
+                               frm.Close()
+                               Return d.Messages
+                           End Using
+                       End Function)
+        Dim pc = Db.Table("SELECT ID_loai_phu_cap, Tu_ngay_phu_cap_qua_trinh FROM hrPhuCapQuaTrinh WHERE ID_can_bo = @ID ORDER BY ID_loai_phu_cap", Db.P("@ID", id))
+        Assert.Equal({"9661 2024-01-01", "9662 2021-01-01"}, pc.Rows.Cast(Of DataRow).Select(Function(r) r(0).ToString & " " & CDate(r(1)).ToString("yyyy-MM-dd")).ToArray())
+        Dim l = Db.Table("SELECT Bac_luong_qua_trinh, Den_ngay_luong_qua_trinh FROM hrLuongQuaTrinh WHERE ID_can_bo = @ID ORDER BY Bac_luong_qua_trinh", Db.P("@ID", id))
+        Assert.Equal({"3 2018-12-31", "4 2024-12-31"}, l.Rows.Cast(Of DataRow).Select(Function(r) r(0).ToString & " " & CDate(r(1)).ToString("yyyy-MM-dd")).ToArray())
+    End Sub
+
     <Fact>
     Public Sub WorkdaysFromExcel()
         HrTestData.Prepare()
