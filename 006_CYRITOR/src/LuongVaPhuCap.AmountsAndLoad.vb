@@ -228,10 +228,14 @@ Partial Public Class LuongVaPhuCap
             txtGhi_chu_luong_hien_tai.Text = Luong.Ghi_chu_luong_hien_tai
             If Luong.Phan_tram_vuot_khung > 0 Then
                 txtPhan_tram_vuot_khung.Text = Luong.Phan_tram_vuot_khung
+            Else
+                txtPhan_tram_vuot_khung.Text = ""
             End If
             chkPhuCapUuDai.Checked = Luong.Phu_cap_uu_dai
             If Luong.He_so_chenh_lech_luong > 0 Then
                 txtHe_so_chenh_lech_luong.Text = Luong.He_so_chenh_lech_luong
+            Else
+                txtHe_so_chenh_lech_luong.Text = ""
             End If
             '-----------------------------------------------------------------------------
             Dim objPhuCap As New PhuCap_BLL

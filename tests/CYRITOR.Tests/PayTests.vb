@@ -144,6 +144,32 @@ Public Class PayTests
         Assert.Equal({"0,5|0,5|1.170.000"}, msgs.ToArray())
     End Sub
 
+    ''' <summary>A person whose salary has no over-frame percentage or difference, picked after one with them, keeps none on Lưu.</summary>
+    <Fact>
+    Public Sub SalaryOfTheNextPersonKeepsHisOwnZeros()
+        NgachLuong()
+        Dim a As Integer = HrTestData.CanBo("LCB1", "Người vượt khung", New Date(1970, 1, 1), 0)
+        Dim b As Integer = HrTestData.CanBo("LCB2", "Người không vượt khung", New Date(1990, 1, 1), 0)
+        For Each r In {New Object() {a, 5, 0.2}, New Object() {b, 0, 0}}
+            Db.Exec("INSERT INTO hrLuong (ID_can_bo, ID_ngach_luong, Bac_luong, He_so_luong, Phan_tram_huong_luong, So_tien_luong, Ngay_huong_luong, Ngay_xet_luong_lan_sau, Phan_tram_vuot_khung, He_so_chenh_lech_luong) " & _
+                    "VALUES (@ID, 9631, 3, 3.0, 100, 7020000, '2022-07-01', '2025-07-01', @VK, @CL)", Db.P("@ID", r(0)), Db.P("@VK", r(1)), Db.P("@CL", r(2)))
+        Next
+        HrTestData.Run(Function()
+                           Using d As New DialogCloser()
+                               Dim frm As New Form
+                               Dim ctl As New LuongVaPhuCap
+                               frm.Controls.Add(ctl)
+                               frm.Show()
+                               ctl.Load_ThongLuongPhuCapHienTai(a)
+                               ctl.Load_ThongLuongPhuCapHienTai(b)
+                               ctl.cmbSaveLuongPhuCapHienTai.PerformClick()
+                               frm.Close()
+                               Return d.Messages
+                           End Using
+                       End Function)
+        Assert.Equal("0|0", String.Join("|", Db.Table("SELECT Phan_tram_vuot_khung, He_so_chenh_lech_luong FROM hrLuong WHERE ID_can_bo = @ID", Db.P("@ID", b)).Rows(0).ItemArray.Select(Function(v) CDec(v).ToString("0.##"))))
+    End Sub
+
     ''' <summary>A history row saved with the type, coefficient and percentage of another row changes that row, not the row picked.</summary>
     <Fact>
     Public Sub HistorySavedOverAnotherRowKeepsThePickedOne()
