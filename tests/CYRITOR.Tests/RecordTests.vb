@@ -289,6 +289,8 @@ Public Class RecordTests
                                         dt.cmbTrinh_do_dao_tao.SelectedIndex = 0
                                         dt.txtChuyen_nganh_dao_tao.Text = "Toán học"
                                         dt.txtTu_thang_nam_dao_tao.Text = "09/2000"
+                                        ' Lưu before the end month is refused and keeps the entry; the month filled in, Lưu adds it (the delegate below likewise).
+                                        Fire(dt, "cmdSave_Click")
                                         dt.txtDen_thang_nam_dao_tao.Text = "06/2004"
                                         Fire(dt, "cmdSave_Click")
                                         ' A course in Việt Nam, not the country list's first item (Lào); its row clicked, then the first
@@ -324,9 +326,10 @@ Public Class RecordTests
                                         Dim db As New QuaTrinhDBQHHDND : f.Controls.Add(db) : db.Load_QuaTrinhDaiBieuQHHDND(id)
                                         Fire(db, "cmdAdd_Click")
                                         db.radLoai_hinh_dai_bieu_HDND.Checked = True
-                                        db.txtNhiem_ky.Text = "2021-2026"
                                         db.dtpTu_ngay_dai_bieu_QH.Value = New Date(2021, 6, 1) : db.dtpTu_ngay_dai_bieu_QH.Checked = True
                                         db.dtpDen_ngay_dai_bieu_QH.Value = New Date(2026, 6, 1) : db.dtpDen_ngay_dai_bieu_QH.Checked = True
+                                        Fire(db, "cmdSave_Click")
+                                        db.txtNhiem_ky.Text = "2021-2026"
                                         Fire(db, "cmdSave_Click")
                                         Dim dd As New QuaTrinhDangDoan : f.Controls.Add(dd) : dd.Load_QuaTrinhDangDoan(id)
                                         Fire(dd, "cmdAdd_Click")
@@ -343,9 +346,9 @@ Public Class RecordTests
                                         Fire(sdh, "cmdSave_Click")
                                         f.Close()
                                     End Sub)
-        Assert.Equal({"Bạn đã thêm mới thành công!", "Bạn đã thêm mới thành công!", "Quốc gia: Việt Nam", "Quốc gia: ", "Bạn đã chỉnh sửa thành công!",
+        Assert.Equal({"Hãy nhập lại các thông tin trong hộp có dấu đỏ bên cạnh", "Bạn đã thêm mới thành công!", "Bạn đã thêm mới thành công!", "Quốc gia: Việt Nam", "Quốc gia: ", "Bạn đã chỉnh sửa thành công!",
                       "Bạn đã thêm mới thành công!", "Bạn đã cập nhật thông tin đề tài khoa học!",
-                      "Bạn đã cập nhật thành công thông tin công trình khoa học !", "Bạn đã thêm mới thành công!", "Bạn đã thêm mới thành công!",
+                      "Bạn đã cập nhật thành công thông tin công trình khoa học !", "Hãy nhập lại các thông tin trong hộp có dấu đỏ bên cạnh", "Bạn đã thêm mới thành công!", "Bạn đã thêm mới thành công!",
                       "Bạn đã thêm mới thành công!"}, msgs.ToArray())
         Assert.Equal(0, CInt(Db.Scalar("SELECT ID_quoc_gia_dao_tao FROM hrDaoTaoChuyenMon WHERE ID_can_bo = @ID AND Chuyen_nganh_dao_tao = 'Toán học'", Db.P("@ID", id))))
         For Each t As String In {"hrDaoTaoChuyenMon", "hrCongTacNuocNgoai", "hrDeTaiNghienCuuKhoaHoc", "hrCongTrinhKhoaHoc", "hrDaiBieuQHHDND", "hrChucVuDangDoan", "hrCongTacSauDaiHoc"}
