@@ -282,18 +282,16 @@ Public Class Quyet_Dinh
                     If objQuyetDinh.ID_trang_thai_lam_viec_moi > 0 Then objHoSoChinh_BLL.Update_HoSoChinh_TrangThaiLamViec(objQuyetDinh)
                     If objQuyetDinh.ID_phong_ban_moi > 0 Then objHoSoChinh_BLL.Update_HoSoChinh_ThuyenChuyen(objQuyetDinh)
                     Visible_Control(False)
+                    Add = False
+                    Edit = False
+                    ' Reloads after a save. This refreshes the grid and disables the detail box,
+                    ' and it re-reads the employee's current department and status so the next Add
+                    ' prefills the updated values. A refused entry stays in the box to be mended.
+                    Load_data(mID_can_bo, mLoai_quyet_dinh)
                 End If
-
-                Add = False
-                Edit = False
             Else
                 Thongbao("Bạn phải chọn cán bộ!", MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
             End If
-
-            ' Reloads after every save attempt. This refreshes the grid and disables the detail
-            ' box, and it re-reads the employee's current department and status so the next Add
-            ' prefills the updated values.
-            Load_data(mID_can_bo, mLoai_quyet_dinh)
         Catch ex As Exception
             Thongbao(ex.Message, MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
         End Try
@@ -370,10 +368,12 @@ Public Class Quyet_Dinh
     End Sub
     ''' <summary>
     ''' Repeats the CellClick fill so that moving between rows with the keyboard also updates the
-    ''' form. Keep the two handlers in step.
+    ''' form. Keep the two handlers in step. A row's state also changes when the grid is repainted
+    ''' (as when a message box opens over it), so while adding or editing it fills nothing.
     ''' </summary>
     Private Sub grdViewQuyetDinh_RowStateChanged(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewRowStateChangedEventArgs) Handles grdViewQuyetDinh.RowStateChanged
         Try
+            If Add Or Edit Then Exit Sub
             If grdViewQuyetDinh IsNot Nothing Then
                 If grdViewQuyetDinh.CurrentRow IsNot Nothing Then
                     Dim dv As DataView = CType(grdViewQuyetDinh.DataSource, DataView)

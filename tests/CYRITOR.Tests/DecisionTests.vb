@@ -71,6 +71,28 @@ Public Class DecisionTests
     End Sub
 
     <Fact>
+    Public Sub DecisionRefusedForItsDateIsAddedOnceDated()
+        Dim id As Integer = HrTestData.CanBo("QDB1", "Người quên ngày", New Date(1976, 3, 3), 0)
+        Db.Exec("INSERT INTO hrQuyetDinh (ID_can_bo, Loai_quyet_dinh, So_quyet_dinh, Ngay_quyet_dinh, ID_trang_thai_lam_viec_cu, ID_trang_thai_lam_viec_moi) " & _
+                "VALUES (@ID, 6, 'QDB-CU', '2024-01-01', 1, 1)", Db.P("@ID", id))
+        Dim msgs = OnForm(Of Quyet_Dinh)(Sub(c) c.Load_data(id, 0),
+                                         Sub(c)
+                                             ' Lưu without the decision date is refused and keeps the entry; the date ticked, Lưu adds it.
+                                             c.cmdAdd.PerformClick()
+                                             c.cmbLoai_quyet_dinh.SelectedIndex = 6
+                                             c.cmbTrang_thai_lam_viec_moi.SelectedValue = 1
+                                             c.txtSo_quyet_dinh.Text = "QDB-MOI"
+                                             c.cmdSave.PerformClick()
+                                             Assert.Equal("QDB-MOI", c.txtSo_quyet_dinh.Text)
+                                             c.dtpNgay_quyet_dinh.Checked = True
+                                             c.dtpNgay_quyet_dinh.Value = New Date(2025, 9, 1)
+                                             c.cmdSave.PerformClick()
+                                         End Sub)
+        Assert.Equal({"Hãy nhập lại các thông tin trong hộp có dấu đỏ bên cạnh", "Bạn đã thêm mới thành công!"}, msgs)
+        Assert.Equal(1, CInt(Db.Scalar("SELECT COUNT(*) FROM hrQuyetDinh WHERE ID_can_bo = @ID AND So_quyet_dinh = 'QDB-MOI'", Db.P("@ID", id))))
+    End Sub
+
+    <Fact>
     Public Sub RewardForOnePerson()
         HrTestData.Prepare()
         Dim id As Integer = HrTestData.CanBo("KTA1", "Người được khen", New Date(1982, 3, 3), 1)
