@@ -41,6 +41,8 @@ Public Class frmQuyetDinhHuongPhuCapThamNienNghe
             ' Them moi , hoac sua 1 quyet dinh
             ' Buoc 1 : Kiem tra du lieu nhap vao 
             If Not CheckInputDataPhuCapThamNien() Then Exit Sub
+            'Buoc 2.1 : Kiem tra du lieu nhap vao 
+            If Not CheckInputData() Then Exit Sub
             'Buoc 2 : Them moi , hoac sua 1 phu cap tham nien
             Dim objPhuCapThamNien As New GarviLin.Entity.Entity.PhuCapThamNien
             Dim objPhuCapThamNien_BLL As New GarviLin.BLL.Business.PhuCapThamNien_BLL
@@ -51,15 +53,11 @@ Public Class frmQuyetDinhHuongPhuCapThamNienNghe
             objPhuCapThamNien.So_tien_phu_cap_tham_nien = txtSo_tien_phu_cap_tham_nien.Text
             objPhuCapThamNien.CreateUserName = gobjUser.UserName
             ' The employee's existing allowance rows are deleted before the new one is inserted,
-            ' so only one row per employee remains. This runs before CheckInputData, so the
-            ' allowance is already replaced when the decision checks below fail.
+            ' so only one row per employee remains.
             objPhuCapThamNien_BLL.Delete_PhuCapThamNien_TheoCanBo(mID_can_bo)
             objPhuCapThamNien_BLL.Insert_PhuCapThamNien(objPhuCapThamNien)
 
             'Buoc 2 : Them moi , hoac sua 1 quyet dinh
-
-            'Buoc 2.1 : Kiem tra du lieu nhap vao 
-            If Not CheckInputData() Then Exit Sub
 
             Dim objQuyetdinh_BLL As New GarviLin.BLL.Business.QuyetDinh_BLL
             Dim objQuyetdinh As New GarviLin.Entity.Entity.QuyetDinh

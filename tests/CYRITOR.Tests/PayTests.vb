@@ -65,6 +65,17 @@ Public Class PayTests
         Assert.Equal(7, CInt(Db.Scalar("SELECT Loai_quyet_dinh FROM hrQuyetDinh WHERE ID_can_bo = @ID AND So_quyet_dinh = 'PCA/QĐ-TN'", Db.P("@ID", id))))
     End Sub
 
+    ''' <summary>A save refused for want of the decision number leaves the stored allowance as it was.</summary>
+    <Fact>
+    Public Sub SeniorityDecisionRefusedChangesNothing()
+        HrTestData.Prepare()
+        ThamSo("Sau_x_nam_huong_tham_nien", "5")
+        Dim id As Integer = GiangVien("PCA2", New Date(2015, 9, 1))
+        Db.Exec("INSERT INTO hrPhuCapThamNien (ID_can_bo, ID_chuc_danh, He_so_phu_cap_tham_nien, So_tien_phu_cap_tham_nien, Ngay_huong_phu_cap_tham_nien) VALUES (@ID, 9621, 3, 300000, '2024-01-01')", Db.P("@ID", id))
+        Assert.Contains("Hãy nhập lại các thông tin trong hộp có dấu đỏ bên cạnh", QuyetDinhThamNien(id, ""))
+        Assert.Equal(3D, CDec(Db.Scalar("SELECT He_so_phu_cap_tham_nien FROM hrPhuCapThamNien WHERE ID_can_bo = @ID", Db.P("@ID", id))))
+    End Sub
+
     <Fact>
     Public Sub SeniorityNeedsTheYearsSetInTheParameters()
         HrTestData.Prepare()
