@@ -85,7 +85,7 @@ Partial Public Class frmNhapKhauDuLieu
                             ' ID_can_bo is already above 0 at this point, so only the
                             ' allowance-type lookup decides between update and listing.
                             If obj.ID_can_bo > 0 And obj.ID_loai_phu_cap > 0 Then
-                                objBLL.Update_PhuCapQuaTrinh(obj, obj.ID_can_bo)
+                                objBLL.Update_PhuCapQuaTrinh_TuPhuCap(obj)
                             Else
                                 Dim newRow As DataRow = dtNotImport.NewRow
                                 ' dtNotImport has the extra Ly_do column at the end. The shorter

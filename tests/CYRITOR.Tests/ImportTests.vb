@@ -79,6 +79,17 @@ Public Class ImportTests
         Assert.Equal(12, CInt(Db.Scalar("SELECT So_thang_dong_bao_hiem FROM hrBaoHiemQuanTrinh WHERE ID_can_bo = @ID", Db.P("@ID", id))))
     End Sub
 
+    ''' <summary>A sheet of allowance periods updates the person's own period of that allowance and coefficient.</summary>
+    <Fact>
+    Public Sub AllowanceSheetUpdatesThePersonsOwnPeriod()
+        Dim id As Integer = HrTestData.CanBo("IM6D6", "Vũ Văn Phụ", New Date(1981, 6, 6), 0)
+        Db.Exec("INSERT INTO hrPhuCapQuaTrinh (ID_can_bo, ID_loai_phu_cap, He_so_phu_cap_qua_trinh, Phan_tram_huong_phu_cap_qua_trinh, Thanh_tien_phu_cap_qua_trinh) VALUES (@ID, 1, 0.2, 100, 100000)", Db.P("@ID", id))
+        Dim msgs = Import(7, {"Ma_can_bo", "ID_loai_phu_cap", "He_so_phu_cap_qua_trinh", "Phan_tram_huong_phu_cap_qua_trinh", "Thanh_tien_phu_cap_qua_trinh"}, {"Mã", "Loại", "Hệ số", "Phần trăm", "Thành tiền"},
+                          {"IM6D6", "Phụ cấp chức vụ", 0.2, 100, 300000})
+        Assert.Contains("Bạn đã cập nhật dữ liệu thành công", msgs.Last())
+        Assert.Equal(300000D, CDec(Db.Scalar("SELECT Thanh_tien_phu_cap_qua_trinh FROM hrPhuCapQuaTrinh WHERE ID_can_bo = @ID", Db.P("@ID", id))))
+    End Sub
+
     ''' <summary>A sheet of research projects (a kind the staff's tabs keep) adds each to its person; a code not found is listed.</summary>
     <Fact>
     Public Sub ResearchSheetAddsEachProjectToItsPerson()
