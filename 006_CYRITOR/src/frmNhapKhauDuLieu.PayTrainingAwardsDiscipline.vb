@@ -229,14 +229,14 @@ Partial Public Class frmNhapKhauDuLieu
                     If dtSrc.Columns.Contains("Ghi_chu_boi_duong") Then objNN.Ghi_chu_boi_duong = dr("Ghi_chu_boi_duong").ToString
 
                     If Add Then
-                        ' Add mode inserts every data row whose staff code resolved, with no
-                        ' existence check here.
-                        If objNN.ID_can_bo > 0 Then
+                        ' Add mode inserts every data row whose staff code resolved and whose
+                        ' course (kind and start, as the update matches it) is not stored yet.
+                        If objNN.ID_can_bo > 0 AndAlso blldt.CheckExist_DaoTaoBoiDuong(objNN) = False Then
                             blldt.Insert_DaoTaoBoiDuong(objNN)
                         Else
                             Dim dr1 As DataRow = dtNotImport.NewRow()
                             dr1.ItemArray = dr.ItemArray
-                            dr1("Ly_do") = "Không có mã cán bộ"
+                            dr1("Ly_do") = "Không có mã cán bộ, hoặc đã tồn tại"
                             dtNotImport.Rows.Add(dr1)
                         End If
                     Else

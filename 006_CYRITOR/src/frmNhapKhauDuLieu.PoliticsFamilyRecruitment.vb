@@ -119,16 +119,16 @@ Partial Public Class frmNhapKhauDuLieu
                     If dtSrc.Columns.Contains("Trinh_do_tin_hoc") Then DetailEntity.Trinh_do_tin_hoc = r("Trinh_do_tin_hoc").ToString
                     If dtSrc.Columns.Contains("Tieng_dan_toc") Then DetailEntity.Tieng_dan_toc = r("Tieng_dan_toc").ToString
 
-                    ' In add mode an existing profile for the employee is listed with a reason and
-                    ' is not written. In update mode the only check is that the employee code
-                    ' resolved to an ID above zero.
+                    ' In add mode an existing profile for the employee, or an employee code not
+                    ' found, is listed with a reason and is not written. In update mode the only
+                    ' check is that the employee code resolved to an ID above zero.
                     If Add Then
-                        If hsctBLL.CheckExist_hrHoSoChinhTri(DetailEntity.ID_can_bo) = False Then
+                        If DetailEntity.ID_can_bo > 0 AndAlso hsctBLL.CheckExist_hrHoSoChinhTri(DetailEntity.ID_can_bo) = False Then
                             hsctBLL.Insert_HoSoChinhTri(DetailEntity)
                         Else
                             Dim drNotImport As DataRow = dtNotImport.NewRow
                             drNotImport.ItemArray = r.ItemArray
-                            drNotImport("Ly_do") = "Hồ sơ chính trị đã tồn tại"
+                            drNotImport("Ly_do") = If(DetailEntity.ID_can_bo > 0, "Hồ sơ chính trị đã tồn tại", "Không có mã cán bộ")
                             dtNotImport.Rows.Add(drNotImport)
                         End If
                     Else
@@ -204,8 +204,14 @@ Partial Public Class frmNhapKhauDuLieu
                     If Add Then
                         ' Existence is checked with the whole entity rather than the employee ID
                         ' alone, so the same employee can receive several family rows. A row
-                        ' judged to exist already is skipped without being listed in the grid.
-                        If QheGiaDinhBLL.CheckExist_hrQuanHeGiaDinh_Import_Data(DetailEntity) = False Then
+                        ' judged to exist already is skipped without being listed in the grid; one
+                        ' whose employee code is not found is listed.
+                        If DetailEntity.ID_can_bo <= 0 Then
+                            Dim drNotImport As DataRow = dtNotImport.NewRow
+                            drNotImport.ItemArray = r.ItemArray
+                            drNotImport("Ly_do") = "Không có mã cán bộ"
+                            dtNotImport.Rows.Add(drNotImport)
+                        ElseIf QheGiaDinhBLL.CheckExist_hrQuanHeGiaDinh_Import_Data(DetailEntity) = False Then
                             QheGiaDinhBLL.Insert_QuanHeGiaDinh(DetailEntity)
                         End If
                     Else
@@ -276,8 +282,14 @@ Partial Public Class frmNhapKhauDuLieu
                     If dtSrc.Columns.Contains("Nghe_nghiep_tuyen_dung") Then DetailEntity.Nghe_nghiep_tuyen_dung = r("Nghe_nghiep_tuyen_dung").ToString
                     If Add Then
                         ' An existing recruitment record in add mode is skipped silently. Unlike
-                        ' the political profile import, it does not reach the grid with a reason.
-                        If tdBLL.CheckExist_hrTuyenDung(DetailEntity.ID_can_bo) = False Then
+                        ' the political profile import, it does not reach the grid with a reason;
+                        ' a row whose employee code is not found does.
+                        If DetailEntity.ID_can_bo <= 0 Then
+                            Dim drNotImport As DataRow = dtNotImport.NewRow
+                            drNotImport.ItemArray = r.ItemArray
+                            drNotImport("Ly_do") = "Không có mã cán bộ"
+                            dtNotImport.Rows.Add(drNotImport)
+                        ElseIf tdBLL.CheckExist_hrTuyenDung(DetailEntity.ID_can_bo) = False Then
                             tdBLL.Insert_TuyenDung(DetailEntity)
                         End If
                     Else

@@ -19,6 +19,10 @@ Namespace GarviLin.BLL.Business
                 "WHERE ID_can_bo = @ID_can_bo AND ID_loai_boi_duong = @ID_loai_boi_duong AND Tu_thang_nam_boi_duong = @Tu_thang_nam_boi_duong", Params(obj))
         End Function
 
+        Public Function CheckExist_DaoTaoBoiDuong(ByVal obj As DaoTaoBoiDuong) As Boolean
+            Return UDB.SelectTable("SELECT 1 FROM hrDaoTaoBoiDuong WHERE ID_can_bo = @ID_can_bo AND ID_loai_boi_duong = @ID_loai_boi_duong AND Tu_thang_nam_boi_duong = @Tu_thang_nam_boi_duong", Params(obj)).Rows.Count > 0
+        End Function
+
         Private Function Params(ByVal obj As DaoTaoBoiDuong) As SqlParameter()
             Return New SqlParameter() {hrPar("@Den_thang_nam_boi_duong", obj.Den_thang_nam_boi_duong), _
                 hrPar("@Ghi_chu_boi_duong", obj.Ghi_chu_boi_duong), _
