@@ -203,10 +203,10 @@ Public Class QuaTrinhKhenThuongNhieuNguoi
                     Dim clsEntity As New KhenThuong()
                     Dim clsBll As New KhenThuong_BLL()
                     ' Saving replaces rather than updates. All records under mSo_quyet_dinh (the
-                    ' number last loaded or saved, not the text box) are deleted, then one record
-                    ' per listed person is inserted. People removed from the grid therefore
-                    ' disappear on save, and editing the number moves the whole decision to the
-                    ' new number.
+                    ' number last loaded or saved, not the text box) are deleted and one record
+                    ' per listed person is inserted, in one statement, so a failed save leaves
+                    ' them as they were. People removed from the grid therefore disappear on save,
+                    ' and editing the number moves the whole decision to the new number.
                     clsEntity.So_QD_khen_thuong = txtSo_QD_khen_thuong.Text.Trim
                     ' Time of day is dropped; only the date is stored.
                     If dtpNgay_QD_khen_thuong.Checked Then clsEntity.Ngay_QD_khen_thuong = dtpNgay_QD_khen_thuong.Value.Date
@@ -221,22 +221,20 @@ Public Class QuaTrinhKhenThuongNhieuNguoi
                     clsEntity.CreateUserName = gobjUser.UserName
                     clsEntity.ModifyUserName = gobjUser.UserName
                     'Update quá trình Khen thưởng
-                    If mSo_quyet_dinh <> "" Then
-                        'xóa thông tin khen thưởng theo sơ qd
-                        clsBll.Delete_KhenThuong_SoQD(mSo_quyet_dinh)
-                    End If
+                    Dim dsID_can_bo As String = ""
                     'Insert lại quá trình khen thưởng
                     For i As Integer = 0 To dtvHoSo.Count - 1
-                        ' The same entity is reused for every person. Only ID_can_bo changes
+                        ' The same entity is filed for every person. Only ID_can_bo changes
                         ' between inserts, so each person gets one record with the same decision
                         ' details.
                         DirectCast(clsEntity, HoSoChinh).ID_can_bo = dtvHoSo(i)("ID_can_bo")
-                        clsBll.Insert_KhenThuong(clsEntity)
-                        ' Keeps the next save deleting under the number just written, so saving
-                        ' twice does not duplicate records.
-                        mSo_quyet_dinh = clsEntity.So_QD_khen_thuong
-                        mChageData = True
+                        dsID_can_bo &= "," & clsEntity.ID_can_bo
                     Next
+                    clsBll.Replace_KhenThuong_SoQD(mSo_quyet_dinh, clsEntity, dsID_can_bo.Substring(1))
+                    ' Keeps the next save deleting under the number just written, so saving
+                    ' twice does not duplicate records.
+                    mSo_quyet_dinh = clsEntity.So_QD_khen_thuong
+                    mChageData = True
                     ThongBao("Đã cập nhật quyết định thành công cho " & dtvHoSo.Count.ToString & " nhân sự !", MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
                 End If
             Else

@@ -240,25 +240,24 @@ Public Class QuaTrinhKyLuatNhieuNguoi
 
                     objKyLuat.CreateUserName = gobjUser.UserName
                     objKyLuat.ModifyUserName = gobjUser.UserName
-                    ' Every record already filed under the loaded decision number is deleted
-                    ' before the inserts. If the user changed the number, say from 12/QĐ to 15/QĐ,
-                    ' the 12/QĐ rows go and the listed staff are re-inserted under 15/QĐ. If an
-                    ' insert throws, the loop stops and the staff after that point are not saved.
-                    If mSo_quyet_dinh <> "" Then
-                        obj.Delete_KyLuat_SoQD(mSo_quyet_dinh)
-                    End If
+                    ' Every record already filed under the loaded decision number is replaced by
+                    ' the listed staff's, in one statement. If the user changed the number, say
+                    ' from 12/QĐ to 15/QĐ, the 12/QĐ rows go and the listed staff are filed under
+                    ' 15/QĐ. If the save fails, the stored records stay as they were.
+                    Dim dsID_can_bo As String = ""
                     ' dv.Count and dv(i) see only rows not marked Deleted, so staff removed with
                     ' Xoá nhân sự are not inserted.
                     For i As Integer = 0 To dv.Count - 1
-                        ' The same KyLuat object is reused for every row, so only ID_can_bo
+                        ' The same KyLuat object is filed for every row, so only ID_can_bo
                         ' differs between the inserted records.
                         objKyLuat.ID_can_bo = dv(i).Item("ID_can_bo")
-                        obj.Insert_KyLuat(objKyLuat)
-                        ' This keeps the number just saved, so a second Save replaces these rows
-                        ' instead of adding duplicates.
-                        mSo_quyet_dinh = objKyLuat.So_QD_ky_luat
-                        mChageData = True
+                        dsID_can_bo &= "," & objKyLuat.ID_can_bo
                     Next
+                    obj.Replace_KyLuat_SoQD(mSo_quyet_dinh, objKyLuat, dsID_can_bo.Substring(1))
+                    ' This keeps the number just saved, so a second Save replaces these rows
+                    ' instead of adding duplicates.
+                    mSo_quyet_dinh = objKyLuat.So_QD_ky_luat
+                    mChageData = True
                     Call Thongbao("Đã cập nhật quyết định thành công cho " + dv.Count.ToString + " nhân sự !", MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
                 End If
             Else

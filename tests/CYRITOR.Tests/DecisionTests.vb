@@ -203,6 +203,8 @@ Public Class DecisionTests
                                           c.dtpNgay_QD_ky_luat.Value = New Date(2025, 9, 3)
                                           c.txtLy_do_ky_luat.Text = "Vi phạm giờ giấc"
                                           c.cmdSave.PerformClick()
+                                          ' Lưu again replaces the decision's records.
+                                          c.cmdSave.PerformClick()
                                           frm.Close()
                                           Return d.Messages
                                       End Using

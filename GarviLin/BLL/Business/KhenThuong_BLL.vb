@@ -40,6 +40,21 @@ Namespace GarviLin.BLL.Business
             Return UDB.Execute("DELETE FROM hrKhenThuong WHERE So_QD_khen_thuong = @So_QD_khen_thuong", hrPar("@So_QD_khen_thuong", So_QD_khen_thuong))
         End Function
 
+        ''' <summary>
+        ''' Files obj (a decision's details) once for each staff id of dsID_can_bo (ids joined by commas)
+        ''' and removes the records filed under So_QD_cu (none when it is empty), in one statement: when
+        ''' it fails, the stored records stay as they were.
+        ''' </summary>
+        Public Function Replace_KhenThuong_SoQD(ByVal So_QD_cu As String, ByVal obj As KhenThuong, ByVal dsID_can_bo As String) As Integer
+            Dim p As New List(Of SqlParameter)(Params(obj))
+            p.Add(hrPar("@So_QD_cu", So_QD_cu))
+            p.Add(hrPar("@dsID_can_bo", dsID_can_bo))
+            Return UDB.Execute("WITH d AS (DELETE FROM hrKhenThuong WHERE So_QD_khen_thuong = @So_QD_cu AND @So_QD_cu <> '') " & _
+                "INSERT INTO hrKhenThuong (Co_quan_QD_khen_thuong, CreateUserName, Ghi_chu_khen_thuong, ID_can_bo, ID_cap_khen_thuong, ID_hinh_thuc_khen_thuong, Ly_do_khen_thuong, Ngay_QD_khen_thuong, Nguoi_ky_QD_khen_thuong, So_QD_khen_thuong, CreateDate) " & _
+                "SELECT @Co_quan_QD_khen_thuong, @CreateUserName, @Ghi_chu_khen_thuong, x, @ID_cap_khen_thuong, @ID_hinh_thuc_khen_thuong, @Ly_do_khen_thuong, @Ngay_QD_khen_thuong, @Nguoi_ky_QD_khen_thuong, @So_QD_khen_thuong, LOCALTIMESTAMP " & _
+                "FROM unnest(string_to_array(@dsID_can_bo, ',')::int[]) x", p.ToArray())
+        End Function
+
         Public Function CheckExist_hrKhenThuong(ByVal So_QD_khen_thuong As String, ByVal ID_can_bo As Integer) As Boolean
             Return UDB.SelectTable("SELECT 1 FROM hrKhenThuong WHERE So_QD_khen_thuong = @So_QD_khen_thuong AND ID_can_bo = @ID_can_bo", hrPar("@So_QD_khen_thuong", So_QD_khen_thuong), hrPar("@ID_can_bo", ID_can_bo)).Rows.Count > 0
         End Function

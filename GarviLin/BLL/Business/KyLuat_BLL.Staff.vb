@@ -43,6 +43,21 @@ Namespace GarviLin.BLL.Business
             Return UDB.Execute("DELETE FROM hrKyLuat WHERE So_QD_ky_luat = @So_QD_ky_luat", hrPar("@So_QD_ky_luat", So_QD_ky_luat))
         End Function
 
+        ''' <summary>
+        ''' Files obj (a decision's details) once for each staff id of dsID_can_bo (ids joined by commas)
+        ''' and removes the records filed under So_QD_cu (none when it is empty), in one statement: when
+        ''' it fails, the stored records stay as they were.
+        ''' </summary>
+        Public Function Replace_KyLuat_SoQD(ByVal So_QD_cu As String, ByVal obj As KyLuat, ByVal dsID_can_bo As String) As Integer
+            Dim p As New List(Of SqlParameter)(Params(obj))
+            p.Add(hrPar("@So_QD_cu", So_QD_cu))
+            p.Add(hrPar("@dsID_can_bo", dsID_can_bo))
+            Return UDB.Execute("WITH d AS (DELETE FROM hrKyLuat WHERE So_QD_ky_luat = @So_QD_cu AND @So_QD_cu <> '') " & _
+                "INSERT INTO hrKyLuat (Co_quan_QD_ky_luat, CreateUserName, Ghi_chu_ky_luat, ID_can_bo, ID_cap_ky_luat, ID_hinh_thuc_ky_luat, Ly_do_ky_luat, Ngay_QD_ky_luat, Nguoi_ky_QD_ky_luat, So_QD_ky_luat, So_thang_khong_nang_luong, CreateDate) " & _
+                "SELECT @Co_quan_QD_ky_luat, @CreateUserName, @Ghi_chu_ky_luat, x, @ID_cap_ky_luat, @ID_hinh_thuc_ky_luat, @Ly_do_ky_luat, @Ngay_QD_ky_luat, @Nguoi_ky_QD_ky_luat, @So_QD_ky_luat, @So_thang_khong_nang_luong, LOCALTIMESTAMP " & _
+                "FROM unnest(string_to_array(@dsID_can_bo, ',')::int[]) x", p.ToArray())
+        End Function
+
         Public Function CheckExist_hrKyLuat(ByVal So_QD_ky_luat As String, ByVal ID_can_bo As Integer) As Boolean
             Return UDB.SelectTable("SELECT 1 FROM hrKyLuat WHERE So_QD_ky_luat = @So_QD_ky_luat AND ID_can_bo = @ID_can_bo", hrPar("@So_QD_ky_luat", So_QD_ky_luat), hrPar("@ID_can_bo", ID_can_bo)).Rows.Count > 0
         End Function
