@@ -341,10 +341,9 @@ Public Class PhuCapThamNienNghe
             objPhuCapThamNien.So_tien_phu_cap_tham_nien = txtSo_tien_phu_cap_tham_nien.Text
             objPhuCapThamNien.CreateUserName = gobjUser.UserName
             ' Saving replaces the employee's current allowance: the existing record is deleted by
-            ' employee, then the new one is inserted. If the insert fails after the delete, the
-            ' error is shown and nothing is restored here.
-            clsPhuCapThamNien.Delete_PhuCapThamNien_TheoCanBo(mID_can_bo)
-            clsPhuCapThamNien.Insert_PhuCapThamNien(objPhuCapThamNien)
+            ' employee and the new one inserted, in one statement, so a failed save shows its
+            ' error and keeps the existing record.
+            clsPhuCapThamNien.Replace_PhuCapThamNien(objPhuCapThamNien)
             'xu ly phu cap tham nien qua trinh
             Dim objPhuCapThamNienQuaTrinh As New PhuCapThamNienHienTai
             Dim clsPCQuaTrinhBLL As New PhuCapThamNienHienTai_BLL

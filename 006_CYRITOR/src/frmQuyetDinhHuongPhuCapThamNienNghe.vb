@@ -52,10 +52,9 @@ Public Class frmQuyetDinhHuongPhuCapThamNienNghe
             objPhuCapThamNien.Ngay_huong_phu_cap_tham_nien = dtpNgay_huong_phu_cap.Value
             objPhuCapThamNien.So_tien_phu_cap_tham_nien = txtSo_tien_phu_cap_tham_nien.Text
             objPhuCapThamNien.CreateUserName = gobjUser.UserName
-            ' The employee's existing allowance rows are deleted before the new one is inserted,
-            ' so only one row per employee remains.
-            objPhuCapThamNien_BLL.Delete_PhuCapThamNien_TheoCanBo(mID_can_bo)
-            objPhuCapThamNien_BLL.Insert_PhuCapThamNien(objPhuCapThamNien)
+            ' The employee's existing allowance rows are replaced by the new one in one statement,
+            ' so only one row per employee remains, and a failed save keeps the old one.
+            objPhuCapThamNien_BLL.Replace_PhuCapThamNien(objPhuCapThamNien)
 
             'Buoc 2 : Them moi , hoac sua 1 quyet dinh
 
