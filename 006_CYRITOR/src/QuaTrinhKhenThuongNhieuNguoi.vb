@@ -33,10 +33,12 @@ Public Class QuaTrinhKhenThuongNhieuNguoi
 
                 txtSo_QD_khen_thuong.Text = clsKhenThuong.So_QD_khen_thuong
                 ' An empty date field leaves the default Date value (midnight, 1 Jan 0001). The
-                ' picker is then left unchecked, which later fails the required-date check.
+                ' picker is then unchecked, which later fails the required-date check.
                 If clsKhenThuong.Ngay_QD_khen_thuong <> #12:00:00 AM# Then
                     dtpNgay_QD_khen_thuong.Checked = True
                     dtpNgay_QD_khen_thuong.Value = clsKhenThuong.Ngay_QD_khen_thuong
+                Else
+                    dtpNgay_QD_khen_thuong.Checked = False
                 End If
                 txtNguoi_ky_QD_khen_thuong.Text = clsKhenThuong.Nguoi_ky_QD_khen_thuong
                 txtCo_quan_QD_khen_thuong.Text = clsKhenThuong.Co_quan_QD_khen_thuong

@@ -31,10 +31,12 @@ Public Class QuaTrinhKyLuatNhieuNguoi
                 objKL = Converting(dt.Rows(0))
                 Me.txtSo_QD_ky_luat.Text = objKL.So_QD_ky_luat
                 ' Converting leaves the date at its default when the column is empty, so the
-                ' picker then stays unchecked.
+                ' picker is then unchecked.
                 If objKL.Ngay_QD_ky_luat <> Nothing Then
                     dtpNgay_QD_ky_luat.Checked = True
                     dtpNgay_QD_ky_luat.Value = objKL.Ngay_QD_ky_luat
+                Else
+                    dtpNgay_QD_ky_luat.Checked = False
                 End If
                 txtNguoi_ky_QD_ky_luat.Text = objKL.Nguoi_ky_QD_ky_luat
                 txtCo_quan_QD_ky_luat.Text = objKL.Co_quan_QD_ky_luat

@@ -167,6 +167,24 @@ Public Class DecisionTests
         Assert.Equal("|Sửa HĐ", String.Join("|", Db.Table("SELECT Ngay_ket_thuc_hop_dong, Ghi_chu_hop_dong FROM hrBienCheHopDong WHERE So_quyet_dinh_hop_dong = 'NDA-HD2'").Rows(0).ItemArray))
     End Sub
 
+    ''' <summary>The many-people tabs shown for a decision without a date after one with it show the date unticked, so Lưu asks for it and stores none.</summary>
+    <Fact>
+    Public Sub DecisionsForManyWithoutDateShowNone()
+        Dim id As Integer = HrTestData.CanBo("KLC1", "Người không ngày 2", New Date(1982, 2, 2), 0)
+        Db.Exec("INSERT INTO hrKyLuat (ID_can_bo, So_QD_ky_luat, Ngay_QD_ky_luat, ID_cap_ky_luat, ID_hinh_thuc_ky_luat, So_thang_khong_nang_luong) VALUES (@ID, 'KLC/A', '2025-03-01', 1, 1, 0), (@ID, 'KLC/B', NULL, 1, 1, 0)", Db.P("@ID", id))
+        Db.Exec("INSERT INTO hrKhenThuong (ID_can_bo, So_QD_khen_thuong, Ngay_QD_khen_thuong, ID_cap_khen_thuong, ID_hinh_thuc_khen_thuong) VALUES (@ID, 'KTC/A', '2025-03-01', 1, 1), (@ID, 'KTC/B', NULL, 1, 1)", Db.P("@ID", id))
+        Dim msgs = OnForm(Of QuaTrinhKyLuatNhieuNguoi)(Sub(c) c.Load_QuaTrinhKyLuat("KLC/A"), Sub(c)
+                                                                                              c.Load_QuaTrinhKyLuat("KLC/B")
+                                                                                              c.cmdSave.PerformClick()
+                                                                                          End Sub)
+        msgs.AddRange(OnForm(Of QuaTrinhKhenThuongNhieuNguoi)(Sub(c) c.Load_QuaTrinhKhenThuong("KTC/A"), Sub(c)
+                                                                                                     c.Load_QuaTrinhKhenThuong("KTC/B")
+                                                                                                     c.cmdSave.PerformClick()
+                                                                                                 End Sub))
+        Assert.Equal(2, msgs.Where(Function(m) m.StartsWith("Hãy nhập lại các thông tin")).Count)
+        Assert.Equal(1L, CLng(Db.Scalar("SELECT COUNT(*) FROM hrKyLuat k, hrKhenThuong t WHERE k.So_QD_ky_luat = 'KLC/B' AND t.So_QD_khen_thuong = 'KTC/B' AND k.Ngay_QD_ky_luat IS NULL AND t.Ngay_QD_khen_thuong IS NULL")))
+    End Sub
+
     ''' <summary>Answers the staff picker by ticking, with the mouse, the people whose code starts with Prefix.</summary>
     Private Shared Function ChonNhanSu(ByVal d As DialogCloser, ByVal Prefix As String) As Func(Of Form, Boolean)
         Return Function(f)
