@@ -1149,6 +1149,7 @@ Public Class frmNhapDiemThanhPhanLop
 
                     Load_DanhSachDiem_ThanhPhan()
                     FormatDataView()
+                    KhoaDuLieu()
                     SaveLog(LoaiSuKien.Xoa, HistoryInfo)
                     mdlMsg.Thongbao("Đã xoá điểm thành công", MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
                 Else

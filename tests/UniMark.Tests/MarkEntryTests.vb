@@ -90,6 +90,32 @@ Public Class MarkEntryTests
         Next
     End Sub
     <Fact>
+    Public Sub LockedComponentMarksStayLockedAfterTheOthersAreDeleted()
+        Dim d As New MarkData("XTP", 2, 3)
+        For Each sv As Integer In d.ID_sv
+            d.Nhap_diem(d.ID_mon(0), sv, 8, 6, -1)
+        Next
+        ' The first student's marks are locked; Xoá clears the second's.
+        Db.Exec("UPDATE svDiemThanhPhan SET Locked=1 WHERE ID_diem IN (SELECT ID_diem FROM svDiem WHERE ID_sv=@S)", Db.P("@S", d.ID_sv(0)))
+        Dim f As frmNhapDiemThanhPhanLop = UniMarkApp.Mo(Of frmNhapDiemThanhPhanLop)("333")
+        Dim kq As String = Ui.Run(Function()
+                                      Using dc As New DialogCloser(MsgBoxResult.Yes)
+                                          f.cmbHoc_ky.SelectedValue = 1
+                                          f.cmbNam_hoc.Text = d.Nam_hoc
+                                          Chon_lop(f.TreeViewLop, d)
+                                          f.cmbID_mon.SelectedValue = d.ID_mon(0)
+                                          f.cmdDelete.PerformClick()
+                                          Dim r As DataGridViewRow = f.grdViewDiem.Rows.Cast(Of DataGridViewRow)().First(Function(x) CType(x.DataBoundItem, DataRowView)("Ma_sv").ToString() = "XTP01")
+                                          Return String.Join(" ", Cot_thanh_phan(f.grdViewDiem).Select(Function(c) r.Cells(c).ReadOnly)) & " " & (r.Cells("imgLock").Value IsNot Nothing) & " | " & String.Join("; ", dc.Messages)
+                                      End Using
+                                  End Function)
+        UniMarkApp.Dong(f)
+        ' The locked row stays read-only with its lock icon.
+        Assert.True(kq.StartsWith("True") AndAlso Not kq.Split("|"c)(0).Contains("False"), kq)
+        Assert.Contains("Đã xoá điểm thành công", kq)
+    End Sub
+
+    <Fact>
     Public Sub StudentsBarredFromTheExamAreShownByTheirChoice()
         Dim d As New MarkData("KDK", 3, 3)
         For Each sv As Integer In d.ID_sv
