@@ -752,13 +752,14 @@ Public Class frmNhapDiemThiLop
             Dim mNam_hoc_thuc_hanh, mNam_hoc_thi As String
             mHoc_ky_thuc_hanh = cmbHoc_ky.SelectedValue
             mNam_hoc_thuc_hanh = cmbNam_hoc.Text
-            mHoc_ky_thi = cmbHoc_ky_Thi.SelectedValue
-            mNam_hoc_thi = cmbNam_hoc_Thi.Text
-            mLan_hoc_thuc_hanh = cmbLan_hoc.SelectedValue
+            ' Exam term, year, lan hoc and subject are those the rows were loaded for, so a save
+            ' answered from the prompt after one of those combos changed stores them there.
+            mHoc_ky_thi = mHoc_ky
+            mNam_hoc_thi = mNam_hoc
+            mLan_hoc_thuc_hanh = mLan_hoc
             mLan_thi = cmbLan_thi.SelectedValue
-            Dim ID_mon As Integer = cmbID_mon.SelectedValue
-            ' With no subject selected, SelectedValue is Nothing and converts to 0, so this check
-            ' also covers an empty combo.
+            Dim ID_mon As Integer = mID_mon
+            ' Before any subject is loaded mID_mon is 0, so this check also covers an empty combo.
             If ID_mon = 0 Then
                 Thongbao("Bạn phải chọn môn học !", MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
                 Exit Sub

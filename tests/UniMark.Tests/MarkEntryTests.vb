@@ -191,6 +191,29 @@ Public Class MarkEntryTests
     End Sub
 
     <Fact>
+    Public Sub ExamMarksSavedOnLeavingTheSubjectKeepTheirSubject()
+        Dim d As New MarkData("NTD", 2, 3, 3)
+        For Each sv As Integer In d.ID_sv
+            d.Nhap_diem(d.ID_mon(0), sv, 8, 6, -1)
+        Next
+        Dim f As frmNhapDiemThiLop = UniMarkApp.Mo(Of frmNhapDiemThiLop)("335")
+        ' Exam marks typed for the first subject, then the second one chosen: Yes to saving first.
+        Dim msgs As String = Ui.Run(Function()
+                                        Using dc As New DialogCloser(MsgBoxResult.Yes)
+                                            f.cmbHoc_ky.SelectedValue = 1
+                                            f.cmbNam_hoc.Text = d.Nam_hoc
+                                            Chon_lop(f.TreeViewLop, d)
+                                            f.cmbID_mon.SelectedValue = d.ID_mon(0)
+                                            Go(f.grdViewDiem, Function(x) 7, "Diem_thi")
+                                            f.cmbID_mon.SelectedValue = d.ID_mon(1)
+                                            Return String.Join("; ", dc.Messages)
+                                        End Using
+                                    End Function)
+        UniMarkApp.Dong(f)
+        Assert.True(Dem("svDiemThi", d, d.ID_mon(0)) = 2 AndAlso Dem("svDiemThi", d, d.ID_mon(1)) = 0, msgs)
+    End Sub
+
+    <Fact>
     Public Sub ExamMarksHiddenByTheDisplayFilterAreSavedToo()
         Dim d As New MarkData("NTA", 3, 3)
         For Each sv As Integer In d.ID_sv
