@@ -607,9 +607,9 @@ Public Class frmToChucThiAdd
                                 dvChon = CType(grdViewDanhSachThi.DataSource, DataView)
                                 to_chuc_thi = 0
                                 clsTCThi.Fill_GhiChu(dvChon, to_chuc_thi_mon)
-                                ' Unlike the single-subject path, the start period is passed here
-                                ' as the raw combo index.
-                                clsTCThi.TocChucThi(to_chuc_thi, dtpNgay_thi.Value.Date, cmbCa.SelectedIndex, cmbTu_tiet.SelectedIndex, txtGio_thi.Text, mSo_phong_to_chuc, txtSo_sv.Text, cmbOrder.SelectedIndex, to_chuc_thi_mon, As_update, dt_phong_chon, cmdXep_phong.SelectedIndex, chkLoai_sv_khong_dudk_thi.Checked)
+                                ' As in the single-subject path, the start period is passed as its
+                                ' number, the combo index + 1.
+                                clsTCThi.TocChucThi(to_chuc_thi, dtpNgay_thi.Value.Date, cmbCa.SelectedIndex, cmbTu_tiet.SelectedIndex + 1, txtGio_thi.Text, mSo_phong_to_chuc, txtSo_sv.Text, cmbOrder.SelectedIndex, to_chuc_thi_mon, As_update, dt_phong_chon, cmdXep_phong.SelectedIndex, chkLoai_sv_khong_dudk_thi.Checked)
                                 mID_thi = clsTCThi.ToChucThi(to_chuc_thi).ID_thi
 
                                 dvChon = clsTCThi.DanhSachSinhVienTheoDotThi(mID_thi).DefaultView
@@ -838,10 +838,10 @@ Public Class frmToChucThiAdd
                     ' The shift handler resets the period combos, so the stored periods below must
                     ' come after this line.
                     cmbCa.SelectedIndex = clsTCThi.ToChucThi(0).Ca_thi
-                    ' The periods are restored by index here, where the single-subject path
-                    ' restores them by text.
-                    cmbTu_tiet.SelectedIndex = clsTCThi.ToChucThi(0).Tu_tiet
-                    cmbDen_tiet.SelectedIndex = clsTCThi.ToChucThi(0).Den_tiet
+                    ' The periods are stored as their numbers, so they are restored by text, as
+                    ' the single-subject path does.
+                    cmbTu_tiet.Text = clsTCThi.ToChucThi(0).Tu_tiet
+                    cmbDen_tiet.Text = clsTCThi.ToChucThi(0).Den_tiet
                     txtGio_thi.Text = clsTCThi.ToChucThi(0).Gio_thi
                     dt_phong_chon = clsPhongHoc.DanhSachPhongThi(clsTCThi, So_sv_da_xep)
                 Else

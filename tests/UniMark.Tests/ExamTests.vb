@@ -412,4 +412,53 @@ Public Class ExamTests
         Assert.Contains("Đã tổ chức thi thành công !", msgs)
         Assert.Equal(3, UniMarkApp.Dem("SELECT COUNT(*) FROM svToChucThiChiTiet c JOIN svToChucThi t ON t.ID_thi = c.ID_thi JOIN svToChucThiPhong p ON p.ID_phong_thi = c.ID_phong_thi WHERE t.ID_mon = @M AND p.Ten_phong = 'ETDS-P1'", Db.P("@M", d.ID_mon(0))))
     End Sub
+
+    <Fact>
+    Public Sub SavedExamOfSeveralSubjectsKeepsItsPeriods()
+        Dim d As New MarkData("ETNM", 1, 3)
+        Dim ID_thi As Integer = d.To_chuc_thi(d.ID_mon(0))(0)
+        Db.Exec("INSERT INTO svPhongHoc (Ten_phong, So_cho_thi) VALUES ('ETNM-P3', 30)")
+        ' The exam already stored in the evening shift, periods 10 to 12.
+        Db.Exec("UPDATE svToChucThi SET Ca_thi = 2, Tu_tiet = 10, Den_tiet = 12, Gio_thi = '13h30' WHERE ID_thi = @T", Db.P("@T", ID_thi))
+        Dim f As frmToChucThiList = UniMarkApp.Mo(Of frmToChucThiList)("322")
+        Dim kq As New List(Of String)
+        Dim msgs = Ui.Run(Function()
+                              Using dc As New DialogCloser()
+                                  dc.OnForm = Function(x)
+                                                  If TypeOf x Is frmToChucThiAdd Then
+                                                      Dim a As frmToChucThiAdd = x
+                                                      a.BeginInvoke(New MethodInvoker(Sub()
+                                                                                          TranscriptTests.Chon_lop(a.HeKhoaKhoaLop1, d)
+                                                                                          ' Several subjects: the box ticked, Chọn môn, the subject picked.
+                                                                                          a.chkChonNhieuMon.Checked = True
+                                                                                          a.btnChonNhieuMon.PerformClick()
+                                                                                          kq.Add(a.cmbTu_tiet.Text & "-" & a.cmbDen_tiet.Text & " " & a.txtGio_thi.Text)
+                                                                                          a.cmdToChucThi.PerformClick()
+                                                                                          a.Close()
+                                                                                      End Sub))
+                                                      Return True
+                                                  ElseIf TypeOf x Is frmToChucThiChonNhieuMon Then
+                                                      Dim m As frmToChucThiChonNhieuMon = x
+                                                      m.BeginInvoke(New MethodInvoker(Sub()
+                                                                                          m.chkAll.Checked = True
+                                                                                          m.cmdAdd.PerformClick()
+                                                                                      End Sub))
+                                                      Return True
+                                                  End If
+                                                  Return False
+                                              End Function
+                                  f.cmbHoc_ky.SelectedValue = 1
+                                  f.cmbNam_hoc.SelectedValue = 2024
+                                  TranscriptTests.Chon_lop(f.HeKhoaKhoaLop1, d)
+                                  f.cmbLan_thi.SelectedIndex = 0
+                                  f.cmdLapDanhSachThi.PerformClick()
+                                  Return dc.Messages
+                              End Using
+                          End Function)
+        UniMarkApp.Dong(f)
+        ' The stored periods are shown, and saved again as they were.
+        Assert.Equal({"10-12 13h30"}, kq.ToArray())
+        Assert.True(msgs.Contains("Đã tổ chức thi thành công !"), String.Join("; ", msgs))
+        Assert.Equal(1, UniMarkApp.Dem("SELECT COUNT(*) FROM svToChucThi WHERE ID_thi = @T AND Tu_tiet = 10 AND Den_tiet = 12", Db.P("@T", ID_thi)))
+    End Sub
 End Class
