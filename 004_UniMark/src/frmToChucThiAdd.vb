@@ -947,7 +947,7 @@ Public Class frmToChucThiAdd
                         Dim dtQuery As DataTable
                         ' Each listed student is checked against the chosen date, shift and
                         ' periods, and the student codes of those with a clash are collected.
-                        dtQuery = clsTCThi.CheckExist_TheoSinhVien_svTochucThi(dt.Rows(0)("ID_thi"), cmbCa.SelectedIndex, cmbTu_tiet.SelectedIndex, cmbDen_tiet.SelectedIndex, dtpNgay_thi.Value, dvDanhSach(i)("ID_SV"))
+                        dtQuery = clsTCThi.CheckExist_TheoSinhVien_svTochucThi(dt.Rows(0)("ID_thi"), cmbCa.SelectedIndex, cmbTu_tiet.SelectedIndex + 1, cmbDen_tiet.SelectedIndex + 1, dtpNgay_thi.Value, dvDanhSach(i)("ID_SV"))
                         If dtQuery.Rows.Count > 0 Then
                             ' Builds a comma-separated list of student codes, for example "A1,
                             ' B2".

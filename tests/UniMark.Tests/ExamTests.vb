@@ -461,4 +461,43 @@ Public Class ExamTests
         Assert.True(msgs.Contains("Đã tổ chức thi thành công !"), String.Join("; ", msgs))
         Assert.Equal(1, UniMarkApp.Dem("SELECT COUNT(*) FROM svToChucThi WHERE ID_thi = @T AND Tu_tiet = 10 AND Den_tiet = 12", Db.P("@T", ID_thi)))
     End Sub
+
+    <Fact>
+    Public Sub StudentsSitAnotherExamInTheSamePeriodAreNamed()
+        Dim d As New MarkData("ETTL", 1, 3, 3)
+        d.To_chuc_thi(d.ID_mon(0))
+        Dim b As Integer = d.To_chuc_thi(d.ID_mon(1))(0)
+        ' The student's other exam on 23/12/2024, morning shift, periods 3 to 5.
+        Db.Exec("UPDATE svToChucThi SET Ngay_thi = '2024-12-23', Ca_thi = 0, Tu_tiet = 3, Den_tiet = 5 WHERE ID_thi = @T", Db.P("@T", b))
+        Dim f As frmToChucThiList = UniMarkApp.Mo(Of frmToChucThiList)("322")
+        Dim msgs = Ui.Run(Function()
+                              Using dc As New DialogCloser()
+                                  dc.OnForm = Function(x)
+                                                  Dim a As frmToChucThiAdd = TryCast(x, frmToChucThiAdd)
+                                                  If a Is Nothing Then Return False
+                                                  a.BeginInvoke(New MethodInvoker(Sub()
+                                                                                      ' The first subject's exam moved to that day, periods 1 to 3; Kiểm tra trùng lịch.
+                                                                                      TranscriptTests.Chon_lop(a.HeKhoaKhoaLop1, d)
+                                                                                      a.cmbID_mon.SelectedIndex = -1
+                                                                                      a.cmbID_mon.SelectedValue = d.ID_mon(0)
+                                                                                      a.dtpNgay_thi.Checked = True
+                                                                                      a.dtpNgay_thi.Value = New Date(2024, 12, 23)
+                                                                                      a.cmbCa.SelectedIndex = 0
+                                                                                      a.cmdKiemTraTrungLichSinhVien.PerformClick()
+                                                                                      a.Close()
+                                                                                  End Sub))
+                                                  Return True
+                                              End Function
+                                  f.cmbHoc_ky.SelectedValue = 1
+                                  f.cmbNam_hoc.SelectedValue = 2024
+                                  TranscriptTests.Chon_lop(f.HeKhoaKhoaLop1, d)
+                                  f.cmbLan_thi.SelectedIndex = 0
+                                  f.cmdLapDanhSachThi.PerformClick()
+                                  Return dc.Messages
+                              End Using
+                          End Function)
+        UniMarkApp.Dong(f)
+        ' Period 3 is in both.
+        Assert.True(msgs.Any(Function(m) m.EndsWith("trùng lịch thi:ETTL01 !")), String.Join("; ", msgs))
+    End Sub
 End Class
