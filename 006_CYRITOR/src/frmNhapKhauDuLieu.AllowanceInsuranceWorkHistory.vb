@@ -78,9 +78,11 @@ Partial Public Class frmNhapKhauDuLieu
                         End If
                         ' Only the update branch lists rows whose allowance type is not found.
                         If Add Then
-                            ' Insert is called with no existence check here, unlike the other
-                            ' three imports.
-                            objBLL.Insert_PhuCapQuaTrinh(obj)
+                            ' A period already stored (same allowance, coefficient and
+                            ' percentage) is not added again, as in the other three imports.
+                            If Not objBLL.CheckExist_hrPhuCapQuaTrinh(obj.ID_can_bo, obj.ID_loai_phu_cap, obj.He_so_phu_cap_qua_trinh, obj.Phan_tram_huong_phu_cap_qua_trinh) Then
+                                objBLL.Insert_PhuCapQuaTrinh(obj)
+                            End If
                         Else
                             ' ID_can_bo is already above 0 at this point, so only the
                             ' allowance-type lookup decides between update and listing.
