@@ -826,7 +826,7 @@ Public Class frmNhapDiemThiLop
 
                     diemThucHanh.Edited = True
 
-                    ' The practical record takes its term and year from the exam-term combos. The
+                    ' The practical record takes the exam term and year the list was loaded for. The
                     ' Diem record takes them from cmbHoc_ky and cmbNam_hoc.
                     diemThucHanh.Hoc_ky_thuc_hanh = mHoc_ky_thi
                     diemThucHanh.Nam_hoc_thuc_hanh = mNam_hoc_thi
