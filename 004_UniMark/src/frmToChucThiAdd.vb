@@ -526,10 +526,10 @@ Public Class frmToChucThiAdd
 
                         If dt.Rows.Count > 0 Then
                             to_chuc_thi = dt.Rows(0)("ID_thi")
-                            ' The stored schedule counts as changed if the time text, shift, start
-                            ' period or date differs. A null shift or start period is compared as
-                            ' 0.
-                            flg = (txtGio_thi.Text.Trim <> dt.Rows(0)("Gio_thi").ToString) Or ((cmbCa.SelectedIndex <> IIf(IsDBNull(dt.Rows(0)("Ca_thi")), 0, dt.Rows(0)("Ca_thi"))) Or (cmbTu_tiet.SelectedIndex <> IIf(IsDBNull(dt.Rows(0)("Tu_tiet")), 0, dt.Rows(0)("Tu_tiet"))) Or (dtpNgay_thi.Value <> CDate(dt.Rows(0)("Ngay_thi").ToString)))
+                            ' The stored schedule counts as changed if the time text, shift, start or
+                            ' end period (its number, the combo index + 1) or date differs. A null
+                            ' shift or period is compared as 0.
+                            flg = (txtGio_thi.Text.Trim <> dt.Rows(0)("Gio_thi").ToString) Or ((cmbCa.SelectedIndex <> IIf(IsDBNull(dt.Rows(0)("Ca_thi")), 0, dt.Rows(0)("Ca_thi"))) Or (cmbTu_tiet.SelectedIndex + 1 <> IIf(IsDBNull(dt.Rows(0)("Tu_tiet")), 0, dt.Rows(0)("Tu_tiet"))) Or (cmbDen_tiet.SelectedIndex + 1 <> IIf(IsDBNull(dt.Rows(0)("Den_tiet")), 0, dt.Rows(0)("Den_tiet"))) Or (dtpNgay_thi.Value <> CDate(dt.Rows(0)("Ngay_thi").ToString)))
                             ' An existing session is updated only when its schedule changed, and
                             ' only then is the save logged as an edit.
                             If flg = True Then
@@ -593,7 +593,7 @@ Public Class frmToChucThiAdd
 
                                 If dt.Rows.Count > 0 Then
                                     to_chuc_thi_mon = dt.Rows(0)("ID_thi")
-                                    flg = (txtGio_thi.Text.Trim <> dt.Rows(0)("Gio_thi").ToString) Or ((cmbCa.SelectedIndex <> IIf(IsDBNull(dt.Rows(0)("Ca_thi")), 0, dt.Rows(0)("Ca_thi"))) Or (cmbTu_tiet.SelectedIndex <> IIf(IsDBNull(dt.Rows(0)("Tu_tiet")), 0, dt.Rows(0)("Tu_tiet"))) Or (dtpNgay_thi.Value <> CDate(dt.Rows(0)("Ngay_thi").ToString)))
+                                    flg = (txtGio_thi.Text.Trim <> dt.Rows(0)("Gio_thi").ToString) Or ((cmbCa.SelectedIndex <> IIf(IsDBNull(dt.Rows(0)("Ca_thi")), 0, dt.Rows(0)("Ca_thi"))) Or (cmbTu_tiet.SelectedIndex + 1 <> IIf(IsDBNull(dt.Rows(0)("Tu_tiet")), 0, dt.Rows(0)("Tu_tiet"))) Or (cmbDen_tiet.SelectedIndex + 1 <> IIf(IsDBNull(dt.Rows(0)("Den_tiet")), 0, dt.Rows(0)("Den_tiet"))) Or (dtpNgay_thi.Value <> CDate(dt.Rows(0)("Ngay_thi").ToString)))
 
                                     If flg = True Then
                                         As_update = True
