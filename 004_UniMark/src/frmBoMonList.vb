@@ -34,6 +34,8 @@ Public Class frmBoMonList
             ' department-lecturer rows and can belong to several departments.
             grdViewMonHoc.DataSource = objBm_bll.DanhSachMonHoc_ChuaGanBoMon.DefaultView
         End If
+        ' With no department listed nothing is bound, and there is nothing to count.
+        If grdViewBoMonGiangVien.DataSource Is Nothing Then Exit Sub
         ' The totals are read from the views just bound, so they count every row of the department
         ' regardless of ticks.
         lblTong_so_giao_vien.Text = grdViewBoMonGiangVien.DataSource.Count

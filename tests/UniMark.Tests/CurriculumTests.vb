@@ -81,9 +81,12 @@ Public Class CurriculumTests
 
     <Fact>
     Public Sub SearchAndRemoveBeforeADepartmentIsClicked()
+        ' No department yet, as on a new install: the empty list is clicked too.
+        Db.Exec("DELETE FROM tkbBoMon")
         Dim f As frmBoMonList = UniMarkApp.Mo(Of frmBoMonList)("3794")
         Ui.Run(Sub()
                    Using dc As New DialogCloser(MsgBoxResult.Yes)
+                       Nhan(f.grdViewBoMon, 10, f.grdViewBoMon.Height - 10)
                        f.txtMa_mon_hoc.Text = "TH"
                        f.txtTen_giao_vien.Text = "Nguyễn"
                        f.btnXoaGV.PerformClick()
