@@ -463,6 +463,47 @@ Public Class ExamTests
     End Sub
 
     <Fact>
+    Public Sub StoredExamMovedOnePeriodLaterKeepsItsNewPeriods()
+        Dim d As New MarkData("ETTD", 1, 3)
+        Dim ID_thi As Integer = d.To_chuc_thi(d.ID_mon(0))(0)
+        Db.Exec("INSERT INTO svPhongHoc (Ten_phong, So_cho_thi) VALUES ('ETTD-P3', 30)")
+        ' The exam stored on 23/12/2024, morning shift, periods 3 to 5, at 7h30.
+        Db.Exec("UPDATE svToChucThi SET Ngay_thi = '2024-12-23', Ca_thi = 0, Tu_tiet = 3, Den_tiet = 5, Gio_thi = '7h30' WHERE ID_thi = @T", Db.P("@T", ID_thi))
+        Dim f As frmToChucThiList = UniMarkApp.Mo(Of frmToChucThiList)("322")
+        Dim kq As New List(Of String)
+        Dim msgs = Ui.Run(Function()
+                              Using dc As New DialogCloser()
+                                  dc.OnForm = Function(x)
+                                                  Dim a As frmToChucThiAdd = TryCast(x, frmToChucThiAdd)
+                                                  If a Is Nothing Then Return False
+                                                  a.BeginInvoke(New MethodInvoker(Sub()
+                                                                                      ' The class and subject picked show the stored exam; periods 4 to 6 picked, Tổ chức thi.
+                                                                                      TranscriptTests.Chon_lop(a.HeKhoaKhoaLop1, d)
+                                                                                      a.cmbID_mon.SelectedIndex = -1
+                                                                                      a.cmbID_mon.SelectedValue = d.ID_mon(0)
+                                                                                      kq.Add(a.cmbTu_tiet.Text & "-" & a.cmbDen_tiet.Text)
+                                                                                      a.cmbTu_tiet.SelectedIndex = 3
+                                                                                      a.cmbDen_tiet.SelectedIndex = 5
+                                                                                      a.cmdToChucThi.PerformClick()
+                                                                                      a.Close()
+                                                                                  End Sub))
+                                                  Return True
+                                              End Function
+                                  f.cmbHoc_ky.SelectedValue = 1
+                                  f.cmbNam_hoc.SelectedValue = 2024
+                                  TranscriptTests.Chon_lop(f.HeKhoaKhoaLop1, d)
+                                  f.cmbLan_thi.SelectedIndex = 0
+                                  f.cmdLapKeHoachThi.PerformClick()
+                                  Return dc.Messages
+                              End Using
+                          End Function)
+        UniMarkApp.Dong(f)
+        Assert.Equal({"3-5"}, kq.ToArray())
+        Assert.True(msgs.Contains("Đã tổ chức thi thành công !"), String.Join("; ", msgs))
+        Assert.Equal(1, UniMarkApp.Dem("SELECT COUNT(*) FROM svToChucThi WHERE ID_thi = @T AND Tu_tiet = 4 AND Den_tiet = 6", Db.P("@T", ID_thi)))
+    End Sub
+
+    <Fact>
     Public Sub StudentsSitAnotherExamInTheSamePeriodAreNamed()
         Dim d As New MarkData("ETTL", 1, 3, 3)
         d.To_chuc_thi(d.ID_mon(0))
