@@ -501,6 +501,8 @@ Public Class ExamTests
         Assert.Equal({"3-5"}, kq.ToArray())
         Assert.True(msgs.Contains("Đã tổ chức thi thành công !"), String.Join("; ", msgs))
         Assert.Equal(1, UniMarkApp.Dem("SELECT COUNT(*) FROM svToChucThi WHERE ID_thi = @T AND Tu_tiet = 4 AND Den_tiet = 6", Db.P("@T", ID_thi)))
+        ' The student keeps the exam's stored rooms; the free room stays free.
+        Assert.Equal(1, UniMarkApp.Dem("SELECT COUNT(*) FROM svToChucThiChiTiet c JOIN svToChucThiPhong p ON p.ID_phong_thi = c.ID_phong_thi WHERE c.ID_thi = @T AND p.Ten_phong IN ('ETTD-P1', 'ETTD-P2')", Db.P("@T", ID_thi)))
     End Sub
 
     <Fact>

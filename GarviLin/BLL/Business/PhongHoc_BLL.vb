@@ -5,9 +5,10 @@ Namespace GarviLin.BLL.Business
     ''' <summary>Exam rooms (svPhongHoc with seats for an exam).</summary>
     Partial Public Class PhongHoc_BLL
         ''' <summary>
-        ''' The rooms with exam seats, largest first, none ticked; rooms of the exam's existing
-        ''' rooms are left out, and while the students placed (So_sv_da_xep) are fewer than the
-        ''' exam's candidates the rooms that take the rest are ticked (Chon).
+        ''' The rooms with exam seats, the exam's own rooms first and ticked (a save seats the
+        ''' candidates again over the ticked rooms only), then the others largest first; while the
+        ''' students placed (So_sv_da_xep) are fewer than the exam's candidates the rooms that take
+        ''' the rest are ticked (Chon).
         ''' </summary>
         Public Function DanhSachPhongThi(ByVal clsTCThi As TochucThi_BLL, ByVal So_sv_da_xep As Integer) As DataTable
             Dim ID_thi As Integer = 0
@@ -16,8 +17,8 @@ Namespace GarviLin.BLL.Business
                 ID_thi = clsTCThi.ToChucThi(0).ID_thi
                 So_sv = clsTCThi.ToChucThi(0).dsChiTietSinhVien.Count
             End If
-            Dim dt As DataTable = UDB.SelectTable("SELECT 'False' AS Chon, p.ID_phong, p.Ten_phong, p.So_cho_thi FROM svPhongHoc p WHERE p.So_cho_thi > 0 " & _
-                "AND NOT EXISTS (SELECT 1 FROM svToChucThiPhong x WHERE x.ID_thi=@ID_thi AND x.ID_phong=p.ID_phong) ORDER BY p.So_cho_thi DESC, p.Ten_phong", New SqlParameter("@ID_thi", ID_thi))
+            Dim dt As DataTable = UDB.SelectTable("SELECT CASE WHEN x.ID_phong IS NULL THEN 'False' ELSE 'True' END AS Chon, p.ID_phong, p.Ten_phong, p.So_cho_thi FROM svPhongHoc p " & _
+                "LEFT JOIN (SELECT DISTINCT ID_phong FROM svToChucThiPhong WHERE ID_thi=@ID_thi) x ON x.ID_phong=p.ID_phong WHERE p.So_cho_thi > 0 ORDER BY x.ID_phong IS NULL, p.So_cho_thi DESC, p.Ten_phong", New SqlParameter("@ID_thi", ID_thi))
             Dim con_lai As Integer = So_sv - So_sv_da_xep
             For Each r As DataRow In dt.Rows
                 If con_lai <= 0 Then Exit For
