@@ -52,7 +52,7 @@ Namespace GarviLin.BLL.Business
             Return UDB.Execute("WITH d AS (DELETE FROM hrKhenThuong WHERE So_QD_khen_thuong = @So_QD_cu AND @So_QD_cu <> '') " & _
                 "INSERT INTO hrKhenThuong (Co_quan_QD_khen_thuong, CreateUserName, Ghi_chu_khen_thuong, ID_can_bo, ID_cap_khen_thuong, ID_hinh_thuc_khen_thuong, Ly_do_khen_thuong, Ngay_QD_khen_thuong, Nguoi_ky_QD_khen_thuong, So_QD_khen_thuong, CreateDate) " & _
                 "SELECT @Co_quan_QD_khen_thuong, @CreateUserName, @Ghi_chu_khen_thuong, x, @ID_cap_khen_thuong, @ID_hinh_thuc_khen_thuong, @Ly_do_khen_thuong, @Ngay_QD_khen_thuong, @Nguoi_ky_QD_khen_thuong, @So_QD_khen_thuong, LOCALTIMESTAMP " & _
-                "FROM unnest(string_to_array(@dsID_can_bo, ',')::int[]) x", p.ToArray())
+                "FROM unnest(hr_id_list(@dsID_can_bo)) x", p.ToArray())
         End Function
 
         Public Function CheckExist_hrKhenThuong(ByVal So_QD_khen_thuong As String, ByVal ID_can_bo As Integer) As Boolean

@@ -55,7 +55,7 @@ Namespace GarviLin.BLL.Business
             Return UDB.Execute("WITH d AS (DELETE FROM hrKyLuat WHERE So_QD_ky_luat = @So_QD_cu AND @So_QD_cu <> '') " & _
                 "INSERT INTO hrKyLuat (Co_quan_QD_ky_luat, CreateUserName, Ghi_chu_ky_luat, ID_can_bo, ID_cap_ky_luat, ID_hinh_thuc_ky_luat, Ly_do_ky_luat, Ngay_QD_ky_luat, Nguoi_ky_QD_ky_luat, So_QD_ky_luat, So_thang_khong_nang_luong, CreateDate) " & _
                 "SELECT @Co_quan_QD_ky_luat, @CreateUserName, @Ghi_chu_ky_luat, x, @ID_cap_ky_luat, @ID_hinh_thuc_ky_luat, @Ly_do_ky_luat, @Ngay_QD_ky_luat, @Nguoi_ky_QD_ky_luat, @So_QD_ky_luat, @So_thang_khong_nang_luong, LOCALTIMESTAMP " & _
-                "FROM unnest(string_to_array(@dsID_can_bo, ',')::int[]) x", p.ToArray())
+                "FROM unnest(hr_id_list(@dsID_can_bo)) x", p.ToArray())
         End Function
 
         Public Function CheckExist_hrKyLuat(ByVal So_QD_ky_luat As String, ByVal ID_can_bo As Integer) As Boolean
