@@ -36,10 +36,6 @@ Namespace GarviLin.BLL.Business
             Return UDB.Execute("DELETE FROM hrKhenThuong WHERE ID_khen_thuong = @ID_khen_thuong", hrPar("@ID_khen_thuong", ID_khen_thuong))
         End Function
 
-        Public Function Delete_KhenThuong_SoQD(ByVal So_QD_khen_thuong As String) As Integer
-            Return UDB.Execute("DELETE FROM hrKhenThuong WHERE So_QD_khen_thuong = @So_QD_khen_thuong", hrPar("@So_QD_khen_thuong", So_QD_khen_thuong))
-        End Function
-
         ''' <summary>
         ''' Files obj (a decision's details) once for each staff id of dsID_can_bo (ids joined by commas)
         ''' and removes the records filed under So_QD_cu (none when it is empty), in one statement: when

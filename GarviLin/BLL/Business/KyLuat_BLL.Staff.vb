@@ -39,10 +39,6 @@ Namespace GarviLin.BLL.Business
             Return UDB.Execute("DELETE FROM hrKyLuat WHERE ID_ky_luat = @ID_ky_luat", hrPar("@ID_ky_luat", ID_ky_luat))
         End Function
 
-        Public Function Delete_KyLuat_SoQD(ByVal So_QD_ky_luat As String) As Integer
-            Return UDB.Execute("DELETE FROM hrKyLuat WHERE So_QD_ky_luat = @So_QD_ky_luat", hrPar("@So_QD_ky_luat", So_QD_ky_luat))
-        End Function
-
         ''' <summary>
         ''' Files obj (a decision's details) once for each staff id of dsID_can_bo (ids joined by commas)
         ''' and removes the records filed under So_QD_cu (none when it is empty), in one statement: when
