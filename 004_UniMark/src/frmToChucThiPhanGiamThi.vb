@@ -60,7 +60,7 @@ Public Class frmToChucThiPhanGiamThi
 
     ''' <summary>
     ''' Scans every room row in the grid, including unsaved edits and the target row itself. It
-    ''' returns False if ID_cb is already in giam_thi1, 2 or 3 of a row with the same shift text and
+    ''' returns False if ID_cb is already in giam_thi1, 2, 3 or 4 of a row with the same shift text and
     ''' start period. Values are compared as strings, so a DBNull cell reads as "" and never
     ''' matches.
     ''' </summary>
@@ -72,6 +72,8 @@ Public Class frmToChucThiPhanGiamThi
             ElseIf tbl.Rows(i).Item("ID_giam_thi2").ToString = ID_cb.ToString And tbl.Rows(i).Item("Ca_thi").ToString = Ca_thi.ToString And tbl.Rows(i).Item("Tu_tiet").ToString = Tu_tiet.ToString Then
                 Return False
             ElseIf tbl.Rows(i).Item("ID_giam_thi3").ToString = ID_cb.ToString And tbl.Rows(i).Item("Ca_thi").ToString = Ca_thi.ToString And tbl.Rows(i).Item("Tu_tiet").ToString = Tu_tiet.ToString Then
+                Return False
+            ElseIf tbl.Rows(i).Item("ID_giam_thi4").ToString = ID_cb.ToString And tbl.Rows(i).Item("Ca_thi").ToString = Ca_thi.ToString And tbl.Rows(i).Item("Tu_tiet").ToString = Tu_tiet.ToString Then
                 Return False
             End If
         Next

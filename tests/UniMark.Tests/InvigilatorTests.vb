@@ -52,7 +52,7 @@ Public Class InvigilatorTests
         Lich(ids(0), New Date(2024, 12, 20))
         Dim gA As Integer = CInt(Db.Scalar("INSERT INTO tkbGiaoVien (Ma_cb, Ho_ten) VALUES ('GTH-A', 'Giảng viên GTH A') RETURNING ID_cb"))
         Dim gB As Integer = CInt(Db.Scalar("INSERT INTO tkbGiaoVien (Ma_cb, Ho_ten) VALUES ('GTH-B', 'Giảng viên GTH B') RETURNING ID_cb"))
-        Db.Exec("INSERT INTO tkbGiaoVien (Ma_cb, Ho_ten) VALUES ('GTH-C', 'Giảng viên GTH C')")
+        Db.Exec("INSERT INTO tkbGiaoVien (Ma_cb, Ho_ten) VALUES ('GTH-C', 'Giảng viên GTH C'), ('GTH-D', 'Giảng viên GTH D')")
         Dim f As frmToChucThiList = Mo(d, ids(0))
         Dim Ten_C As String = ""
         Dim msgs = Ui.Run(Function()
@@ -69,6 +69,9 @@ Public Class InvigilatorTests
                                                                                         Keo(q, "GTH-A", ids(1), 17)
                                                                                         Keo(q, "GTH-A", ids(2), 17)
                                                                                         Keo(q, "GTH-B", ids(2), 17)
+                                                                                        ' D as the first room's invigilator 4; D again as the second room's invigilator 3 is refused too.
+                                                                                        Keo(q, "GTH-D", ids(1), 20)
+                                                                                        Keo(q, "GTH-D", ids(2), 19)
                                                                                         ' C as the first room's invigilator 2, taken off again with Delete on his cell.
                                                                                         Keo(q, "GTH-C", ids(1), 18)
                                                                                         Ten_C = q.fgLop.Item(Hang(q, ids(1)), "Ten_giam_thi2").ToString
@@ -81,9 +84,10 @@ Public Class InvigilatorTests
                               End Using
                           End Function)
         UniMarkApp.Dong(f)
-        Assert.Equal({"Tại thời điểm này, Giám thị này đã được phân thi rồi, bạn chọn giám thị khác !", "Đã lưu thành công "}, msgs.ToArray())
+        Assert.Equal({"Tại thời điểm này, Giám thị này đã được phân thi rồi, bạn chọn giám thị khác !", "Tại thời điểm này, Giám thị này đã được phân thi rồi, bạn chọn giám thị khác !", "Đã lưu thành công "}, msgs.ToArray())
         Assert.Equal(gA, UniMarkApp.Dem("SELECT ID_giam_thi1 FROM svToChucThiPhong WHERE ID_phong_thi = @P", Db.P("@P", ids(1))))
         Assert.Equal(gB, UniMarkApp.Dem("SELECT ID_giam_thi1 FROM svToChucThiPhong WHERE ID_phong_thi = @P", Db.P("@P", ids(2))))
+        Assert.Equal(0, UniMarkApp.Dem("SELECT ID_giam_thi3 FROM svToChucThiPhong WHERE ID_phong_thi = @P", Db.P("@P", ids(2))))
         Assert.Equal("Giảng viên GTH C", Ten_C)
         Assert.Equal(0, UniMarkApp.Dem("SELECT ID_giam_thi2 FROM svToChucThiPhong WHERE ID_phong_thi = @P", Db.P("@P", ids(1))))
     End Sub
