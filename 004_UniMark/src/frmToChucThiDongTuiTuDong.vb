@@ -129,9 +129,8 @@ Public Class frmToChucThiDongTuiTuDong
                 txtSo_sv_cat.Focus()
                 Exit Sub
             End If
-            ' The confirmation is asked only when more than one bag is listed. A room with a
-            ' single bag is repacked without asking.
-            If cmbTui_thi.Items.Count > 1 Then
+            ' The confirmation is asked whenever the room already has a bag listed.
+            If cmbTui_thi.Items.Count > 0 Then
                 If Thongbao("Bạn đã đóng túi rồi, có đóng lại không?", MsgBoxStyle.YesNo Or MsgBoxStyle.Critical, "Thông báo", ContentAlignment.MiddleCenter) = MsgBoxResult.No Then
                     Exit Sub
                 End If

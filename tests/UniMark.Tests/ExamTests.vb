@@ -64,6 +64,28 @@ Public Class ExamTests
     End Sub
 
     <Fact>
+    Public Sub PackedRoomIsPackedAgainOnlyWhenConfirmed()
+        Dim d As New MarkData("ETTD", 2, 3)
+        Dim thi() As Integer = d.To_chuc_thi(d.ID_mon(0))
+        d.Dong_tui(thi(0))
+        Const Sql As String = "SELECT string_agg(So_phach, ',' ORDER BY ID_sv) FROM svToChucThiChiTiet WHERE ID_thi = @T"
+        Dim truoc As String = Db.Scalar(Sql, Db.P("@T", thi(0))).ToString
+        Dim f As frmToChucThiDongTuiTuDong = UniMarkApp.Mo(Of frmToChucThiDongTuiTuDong)("324")
+        Dim msgs = Ui.Run(Function()
+                              Using dc As New DialogCloser(MsgBoxResult.No)
+                                  MarkEntryTests.Chon_node(f.trvPhongThi, d, thi(0), thi(1))
+                                  Nhan(f.txtSophach_tu, 5, 5) : Danh(f.txtSophach_tu, "500")
+                                  f.cmdDongTui.PerformClick()
+                                  Return dc.Messages
+                              End Using
+                          End Function)
+        UniMarkApp.Dong(f)
+        ' The first room is sealed into one bag: packing it again asks first, and No keeps its codes.
+        Assert.Equal({"Bạn đã đóng túi rồi, có đóng lại không?"}, msgs.ToArray())
+        Assert.Equal(truoc, Db.Scalar(Sql, Db.P("@T", thi(0))).ToString)
+    End Sub
+
+    <Fact>
     Public Sub ImprovementRegistrationRulesAreKept()
         Dim f As frmLapDanhSachThiCaiThienDiem = UniMarkApp.Mo(Of frmLapDanhSachThiCaiThienDiem)("326")
         Dim msgs = Ui.Run(Function()
