@@ -186,12 +186,12 @@ Public Class frmMonHocList
         ' A neutral base lets each condition append " AND ..."; with no filters every row shows.
         Dim strfilter As String = "1=1"
         If txtKy_hieu.Text <> "" Then
-            ' Doubling quotes keeps the literal closed, and the trailing % makes this a prefix
-            ' match, e.g. input O'B gives LIKE 'O''B%'.
-            strfilter &= " AND Ky_hieu LIKE '" & txtKy_hieu.Text.Trim.Replace("'", "''") & "%'"
+            ' Doubling quotes keeps the literal closed, brackets keep [, % and * literal, and the
+            ' trailing % makes this a prefix match, e.g. input O'B gives LIKE 'O''B%'.
+            strfilter &= " AND Ky_hieu LIKE '" & txtKy_hieu.Text.Trim.Replace("'", "''").Replace("[", "[[]").Replace("%", "[%]").Replace("*", "[*]") & "%'"
         End If
         If txtTen_mon.Text <> "" Then
-            strfilter &= " AND Ten_mon LIKE '" & txtTen_mon.Text.Trim.Replace("'", "''") & "%'"
+            strfilter &= " AND Ten_mon LIKE '" & txtTen_mon.Text.Trim.Replace("'", "''").Replace("[", "[[]").Replace("%", "[%]").Replace("*", "[*]") & "%'"
         End If
         If cmbID_he.Text.Trim <> "" Then
             strfilter &= " AND ID_he = " & cmbID_he.SelectedValue

@@ -154,6 +154,21 @@ Public Class CurriculumTests
     End Sub
 
     <Fact>
+    Public Sub SubjectNameWithABracketIsFound()
+        Dim d As New CurriculumData("CTNB", 2)
+        Db.Exec("UPDATE svMonHoc SET Ten_mon = 'Excel [CTNB] nâng cao' WHERE ID_mon = @M", Db.P("@M", d.ID_mon(0)))
+        Db.Exec("UPDATE svMonHoc SET Ten_mon = 'Excel cơ bản CTNB' WHERE ID_mon = @M", Db.P("@M", d.ID_mon(1)))
+        Dim f As frmMonHocList = UniMarkApp.Mo(Of frmMonHocList)("311")
+        Dim ids As String = Ui.Run(Function()
+                                       Danh(f.txtTen_mon, "Excel [CTNB")
+                                       Dim dv As DataView = f.grdDanhsachHocPhan.DataSource
+                                       Return String.Join(",", Enumerable.Range(0, dv.Count).Select(Function(i) dv(i)("ID_mon").ToString()))
+                                   End Function)
+        UniMarkApp.Dong(f)
+        Assert.Equal(d.ID_mon(0).ToString(), ids)
+    End Sub
+
+    <Fact>
     Public Sub SubjectMovedToALevelHoldingItsCodeIsRefused()
         Dim d As New CurriculumData("CTHA", 1)
         Dim d2 As New CurriculumData("CTHB", 0)
