@@ -68,10 +68,11 @@ Public Class frmChuongTrinhDaoTaoGanLop
             grdViewLop.EndEdit()
             Dim dtv As DataView = grdViewLop.DataSource
             For i As Integer = 0 To dtv.Count - 1
-                ' Only ticked rows are sent to the update; unticked rows send nothing.
+                ' Ticked rows take this curriculum; an unticked row that had it is left with none.
                 If dtv(i)("Chon") Then
                     mclsCTDT.Update_ChuongTrinhDaoTao_Lop(dtv(i)("ID_lop"), mID_dt)
-                Else
+                ElseIf dtv(i)("ID_dt") = mID_dt Then
+                    mclsCTDT.Update_ChuongTrinhDaoTao_Lop(dtv(i)("ID_lop"), 0)
                 End If
             Next
             Thongbao("Đã cập nhật thành công !", MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)

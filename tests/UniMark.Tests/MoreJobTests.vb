@@ -328,6 +328,28 @@ Public Class MoreJobTests
         UniMarkApp.Dong(f)
         Assert.True(Dem("SELECT COALESCE(ID_dt, 0) FROM svLop WHERE ID_lop=@L", Db.P("@L", d.ID_lop)) = ID_dt, String.Join("; ", msgs))
     End Sub
+
+    <Fact>
+    Public Sub ClassUntickedLeavesTheProgramme()
+        Dim d As New CurriculumData("CTBL", 1)
+        Dim ID_dt As Integer = d.ChuongTrinh(1, d.ID_mon(0))
+        Db.Exec("UPDATE svLop SET ID_dt=@D WHERE ID_lop=@L", Db.P("@D", ID_dt), Db.P("@L", d.ID_lop))
+        Dim f As frmChuongTrinhDaoTaoList = Mo_ctdt(ID_dt)
+        Dim msgs As List(Of String) = Ui.Run(Function()
+                                                 Using dc As DialogCloser = UniMarkApp.Khi(Of frmChuongTrinhDaoTaoGanLop)(
+                                                     Sub(c)
+                                                         ' The class follows the curriculum, so it opens ticked; a click on its box clears it.
+                                                         Bam(c.grdViewLop, 0, "Chon")
+                                                         c.cmdSave.PerformClick()
+                                                         c.Close()
+                                                     End Sub)
+                                                     f.cmdGanLopHoc.PerformClick()
+                                                     Return dc.Messages
+                                                 End Using
+                                             End Function)
+        UniMarkApp.Dong(f)
+        Assert.True(Dem("SELECT ID_dt FROM svLop WHERE ID_lop=@L", Db.P("@L", d.ID_lop)) = 0, String.Join("; ", msgs))
+    End Sub
 #End Region
 
 #Region "Mark entry"
