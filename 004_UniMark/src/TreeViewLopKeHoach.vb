@@ -165,6 +165,7 @@ Public Class TreeViewLopKeHoach
         Dim IDhe As Integer = -1
         Dim IDkhoa As Integer = -1
         Dim Khoahoc As Integer = -1
+        Dim IDlop As Integer = -1
         Dim Lop_kehoach As LopKeHoach
 
         Dim Ten_node = ""
@@ -230,12 +231,10 @@ Public Class TreeViewLopKeHoach
                 trvLop.Nodes(k1).Nodes(k2).Nodes(k3).ImageIndex = 2
                 trvLop.Nodes(k1).Nodes(k2).Nodes(k3).SelectedImageIndex = 2
                 k4 = -1
-                ' ID_lop here is the control's own property, so building the tree leaves it
-                ' holding the last row's class id.
-                ID_lop = 0
+                IDlop = 0
             End If
 
-            If dr("ID_lop") <> ID_lop Then
+            If dr("ID_lop") <> IDlop Then
                 k4 += 1
                 Lop_kehoach = New LopKeHoach
                 Lop_kehoach.ID_he = dr("ID_he")
@@ -274,7 +273,7 @@ Public Class TreeViewLopKeHoach
             IDhe = dr("ID_he")
             IDkhoa = dr("ID_khoa")
             Khoahoc = dr("khoa_hoc")
-            ID_lop = dr("ID_lop")
+            IDlop = dr("ID_lop")
         Next
     End Sub
 

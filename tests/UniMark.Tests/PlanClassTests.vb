@@ -50,4 +50,25 @@ Public Class PlanClassTests
         ' Both windows log the saves under the name of the subject picked in the tree.
         Assert.Equal(2, UniMarkApp.Dem("SELECT COUNT(*) FROM htSuKienNguoiDung WHERE Noi_dung LIKE '%hoc phần ' || (SELECT Ten_mon FROM svMonHoc WHERE ID_mon=@M) || ' gồm%'", Db.P("@M", d.ID_mon(0))))
     End Sub
+
+    <Fact>
+    Public Sub PickedClassIsKeptWhenTheTreeIsBuiltAgain()
+        Db.Exec("UPDATE htThamSoHeThong SET Gia_tri='1' WHERE ID_tham_so='Nhap_diem_lop_ke_hoach'")
+        Dim d As New MarkData("LKA", 1, 3)
+        Dim d2 As New MarkData("LKB", 1, 3)
+        d.Lop_tin_chi(d.ID_mon(0))
+        d2.Lop_tin_chi(d2.ID_mon(0))
+        Dim f As frmNhapDiemThiLopKeHoach = UniMarkApp.Mo(Of frmNhapDiemThiLopKeHoach)("336")
+        Dim lop As Integer = Ui.Run(Function()
+                                        Using dc As New DialogCloser()
+                                            Chon(f.trvLopKeHoach, d)
+                                            ' Term 2, then term 1 again: the tree is built anew, with the other class last.
+                                            f.trvLopKeHoach.cmbHoc_ky.SelectedIndex = 1
+                                            f.trvLopKeHoach.cmbHoc_ky.SelectedIndex = 0
+                                            Return f.trvLopKeHoach.ID_lop
+                                        End Using
+                                    End Function)
+        UniMarkApp.Dong(f)
+        Assert.Equal(d.ID_lop, lop)
+    End Sub
 End Class
