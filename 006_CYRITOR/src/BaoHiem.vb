@@ -82,7 +82,7 @@ Public Class BaoHiem
                 objControl = cmbLoai_phat_sinh_bao_hiem
             End If
         End If
-        If dtpTu_thang_nam_bh.Text = "" Then
+        If dtpTu_thang_nam_bh.Checked = False Then
             SetErrPro(dtpTu_thang_nam_bh, ErrorProvider1, "Bạn phải chọn từ tháng, năm!", ErrorIconAlignment.MiddleLeft)
             If objControl Is Nothing Then
                 objControl = dtpTu_thang_nam_bh

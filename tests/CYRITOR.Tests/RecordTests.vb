@@ -101,6 +101,25 @@ Public Class RecordTests
         Assert.Equal(2.34D, CDec(dr("He_so_luong_dong_bhxh")))
     End Sub
 
+    ''' <summary>Lưu with the start month left unticked asks for it and stores nothing.</summary>
+    <Fact>
+    Public Sub InsurancePeriodWithoutItsStartMonthIsAskedFor()
+        Dim id As Integer = HrTestData.CanBo("BH6N01", "Hà Văn Bảo", New Date(1981, 1, 1), 1)
+        Dim msgs = DossierTests.Run(Sub(d)
+                                        Dim ctl As New BaoHiem
+                                        Dim f As New Form
+                                        f.Controls.Add(ctl)
+                                        f.Show()
+                                        ctl.Load_BaoHiemQuaTrinh(id)
+                                        Fire(ctl, "cmdAdd_Click")
+                                        ctl.cmbLoai_phat_sinh_bao_hiem.SelectedValue = 1
+                                        Fire(ctl, "cmdSave_Click")
+                                        f.Close()
+                                    End Sub)
+        Assert.Equal({"Hãy nhập lại các thông tin trong hộp có dấu đỏ bên cạnh"}, msgs.ToArray())
+        Assert.Equal(0L, CLng(Db.Scalar("SELECT COUNT(*) FROM hrBaoHiemQuanTrinh WHERE ID_can_bo = @ID", Db.P("@ID", id))))
+    End Sub
+
     ''' <summary>Recruitment data kept from the recruitment-and-contracts window (menu 4205), for the staff member picked.</summary>
     <Fact>
     Public Sub RecruitmentIsKeptFromTheRecruitmentWindow()
