@@ -4,8 +4,8 @@ Imports GarviLin.Catalogue.Catalogue
 Imports GarviLin.UniLibrary
 ''' <summary>
 ''' Panel for one employee's insurance periods. mID_can_bo is set only by Load_BaoHiemQuaTrinh, and
-''' mID_bao_hiem only by a grid click. Add and Edit give the current mode, and the handlers here
-''' never set both to True.
+''' mID_bao_hiem only by a grid click (back to 0 when another employee is loaded or its row is
+''' deleted). Add and Edit give the current mode, and the handlers here never set both to True.
 ''' </summary>
 Public Class BaoHiem
     Dim mID_can_bo As Integer = 0
@@ -27,6 +27,7 @@ Public Class BaoHiem
             Dim objBaoHiemQuaTrinh_BLL As New BaoHiemQuanTrinh_BLL
             Call Enable_control(GroupBox1, False)
             Call SetUpDataGridView(grdViewBaoHiemQuaTrinh)
+            If ID_can_bo <> mID_can_bo Then mID_bao_hiem = 0
             mID_can_bo = ID_can_bo
             dtBaoHiemQuaTrinh_List = objBaoHiemQuaTrinh_BLL.Load_BaoHiemQuanTrinh_List(ID_can_bo)
             grdViewBaoHiemQuaTrinh.DataSource = dtBaoHiemQuaTrinh_List.DefaultView
@@ -188,8 +189,8 @@ Public Class BaoHiem
         If dtCanBoluongCB.Rows.Count > 0 Then txtSo_tien_dong_bh.Text = dtCanBoluongCB.Rows(0).Item("Tong_tien_luong_phu_cap").ToString
     End Sub
     Private Sub cmdEdit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdEdit.Click
-        ' mID_bao_hiem is set only by a grid click, so a row must be clicked before Edit is
-        ' allowed.
+        ' mID_bao_hiem is set only by a grid click, so a row of this employee still listed must be
+        ' clicked before Edit is allowed.
         If Me.mID_bao_hiem > 0 Then
             Me.Add = False
             Me.Edit = True
@@ -227,6 +228,7 @@ Public Class BaoHiem
                     ' loop stops and the catch reports it. Rows already deleted stay deleted and
                     ' have already left the view.
                     objBaoHiemQuaTrinh_BLL.Delete_BaoHiemQuanTrinh(ID)
+                    If ID = mID_bao_hiem Then mID_bao_hiem = 0
                     vDataView(i).Delete()
                 End If
             Next

@@ -120,6 +120,34 @@ Public Class RecordTests
         Assert.Equal(0L, CLng(Db.Scalar("SELECT COUNT(*) FROM hrBaoHiemQuanTrinh WHERE ID_can_bo = @ID", Db.P("@ID", id))))
     End Sub
 
+    ''' <summary>
+    ''' A period clicked, then another person loaded, or the period deleted: Sửa is refused (it edited the period
+    ''' clicked, and Lưu gave it to the other person or reported a deleted one saved).
+    ''' </summary>
+    <Fact>
+    Public Sub InsurancePeriodClickedIsDroppedWithItsPersonOrItsDeletion()
+        Dim id As Integer = HrTestData.CanBo("BH6N02", "Hà Thị Hiểm", New Date(1982, 2, 2), 2)
+        Dim other As Integer = HrTestData.CanBo("BH6N03", "Hà Văn Khác", New Date(1983, 3, 3), 1)
+        Db.Exec("INSERT INTO hrBaoHiemQuanTrinh (ID_can_bo, ID_loai_phat_sinh, Tu_ngay_bao_hiem, Den_ngay_bao_hiem, Dien_giai_bao_hiem) VALUES (@ID, 1, '2018-01-01', '2018-12-31', 'Kỳ 6N02')", Db.P("@ID", id))
+        Dim msgs = DossierTests.Run(Sub(d)
+                                        Dim ctl As New BaoHiem
+                                        Dim f As New Form With {.Size = New Size(1200, 800)}
+                                        f.Controls.Add(ctl)
+                                        f.Show()
+                                        ctl.Load_BaoHiemQuaTrinh(id)
+                                        UserInput.ClickCell(ctl.grdViewBaoHiemQuaTrinh, "Dien_giai_bao_hiem", "Kỳ 6N02")
+                                        ctl.Load_BaoHiemQuaTrinh(other)
+                                        Fire(ctl, "cmdEdit_Click")
+                                        ctl.Load_BaoHiemQuaTrinh(id)
+                                        UserInput.ClickCell(ctl.grdViewBaoHiemQuaTrinh, "Dien_giai_bao_hiem", "Kỳ 6N02")
+                                        ctl.chkAll.Checked = True
+                                        Fire(ctl, "cmdDelete_Click")
+                                        Fire(ctl, "cmdEdit_Click")
+                                        f.Close()
+                                    End Sub)
+        Assert.Equal({"Bạn chưa có thông tin nào để sửa", "Bạn đã xóa thành công!", "Bạn chưa có thông tin nào để sửa"}, msgs.ToArray())
+    End Sub
+
     ''' <summary>Recruitment data kept from the recruitment-and-contracts window (menu 4205), for the staff member picked.</summary>
     <Fact>
     Public Sub RecruitmentIsKeptFromTheRecruitmentWindow()
