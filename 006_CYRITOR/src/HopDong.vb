@@ -107,7 +107,7 @@ Public Class HopDong
         Dim ctrlFocus As Control = Nothing
         If ErrorProvider1 IsNot Nothing Then ErrorProvider1.Dispose()
         'Check for Loai_hop_dong
-        If cmbLoai_hop_dong.SelectedValue < 0 Then
+        If cmbLoai_hop_dong.SelectedValue <= 0 Then
             Call SetErrPro(cmbLoai_hop_dong, ErrorProvider1, "Bạn hãy chọn loại hợp đồng !", ErrorIconAlignment.MiddleLeft)
             If ctrlFocus Is Nothing Then ctrlFocus = cmbLoai_hop_dong
         End If
@@ -488,6 +488,8 @@ Public Class HopDong
     Private Sub cmbLoai_hop_dong_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles cmbLoai_hop_dong.KeyDown
         Try
             If e.KeyCode = Keys.Delete Then
+                ' Twice, as Clear_value_control: Mono's bound combo cleared from an item other than its first shows its first.
+                cmbLoai_hop_dong.SelectedIndex = -1
                 cmbLoai_hop_dong.SelectedIndex = -1
                 cmbLoai_hop_dong.Text = ""
             End If

@@ -70,6 +70,30 @@ Public Class RecordTests
         Assert.Equal("12", dt.Rows(1)("Thoi_han_hop_dong").ToString)
     End Sub
 
+    ''' <summary>A contract type picked, then cleared with the Delete key: Lưu asks for the type and stores nothing.</summary>
+    <Fact>
+    Public Sub ContractTypeClearedWithDeleteIsAskedFor()
+        Dim id As Integer = HrTestData.CanBo("HD6N01", "Đỗ Văn Khoá", New Date(1984, 4, 4), 1)
+        Dim msgs = DossierTests.Run(Sub(d)
+                                        Dim ctl As New HopDong
+                                        Dim f As New Form
+                                        f.Controls.Add(ctl)
+                                        f.Show()
+                                        ctl.Load_ThongTin_HopDong(id)
+                                        Fire(ctl, "cmdAdd_Click_1")
+                                        ctl.cmbLoai_hop_dong.SelectedValue = 2
+                                        ctl.cmbLoai_hop_dong.Focus()
+                                        Fire(ctl, "cmbLoai_hop_dong_KeyDown", New KeyEventArgs(Keys.Delete))
+                                        ctl.txtSo_quyet_dinh_hop_dong.Text = "HD-6N-1"
+                                        ctl.dtpNgay_quyet_dinh_hop_dong.Checked = True
+                                        ctl.dtpNgay_bat_dau_hop_dong.Checked = True
+                                        Fire(ctl, "cmdSave_Click")
+                                        f.Close()
+                                    End Sub)
+        Assert.Equal({"Hãy nhập lại các thông tin trong hộp có dấu đỏ bên cạnh"}, msgs.ToArray())
+        Assert.Equal(0L, CLng(Db.Scalar("SELECT COUNT(*) FROM hrBienCheHopDong WHERE ID_can_bo = @ID", Db.P("@ID", id))))
+    End Sub
+
     <Fact>
     Public Sub InsurancePeriodIsAddedFromTheMonthChosen()
         Dim id As Integer = DossierTests.Prepare()
