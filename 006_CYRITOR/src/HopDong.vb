@@ -356,7 +356,7 @@ Public Class HopDong
                 If objBienCheHopDong_ET.So_quyet_dinh_hop_dong <> "" AndAlso objBienCheHopDong_ET.So_quyet_dinh_hop_dong = mSo_quyet_dinh_hop_dong Then
                     objBienCheHopDong_BLL.Update_BienCheHopDong(objBienCheHopDong_ET, mID_bien_che_hop_dong)
                     Call User_Chacking("hrBienCheHopDong", mID_can_bo, "ID_bien_che_hop_dong", _
-                                   mID_bien_che_hop_dong, 1, gobjUser.UserID)
+                                   mID_bien_che_hop_dong, 1, gobjUser.UserName)
                     Thongbao("Bạn đã cập nhật thành công thông tin về hợp đồng !", MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
                 ElseIf objBienCheHopDong_BLL.CheckExist_hrBienCheHopDong_SoQD(mID_can_bo, objBienCheHopDong_ET.So_quyet_dinh_hop_dong) = False Then
                     objBienCheHopDong_BLL.Update_BienCheHopDong(objBienCheHopDong_ET, mID_bien_che_hop_dong)

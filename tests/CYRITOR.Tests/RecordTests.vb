@@ -94,6 +94,26 @@ Public Class RecordTests
         Assert.Equal(0L, CLng(Db.Scalar("SELECT COUNT(*) FROM hrBienCheHopDong WHERE ID_can_bo = @ID", Db.P("@ID", id))))
     End Sub
 
+    ''' <summary>A contract edited with its decision number kept records the user's name as its last editor.</summary>
+    <Fact>
+    Public Sub ContractEditedKeepingItsNumberNamesItsEditor()
+        Dim id As Integer = HrTestData.CanBo("HD6N02", "Đỗ Thị Sửa", New Date(1985, 5, 5), 2)
+        Db.Exec("INSERT INTO hrBienCheHopDong (ID_can_bo, ID_loai_hop_dong, Ngay_bat_dau_hop_dong, Ngay_quyet_dinh_hop_dong, So_quyet_dinh_hop_dong) VALUES (@ID, 2, '2019-01-01', '2019-01-01', 'HD-6N-2')", Db.P("@ID", id))
+        Dim msgs = DossierTests.Run(Sub(d)
+                                        Dim ctl As New HopDong
+                                        Dim f As New Form
+                                        f.Controls.Add(ctl)
+                                        f.Show()
+                                        ctl.Load_ThongTin_HopDong(id)
+                                        Fire(ctl, "cmdEdit_Click")
+                                        ctl.txtGhi_chu_hop_dong.Text = "Gia hạn"
+                                        Fire(ctl, "cmdSave_Click")
+                                        f.Close()
+                                    End Sub)
+        Assert.Equal({"Bạn đã cập nhật thành công thông tin về hợp đồng !"}, msgs.ToArray())
+        Assert.Equal("admin", Db.Scalar("SELECT ModifyUserName FROM hrBienCheHopDong WHERE ID_can_bo = @ID", Db.P("@ID", id)).ToString)
+    End Sub
+
     <Fact>
     Public Sub InsurancePeriodIsAddedFromTheMonthChosen()
         Dim id As Integer = DossierTests.Prepare()
