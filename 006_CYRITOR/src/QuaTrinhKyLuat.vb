@@ -140,9 +140,7 @@ Public Class QuaTrinhKyLuat
             If drKyLuat("ModifyDate").ToString <> "" Then objKyLuat.ModifyDate = CDate(drKyLuat("ModifyDate").ToString)
             objKyLuat.Ten_cap_ky_luat = drKyLuat("Ten_cap_ky_luat").ToString
             objKyLuat.Ten_hinh_thuc_ky_luat = drKyLuat("Ten_hinh_thuc_ky_luat").ToString
-            ' Unlike the other numeric columns this one has no empty-string guard. An empty value
-            ' makes CInt throw, and the exception goes to the caller.
-            objKyLuat.So_thang_khong_nang_luong = CInt(drKyLuat("So_thang_khong_nang_luong").ToString)
+            If drKyLuat("So_thang_khong_nang_luong").ToString <> "" Then objKyLuat.So_thang_khong_nang_luong = CInt(drKyLuat("So_thang_khong_nang_luong").ToString)
             Return objKyLuat
         Catch ex As Exception
             Throw ex

@@ -118,6 +118,8 @@ Public Class DecisionTests
     Public Sub DisciplineForOnePerson()
         HrTestData.Prepare()
         Dim id As Integer = HrTestData.CanBo("KLA1", "Người bị kỷ luật", New Date(1983, 4, 4), 0)
+        ' A stored decision without a month count.
+        Db.Exec("INSERT INTO hrKyLuat (ID_can_bo, So_QD_ky_luat, Ngay_QD_ky_luat, ID_cap_ky_luat, ID_hinh_thuc_ky_luat) VALUES (@ID, 'KLA/CU', '2020-01-01', 1, 1)", Db.P("@ID", id))
         Dim msgs = OnForm(Of QuaTrinhKyLuat)(Sub(c) c.Load_QuaTrinhKyLuat(id),
                                              Sub(c)
                                                  c.cmdAdd.PerformClick()
@@ -129,9 +131,16 @@ Public Class DecisionTests
                                                  c.txtLy_do_ky_luat.Text = "Vi phạm nội quy"
                                                  c.txtSo_thang_khong_nang_luong.Text = "6"
                                                  c.cmdSave.PerformClick()
+                                                 ' The new decision clicked, then the one without a month count: Sửa, Lưu changes that one.
+                                                 UserInput.ClickCell(c.grdViewQuaTrinhKyLuat, "So_QD_ky_luat", "KLA/QĐ-KL")
+                                                 UserInput.ClickCell(c.grdViewQuaTrinhKyLuat, "So_QD_ky_luat", "KLA/CU")
+                                                 c.cmdEdit.PerformClick()
+                                                 c.txtLy_do_ky_luat.Text = "Đi muộn"
+                                                 c.cmdSave.PerformClick()
                                              End Sub)
-        Assert.Contains("Bạn đã thêm mới thành công!", msgs)
+        Assert.Equal({"Bạn đã thêm mới thành công!", "Bạn đã chỉnh sửa thành công!"}, msgs)
         Assert.Equal(6, CInt(Db.Scalar("SELECT So_thang_khong_nang_luong FROM hrKyLuat WHERE ID_can_bo = @ID AND So_QD_ky_luat = 'KLA/QĐ-KL'", Db.P("@ID", id))))
+        Assert.Equal("KLA/CU: Đi muộn|KLA/QĐ-KL: Vi phạm nội quy", Db.Scalar("SELECT string_agg(So_QD_ky_luat || ': ' || Ly_do_ky_luat, '|' ORDER BY Ngay_QD_ky_luat) FROM hrKyLuat WHERE ID_can_bo = @ID", Db.P("@ID", id)).ToString)
     End Sub
 
     ''' <summary>A decision or contract without dates, clicked after one with them, shows unticked pickers; Sửa, Lưu stores no date.</summary>
