@@ -109,7 +109,7 @@ Public Class frmSachDaXuatBan
             If drSachXuatBan.Item("ID_can_bo").ToString <> "" Then Converting.ID_can_bo = CType(drSachXuatBan.Item("ID_can_bo").ToString, Integer)
             Converting.Ten_sach = drSachXuatBan.Item("Ten_sach").ToString
             Converting.Nha_xuat_ban = drSachXuatBan.Item("Nha_xuat_ban").ToString
-            Converting.Nam_xuat_ban = drSachXuatBan.Item("Nam_xuat_ban").ToString
+            If drSachXuatBan.Item("Nam_xuat_ban").ToString <> "" Then Converting.Nam_xuat_ban = CType(drSachXuatBan.Item("Nam_xuat_ban").ToString, Integer)
             If drSachXuatBan.Item("So_trang").ToString <> "" Then Converting.So_trang = CType(drSachXuatBan.Item("So_trang").ToString, Integer)
             Converting.Ghi_chu_sach_xuat_ban = drSachXuatBan.Item("Ghi_chu_sach_xuat_ban").ToString
         Catch ex As Exception
