@@ -28,6 +28,7 @@ Public Class frmSachDaXuatBan
             Dim c As New GarviLin.BLL.Business.SachXuatBan_BLL
             Dim dt As DataTable = c.Load_SachXuatBan_List(ID_can_bo)
             SetUpDataGridView(grdViewSachDaXuatBan)
+            If ID_can_bo <> mID_can_bo Then mID_sach_xuat_ban = 0
             grdViewSachDaXuatBan.DataSource = dt.DefaultView
             lblTong_so.Text = dt.DefaultView.Count
             Me.lblThong_tin_nhan_su.Text = gThong_tin_nhan_su
