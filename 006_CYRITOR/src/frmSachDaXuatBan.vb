@@ -228,6 +228,7 @@ Public Class frmSachDaXuatBan
                 If CBool(dv.Item(i)("Chon")) = True Then
                     i_Xoa += 1
                     c.Delete_SachXuatBan(dv.Item(i)("ID_sach_xuat_ban"))
+                    If CInt(dv.Item(i)("ID_sach_xuat_ban")) = mID_sach_xuat_ban Then mID_sach_xuat_ban = 0
                     dv.Item(i).Delete()
                 End If
             Next
