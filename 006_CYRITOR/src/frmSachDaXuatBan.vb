@@ -36,8 +36,9 @@ Public Class frmSachDaXuatBan
             Call VisibleCmd(True)
             Call Enable_control(GroupBox1, False)
             ' Runs after the DataSource assignment, whose DataSourceChanged event has already
-            ' filled the boxes from the current row.
+            ' filled the boxes from the current row, so they are filled again from it.
             Call Clear_value_control(GroupBox1)
+            Call grdViewCongTrinhKhoaHoc_CurrentCellChanged(grdViewSachDaXuatBan, EventArgs.Empty)
             loaded = True
             SetQuyenTruyCap(Me.cmdSave, Me.cmdAdd, Me.cmdEdit, Me.cmdDelete)
         Catch ex As Exception

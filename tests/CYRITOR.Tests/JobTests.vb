@@ -61,6 +61,44 @@ Public Class JobTests
         Assert.Equal("Kho hồ sơ A", Db.Scalar("SELECT Ten_kho FROM hrThongTinLuuTru WHERE ID_can_bo = @ID", Db.P("@ID", id)).ToString)
     End Sub
 
+    ''' <summary>The books tab: Sửa changes the book its list shows picked, as loaded or as clicked (one without a year too);
+    ''' another person without books, or every book deleted, leaves nothing to change.</summary>
+    <Fact>
+    Public Sub BookShownIsTheOneChanged()
+        Dim id As Integer = HrTestData.CanBo("SX6D1", "Người viết sách", New Date(1975, 1, 1), 0)
+        Dim khac As Integer = HrTestData.CanBo("SX6D2", "Người chưa viết sách", New Date(1976, 1, 1), 0)
+        Db.Exec("INSERT INTO hrSachXuatBan (ID_can_bo, Ten_sach, Nha_xuat_ban, Nam_xuat_ban) VALUES (@ID, 'Sách 6d một', 'NXB Giáo dục', 2019), (@ID, 'Sách 6d hai', 'NXB Khoa học', NULL)", Db.P("@ID", id))
+        Dim msgs = DossierTests.Run(Sub(d)
+                                        Dim f As New Form
+                                        f.Show()
+                                        Dim s As New frmSachDaXuatBan : f.Controls.Add(s) : s.Load_ThongTin_SachXuatBan(id)
+                                        d.Messages.Add(s.txtSach_da_cong_bo.Text)
+                                        s.cmdEdit.PerformClick()
+                                        s.txtGhi_chu_sach_xuat_ban.Text = "Tái bản"
+                                        s.cmdSave.PerformClick()
+                                        UserInput.ClickCell(s.grdViewSachDaXuatBan, "Ten_sach", "Sách 6d một")
+                                        UserInput.ClickCell(s.grdViewSachDaXuatBan, "Ten_sach", "Sách 6d hai")
+                                        s.cmdEdit.PerformClick()
+                                        s.txtGhi_chu_sach_xuat_ban.Text = "Bản mới"
+                                        s.cmdSave.PerformClick()
+                                        s.Load_ThongTin_SachXuatBan(khac)
+                                        s.cmdEdit.PerformClick()
+                                        s.cmdAdd.PerformClick()
+                                        s.txtSach_da_cong_bo.Text = "Sách 6d ba"
+                                        s.txtNha_xuat_ban.Text = "NXB Trẻ"
+                                        s.cmdSave.PerformClick()
+                                        d.Answer = MsgBoxResult.Yes
+                                        s.chkAll.Checked = True
+                                        s.cmdDelete.PerformClick()
+                                        s.cmdEdit.PerformClick()
+                                        f.Close()
+                                    End Sub)
+        Dim saved As String = "Bạn đã cập nhật thành công thông tin sách xuất bản !", none As String = "Bạn chưa có thông tin nào để sửa"
+        Assert.Equal({"Sách 6d một", saved, saved, none, saved, "Bạn có muốn xóa sách này không ?", "Bạn đã xóa thành công !", none}, msgs.ToArray())
+        Assert.Equal("Sách 6d một: Tái bản|Sách 6d hai: Bản mới", Db.Scalar("SELECT string_agg(Ten_sach || ': ' || Ghi_chu_sach_xuat_ban, '|' ORDER BY ID_sach_xuat_ban) FROM hrSachXuatBan WHERE ID_can_bo = @ID", Db.P("@ID", id)).ToString)
+        Assert.Equal(0L, CLng(Db.Scalar("SELECT COUNT(*) FROM hrSachXuatBan WHERE ID_can_bo = @ID", Db.P("@ID", khac))))
+    End Sub
+
     ''' <summary>The appointments window of the staff menu: the person picked in its list, a removal from his post in its second tab;
     ''' a removal whose appointment was deleted in the first tab shows no post, and Sửa, Lưu rewrites no other removal.</summary>
     <Fact>
