@@ -157,7 +157,7 @@ Public Class QuaTrinhKyLuat
     End Sub
     Private Sub cmdEdit_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdEdit.Click
         ' mID_ky_luat is set only when a row is shown in the fields, so 0 means nothing has been
-        ' picked yet.
+        ' picked yet, or the row picked was deleted.
         If mID_ky_luat > 0 Then
             Add = False
             Edit = True
@@ -199,6 +199,7 @@ Public Class QuaTrinhKyLuat
                     ' The database delete comes first. If it throws, the loop stops, rows already
                     ' deleted stay deleted, and the rest keep their tick.
                     objKyLuat.Delete_KyLuat(strma)
+                    If strma = mID_ky_luat Then mID_ky_luat = 0
                     dtv.Item(i).Delete()
                 End If
             Next
