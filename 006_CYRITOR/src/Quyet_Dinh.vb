@@ -221,6 +221,7 @@ Public Class Quyet_Dinh
                     ' that record stays on screen, and rows removed earlier in the loop stay
                     ' removed.
                     objQuyetDinh_BLL.Delete_QuyetDinh(iID_quyet_dinh)
+                    If iID_quyet_dinh = mID_quyet_dinh Then mID_quyet_dinh = 0
                     dv.Item(i).Delete()
                 End If
             Next i

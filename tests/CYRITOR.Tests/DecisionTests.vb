@@ -143,6 +143,33 @@ Public Class DecisionTests
         Assert.Equal("KLA/CU: Đi muộn|KLA/QĐ-KL: Vi phạm nội quy", Db.Scalar("SELECT string_agg(So_QD_ky_luat || ': ' || Ly_do_ky_luat, '|' ORDER BY Ngay_QD_ky_luat) FROM hrKyLuat WHERE ID_can_bo = @ID", Db.P("@ID", id)).ToString)
     End Sub
 
+    ''' <summary>A person's only discipline decision, or only decision, clicked, ticked and deleted: Sửa has nothing left to change.</summary>
+    <Fact>
+    Public Sub DeletedDecisionLeavesNothingToEdit()
+        Dim id As Integer = HrTestData.CanBo("KLE1", "Người xoá quyết định", New Date(1984, 4, 4), 0)
+        Db.Exec("INSERT INTO hrKyLuat (ID_can_bo, So_QD_ky_luat, Ngay_QD_ky_luat, ID_cap_ky_luat, ID_hinh_thuc_ky_luat) VALUES (@ID, 'KLE/1', '2020-01-01', 1, 1)", Db.P("@ID", id))
+        Db.Exec("INSERT INTO hrQuyetDinh (ID_can_bo, Loai_quyet_dinh, So_quyet_dinh, Ngay_quyet_dinh, ID_trang_thai_lam_viec_cu, ID_trang_thai_lam_viec_moi) VALUES (@ID, 6, 'QDE/1', '2024-01-01', 1, 2)", Db.P("@ID", id))
+        Dim msgs = OnForm(Of QuaTrinhKyLuat)(Sub(c) c.Load_QuaTrinhKyLuat(id),
+                                             Sub(c)
+                                                 UserInput.ClickCell(c.grdViewQuaTrinhKyLuat, "So_QD_ky_luat", "KLE/1")
+                                                 UserInput.ClickCell(c.grdViewQuaTrinhKyLuat, "Chon", 0)
+                                                 c.cmdDelete.PerformClick()
+                                                 c.cmdEdit.PerformClick()
+                                                 If c.cmdSave.Visible Then c.cmdSave.PerformClick()
+                                             End Sub)
+        msgs.AddRange(OnForm(Of Quyet_Dinh)(Sub(c) c.Load_data(id, 0),
+                                            Sub(c)
+                                                UserInput.ClickCell(c.grdViewQuyetDinh, "So_quyet_dinh", "QDE/1")
+                                                UserInput.ClickCell(c.grdViewQuyetDinh, "Chon", 0)
+                                                c.cmdDelete.PerformClick()
+                                                c.cmdEdit.PerformClick()
+                                                If c.cmdSave.Visible Then c.cmdSave.PerformClick()
+                                            End Sub))
+        Assert.Equal({"Bạn đã xóa thành công!", "Bạn chưa có thông tin nào để sửa", "Bạn đã xóa thành công!", "Bạn chưa có thông tin nào để sửa"}, msgs)
+        ' The person keeps his status: the deleted decision's new one is not written.
+        Assert.Equal(1, CInt(Db.Scalar("SELECT ID_trang_thai_lam_viec FROM hrHoSoChinh WHERE ID_can_bo = @ID", Db.P("@ID", id))))
+    End Sub
+
     ''' <summary>A decision or contract without dates, clicked after one with them, shows unticked pickers; Sửa, Lưu stores no date.</summary>
     <Fact>
     Public Sub RowsWithoutDatesShowNoneAndAnEditStoresNone()
