@@ -225,6 +225,7 @@ Public Class DaoTaoTrenDaiHoc
                     ID_cong_tac_SDH = CInt(_temp(i)("ID_cong_tac_SDH"))
                     'Thực hiện xóa vào CSDL
                     _CongTacSauDaiHoc.Delete_CongTacSauDaiHoc(ID_cong_tac_SDH)
+                    If ID_cong_tac_SDH = mID_cong_tac_SDH Then mID_cong_tac_SDH = 0
                     'Xóa trên talbe
                     _temp(i).Delete()
                 End If

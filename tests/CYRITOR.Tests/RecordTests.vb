@@ -447,6 +447,33 @@ Public Class RecordTests
         Next
     End Sub
 
+    ''' <summary>The postgraduate tab: a row added after another was clicked leaves none picked for Sửa; the rows clicked, all ticked and deleted, neither.</summary>
+    <Fact>
+    Public Sub PostgraduateRowAddedOrDeletedLeavesNothingToEdit()
+        Dim id As Integer = HrTestData.CanBo("SDH6E1", "Trần Văn Hướng", New Date(1970, 7, 7), 0)
+        Db.Exec("INSERT INTO hrCongTacSauDaiHoc (ID_can_bo, Ten_hoc_vien, Bac_dao_tao_hoc_vien, Ten_de_tai_hoc_vien, Chuyen_nganh_hoc_vien, Chuc_danh_huong_dan) VALUES (@ID, 'Học viên cũ', 'Thạc sĩ', 'Đề tài cũ', 'Toán', 'Hướng dẫn chính')", Db.P("@ID", id))
+        Dim msgs = DossierTests.Run(Sub(d)
+                                        Dim f As New Form
+                                        f.Show()
+                                        Dim sdh As New DaoTaoTrenDaiHoc : f.Controls.Add(sdh) : sdh.Load_CongTacSauDaiHoc(id)
+                                        UserInput.ClickCell(sdh.grdViewDaoTaoTrenDaiHoc, "Ten_hoc_vien", "Học viên cũ")
+                                        sdh.cmdAdd.PerformClick()
+                                        sdh.txtTen_hoc_vien.Text = "Học viên mới" : sdh.txtBac_dao_tao_hoc_vien.Text = "Tiến sĩ"
+                                        sdh.txtTen_de_tai_hoc_vien.Text = "Đề tài mới" : sdh.txtChuyen_nganh_hoc_vien.Text = "Lý"
+                                        sdh.txtChuc_danh_huong_dan.Text = "Hướng dẫn phụ"
+                                        sdh.cmdSave.PerformClick()
+                                        sdh.cmdEdit.PerformClick()
+                                        UserInput.ClickCell(sdh.grdViewDaoTaoTrenDaiHoc, "Ten_hoc_vien", "Học viên cũ")
+                                        sdh.chkAll.Checked = True
+                                        sdh.cmdDelete.PerformClick()
+                                        sdh.cmdEdit.PerformClick()
+                                        If sdh.cmdSave.Visible Then sdh.cmdSave.PerformClick()
+                                        f.Close()
+                                    End Sub)
+        Dim none As String = "Bạn chưa có thông tin nào để sửa"
+        Assert.Equal({"Bạn đã thêm mới thành công!", none, "Bạn đã xóa thành công!", none}, msgs.ToArray())
+    End Sub
+
     ''' <summary>A stay abroad added after another one was clicked, then Sửa, its country picked, Lưu: the other one keeps its data.</summary>
     <Fact>
     Public Sub StayAbroadAddedThenEditedLeavesTheOtherOne()
