@@ -431,9 +431,9 @@ Public Class PhuCapThamNienNghe
 
     ''' <summary>
     ''' This handler runs on every keystroke and again on Leave, so the amount box is overwritten
-    ''' each time the rate changes. The amount is salary × rate / 100 + position allowance + the
-    ''' hidden over-frame box. For example, 4,000,000 × 5 / 100 + 300,000 + 0 gives 500,000, shown
-    ''' as "500,000". A result of zero formats as an empty string under "###,###", and the save
+    ''' each time the rate changes. The amount is (salary + position allowance + the hidden
+    ''' over-frame box) × rate / 100. For example, (4,000,000 + 300,000 + 0) × 5 / 100 gives 215,000,
+    ''' shown as "215,000". A result of zero formats as an empty string under "###,###", and the save
     ''' check then rejects it as a missing amount. Nothing is recomputed when the employee has no
     ''' salary row or the rate is not numeric.
     ''' </summary>
@@ -448,13 +448,13 @@ Public Class PhuCapThamNienNghe
                     If txtSo_tien_phu_cap_chuc_vu.Text <> "" And IsNumeric(txtSo_tien_phu_cap_chuc_vu.Text) = True Then
                         Chuc_vu = txtSo_tien_phu_cap_chuc_vu.Text
                     End If
-                    ' The over-frame box is hidden on the form, but its value is still added into
-                    ' the amount.
+                    ' The over-frame box is hidden on the form, but its value is still part of the
+                    ' base of the amount.
                     If txtSo_tien_vuot_khung.Text <> "" And IsNumeric(txtSo_tien_vuot_khung.Text) = True Then
                         Vuot_khung = txtSo_tien_vuot_khung.Text
                     End If
                     'Chi ap dung tinh phu cap tham nien bang %.
-                    txtSo_tien_phu_cap_tham_nien.Text = Format(drLuong.Rows(0).Item("So_tien_luong") * txtHe_so_phu_cap_tham_nien.Text / 100 + Chuc_vu + Vuot_khung, "###,###")
+                    txtSo_tien_phu_cap_tham_nien.Text = Format((drLuong.Rows(0).Item("So_tien_luong") + Chuc_vu + Vuot_khung) * txtHe_so_phu_cap_tham_nien.Text / 100, "###,###")
                 End If
             End If
         Catch ex As Exception

@@ -274,11 +274,11 @@ Public Class frmQuyetDinhHuongPhuCapThamNienNghe
                     If txtSo_tien_vuot_khung.Text <> "" And IsNumeric(txtSo_tien_vuot_khung.Text) Then
                         So_tien_vuot_khung = txtSo_tien_vuot_khung.Text
                     End If
-                    ' Amount = salary × coefficient / 100 + position allowance + over-frame
-                    ' amount, e.g. 5,000,000 × 5 / 100 + 1,000,000 + 0 = 1,250,000, shown as
-                    ' "1,250,000". A total of 0 formats as an empty string under "###,###", so the
+                    ' Amount = (salary + position allowance + over-frame amount) × coefficient
+                    ' / 100, e.g. (5,000,000 + 1,000,000 + 0) × 5 / 100 = 300,000, shown as
+                    ' "300,000". A total of 0 formats as an empty string under "###,###", so the
                     ' empty-amount check then rejects it.
-                    txtSo_tien_phu_cap_tham_nien.Text = Format((dtLuong.Rows(0)("So_tien_luong") * txtHe_so_phu_cap_tham_nien.Text / 100 + So_tien_phu_cap_chuc_vu + So_tien_vuot_khung), "###,###")
+                    txtSo_tien_phu_cap_tham_nien.Text = Format(((dtLuong.Rows(0)("So_tien_luong") + So_tien_phu_cap_chuc_vu + So_tien_vuot_khung) * txtHe_so_phu_cap_tham_nien.Text / 100), "###,###")
                 End If
             End If
         Catch ex As Exception

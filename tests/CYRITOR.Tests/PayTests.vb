@@ -76,6 +76,36 @@ Public Class PayTests
         Assert.Equal(3D, CDec(Db.Scalar("SELECT He_so_phu_cap_tham_nien FROM hrPhuCapThamNien WHERE ID_can_bo = @ID", Db.P("@ID", id))))
     End Sub
 
+    ''' <summary>The coefficient is a percentage of the salary with the position allowance, in the decision window and in the tab.</summary>
+    <Fact>
+    Public Sub SeniorityAmountIsAPercentageOfSalaryAndPositionAllowance()
+        HrTestData.Prepare()
+        Dim id As Integer = GiangVien("PCA3", New Date(2015, 9, 1))
+        Db.Exec("INSERT INTO hrLoaiPhuCap (ID_loai_phu_cap, Ma_phu_cap, Ten_phu_cap) VALUES (9671, 'CV', 'Phụ cấp chức vụ 6c') ON CONFLICT DO NOTHING")
+        Db.Exec("INSERT INTO hrPhuCap (ID_can_bo, ID_loai_phu_cap, He_so_phu_cap, Phan_tram_huong_phu_cap, So_tien_phu_cap, Ngay_huong_phu_cap) VALUES (@ID, 9671, 0.4, 100, 1000000, '2024-01-01')", Db.P("@ID", id))
+        Dim shown = HrTestData.Run(Function()
+                                       Using d As New DialogCloser()
+                                           Dim frm As New frmQuyetDinhHuongPhuCapThamNienNghe
+                                           frm.mID_can_bo = id
+                                           frm.Show()
+                                           frm.txtHe_so_phu_cap_tham_nien.Text = "5"
+                                           Dim s As String = frm.txtSo_tien_phu_cap_tham_nien.Text
+                                           frm.Close()
+                                           Dim f As New Form
+                                           Dim ctl As New PhuCapThamNienNghe
+                                           f.Controls.Add(ctl)
+                                           f.Show()
+                                           ctl.Load_ThongTinPhuCapThamNienHienTai(id)
+                                           ctl.txtHe_so_phu_cap_tham_nien.Text = "5"
+                                           s &= "|" & ctl.txtSo_tien_phu_cap_tham_nien.Text
+                                           f.Close()
+                                           Return s
+                                       End Using
+                                   End Function)
+        ' (10,000,000 + 1,000,000) × 5 / 100.
+        Assert.Equal("550.000|550.000", shown)
+    End Sub
+
     <Fact>
     Public Sub SeniorityNeedsTheYearsSetInTheParameters()
         HrTestData.Prepare()
