@@ -102,15 +102,21 @@ Public Class frmQuyetDinhXetLenLuong
                     objQuyetDinhInfo.ModifyUserName = gobjUser.UserName
                     Dim id_quyet_dinh As Integer = 0
                     ' A separate decision row is built for each selected employee, sharing the
-                    ' same number, date and signer.
+                    ' same number, date and signer. One already stored (a second save) is linked
+                    ' as it is.
                     If Not objQuyetDinh_BLL.CheckExist_hrQuyetDinh(objQuyetDinhInfo) Then
                         id_quyet_dinh = objQuyetDinh_BLL.Insert_QuyetDinh(objQuyetDinhInfo)
+                    Else
+                        For Each drQuyetDinh As DataRow In objQuyetDinh_BLL.Load_QuyetDinh(objQuyetDinhInfo.ID_can_bo).Select("Loai_quyet_dinh = 5", "ID_quyet_dinh")
+                            If drQuyetDinh("So_quyet_dinh").ToString = objQuyetDinhInfo.So_quyet_dinh Then id_quyet_dinh = CInt(drQuyetDinh("ID_quyet_dinh")) : Exit For
+                        Next
                     End If
                     If Not objLuongDaXet.CheckExist_hrLuongDaXet(objLuongDaXetInfo) Then
                         objLuongDaXetInfo.ID_quyet_dinh = id_quyet_dinh
                         objLuongDaXetInfo.CreateUserName = gobjUser.UserName
                         objLuongDaXet.Insert_LuongDaXet(objLuongDaXetInfo)
                     Else
+                        objLuongDaXetInfo.ID_quyet_dinh = id_quyet_dinh
                         objLuongDaXetInfo.ModifyUserName = gobjUser.UserName
                         objLuongDaXet.Update_LuongDaXet(objLuongDaXetInfo)
                     End If

@@ -434,7 +434,9 @@ Public Class PayTests
                                                  qd.dtpNgay_quyet_dinh_len_luong.Value = New Date(2025, 6, 20)
                                                  qd.txtNguoi_ky_quyet_dinh_len_luong.Text = "Hiệu trưởng"
                                                  qd.txtLy_do_len_luong.Text = "Đủ thời gian nâng bậc"
+                                                 ' Lưu twice: the second finds the decision stored by the first.
                                                  qd.BeginInvoke(New MethodInvoker(Sub()
+                                                                                      qd.cmdSave.PerformClick()
                                                                                       qd.cmdSave.PerformClick()
                                                                                       qd.Close()
                                                                                   End Sub))
@@ -460,6 +462,7 @@ Public Class PayTests
         Assert.Equal(New Date(2028, 7, 1), CDate(l.Rows(0)("Ngay_xet_luong_lan_sau")).Date)
         Assert.Equal(5, CInt(Db.Scalar("SELECT Loai_quyet_dinh FROM hrQuyetDinh WHERE ID_can_bo = @ID AND So_quyet_dinh = 'LLB/QĐ-LL'", Db.P("@ID", id))))
         Assert.Equal(1L, CLng(Db.Scalar("SELECT COUNT(*) FROM hrLuongDaXet WHERE ID_can_bo = @ID", Db.P("@ID", id))))
+        Assert.Equal(1L, CLng(Db.Scalar("SELECT COUNT(*) FROM hrLuongDaXet t JOIN hrQuyetDinh q ON q.ID_quyet_dinh = t.ID_quyet_dinh WHERE t.ID_can_bo = @ID AND q.So_quyet_dinh = 'LLB/QĐ-LL'", Db.P("@ID", id))))
         ' The review window's reviewed tab lists him with his decision.
         Dim daXet = HrTestData.Run(Function()
                                        Using d As New DialogCloser()
