@@ -76,12 +76,17 @@ Partial Public Class frmNhapKhauDuLieu
                         Else
                             obj.Tu_ngay_phu_cap_qua_trinh = Nothing
                         End If
-                        ' Only the update branch lists rows whose allowance type is not found.
+                        ' Both branches list rows whose allowance type is not found.
                         If Add Then
                             ' A period already stored (same allowance, coefficient and
-                            ' percentage) is not added again, as in the other three imports.
-                            If Not objBLL.CheckExist_hrPhuCapQuaTrinh(obj.ID_can_bo, obj.ID_loai_phu_cap, obj.He_so_phu_cap_qua_trinh, obj.Phan_tram_huong_phu_cap_qua_trinh) Then
+                            ' percentage) is not added again but listed, as in the insurance import.
+                            If obj.ID_loai_phu_cap > 0 AndAlso Not objBLL.CheckExist_hrPhuCapQuaTrinh(obj.ID_can_bo, obj.ID_loai_phu_cap, obj.He_so_phu_cap_qua_trinh, obj.Phan_tram_huong_phu_cap_qua_trinh) Then
                                 objBLL.Insert_PhuCapQuaTrinh(obj)
+                            Else
+                                Dim newRow As DataRow = dtNotImport.NewRow
+                                newRow.ItemArray = dr.ItemArray
+                                newRow("Ly_do") = "Đã có dữ liệu, hoặc không có phụ cấp"
+                                dtNotImport.Rows.Add(newRow)
                             End If
                         Else
                             ' ID_can_bo is already above 0 at this point, so only the
