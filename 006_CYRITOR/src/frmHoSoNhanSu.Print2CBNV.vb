@@ -406,8 +406,8 @@ Partial Public Class frmHoSoNhanSu
                 ' The filter is set on the table's shared default view.
                 dv_bnc.RowFilter = "Trang_thai_hieu_luc = 1"
                 If dv_bnc.Count > 0 Then
-                    dt_hoso.Rows(0)("Ten_chuc_vu") = dt_bnc.Rows(0)("Ten_chuc_vu").ToString
-                    dt_hoso.Rows(0)("Phu_cap_chuc_vu") = dt_bnc.Rows(0)("He_so_phu_cap_chuc_vu").ToString
+                    dt_hoso.Rows(0)("Ten_chuc_vu") = dv_bnc(0)("Ten_chuc_vu").ToString
+                    dt_hoso.Rows(0)("Phu_cap_chuc_vu") = dv_bnc(0)("He_so_phu_cap_chuc_vu").ToString
                 End If
             End If
 

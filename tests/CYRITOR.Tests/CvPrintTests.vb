@@ -54,6 +54,21 @@ Public Class CvPrintTests
         Next
     End Sub
 
+    ''' <summary>In each template the post and its allowance are those of the active appointment, though an inactive one comes first in the list.</summary>
+    <Fact>
+    Public Sub CvShowsTheActivePost()
+        Dim id As Integer = HrTestData.CanBo("CV6R03", "Lê Văn Chức Vụ", New Date(1975, 5, 5), 1)
+        Db.Exec("INSERT INTO hrHoSoChinhTri (ID_can_bo) VALUES (@ID)", Db.P("@ID", id))
+        Db.Exec("INSERT INTO hrChucVu (ID_chuc_vu, Ten_chuc_vu) VALUES (9361, 'Phó trưởng khoa'), (9362, 'Trưởng khoa') ON CONFLICT DO NOTHING")
+        Db.Exec("INSERT INTO hrBoNhiemChucVu (ID_can_bo, ID_chuc_vu, Tu_ngay_bo_nhiem, He_so_phu_cap_chuc_vu, Trang_thai_hieu_luc) VALUES " & _
+                "(@ID, 9361, '2015-01-01', 0.3, 0), (@ID, 9362, '2020-01-01', 0.5, 1)", Db.P("@ID", id))
+        For Each mau As String In {"0", "1"}
+            Dim shown As List(Of String) = InCv(id, mau)
+            Assert.Contains(shown, Function(l) l.Contains("Chức vụ: Trưởng khoa") AndAlso l.Contains("Phụ cấp chức vụ: 0,5"))
+        Next
+        Db.Exec("UPDATE htThamSoHeThong SET Gia_tri = '0' WHERE ID_tham_so = 'In_mau_ho_so_2c_Bo_noi_vu'")
+    End Sub
+
     ''' <summary>Of a salary history of thirteen entries the CV shows the latest twelve, in each template.</summary>
     <Fact>
     Public Sub CvShowsTheLatestTwelveSalaryEntries()
