@@ -16,8 +16,8 @@ Public Class ThongTinChinh
     ''' </summary>
     Dim mID_phong_ban As Integer = 0
     ''' <summary>
-    ''' Zero or less means a new record, so Save inserts; any other value makes Save update and
-    ''' Delete remove this ID.
+    ''' Zero or less means a new record, so Save inserts and then holds the new record's ID; any
+    ''' other value makes Save update and Delete remove this ID.
     ''' </summary>
     Dim mID_can_bo As Integer = 0
     Dim mID_trang_thai_lam_viec As Integer = 0
@@ -427,7 +427,8 @@ Public Class ThongTinChinh
                     ' New records always start with status 1, replacing any value copied from the
                     ' loaded record.
                     objHoSoChinh.ID_trang_thai_lam_viec = 1 '---- Trạng thái đang làm việc
-                    objHoSoChinhBLL.Insert_HoSoChinh(objHoSoChinh)
+                    mID_can_bo = objHoSoChinhBLL.Insert_HoSoChinh(objHoSoChinh)
+                    mID_trang_thai_lam_viec = objHoSoChinh.ID_trang_thai_lam_viec
                 Else
                     objHoSoChinhBLL.Update_HoSoChinh(objHoSoChinh, mID_can_bo)
                 End If

@@ -27,6 +27,30 @@ Public Class StaffTests
         Assert.Equal(New Date(1990, 2, 3), CDate(dr("Ngay_sinh")).Date)
     End Sub
 
+    ''' <summary>A new person saved, then corrected and saved again in the same window, stays one person (working) with the correction.</summary>
+    <Fact>
+    Public Sub NewPersonSavedAgainIsUpdated()
+        DossierTests.Prepare()
+        Dim ten As String = "Trần Thị Hai " & (Now.Ticks Mod 100000).ToString
+        Dim msgs = DossierTests.Run(Sub(d)
+                                        Dim frm As New frmNhanSuThemMoi
+                                        frm.Show()
+                                        frm.cmbPhong_ban.SelectedValue = DossierTests.ID_phong_ban
+                                        frm.HoSoChinh.txtHo_ten.Text = ten
+                                        frm.HoSoChinh.dtpNgay_sinh.Value = New Date(1992, 6, 7)
+                                        frm.HoSoChinh.dtpNgay_sinh.Checked = True
+                                        RecordTests.Fire(frm.HoSoChinh, "cmdSave_Click")
+                                        frm.HoSoChinh.txtDien_thoai_di_dong.Text = "0912345678"
+                                        RecordTests.Fire(frm.HoSoChinh, "cmdSave_Click")
+                                        frm.Close()
+                                    End Sub)
+        Assert.Equal(2, msgs.Where(Function(m) m = "Bạn đã cập nhật thành công thông tin nhân sự !").Count)
+        Dim dt As DataTable = Db.Table("SELECT Dien_thoai_di_dong, ID_trang_thai_lam_viec FROM hrHoSoChinh WHERE Ho_ten = @Ten", Db.P("@Ten", ten))
+        Assert.Equal(1, dt.Rows.Count)
+        Assert.Equal("0912345678", dt.Rows(0)("Dien_thoai_di_dong").ToString)
+        Assert.Equal(1, CInt(dt.Rows(0)("ID_trang_thai_lam_viec")))
+    End Sub
+
     <Fact>
     Public Sub PhotoStoredIsShownInTheDossier()
         Dim id As Integer = DossierTests.Prepare()
