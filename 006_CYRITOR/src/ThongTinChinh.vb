@@ -20,6 +20,11 @@ Public Class ThongTinChinh
     ''' other value makes Save update and Delete remove this ID.
     ''' </summary>
     Dim mID_can_bo As Integer = 0
+    ''' <summary>
+    ''' The photo picked for a new record, which has no ID yet; Save stores it once it has inserted
+    ''' the record.
+    ''' </summary>
+    Dim mFile_anh As String = ""
     Dim mID_trang_thai_lam_viec As Integer = 0
     Dim mHoSoChinh As New ThienAn.Entity.Entity.HoSoChinh
     ''' <summary>
@@ -309,7 +314,8 @@ Public Class ThongTinChinh
     End Sub
 
     ''' <summary>
-    ''' The chosen file is stored at once under the current mID_can_bo, independent of Save.
+    ''' The chosen file is stored at once under the current mID_can_bo, independent of Save; a new
+    ''' record's waits for Save.
     ''' FilterIndex is 1-based, so 3 preselects JPEGs.
     ''' </summary>
     Private Sub picAnh_Click(sender As System.Object, e As System.EventArgs) Handles picAnh.Click
@@ -321,7 +327,7 @@ Public Class ThongTinChinh
             End With
             If dlgOpenFile.ShowDialog = Windows.Forms.DialogResult.OK Then
                 Dim objRpt As New ThienAn.hrUniLibrary.Reports
-                objRpt.StoreFile_HoSoAnh(dlgOpenFile.FileName, mID_can_bo, gobjUser.UserName)
+                If mID_can_bo > 0 Then objRpt.StoreFile_HoSoAnh(dlgOpenFile.FileName, mID_can_bo, gobjUser.UserName) Else mFile_anh = dlgOpenFile.FileName
 
                 With picAnh
                     Dim oldImage As Image = .Image
@@ -429,6 +435,7 @@ Public Class ThongTinChinh
                     objHoSoChinh.ID_trang_thai_lam_viec = 1 '---- Trạng thái đang làm việc
                     mID_can_bo = objHoSoChinhBLL.Insert_HoSoChinh(objHoSoChinh)
                     mID_trang_thai_lam_viec = objHoSoChinh.ID_trang_thai_lam_viec
+                    If mFile_anh <> "" Then Call New ThienAn.hrUniLibrary.Reports().StoreFile_HoSoAnh(mFile_anh, mID_can_bo, gobjUser.UserName)
                 Else
                     objHoSoChinhBLL.Update_HoSoChinh(objHoSoChinh, mID_can_bo)
                 End If

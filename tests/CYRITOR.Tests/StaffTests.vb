@@ -27,14 +27,30 @@ Public Class StaffTests
         Assert.Equal(New Date(1990, 2, 3), CDate(dr("Ngay_sinh")).Date)
     End Sub
 
-    ''' <summary>A new person saved, then corrected and saved again in the same window, stays one person (working) with the correction.</summary>
+    ''' <summary>
+    ''' A new person given a photo, saved, then corrected and saved again in the same window, stays one person
+    ''' (working) with the correction and the photo.
+    ''' </summary>
     <Fact>
     Public Sub NewPersonSavedAgainIsUpdated()
         DossierTests.Prepare()
         Dim ten As String = "Trần Thị Hai " & (Now.Ticks Mod 100000).ToString
+        Dim file As String = IO.Path.Combine(IO.Path.GetTempPath(), "hs6n_anh.png")
+        Using bmp As New Bitmap(30, 40)
+            bmp.Save(file, Imaging.ImageFormat.Png)
+        End Using
         Dim msgs = DossierTests.Run(Sub(d)
+                                        d.OnForm = Function(f)
+                                                       If f.GetType().Name <> "DialogForm" Then Return False
+                                                       Dim box = f.Controls.Cast(Of Control).SelectMany(Function(c) c.Controls.Cast(Of Control)).Concat(f.Controls.Cast(Of Control)) _
+                                                           .OfType(Of ComboBox).First(Function(x) x.DropDownStyle = ComboBoxStyle.DropDown)
+                                                       box.Text = file
+                                                       CType(f.AcceptButton, Button).PerformClick()
+                                                       Return True
+                                                   End Function
                                         Dim frm As New frmNhanSuThemMoi
                                         frm.Show()
+                                        RecordTests.Fire(frm.HoSoChinh, "picAnh_Click")
                                         frm.cmbPhong_ban.SelectedValue = DossierTests.ID_phong_ban
                                         frm.HoSoChinh.txtHo_ten.Text = ten
                                         frm.HoSoChinh.dtpNgay_sinh.Value = New Date(1992, 6, 7)
@@ -45,10 +61,12 @@ Public Class StaffTests
                                         frm.Close()
                                     End Sub)
         Assert.Equal(2, msgs.Where(Function(m) m = "Bạn đã cập nhật thành công thông tin nhân sự !").Count)
-        Dim dt As DataTable = Db.Table("SELECT Dien_thoai_di_dong, ID_trang_thai_lam_viec FROM hrHoSoChinh WHERE Ho_ten = @Ten", Db.P("@Ten", ten))
+        Dim dt As DataTable = Db.Table("SELECT ID_can_bo, Dien_thoai_di_dong, ID_trang_thai_lam_viec FROM hrHoSoChinh WHERE Ho_ten = @Ten", Db.P("@Ten", ten))
         Assert.Equal(1, dt.Rows.Count)
         Assert.Equal("0912345678", dt.Rows(0)("Dien_thoai_di_dong").ToString)
         Assert.Equal(1, CInt(dt.Rows(0)("ID_trang_thai_lam_viec")))
+        ' The photo was picked before the person had an ID: it is stored under his, not under 0.
+        Assert.Equal("1|0", Db.Scalar("SELECT COUNT(*) FROM hrHoSoAnh WHERE ID_can_bo = @ID", Db.P("@ID", dt.Rows(0)("ID_can_bo"))).ToString & "|" & Db.Scalar("SELECT COUNT(*) FROM hrHoSoAnh WHERE ID_can_bo = 0").ToString)
     End Sub
 
     <Fact>
