@@ -4,8 +4,8 @@ Imports GarviLin.Catalogue.Catalogue
 Imports GarviLin.UniLibrary
 ''' <summary>
 ''' Panel for one employee's insurance periods. mID_can_bo is set only by Load_BaoHiemQuaTrinh, and
-''' mID_bao_hiem only by a grid click (back to 0 when another employee is loaded or its row is
-''' deleted). Add and Edit give the current mode, and the handlers here never set both to True.
+''' mID_bao_hiem only by a grid click (back to 0 when another employee is loaded, a period is
+''' added or its row is deleted). Add and Edit give the current mode, and the handlers here never set both to True.
 ''' </summary>
 Public Class BaoHiem
     Dim mID_can_bo As Integer = 0
@@ -296,6 +296,7 @@ Public Class BaoHiem
                         If Not objBaoHiemQuaTrinh_BLL.CheckExist_BaoHiemQuanTrinh_ChuaKetThuc(objBaoHiemQuaTrinh.ID_can_bo, objBaoHiemQuaTrinh.ID_loai_phat_sinh) Then
                             If Not objBaoHiemQuaTrinh_BLL.CheckExist_BaoHiemQuanTrinh_NamNgoaiThoiGianDongGanNhat(objBaoHiemQuaTrinh.ID_can_bo, objBaoHiemQuaTrinh.ID_loai_phat_sinh, objBaoHiemQuaTrinh.Tu_ngay_bao_hiem) Then
                                 objBaoHiemQuaTrinh_BLL.Insert_BaoHiemQuanTrinh(objBaoHiemQuaTrinh)
+                                mID_bao_hiem = 0
                                 Thongbao("Bạn đã thêm mới thành công!", MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
                             Else
                                 Thongbao("Bạn phải nhập ngày bắt đầu lớn hơn ngày kết thúc của lần đóng gần nhất!", MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)

@@ -165,8 +165,9 @@ Public Class RecordTests
     End Sub
 
     ''' <summary>
-    ''' A period clicked, then another person loaded, or the period deleted: Sửa is refused (it edited the period
-    ''' clicked, and Lưu gave it to the other person or reported a deleted one saved).
+    ''' A period clicked, then one added, another person loaded, or the period deleted: Sửa is refused (it edited
+    ''' the period clicked, and Lưu overwrote it with the new one, gave it to the other person or reported a
+    ''' deleted one saved).
     ''' </summary>
     <Fact>
     Public Sub InsurancePeriodClickedIsDroppedWithItsPersonOrItsDeletion()
@@ -180,6 +181,12 @@ Public Class RecordTests
                                         f.Show()
                                         ctl.Load_BaoHiemQuaTrinh(id)
                                         UserInput.ClickCell(ctl.grdViewBaoHiemQuaTrinh, "Dien_giai_bao_hiem", "Kỳ 6N02")
+                                        Fire(ctl, "cmdAdd_Click")
+                                        ctl.cmbLoai_phat_sinh_bao_hiem.SelectedValue = 1
+                                        ctl.dtpTu_thang_nam_bh.Value = New Date(2019, 1, 1)
+                                        ctl.dtpTu_thang_nam_bh.Checked = True
+                                        Fire(ctl, "cmdSave_Click")
+                                        Fire(ctl, "cmdEdit_Click")
                                         ctl.Load_BaoHiemQuaTrinh(other)
                                         Fire(ctl, "cmdEdit_Click")
                                         ctl.Load_BaoHiemQuaTrinh(id)
@@ -189,7 +196,7 @@ Public Class RecordTests
                                         Fire(ctl, "cmdEdit_Click")
                                         f.Close()
                                     End Sub)
-        Assert.Equal({"Bạn chưa có thông tin nào để sửa", "Bạn đã xóa thành công!", "Bạn chưa có thông tin nào để sửa"}, msgs.ToArray())
+        Assert.Equal({"Bạn đã thêm mới thành công!", "Bạn chưa có thông tin nào để sửa", "Bạn chưa có thông tin nào để sửa", "Bạn đã xóa thành công!", "Bạn chưa có thông tin nào để sửa"}, msgs.ToArray())
     End Sub
 
     ''' <summary>Recruitment data kept from the recruitment-and-contracts window (menu 4205), for the staff member picked.</summary>
