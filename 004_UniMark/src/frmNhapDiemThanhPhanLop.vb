@@ -504,6 +504,7 @@ Public Class frmNhapDiemThanhPhanLop
             If dvDiem.Count > 0 Then
                 Dim dt As DataTable = dtMon.Copy()
                 dt.DefaultView.RowFilter = "ID_mon=" & cmbID_mon.SelectedValue
+                Dim drSua() As DataRow = dvDiem.Table.Select("", "", DataViewRowState.ModifiedCurrent)
                 For i As Integer = 0 To dvDiem.Count - 1
                     If dt.DefaultView.Count > 0 Then
                         dvDiem(i)("Ten_mon") = dt.DefaultView(0)("Ten_mon")
@@ -514,10 +515,13 @@ Public Class frmNhapDiemThanhPhanLop
                     dvDiem(i)("Hoc_ky") = mHoc_ky
                     dvDiem(i)("Nam_hoc") = mNam_hoc
                 Next
-                ' AcceptChanges marks every row Unchanged, which also clears the Modified state
-                ' cmdSave_Click uses to pick rows. Grid edits not saved before a print are then
-                ' skipped unless a default checkbox is ticked.
+                ' AcceptChanges keeps these report fields from counting as edits; the rows edited
+                ' in the grid and not yet saved are marked Modified again, so cmdSave_Click still
+                ' writes them.
                 dvDiem.Table.AcceptChanges()
+                For Each dr As DataRow In drSua
+                    dr.SetModified()
+                Next
             End If
         Catch ex As Exception
             mdlMsg.Thongbao(ex.Message)

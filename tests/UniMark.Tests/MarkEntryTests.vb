@@ -62,6 +62,31 @@ Public Class MarkEntryTests
     End Sub
 
     <Fact>
+    Public Sub ComponentMarksTypedBeforeAPrintAreSaved()
+        Dim d As New MarkData("IDT", 2, 3)
+        Dim f As frmNhapDiemThanhPhanLop = UniMarkApp.Mo(Of frmNhapDiemThanhPhanLop)("333")
+        ' Marks 7 typed, the class's mark sheet printed, then Lưu.
+        Dim kq As String = Ui.Run(Function()
+                                      Using dc As New DialogCloser()
+                                          f.cmbHoc_ky.SelectedValue = 1
+                                          f.cmbNam_hoc.Text = d.Nam_hoc
+                                          Chon_lop(f.TreeViewLop, d)
+                                          f.cmbID_mon.SelectedValue = d.ID_mon(0)
+                                          Dim so_cot As Integer = Cot_thanh_phan(f.grdViewDiem).Length
+                                          Ghi(f.grdViewDiem, Function(x) 7, Cot_thanh_phan(f.grdViewDiem))
+                                          f.cmdPrintBangDiemQuaTrinhCoDinh.PerformClick()
+                                          f.cmdSave.PerformClick()
+                                          Dim luu As Integer = Dem("svDiemThanhPhan", d, d.ID_mon(0))
+                                          Return so_cot & " " & luu & " " & Hien(f.grdViewDiem, "TBCBP") & " | " & String.Join("; ", dc.Messages)
+                                      End Using
+                                  End Function)
+        UniMarkApp.Dong(f)
+        ' Both students' marks in every component, saved by Lưu.
+        Dim cot As Integer = CInt(kq.Split(" "c)(0))
+        Assert.True(cot > 0 AndAlso kq.StartsWith(cot & " " & 2 * cot & " 7.0 7.0 |"), kq)
+    End Sub
+
+    <Fact>
     Public Sub ExamMarksByAdministrativeClassGiveTheSubjectMark()
         Dim d As New MarkData("NTL", 3, 3)
         For Each sv As Integer In d.ID_sv
