@@ -1266,9 +1266,13 @@ Public Class frmNhapDiemThanhPhanLop
                             objTP_SaveDB = Nothing
                         End If
                     Next
-                    ' AcceptChanges resets every row state, so unsaved grid edits are no longer
-                    ' seen as Modified by cmdSave_Click.
+                    ' AcceptChanges resets every row state; the rows edited in the grid and not yet
+                    ' saved are marked Modified again, so cmdSave_Click still writes them.
+                    Dim drSua() As DataRow = dataView.Table.Select("", "", DataViewRowState.ModifiedCurrent)
                     dataView.Table.AcceptChanges()
+                    For Each dr As DataRow In drSua
+                        dr.SetModified()
+                    Next
                     If blnEditTP Then
                         FormatDataView()
                         KhoaDuLieu()

@@ -62,12 +62,13 @@ Public Class MarkEntryTests
     End Sub
 
     <Fact>
-    Public Sub ComponentMarksTypedBeforeAPrintAreSaved()
+    Public Sub ComponentMarksTypedBeforeAPrintOrAComponentChangeAreSaved()
         Dim d As New MarkData("IDT", 2, 3)
         Dim f As frmNhapDiemThanhPhanLop = UniMarkApp.Mo(Of frmNhapDiemThanhPhanLop)("333")
-        ' Marks 7 typed, the class's mark sheet printed, then Lưu.
+        ' Marks 7 typed, the class's mark sheet printed, then Lưu; marks 8 typed, the components
+        ' dialog accepted with Lưu, then Lưu.
         Dim kq As String = Ui.Run(Function()
-                                      Using dc As New DialogCloser()
+                                      Using dc As DialogCloser = UniMarkApp.Khi(Of frmThayDoiThanhPhan)(Sub(t) t.cmdSave.PerformClick())
                                           f.cmbHoc_ky.SelectedValue = 1
                                           f.cmbNam_hoc.Text = d.Nam_hoc
                                           Chon_lop(f.TreeViewLop, d)
@@ -77,13 +78,16 @@ Public Class MarkEntryTests
                                           f.cmdPrintBangDiemQuaTrinhCoDinh.PerformClick()
                                           f.cmdSave.PerformClick()
                                           Dim luu As Integer = Dem("svDiemThanhPhan", d, d.ID_mon(0))
+                                          Ghi(f.grdViewDiem, Function(x) 8, Cot_thanh_phan(f.grdViewDiem))
+                                          f.cmdThanh_phan_diem.PerformClick()
+                                          f.cmdSave.PerformClick()
                                           Return so_cot & " " & luu & " " & Hien(f.grdViewDiem, "TBCBP") & " | " & String.Join("; ", dc.Messages)
                                       End Using
                                   End Function)
         UniMarkApp.Dong(f)
-        ' Both students' marks in every component, saved by Lưu.
+        ' Both students' marks in every component, saved by each Lưu.
         Dim cot As Integer = CInt(kq.Split(" "c)(0))
-        Assert.True(cot > 0 AndAlso kq.StartsWith(cot & " " & 2 * cot & " 7.0 7.0 |"), kq)
+        Assert.True(cot > 0 AndAlso kq.StartsWith(cot & " " & 2 * cot & " 8.0 8.0 |"), kq)
     End Sub
 
     <Fact>
