@@ -116,9 +116,9 @@ Public Class frmToChucThiDongTuiTheoQuyTac
                 Exit Sub
             End If
 
-            ' A second bag in the combo means the exam is already bagged. The run continues only
-            ' when Thongbao returns 0.
-            If cmbTui_thi.Items.Count > 1 Then
+            ' A bag in the combo means the exam is already bagged. The run continues only when
+            ' Thongbao returns 0.
+            If cmbTui_thi.Items.Count > 0 Then
                 If Thongbao("Bạn đã đóng túi rồi, vui lòng xóa Túi trước khi đóng lại?", MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter) <> 0 Then Exit Sub
             End If
 

@@ -83,6 +83,22 @@ Public Class ExamTests
         ' The first room is sealed into one bag: packing it again asks first, and No keeps its codes.
         Assert.Equal({"Bạn đã đóng túi rồi, có đóng lại không?"}, msgs.ToArray())
         Assert.Equal(truoc, Db.Scalar(Sql, Db.P("@T", thi(0))).ToString)
+        ' Packing by rule refuses an exam already in one bag, and keeps its codes.
+        Dim q As frmToChucThiDongTuiTheoQuyTac = UniMarkApp.Mo(Of frmToChucThiDongTuiTheoQuyTac)("325")
+        msgs = Ui.Run(Function()
+                          Using dc As New DialogCloser()
+                              MarkEntryTests.Chon_node(q.trvPhongThi, d, thi(0), thi(1))
+                              Nhan(q.txtSo_sinhvien_Max, 5, 5) : Danh(q.txtSo_sinhvien_Max, "30")
+                              Nhan(q.txtSophach_tu, 5, 5) : Danh(q.txtSophach_tu, "500")
+                              Nhan(q.txtSo_sv_cat, 5, 5) : Danh(q.txtSo_sv_cat, "0")
+                              Nhan(q.txtSo_sv_cat_theo_ds, 5, 5) : Danh(q.txtSo_sv_cat_theo_ds, "0")
+                              q.cmdDongTui.PerformClick()
+                              Return dc.Messages
+                          End Using
+                      End Function)
+        UniMarkApp.Dong(q)
+        Assert.Equal({"Bạn đã đóng túi rồi, vui lòng xóa Túi trước khi đóng lại?"}, msgs.ToArray())
+        Assert.Equal(truoc, Db.Scalar(Sql, Db.P("@T", thi(0))).ToString)
     End Sub
 
     <Fact>
