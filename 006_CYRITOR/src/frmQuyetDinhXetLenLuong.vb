@@ -107,9 +107,7 @@ Public Class frmQuyetDinhXetLenLuong
                     If Not objQuyetDinh_BLL.CheckExist_hrQuyetDinh(objQuyetDinhInfo) Then
                         id_quyet_dinh = objQuyetDinh_BLL.Insert_QuyetDinh(objQuyetDinhInfo)
                     Else
-                        For Each drQuyetDinh As DataRow In objQuyetDinh_BLL.Load_QuyetDinh(objQuyetDinhInfo.ID_can_bo).Select("Loai_quyet_dinh = 5", "ID_quyet_dinh")
-                            If drQuyetDinh("So_quyet_dinh").ToString = objQuyetDinhInfo.So_quyet_dinh Then id_quyet_dinh = CInt(drQuyetDinh("ID_quyet_dinh")) : Exit For
-                        Next
+                        id_quyet_dinh = CInt(objQuyetDinh_BLL.Load_QuyetDinh_SoQD(objQuyetDinhInfo.So_quyet_dinh).Select("ID_can_bo = " & objQuyetDinhInfo.ID_can_bo & " AND Loai_quyet_dinh = " & objQuyetDinhInfo.Loai_quyet_dinh, "ID_quyet_dinh")(0)("ID_quyet_dinh"))
                     End If
                     If Not objLuongDaXet.CheckExist_hrLuongDaXet(objLuongDaXetInfo) Then
                         objLuongDaXetInfo.ID_quyet_dinh = id_quyet_dinh
