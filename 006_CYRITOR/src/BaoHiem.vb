@@ -5,7 +5,8 @@ Imports GarviLin.UniLibrary
 ''' <summary>
 ''' Panel for one employee's insurance periods. mID_can_bo is set only by Load_BaoHiemQuaTrinh, and
 ''' mID_bao_hiem only by a grid click (back to 0 when another employee is loaded, a period is
-''' added or its row is deleted). Add and Edit give the current mode, and the handlers here never set both to True.
+''' added or its row is deleted). Add and Edit give the current mode, and the handlers here
+''' never set both to True.
 ''' </summary>
 Public Class BaoHiem
     Dim mID_can_bo As Integer = 0
