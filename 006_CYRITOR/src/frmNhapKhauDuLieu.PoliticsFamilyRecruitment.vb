@@ -79,7 +79,7 @@ Partial Public Class frmNhapKhauDuLieu
                     If dtSrc.Columns.Contains("Nhom_mau") Then DetailEntity.Nhom_mau = r("Nhom_mau").ToString
                     If dtSrc.Columns.Contains("Noi_ket_nap_dang") Then DetailEntity.Noi_ket_nap_dang = r("Noi_ket_nap_dang").ToString
                     If dtSrc.Columns.Contains("Noi_vao_doan") Then DetailEntity.Noi_vao_doan = r("Noi_vao_doan").ToString
-                    If dtSrc.Columns.Contains("Phan_tram_thuong_tat") Then DetailEntity.Phan_tram_thuong_tat = r("Phan_tram_thuong_tat").ToString
+                    If dtSrc.Columns.Contains("Phan_tram_thuong_tat") Then If r("Phan_tram_thuong_tat").ToString <> "" Then DetailEntity.Phan_tram_thuong_tat = r("Phan_tram_thuong_tat").ToString
                     If dtSrc.Columns.Contains("So_the_dang_vien") Then DetailEntity.So_the_dang_vien = r("So_the_dang_vien").ToString
                     If dtSrc.Columns.Contains("So_truong_cong_tac") Then DetailEntity.So_truong_cong_tac = r("So_truong_cong_tac").ToString
                     If dtSrc.Columns.Contains("Tham_gia_quan_doi") Then

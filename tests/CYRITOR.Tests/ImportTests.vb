@@ -47,12 +47,13 @@ Public Class ImportTests
         Assert.Equal(2, CInt(dr("ID_trang_thai_lam_viec")))
     End Sub
 
-    ''' <summary>A sheet of political data keeps the rank and the language level each in its own field.</summary>
+    ''' <summary>A sheet of political data keeps the rank and the language level each in its own field; a blank injury percentage (no injury) is no error.</summary>
     <Fact>
     Public Sub PoliticalSheetKeepsRankAndLanguageApart()
         Dim id As Integer = HrTestData.CanBo("IM6D3", "Phan Văn Hạng", New Date(1975, 4, 4), 0)
         Db.Exec("INSERT INTO hrHoSoChinhTri (ID_can_bo) VALUES (@ID)", Db.P("@ID", id))
-        Dim msgs = Import(1, {"Ma_can_bo", "Trinh_do_giao_duc_pho_thong", "Hang_vien_chuc", "Trinh_do_ngoai_ngu"}, {"Mã", "Phổ thông", "Hạng", "Ngoại ngữ"}, {"IM6D3", "Lớp 12", "Hạng III", "B1"})
+        Dim msgs = Import(1, {"Ma_can_bo", "Trinh_do_giao_duc_pho_thong", "Hang_vien_chuc", "Trinh_do_ngoai_ngu", "Phan_tram_thuong_tat"}, {"Mã", "Phổ thông", "Hạng", "Ngoại ngữ", "Thương tật %"},
+                          {"IM6D3", "Lớp 12", "Hạng III", "B1", ""})
         Assert.Contains("Bạn đã cập nhật dữ liệu thành công", msgs.Last())
         Dim dr As DataRow = Db.Table("SELECT Trinh_do_giao_duc_pho_thong, Hang_vien_chuc, Trinh_do_ngoai_ngu FROM hrHoSoChinhTri WHERE ID_can_bo = @ID", Db.P("@ID", id)).Rows(0)
         Assert.Equal("Lớp 12|Hạng III và tương đương|B1", dr(0).ToString & "|" & dr(1).ToString & "|" & dr(2).ToString)
