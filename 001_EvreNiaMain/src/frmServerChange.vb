@@ -11,10 +11,11 @@ Public Class frmServerChange
                 Dim myFile As New IniFile(websiteFileLocation)
                 txtServerName.Text = myFile.ReadValue("EVRENIA_SERVER", "ServerName").Trim()
                 txtDatabaseName.Text = myFile.ReadValue("EVRENIA_SERVER", "DatabaseName").Trim()
-                ' A DBType that is missing or not a number makes CInt throw, and the empty Catch
-                ' then skips the URL, ServerIP, HostName and Port reads below, leaving those boxes
-                ' blank.
-                cmbdbType.SelectedIndex = CInt(myFile.ReadValue("EVRENIA_SERVER", "DBType").Trim())
+                ' A DBType that is missing, not a number or not one of the combo's items leaves the
+                ' combo with no selection; the URL, ServerIP, HostName and Port below are still read,
+                ' so a later save keeps them.
+                Dim dbType As Integer
+                If Integer.TryParse(myFile.ReadValue("EVRENIA_SERVER", "DBType").Trim(), dbType) AndAlso dbType >= -1 AndAlso dbType < cmbdbType.Items.Count Then cmbdbType.SelectedIndex = dbType
                 txtURL.Text = myFile.ReadValue("EVRENIA_UPDATE", "URL").Trim()
                 txtServerIP.Text = myFile.ReadValue("EVRENIA_SERVER", "ServerIP").Trim()
                 txtHostname.Text = myFile.ReadValue("EVRENIA_SERVER", "HostName").Trim()

@@ -106,9 +106,21 @@ Public Class LauncherTests
         End Try
     End Sub
 
+    ''' <summary>With DBType left empty the other settings still show, and Lưu keeps them; with no file Lưu stays open.</summary>
     <Fact>
     Public Sub ServerSettingsSaveWithoutSetupFileStaysOpen()
         Try
+            Dim ini As New IniFile(IniPath)
+            ini.WriteValue("EVRENIA_SERVER", "DBType", "")
+            ini.WriteValue("EVRENIA_SERVER", "Port", "8080")
+            Ui.Run(Sub()
+                       Using d As New DialogCloser()
+                           Dim frm As New frmServerChange
+                           frm.Show()
+                           frm.cmdSave.PerformClick()
+                       End Using
+                   End Sub)
+            Assert.Equal("8080", ini.ReadValue("EVRENIA_SERVER", "Port"))
             File.Delete(IniPath)
             Dim shown As Boolean = False
             Dim msgs = Ui.Run(Function()
