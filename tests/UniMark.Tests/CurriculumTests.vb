@@ -65,16 +65,26 @@ Public Class CurriculumTests
     Public Sub DeletedDepartmentLeavesTheList()
         Dim ID_bm As Integer = CInt(Db.Scalar("INSERT INTO tkbBoMon (Ma_bo_mon, Bo_mon) VALUES ('CTBMD', 'Bộ môn xóa') RETURNING ID_bm"))
         Dim f As frmBoMonList = UniMarkApp.Mo(Of frmBoMonList)("3794")
+        Dim failed As New List(Of String)
         Dim con As Integer = Ui.Run(Function()
                                         Using dc As New DialogCloser(MsgBoxResult.Yes)
                                             For Each r As DataGridViewRow In f.grdViewBoMon.Rows
                                                 If CInt(r.Cells("ID_bm").Value) = ID_bm Then f.grdViewBoMon.CurrentCell = r.Cells("Ma_bm")
                                             Next
+                                            ' With the data server out of reach the delete fails, and says so.
+                                            GarviLin.Machine.UDB.SetConnectionString("http://127.0.0.1:1")
+                                            Try
+                                                f.cmdDelete.PerformClick()
+                                            Finally
+                                                GarviLin.Machine.UDB.SetConnectionString(TestEnv.DataUrl)
+                                            End Try
+                                            failed.AddRange(dc.Messages)
                                             f.cmdDelete.PerformClick()
                                             Return f.grdViewBoMon.Rows.Cast(Of DataGridViewRow)().Count(Function(r) CInt(r.Cells("ID_bm").Value) = ID_bm)
                                         End Using
                                     End Function)
         UniMarkApp.Dong(f)
+        Assert.Equal(2, failed.Count)
         Assert.Equal(0, UniMarkApp.Dem("SELECT COUNT(*) FROM tkbBoMon WHERE ID_bm = @B", Db.P("@B", ID_bm)))
         Assert.Equal(0, con)
     End Sub
