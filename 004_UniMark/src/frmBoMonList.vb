@@ -237,30 +237,34 @@ Public Class frmBoMonList
     End Sub
 
     Private Sub btnXoaGV_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnXoaGV.Click
-        ' Ignored until form setup has finished.
-        If Not Loader Then Exit Sub
-        lblTong_so_mon.Focus()
-        If Thongbao("Bạn có muốn xóa các cán bộ này ra khỏi bộ môn không ?", _
-                     MsgBoxStyle.YesNo, "Thông báo", ContentAlignment.MiddleCenter) = MsgBoxResult.Yes Then
-            Dim dtv As DataView
-            Dim count As Integer
-            dtv = DirectCast(grdViewBoMonGiangVien.DataSource, DataView)
-            If dtv Is Nothing Then Exit Sub
-            count = 0
-            For i As Integer = 0 To dtv.Count - 1
-                If CBool(dtv.Item(i)("Chon")) Then
-                    Dim objDmgv_bll As New BoMonGiangVIen_BLL
-                    Dim ID_cb As Integer
-                    ID_cb = CInt(dtv.Item(i)("ID_cb"))
-                    objDmgv_bll.Delete_BoMonGiangVien(mID_bm, ID_cb)
-                    count = count + 1
+        Try
+            ' Ignored until form setup has finished.
+            If Not Loader Then Exit Sub
+            lblTong_so_mon.Focus()
+            If Thongbao("Bạn có muốn xóa các cán bộ này ra khỏi bộ môn không ?", _
+                         MsgBoxStyle.YesNo, "Thông báo", ContentAlignment.MiddleCenter) = MsgBoxResult.Yes Then
+                Dim dtv As DataView
+                Dim count As Integer
+                dtv = DirectCast(grdViewBoMonGiangVien.DataSource, DataView)
+                If dtv Is Nothing Then Exit Sub
+                count = 0
+                For i As Integer = 0 To dtv.Count - 1
+                    If CBool(dtv.Item(i)("Chon")) Then
+                        Dim objDmgv_bll As New BoMonGiangVIen_BLL
+                        Dim ID_cb As Integer
+                        ID_cb = CInt(dtv.Item(i)("ID_cb"))
+                        objDmgv_bll.Delete_BoMonGiangVien(mID_bm, ID_cb)
+                        count = count + 1
+                    End If
+                Next
+                If count > 0 Then
+                    Thongbao("Đã xóa " & count.ToString & " giáo viên thành công !", MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
+                    Reload()
                 End If
-            Next
-            If count > 0 Then
-                Thongbao("Đã xóa " & count.ToString & " giáo viên thành công !", MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
-                Reload()
             End If
-        End If
+        Catch ex As Exception
+            Thongbao(ex.Message, MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
+        End Try
     End Sub
 
     Private Sub btnXoaMon_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnXoaMon.Click

@@ -64,6 +64,7 @@ Public Class CurriculumTests
     <Fact>
     Public Sub DeletedDepartmentLeavesTheList()
         Dim ID_bm As Integer = CInt(Db.Scalar("INSERT INTO tkbBoMon (Ma_bo_mon, Bo_mon) VALUES ('CTBMD', 'Bộ môn xóa') RETURNING ID_bm"))
+        Db.Exec("INSERT INTO tkbBoMonGiangVien (ID_bm, ID_cb) VALUES (@B, @C)", Db.P("@B", ID_bm), Db.P("@C", Db.Scalar("INSERT INTO tkbGiaoVien (Ma_cb, Ho_ten) VALUES ('CTGVD', 'Giảng viên xóa') RETURNING ID_cb")))
         Dim f As frmBoMonList = UniMarkApp.Mo(Of frmBoMonList)("3794")
         Dim failed As New List(Of String)
         Dim con As Integer = Ui.Run(Function()
@@ -71,20 +72,24 @@ Public Class CurriculumTests
                                             For Each r As DataGridViewRow In f.grdViewBoMon.Rows
                                                 If CInt(r.Cells("ID_bm").Value) = ID_bm Then f.grdViewBoMon.CurrentCell = r.Cells("Ma_bm")
                                             Next
-                                            ' With the data server out of reach the delete fails, and says so.
+                                            f.Reload()
+                                            DirectCast(f.grdViewBoMonGiangVien.DataSource, DataView)(0)("Chon") = True
+                                            ' With the data server out of reach the removal of its lecturer and the delete fail, and say so.
                                             GarviLin.Machine.UDB.SetConnectionString("http://127.0.0.1:1")
                                             Try
+                                                f.btnXoaGV.PerformClick()
                                                 f.cmdDelete.PerformClick()
                                             Finally
                                                 GarviLin.Machine.UDB.SetConnectionString(TestEnv.DataUrl)
                                             End Try
                                             failed.AddRange(dc.Messages)
+                                            f.btnXoaGV.PerformClick()
                                             f.cmdDelete.PerformClick()
                                             Return f.grdViewBoMon.Rows.Cast(Of DataGridViewRow)().Count(Function(r) CInt(r.Cells("ID_bm").Value) = ID_bm)
                                         End Using
                                     End Function)
         UniMarkApp.Dong(f)
-        Assert.Equal(2, failed.Count)
+        Assert.Equal(4, failed.Count)
         Assert.Equal(0, UniMarkApp.Dem("SELECT COUNT(*) FROM tkbBoMon WHERE ID_bm = @B", Db.P("@B", ID_bm)))
         Assert.Equal(0, con)
     End Sub
