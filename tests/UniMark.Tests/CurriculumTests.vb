@@ -181,6 +181,17 @@ Public Class CurriculumTests
                                    End Function)
         UniMarkApp.Dong(f)
         Assert.Equal(d.ID_mon(0).ToString(), ids)
+        ' The departments' search of the subjects with no department takes the same text.
+        Db.Exec("INSERT INTO tkbBoMon (Ma_bo_mon, Bo_mon) VALUES ('CTNB', 'Bộ môn CTNB')")
+        Dim b As frmBoMonList = UniMarkApp.Mo(Of frmBoMonList)("3794")
+        ids = Ui.Run(Function()
+                         Nhan(b.grdViewBoMon, 60, b.grdViewBoMon.ColumnHeadersHeight + 5)
+                         Danh(b.txtTen_mon_hoc, "Excel [CTNB")
+                         Dim dv As DataView = b.grdViewMonHoc.DataSource
+                         Return String.Join(",", Enumerable.Range(0, dv.Count).Select(Function(i) dv(i)("ID_mon").ToString()))
+                     End Function)
+        UniMarkApp.Dong(b)
+        Assert.Equal(d.ID_mon(0).ToString(), ids)
     End Sub
 
     <Fact>
