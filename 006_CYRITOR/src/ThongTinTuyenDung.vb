@@ -167,14 +167,14 @@ Public Class ThongTinTuyenDung
         Dim ctl As Control = Nothing
         ' Disposing the provider clears the icons left by an earlier check.
         If ErrorProvider1 IsNot Nothing Then ErrorProvider1.Dispose()
-        ' A choice is flagged only when its selected value is below zero.
-        If cmbHinh_thuc_tuyen_dung.SelectedValue < 0 Then
+        ' A choice is flagged when none is made: an empty selection compares as 0.
+        If cmbHinh_thuc_tuyen_dung.SelectedValue <= 0 Then
             SetErrPro(cmbHinh_thuc_tuyen_dung, ErrorProvider1, "Bạn hãy chọn hình thức tuyển dụng!", ErrorIconAlignment.MiddleLeft)
             ' Only the first failing control is kept for focus, but every failing control gets an
             ' icon.
             If ctl Is Nothing Then ctl = cmbHinh_thuc_tuyen_dung
         End If
-        If cmbID_phong_ban_tuyen_dung.SelectedValue < 0 Then
+        If cmbID_phong_ban_tuyen_dung.SelectedValue <= 0 Then
             SetErrPro(cmbID_phong_ban_tuyen_dung, ErrorProvider1, "Bạn hãy chọn phòng ban !", ErrorIconAlignment.MiddleLeft)
             If ctl Is Nothing Then ctl = cmbID_phong_ban_tuyen_dung
         End If
@@ -190,10 +190,12 @@ Public Class ThongTinTuyenDung
 
     Private Sub cmbHinh_thuc_tuyen_dung_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles cmbHinh_thuc_tuyen_dung.KeyDown
         Try
-            ' Delete clears the choice. Setting SelectedIndex to -1 drops the selection, and
-            ' clearing Text removes any typed text that would otherwise remain in the editable
-            ' box.
+            ' Delete clears the choice. Setting SelectedIndex to -1 drops the selection (twice, as
+            ' Clear_value_control: Mono's bound combo cleared from an item other than its first shows
+            ' its first), and clearing Text removes any typed text that would otherwise remain in the
+            ' editable box.
             If e.KeyCode = Keys.Delete Then
+                cmbHinh_thuc_tuyen_dung.SelectedIndex = -1
                 cmbHinh_thuc_tuyen_dung.SelectedIndex = -1
                 cmbHinh_thuc_tuyen_dung.Text = ""
             End If
@@ -210,6 +212,8 @@ Public Class ThongTinTuyenDung
         Try
             If e.KeyCode = Keys.Delete Then
                 Dim cmb As ComboBox = DirectCast(sender, ComboBox)
+                ' Twice, as Clear_value_control: Mono's bound combo cleared from an item other than its first shows its first.
+                cmb.SelectedIndex = -1
                 cmb.SelectedIndex = -1
                 cmb.Text = ""
             End If

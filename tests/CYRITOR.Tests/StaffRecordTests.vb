@@ -152,7 +152,8 @@ Public Class StaffRecordTests
         Assert.Equal("|", Db.Scalar("SELECT COALESCE(cap_uy_hien_tai, '') || '|' || COALESCE(Nha_duoc_cap, '') FROM hrThongTinKhac WHERE ID_can_bo = @ID", Db.P("@ID", b)).ToString)
     End Sub
 
-    ''' <summary>Recruitment data saved, changed and saved again on one visit.</summary>
+    ''' <summary>Recruitment data saved, changed and saved again on one visit; Lưu asks for the recruitment form and the department
+    ''' while none is chosen, as when the form was cleared with the Delete key, and a kind of staff so cleared is stored as none.</summary>
     <Fact>
     Public Sub RecruitmentSavedTwiceOnOneVisit()
         Dim id As Integer = HrTestData.CanBo("TD6S01", "Hoàng Văn Tuyển", New Date(1988, 8, 8), 0)
@@ -163,16 +164,25 @@ Public Class StaffRecordTests
                                             .dtpNgay_tuyen_dung.Checked = True
                                             .dtpNgay_tuyen_dung.Value = New Date(2012, 9, 1)
                                             .cmdSave.PerformClick()
+                                            .cmbHinh_thuc_tuyen_dung.SelectedValue = 2
+                                            .cmbID_phong_ban_tuyen_dung.SelectedValue = HrTestData.ID_phong_ban
+                                            .cmbID_doi_tuong_can_bo.SelectedValue = 2
+                                            UserInput.Key(.cmbHinh_thuc_tuyen_dung, Keys.Delete)
+                                            UserInput.Key(.cmbID_doi_tuong_can_bo, Keys.Delete)
+                                            .cmdSave.PerformClick()
+                                            .cmbHinh_thuc_tuyen_dung.SelectedValue = 2
+                                            .cmdSave.PerformClick()
                                             .txtCong_viec_duoc_giao.Text = "Giảng dạy"
                                             .cmdSave.PerformClick()
                                         End With
                                         frm.Close()
                                     End Sub)
-        Assert.Equal(String.Join("|", Enumerable.Repeat("Bạn đã cập nhật thành công thông tin tuyển dụng nhân sự !", 2)), String.Join("|", msgs))
-        Dim t As DataTable = Db.Table("SELECT Cong_viec_duoc_giao, Ngay_tuyen_dung FROM hrTuyenDung WHERE ID_can_bo = @ID", Db.P("@ID", id))
+        Assert.Equal(String.Join("|", Enumerable.Repeat("Hãy nhập lại các thông tin trong hộp có dấu đỏ bên cạnh", 2).Concat(Enumerable.Repeat("Bạn đã cập nhật thành công thông tin tuyển dụng nhân sự !", 2))), String.Join("|", msgs))
+        Dim t As DataTable = Db.Table("SELECT Cong_viec_duoc_giao, Ngay_tuyen_dung, ID_hinh_thuc_tuyen_dung || '|' || ID_phong_ban_tuyen_dung || '|' || ID_doi_tuong_can_bo AS Ids FROM hrTuyenDung WHERE ID_can_bo = @ID", Db.P("@ID", id))
         Assert.Equal(1, t.Rows.Count)
         Assert.Equal("Giảng dạy", t.Rows(0)("Cong_viec_duoc_giao").ToString)
         Assert.Equal(New Date(2012, 9, 1), CDate(t.Rows(0)("Ngay_tuyen_dung")).Date)
+        Assert.Equal("2|" & HrTestData.ID_phong_ban & "|0", t.Rows(0)("Ids").ToString)
     End Sub
 
     ''' <summary>A name typed into the quick search stays in its box and narrows the list.</summary>

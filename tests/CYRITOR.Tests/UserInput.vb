@@ -38,6 +38,13 @@ Public NotInheritable Class UserInput
         Click(tc, New Point(r.X + r.Width \ 2, r.Y + r.Height \ 2))
     End Sub
 
+    ''' <summary>A key (Delete, say) pressed and let go on c, which takes the focus first.</summary>
+    Public Shared Sub Key(ByVal c As Control, ByVal k As Keys)
+        c.Focus()
+        Send(c, &H100, k, 0)
+        Send(c, &H101, k, 0)
+    End Sub
+
     ''' <summary>Types text, each key to whichever control of frm has the focus at that moment.</summary>
     Public Shared Sub Type(ByVal frm As Form, ByVal Text As String)
         For Each ch As Char In Text
