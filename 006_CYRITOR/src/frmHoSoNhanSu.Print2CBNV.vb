@@ -330,7 +330,7 @@ Partial Public Class frmHoSoNhanSu
                 mycot = dt_luongqt_usprint.Rows.Count - 12
                 For j = mycot To dt_luongqt_usprint.Rows.Count - 1
                     If j < dt_luongqt.Rows.Count Then
-                        dt_muc_luong_qua_cac_thoi_ky.Rows(0)("cot" & (j - mycot).ToString) = dt_luongqt_usprint.Rows(j)("Tu_ngay_luong_qua_trinh").ToString.Substring(3, 7)
+                        dt_muc_luong_qua_cac_thoi_ky.Rows(0)("cot" & (j - mycot).ToString) = Mid(dt_luongqt_usprint.Rows(j)("Tu_ngay_luong_qua_trinh").ToString, 4, 7)
                         dt_muc_luong_qua_cac_thoi_ky.Rows(1)("cot" & (j - mycot).ToString) = dt_luongqt_usprint.Rows(j)("Ten_ngach_luong_qua_trinh").ToString & "/" & dt_luongqt_usprint.Rows(j)("Bac_luong_qua_trinh").ToString
                         dt_muc_luong_qua_cac_thoi_ky.Rows(2)("cot" & (j - mycot).ToString) = dt_luongqt_usprint.Rows(j)("He_so_luong_qua_trinh").ToString
                     Else
@@ -345,10 +345,10 @@ Partial Public Class frmHoSoNhanSu
                 j = 0
                 Do
                     If j < dt_luongqt.Rows.Count Then
-                        ' Substring(3, 7) keeps characters 3 to 9, so a "dd/MM/yyyy" text such as
-                        ' "15/03/2012" becomes "03/2012". A shorter value, including an empty or
-                        ' null start date, throws. The catch then ends the whole print.
-                        dt_muc_luong_qua_cac_thoi_ky.Rows(0)("cot" & j.ToString) = dt_luongqt_usprint.Rows(j)("Tu_ngay_luong_qua_trinh").ToString.Substring(3, 7)
+                        ' Mid(.., 4, 7) keeps characters 4 to 10, so a "dd/MM/yyyy" text such as
+                        ' "15/03/2012" becomes "03/2012". An empty or null start date (a period
+                        ' imported without one) gives an empty month.
+                        dt_muc_luong_qua_cac_thoi_ky.Rows(0)("cot" & j.ToString) = Mid(dt_luongqt_usprint.Rows(j)("Tu_ngay_luong_qua_trinh").ToString, 4, 7)
                         ' Shown as grade name and step joined by a slash, for example "A1/3".
                         dt_muc_luong_qua_cac_thoi_ky.Rows(1)("cot" & j.ToString) = dt_luongqt_usprint.Rows(j)("Ten_ngach_luong_qua_trinh").ToString & "/" & dt_luongqt_usprint.Rows(j)("Bac_luong_qua_trinh").ToString
                         dt_muc_luong_qua_cac_thoi_ky.Rows(2)("cot" & j.ToString) = dt_luongqt_usprint.Rows(j)("He_so_luong_qua_trinh").ToString

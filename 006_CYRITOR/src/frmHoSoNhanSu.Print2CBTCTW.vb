@@ -483,7 +483,7 @@ Partial Public Class frmHoSoNhanSu
                 vt = dt_new.Rows.Count - 12
                 For iRow = vt To dt_new.Rows.Count - 1
                     If iRow < dt_qtl.Rows.Count Then
-                        dt_Luong_Qua_trinh.Rows(0)("cot" + (iRow - vt).ToString) = dt_new.Rows(iRow)("Tu_ngay_luong_qua_trinh").ToString.Substring(3, 7)
+                        dt_Luong_Qua_trinh.Rows(0)("cot" + (iRow - vt).ToString) = Mid(dt_new.Rows(iRow)("Tu_ngay_luong_qua_trinh").ToString, 4, 7)
                         dt_Luong_Qua_trinh.Rows(1)("cot" + (iRow - vt).ToString) = dt_new.Rows(iRow)("Ten_ngach_luong_qua_trinh").ToString + "/" + dt_new.Rows(iRow)("Bac_luong_qua_trinh").ToString
                         dt_Luong_Qua_trinh.Rows(2)("cot" + (iRow - vt).ToString) = dt_new.Rows(iRow)("He_so_luong_qua_trinh").ToString
                     Else
@@ -494,12 +494,12 @@ Partial Public Class frmHoSoNhanSu
                 Next
             Else
                 ' This fills the twelve columns cot0..cot11 in the order of dt_qtl. Entries past
-                ' the twelfth are not shown, and unused columns are set to "". Substring(3, 7)
-                ' turns "15/03/2010" into "03/2010", so each start date needs at least ten
-                ' characters.
+                ' the twelfth are not shown, and unused columns are set to "". Mid(.., 4, 7)
+                ' turns "15/03/2010" into "03/2010", and an empty start date (a period imported
+                ' without one) into an empty month.
                 For iRow = 0 To 11
                     If iRow < dt_qtl.Rows.Count Then
-                        dt_Luong_Qua_trinh.Rows(0)("cot" + iRow.ToString) = dt_qtl.Rows(iRow)("Tu_ngay_luong_qua_trinh").ToString.Substring(3, 7)
+                        dt_Luong_Qua_trinh.Rows(0)("cot" + iRow.ToString) = Mid(dt_qtl.Rows(iRow)("Tu_ngay_luong_qua_trinh").ToString, 4, 7)
                         dt_Luong_Qua_trinh.Rows(1)("cot" + iRow.ToString) = dt_qtl.Rows(iRow)("Ten_ngach_luong_qua_trinh").ToString + "/" + dt_qtl.Rows(iRow)("Bac_luong_qua_trinh").ToString
                         dt_Luong_Qua_trinh.Rows(2)("cot" + iRow.ToString) = dt_qtl.Rows(iRow)("He_so_luong_qua_trinh").ToString
                     Else

@@ -28,7 +28,7 @@ Public Class CvPrintTests
         Return shown
     End Function
 
-    ''' <summary>In each template (the parameter In_mau_ho_so_2c_Bo_noi_vu picks it): the person's data (his home town and identity card number too), then the lists (his salary history's grade, step and coefficients with decimals too).</summary>
+    ''' <summary>In each template (the parameter In_mau_ho_so_2c_Bo_noi_vu picks it): the person's data (his home town and identity card number too), then the lists (his salary history's grade, step and coefficients with decimals too, and a period imported without a start date).</summary>
     <Fact>
     Public Sub CvPreviewShowsThePersonAndHisWorkHistory()
         Dim id As Integer = HrTestData.CanBo("CV6R01", "Trần Thị Lý Lịch", New Date(1982, 3, 15), 1)
@@ -37,10 +37,10 @@ Public Class CvPrintTests
         Db.Exec("INSERT INTO hrCongTacTrongNuoc (ID_can_bo, Tu_ngay_cong_tac, Don_vi_cong_tac, Chuc_vu_cong_tac) VALUES (@ID, '2006-09-01', 'Trường Đại học Thử', 'Giảng viên')", _
                 Db.P("@ID", id))
         ' A salary history whose coefficients have decimals (2,34 and 2,67 under the users' settings); step 2 at 2,67
-        ' twice, as after a change of percentage, so the CV groups those two rows.
+        ' twice, as after a change of percentage, so the CV groups those two rows; step 3 imported without a start date.
         Db.Exec("INSERT INTO hrNgachLuong (ID_ngach_luong, Ma_ngach_luong, Ten_ngach_luong, So_nam_nang_bac, So_bac_luong) VALUES (9391, 'V.07.01.03', 'Giảng viên', 3, 9)")
         Db.Exec("INSERT INTO hrLuongQuaTrinh (ID_can_bo, ID_ngach_luong_qua_trinh, Bac_luong_qua_trinh, He_so_luong_qua_trinh, Tu_ngay_luong_qua_trinh, Den_ngay_luong_qua_trinh) VALUES " & _
-                "(@ID, 9391, 1, 2.34, '2010-01-01', '2012-12-31'), (@ID, 9391, 2, 2.67, '2013-01-01', '2015-12-31'), (@ID, 9391, 2, 2.67, '2016-01-01', NULL)", Db.P("@ID", id))
+                "(@ID, 9391, 1, 2.34, '2010-01-01', '2012-12-31'), (@ID, 9391, 2, 2.67, '2013-01-01', '2015-12-31'), (@ID, 9391, 2, 2.67, '2016-01-01', NULL), (@ID, 9391, 3, 3.01, NULL, NULL)", Db.P("@ID", id))
         ' The template, then how it prints the name and the birth date.
         For Each mau As String() In {New String() {"0", "TRẦN THỊ LÝ LỊCH", "15 tháng 03 năm 1982"}, New String() {"1", "Trần Thị Lý Lịch", "15/03/1982"}}
             Dim shown As List(Of String) = InCv(id, mau(0))
@@ -49,8 +49,8 @@ Public Class CvPrintTests
             Assert.Contains(shown, Function(l) l.Contains("Trường Đại học Thử | Giảng viên"))
             Assert.Contains(shown, Function(l) l.Contains("Số CMND: 001082000123"))
             Assert.Contains("Quê quán: Xã Thử, Nam Định", shown)
-            Assert.Contains("Ngạch/bậc:  | Giảng viên/1 | Giảng viên/2 | Giảng viên/2", shown)
-            Assert.Contains("Hệ số lương:  | 2,34 | 2,67 | 2,67", shown)
+            Assert.Contains("Ngạch/bậc:  | Giảng viên/1 | Giảng viên/2 | Giảng viên/2 | Giảng viên/3", shown)
+            Assert.Contains("Hệ số lương:  | 2,34 | 2,67 | 2,67 | 3,01", shown)
         Next
     End Sub
 
