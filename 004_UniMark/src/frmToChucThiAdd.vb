@@ -1031,9 +1031,9 @@ Public Class frmToChucThiAdd
 
     Private Sub cmdChon_phongthi_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdChon_phongthi.Click
         Dim dvDanhSachThi As DataView = grdViewDanhSachThi.DataSource
-        ' Rows marked K or K1 are hidden before counting. The filter stays on the grid's view
-        ' afterwards.
-        If chkLoai_sv_khong_dudk_thi.Checked Then
+        ' Rows marked K or K1 are hidden before counting, once a list is bound. The filter stays on
+        ' the grid's view afterwards.
+        If chkLoai_sv_khong_dudk_thi.Checked AndAlso dvDanhSachThi IsNot Nothing Then
             dvDanhSachThi.RowFilter = "Ky_hieu_thi<>'K' AND Ky_hieu_thi<>'K1'"
         End If
         ' Room picking needs a session plus either students in the grid or a numeric planned

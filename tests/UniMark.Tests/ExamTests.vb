@@ -294,6 +294,10 @@ Public Class ExamTests
                                                   If TypeOf x Is frmToChucThiAdd Then
                                                       Dim a As frmToChucThiAdd = x
                                                       a.BeginInvoke(New MethodInvoker(Sub()
+                                                                                          ' Chọn phòng thi with the exclusion box ticked before any subject: the window asks for one.
+                                                                                          a.chkLoai_sv_khong_dudk_thi.Checked = True
+                                                                                          a.cmdChon_phongthi.PerformClick()
+                                                                                          a.chkLoai_sv_khong_dudk_thi.Checked = False
                                                                                           TranscriptTests.Chon_lop(a.HeKhoaKhoaLop1, d)
                                                                                           a.cmbID_mon.SelectedIndex = -1
                                                                                           a.cmbID_mon.SelectedValue = d.ID_mon(0)
@@ -342,6 +346,7 @@ Public Class ExamTests
                               End Using
                           End Function)
         UniMarkApp.Dong(f)
+        Assert.Contains("Bạn phải chọn học phần tổ chức thi và sinh viên để tổ chức thi !", msgs)
         Assert.Contains("Đã tổ chức thi thành công !", msgs)
         Assert.Equal({"1", "1", "1"}, so_phong.ToArray())
         Assert.True(msgs.Any(Function(m) m.EndsWith("Số chỗ đã chọn: 30")), String.Join("; ", msgs))
