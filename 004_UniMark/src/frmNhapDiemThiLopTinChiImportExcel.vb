@@ -628,8 +628,8 @@ Public Class FrmNhapDiemThiLopTinChiImportExcel
             If Thongbao("Bạn vừa nhập mới hoặc thay đổi điểm, bạn có muốn lưu lại không?", MsgBoxStyle.YesNo, "Thông báo") = MsgBoxResult.Yes Then
                 ' cmdSave_Click clears DataChange before it reloads through
                 ' cmbLan_hoc_SelectedIndexChanged, which calls back into this method, so the
-                ' prompt is not shown twice. If no Excel columns are chosen, the save stops at its
-                ' column check and the edits are not stored.
+                ' prompt is not shown twice. With no Excel columns chosen, the typed scores are
+                ' saved without an import.
                 cmdSave_Click(Nothing, Nothing)
             End If
         End If
@@ -670,16 +670,18 @@ Public Class FrmNhapDiemThiLopTinChiImportExcel
         Dim KeyDiem, MaSV As String
         Try
 
-            ' Both column combos must be set even when scores were typed by hand, since the save
-            ' always starts with an import. Without them nothing is saved.
+            ' The Lưu button needs both column combos set, even when scores were typed by hand,
+            ' since its save starts with an import. The save that Check_DanhSachDiemThi_Thaydoi
+            ' asks for (no sender) stores the typed scores without them.
             If cmbCot_SBD.Text <> "" And cmbCot_diem.Text <> "" Then
                 'Import dữ liệu từ excel vào datatable đề thi
                 ImportDiemFromExcel()
-            Else : Thongbao("Bạn phải chọn cột Mã sinh viên và cột điểm !", MsgBoxStyle.Information, "Thông báo")
+            ElseIf sender IsNot Nothing Then
+                Thongbao("Bạn phải chọn cột Mã sinh viên và cột điểm !", MsgBoxStyle.Information, "Thông báo")
                 Exit Sub
             End If
 
-            ' ImportDiemFromExcel has already run when this check is made, so with Loader False
+            ' The import, if any, has already run when this check is made, so with Loader False
             ' the grid holds imported values that are not saved.
             If Loader Then
                 intLoop = 0 : dv = grdViewDiem.DataSource : KeyDiem = "" : MaSV = ""
@@ -687,8 +689,8 @@ Public Class FrmNhapDiemThiLopTinChiImportExcel
                 ' Ends any pending edit on the binding for dv.Table, so the values read below
                 ' include the row being edited.
                 Me.BindingContext(dv.Table).EndCurrentEdit()
-                ' ImportDiemFromExcel has just set RowFilter to "", so this loop covers every row
-                ' of the class, not only the rows cmbHienThi was showing.
+                ' An import has just set RowFilter to "", so this loop covers every row of the
+                ' class, not only the rows cmbHienThi was showing; without one, the rows shown.
                 For intLoop = 0 To dv.Count - 1
                     Dim objDiem As New Diem
                     Dim objDiemThi As New DiemThi

@@ -104,4 +104,29 @@ Public Class ExcelImportTests
             Assert.Equal(6.8, CDbl(r("TBCHP")), 2)
         Next
     End Sub
+    <Fact>
+    Public Sub CreditClassMarksTypedByHandAreSavedWhenAnotherNodeIsPicked()
+        Dim d As New MarkData("XLT", 2, 3)
+        For Each sv As Integer In d.ID_sv
+            d.Nhap_diem(d.ID_mon(0), sv, 8, 6, -1)
+        Next
+        Dim tc() As Integer = d.Lop_tin_chi(d.ID_mon(0))
+        Dim f As frmNhapDiemThiLopTinChi = UniMarkApp.Mo(Of frmNhapDiemThiLopTinChi)("336")
+        ' Import Excel with no workbook: the credit class's exam marks typed as 7, then its faculty picked and Yes to saving.
+        Dim msgs As List(Of String) = Ui.Run(Function()
+                                                 Using dc As DialogCloser = UniMarkApp.Khi(Of FrmNhapDiemThiLopTinChiImportExcel)(
+                                                     Sub(x)
+                                                         MarkEntryTests.Chon_node(x.trvLopTinChi, d, tc(0), tc(1))
+                                                         Go(x.grdViewDiem, Function(r) 7, "Diem_thi")
+                                                         MarkEntryTests.Chon_node(x.trvLopTinChi, d)
+                                                         x.Close()
+                                                     End Sub, MsgBoxResult.Yes)
+                                                     f.cmdImportExcel.PerformClick()
+                                                     Return dc.Messages
+                                                 End Using
+                                             End Function)
+        UniMarkApp.Dong(f)
+        Assert.True(CLng(Db.Scalar("SELECT COUNT(*) FROM svDiemThi t JOIN svDiem d ON d.ID_diem=t.ID_diem WHERE d.ID_mon=@M AND t.Diem_thi=7", Db.P("@M", d.ID_mon(0)))) = 2,
+            String.Join("; ", msgs))
+    End Sub
 End Class
