@@ -143,12 +143,13 @@ Public Class PhuCapThamNienNghe
         Dim dtThongTin As DataTable = cls.Load_HoSoChinhTri(mID_can_bo)
         If dtThongTin.Rows.Count > 0 Then
             Dim dtNbChucDanh As Date = Nothing
-            ' If the appointment date is empty, dtNbChucDanh keeps Date's default of year 1. Diff
-            ' then comes out near two thousand, and the length-of-service check passes.
+            ' If the appointment date is empty, the title counts as held from the server date, so
+            ' Diff is 0 and the length-of-service check fails whenever years are required.
             If dtThongTin.Rows(0).Item("Ngay_bo_nhiem_chuc_danh").ToString <> "" AndAlso dtThongTin.Rows(0).Item("Ngay_bo_nhiem_chuc_danh") <> Nothing Then
                 dtNbChucDanh = dtThongTin.Rows(0).Item("Ngay_bo_nhiem_chuc_danh")
             End If
             Dim dtSer As Date = clsDM.GetDateServer
+            If dtNbChucDanh = Nothing Then dtNbChucDanh = dtSer
             ' DateDiff by year counts calendar-year boundaries, not full years. An appointment in
             ' December checked in January five calendar years later gives Diff = 5 after just over
             ' four years held. The title passes when Diff is at least Sau_x_nam_huong_tham_nien.

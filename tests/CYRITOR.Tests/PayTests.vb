@@ -47,6 +47,24 @@ Public Class PayTests
                       End Function)
     End Function
 
+    ''' <summary>Saves the seniority allowance on the tab of the person's record; gives the messages shown.</summary>
+    Private Shared Function LuuThamNien(ByVal ID_can_bo As Integer) As List(Of String)
+        Return HrTestData.Run(Function()
+                          Using d As New DialogCloser()
+                              Dim f As New Form
+                              Dim ctl As New PhuCapThamNienNghe
+                              f.Controls.Add(ctl)
+                              f.Show()
+                              ctl.Load_ThongTinPhuCapThamNienHienTai(ID_can_bo)
+                              ctl.txtHe_so_phu_cap_tham_nien.Text = "5"
+                              ctl.dtpNgay_huong_phu_cap_tham_nien.Checked = True
+                              ctl.cmbSaveLuongPhuCapHienTai.PerformClick()
+                              f.Close()
+                              Return d.Messages
+                          End Using
+                      End Function)
+    End Function
+
     Private Shared Sub ThamSo(ByVal ID As String, ByVal Gia_tri As String)
         Db.Exec("UPDATE htThamSoHeThong SET Gia_tri = @G WHERE ID_tham_so = @ID", Db.P("@G", Gia_tri), Db.P("@ID", ID))
     End Sub
@@ -115,6 +133,11 @@ Public Class PayTests
             Dim msgs = QuyetDinhThamNien(id, "PCB/QĐ-1")
             Assert.Contains("Hãy nhập lại các thông tin trong hộp có dấu đỏ bên cạnh", msgs)
             Assert.Equal(0L, CLng(Db.Scalar("SELECT COUNT(*) FROM hrQuyetDinh WHERE ID_can_bo = @ID", Db.P("@ID", id))))
+            ' A profile with no appointment date holds the title for no years, in the window and in the tab.
+            Dim id3 As Integer = GiangVien("PCB3", Today)
+            Db.Exec("UPDATE hrHoSoChinhTri SET Ngay_bo_nhiem_chuc_danh = NULL WHERE ID_can_bo = @ID", Db.P("@ID", id3))
+            Assert.Contains("Hãy nhập lại các thông tin trong hộp có dấu đỏ bên cạnh", QuyetDinhThamNien(id3, "PCB/QĐ-3"))
+            Assert.EndsWith("bạn mới giữ chức danh hiện tại được 0 năm !", LuuThamNien(id3).Last)
             ' Three years are enough once the parameter asks for three.
             ThamSo("Sau_x_nam_huong_tham_nien", "3")
             Assert.Equal("Bạn đã nhập quyết định hưởng phụ cấp thâm niên nghề thành công !", QuyetDinhThamNien(id, "PCB/QĐ-2").Last)
