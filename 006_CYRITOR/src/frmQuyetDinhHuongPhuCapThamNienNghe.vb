@@ -161,10 +161,11 @@ Public Class frmQuyetDinhHuongPhuCapThamNienNghe
             ' The server date is used, so the client clock does not affect the count.
             Dim dtServer As Date = clsDM.GetDateServer
             If Ngay_bo_nhiem_chuc_danh = Date.MinValue Then Ngay_bo_nhiem_chuc_danh = dtServer
-            ' DateDiff by year counts calendar year boundaries, not full years: appointed on the
-            ' last day of one year and checked on the first day of the next gives 1. With no
+            ' Full years held: DateDiff by year counts calendar year boundaries, so one is taken off
+            ' while this year's anniversary of the appointment is still ahead. With no
             ' appointment date the title counts as held from the server date, for 0 years.
             Dim Len_luong_thoi_gian As Integer = DateDiff(DateInterval.Year, Ngay_bo_nhiem_chuc_danh, dtServer)
+            If Ngay_bo_nhiem_chuc_danh.AddYears(Len_luong_thoi_gian) > dtServer Then Len_luong_thoi_gian -= 1
             If Len_luong_thoi_gian < Sau_x_nam_huong_tham_nien Then
                 SetErrPro(cmbChucDanhHienTai, ErrorProvider1, "Bạn chưa đủ năm giữ chức danh để được hưởng phụ cấp thâm niên nghề, bạn mới giữ chức danh hiện tại được " & Len_luong_thoi_gian & " năm !", ErrorIconAlignment.MiddleLeft)
                 If ctl Is Nothing Then ctl = cmbChucDanhHienTai

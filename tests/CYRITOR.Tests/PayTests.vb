@@ -138,6 +138,9 @@ Public Class PayTests
             Db.Exec("UPDATE hrHoSoChinhTri SET Ngay_bo_nhiem_chuc_danh = NULL WHERE ID_can_bo = @ID", Db.P("@ID", id3))
             Assert.Contains("Hãy nhập lại các thông tin trong hộp có dấu đỏ bên cạnh", QuyetDinhThamNien(id3, "PCB/QĐ-3"))
             Assert.EndsWith("bạn mới giữ chức danh hiện tại được 0 năm !", LuuThamNien(id3).Last)
+            ' Five calendar years but one day short of five full years held is too short.
+            Dim id2 As Integer = GiangVien("PCB2", Today.AddYears(-5).AddDays(1))
+            Assert.Contains("Hãy nhập lại các thông tin trong hộp có dấu đỏ bên cạnh", QuyetDinhThamNien(id2, "PCB/QĐ-4"))
             ' Three years are enough once the parameter asks for three.
             ThamSo("Sau_x_nam_huong_tham_nien", "3")
             Assert.Equal("Bạn đã nhập quyết định hưởng phụ cấp thâm niên nghề thành công !", QuyetDinhThamNien(id, "PCB/QĐ-2").Last)
