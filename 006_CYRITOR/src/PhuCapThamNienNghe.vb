@@ -15,8 +15,8 @@ Public Class PhuCapThamNienNghe
     Dim dtChucDanh As DataTable
     Dim He_so_bat_dau_huong_tham_nien As Double = 0
     ''' <summary>
-    ''' Minimum year count, measured with DateDiff by year, that the current title must be held
-    ''' before the allowance is accepted.
+    ''' Minimum number of full years that the current title must be held before the allowance is
+    ''' accepted.
     ''' </summary>
     Dim Sau_x_nam_huong_tham_nien As Integer = 0
 
@@ -150,10 +150,11 @@ Public Class PhuCapThamNienNghe
             End If
             Dim dtSer As Date = clsDM.GetDateServer
             If dtNbChucDanh = Nothing Then dtNbChucDanh = dtSer
-            ' DateDiff by year counts calendar-year boundaries, not full years. An appointment in
-            ' December checked in January five calendar years later gives Diff = 5 after just over
-            ' four years held. The title passes when Diff is at least Sau_x_nam_huong_tham_nien.
+            ' DateDiff by year counts calendar-year boundaries, not full years, so one is taken off
+            ' while this year's anniversary of the appointment is still ahead: Diff is the full
+            ' years held. The title passes when Diff is at least Sau_x_nam_huong_tham_nien.
             Dim Diff As Integer = DateDiff(DateInterval.Year, dtNbChucDanh, dtSer)
+            If dtNbChucDanh.AddYears(Diff) > dtSer Then Diff -= 1
             If Diff < Sau_x_nam_huong_tham_nien Then
                 SetErrPro(cmbChucDanhHienTai, ErrorProvider1, "Bạn chưa đủ năm giữ chức danh để được hưởng phụ cấp thâm niên nghề, bạn mới giữ chức danh hiện tại được " & Diff & " năm !", ErrorIconAlignment.MiddleLeft)
                 errorMess = "Bạn chưa đủ năm giữ chức danh để được hưởng phụ cấp thâm niên nghề, bạn mới giữ chức danh hiện tại được " & Diff & " năm !"

@@ -141,6 +141,7 @@ Public Class PayTests
             ' Five calendar years but one day short of five full years held is too short.
             Dim id2 As Integer = GiangVien("PCB2", Today.AddYears(-5).AddDays(1))
             Assert.Contains("Hãy nhập lại các thông tin trong hộp có dấu đỏ bên cạnh", QuyetDinhThamNien(id2, "PCB/QĐ-4"))
+            Assert.EndsWith("bạn mới giữ chức danh hiện tại được 4 năm !", LuuThamNien(id2).Last)
             ' Three years are enough once the parameter asks for three.
             ThamSo("Sau_x_nam_huong_tham_nien", "3")
             Assert.Equal("Bạn đã nhập quyết định hưởng phụ cấp thâm niên nghề thành công !", QuyetDinhThamNien(id, "PCB/QĐ-2").Last)
