@@ -75,12 +75,14 @@ Public Class PhuCapThamNienNghe
 
     Private Sub Load_PhuCap_ChucVu_VuotKhung()
         Try
+            txtSo_tien_phu_cap_chuc_vu.Text = ""
+            txtSo_tien_vuot_khung.Text = ""
             Dim clsBLL As New PhuCap_BLL
             Dim dtPhuCap As DataTable = clsBLL.Load_PhuCap(mID_can_bo)
             ' The second RowFilter replaces the first, and only the first matching row is used
             ' each time. 'CV' fills the position allowance box and 'TN' fills the hidden
-            ' over-frame box. When no row matches, a box keeps whatever it held before, including
-            ' values from an earlier employee.
+            ' over-frame box. When no row matches, a box stays empty, as both are emptied above,
+            ' so no amount of an earlier employee is left in it.
             dtPhuCap.DefaultView.RowFilter = "Ma_phu_cap='CV'"
             If dtPhuCap.DefaultView.Count > 0 Then
                 txtSo_tien_phu_cap_chuc_vu.Text = dtPhuCap.DefaultView(0).Item("So_tien_phu_cap")

@@ -99,6 +99,7 @@ Public Class PayTests
     Public Sub SeniorityAmountIsAPercentageOfSalaryAndPositionAllowance()
         HrTestData.Prepare()
         Dim id As Integer = GiangVien("PCA3", New Date(2015, 9, 1))
+        Dim id2 As Integer = GiangVien("PCA4", New Date(2015, 9, 1))
         Db.Exec("INSERT INTO hrLoaiPhuCap (ID_loai_phu_cap, Ma_phu_cap, Ten_phu_cap) VALUES (9671, 'CV', 'Phụ cấp chức vụ 6c') ON CONFLICT DO NOTHING")
         Db.Exec("INSERT INTO hrPhuCap (ID_can_bo, ID_loai_phu_cap, He_so_phu_cap, Phan_tram_huong_phu_cap, So_tien_phu_cap, Ngay_huong_phu_cap) VALUES (@ID, 9671, 0.4, 100, 1000000, '2024-01-01')", Db.P("@ID", id))
         Dim shown = HrTestData.Run(Function()
@@ -116,12 +117,16 @@ Public Class PayTests
                                            ctl.Load_ThongTinPhuCapThamNienHienTai(id)
                                            ctl.txtHe_so_phu_cap_tham_nien.Text = "5"
                                            s &= "|" & ctl.txtSo_tien_phu_cap_tham_nien.Text
+                                           ' Then a person with no position allowance, in the same tab.
+                                           ctl.Load_ThongTinPhuCapThamNienHienTai(id2)
+                                           ctl.txtHe_so_phu_cap_tham_nien.Text = "5"
+                                           s &= "|" & ctl.txtSo_tien_phu_cap_tham_nien.Text
                                            f.Close()
                                            Return s
                                        End Using
                                    End Function)
-        ' (10,000,000 + 1,000,000) × 5 / 100.
-        Assert.Equal("550.000|550.000", shown)
+        ' (10,000,000 + 1,000,000) × 5 / 100, then 10,000,000 × 5 / 100.
+        Assert.Equal("550.000|550.000|500.000", shown)
     End Sub
 
     <Fact>
