@@ -301,6 +301,7 @@ Public Class PhuCapThamNienNghe
         Try
             Call SetUpDataGridView(grdViewPhuCapQuaTrinh)
             mID_can_bo = ID_can_bo
+            mID_phu_cap_tham_nien_qua_trinh = 0
             ' The title lists are filled before Load_PhuCap_ThamNien so that assigning
             ' SelectedValue there can find the item. mID_can_bo is set before any load because
             ' every load reads it. If a step throws, the steps after it are skipped, including
@@ -519,9 +520,9 @@ Public Class PhuCapThamNienNghe
     End Sub
 
     ''' <summary>
-    ''' This holds the history row chosen by CellClick or RowStateChanged, and it stays 0 until a
-    ''' row is picked. With 0 nothing is updated, but the grid still reloads and the success message
-    ''' still shows.
+    ''' This holds the history row chosen by CellClick or RowStateChanged, and it is 0 until a row
+    ''' of the employee loaded is picked. With 0 nothing is updated, but the grid still reloads and
+    ''' the success message still shows.
     ''' </summary>
     Dim mID_phu_cap_tham_nien_qua_trinh As Integer = 0
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click

@@ -129,6 +129,36 @@ Public Class PayTests
         Assert.Equal("550.000|550.000|500.000", shown)
     End Sub
 
+    ''' <summary>Cập nhật in the tab's history of a person with no history rows leaves the row chosen for the person before as it was.</summary>
+    <Fact>
+    Public Sub SeniorityHistoryUpdateKeepsTheLastPersonsRow()
+        HrTestData.Prepare()
+        Dim id As Integer = GiangVien("PCA5", New Date(2015, 9, 1))
+        Dim id2 As Integer = GiangVien("PCA6", New Date(2015, 9, 1))
+        Db.Exec("INSERT INTO hrPhuCapThamNienQuaTrinh (ID_can_bo, ID_chuc_danh, He_so_phu_cap_tham_nien_qua_trinh, So_tien_phu_cap_tham_nien_qua_trinh, " & _
+                "Tu_ngay_phu_cap_tham_nien_qua_trinh, Den_ngay_phu_cap_tham_nien_qua_trinh) VALUES (@ID, 9621, 5, 500000, '2024-01-01', '2025-01-01')", Db.P("@ID", id))
+        HrTestData.Run(Function()
+                           Using d As New DialogCloser()
+                               Dim f As New Form
+                               Dim ctl As New PhuCapThamNienNghe
+                               f.Controls.Add(ctl)
+                               f.Show()
+                               ctl.Load_ThongTinPhuCapThamNienHienTai(id)
+                               UserInput.ClickCell(ctl.grdViewPhuCapQuaTrinh, "Ten_chuc_danh", 0)
+                               ctl.Load_ThongTinPhuCapThamNienHienTai(id2)
+                               ctl.cmbChucDanhQuaTrinh.SelectedValue = ChucDanh()
+                               ctl.dtpTu_ngay_phu_cap_qua_trinh.Checked = True
+                               ctl.dtpDen_ngay_phu_cap_qua_trinh.Checked = True
+                               ctl.txtHe_so_phu_cap_qua_trinh.Text = "6"
+                               ctl.txtSo_tien_phu_cap_tham_nien_qua_trinh.Text = "600000"
+                               ctl.Button1.PerformClick()
+                               f.Close()
+                               Return d.Messages
+                           End Using
+                       End Function)
+        Assert.Equal(5D, CDec(Db.Scalar("SELECT He_so_phu_cap_tham_nien_qua_trinh FROM hrPhuCapThamNienQuaTrinh WHERE ID_can_bo = @ID", Db.P("@ID", id))))
+    End Sub
+
     <Fact>
     Public Sub SeniorityNeedsTheYearsSetInTheParameters()
         HrTestData.Prepare()
