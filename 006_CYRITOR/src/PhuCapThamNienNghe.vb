@@ -521,8 +521,8 @@ Public Class PhuCapThamNienNghe
 
     ''' <summary>
     ''' This holds the history row chosen by CellClick or RowStateChanged, and it is 0 until a row
-    ''' of the employee loaded is picked. With 0 nothing is updated, but the grid still reloads and
-    ''' the success message still shows.
+    ''' of the employee loaded is picked. With 0 nothing is updated, and neither the reload nor the
+    ''' success message follows.
     ''' </summary>
     Dim mID_phu_cap_tham_nien_qua_trinh As Integer = 0
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
@@ -545,9 +545,9 @@ Public Class PhuCapThamNienNghe
                 objPhuCapThamNienQuaTrinhKT.He_so_phu_cap_tham_nien_qua_trinh = CDbl(txtHe_so_phu_cap_qua_trinh.Text.Trim)
                 objPhuCapThamNienQuaTrinhKT.So_tien_phu_cap_tham_nien_qua_trinh = CDbl(txtSo_tien_phu_cap_tham_nien_qua_trinh.Text.Trim)
                 clsPhuCapThamNienQuaTrinhKT.Update_PhuCapThamNienQuaTrinh(objPhuCapThamNienQuaTrinhKT)
+                Load_PhuCap_ThamNienQuaTrinh()
+                Thongbao("Bạn đã cập nhật thành công phụ cấp thâm niên quá trình!", MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
             End If
-            Load_PhuCap_ThamNienQuaTrinh()
-            Thongbao("Bạn đã cập nhật thành công phụ cấp thâm niên quá trình!", MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
         Catch ex As Exception
             Thongbao(ex.Message, MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
         End Try

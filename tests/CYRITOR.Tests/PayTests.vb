@@ -129,7 +129,7 @@ Public Class PayTests
         Assert.Equal("550.000|550.000|500.000", shown)
     End Sub
 
-    ''' <summary>Cập nhật in the tab's history of a person with no history rows leaves the row chosen for the person before as it was.</summary>
+    ''' <summary>Cập nhật in the tab's history of a person with no history rows leaves the row chosen for the person before as it was, and claims no update.</summary>
     <Fact>
     Public Sub SeniorityHistoryUpdateKeepsTheLastPersonsRow()
         HrTestData.Prepare()
@@ -137,7 +137,7 @@ Public Class PayTests
         Dim id2 As Integer = GiangVien("PCA6", New Date(2015, 9, 1))
         Db.Exec("INSERT INTO hrPhuCapThamNienQuaTrinh (ID_can_bo, ID_chuc_danh, He_so_phu_cap_tham_nien_qua_trinh, So_tien_phu_cap_tham_nien_qua_trinh, " & _
                 "Tu_ngay_phu_cap_tham_nien_qua_trinh, Den_ngay_phu_cap_tham_nien_qua_trinh) VALUES (@ID, 9621, 5, 500000, '2024-01-01', '2025-01-01')", Db.P("@ID", id))
-        HrTestData.Run(Function()
+        Dim msgs = HrTestData.Run(Function()
                            Using d As New DialogCloser()
                                Dim f As New Form
                                Dim ctl As New PhuCapThamNienNghe
@@ -157,6 +157,7 @@ Public Class PayTests
                            End Using
                        End Function)
         Assert.Equal(5D, CDec(Db.Scalar("SELECT He_so_phu_cap_tham_nien_qua_trinh FROM hrPhuCapThamNienQuaTrinh WHERE ID_can_bo = @ID", Db.P("@ID", id))))
+        Assert.DoesNotContain("Bạn đã cập nhật thành công phụ cấp thâm niên quá trình!", msgs)
     End Sub
 
     <Fact>
