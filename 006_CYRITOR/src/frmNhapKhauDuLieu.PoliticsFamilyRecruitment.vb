@@ -278,7 +278,7 @@ Partial Public Class frmNhapKhauDuLieu
                     If dtSrc.Columns.Contains("Ngay_tuyen_dung") Then If IsDate(r("Ngay_tuyen_dung")) = True Then If r("Ngay_tuyen_dung").ToString <> "" Then DetailEntity.Ngay_tuyen_dung = CDate(r("Ngay_tuyen_dung"))
                     If dtSrc.Columns.Contains("Ngay_bat_dau_lam_viec") Then If IsDate(r("Ngay_bat_dau_lam_viec")) = True Then If r("Ngay_bat_dau_lam_viec").ToString <> "" Then DetailEntity.Ngay_bat_dau_lam_viec = CDate(r("Ngay_bat_dau_lam_viec"))
                     If dtSrc.Columns.Contains("Ngay_vao_nganh") Then If IsDate(r("Ngay_vao_nganh")) = True Then If r("Ngay_vao_nganh").ToString <> "" Then DetailEntity.Ngay_vao_nganh = CDate(r("Ngay_vao_nganh"))
-                    If dtSrc.Columns.Contains("Noi_o_hien_nay_gia_dinh") Then DetailEntity.Ngay_vao_nganh = CDate(r("Noi_o_hien_nay_gia_dinh").ToString)
+                    If dtSrc.Columns.Contains("Noi_o_hien_nay_gia_dinh") Then If IsDate(r("Noi_o_hien_nay_gia_dinh")) = True Then If r("Noi_o_hien_nay_gia_dinh").ToString <> "" Then DetailEntity.Ngay_vao_nganh = CDate(r("Noi_o_hien_nay_gia_dinh").ToString)
                     If dtSrc.Columns.Contains("Nghe_nghiep_tuyen_dung") Then DetailEntity.Nghe_nghiep_tuyen_dung = r("Nghe_nghiep_tuyen_dung").ToString
                     If Add Then
                         ' An existing recruitment record in add mode is skipped silently. Unlike

@@ -59,6 +59,19 @@ Public Class ImportTests
         Assert.Equal("Lớp 12|Hạng III và tương đương|B1", dr(0).ToString & "|" & dr(1).ToString & "|" & dr(2).ToString)
     End Sub
 
+    ''' <summary>A sheet of recruitment data that also holds the family sheet's current address column updates the record with the industry entry date of its own column.</summary>
+    <Fact>
+    Public Sub RecruitmentSheetKeepsTheEntryDateOfItsOwnColumn()
+        Dim id As Integer = HrTestData.CanBo("IM6D7", "Trịnh Văn Tuyển", New Date(1982, 5, 5), 0)
+        Db.Exec("INSERT INTO hrTuyenDung (ID_can_bo) VALUES (@ID)", Db.P("@ID", id))
+        Dim msgs = Import(3, {"Ma_can_bo", "Ngay_vao_nganh", "Noi_o_hien_nay_gia_dinh", "Nghe_nghiep_tuyen_dung"}, {"Mã", "Ngày vào ngành", "Nơi ở hiện nay", "Nghề nghiệp"},
+                          {"IM6D7", New Date(2005, 9, 1), "Số 5 phố Huế, Hà Nội", "Giảng viên"})
+        Assert.Contains("Bạn đã cập nhật dữ liệu thành công", msgs.Last())
+        Dim dr As DataRow = Db.Table("SELECT Ngay_vao_nganh, Nghe_nghiep_tuyen_dung FROM hrTuyenDung WHERE ID_can_bo = @ID", Db.P("@ID", id)).Rows(0)
+        Assert.Equal(New Date(2005, 9, 1), CDate(dr("Ngay_vao_nganh")))
+        Assert.Equal("Giảng viên", dr("Nghe_nghiep_tuyen_dung").ToString)
+    End Sub
+
     ''' <summary>A department named in the sheet is the one of that very name, not a longer name that holds it.</summary>
     <Fact>
     Public Sub MainDataSheetFindsTheDepartmentByItsWholeName()
