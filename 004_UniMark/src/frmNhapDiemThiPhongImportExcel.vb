@@ -661,12 +661,13 @@ Public Class frmNhapDiemThiPhongImportExcel
     Private Sub cmdSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdSave.Click
         Try
 
-            ' Both columns must be chosen before anything is saved. Every save re-applies the
-            ' sheet first, so a score typed into the grid is replaced by the sheet value for any
-            ' student the sheet matches.
+            ' The Lưu button needs both columns chosen, and its save re-applies the sheet first,
+            ' so a score typed into the grid is replaced by the sheet value for any student the
+            ' sheet matches. The save that Check_DanhSachDiemThi_Thaydoi asks for (no sender)
+            ' stores the typed scores without the columns.
             If Not cmbCot_SBD.Text = "" And Not cmbCot_diem.Text = "" Then
                 ImportDiemFromExcel()
-            Else
+            ElseIf sender IsNot Nothing Then
                 Thongbao("Bạn phải chọn cột SBD và cột điểm !", MsgBoxStyle.Information, "Thông báo", ContentAlignment.MiddleCenter)
                 Exit Sub
             End If
@@ -685,8 +686,8 @@ Public Class frmNhapDiemThiPhongImportExcel
                 ' Commits the cell still being edited, so its value is in the view before the loop
                 ' reads it.
                 BindingContext(dv).EndCurrentEdit()
-                ' Row order and count follow the view, which has no filter at this point because
-                ' the import has just cleared it.
+                ' Row order and count follow the view, which has no filter after an import because
+                ' the import has just cleared it; without one, the rows shown.
                 For i As Integer = 0 To dv.Count - 1
                     Dim clsDiem As New Diem
                     Dim clsDiemThi As New DiemThi

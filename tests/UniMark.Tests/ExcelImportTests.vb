@@ -129,4 +129,29 @@ Public Class ExcelImportTests
         Assert.True(CLng(Db.Scalar("SELECT COUNT(*) FROM svDiemThi t JOIN svDiem d ON d.ID_diem=t.ID_diem WHERE d.ID_mon=@M AND t.Diem_thi=7", Db.P("@M", d.ID_mon(0)))) = 2,
             String.Join("; ", msgs))
     End Sub
+    <Fact>
+    Public Sub RoomMarksTypedByHandAreSavedWhenAnotherRoomIsPicked()
+        Dim d As New MarkData("XLR", 3, 3)
+        For Each sv As Integer In d.ID_sv
+            d.Nhap_diem(d.ID_mon(0), sv, 8, 6, -1)
+        Next
+        Dim thi() As Integer = d.To_chuc_thi(d.ID_mon(0))
+        Dim f As frmNhapDiemThiPhong = UniMarkApp.Mo(Of frmNhapDiemThiPhong)("337")
+        ' Import Excel with no workbook: the first room's exam marks typed as 7, then the second room picked and Yes to saving.
+        Dim msgs As List(Of String) = Ui.Run(Function()
+                                                 Using dc As DialogCloser = UniMarkApp.Khi(Of frmNhapDiemThiPhongImportExcel)(
+                                                     Sub(x)
+                                                         MarkEntryTests.Chon_node(x.trvPhongThi, d, thi(0), thi(1))
+                                                         Go(x.grdViewDiem, Function(r) 7, "Diem_thi")
+                                                         MarkEntryTests.Chon_node(x.trvPhongThi, d, thi(0), thi(2))
+                                                         x.Close()
+                                                     End Sub, MsgBoxResult.Yes)
+                                                     f.cmdImportExcel.PerformClick()
+                                                     Return dc.Messages
+                                                 End Using
+                                             End Function)
+        UniMarkApp.Dong(f)
+        Assert.True(CLng(Db.Scalar("SELECT COUNT(*) FROM svDiemThi t JOIN svDiem d ON d.ID_diem=t.ID_diem WHERE d.ID_mon=@M AND t.Diem_thi=7", Db.P("@M", d.ID_mon(0)))) = 2,
+            String.Join("; ", msgs))
+    End Sub
 End Class
