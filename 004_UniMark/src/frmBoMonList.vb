@@ -357,11 +357,11 @@ Public Class frmBoMonList
         If txtMa_mon_hoc.Text <> "" Then
             ' Single quotes are doubled so the text stays one string literal in the RowFilter
             ' expression, and brackets keep [, % and * literal (e.g. 'Tin học [').
-            Search += " And Ky_hieu like '%" & txtMa_mon_hoc.Text.Replace("'", "''").Replace("[", "[[]").Replace("%", "[%]").Replace("*", "[*]") & "%' "
+            Search += " And Ky_hieu like '%" & EscapeLike(txtMa_mon_hoc.Text) & "%' "
         End If
 
         If txtTen_mon_hoc.Text <> "" Then
-            Search += " And Ten_mon like '%" & txtTen_mon_hoc.Text.Replace("'", "''").Replace("[", "[[]").Replace("%", "[%]").Replace("*", "[*]") & "%' "
+            Search += " And Ten_mon like '%" & EscapeLike(txtTen_mon_hoc.Text) & "%' "
         End If
 
         ' Both subject boxes feed one combined filter. Each box's handler rebuilds the whole
@@ -374,11 +374,11 @@ Public Class frmBoMonList
         If dV Is Nothing Then Exit Sub
         Dim Search As String = "1 = 1"
         If txtMa_mon_hoc.Text <> "" Then
-            Search += " And Ky_hieu like '%" & txtMa_mon_hoc.Text.Replace("'", "''").Replace("[", "[[]").Replace("%", "[%]").Replace("*", "[*]") & "%' "
+            Search += " And Ky_hieu like '%" & EscapeLike(txtMa_mon_hoc.Text) & "%' "
         End If
 
         If txtTen_mon_hoc.Text <> "" Then
-            Search += " And Ten_mon like '%" & txtTen_mon_hoc.Text.Replace("'", "''").Replace("[", "[[]").Replace("%", "[%]").Replace("*", "[*]") & "%' "
+            Search += " And Ten_mon like '%" & EscapeLike(txtTen_mon_hoc.Text) & "%' "
         End If
 
         dV.RowFilter = Search
@@ -391,11 +391,11 @@ Public Class frmBoMonList
         ' This builds the same combined filter as the subject search, here over Ma_cb and Ho_ten
         ' of the lecturer candidates.
         If txtMa_giao_vien.Text <> "" Then
-            Search += " And Ma_cb like '%" & txtMa_giao_vien.Text.Replace("'", "''").Replace("[", "[[]").Replace("%", "[%]").Replace("*", "[*]") & "%' "
+            Search += " And Ma_cb like '%" & EscapeLike(txtMa_giao_vien.Text) & "%' "
         End If
 
         If txtTen_giao_vien.Text <> "" Then
-            Search += " And Ho_ten like '%" & txtTen_giao_vien.Text.Replace("'", "''").Replace("[", "[[]").Replace("%", "[%]").Replace("*", "[*]") & "%' "
+            Search += " And Ho_ten like '%" & EscapeLike(txtTen_giao_vien.Text) & "%' "
         End If
 
         dV.RowFilter = Search
@@ -407,11 +407,11 @@ Public Class frmBoMonList
         If dV Is Nothing Then Exit Sub
         Dim Search As String = "1 = 1"
         If txtMa_giao_vien.Text <> "" Then
-            Search += " And Ma_cb like '%" & txtMa_giao_vien.Text.Replace("'", "''").Replace("[", "[[]").Replace("%", "[%]").Replace("*", "[*]") & "%' "
+            Search += " And Ma_cb like '%" & EscapeLike(txtMa_giao_vien.Text) & "%' "
         End If
 
         If txtTen_giao_vien.Text <> "" Then
-            Search += " And Ho_ten like '%" & txtTen_giao_vien.Text.Replace("'", "''").Replace("[", "[[]").Replace("%", "[%]").Replace("*", "[*]") & "%' "
+            Search += " And Ho_ten like '%" & EscapeLike(txtTen_giao_vien.Text) & "%' "
         End If
 
         dV.RowFilter = Search

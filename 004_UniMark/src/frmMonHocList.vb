@@ -188,10 +188,10 @@ Public Class frmMonHocList
         If txtKy_hieu.Text <> "" Then
             ' Doubling quotes keeps the literal closed, brackets keep [, % and * literal, and the
             ' trailing % makes this a prefix match, e.g. input O'B gives LIKE 'O''B%'.
-            strfilter &= " AND Ky_hieu LIKE '" & txtKy_hieu.Text.Trim.Replace("'", "''").Replace("[", "[[]").Replace("%", "[%]").Replace("*", "[*]") & "%'"
+            strfilter &= " AND Ky_hieu LIKE '" & EscapeLike(txtKy_hieu.Text.Trim) & "%'"
         End If
         If txtTen_mon.Text <> "" Then
-            strfilter &= " AND Ten_mon LIKE '" & txtTen_mon.Text.Trim.Replace("'", "''").Replace("[", "[[]").Replace("%", "[%]").Replace("*", "[*]") & "%'"
+            strfilter &= " AND Ten_mon LIKE '" & EscapeLike(txtTen_mon.Text.Trim) & "%'"
         End If
         If cmbID_he.Text.Trim <> "" Then
             strfilter &= " AND ID_he = " & cmbID_he.SelectedValue

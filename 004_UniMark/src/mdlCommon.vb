@@ -664,6 +664,13 @@ Module mdlCommon
             Thongbao(ex.Message)
         End Try
     End Function
+    ''' <summary>
+    ''' The text as a literal inside a quoted DataView LIKE pattern: a single quote is doubled and
+    ''' [, % and * are put in brackets, e.g. "Excel [" gives "Excel [[]".
+    ''' </summary>
+    Public Function EscapeLike(ByVal value As String) As String
+        Return value.Replace("'", "''").Replace("[", "[[]").Replace("%", "[%]").Replace("*", "[*]")
+    End Function
     Public Sub SetErrPro(ByVal Obj As Object, ByVal ErrPro As ErrorProvider, _
                          Optional ByVal strMessage As String = "", _
                          Optional ByVal Align As ErrorIconAlignment = ErrorIconAlignment.MiddleLeft)
